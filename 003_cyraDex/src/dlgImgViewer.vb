@@ -1,0 +1,53 @@
+Imports DevExpress.XtraEditors
+
+Public Class dlgImgViewer
+    Public _byteImgFS As Byte()     'Image on File system (Original)
+    Public _byteImgTN As Byte()     'Image on Thumbnail 
+
+
+    Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    Private Sub dlgImgViewer_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Me.Text = "Image Viewer"
+        mdEventLogging(Me, True)
+        'Show Thumbnail image if provided
+        If _byteImgTN IsNot Nothing Then
+            pbxImg.Image = ConvertByteArrayToImage(_byteImgTN)
+        End If
+    End Sub
+
+    Private Sub btAdd_Click(sender As Object, e As EventArgs) Handles btAdd.Click
+
+        Dim ofd As New OpenFileDialog()
+        ofd.Filter = "Image files (*.jpg, *.jpeg, *.png, *.jfif) | *.jpg; *.jpeg; *.png; *.jfif"
+        ofd.Multiselect = False
+
+        If ofd.ShowDialog() = DialogResult.OK Then
+            ' FromFile keeps the file locked while img is alive, and img stays in the preview.
+            Dim img = Image.FromFile(ofd.FileName)
+            ' Both arrays are cut from the same source image, 600 for full size and 300 for the
+            ' thumbnail.
+            _byteImgFS = CroppedSquareImage(img, 600, 600, "")
+            _byteImgTN = CroppedSquareImage(img, 300, 300, "")
+            ' The preview shows the uncropped picture, not the thumbnail shown on load.
+            pbxImg.Image = img
+        End If
+    End Sub
+
+    Private Sub btDelete_Click(sender As Object, e As EventArgs) Handles btDelete.Click
+        _byteImgFS = Nothing
+        _byteImgTN = Nothing
+        pbxImg.Image = Nothing
+        ' Closing with OK hands both Nothing arrays back to the caller.
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,4 @@
+Partial Class dsPrintBarcode
+    Partial Public Class TPrintBarcodeDataTable
+    End Class
+End Class

@@ -1,0 +1,3 @@
+Partial Class dsXmlSto
+
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents MnMainCatering As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainMenuCategories As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainMenuItems As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainItemProperties As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainAdministration As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainUserAccounts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainKitchenSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainItemPriceProperties As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControl As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControlStockCategories As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControlStockItems As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControlStockTransactionList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainUnitSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainAdministrationCompanyInformation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainAdvanceSetting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControlStockAdjustmentList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControlReceiveStockItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControlReorderStockItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControlStockAdjustment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControlPhysicalStockWorksheet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainReports As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainOrderTransaction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMainHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainStockControlStockTransfer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnMainStockControlSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnMainTools As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainToolsBackup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainLanguage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainLanguageEnglish As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainLanguageChinese As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnMainCustomer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DebtorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CreateTableToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OrderListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KitchenListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,230 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmStoDpstBalanceReport
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.txtMemberID = New System.Windows.Forms.TextBox()
+        Me.btSch = New System.Windows.Forms.Button()
+        Me.btReportPrint = New DevExpress.XtraEditors.SimpleButton()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.cbExport = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.btExport = New DevExpress.XtraEditors.SimpleButton()
+        Me.lbExport = New System.Windows.Forms.Label()
+        Me.gcList = New DevExpress.XtraGrid.GridControl()
+        Me.gvList = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.gpDate = New System.Windows.Forms.GroupBox()
+        Me.cbView = New System.Windows.Forms.ComboBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.btReportDesign = New DevExpress.XtraEditors.SimpleButton()
+        Me.btReportManage = New DevExpress.XtraEditors.SimpleButton()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.cbExport.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.gcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.gvList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.gpDate.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'txtMemberID
+        '
+        Me.txtMemberID.Location = New System.Drawing.Point(76, 14)
+        Me.txtMemberID.Name = "txtMemberID"
+        Me.txtMemberID.Size = New System.Drawing.Size(114, 20)
+        Me.txtMemberID.TabIndex = 1
+        '
+        'btSch
+        '
+        Me.btSch.Location = New System.Drawing.Point(376, 13)
+        Me.btSch.Name = "btSch"
+        Me.btSch.Size = New System.Drawing.Size(75, 23)
+        Me.btSch.TabIndex = 4
+        Me.btSch.Text = "Search"
+        Me.btSch.UseVisualStyleBackColor = True
+        '
+        'btReportPrint
+        '
+        Me.btReportPrint.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btReportPrint.Location = New System.Drawing.Point(777, 13)
+        Me.btReportPrint.Name = "btReportPrint"
+        Me.btReportPrint.Size = New System.Drawing.Size(69, 22)
+        Me.btReportPrint.TabIndex = 6
+        Me.btReportPrint.Text = "Print Report"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.cbExport)
+        Me.GroupBox1.Controls.Add(Me.btExport)
+        Me.GroupBox1.Controls.Add(Me.lbExport)
+        Me.GroupBox1.Location = New System.Drawing.Point(6, 39)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(942, 41)
+        Me.GroupBox1.TabIndex = 1
+        Me.GroupBox1.TabStop = False
+        '
+        'cbExport
+        '
+        Me.cbExport.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cbExport.Location = New System.Drawing.Point(716, 14)
+        Me.cbExport.Name = "cbExport"
+        Me.cbExport.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cbExport.Size = New System.Drawing.Size(144, 20)
+        Me.cbExport.TabIndex = 1
+        '
+        'btExport
+        '
+        Me.btExport.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btExport.Location = New System.Drawing.Point(866, 13)
+        Me.btExport.Name = "btExport"
+        Me.btExport.Size = New System.Drawing.Size(69, 22)
+        Me.btExport.TabIndex = 2
+        Me.btExport.Text = "Export"
+        '
+        'lbExport
+        '
+        Me.lbExport.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lbExport.AutoSize = True
+        Me.lbExport.Location = New System.Drawing.Point(659, 19)
+        Me.lbExport.Name = "lbExport"
+        Me.lbExport.Size = New System.Drawing.Size(49, 13)
+        Me.lbExport.TabIndex = 0
+        Me.lbExport.Text = "Export to"
+        '
+        'gcList
+        '
+        Me.gcList.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.gcList.Location = New System.Drawing.Point(6, 82)
+        Me.gcList.MainView = Me.gvList
+        Me.gcList.Name = "gcList"
+        Me.gcList.Size = New System.Drawing.Size(942, 426)
+        Me.gcList.TabIndex = 2
+        Me.gcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.gvList})
+        '
+        'gvList
+        '
+        Me.gvList.GridControl = Me.gcList
+        Me.gvList.Name = "gvList"
+        Me.gvList.OptionsBehavior.Editable = False
+        Me.gvList.OptionsView.ShowFooter = True
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(9, 17)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(59, 13)
+        Me.Label4.TabIndex = 0
+        Me.Label4.Text = "Member ID"
+        '
+        'gpDate
+        '
+        Me.gpDate.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.gpDate.Controls.Add(Me.btSch)
+        Me.gpDate.Controls.Add(Me.cbView)
+        Me.gpDate.Controls.Add(Me.txtMemberID)
+        Me.gpDate.Controls.Add(Me.Label5)
+        Me.gpDate.Controls.Add(Me.btReportPrint)
+        Me.gpDate.Controls.Add(Me.btReportDesign)
+        Me.gpDate.Controls.Add(Me.Label4)
+        Me.gpDate.Controls.Add(Me.btReportManage)
+        Me.gpDate.Location = New System.Drawing.Point(7, 0)
+        Me.gpDate.Name = "gpDate"
+        Me.gpDate.Size = New System.Drawing.Size(941, 40)
+        Me.gpDate.TabIndex = 0
+        Me.gpDate.TabStop = False
+        '
+        'cbView
+        '
+        Me.cbView.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbView.FormattingEnabled = True
+        Me.cbView.Location = New System.Drawing.Point(238, 14)
+        Me.cbView.Name = "cbView"
+        Me.cbView.Size = New System.Drawing.Size(121, 21)
+        Me.cbView.TabIndex = 3
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(200, 19)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(30, 13)
+        Me.Label5.TabIndex = 2
+        Me.Label5.Text = "View"
+        '
+        'btReportDesign
+        '
+        Me.btReportDesign.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btReportDesign.Location = New System.Drawing.Point(661, 13)
+        Me.btReportDesign.Name = "btReportDesign"
+        Me.btReportDesign.Size = New System.Drawing.Size(112, 22)
+        Me.btReportDesign.TabIndex = 5
+        Me.btReportDesign.Text = "Design Report"
+        '
+        'btReportManage
+        '
+        Me.btReportManage.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btReportManage.Location = New System.Drawing.Point(850, 13)
+        Me.btReportManage.Name = "btReportManage"
+        Me.btReportManage.Size = New System.Drawing.Size(85, 22)
+        Me.btReportManage.TabIndex = 7
+        Me.btReportManage.Text = "Manage Report"
+        '
+        'frmStoDpstBalanceReport
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(949, 508)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.gcList)
+        Me.Controls.Add(Me.gpDate)
+        Me.Name = "frmStoDpstBalanceReport"
+        Me.Text = "frmMemberBalance"
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.cbExport.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.gcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.gvList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.gpDate.ResumeLayout(False)
+        Me.gpDate.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents txtMemberID As System.Windows.Forms.TextBox
+    Friend WithEvents btSch As System.Windows.Forms.Button
+    Friend WithEvents btReportPrint As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents cbExport As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents btExport As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lbExport As System.Windows.Forms.Label
+    Friend WithEvents gcList As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvList As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents gpDate As System.Windows.Forms.GroupBox
+    Friend WithEvents btReportDesign As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btReportManage As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cbView As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+End Class
