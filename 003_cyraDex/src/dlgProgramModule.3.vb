@@ -361,6 +361,7 @@ Partial Public Class dlgProgramModule
         End If
 
         ' szGenNewDatabase is a format string whose {0} receives the database name.
+        szGenNewDatabase = My.Resources.ResourceManager.GetString("SQL_GenNewDatabase", My.Resources.Culture)
         szSql = String.Format(szGenNewDatabase, DBName) & vbCrLf
         ' comid 43 holds the 1-based startup type and comid 53 the module bitmask, both for branch
         ' gnBchid. These rows must exist once the creation script has run; otherwise the UPDATEs
