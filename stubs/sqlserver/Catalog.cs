@@ -35,7 +35,7 @@ sealed class TableDef
     public string Created { get; set; }
     // where the translator finds it in SQLite (set on lookup)
     public string Schema, SqlName;
-    public string Sql => Schema == null ? Q(SqlName) : Q(Schema) + "." + Q(SqlName);
+    [System.Text.Json.Serialization.JsonIgnore] public string Sql => Schema == null ? Q(SqlName) : Q(Schema) + "." + Q(SqlName);
     public ColDef Ident() => Cols.FirstOrDefault(c => c.Ident);
     public ColDef Col(string n) => Cols.FirstOrDefault(c => c.Name.Equals(n, StringComparison.OrdinalIgnoreCase));
     public static string Q(string s) => "\"" + s.Replace("\"", "\"\"") + "\"";

@@ -114,7 +114,7 @@ sealed partial class Session
                 rows = Objs().Where(o => o.Kind is "U" or "V").SelectMany(o => o.Cols.Select((c, i) =>
                 {
                     var t = c.T();
-                    object len = t.IsStr || t.IsBin ? (t.Len < 0 ? -1L : t.K == K.Timestamp ? 8L : t.K is K.Text or K.NText or K.Image ? 2147483647L : (long)t.Len) : null;
+                    object len = t.IsStr || t.IsBin ? (t.K is K.Text or K.Image ? 2147483647L : t.K == K.NText ? 1073741823L : t.K == K.Timestamp ? 8L : t.Len < 0 ? -1L : (long)t.Len) : null;
                     object octets = len is long l ? (l < 0 ? -1L : t.IsUnicode ? l * 2 : l) : null;
                     object prec = t.K switch { K.TinyInt => 3L, K.SmallInt => 5L, K.Int => 10L, K.BigInt => 19L, K.Money => 19L, K.SmallMoney => 10L, K.Decimal => (long)t.Prec, K.Float => 53L, K.Real => 24L, _ => null };
                     object scale = t.K switch { K.TinyInt or K.SmallInt or K.Int or K.BigInt => 0L, K.Money or K.SmallMoney => 4L, K.Decimal => (long)t.Scale, _ => null };

@@ -345,7 +345,18 @@ sealed partial class Session
         return a == null || a.T == null ? dflt : a.Value;
     }
 
+    // EXEC db..proc runs the procedure in that database's context.
     int Call(string name, string db, List<Arg> args)
+    {
+        if (db.Equals(CurrentDb, StringComparison.OrdinalIgnoreCase)) return CallHere(name, db, args);
+        var saved = CurrentDb;
+        Attach(db);
+        CurrentDb = db;
+        try { return CallHere(name, db, args); }
+        finally { CurrentDb = saved; }
+    }
+
+    int CallHere(string name, string db, List<Arg> args)
     {
         switch (name.ToLowerInvariant())
         {

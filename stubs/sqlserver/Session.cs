@@ -44,6 +44,7 @@ sealed partial class Session
     SqlErr _caught;
     volatile bool _killed;
     static readonly TSql160Parser Parser = new(true);
+    static readonly bool Trace = Environment.GetEnvironmentVariable("SQLSTANDIN_TRACE") == "1";
 
     public Session(Server server, Tds tds, string user, string app, string host)
     {
@@ -64,6 +65,8 @@ sealed partial class Session
         _db = new SqliteConnection("Data Source=:memory:;Pooling=False");
         _db.Open();
         Functions.Register(_db, () => DateTime.Now);
+        SQLitePCL.raw.sqlite3_db_config(_db.Handle, 1013, 0, out _);   // "x" is a name, never a string (DQS_DML off)
+        SQLitePCL.raw.sqlite3_db_config(_db.Handle, 1014, 0, out _);   // DQS_DDL off
         NonQuery(@"PRAGMA busy_timeout=60000; PRAGMA temp_store=MEMORY;
 CREATE TEMP TABLE __tident(tbl TEXT PRIMARY KEY, seed INT, incr INT, cur INT);
 CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
@@ -128,6 +131,7 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
         var c = _db.CreateCommand();
         c.CommandText = sql;
         c.CommandTimeout = 60;
+        if (Trace) Console.Error.WriteLine("SQL: " + sql);
         if (p != null) foreach (var (k, v) in p) c.Parameters.AddWithValue(k, v ?? DBNull.Value);
         return c;
     }

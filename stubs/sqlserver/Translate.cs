@@ -155,7 +155,7 @@ sealed partial class Session
                 var names = d.Columns.Count > 0 ? d.Columns.Select(c => c.Value).ToList() : q.Cols.Select(c => c.Name).ToList();
                 var alias = d.Alias.Value;
                 sc.Srcs.Add(new Src { Name = alias, Cols = names.Select((n, i) => (n, q.Cols[i].T)).ToList() });
-                var sql = d.Columns.Count > 0
+                var sql = d.Columns.Count > 0 || q.Cols.Any(c => c.Alias != c.Name)
                     ? $"SELECT {string.Join(", ", q.Cols.Select((c, i) => Qn(c.Alias) + " AS " + Qn(names[i])))} FROM ({q.Sql})"
                     : q.Sql;
                 return $"({sql}) AS {Qn(alias)}";
@@ -198,7 +198,7 @@ sealed partial class Session
         switch (q)
         {
             case QuerySpecification qs:
-                if (qs.ForClause is XmlForClause) { var x = ForXml(qs, up, false); return new Q { Sql = "SELECT " + x.S + " AS \"c0\"", Cols = new() { new OutCol { Name = "XML_F52E2B61-18A1-11d1-B105-00805F49916B", Alias = "c0", T = new SqlType(K.NText, -1) } } }; }
+                if (qs.ForClause is XmlForClause) { var x = ForXml(qs, up, false); return new Q { Sql = "SELECT " + x.S + " AS \"__c0\"", Cols = new() { new OutCol { Name = "XML_F52E2B61-18A1-11d1-B105-00805F49916B", Alias = "__c0", T = new SqlType(K.NText, -1) } } }; }
                 return Spec(qs, up, extra);
             case QueryParenthesisExpression p:
             {
@@ -266,7 +266,7 @@ sealed partial class Session
                     foreach (var s in srcs)
                         foreach (var c in s.Cols)
                         {
-                            var alias = "c" + cols.Count;
+                            var alias = Alias(c.Name, cols);
                             parts.Add($"{Qn(s.Name)}.{Qn(c.Name)} AS {Qn(alias)}");
                             cols.Add(new OutCol { Name = c.Name, Alias = alias, T = c.T });
                         }
@@ -275,8 +275,10 @@ sealed partial class Session
                 case SelectScalarExpression se:
                 {
                     var x = Expr(se.Expression, sc);
-                    var name = se.ColumnName?.Value ?? (se.Expression is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular ? cr.MultiPartIdentifier.Identifiers[^1].Value : "");
-                    var alias = "c" + cols.Count;
+                    var inner = se.Expression;
+                    while (inner is ParenthesisExpression pe) inner = pe.Expression;
+                    var name = se.ColumnName?.Value ?? (inner is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular ? cr.MultiPartIdentifier.Identifiers[^1].Value : "");
+                    var alias = Alias(name, cols);
                     parts.Add(x.S + " AS " + Qn(alias));
                     cols.Add(new OutCol { Name = name, Alias = alias, T = x.T });
                     break;
@@ -285,7 +287,7 @@ sealed partial class Session
                 {
                     var x = Expr(sv.Expression, sc);
                     if (sv.AssignmentKind != AssignmentKind.Equals) x = Compound(sv.AssignmentKind, Expr(sv.Variable, sc), x);
-                    var alias = "c" + cols.Count;
+                    var alias = "__c" + cols.Count;
                     parts.Add(x.S + " AS " + Qn(alias));
                     cols.Add(new OutCol { Name = "", Alias = alias, T = x.T, Var = sv.Variable.Name });
                     break;
@@ -314,6 +316,10 @@ sealed partial class Session
         }
         return new Q { Sql = sb.ToString(), Cols = cols };
     }
+
+    // A result column keeps its own name in SQLite unless it has none or repeats one.
+    static string Alias(string name, List<OutCol> cols) =>
+        name != "" && !name.StartsWith("__c", StringComparison.Ordinal) && !cols.Any(c => c.Alias.Equals(name, StringComparison.OrdinalIgnoreCase)) ? name : "__c" + cols.Count;
 
     string OrderBy(OrderByClause ob, Scope sc, List<OutCol> cols) => string.Join(", ", ob.OrderByElements.Select(e =>
     {
@@ -368,9 +374,26 @@ sealed partial class Session
         K.Unknown => SqlType.Unknown, _ => SqlType.Float
     };
 
+    static SqlType AsDecimal(SqlType t) => t.K switch
+    {
+        K.Decimal => t, K.BigInt => new SqlType(K.Decimal, 0, 19, 0), K.Int => new SqlType(K.Decimal, 0, 10, 0),
+        K.SmallInt => new SqlType(K.Decimal, 0, 5, 0), _ => new SqlType(K.Decimal, 0, 3, 0)
+    };
+
     X Arith(BinaryExpressionType op, X a, X b)
     {
         var t = SqlType.Higher(a.T, b.T);
+        if (t.K == K.Decimal && (a.T.IsInt || a.T.K == K.Decimal) && (b.T.IsInt || b.T.K == K.Decimal))
+        {
+            var (d1, d2) = (AsDecimal(a.T), AsDecimal(b.T));
+            int scale = op switch
+            {
+                BinaryExpressionType.Multiply => d1.Scale + d2.Scale,
+                BinaryExpressionType.Divide => Math.Max(6, d1.Scale + d2.Prec + 1),
+                _ => Math.Max(d1.Scale, d2.Scale)
+            };
+            t = new SqlType(K.Decimal, 0, 38, Math.Min(scale, 20));
+        }
         switch (op)
         {
             case BinaryExpressionType.Add:
