@@ -413,7 +413,7 @@ sealed partial class Session
     {
         var frame = new Frame();
         if (string.IsNullOrWhiteSpace(defs)) return frame;
-        var script = Parse("DECLARE " + defs, out var errors);
+        var script = Parse("DECLARE " + System.Text.RegularExpressions.Regex.Replace(defs, @"\s+(OUTPUT|OUT|READONLY)\b", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase), out var errors);
         if (errors.Count > 0) throw new SqlErr(102, 15, errors[0].Message);
         var decl = (DeclareVariableStatement)script.Batches[0].Statements[0];
         int i = 0;

@@ -244,7 +244,10 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
             var name = tbl.StartsWith('@') ? tbl[..tbl.IndexOf('#')] : tbl;
             if (def != null && def.Pk.Count == cols.Count && def.Pk.All(p => cols.Contains(p, StringComparer.OrdinalIgnoreCase)))
                 return new SqlErr(2627, 14, $"Violation of PRIMARY KEY constraint '{def.PkName ?? "PK__" + name}'. Cannot insert duplicate key in object 'dbo.{name}'.");
-            return new SqlErr(2601, 14, $"Cannot insert duplicate key row in object 'dbo.{name}' with unique index '{string.Join("_", cols)}'.");
+            var ix = def?.Schema == null ? null : Rows($"SELECT name FROM {(def.Schema == "temp" ? "temp" : Qn(def.Schema))}.sqlite_master WHERE type = 'index' AND tbl_name = @t AND sql LIKE 'CREATE UNIQUE%'", new() { ["@t"] = def.SqlName })
+                .Select(r => (string)r[0]).FirstOrDefault(n => Rows($"SELECT name FROM pragma_index_info(@i, @s)", new() { ["@i"] = n, ["@s"] = def.Schema == "temp" ? "temp" : def.Schema }).Select(r => (string)r[0]).ToHashSet(StringComparer.OrdinalIgnoreCase).SetEquals(cols));
+            if (ix != null) return new SqlErr(2601, 14, $"Cannot insert duplicate key row in object 'dbo.{name}' with unique index '{ix[(ix.IndexOf('.') + 1)..]}'.");
+            return new SqlErr(2627, 14, $"Violation of UNIQUE KEY constraint 'UQ__{name}'. Cannot insert duplicate key in object 'dbo.{name}'.");
         }
         if ((m = Regex.Match(msg, @"^NOT NULL constraint failed: ([^.]+)\.(.*)$")).Success)
             return new SqlErr(515, 16, $"Cannot insert the value NULL into column '{m.Groups[2].Value}', table '{CurrentDb}.dbo.{m.Groups[1].Value}'; column does not allow nulls. {_dml} fails.");
@@ -476,7 +479,10 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
                 break;
             case WaitForStatement wf:
                 if (wf.WaitForOption == WaitForOption.Delay && Conv.To(Eval(wf.Parameter).Item1, SqlType.Unknown, SqlType.DateTime) is string wd)
-                    Thread.Sleep(Conv.ToDateTime(wd).TimeOfDay);
+                {
+                    var until = DateTime.Now + Conv.ToDateTime(wd).TimeOfDay;
+                    while (DateTime.Now < until && !_tds.Attention() && !_killed) Thread.Sleep(50);
+                }
                 break;
             case DeclareCursorStatement dc:
                 _cursors[dc.Name.Value] = new Cursor { Sel = dc.CursorDefinition.Select };

@@ -63,7 +63,7 @@ sealed partial class Session
         var name = n.BaseIdentifier.Value;
         var db = n.DatabaseIdentifier?.Value;
         var schema = n.SchemaIdentifier?.Value;
-        if (name.StartsWith('#')) return Temp(name) ?? throw Invalid(Text(n));
+        if (name.StartsWith('#') || (_trig.Count > 0 && db == null && schema == null && Temp(name) != null)) return Temp(name) ?? throw Invalid(Text(n));
         if (db != null && db.Equals("tempdb", StringComparison.OrdinalIgnoreCase) && !name.StartsWith('#')) throw Invalid(Text(n));
         if (_subst.Count == 0 && _ctes.Count > 0 && db == null && schema == null)
             foreach (var c in _ctes) if (c.TryGetValue(name, out var cq))
