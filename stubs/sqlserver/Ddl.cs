@@ -173,7 +173,7 @@ sealed partial class Session
                 break;
             default: return null;
         }
-        var tn = "__v_" + n.ToLowerInvariant();
+        var tn = "__v_" + db.ToLowerInvariant() + "_" + n.ToLowerInvariant();
         var def = new TableDef { Name = N(name), Schema = "temp", SqlName = tn, Cols = cols.Select(c => new ColDef { Name = c.Item1, Type = c.Item2 }).ToList() };
         NonQuery($"DROP TABLE IF EXISTS temp.{Qn(tn)}; CREATE TEMP TABLE {Qn(tn)} ({string.Join(", ", def.Cols.Select(c => Qn(c.Name) + " " + c.T().Affinity))})");
         using var cmd = Cmd($"INSERT INTO temp.{Qn(tn)} VALUES ({string.Join(", ", cols.Select((_, i) => "@v" + i))})", null);

@@ -333,7 +333,9 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
         if (_tranCount > 0) return;
         var v = new DbNames();
         foreach (var s in list) s.Accept(v);
-        foreach (var n in v.Names) if (_server.Find(n) != null && !n.Equals("tempdb", StringComparison.OrdinalIgnoreCase)) Attach(n);
+        foreach (var n in v.Names)
+            if (_server.Find(n) != null && !n.Equals("tempdb", StringComparison.OrdinalIgnoreCase))
+                try { Attach(n); } catch (Exception e) when (e is SqlErr or SqliteException) { }
     }
 
     Flow ExecList(IList<TSqlStatement> list)

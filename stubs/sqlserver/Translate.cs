@@ -698,8 +698,8 @@ sealed partial class Session
         {
             if (a.T.K == K.Date) sa = ConvSql(a, SqlType.DateTime); else sb = ConvSql(b, SqlType.DateTime);
         }
-        else if (a.T.IsStr && b.T.IsNum) sa = ConvSql(a, b.T.K == K.Bit ? SqlType.Int : b.T);
-        else if (b.T.IsStr && a.T.IsNum) sb = ConvSql(b, a.T.K == K.Bit ? SqlType.Int : a.T);
+        else if (a.T.IsStr && b.T.IsNum) sa = ConvSql(a, b.T);
+        else if (b.T.IsStr && a.T.IsNum) sb = ConvSql(b, a.T);
         else if ((a.T.IsStr || !known(a)) && (b.T.IsStr || !known(b)) && (a.T.IsStr || b.T.IsStr)) sa += " COLLATE CI";
         return (sa, sb);
     }

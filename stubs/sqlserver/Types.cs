@@ -169,6 +169,7 @@ static class Conv
         {
             case long l: return Base.AddDays(l);
             case double f: return Base.AddDays(f);
+            case string s when s.Trim() == "": return Base;
             case string s when TryDate(s, style, out var d): return d;
             case byte[] b when b.Length == 8:
                 return Base.AddDays(BitConverter.ToInt32(b.Take(4).Reverse().ToArray())).AddMilliseconds(BitConverter.ToUInt32(b.Skip(4).Reverse().ToArray()) / 0.3);
