@@ -95,6 +95,19 @@ sealed partial class Session
         finally { P = saved; }
     }
 
+    readonly HashSet<string> _identityInsert = new(StringComparer.OrdinalIgnoreCase);
+
+    // A value for a column: converted to its type, and too long a string is an error as in SQL Server.
+    string ToColumn(X x, ColDef c, TableDef def)
+    {
+        var t = c.T();
+        var s = Coerce(x, t);
+        if ((t.IsStr || t.K is K.Binary or K.VarBinary) && t.Len > 0 && t.K is not (K.Text or K.NText or K.Xml or K.UniqueIdentifier or K.Time)
+            && x.S != "NULL" && !(x.T.IsStr && x.T.Len > 0 && x.T.Len <= t.Len))
+            s = $"tfit({s}, {t.Len}, {Lit(CurrentDb + ".dbo." + def.Name)}, {Lit(c.Name)})";
+        return s;
+    }
+
     void Insert(InsertStatement s)
     {
         var spec = s.InsertSpecification;
@@ -104,6 +117,13 @@ sealed partial class Session
         var cols = spec.Columns.Count > 0
             ? spec.Columns.Select(c => def.Col(c.MultiPartIdentifier.Identifiers[^1].Value) ?? throw new SqlErr(207, 16, $"Invalid column name '{c.MultiPartIdentifier.Identifiers[^1].Value}'.", true)).ToList()
             : def.Cols.Where(c => !c.Ident && c.T().K != K.Timestamp && c.Computed == null).ToList();
+        foreach (var c in cols)
+        {
+            if (c.Ident && !_identityInsert.Contains(def.SqlName))
+                throw new SqlErr(544, 16, $"Cannot insert explicit value for identity column in table '{def.Name}' when IDENTITY_INSERT is set to OFF.");
+            if (c.T().K == K.Timestamp)
+                throw new SqlErr(273, 16, "Cannot insert an explicit value into a timestamp column. Use INSERT with a column list to exclude the timestamp column, or insert a DEFAULT into the timestamp column.");
+        }
         var colList = string.Join(", ", cols.Select(c => Qn(c.Name)));
         string sql;
         switch (spec.InsertSource)
@@ -120,7 +140,7 @@ sealed partial class Session
                         throw rv.ColumnValues.Count < cols.Count
                             ? new SqlErr(109, 15, "There are more columns in the INSERT statement than values specified in the VALUES clause. The number of values in the VALUES clause must match the number of columns specified in the INSERT statement.", true)
                             : new SqlErr(110, 15, "There are fewer columns in the INSERT statement than values specified in the VALUES clause. The number of values in the VALUES clause must match the number of columns specified in the INSERT statement.", true);
-                    rows.Add("(" + string.Join(", ", rv.ColumnValues.Select((x, i) => x is DefaultLiteral ? DefaultSql(cols[i]) : Coerce(Expr(x, null), cols[i].T()))) + ")");
+                    rows.Add("(" + string.Join(", ", rv.ColumnValues.Select((x, i) => x is DefaultLiteral ? DefaultSql(cols[i]) : ToColumn(Expr(x, null), cols[i], def))) + ")");
                 }
                 sql = $"INSERT INTO {def.Sql} ({colList}) VALUES {string.Join(", ", rows)}";
                 break;
@@ -132,7 +152,7 @@ sealed partial class Session
                     throw q.Cols.Count < cols.Count
                         ? new SqlErr(120, 15, "The select list for the INSERT statement contains fewer items than the insert list. The number of SELECT values must match the number of INSERT columns.", true)
                         : new SqlErr(121, 15, "The select list for the INSERT statement contains more items than the insert list. The number of SELECT values must match the number of INSERT columns.", true);
-                sql = $"INSERT INTO {def.Sql} ({colList}) SELECT {string.Join(", ", q.Cols.Select((c, i) => Coerce(new X(Qn(c.Alias), c.T), cols[i].T())))} FROM ({q.Sql})";
+                sql = $"INSERT INTO {def.Sql} ({colList}) SELECT {string.Join(", ", q.Cols.Select((c, i) => ToColumn(new X(Qn(c.Alias), c.T), cols[i], def)))} FROM ({q.Sql})";
                 break;
             }
             default: throw NotSupported(spec.InsertSource);
@@ -169,13 +189,15 @@ sealed partial class Session
             if (sc0 is not AssignmentSetClause a || a.Column == null) throw NotSupported(sc0);
             var cn = a.Column.MultiPartIdentifier.Identifiers[^1].Value;
             var col = def.Col(cn) ?? throw new SqlErr(207, 16, $"Invalid column name '{cn}'.", true);
+            if (col.Ident) throw new SqlErr(8102, 16, $"Cannot update identity column '{col.Name}'.");
+            if (col.T().K == K.Timestamp) throw new SqlErr(272, 16, "Cannot update a timestamp column.");
             string v;
             if (a.NewValue is DefaultLiteral) v = DefaultSql(col);
             else
             {
                 var x = Expr(a.NewValue, sc);
                 if (a.AssignmentKind != AssignmentKind.Equals) x = Compound(a.AssignmentKind, new X(Qn(alias) + "." + Qn(col.Name), col.T()), x);
-                v = Coerce(x, col.T());
+                v = ToColumn(x, col, def);
             }
             sets.Add($"{Qn(col.Name)} = {v}");
         }

@@ -171,6 +171,15 @@ static class Functions
             if (D(b) == 0) throw new SqlErr(8134, 16, "Divide by zero error encountered.");
             return a is long la && b is long lb ? la % lb : (object)(D(a) % D(b));
         }), true);
+        c.CreateFunction("tfit", (object v, long n, string table, string col) =>
+        {
+            var x = N(v);
+            if (x is string str && str.Length > n && str.TrimEnd(' ').Length > n)
+                throw Err(2628, 16, $"String or binary data would be truncated in table '{table}', column '{col}'. Truncated value: '{str[..(int)n]}'.");
+            if (x is byte[] b && b.Length > n)
+                throw Err(2628, 16, $"String or binary data would be truncated in table '{table}', column '{col}'. Truncated value: '0x{Convert.ToHexString(b, 0, (int)n)}'.");
+            return x is string s2 && s2.Length > n ? s2[..(int)n] : x;
+        }, true);
         c.CreateFunction("tbxor", (object a, object b) => N(a) == null || N(b) == null ? null : (object)(L(a) ^ L(b)), true);
         c.CreateFunction("tright", (object s, object n) => N(s) == null || N(n) == null ? null : S(s) is var x && L(n) is var k && k <= 0 ? "" : x.Length <= k ? x : x[^(int)k..], true);
         c.CreateFunction("tlen", (object s) => N(s) == null ? null : (object)(long)S(s).TrimEnd(' ').Length, true);

@@ -476,7 +476,13 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
             case PredicateSetStatement ps:
                 if (ps.Options.HasFlag(SetOptions.NoCount)) _noCount = ps.IsOn;
                 break;
-            case SetCommandStatement: case SetTransactionIsolationLevelStatement: case SetIdentityInsertStatement:
+            case SetIdentityInsertStatement sii:
+            {
+                var t = Table(sii.Table);
+                if (sii.IsOn) _identityInsert.Add(t.SqlName); else _identityInsert.Remove(t.SqlName);
+                break;
+            }
+            case SetCommandStatement: case SetTransactionIsolationLevelStatement:
             case SetRowCountStatement: case SetTextSizeStatement: case SetErrorLevelStatement:
                 break;
             case WaitForStatement wf:

@@ -145,7 +145,7 @@ static class Conv
     {
         "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss.FFFFFFF",
         "yyyy-MM-ddTHH:mm:ss", "yyyy-MM-ddTHH:mm", "yyyyMMdd", "yyyyMMdd HH:mm:ss", "yyyyMMdd HH:mm:ss.FFF", "yyyyMMdd HH:mm",
-        "yyyy/MM/dd", "yyyy/MM/dd HH:mm:ss", "yyyy/MM/dd HH:mm:ss.FFF", "yyyy-M-d", "yyyy-M-d H:m:s", "yyyy-M-d H:m:s.FFF", "yyyy-M-d H:m",
+        "yyyy/MM/dd", "yyyy/MM/dd HH:mm:ss", "yyyy.MM.dd", "yyyy.MM.dd HH:mm:ss", "yyyy/MM/dd HH:mm:ss.FFF", "yyyy-M-d", "yyyy-M-d H:m:s", "yyyy-M-d H:m:s.FFF", "yyyy-M-d H:m",
         "dd MMM yyyy HH:mm:ss:fff", "dd MMM yyyy HH:mm:ss", "dd MMM yyyy HH:mm", "d MMM yyyy", "MMM d yyyy h:mmtt", "MMM d yyyy h:mm:ss:ffftt",
         "MMM d yyyy", "MMM d, yyyy", "MMMM d, yyyy", "MMMM d yyyy", "HH:mm:ss", "HH:mm:ss.FFF", "HH:mm",
         "yyyy-MM-ddTHH:mm:ss.FFFFFFFK", "yyyy-MM-dd HH:mm:ss.FFFFFFF zzz"
