@@ -99,7 +99,6 @@ sealed partial class Session
         else return null;
         if (db == "temp") db = CurrentDb;
         db = Canonical(db);
-        string N(string x) => x;
         var nv = "nvarchar(128)";
         (string, string)[] cols;
         IEnumerable<object[]> rows;
@@ -122,7 +121,7 @@ sealed partial class Session
                     object dtp = t.K switch { K.DateTime => 3L, K.SmallDateTime or K.Date => 0L, K.DateTime2 => 7L, _ => null };
                     return new object[] { db, "dbo", o.Name, c.Name, (long)(i + 1), c.Default == null ? null : "(" + c.Default + ")", c.Null || c.Ident ? "YES" : "NO",
                         t.Name, len, octets, prec, radix, scale, dtp, t.IsStr ? (t.IsUnicode ? "UNICODE" : "iso_1") : null, t.IsStr ? "SQL_Latin1_General_CP1_CI_AS" : null };
-                }).Select(r => { if (r[6] as string == "YES" && false) r[6] = "NO"; return r; })).ToList();
+                })).ToList();
                 break;
             case "INFORMATION_SCHEMA.TABLES":
                 cols = new[] { ("TABLE_CATALOG", nv), ("TABLE_SCHEMA", nv), ("TABLE_NAME", nv), ("TABLE_TYPE", "varchar(10)") };
@@ -174,7 +173,7 @@ sealed partial class Session
             default: return null;
         }
         var tn = "__v_" + db.ToLowerInvariant() + "_" + n.ToLowerInvariant();
-        var def = new TableDef { Name = N(name), Schema = "temp", SqlName = tn, Cols = cols.Select(c => new ColDef { Name = c.Item1, Type = c.Item2 }).ToList() };
+        var def = new TableDef { Name = name, Schema = "temp", SqlName = tn, Cols = cols.Select(c => new ColDef { Name = c.Item1, Type = c.Item2 }).ToList() };
         NonQuery($"DROP TABLE IF EXISTS temp.{Qn(tn)}; CREATE TEMP TABLE {Qn(tn)} ({string.Join(", ", def.Cols.Select(c => Qn(c.Name) + " " + c.T().Affinity))})");
         using var cmd = Cmd($"INSERT INTO temp.{Qn(tn)} VALUES ({string.Join(", ", cols.Select((_, i) => "@v" + i))})", null);
         for (int i = 0; i < cols.Length; i++) cmd.Parameters.Add(new SqliteParameter("@v" + i, DBNull.Value));

@@ -20,7 +20,6 @@ sealed class Tds
     int _packetSize = 4096;
     byte _packetId = 1;
     public int Spid;
-    public bool InProc;          // statements report DONEINPROC (inside RPC or a procedure)
     volatile bool _attention;
     static int _spids = 50;
 
@@ -142,7 +141,7 @@ sealed class Tds
 
     public void Done(ushort status, ushort cmd, long count, byte tok = 0)
     {
-        B(tok != 0 ? tok : InProc ? (byte)0xFF : (byte)0xFD);
+        B(tok != 0 ? tok : (byte)0xFD);
         U16(status); U16(cmd); U64(count);
         Flush();
     }
@@ -375,6 +374,15 @@ sealed class Tds
                 else { int n = r.U16(); b = n == 0xFFFF ? null : r.Take(n); }
                 return (b, new SqlType(K.VarBinary, max == 0xFFFF ? -1 : max));
             }
+            case 0x22: case 0x23: case 0x63:
+            {
+                r.U32();
+                if (type != 0x22) r.Take(5);
+                long n = r.U32();
+                var b = n == 0xFFFFFFFF ? null : r.Take((int)n);
+                if (type == 0x22) return (b, new SqlType(K.Image, -1));
+                return (b == null ? null : type == 0x63 ? Encoding.Unicode.GetString(b) : Encoding.Latin1.GetString(b), new SqlType(type == 0x63 ? K.NText : K.Text, -1));
+            }
         }
         throw new SqlErr(8016, 16, $"The incoming tabular data stream (TDS) remote procedure call (RPC) protocol stream is incorrect. Parameter type 0x{type:X2} is not supported.");
     }
@@ -435,7 +443,6 @@ sealed class Tds
                 switch (type)
                 {
                     case 1:
-                        InProc = false;
                         session.Batch(Encoding.Unicode.GetString(data, r.P, data.Length - r.P));
                         break;
                     case 3:
@@ -499,9 +506,7 @@ sealed class Tds
             Done(DoneError, 0, 0, 0xFD);
             return;
         }
-        InProc = true;
         session.Rpc(proc, ps);
-        InProc = false;
     }
 
     public void ReturnValue(int ordinal, string name, SqlType t, object v)

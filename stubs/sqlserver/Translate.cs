@@ -182,8 +182,6 @@ sealed partial class Session
         var parts = group.Select(g => Col(g.Name)).ToList();
         foreach (var ic in p.InColumns)
         {
-            var lit = ptype.IsNum ? ic.Value : Lit(ic.Value) + " COLLATE CI";
-            var col = ptype.IsNum ? Col(pcol) : Col(pcol) + " COLLATE CI";
             parts.Add($"{agg}(CASE WHEN {Col(pcol)} = {(ptype.IsNum ? ic.Value : Lit(ic.Value) + " COLLATE CI")} THEN {Col(vcols[0])} END) AS {Qn(ic.Value)}");
         }
         var alias = p.Alias.Value;
@@ -326,15 +324,12 @@ sealed partial class Session
         string term;
         if (e.Expression is IntegerLiteral il) term = il.Value;
         else if (e.Expression is ColumnReferenceExpression cr && cr.MultiPartIdentifier.Count == 1
-                 && cols.FirstOrDefault(c => c.Var == null && c.Name.Equals(cr.MultiPartIdentifier.Identifiers[0].Value, StringComparison.OrdinalIgnoreCase)) is OutCol oc
-                 && !(ResolvesInSources(cr, sc) && !oc.Name.Equals(SourceName(cr, sc, cols), StringComparison.OrdinalIgnoreCase)))
+                 && cols.FirstOrDefault(c => c.Var == null && c.Name.Equals(cr.MultiPartIdentifier.Identifiers[0].Value, StringComparison.OrdinalIgnoreCase)) is OutCol oc)
             term = Qn(oc.Alias) + (oc.T.IsStr ? " COLLATE CI" : "");
         else { var x = Expr(e.Expression, sc); term = x.S + (x.T.IsStr ? " COLLATE CI" : ""); }
         return term + (e.SortOrder == SortOrder.Descending ? " DESC" : "");
     }));
 
-    bool ResolvesInSources(ColumnReferenceExpression cr, Scope sc) => sc.Srcs.Any(s => s.Cols.Any(c => c.Name.Equals(cr.MultiPartIdentifier.Identifiers[0].Value, StringComparison.OrdinalIgnoreCase)));
-    static string SourceName(ColumnReferenceExpression cr, Scope sc, List<OutCol> cols) => cr.MultiPartIdentifier.Identifiers[0].Value;
 
     X ForXml(QuerySpecification qs, Scope up, bool value)
     {
@@ -556,11 +551,7 @@ sealed partial class Session
         if (c.ColumnType == ColumnType.Wildcard) return new X("*", SqlType.Unknown);
         var ids = c.MultiPartIdentifier.Identifiers;
         string col = ids[^1].Value, qual = ids.Count > 1 ? ids[^2].Value : null;
-        if (c.ColumnType == ColumnType.IdentityCol)
-        {
-            var src = sc.Srcs.FirstOrDefault();
-            throw NotSupported(c);
-        }
+        if (c.ColumnType != ColumnType.Regular) throw NotSupported(c);
         for (var s = sc; s != null; s = s.Up)
             foreach (var src in s.Srcs)
             {
