@@ -413,7 +413,7 @@ sealed partial class Session
     }
 
     // a string used in arithmetic is converted to the number type first
-    static string Num(X x, SqlType t) => x.T.IsStr && t.IsNum ? ConvSql(x, t) : x.S;
+    static string Num(X x, SqlType t) => (x.T.IsStr || x.T.IsBin && x.T.K != K.Timestamp) && t.IsNum ? ConvSql(x, t) : x.S;
 
     public X Expr(ScalarExpression e, Scope sc)
     {
@@ -438,12 +438,7 @@ sealed partial class Session
             {
                 var hex = b.Value.Length > 2 ? b.Value[2..] : "";
                 if (hex.Length % 2 == 1) hex = "0" + hex;
-                if (hex.Length <= 16)
-                {
-                    long v = hex.Length == 0 ? 0 : Convert.ToInt64(hex, 16);
-                    return new X(v.ToString(Inv), hex.Length <= 8 ? SqlType.Int : SqlType.BigInt);
-                }
-                return new X("X'" + hex + "'", new SqlType(K.VarBinary, hex.Length / 2));
+                return new X("X'" + hex + "'", new SqlType(K.VarBinary, Math.Max(1, hex.Length / 2)));
             }
             case VariableReference v:
             {
@@ -689,6 +684,10 @@ sealed partial class Session
         {
             if (a.T.K == K.Date) sa = ConvSql(a, SqlType.DateTime); else sb = ConvSql(b, SqlType.DateTime);
         }
+        else if (a.T.K == K.Timestamp && b.T.IsBin && b.T.K != K.Timestamp) sb = ConvSql(b, SqlType.BigInt);
+        else if (b.T.K == K.Timestamp && a.T.IsBin && a.T.K != K.Timestamp) sa = ConvSql(a, SqlType.BigInt);
+        else if (a.T.IsBin && a.T.K != K.Timestamp && b.T.IsNum) sa = ConvSql(a, b.T);
+        else if (b.T.IsBin && b.T.K != K.Timestamp && a.T.IsNum) sb = ConvSql(b, a.T);
         else if (a.T.IsStr && b.T.IsNum) sa = ConvSql(a, b.T);
         else if (b.T.IsStr && a.T.IsNum) sb = ConvSql(b, a.T);
         else if ((a.T.IsStr || !known(a)) && (b.T.IsStr || !known(b)) && (a.T.IsStr || b.T.IsStr)) sa += " COLLATE CI";
