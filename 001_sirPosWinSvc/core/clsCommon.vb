@@ -442,7 +442,7 @@ Public Class clsCommon
     ''' <summary>The next queue number: one more than the orders of today.</summary>
     Public Shared Function GetQueueNo() As Integer
         Try
-            Dim o As Object = QueryValue("SELECT COUNT(*) FROM TOdrHdr WHERE bchid=@p0 AND odrhdrCreateDate>=CAST(GETDATE() AS DATE)", gnBchid)
+            Dim o As Object = QueryValue("SELECT COUNT(*) FROM TOdrHdr WHERE bchid=@p0 AND odrhdrTime>=CAST(GETDATE() AS DATE)", gnBchid)
             Return If(o Is Nothing, 0, CInt(o)) + 1
         Catch ex As Exception
             LogException("GetQueueNo", ex, "")
