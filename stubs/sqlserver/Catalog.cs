@@ -144,6 +144,11 @@ INSERT INTO {s}.__dbts SELECT 2000 WHERE NOT EXISTS (SELECT 1 FROM {s}.__dbts);"
         }
     }
 
+    // A database file dropped or restored: sessions that have it open must open it again.
+    readonly Dictionary<string, int> _gen = new(StringComparer.OrdinalIgnoreCase);
+    public int Generation(string db) { lock (Lock) return _gen.GetValueOrDefault(db); }
+    public void Renew(string db) { lock (Lock) _gen[db] = _gen.GetValueOrDefault(db) + 1; }
+
     public string FileFor(string name) => Find(name)?.File ?? Path.Combine(Dir, FileName(name));
 
     public void Drop(string name)
@@ -155,6 +160,7 @@ INSERT INTO {s}.__dbts SELECT 2000 WHERE NOT EXISTS (SELECT 1 FROM {s}.__dbts);"
             Run("DELETE FROM __databases WHERE name = @n", ("@n", name));
             foreach (var f in new[] { d.Value.File, d.Value.File + "-wal", d.Value.File + "-shm" }) File.Delete(f);
             SingleUser.Remove(name);
+            Renew(name);
         }
     }
 

@@ -817,7 +817,9 @@ DROP TABLE temp.__cap_ins; DROP TABLE temp.__cap_del;");
         }
         var file = _server.FileFor(name);
         foreach (var f in new[] { file + "-wal", file + "-shm" }) File.Delete(f);
-        File.Copy(path, file, true);
+        File.Copy(path, file + ".restoring", true);
+        File.Move(file + ".restoring", file, true);
+        _server.Renew(name);
         using (var c = new SqliteConnection($"Data Source={file};Pooling=False"))
         {
             c.Open();

@@ -494,6 +494,7 @@ sealed partial class Session
     public void Rpc(string proc, List<Tds.Param> ps)
     {
         _rpc = true;
+        Refresh();
         int rv = 0;
         var outs = new List<(int Ordinal, Tds.Param P, Frame F)>();
         try

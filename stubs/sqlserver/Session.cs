@@ -74,7 +74,22 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
         CurrentDb = _loginDb = d.Name;
     }
 
-    public bool Uses(string db) => _attached.Contains(db) || db.Equals(CurrentDb, StringComparison.OrdinalIgnoreCase);
+    public bool Uses(string db) => db.Equals(CurrentDb, StringComparison.OrdinalIgnoreCase);
+
+    // Reopens the databases that another session dropped or restored since this one opened them.
+    void Refresh()
+    {
+        if (_tranCount > 0) return;
+        foreach (var (db, gen) in _gens.ToList())
+        {
+            if (_server.Generation(db) == gen) continue;
+            try { Detach(db); } catch (SqliteException) { }
+            _gens.Remove(db);
+            if (_server.Find(db) != null) try { Attach(db); } catch (Exception e) when (e is SqlErr or SqliteException) { }
+        }
+    }
+
+    readonly Dictionary<string, int> _gens = new(StringComparer.OrdinalIgnoreCase);
 
     public void Kill() { _killed = true; _tds.Close(); }
 
@@ -114,8 +129,10 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
         db = Canonical(db);
         if (db == "temp" || _attached.Contains(db)) return;
         if (_tranCount > 0) throw new SqlErr(50000, 16, $"Database '{db}' must be named before BEGIN TRANSACTION in this stand-in.", true);
+        _gens[db] = _server.Generation(db);
         NonQuery($"ATTACH DATABASE @f AS {Qn(db)}", new() { ["@f"] = _server.FileFor(db) });
         _attached.Add(db);
+        Interlocked.Increment(ref _server.DdlVersion);
     }
 
     void Detach(string db)
@@ -295,6 +312,7 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
     public void Batch(string sql)
     {
         _rpc = false;
+        Refresh();
         var script = Parse(sql, out var errors);
         if (!ReportParse(errors))
             foreach (var b in script.Batches)
