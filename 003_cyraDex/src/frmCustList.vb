@@ -1,0 +1,216 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' Customer list (VCst) of the branch, searched by name, IC, phone or card number. New and opened
+''' customers go through dlgCstInfo; a saved customer is read again by its id.
+''' </summary>
+Public Class frmCustList
+
+    Private _dtList As DataTable
+    Private _gcClass As clsGcClass
+    Private _szSearching As String = ""
+
+    Private Sub frmList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Dispose saves the column layout once; clearing the field keeps a second close from doing it again.
+        If _gcClass IsNot Nothing Then
+            _gcClass.Dispose()
+            _gcClass = Nothing
+        End If
+    End Sub
+
+    Private Sub frmCustList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        mdUtil.mdEventLogging(Me, True)
+        mdTools.mdChgCulture(Me, GetType(frmCustList))
+        _dtList = New DataTable
+        _gcClass = New clsGcClass(gcList, Me.Name, "VCst", "", "")
+        gcList.DataSource = _dtList
+        InitExport()
+        btReportManage.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanManageReport) <> 0
+        btReportDesign.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanDesignReport) <> 0
+        lbExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+        cbExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+        btExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+    End Sub
+
+    ''' <summary>
+    ''' With id 0 the list is searched again; with an id only that customer is read again in place.
+    ''' </summary>
+    Private Sub DispDetail(ByVal nId As Integer)
+        Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@bchid", gnBchid)}
+        Dim szSQL As String = " SELECT * FROM VCst WHERE bchid=@bchid "
+        If nId <> 0 Then
+            szSQL &= " AND cstid=@id "
+            lstPrm.Add(New SqlParameter("@id", nId))
+            If _dtList.Columns.Contains("cstid") Then
+                For Each dr As DataRow In _dtList.Select("cstid=" & nId)
+                    _dtList.Rows.Remove(dr)
+                Next
+            End If
+        Else
+            If txtSch.Text.Trim <> "" Then
+                szSQL &= " AND (cstDispName like @sch OR cstName like @sch OR cstIC like @sch OR cstTel like @sch OR cstSMS like @sch OR cstCardNum like @sch) "
+                lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+            End If
+            If ckActiveOnly.Checked Then szSQL &= " AND cstActive=1 "
+            szSQL &= " ORDER BY cstDispName "
+            _dtList.Clear()
+            _szSearching = "As At " & Format(Now, "dd/MM/yyyy")
+        End If
+        mdUtil.mdWait(True)
+        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdUtil.mdWait(False)
+    End Sub
+
+    Private Sub btSch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSch.Click
+        DispDetail(0)
+    End Sub
+
+    Private Sub btAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAdd.Click
+        Dim dlg As New dlgCstInfo
+        dlg._nId = 0
+        dlg._nCstType = enumTCstType.Personal
+        dlg._nViewType = enumTCstViewType.Cst
+        If dlg.ShowDialog(Me) = DialogResult.OK AndAlso dlg._nId <> 0 Then
+            DispDetail(dlg._nId)
+        End If
+    End Sub
+
+    Private Sub btView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btView.Click
+        If gvList.SelectedRowsCount = 0 Then Exit Sub
+        Dim dr As DataRow = gvList.GetDataRow(gvList.GetSelectedRows()(0))
+        Dim dlg As New dlgCstInfo
+        dlg._nId = CInt(dr("cstid"))
+        dlg._nCstType = If(IsDBNull(dr("cstType")), enumTCstType.Personal, CType(dr("cstType"), enumTCstType))
+        dlg._nViewType = enumTCstViewType.Cst
+        If dlg.ShowDialog(Me) = DialogResult.OK Then
+            DispDetail(dlg._nId)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A double left click opens the row, the same as the View button.
+    ''' </summary>
+    Private Sub gvList_RowClick(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowClickEventArgs) Handles gvList.RowClick
+        If CType(e, System.Windows.Forms.MouseEventArgs).Clicks = 2 AndAlso CType(e, System.Windows.Forms.MouseEventArgs).Button = System.Windows.Forms.MouseButtons.Left Then
+            btView.PerformClick()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The report data: TCompany, the list as CustomerList and one ReportInfo row. The list is a copy, so a
+    ''' later search does not change a report already shown.
+    ''' </summary>
+    Private Function ReportDataSet() As DataSet
+        Dim ds As New DataSet
+        mdSqlComm.mdSQLFillData(" Select *, GETDATE() as Now from TCompany ; ", ds, False, Nothing)
+        ds.Tables(0).TableName = "TCompany"
+        ds.Tables(0).Columns.Add("UserLogon", Type.GetType("System.String"))
+        For Each drCmp As DataRow In ds.Tables(0).Rows
+            drCmp("UserLogon") = glUsrName
+        Next
+        ds.Tables.Add(_dtList.Copy())
+        ds.Tables(1).TableName = "CustomerList"
+        Dim tbl As DataTable = ds.Tables.Add("ReportInfo")
+        tbl.Columns.Add("SummaryReportName")
+        tbl.Columns.Add("DetailReportName")
+        tbl.Columns.Add("SearchingDate")
+        tbl.Rows.Add(Me.Text, Me.Text, _szSearching)
+        Return ds
+    End Function
+
+    Private Sub btReportDesign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportDesign.Click
+        ' The list has no columns before the first search.
+        If _dtList.Columns.Count = 0 Then
+            MsgBox(mdTools.mdGetLangString("Global", "NoItemTodesign", "No Item to design"), MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Dim rptd As New clsRptDesigner(Me, clsXmlSto.enumXmlStoType.TypeRptCustomerList, 0)
+        If rptd.SelectReportid(dlgRptSelect.enumAction.Design) Then
+            rptd.Run(ReportDataSet())
+        End If
+    End Sub
+
+    Private Sub btReportPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportPrint.Click
+        If _dtList.Columns.Count = 0 Then
+            MsgBox(mdTools.mdGetLangString("Global", "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Dim rptd As New clsRptDesigner(Me, clsXmlSto.enumXmlStoType.TypeRptCustomerList, 0)
+        If rptd.SelectReportid(dlgRptSelect.enumAction.Print) Then
+            Dim rpt As DevExpress.XtraReports.UI.XtraReport = rptd.LoadRpt
+            rpt.DataSource = ReportDataSet()
+            rpt.ShowPreview()
+        End If
+    End Sub
+
+    Private Sub btReportManage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportManage.Click
+        Dim dsXmlSto As dsXmlSto = dlgRptSelect.LoadData(clsXmlSto.enumXmlStoType.TypeRptCustomerList)
+        ' Without a stored layout of this type there is nothing to manage.
+        If dsXmlSto.Tables("TXmlSto").Rows.Count > 0 Then
+            Dim dlg As New dlgRptSelect
+            dlg._XmlStoType = clsXmlSto.enumXmlStoType.TypeRptCustomerList
+            dlg._dsXmlSto = dsXmlSto
+            dlg._Action = dlgRptSelect.enumAction.Manage
+            dlg.ShowDialog(Me)
+        End If
+    End Sub
+
+    Private Sub InitExport()
+        ' These texts are matched in btExport_Click.
+        cbExport.Properties.Items.Add("CSV")
+        cbExport.Properties.Items.Add("PDF")
+        cbExport.Properties.Items.Add("Text")
+        cbExport.Properties.Items.Add("XLS")
+        cbExport.Properties.Items.Add("XLSX")
+        cbExport.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
+    End Sub
+
+    Private Sub btExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExport.Click
+        ' An empty list or no format picked exports nothing.
+        If _dtList.Rows.Count = 0 Then Exit Sub
+        Dim dlg As New SaveFileDialog
+        dlg.RestoreDirectory = False
+        Select Case cbExport.Text
+            Case "CSV" : dlg.DefaultExt = "*.csv" : dlg.Filter = "CSV File|*.csv"
+            Case "PDF" : dlg.DefaultExt = "*.PDF" : dlg.Filter = "PDF File|*.PDF"
+            Case "Text" : dlg.DefaultExt = "*.TXT" : dlg.Filter = "TXT File|*.TXT"
+            Case "XLS" : dlg.DefaultExt = "*.XLS" : dlg.Filter = "XLS File|*.XLS"
+            Case "XLSX" : dlg.DefaultExt = "*.XLSX" : dlg.Filter = "XLSX File|*.XLSX"
+            Case Else : Exit Sub
+        End Select
+        If dlg.ShowDialog(Me.Owner) = DialogResult.Cancel Then Exit Sub
+        Select Case cbExport.Text
+            Case "CSV" : gcList.ExportToCsv(dlg.FileName)
+            Case "PDF" : gcList.ExportToPdf(dlg.FileName)
+            Case "Text" : gcList.ExportToText(dlg.FileName)
+            Case "XLS" : gcList.ExportToXls(dlg.FileName)
+            Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
+    ''' Logs and returns False on a failure, as mdSQLFillData does.
+    ''' </summary>
+    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
+        Try
+            Using cn As New SqlConnection(mdGetSQLConnectString())
+                Using cmd As New SqlCommand(szSQL, cn)
+                    cmd.Parameters.AddRange(arrPrm)
+                    Using da As New SqlDataAdapter(cmd)
+                        If TypeOf objFill Is DataSet Then
+                            da.Fill(CType(objFill, DataSet))
+                        Else
+                            da.Fill(CType(objFill, DataTable))
+                        End If
+                    End Using
+                End Using
+            End Using
+            Return True
+        Catch ex As Exception
+            mdLogException(ex, False, False, "SQL: " & szSQL)
+            Return False
+        End Try
+    End Function
+
+End Class

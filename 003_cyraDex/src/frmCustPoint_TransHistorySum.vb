@@ -1,0 +1,207 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' Member point history of a period for all members or one (card number or name), in the point
+''' scheme that holds back part of each earning: the held-back rows (types 7, 8 and 9) are left out,
+''' so the Point column sums to the members' spendable points. Each row shows its receipt, void and
+''' company as clsSQLColumn gives them for this view.
+''' </summary>
+Public Class frmCustPoint_TransHistorySum
+
+    Private _dtList As DataTable
+    Private _gcClass As clsGcClass
+    Private _szConString As String
+    Private _szSearching As String = ""
+
+    Private Sub frmList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Dispose saves the column layout once; clearing the field keeps a second close from doing it again.
+        If _gcClass IsNot Nothing Then
+            _gcClass.Dispose()
+            _gcClass = Nothing
+        End If
+    End Sub
+
+    Private Sub frmCustPoint_TransHistorySum_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        mdUtil.mdEventLogging(Me, True)
+        mdTools.mdChgCulture(Me, GetType(frmCustPoint_TransHistorySum))
+        _szConString = GetConString()
+        ' The search starts on the current month up to today.
+        dpFrom.Value = DateSerial(Today.Year, Today.Month, 1)
+        dpTo.Value = Today
+        InitList()
+        InitExport()
+        btReportManage.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanManageReport) <> 0
+        btReportDesign.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanDesignReport) <> 0
+        lbExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+        cbExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+        btExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+    End Sub
+
+    ''' <summary>
+    ''' Member points are kept in the cloud database when members are synced and at a branch; HQ and
+    ''' a shop without a sync merchant keep them locally.
+    ''' </summary>
+    Private Function GetConString() As String
+        If mdUseSyncMember() Then Return mdGetCloudSvrSQLConnectString()
+        If gnBchid = 9999 Then Return mdGetSQLConnectString(False)
+        If gnBchid = 0 AndAlso gszSyncMchtCode = "" Then Return mdGetSQLConnectString(False)
+        Return mdGetCloudSvrSQLConnectString()
+    End Function
+
+    Private Sub InitList()
+        _dtList = New DataTable
+        _dtList.Columns.Add("TypeStr", Type.GetType("System.String"))
+        clsDevEx.GridViewAddColumn(gvList, "TypeStr", mdTools.mdGetLangString(Me.Name, "Type", "Type"), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        _gcClass = New clsGcClass(gcList, Me.Name, "VCstPoint", "", _szConString)
+        For Each szCol As String In New String() {"cstpointDebit", "cstpointCredit", "trnhdrRoundAmt"}
+            If gvList.Columns.ColumnByFieldName(szCol) IsNot Nothing Then
+                gvList.Columns(szCol).Summary.Add(DevExpress.Data.SummaryItemType.Sum, szCol, "{0:#,##0.##}")
+            End If
+        Next
+        gcList.DataSource = _dtList
+    End Sub
+
+    Private Sub DoSch_TransAll()
+        Dim lstPrm As New List(Of SqlParameter) From {
+            New SqlParameter("@dtFrom", dpFrom.Value.Date),
+            New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1))}
+        Dim szSQL As String = " SELECT * FROM VCstPoint WHERE cstCardNum<>'' AND cstpointType NOT IN (7,8,9) " &
+                              " AND cstpointCreateDate>=@dtFrom AND cstpointCreateDate<@dtTo "
+        If txtMemberID.Text.Trim <> "" Then
+            szSQL &= " AND (cstCardNum like @sch OR cstpointRcpNo like @sch) "
+            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtMemberID.Text.Trim).Replace("''", "'")))
+        End If
+        szSQL &= " ORDER BY cstpointCreateDate "
+
+        mdUtil.mdWait(True)
+        _dtList.Clear()
+        FillData(szSQL, _dtList, lstPrm.ToArray())
+        For Each dr As DataRow In _dtList.Rows
+            dr("TypeStr") = [Enum].GetName(GetType(mdConst.enumCustPointTransType), CInt(dr("cstpointType")))
+        Next
+        _szSearching = "From Date " & Format(dpFrom.Value, "dd/MM/yyyy") & " To " & Format(dpTo.Value, "dd/MM/yyyy")
+        mdUtil.mdWait(False)
+    End Sub
+
+    Private Sub btSch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSch.Click
+        DoSch_TransAll()
+    End Sub
+
+    ''' <summary>
+    ''' The report data: TCompany, the list as ItemTransactionList and one ReportInfo row. The list is a copy, so a
+    ''' later search does not change a report already shown.
+    ''' </summary>
+    Private Function ReportDataSet() As DataSet
+        Dim ds As New DataSet
+        mdSqlComm.mdSQLFillData(" Select *, GETDATE() as Now from TCompany ; ", ds, False, Nothing)
+        ds.Tables(0).TableName = "TCompany"
+        ds.Tables(0).Columns.Add("UserLogon", Type.GetType("System.String"))
+        For Each drCmp As DataRow In ds.Tables(0).Rows
+            drCmp("UserLogon") = glUsrName
+        Next
+        ds.Tables.Add(_dtList.Copy())
+        ds.Tables(1).TableName = "ItemTransactionList"
+        Dim tbl As DataTable = ds.Tables.Add("ReportInfo")
+        tbl.Columns.Add("SummaryReportName")
+        tbl.Columns.Add("DetailReportName")
+        tbl.Columns.Add("SearchingDate")
+        tbl.Rows.Add(Me.Text, Me.Text, _szSearching)
+        Return ds
+    End Function
+
+    Private Sub btReportDesign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportDesign.Click
+        ' The list has no columns before the first search.
+        If _dtList.Columns.Count = 0 Then
+            MsgBox(mdTools.mdGetLangString("Global", "NoItemTodesign", "No Item to design"), MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Dim rptd As New clsRptDesigner(Me, clsXmlSto.enumXmlStoType.TypeRptCustPointTransHistory, 0)
+        If rptd.SelectReportid(dlgRptSelect.enumAction.Design) Then
+            rptd.Run(ReportDataSet())
+        End If
+    End Sub
+
+    Private Sub btReportPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportPrint.Click
+        If _dtList.Columns.Count = 0 Then
+            MsgBox(mdTools.mdGetLangString("Global", "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Dim rptd As New clsRptDesigner(Me, clsXmlSto.enumXmlStoType.TypeRptCustPointTransHistory, 0)
+        If rptd.SelectReportid(dlgRptSelect.enumAction.Print) Then
+            Dim rpt As DevExpress.XtraReports.UI.XtraReport = rptd.LoadRpt
+            rpt.DataSource = ReportDataSet()
+            rpt.ShowPreview()
+        End If
+    End Sub
+
+    Private Sub btReportManage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportManage.Click
+        Dim dsXmlSto As dsXmlSto = dlgRptSelect.LoadData(clsXmlSto.enumXmlStoType.TypeRptCustPointTransHistory)
+        ' Without a stored layout of this type there is nothing to manage.
+        If dsXmlSto.Tables("TXmlSto").Rows.Count > 0 Then
+            Dim dlg As New dlgRptSelect
+            dlg._XmlStoType = clsXmlSto.enumXmlStoType.TypeRptCustPointTransHistory
+            dlg._dsXmlSto = dsXmlSto
+            dlg._Action = dlgRptSelect.enumAction.Manage
+            dlg.ShowDialog(Me)
+        End If
+    End Sub
+
+    Private Sub InitExport()
+        ' These texts are matched in btExport_Click.
+        cbExport.Properties.Items.Add("CSV")
+        cbExport.Properties.Items.Add("PDF")
+        cbExport.Properties.Items.Add("Text")
+        cbExport.Properties.Items.Add("XLS")
+        cbExport.Properties.Items.Add("XLSX")
+        cbExport.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
+    End Sub
+
+    Private Sub btExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExport.Click
+        ' An empty list or no format picked exports nothing.
+        If _dtList.Rows.Count = 0 Then Exit Sub
+        Dim dlg As New SaveFileDialog
+        dlg.RestoreDirectory = False
+        Select Case cbExport.Text
+            Case "CSV" : dlg.DefaultExt = "*.csv" : dlg.Filter = "CSV File|*.csv"
+            Case "PDF" : dlg.DefaultExt = "*.PDF" : dlg.Filter = "PDF File|*.PDF"
+            Case "Text" : dlg.DefaultExt = "*.TXT" : dlg.Filter = "TXT File|*.TXT"
+            Case "XLS" : dlg.DefaultExt = "*.XLS" : dlg.Filter = "XLS File|*.XLS"
+            Case "XLSX" : dlg.DefaultExt = "*.XLSX" : dlg.Filter = "XLSX File|*.XLSX"
+            Case Else : Exit Sub
+        End Select
+        If dlg.ShowDialog(Me.Owner) = DialogResult.Cancel Then Exit Sub
+        Select Case cbExport.Text
+            Case "CSV" : gcList.ExportToCsv(dlg.FileName)
+            Case "PDF" : gcList.ExportToPdf(dlg.FileName)
+            Case "Text" : gcList.ExportToText(dlg.FileName)
+            Case "XLS" : gcList.ExportToXls(dlg.FileName)
+            Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
+    ''' Logs and returns False on a failure, as mdSQLFillData does.
+    ''' </summary>
+    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
+        Try
+            Using cn As New SqlConnection(_szConString)
+                Using cmd As New SqlCommand(szSQL, cn)
+                    cmd.Parameters.AddRange(arrPrm)
+                    Using da As New SqlDataAdapter(cmd)
+                        If TypeOf objFill Is DataSet Then
+                            da.Fill(CType(objFill, DataSet))
+                        Else
+                            da.Fill(CType(objFill, DataTable))
+                        End If
+                    End Using
+                End Using
+            End Using
+            Return True
+        Catch ex As Exception
+            mdLogException(ex, False, False, "SQL: " & szSQL)
+            Return False
+        End Try
+    End Function
+
+End Class

@@ -1,0 +1,158 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' The promoted items (VPmtSchdDtl) of the active promotion schedules that run on a date, one row
+''' per item or group with its promotion price. A row opens its schedule in dlgPmtSchdInfo.
+''' </summary>
+Public Class frmPmtSchd
+
+    Private _dtList As DataTable
+
+    Private Sub frmPmtSchd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        mdUtil.mdEventLogging(Me, True)
+        mdTools.mdChgCulture(Me, GetType(frmPmtSchd))
+        dpFrom.Value = Today
+        InitList()
+        InitExport()
+        lbExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+        cbExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+        btExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+        DoSch_TransAll()
+    End Sub
+
+    Private Sub InitList()
+        _dtList = New DataTable
+        _dtList.Columns.Add("DispName", Type.GetType("System.String"))
+        _dtList.Columns.Add("DispType", Type.GetType("System.String"))
+        clsDevEx.GridViewAddColumn(gvList, "pmtschdhdrName", mdTools.mdGetLangString(Me.Name, "Promotion", "Promotion"), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "pmtschdhdrDateFrom", mdTools.mdGetLangString(Me.Name, "DateFrom", "Date From"), True, False, "dd/MM/yyyy", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "pmtschdhdrDateTo", mdTools.mdGetLangString(Me.Name, "DateTo", "Date To"), True, False, "dd/MM/yyyy", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "pmtschdhdrTimeFrom", mdTools.mdGetLangString(Me.Name, "TimeFrom", "Time From"), True, False, "HH:mm", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "pmtschdhdrTimeTo", mdTools.mdGetLangString(Me.Name, "TimeTo", "Time To"), True, False, "HH:mm", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "DispType", mdTools.mdGetLangString(Me.Name, "Type", "Type"), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "DispName", mdTools.mdGetLangString(Me.Name, "Name", "Name"), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "pmtschdItmSinglePrice", mdTools.mdGetLangString(Me.Name, "Price", "Price"), True, False, "#,##0.00;-#,##0.00", DevExpress.Data.SummaryItemType.None, True)
+        For i As Integer = 1 To 4
+            clsDevEx.GridViewAddColumn(gvList, "pmtschdItmPriceBookQty" & i, mdTools.mdGetLangString(Me.Name, "Qty" & i, "Qty " & i), True, False, "#,##0.##", DevExpress.Data.SummaryItemType.None, True)
+            clsDevEx.GridViewAddColumn(gvList, "pmtschdItmPriceBookPrice" & i, mdTools.mdGetLangString(Me.Name, "Price" & i, "Price " & i), True, False, "#,##0.00;-#,##0.00", DevExpress.Data.SummaryItemType.None, True)
+        Next
+        gcList.DataSource = _dtList
+    End Sub
+
+    Private Sub DoSch_TransAll()
+        Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@dtDate", dpFrom.Value.Date)}
+        Dim szSQL As String = " SELECT * FROM VPmtSchdDtl WHERE pmtschdhdrActive=1 AND pmtschdhdrDateFrom<DATEADD(day,1,@dtDate) AND pmtschdhdrDateTo>=@dtDate "
+        ' HQ sees every branch; a shop its own.
+        If gnBchid <> 9999 Then
+            szSQL &= " AND bchid=@bchid "
+            lstPrm.Add(New SqlParameter("@bchid", gnBchid))
+        End If
+        szSQL &= " ORDER BY pmtschdhdrName, pmtschddtlid "
+
+        mdUtil.mdWait(True)
+        _dtList.Clear()
+        FillData(szSQL, _dtList, lstPrm.ToArray())
+        LVRefreshHeader()
+        mdUtil.mdWait(False)
+    End Sub
+
+    ''' <summary>
+    ''' Names each row after the first of its item, category, type or group columns that is set,
+    ''' as the schedule dialog does.
+    ''' </summary>
+    Private Sub LVRefreshHeader()
+        For Each dr As DataRow In _dtList.Rows
+            Dim szName As String = ""
+            For Each szCol As String In New String() {"stoitmCatName", "mnitmName", "mncatName", "stoitmName", "itmtypeName", "itmgrpName"}
+                If _dtList.Columns.Contains(szCol) AndAlso Not IsDBNull(dr(szCol)) Then
+                    szName = dr(szCol).ToString
+                    Exit For
+                End If
+            Next
+            If szName = "" AndAlso _dtList.Columns.Contains("pmtschdAllItem") AndAlso Not IsDBNull(dr("pmtschdAllItem")) Then szName = "All Item"
+            dr("DispName") = szName
+            If Not IsDBNull(dr("pmtschdItmType")) Then
+                dr("DispType") = dlgPmtSchdDtl.GetTypeName(CType(dr("pmtschdItmType"), dlgPmtSchdDtl.enumPmtItemType))
+            End If
+        Next
+    End Sub
+
+    Private Sub btSch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSch.Click
+        DoSch_TransAll()
+    End Sub
+
+    Private Sub btView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btView.Click
+        If gvList.SelectedRowsCount = 0 Then Exit Sub
+        Dim dr As DataRow = gvList.GetDataRow(gvList.GetSelectedRows()(0))
+        Dim dlg As New dlgPmtSchdInfo
+        dlg._pmtschdhdrid = CInt(dr("pmtschdhdrid"))
+        If dlg.ShowDialog(Me) = DialogResult.OK Then
+            DoSch_TransAll()
+        End If
+    End Sub
+
+    Private Sub gvList_RowClick(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowClickEventArgs) Handles gvList.RowClick
+        If CType(e, System.Windows.Forms.MouseEventArgs).Clicks = 2 AndAlso CType(e, System.Windows.Forms.MouseEventArgs).Button = System.Windows.Forms.MouseButtons.Left Then
+            btView.PerformClick()
+        End If
+    End Sub
+
+    Private Sub InitExport()
+        ' These texts are matched in btExport_Click.
+        cbExport.Properties.Items.Add("CSV")
+        cbExport.Properties.Items.Add("PDF")
+        cbExport.Properties.Items.Add("Text")
+        cbExport.Properties.Items.Add("XLS")
+        cbExport.Properties.Items.Add("XLSX")
+        cbExport.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
+    End Sub
+
+    Private Sub btExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExport.Click
+        ' An empty list or no format picked exports nothing.
+        If _dtList.Rows.Count = 0 Then Exit Sub
+        Dim dlg As New SaveFileDialog
+        dlg.RestoreDirectory = False
+        Select Case cbExport.Text
+            Case "CSV" : dlg.DefaultExt = "*.csv" : dlg.Filter = "CSV File|*.csv"
+            Case "PDF" : dlg.DefaultExt = "*.PDF" : dlg.Filter = "PDF File|*.PDF"
+            Case "Text" : dlg.DefaultExt = "*.TXT" : dlg.Filter = "TXT File|*.TXT"
+            Case "XLS" : dlg.DefaultExt = "*.XLS" : dlg.Filter = "XLS File|*.XLS"
+            Case "XLSX" : dlg.DefaultExt = "*.XLSX" : dlg.Filter = "XLSX File|*.XLSX"
+            Case Else : Exit Sub
+        End Select
+        If dlg.ShowDialog(Me.Owner) = DialogResult.Cancel Then Exit Sub
+        Select Case cbExport.Text
+            Case "CSV" : gcList.ExportToCsv(dlg.FileName)
+            Case "PDF" : gcList.ExportToPdf(dlg.FileName)
+            Case "Text" : gcList.ExportToText(dlg.FileName)
+            Case "XLS" : gcList.ExportToXls(dlg.FileName)
+            Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
+    ''' Logs and returns False on a failure, as mdSQLFillData does.
+    ''' </summary>
+    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
+        Try
+            Using cn As New SqlConnection(mdGetSQLConnectString())
+                Using cmd As New SqlCommand(szSQL, cn)
+                    cmd.Parameters.AddRange(arrPrm)
+                    Using da As New SqlDataAdapter(cmd)
+                        If TypeOf objFill Is DataSet Then
+                            da.Fill(CType(objFill, DataSet))
+                        Else
+                            da.Fill(CType(objFill, DataTable))
+                        End If
+                    End Using
+                End Using
+            End Using
+            Return True
+        Catch ex As Exception
+            mdLogException(ex, False, False, "SQL: " & szSQL)
+            Return False
+        End Try
+    End Function
+
+End Class

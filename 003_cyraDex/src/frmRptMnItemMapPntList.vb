@@ -1,0 +1,217 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' Menu items with the department printers they print to per table group (VMapItmPnt), by item
+''' department. Items without a mapping are listed too on request; a row opens the item's mapping
+''' in dlgMnItmMapPnt.
+''' </summary>
+Public Class frmRptMnItemMapPntList
+
+    Private _dtList As DataTable
+    Private _szSearching As String = ""
+
+    Private Sub frmRptMnItemMapPntList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        mdUtil.mdEventLogging(Me, True)
+        mdTools.mdChgCulture(Me, GetType(frmRptMnItemMapPntList))
+        InitDept()
+        InitList()
+        InitExport()
+        btReportManage.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanManageReport) <> 0
+        btReportDesign.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanDesignReport) <> 0
+        lbExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+        cbExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+        btExport.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0
+    End Sub
+
+    ''' <summary>
+    ''' The department picker; "(All)" (0) leaves the department out of the filter.
+    ''' </summary>
+    Private Sub InitDept()
+        Dim dtKtn As New DataTable
+        FillData(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid AND ktnActive=1 ORDER BY ktnName ", dtKtn, New SqlParameter("@bchid", gnBchid))
+        Dim dr As DataRow = dtKtn.NewRow
+        dr("ktnid") = 0
+        dr("ktnName") = "(All)"
+        dtKtn.Rows.InsertAt(dr, 0)
+        cbKtn.DataSource = dtKtn
+        cbKtn.DisplayMember = "ktnName"
+        cbKtn.ValueMember = "ktnid"
+    End Sub
+
+    Private Sub InitList()
+        _dtList = New DataTable
+        clsDevEx.GridViewAddColumn(gvList, "ktnName", mdTools.mdGetLangString(Me.Name, "Department", "Department"), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "mnitmPLU", mdTools.mdGetLangString(Me.Name, "PLU", "PLU"), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "mnitmName", mdTools.mdGetLangString(Me.Name, "MenuItem", "Menu Item"), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "tblgrpName", mdTools.mdGetLangString(Me.Name, "TableGroup", "Table Group"), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "PntKtnName", mdTools.mdGetLangString(Me.Name, "PrintToDepartment", "Print To Department"), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        gcList.DataSource = _dtList
+    End Sub
+
+    Private Sub DoSch_TransAll()
+        Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@bchid", gnBchid)}
+        Dim szSQL As String = " SELECT k.ktnName, m.mnitmid, m.mnitmPLU, m.mnitmName, map.tblgrpName, map.ktnName as PntKtnName " &
+                              " FROM TMnItem m " & If(ckAllItem.Checked, "LEFT", "INNER") & " JOIN VMapItmPnt map ON map.mnitmid=m.mnitmid AND map.bchid=m.bchid " &
+                              "   LEFT JOIN TKitchen k ON k.ktnid=m.ktnid AND k.bchid=m.bchid " &
+                              " WHERE m.bchid=@bchid "
+        If cbKtn.SelectedValue IsNot Nothing AndAlso CInt(cbKtn.SelectedValue) <> 0 Then
+            szSQL &= " AND m.ktnid=@ktnid "
+            lstPrm.Add(New SqlParameter("@ktnid", CInt(cbKtn.SelectedValue)))
+        End If
+        If txtSch.Text.Trim <> "" Then
+            szSQL &= " AND (m.mnitmName like @sch OR m.mnitmPLU like @sch OR map.tblgrpName like @sch OR map.ktnName like @sch) "
+            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+        End If
+        szSQL &= " ORDER BY k.ktnName, m.mnitmName, map.mapitmpntid "
+
+        mdUtil.mdWait(True)
+        _dtList.Clear()
+        FillData(szSQL, _dtList, lstPrm.ToArray())
+        _szSearching = "As At " & Format(Now, "dd/MM/yyyy")
+        mdUtil.mdWait(False)
+    End Sub
+
+    Private Sub btSch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSch.Click
+        DoSch_TransAll()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the printer mapping of the item; the list is read again after a save.
+    ''' </summary>
+    Private Sub btEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btEdit.Click
+        If gvList.SelectedRowsCount = 0 Then Exit Sub
+        Dim dr As DataRow = gvList.GetDataRow(gvList.GetSelectedRows()(0))
+        Dim dlg As New dlgMnItmMapPnt
+        dlg._nMnItmId = CInt(dr("mnitmid"))
+        dlg._szItmName = dr("mnitmName").ToString
+        ' At HQ the dialog starts on its first branch.
+        dlg._nBchid = If(gnBchid = 9999, 0, gnBchid)
+        If dlg.ShowDialog(Me) = DialogResult.OK Then
+            DoSch_TransAll()
+        End If
+    End Sub
+
+    Private Sub gvList_RowClick(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowClickEventArgs) Handles gvList.RowClick
+        If CType(e, System.Windows.Forms.MouseEventArgs).Clicks = 2 AndAlso CType(e, System.Windows.Forms.MouseEventArgs).Button = System.Windows.Forms.MouseButtons.Left Then
+            btEdit.PerformClick()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The report data: TCompany, the list as MenuItemsMapPntList and one ReportInfo row. The list is a copy, so a
+    ''' later search does not change a report already shown.
+    ''' </summary>
+    Private Function ReportDataSet() As DataSet
+        Dim ds As New DataSet
+        mdSqlComm.mdSQLFillData(" Select *, GETDATE() as Now from TCompany ; ", ds, False, Nothing)
+        ds.Tables(0).TableName = "TCompany"
+        ds.Tables(0).Columns.Add("UserLogon", Type.GetType("System.String"))
+        For Each drCmp As DataRow In ds.Tables(0).Rows
+            drCmp("UserLogon") = glUsrName
+        Next
+        ds.Tables.Add(_dtList.Copy())
+        ds.Tables(1).TableName = "MenuItemsMapPntList"
+        Dim tbl As DataTable = ds.Tables.Add("ReportInfo")
+        tbl.Columns.Add("SummaryReportName")
+        tbl.Columns.Add("DetailReportName")
+        tbl.Columns.Add("SearchingDate")
+        tbl.Rows.Add(Me.Text, Me.Text, _szSearching)
+        Return ds
+    End Function
+
+    Private Sub btReportDesign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportDesign.Click
+        ' The list has no columns before the first search.
+        If _dtList.Columns.Count = 0 Then
+            MsgBox(mdTools.mdGetLangString("Global", "NoItemTodesign", "No Item to design"), MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Dim rptd As New clsRptDesigner(Me, clsXmlSto.enumXmlStoType.TypeRptMenuItemsMapPntList, 0)
+        If rptd.SelectReportid(dlgRptSelect.enumAction.Design) Then
+            rptd.Run(ReportDataSet())
+        End If
+    End Sub
+
+    Private Sub btReportPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportPrint.Click
+        If _dtList.Columns.Count = 0 Then
+            MsgBox(mdTools.mdGetLangString("Global", "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Dim rptd As New clsRptDesigner(Me, clsXmlSto.enumXmlStoType.TypeRptMenuItemsMapPntList, 0)
+        If rptd.SelectReportid(dlgRptSelect.enumAction.Print) Then
+            Dim rpt As DevExpress.XtraReports.UI.XtraReport = rptd.LoadRpt
+            rpt.DataSource = ReportDataSet()
+            rpt.ShowPreview()
+        End If
+    End Sub
+
+    Private Sub btReportManage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportManage.Click
+        Dim dsXmlSto As dsXmlSto = dlgRptSelect.LoadData(clsXmlSto.enumXmlStoType.TypeRptMenuItemsMapPntList)
+        ' Without a stored layout of this type there is nothing to manage.
+        If dsXmlSto.Tables("TXmlSto").Rows.Count > 0 Then
+            Dim dlg As New dlgRptSelect
+            dlg._XmlStoType = clsXmlSto.enumXmlStoType.TypeRptMenuItemsMapPntList
+            dlg._dsXmlSto = dsXmlSto
+            dlg._Action = dlgRptSelect.enumAction.Manage
+            dlg.ShowDialog(Me)
+        End If
+    End Sub
+
+    Private Sub InitExport()
+        ' These texts are matched in btExport_Click.
+        cbExport.Properties.Items.Add("CSV")
+        cbExport.Properties.Items.Add("PDF")
+        cbExport.Properties.Items.Add("Text")
+        cbExport.Properties.Items.Add("XLS")
+        cbExport.Properties.Items.Add("XLSX")
+        cbExport.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
+    End Sub
+
+    Private Sub btExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExport.Click
+        ' An empty list or no format picked exports nothing.
+        If _dtList.Rows.Count = 0 Then Exit Sub
+        Dim dlg As New SaveFileDialog
+        dlg.RestoreDirectory = False
+        Select Case cbExport.Text
+            Case "CSV" : dlg.DefaultExt = "*.csv" : dlg.Filter = "CSV File|*.csv"
+            Case "PDF" : dlg.DefaultExt = "*.PDF" : dlg.Filter = "PDF File|*.PDF"
+            Case "Text" : dlg.DefaultExt = "*.TXT" : dlg.Filter = "TXT File|*.TXT"
+            Case "XLS" : dlg.DefaultExt = "*.XLS" : dlg.Filter = "XLS File|*.XLS"
+            Case "XLSX" : dlg.DefaultExt = "*.XLSX" : dlg.Filter = "XLSX File|*.XLSX"
+            Case Else : Exit Sub
+        End Select
+        If dlg.ShowDialog(Me.Owner) = DialogResult.Cancel Then Exit Sub
+        Select Case cbExport.Text
+            Case "CSV" : gcList.ExportToCsv(dlg.FileName)
+            Case "PDF" : gcList.ExportToPdf(dlg.FileName)
+            Case "Text" : gcList.ExportToText(dlg.FileName)
+            Case "XLS" : gcList.ExportToXls(dlg.FileName)
+            Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
+    ''' Logs and returns False on a failure, as mdSQLFillData does.
+    ''' </summary>
+    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
+        Try
+            Using cn As New SqlConnection(mdGetSQLConnectString())
+                Using cmd As New SqlCommand(szSQL, cn)
+                    cmd.Parameters.AddRange(arrPrm)
+                    Using da As New SqlDataAdapter(cmd)
+                        If TypeOf objFill Is DataSet Then
+                            da.Fill(CType(objFill, DataSet))
+                        Else
+                            da.Fill(CType(objFill, DataTable))
+                        End If
+                    End Using
+                End Using
+            End Using
+            Return True
+        Catch ex As Exception
+            mdLogException(ex, False, False, "SQL: " & szSQL)
+            Return False
+        End Try
+    End Function
+
+End Class
