@@ -931,7 +931,7 @@ Partial Public Module mdConst
         MaxDateTime = 0
     End Enum
     Public Enum enumComLoc
-        BOS = 0
+        BOS = 1
     End Enum
     Public Enum enumBranchID
         All = -1
