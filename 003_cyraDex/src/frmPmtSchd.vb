@@ -41,13 +41,16 @@ Public Class frmPmtSchd
 
     Private Sub DoSch_TransAll()
         Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@dtDate", dpFrom.Value.Date)}
-        Dim szSQL As String = " SELECT * FROM VPmtSchdDtl WHERE pmtschdhdrActive=1 AND pmtschdhdrDateFrom<DATEADD(day,1,@dtDate) AND pmtschdhdrDateTo>=@dtDate "
+        ' The schedule's name, end and times come from its header.
+        Dim szSQL As String = " SELECT d.*, h.pmtschdhdrName, h.pmtschdhdrDateTo, h.pmtschdhdrTimeFrom, h.pmtschdhdrTimeTo " &
+                              " FROM VPmtSchdDtl d INNER JOIN TPmtSchdHdr h ON h.pmtschdhdrid=d.pmtschdhdrid AND h.bchid=d.bchid " &
+                              " WHERE h.pmtschdhdrActive=1 AND h.pmtschdhdrDateFrom<DATEADD(day,1,@dtDate) AND h.pmtschdhdrDateTo>=@dtDate "
         ' HQ sees every branch; a shop its own.
         If gnBchid <> 9999 Then
-            szSQL &= " AND bchid=@bchid "
+            szSQL &= " AND d.bchid=@bchid "
             lstPrm.Add(New SqlParameter("@bchid", gnBchid))
         End If
-        szSQL &= " ORDER BY pmtschdhdrName, pmtschddtlid "
+        szSQL &= " ORDER BY h.pmtschdhdrName, d.pmtschddtlid "
 
         mdUtil.mdWait(True)
         _dtList.Clear()

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' Menu items with the department printers they print to per table group (VMapItmPnt), by item
+''' Menu items with the department printers they print to per table group (TMapItmPnt), by item
 ''' department. Items without a mapping are listed too on request; a row opens the item's mapping
 ''' in dlgMnItmMapPnt.
 ''' </summary>
@@ -50,8 +50,10 @@ Public Class frmRptMnItemMapPntList
 
     Private Sub DoSch_TransAll()
         Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@bchid", gnBchid)}
-        Dim szSQL As String = " SELECT k.ktnName, m.mnitmid, m.mnitmPLU, m.mnitmName, map.tblgrpName, map.ktnName as PntKtnName " &
-                              " FROM TMnItem m " & If(ckAllItem.Checked, "LEFT", "INNER") & " JOIN VMapItmPnt map ON map.mnitmid=m.mnitmid AND map.bchid=m.bchid " &
+        Dim szSQL As String = " SELECT k.ktnName, m.mnitmid, m.mnitmPLU, m.mnitmName, tg.tblgrpName, pk.ktnName as PntKtnName " &
+                              " FROM TMnItem m " & If(ckAllItem.Checked, "LEFT", "INNER") & " JOIN TMapItmPnt map ON map.mnitmid=m.mnitmid AND map.bchid=m.bchid " &
+                              "   LEFT JOIN TTblGrp tg ON tg.tblgrpid=map.tblgrpid AND tg.bchid=map.bchid " &
+                              "   LEFT JOIN TKitchen pk ON pk.ktnid=map.ktnid AND pk.bchid=map.bchid " &
                               "   LEFT JOIN TKitchen k ON k.ktnid=m.ktnid AND k.bchid=m.bchid " &
                               " WHERE m.bchid=@bchid "
         If cbKtn.SelectedValue IsNot Nothing AndAlso CInt(cbKtn.SelectedValue) <> 0 Then
@@ -59,7 +61,7 @@ Public Class frmRptMnItemMapPntList
             lstPrm.Add(New SqlParameter("@ktnid", CInt(cbKtn.SelectedValue)))
         End If
         If txtSch.Text.Trim <> "" Then
-            szSQL &= " AND (m.mnitmName like @sch OR m.mnitmPLU like @sch OR map.tblgrpName like @sch OR map.ktnName like @sch) "
+            szSQL &= " AND (m.mnitmName like @sch OR m.mnitmPLU like @sch OR tg.tblgrpName like @sch OR pk.ktnName like @sch) "
             lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
         End If
         szSQL &= " ORDER BY k.ktnName, m.mnitmName, map.mapitmpntid "
