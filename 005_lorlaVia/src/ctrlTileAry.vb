@@ -84,7 +84,7 @@ Public Class ctrlTileAry
                 ' Any parent other than frmOrder_Main_1 is cast to frmMainRetailTouch. The
                 ' category height is set first so that the item area can start at its Bottom and
                 ' fill the rest of pnlTileCatMn.
-                If _objParent.GetType.ToString.Equals("sirPos.frmOrder_Main_1") = True Then
+                If _objParent.GetType.ToString.Equals("lorlaVia.frmOrder_Main_1") = True Then
                     CType(_objParent, frmOrder_Main_1).ctlTileAryCat.Height = nPnlCatHeight   '20240507
                     CType(_objParent, frmOrder_Main_1).ctlTileAryItm.Top = CType(_objParent, frmOrder_Main_1).ctlTileAryCat.Bottom
                     CType(_objParent, frmOrder_Main_1).ctlTileAryItm.Height = CType(_objParent, frmOrder_Main_1).pnlTileCatMn.Height - CType(_objParent, frmOrder_Main_1).ctlTileAryItm.Top
@@ -141,9 +141,9 @@ Public Class ctrlTileAry
                     ' A category tile has no fallback case, so any other parent gets only the
                     ' logging handler.
                     Select Case _objParent.GetType.ToString
-                        Case "sirPos.frmOrder_Main_1"
+                        Case "lorlaVia.frmOrder_Main_1"
                             AddHandler aaa.ItemClick, AddressOf CType(_objParent, frmOrder_Main_1).MnCatClick     '20231219
-                        Case "sirPos.frmMainRetailTouch"
+                        Case "lorlaVia.frmMainRetailTouch"
                             AddHandler aaa.ItemClick, AddressOf CType(_objParent, frmMainRetailTouch).MnCatClick    '20240119
                     End Select
                     ' The logging handler is added after the screen handler, so it runs second.
@@ -151,9 +151,9 @@ Public Class ctrlTileAry
                 Else
 
                     Select Case _objParent.GetType.ToString
-                        Case "sirPos.frmOrder_Main_1"
+                        Case "lorlaVia.frmOrder_Main_1"
                             AddHandler aaa.ItemClick, AddressOf CType(_objParent, frmOrder_Main_1).MnItmClick     '20231219
-                        Case "sirPos.frmMainRetailTouch"
+                        Case "lorlaVia.frmMainRetailTouch"
                             AddHandler aaa.ItemClick, AddressOf CType(_objParent, frmMainRetailTouch).MnItmClick    '20240119
                         Case Else
                             AddHandler aaa.ItemClick, AddressOf CType(_objParent, dlgOrder_Prop).MnItmClick    '20241206

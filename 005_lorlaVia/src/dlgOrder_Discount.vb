@@ -55,7 +55,7 @@ Public Class dlgOrder_Discount
         ' This runs after DoInit, so it overrides any restored selection. Amount mode is forced
         ' for one item, and the selectors are hidden. The width shrinks to the panel plus a
         ' margin, for example 266 + 20 = 286.
-        If clsKeyCode.GetKeyCode() = "pKhG54" OrElse gStartUpType = lorlaVia.enumStartUpType.POS_Eyewear Then
+        If clsKeyCode.GetKeyCode() = "pKhG54" OrElse gStartUpType = enumStartUpType.POS_Eyewear Then
             btAllItem_ClickButtonArea(btOneItem, Nothing)
             btAmount_ClickButtonArea(Nothing, Nothing)
 

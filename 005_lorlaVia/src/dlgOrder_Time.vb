@@ -22,12 +22,12 @@ Public Class dlgOrder_Time
 
     Private Sub dlgOrder_Time_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Time"
-        lorlaVia.mdTools.mdChgCulture(Me, GetType(lorlaVia.dlgOrder_Time))
-        lorlaVia.mdUtil.mdEventLogging(Me, True)
+        mdTools.mdChgCulture(Me, GetType(dlgOrder_Time))
+        mdUtil.mdEventLogging(Me, True)
     End Sub
 
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        lorlaVia.clsForm.DoPaint(Me, sender, e)
+        clsForm.DoPaint(Me, sender, e)
     End Sub
     Private Sub btCancel_Click(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) Handles btCancel.Click

@@ -198,7 +198,7 @@ Partial Public Class dlgPopupMain
 			' A non-zero And result counts as True, so any matching right bit shows the report
 			' button.
 			If (glUsrLevel And enumUsrLevel.LevelCanViewSalesReport) Then pButtonList.Add(btRptReport)
-			If gStartUpType = lorlaVia.enumStartUpType.Non Or gStartUpType = lorlaVia.enumStartUpType.POS_Barcode Or gStartUpType = lorlaVia.enumStartUpType.POS_Rtl_PLU Then
+			If gStartUpType = enumStartUpType.Non Or gStartUpType = enumStartUpType.POS_Barcode Or gStartUpType = enumStartUpType.POS_Rtl_PLU Then
 				pButtonList.Add(btRptOrderList)
 			End If
 			If (glUsrLevel And enumUsrLevel.LevelCanViewTransactionList) Then pButtonList.Add(btRptTrans)

@@ -90,12 +90,12 @@ Public Class dlgVoidNewList
         mdTools.mdChgCulture(Me, GetType(dlgVoidNewList))
 
         mdUtil.mdEventLogging(Me, True)
-        ' Sizes the dialog to mdMain.fMain less 200 px, and places it 100 px from the top and
+        ' Sizes the dialog to fMain less 200 px, and places it 100 px from the top and
         ' left.
-        Me.Width = mdMain.fMain.Width - 200
+        Me.Width = fMain.Width - 200
         Me.Left = 100
         Me.Top = 100
-        Me.Height = mdMain.fMain.Height - 200
+        Me.Height = fMain.Height - 200
         ' VB converts the string to Boolean, so "0" hides the button and a nonzero number shows
         ' it.
         btSetAll.Visible = mdRegistry.mdRegGetLocalMachineString("RefundItemCanSelectAll", "0")

@@ -11,7 +11,6 @@ Imports DevExpress.XtraReports.Native
 Imports Newtonsoft.Json
 Imports System.Data.Common
 Imports System.Data.SqlClient
-Imports System.Windows.Forms.VisualStyles
 
 Partial Public Class frmMainRetail
     Inherits System.Windows.Forms.Form

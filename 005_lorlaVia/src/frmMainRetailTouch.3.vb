@@ -9,7 +9,7 @@ Imports DevExpress.XtraReports.UI
 Imports DevExpress.XtraGrid
 Imports System.Linq
 Imports System.Management
-Imports lorlaVia.clsCommon
+Imports sirPosWinSvc.clsCommon
 
 Partial Public Class frmMainRetailTouch
     Inherits System.Windows.Forms.Form

@@ -429,22 +429,22 @@ Partial Public Class frmOrder_Login
                 Try
                     ' Helper processes are killed and awaited one by one so they have exited
                     ' before the updater starts.
-                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("lorlaViaBack")
+                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("sirPosBack")
                     For Each p_item As System.Diagnostics.Process In P
                         p_item.Kill()
                         p_item.WaitForExit()
                     Next
                 Catch ex As Exception
-                    LogException("Force Close lorlaViaBack : ", ex, "")
+                    LogException("Force Close sirPosBack : ", ex, "")
                 End Try
                 Try
-                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("lorlaViaSvc")
+                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("sirPosSvc")
                     For Each p_item As System.Diagnostics.Process In P
                         p_item.Kill()
                         p_item.WaitForExit()
                     Next
                 Catch ex As Exception
-                    LogException("Force Close lorlaViaSvc : ", ex, "")
+                    LogException("Force Close sirPosSvc : ", ex, "")
                 End Try
                 Try
                     Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("lorlaViaWinSvc")
@@ -460,13 +460,13 @@ Partial Public Class frmOrder_Login
                     ' This ends every process named lorlaVia, which includes the current one when
                     ' it runs under that name, so it must stay the last step after the updater has
                     ' been started.
-                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("lorlaVia")
+                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("sirPos")
                     For Each p_item As System.Diagnostics.Process In P
                         p_item.Kill()
                         p_item.WaitForExit()
                     Next
                 Catch ex As Exception
-                    LogException("Force Close lorlaVia : ", ex, "")
+                    LogException("Force Close sirPos : ", ex, "")
                 End Try
             End If
         End If

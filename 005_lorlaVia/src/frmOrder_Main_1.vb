@@ -148,9 +148,9 @@ Partial Public Class frmOrder_Main_1
     Friend WithEvents lbSignalrStatus As System.Windows.Forms.Label
     Friend WithEvents tmQueue As System.Windows.Forms.Timer
     Friend WithEvents tmRefreshCat As System.Windows.Forms.Timer
-    Private WithEvents pnlTileCatMn As Panel
+    Friend WithEvents pnlTileCatMn As Panel
     Friend WithEvents ctlTileAryCat As ctrlTileAry
-    Private WithEvents ctlTileAryItm As ctrlTileAry
+    Friend WithEvents ctlTileAryItm As ctrlTileAry
     Friend WithEvents tmDevBtnDelay As System.Windows.Forms.Timer
     Friend WithEvents btQty2 As System.Windows.Forms.Button
 

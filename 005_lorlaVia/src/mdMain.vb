@@ -12,7 +12,6 @@ Module mdMain
     ''' These module-level references are shared by every form started from here. Nothing means that
     ''' window or device has not been created.
     ''' </summary>
-    Public fMain As Form = Nothing
     Public _fOrder_Main As frmOrder_Main_1 = Nothing
     Public _fOrder_Retail As frmMainRetail = Nothing
     Public _fOrder_RtlTouch As frmMainRetailTouch = Nothing
@@ -79,7 +78,7 @@ Module mdMain
 
                 If (parsArgs(ni).ToLower.StartsWith("-dbname:")) Then
                     ' Only the -dbname: argument is stored here; it is later passed on to
-                    ' lorlaViaBack. The -dbnamehq: form is not stored.
+                    ' sirPosBack. The -dbnamehq: form is not stored.
                     gszProgramArgs = parsArgs(ni)
                     gszDBName = parsArgs(ni).Substring("-dbname:".Length, parsArgs(ni).Length - "-dbname:".Length)
                 End If
@@ -95,7 +94,7 @@ Module mdMain
 
                 If (parsArgs(ni).ToLower.StartsWith("-userid:")) Then
                     gszInitUsrid = parsArgs(ni).Substring("-userid:".Length, parsArgs(ni).Length - "-userid:".Length)
-                    ' TypeMain makes DoMainOrder start lorlaViaBack on exit and keeps lorlaViaSvc
+                    ' TypeMain makes DoMainOrder start sirPosBack on exit and keeps sirPosSvc
                     ' running.
                     gLoginType = enumLoginType.TypeMain
                 End If
@@ -387,7 +386,7 @@ Module mdMain
         CheckSyncCtrl()
         clsCommon.GetSSTTax()
 
-        'Start lorlaViaSvc.
+        'Start sirPosSvc.
         If Not fMain Is Nothing Then
             ' Waits two seconds only when a main form already exists.
             Threading.Thread.Sleep(2000)
@@ -395,11 +394,11 @@ Module mdMain
 
         Try
             ' Unchange reads the status without changing it. The executable is started as a plain
-            ' process only when no service is installed and no lorlaViaSvc process is running.
+            ' process only when no service is installed and no sirPosSvc process is running.
             Dim svcSts As ServiceStatus = clsCommon.LorlaViaSvcStatus(ServiceStatus.Unchange)
             If (svcSts = ServiceStatus.ServiceNotFound) Then
-                If (System.Diagnostics.Process.GetProcessesByName("lorlaViaSvc").Length = 0) Then
-                    System.Diagnostics.Process.Start("lorlaViaSvc.exe", "-dbname:" + mdGetSQLDBName)
+                If (System.Diagnostics.Process.GetProcessesByName("sirPosSvc").Length = 0) Then
+                    System.Diagnostics.Process.Start("sirPosSvc.exe", "-dbname:" + mdGetSQLDBName)
                 End If
             End If
         Catch ex As Exception
@@ -425,25 +424,25 @@ Module mdMain
         End Try
 
         If (gLoginType = enumLoginType.TypeMain) Then
-            ' Hands off to lorlaViaBack with the logged-in user id and the original -dbname:
+            ' Hands off to sirPosBack with the logged-in user id and the original -dbname:
             ' argument.
-            System.Diagnostics.Process.Start("lorlaViaBack.exe", "-userid:" & glUsrid & " " & gszProgramArgs)
+            System.Diagnostics.Process.Start("sirPosBack.exe", "-userid:" & glUsrid & " " & gszProgramArgs)
         End If
         gbNotShowConnMsg = True
 
 ExitOrder:
-        ' This runs both after an early failure and after a normal close. lorlaViaSvc is killed
-        ' only when there is no hand-off to lorlaViaBack and no lorlaViaBack process is running.
+        ' This runs both after an early failure and after a normal close. sirPosSvc is killed
+        ' only when there is no hand-off to sirPosBack and no sirPosBack process is running.
         If (gLoginType <> enumLoginType.TypeMain) Then
-            If (System.Diagnostics.Process.GetProcessesByName("lorlaViaBack").Length = 0) Then
-                'Close lorlaViaSvc
+            If (System.Diagnostics.Process.GetProcessesByName("sirPosBack").Length = 0) Then
+                'Close sirPosSvc
                 Try
-                    For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("lorlaViaSvc")
+                    For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("sirPosSvc")
                         p.Kill()
                         p.WaitForExit()
                     Next
                 Catch ex As Exception
-                    clsCommon.LogException("Force Close lorlaViaSvc : ", ex)
+                    clsCommon.LogException("Force Close sirPosSvc : ", ex)
                 End Try
             End If
         End If
