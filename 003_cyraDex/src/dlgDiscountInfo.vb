@@ -1,0 +1,192 @@
+''' <summary>
+''' Discounts offered at the POS (TDscntRef): name, what they apply to (all items, one item or
+''' extra charges), percent or amount, and the value. Deleting a discount also removes its user
+''' permissions.
+''' </summary>
+Public Class dlgDiscountInfo
+
+    Private _dtList As New DataTable
+    Private _dtGrpEdit As DataTable
+
+    Private Sub dlgDiscountInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        mdUtil.mdEventLogging(Me, True)
+        mdTools.mdChgCulture(Me, GetType(dlgDiscountInfo))
+
+        ' HQ (branch 9999) keeps one copy of each row for every active branch of its group.
+        If gnBchid = 9999 Then
+            _dtGrpEdit = New DataTable
+            mdSqlComm.mdSQLFillData(" Select bchinfoid as bchid from TBchInfo where bchid=" & gnBchid & " and bchinfoActive=1 ; ", _dtGrpEdit, False, Nothing)
+        End If
+
+        InitList()
+        DispDetail()
+    End Sub
+
+    Private Sub InitList()
+        dgLV.AutoGenerateColumns = True
+        dgLV.RowHeadersVisible = False
+        dgLV.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        dgLV.MultiSelect = True
+        dgLV.AllowUserToResizeRows = False
+        dgLV.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
+        dgLV.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(249, 244, 232)
+
+        _dtList.Columns.Add("dscntrefid", Type.GetType("System.Int32"))
+        _dtList.Columns.Add("dscntrefName", Type.GetType("System.String"))
+        _dtList.Columns.Add("dscntrefType", Type.GetType("System.Int32"))
+        _dtList.Columns.Add("dscntrefPercent", Type.GetType("System.Boolean"))
+        _dtList.Columns.Add("dscntrefVal", Type.GetType("System.Double"))
+        dgLV.DataSource = _dtList
+
+        dgLV.Columns("dscntrefid").Visible = False
+        dgLV.Columns("dscntrefName").HeaderText = mdTools.mdGetLangString(Me.Name, "Name", "Name")
+        dgLV.Columns("dscntrefType").Visible = False
+        ' The type shows as a list: 0 all items, 1 one item, 2 extra charges (as the POS reads it).
+        Dim dtType As New DataTable
+        dtType.Columns.Add("id", Type.GetType("System.Int32"))
+        dtType.Columns.Add("name", Type.GetType("System.String"))
+        dtType.Rows.Add(0, mdTools.mdGetLangString(Me.Name, "AllItem", "All Item"))
+        dtType.Rows.Add(1, mdTools.mdGetLangString(Me.Name, "OneItem", "One Item"))
+        dtType.Rows.Add(2, mdTools.mdGetLangString(Me.Name, "ExtraCharges", "Extra Charges"))
+        Dim colType As New DataGridViewComboBoxColumn
+        colType.Name = "colType"
+        colType.DataPropertyName = "dscntrefType"
+        colType.DataSource = dtType
+        colType.ValueMember = "id"
+        colType.DisplayMember = "name"
+        colType.HeaderText = mdTools.mdGetLangString(Me.Name, "Type", "Type")
+        dgLV.Columns.Insert(dgLV.Columns("dscntrefType").Index + 1, colType)
+        dgLV.Columns("dscntrefPercent").HeaderText = mdTools.mdGetLangString(Me.Name, "Percent", "Percent")
+        dgLV.Columns("dscntrefVal").HeaderText = mdTools.mdGetLangString(Me.Name, "Value", "Value")
+    End Sub
+
+    Private Sub DispDetail()
+        _dtList.Clear()
+        mdSqlComm.mdSQLFillData(" SELECT dscntrefid, dscntrefName, dscntrefType, dscntrefPercent, dscntrefVal FROM TDscntRef WHERE bchid=" & gnBchid & " ORDER BY dscntrefid ", _dtList, False, Nothing)
+        ' Rows read from the table count as unchanged; Save writes only what is edited after.
+        _dtList.AcceptChanges()
+        clsLV.LVAutoColumn(dgLV)
+    End Sub
+
+    Private Sub btAdd_Click(sender As Object, e As EventArgs) Handles btAdd.Click
+        Dim dr As DataRow = _dtList.NewRow
+        dr("dscntrefid") = 0
+        dr("dscntrefName") = ""
+        dr("dscntrefType") = 0
+        dr("dscntrefPercent") = True
+        dr("dscntrefVal") = 0
+        _dtList.Rows.Add(dr)
+        dgLV.CurrentCell = dgLV.Rows(dgLV.Rows.Count - 1).Cells("dscntrefName")
+        dgLV.BeginEdit(True)
+    End Sub
+
+    Private Sub btDel_Click(sender As Object, e As EventArgs) Handles btDel.Click
+        If dgLV.SelectedRows.Count = 0 Then Exit Sub
+        If MsgBox(mdTools.mdGetLangString("Global", "AreYouSureToDelete", "Are you sure to delete?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        ' Only marked here; the rows leave the table when Save runs.
+        For Each row As DataGridViewRow In dgLV.SelectedRows
+            CType(row.DataBoundItem, DataRowView).Row.Delete()
+        Next
+    End Sub
+
+    Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        dgLV.EndEdit()
+        If Not Save() Then Exit Sub
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the deleted, edited and added rows in one batch. A name left empty or used twice
+    ''' keeps the dialog open; a row still in use elsewhere stops the batch with its message.
+    ''' </summary>
+    Private Function Save() As Boolean
+        Dim lstName As New List(Of String)
+        For Each dr As DataRow In _dtList.Rows
+            If dr.RowState = DataRowState.Deleted Then Continue For
+            Dim szName As String = If(dr("dscntrefName") Is DBNull.Value, "", CStr(dr("dscntrefName")).Trim)
+            If szName = "" Then
+                MsgBox(mdTools.mdGetLangString("Global", "NameCannotEmpty", "Name cannot empty."), MsgBoxStyle.Exclamation)
+                Return False
+            End If
+            If lstName.Contains(szName.ToLower) Then
+                MsgBox(mdTools.mdGetLangString("Global", "NameAlreadyExist", "Name already exist.") & " " & szName, MsgBoxStyle.Exclamation)
+                Return False
+            End If
+            lstName.Add(szName.ToLower)
+        Next
+
+        Dim lstBch As New List(Of Integer)
+        If gnBchid = 9999 Then
+            For i As Integer = 0 To _dtGrpEdit.Rows.Count - 1
+                lstBch.Add(_dtGrpEdit.Rows(i)("bchid"))
+            Next
+        Else
+            lstBch.Add(gnBchid)
+        End If
+
+        Dim szSQL As String = ""
+        szSQL &= " declare @id int " & vbCrLf
+        szSQL &= " declare @Count int " & vbCrLf
+        szSQL &= " begin transaction " & vbCrLf
+
+        For Each dr As DataRow In _dtList.Rows
+            If dr.RowState = DataRowState.Deleted Then
+                Dim nId As Integer = dr("dscntrefid", DataRowVersion.Original)
+                For Each nBchid As Integer In lstBch
+                    mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntPermission", "dscntrefid=" & nId & " and bchid=" & nBchid)
+                    mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntRef", "dscntrefid=" & nId & " and bchid=" & nBchid)
+                    If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TDscntRef", nBchid)
+                Next
+            ElseIf dr.RowState = DataRowState.Modified OrElse dr.RowState = DataRowState.Added Then
+                Dim szFields As String = ""
+                Dim szValues As String = ""
+                Dim szSet As String = ""
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefName", If(dr("dscntrefName") Is DBNull.Value, "", CStr(dr("dscntrefName")).Trim), szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefType", If(dr("dscntrefType") Is DBNull.Value, 0, CInt(dr("dscntrefType"))), szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefPercent", If(dr("dscntrefPercent") Is DBNull.Value, True, CBool(dr("dscntrefPercent"))), szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefVal", If(dr("dscntrefVal") Is DBNull.Value, 0, CDbl(dr("dscntrefVal"))), szSet, False)
+                If dr.RowState = DataRowState.Added Then
+                    szSQL &= " select @id=(ISNULL((Select max(dscntrefid) From TDscntRef),0))+1 " & vbCrLf
+                    mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefid", "@id", szSet, True)
+                    For Each nBchid As Integer In lstBch
+                        Dim szF As String = szFields
+                        Dim szV As String = szValues
+                        mdDBUtil.mdDBInstString(szF, szV, "bchid", nBchid, "|", False)
+                        mdSqlTSql.mdSQLTransInsert(szSQL, "TDscntRef", szF, szV)
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TDscntRef", nBchid)
+                    Next
+                Else
+                    For Each nBchid As Integer In lstBch
+                        mdSqlTSql.mdSQLTransSet(szSQL, "TDscntRef", szSet, "dscntrefid=" & dr("dscntrefid") & " and bchid=" & nBchid)
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TDscntRef", nBchid)
+                    Next
+                End If
+            End If
+        Next
+
+        szSQL &= " COMMIT TRANSACTION " & vbCrLf
+        szSQL &= " select 1 " & vbCrLf
+
+        mdUtil.mdWait(True)
+        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        mdUtil.mdWait(False)
+
+        ' 1 means saved; a text is the reason the batch stopped.
+        If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then
+            clsCommon.DoSyncNow()
+            Return True
+        ElseIf TypeOf oRet Is String Then
+            MsgBox(oRet, MsgBoxStyle.Exclamation)
+        Else
+            MsgBox(mdTools.mdGetLangString("Global", "SaveFail", "Save Fail."), MsgBoxStyle.Exclamation)
+        End If
+        Return False
+    End Function
+
+End Class

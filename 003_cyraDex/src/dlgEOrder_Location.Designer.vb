@@ -1,0 +1,133 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class dlgEOrder_Location
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.OK_Button = New System.Windows.Forms.Button()
+        Me.Cancel_Button = New System.Windows.Forms.Button()
+        Me.lbLocY = New System.Windows.Forms.Label()
+        Me.txtLocY = New System.Windows.Forms.TextBox()
+        Me.lbLocX = New System.Windows.Forms.Label()
+        Me.txtLocX = New System.Windows.Forms.TextBox()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TableLayoutPanel1.ColumnCount = 2
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.Controls.Add(Me.OK_Button, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.Cancel_Button, 1, 0)
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(122, 73)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 1
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(146, 29)
+        Me.TableLayoutPanel1.TabIndex = 90
+        '
+        'OK_Button
+        '
+        Me.OK_Button.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.OK_Button.Location = New System.Drawing.Point(3, 3)
+        Me.OK_Button.Name = "OK_Button"
+        Me.OK_Button.Size = New System.Drawing.Size(67, 23)
+        Me.OK_Button.TabIndex = 0
+        Me.OK_Button.Text = "OK"
+        '
+        'Cancel_Button
+        '
+        Me.Cancel_Button.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.Cancel_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Cancel_Button.Location = New System.Drawing.Point(76, 3)
+        Me.Cancel_Button.Name = "Cancel_Button"
+        Me.Cancel_Button.Size = New System.Drawing.Size(67, 23)
+        Me.Cancel_Button.TabIndex = 1
+        Me.Cancel_Button.Text = "Cancel"
+        '
+        'lbLocY
+        '
+        Me.lbLocY.AutoSize = True
+        Me.lbLocY.Location = New System.Drawing.Point(12, 15)
+        Me.lbLocY.Name = "lbLocY"
+        Me.lbLocY.Size = New System.Drawing.Size(90, 13)
+        Me.lbLocY.TabIndex = 2
+        Me.lbLocY.Text = "Latitude"
+        '
+        'txtLocY
+        '
+        Me.txtLocY.Location = New System.Drawing.Point(108, 12)
+        Me.txtLocY.Name = "txtLocY"
+        Me.txtLocY.Size = New System.Drawing.Size(140, 20)
+        Me.txtLocY.TabIndex = 3
+        '
+        'lbLocX
+        '
+        Me.lbLocX.AutoSize = True
+        Me.lbLocX.Location = New System.Drawing.Point(12, 41)
+        Me.lbLocX.Name = "lbLocX"
+        Me.lbLocX.Size = New System.Drawing.Size(90, 13)
+        Me.lbLocX.TabIndex = 4
+        Me.lbLocX.Text = "Longitude"
+        '
+        'txtLocX
+        '
+        Me.txtLocX.Location = New System.Drawing.Point(108, 38)
+        Me.txtLocX.Name = "txtLocX"
+        Me.txtLocX.Size = New System.Drawing.Size(140, 20)
+        Me.txtLocX.TabIndex = 5
+        '
+        'dlgEOrder_Location
+        '
+        Me.AcceptButton = Me.OK_Button
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.Cancel_Button
+        Me.ClientSize = New System.Drawing.Size(280, 114)
+        Me.Controls.Add(Me.txtLocX)
+        Me.Controls.Add(Me.lbLocX)
+        Me.Controls.Add(Me.txtLocY)
+        Me.Controls.Add(Me.lbLocY)
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "dlgEOrder_Location"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Location"
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents OK_Button As System.Windows.Forms.Button
+    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
+    Friend WithEvents lbLocY As System.Windows.Forms.Label
+    Friend WithEvents txtLocY As System.Windows.Forms.TextBox
+    Friend WithEvents lbLocX As System.Windows.Forms.Label
+    Friend WithEvents txtLocX As System.Windows.Forms.TextBox
+
+End Class

@@ -1,0 +1,95 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' The picture of a menu item (_mnitmid) or a stock item (_stoitmid) shown on the POS buttons
+''' (TMnStoImg, a square thumbnail). Browse picks a picture, Remove clears it; OK saves.
+''' </summary>
+Public Class dlgMnMapImage
+
+    Public _mnitmid As Integer = 0
+    Public _stoitmid As Integer = 0
+    Public _szItemName As String = ""
+
+    Private _byteImg() As Byte = Nothing
+    Private _bChanged As Boolean = False
+
+    Private Sub dlgMnMapImage_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.Text = "Item Image"
+        mdUtil.mdEventLogging(Me, True)
+        mdTools.mdChgCulture(Me, GetType(dlgMnMapImage))
+        lbItemName.Text = _szItemName
+
+        Dim dt As New DataTable
+        mdSqlComm.mdSQLFillData(" SELECT mnstoimgTN FROM TMnStoImg WHERE mnitmid=" & _mnitmid & " AND stoitmid=" & _stoitmid & " AND bchid=" & gnBchid, dt, False, Nothing)
+        If dt.Rows.Count > 0 AndAlso TypeOf dt.Rows(0)(0) Is Byte() Then
+            _byteImg = CType(dt.Rows(0)(0), Byte())
+            picImage.Image = clsCommon.ConvertByteArrayToImage(_byteImg)
+        End If
+    End Sub
+
+    Private Sub btBrowse_Click(sender As Object, e As EventArgs) Handles btBrowse.Click
+        Using dlg As New OpenFileDialog
+            dlg.Filter = "Image Files|*.jpg;*.jpeg;*.png;*.bmp;*.gif"
+            If dlg.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+            Try
+                Using img As Image = Image.FromFile(dlg.FileName)
+                    _byteImg = clsCommon.CroppedSquareImage(img, 300, 300, "")
+                End Using
+                picImage.Image = clsCommon.ConvertByteArrayToImage(_byteImg)
+                _bChanged = True
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            End Try
+        End Using
+    End Sub
+
+    Private Sub btRemove_Click(sender As Object, e As EventArgs) Handles btRemove.Click
+        _byteImg = Nothing
+        picImage.Image = Nothing
+        _bChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' The picture is binary, so it goes in as a parameter; the item's row is replaced.
+    ''' </summary>
+    Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        If _bChanged Then
+            Try
+                Using cn As New SqlConnection(mdConst.mdGetSQLConnectString(False))
+                    cn.Open()
+                    Using tr As SqlTransaction = cn.BeginTransaction()
+                        Using cmd As New SqlCommand(" DELETE FROM TMnStoImg WHERE mnitmid=@mnitmid AND stoitmid=@stoitmid AND bchid=@bchid ", cn, tr)
+                            cmd.Parameters.AddWithValue("@mnitmid", _mnitmid)
+                            cmd.Parameters.AddWithValue("@stoitmid", _stoitmid)
+                            cmd.Parameters.AddWithValue("@bchid", gnBchid)
+                            cmd.ExecuteNonQuery()
+                        End Using
+                        If _byteImg IsNot Nothing Then
+                            Using cmd As New SqlCommand(" INSERT INTO TMnStoImg(mnitmid, stoitmid, bchid, mnstoimgTN) VALUES(@mnitmid, @stoitmid, @bchid, @img) ", cn, tr)
+                                cmd.Parameters.AddWithValue("@mnitmid", _mnitmid)
+                                cmd.Parameters.AddWithValue("@stoitmid", _stoitmid)
+                                cmd.Parameters.AddWithValue("@bchid", gnBchid)
+                                cmd.Parameters.Add("@img", SqlDbType.VarBinary, -1).Value = _byteImg
+                                cmd.ExecuteNonQuery()
+                            End Using
+                        End If
+                        tr.Commit()
+                    End Using
+                End Using
+            Catch ex As Exception
+                clsCommon.LogException("dlgMnMapImage.Save.Error : ", ex, "")
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                Exit Sub
+            End Try
+            clsCommon.DoSyncNow()
+        End If
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,169 @@
+''' <summary>
+''' Stock groups (TItmGrp) of this branch: add, rename and delete. A group still used by a stock
+''' item cannot be deleted.
+''' </summary>
+Public Class dlgStockGroup
+
+    Private _dtList As New DataTable
+    Private _dtGrpEdit As DataTable
+
+    Private Sub dlgStockGroup_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        mdUtil.mdEventLogging(Me, True)
+        mdTools.mdChgCulture(Me, GetType(dlgStockGroup))
+
+        ' HQ (branch 9999) keeps one copy of each row for every active branch of its group.
+        If gnBchid = 9999 Then
+            _dtGrpEdit = New DataTable
+            mdSqlComm.mdSQLFillData(" Select bchinfoid as bchid from TBchInfo where bchid=" & gnBchid & " and bchinfoActive=1 ; ", _dtGrpEdit, False, Nothing)
+        End If
+
+        InitList()
+        DispDetail()
+    End Sub
+
+    Private Sub InitList()
+        dgLV.AutoGenerateColumns = True
+        dgLV.RowHeadersVisible = False
+        dgLV.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        dgLV.MultiSelect = True
+        dgLV.AllowUserToResizeRows = False
+        dgLV.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
+        dgLV.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(249, 244, 232)
+
+        _dtList.Columns.Add("itmgrpid", Type.GetType("System.Int32"))
+        _dtList.Columns.Add("itmgrpName", Type.GetType("System.String"))
+        _dtList.Columns.Add("itmgrpDesp", Type.GetType("System.String"))
+        dgLV.DataSource = _dtList
+
+        dgLV.Columns("itmgrpid").Visible = False
+        dgLV.Columns("itmgrpName").HeaderText = mdTools.mdGetLangString(Me.Name, "Name", "Name")
+        dgLV.Columns("itmgrpDesp").HeaderText = mdTools.mdGetLangString(Me.Name, "Description", "Description")
+    End Sub
+
+    Private Sub DispDetail()
+        _dtList.Clear()
+        mdSqlComm.mdSQLFillData(" SELECT itmgrpid, itmgrpName, itmgrpDesp FROM TItmGrp WHERE bchid=" & gnBchid & " ORDER BY itmgrpName ", _dtList, False, Nothing)
+        ' Rows read from the table count as unchanged; Save writes only what is edited after.
+        _dtList.AcceptChanges()
+        clsLV.LVAutoColumn(dgLV)
+    End Sub
+
+    Private Sub btAdd_Click(sender As Object, e As EventArgs) Handles btAdd.Click
+        Dim dr As DataRow = _dtList.NewRow
+        dr("itmgrpid") = 0
+        dr("itmgrpName") = ""
+        dr("itmgrpDesp") = ""
+        _dtList.Rows.Add(dr)
+        dgLV.CurrentCell = dgLV.Rows(dgLV.Rows.Count - 1).Cells("itmgrpName")
+        dgLV.BeginEdit(True)
+    End Sub
+
+    Private Sub btDel_Click(sender As Object, e As EventArgs) Handles btDel.Click
+        If dgLV.SelectedRows.Count = 0 Then Exit Sub
+        If MsgBox(mdTools.mdGetLangString("Global", "AreYouSureToDelete", "Are you sure to delete?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        ' Only marked here; the rows leave the table when Save runs.
+        For Each row As DataGridViewRow In dgLV.SelectedRows
+            CType(row.DataBoundItem, DataRowView).Row.Delete()
+        Next
+    End Sub
+
+    Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        dgLV.EndEdit()
+        If Not Save() Then Exit Sub
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the deleted, edited and added rows in one batch. A name left empty or used twice
+    ''' keeps the dialog open; a row still in use elsewhere stops the batch with its message.
+    ''' </summary>
+    Private Function Save() As Boolean
+        Dim lstName As New List(Of String)
+        For Each dr As DataRow In _dtList.Rows
+            If dr.RowState = DataRowState.Deleted Then Continue For
+            Dim szName As String = If(dr("itmgrpName") Is DBNull.Value, "", CStr(dr("itmgrpName")).Trim)
+            If szName = "" Then
+                MsgBox(mdTools.mdGetLangString("Global", "NameCannotEmpty", "Name cannot empty."), MsgBoxStyle.Exclamation)
+                Return False
+            End If
+            If lstName.Contains(szName.ToLower) Then
+                MsgBox(mdTools.mdGetLangString("Global", "NameAlreadyExist", "Name already exist.") & " " & szName, MsgBoxStyle.Exclamation)
+                Return False
+            End If
+            lstName.Add(szName.ToLower)
+        Next
+
+        Dim lstBch As New List(Of Integer)
+        If gnBchid = 9999 Then
+            For i As Integer = 0 To _dtGrpEdit.Rows.Count - 1
+                lstBch.Add(_dtGrpEdit.Rows(i)("bchid"))
+            Next
+        Else
+            lstBch.Add(gnBchid)
+        End If
+
+        Dim szSQL As String = ""
+        szSQL &= " declare @id int " & vbCrLf
+        szSQL &= " declare @Count int " & vbCrLf
+        szSQL &= " begin transaction " & vbCrLf
+
+        For Each dr As DataRow In _dtList.Rows
+            If dr.RowState = DataRowState.Deleted Then
+                Dim nId As Integer = dr("itmgrpid", DataRowVersion.Original)
+                szSQL &= " select @Count=(Select count(*) From TStoItmAcc Where itmgrpid=" & nId & ") " & vbCrLf
+                szSQL &= " if @Count>0 BEGIN ROLLBACK TRANSACTION select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString(Me.Name, "AlreadyInUse", "Stock group in use. Cannot delete.")) & "' RETURN END " & vbCrLf
+                For Each nBchid As Integer In lstBch
+                    mdSqlTSql.mdSQLTransDelete(szSQL, "TItmGrp", "itmgrpid=" & nId & " and bchid=" & nBchid)
+                    If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmGrp", nBchid)
+                Next
+            ElseIf dr.RowState = DataRowState.Modified OrElse dr.RowState = DataRowState.Added Then
+                Dim szFields As String = ""
+                Dim szValues As String = ""
+                Dim szSet As String = ""
+                mdDBUtil.mdDBInstString(szFields, szValues, "itmgrpName", If(dr("itmgrpName") Is DBNull.Value, "", CStr(dr("itmgrpName")).Trim), szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "itmgrpDesp", If(dr("itmgrpDesp") Is DBNull.Value, "", CStr(dr("itmgrpDesp")).Trim), szSet, False)
+                If dr.RowState = DataRowState.Added Then
+                    szSQL &= " select @id=(ISNULL((Select max(itmgrpid) From TItmGrp),0))+1 " & vbCrLf
+                    mdDBUtil.mdDBInstString(szFields, szValues, "itmgrpid", "@id", szSet, True)
+                    For Each nBchid As Integer In lstBch
+                        Dim szF As String = szFields
+                        Dim szV As String = szValues
+                        mdDBUtil.mdDBInstString(szF, szV, "bchid", nBchid, "|", False)
+                        mdSqlTSql.mdSQLTransInsert(szSQL, "TItmGrp", szF, szV)
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmGrp", nBchid)
+                    Next
+                Else
+                    For Each nBchid As Integer In lstBch
+                        mdSqlTSql.mdSQLTransSet(szSQL, "TItmGrp", szSet, "itmgrpid=" & dr("itmgrpid") & " and bchid=" & nBchid)
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmGrp", nBchid)
+                    Next
+                End If
+            End If
+        Next
+
+        szSQL &= " COMMIT TRANSACTION " & vbCrLf
+        szSQL &= " select 1 " & vbCrLf
+
+        mdUtil.mdWait(True)
+        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        mdUtil.mdWait(False)
+
+        ' 1 means saved; a text is the reason the batch stopped.
+        If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then
+            clsCommon.DoSyncNow()
+            Return True
+        ElseIf TypeOf oRet Is String Then
+            MsgBox(oRet, MsgBoxStyle.Exclamation)
+        Else
+            MsgBox(mdTools.mdGetLangString("Global", "SaveFail", "Save Fail."), MsgBoxStyle.Exclamation)
+        End If
+        Return False
+    End Function
+
+End Class
