@@ -49,14 +49,17 @@ Public Class dlgSendLogFile
     End Sub
 
     ''' <summary>
-    ''' The log files of the temp folder (*.txt and *.log at its top level).
+    ''' The log files: the daily exception logs (Log folder of the temp folder) and the *.txt and
+    ''' *.log files at the top of the temp folder.
     ''' </summary>
     Private Shared Function GetLogFiles() As List(Of String)
         Dim lstFile As New List(Of String)
         Dim szFolder As String = clsCommon.GetTmpFolder()
-        If Not Directory.Exists(szFolder) Then Return lstFile
-        lstFile.AddRange(Directory.GetFiles(szFolder, "*.txt"))
-        lstFile.AddRange(Directory.GetFiles(szFolder, "*.log"))
+        If Directory.Exists(Path.Combine(szFolder, "Log")) Then lstFile.AddRange(Directory.GetFiles(Path.Combine(szFolder, "Log"), "*.log"))
+        If Directory.Exists(szFolder) Then
+            lstFile.AddRange(Directory.GetFiles(szFolder, "*.txt"))
+            lstFile.AddRange(Directory.GetFiles(szFolder, "*.log"))
+        End If
         Return lstFile
     End Function
 
