@@ -19,7 +19,7 @@ Public Class SharedMemory
         ScheduleBackup
     End Enum
     Private smName As String
-    Private smLock As Mutex
+    Private smLock As SharedMemoryLock
     Private smSize As Integer
     Private locked As Boolean
     Private mmf As MemoryMappedFile
@@ -70,7 +70,7 @@ Public Class SharedMemory
 
             ' The mutex is not owned after this call. locked only reports whether this call
             ' created it.
-            smLock = New Mutex(False, $"SM_LOCK_{smName}", locked)
+            smLock = New SharedMemoryLock($"SM_LOCK_{smName}", locked)
             Return True
         Catch ex As Exception
             clsCommon.LogException("SharedMemory.Create", ex)
@@ -126,9 +126,10 @@ Public Class SharedMemory
             smLock.WaitOne()
             Using stream As MemoryMappedViewStream = mmf.CreateViewStream()
                 Dim writer As New BinaryWriter(stream)
-                ' Padding to smSize overwrites any longer earlier value. For example, with size
-                ' 10, "1" is stored as "1" plus 9 spaces, and Read trims them off.
-                writer.Write(value.PadRight(smSize))
+                ' Padding overwrites any longer earlier value; with the length byte in front it fills
+                ' smSize. For example, with size 10, "1" is stored as "1" plus 8 spaces, and Read
+                ' trims them off.
+                writer.Write(value.PadRight(smSize - 1))
             End Using
             ret = True
         Catch ex As Exception
