@@ -35,6 +35,18 @@ Namespace WebSvcHQ
         
         '''<remarks/>
         TestConnection = 5
+        
+        '''<remarks/>
+        SQLText = 6
+        
+        '''<remarks/>
+        SQLComm = 7
+        
+        '''<remarks/>
+        doReader = 8
+        
+        '''<remarks/>
+        op_others = 9
     End Enum
     
 End Namespace
