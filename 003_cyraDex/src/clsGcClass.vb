@@ -25,7 +25,7 @@ Public Class clsGcClass
   Private _szSQLConnectionStr As String = ""
 
   Public Sub New(ByVal gc As GridControl, szName As String, _
-                 szSQLUseTblName As String, szUserFieldTableName As String, _
+                 szSQLUseTblName As String, Optional szUserFieldTableName As String = "", _
                  Optional ByVal szSQLConnectionStr As String = "")
     _gc = gc
     _szName = szName

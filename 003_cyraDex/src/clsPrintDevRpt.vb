@@ -29,8 +29,8 @@ Public Class clsPrintDevRpt
 
     End Sub
 
-    Public Sub DevReportPrint(fParent As Object, ds As DataSet, RptType As clsXmlSto.enumXmlStoType, _
-                              bPreview As Boolean, Optional ByVal bShowDialog As Boolean = False)
+    Public Function DevReportPrint(fParent As Object, ds As DataSet, RptType As clsXmlSto.enumXmlStoType, _
+                              bPreview As Boolean, Optional ByVal bShowDialog As Boolean = False) As Boolean
 
         Dim rpt As New clsRptDesigner(DirectCast(fParent, System.Windows.Forms.Form), RptType, 0)
 
@@ -50,9 +50,11 @@ Public Class clsPrintDevRpt
                 printTool.Print()
 
             End If
+            Return True
         End If
 
-    End Sub
+        Return False
+    End Function
 
     Public Sub DevReportPrint(fParent As Object, _dtList As System.Data.DataTable, RptType As clsXmlSto.enumXmlStoType, _
                               bPreview As Boolean, Optional ByVal bShowDialog As Boolean = False)

@@ -304,10 +304,10 @@ Public Class clsShare
     Public Shared Sub MaximizedWindow(ByVal f As Form)
         ' The bounds are copied before maximizing, so restoring the form brings it back over the
         ' main window.
-        f.Width = mdMain.fMain.Width
-        f.Height = mdMain.fMain.Height
-        f.Left = mdMain.fMain.Left
-        f.Top = mdMain.fMain.Top
+        f.Width = fMain.Width
+        f.Height = fMain.Height
+        f.Left = fMain.Left
+        f.Top = fMain.Top
         f.WindowState = FormWindowState.Maximized
     End Sub
 

@@ -24,7 +24,7 @@ Public Class clsTopic
                 webSvcHQ.Url = mdGetHQWebSvcURL("")
 
                 Try
-                    bFlag = webSvcHQ.SQLFillData("0", szCompanyCode, szSQL, WebSvcHQ.enumSQLType.op_others, Nothing, Nothing, szHQErrMsg)
+                    bFlag = webSvcHQ.SQLFillData("0", szCompanyCode, szSQL, lorlaVia.WebSvcHQ.enumSQLType.op_others, Nothing, Nothing, szHQErrMsg)
                     ' Any error text from the service counts as a failure, even when bFlag is
                     ' True.
                     If szHQErrMsg <> "" Then

@@ -67,7 +67,7 @@ Public Class dlgALBELIO_IBAdjustment
             Return bSaveALBELIO
         End If
 
-        bSaveALBELIO = clsCustPoint_ALBELIO.InsertIBPay(_nCstid, CDec(mdUtil.mdVal(txtAdjPoint.Text.Trim)), 0, mdConst.enumIBPayType.Adjustment, _szErrMsg, False, txtRemarks.Text.Trim, sluBch.EditValue)
+        bSaveALBELIO = clsCustPoint_C2B.InsertIBPay(_nCstid, CDec(mdUtil.mdVal(txtAdjPoint.Text.Trim)), 0, mdConst.enumIBPayType.Adjustment, _szErrMsg, False, txtRemarks.Text.Trim, sluBch.EditValue)
 
         Return bSaveALBELIO
 

@@ -9,7 +9,7 @@ Public Class dlgMsgBox
     ''' Blocks until the dialog closes. _nResult stays 0, which is no MsgBoxResult member, if the
     ''' form closes without a button or Enter.
     ''' </summary>
-    Public Shared Function ShowMsg(fParent As Form, szMsg As String, nStyle As MsgBoxStyle) As MsgBoxResult
+    Public Shared Function ShowMsg(fParent As Form, szMsg As String, Optional nStyle As MsgBoxStyle = MsgBoxStyle.OkOnly) As MsgBoxResult
         Dim f As New dlgMsgBox
         f.StartPosition = FormStartPosition.CenterScreen
         f._nStyle = nStyle

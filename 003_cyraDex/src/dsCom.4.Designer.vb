@@ -421,7 +421,7 @@ Partial Class dsCom
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
-        Public Sub AddTPmtSchdHdrRow(ByVal row As TPmtSchdHdrRow)
+        Public Overloads Sub AddTPmtSchdHdrRow(ByVal row As TPmtSchdHdrRow)
             Me.Rows.Add(row)
         End Sub
         

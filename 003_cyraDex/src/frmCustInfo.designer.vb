@@ -119,7 +119,7 @@ Partial Class frmCustInfo
         Me.ctlCustInfo.ShowLayoutWidth = False
         Me.ctlCustInfo.Size = New System.Drawing.Size(347, 626)
         Me.ctlCustInfo.TabIndex = 2
-        Me.ctlCustInfo.ViewType = cyraDex.mdConst.enumTCstViewType.Cst
+        Me.ctlCustInfo.ViewType = mdConst.enumTCstViewType.Cst
         '
         'frmCustInfo
         '

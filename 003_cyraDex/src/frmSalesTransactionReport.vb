@@ -66,8 +66,8 @@ Public Class frmSalesTransactionReport
 
     Private Sub frmSalesReport_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        sysMainClass.clsUtil.mdEventLogging(Me, True)
-        sysMainClass.clsTool.mdChgCulture(Me, GetType(frmSalesTransactionReport))
+        mdUtil.mdEventLogging(Me, True)
+        mdTools.mdChgCulture(Me, GetType(frmSalesTransactionReport))
 
         lbBch.Text = mdTools.mdGetLangString(Me.Name, "lbBch", "")
 
@@ -81,7 +81,7 @@ Public Class frmSalesTransactionReport
             Dim ds As New DataSet
             ' The first set lists active branches. The second lists distinct (bchinfoIsBranch,
             ' company name) pairs used for group rows.
-            sysMainClass.clsSqlComm.mdSQLFillData(" Select bchinfoid,bchinfoName,bchinfoCode,bchinfoIsBranch, bchinfoComName from TBchInfo where  " _
+            mdSqlComm.mdSQLFillData(" Select bchinfoid,bchinfoName,bchinfoCode,bchinfoIsBranch, bchinfoComName from TBchInfo where  " _
                                                    & "bchid=" & gnBchid & " and bchinfoActive=1 order by bchinfoid ; " _
                                                    & " Select bchinfoIsBranch, bchinfoComName from TBchInfo where bchid=" & gnBchid & " and bchinfoActive=1 " _
                                                    & "GROUP BY bchinfoIsBranch, bchinfoComName ; ", ds, False, Nothing)
@@ -157,7 +157,7 @@ Public Class frmSalesTransactionReport
         ' With this key code, a factory lookup takes the branch lookup's place and label.
         If clsKeyCode.GetKeyCode = "K5YqH" Then
             Dim dsFc As New DataSet
-            sysMainClass.clsSqlComm.mdSQLFillData(" SELECT DISTINCT trnhdrStr1 FROM VTrnHdr WHERE trnhdrStr1 is not null", dsFc, False, Nothing)
+            mdSqlComm.mdSQLFillData(" SELECT DISTINCT trnhdrStr1 FROM VTrnHdr WHERE trnhdrStr1 is not null", dsFc, False, Nothing)
 
             Dim drrr As DataRow = dsFc.Tables(0).NewRow
             ' ALL is the no-filter value tested in DoSch_TransAll.
@@ -209,7 +209,7 @@ Public Class frmSalesTransactionReport
     ''' </summary>
     Private Sub GetPricingGroupName()
         Dim ds As New DataSet
-        sysMainClass.clsSqlComm.mdSQLFillData(" Select comString from TSyncCommon where bchid=" & gnBchid & " AND comid=" & 1, ds, False, Nothing)
+        mdSqlComm.mdSQLFillData(" Select comString from TSyncCommon where bchid=" & gnBchid & " AND comid=" & 1, ds, False, Nothing)
         If ds.Tables(0).Rows.Count > 0 Then
             Dim strPNames() As String = ds.Tables(0)(0).Item(0).ToString.Split("|")
             _szPriceGrpName = strPNames
@@ -223,7 +223,7 @@ Public Class frmSalesTransactionReport
     ''' </summary>
     Private Function ReportDataSet() As DataSet
         Dim ds As New DataSet
-        sysMainClass.clsSqlComm.mdSQLFillData("" _
+        mdSqlComm.mdSQLFillData("" _
                       & " Select *, GETDATE() as Now, '" & glUsrName & "' as UserLogon from TCompany ; " & vbCrLf _
                       , ds, False, Nothing)
         ds.Tables(0).TableName = "TCompany"
@@ -451,7 +451,7 @@ Public Class frmSalesTransactionReport
                    & " where bchid=" & gnBchid & " order by pymtypeName ; "
 
         Dim dt As New DataTable
-        sysMainClass.clsSqlComm.mdSQLFillData(szSQL, dt, False, Nothing)
+        mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing)
         Dim nr As DataRow = dt.NewRow
         ' -1 is the (All) row; DoSch_TransAll skips the payment filter for it.
         nr.Item("pymtypeid") = -1

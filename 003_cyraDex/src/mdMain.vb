@@ -5,7 +5,6 @@ Imports System.Threading
 
 Module mdMain
     Public Declare Function BringWindowToTop Lib "user32" (ByVal hwnd As Long) As Long
-    Public fMain As Form = Nothing '  frmMain
 
     Public _fOrder_Main As Form = Nothing
     Public _fOrder_Retail As Form = Nothing

@@ -1,0 +1,244 @@
+Partial Public Class dlgGdRcvInfo
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Saves a new receipt, return or expenses document as one SQL batch, the mirror of Void: the
+    ''' lines with their stock movements, the header numbered from TDocPrefix, and for a document
+    ''' made from a delivery transfer the transfer's reference to it. Branch purchases go to the
+    ''' buffer tables (SaveBuffer). A document that is already saved has nothing to save. Returns
+    ''' True when the document is saved.
+    ''' </summary>
+    Private Function Save() As Boolean
+        Save = False
+        If _gdRcvHdrid <> 0 Then Return True
+
+        If sluSpr.EditValue Is Nothing Then
+            MsgBox(mdTools.mdGetLangString("Global", "SupplierCannotEmpty", "Supplier cannot be empty."), MsgBoxStyle.Exclamation)
+            Exit Function
+        End If
+        ' Rows deleted in the grid are dropped so the loop below reads only live rows.
+        lcdtList.AcceptChanges()
+        If lcdtList.Rows.Count = 0 Then
+            MsgBox(mdTools.mdGetLangString("Global", "NoItemToSave", "There is no item to save."), MsgBoxStyle.Exclamation)
+            Exit Function
+        End If
+        If _bIsBchPur Then
+            If sluBch.EditValue Is Nothing Then
+                MsgBox(mdTools.mdGetLangString("Global", "BranchCannotEmpty", "Branch cannot be empty."), MsgBoxStyle.Exclamation)
+                Exit Function
+            End If
+            Return SaveBuffer()
+        End If
+        If CheckInvNoExists(txtInvNo.Text.Trim, _Type) Then
+            If MsgBox(mdTools.mdGetLangString("Global", "InvoiceNoAlreadyExistContinue", "The invoice number is already in use. Save anyway?"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                Exit Function
+            End If
+        End If
+        If Not CheckBalQty() Then Exit Function
+
+        Dim lrsval As Object
+        Dim lrsTransAmt As Decimal
+        Dim lsFields As String = ""
+        Dim lsValues As String = ""
+        Dim lsSetValues As String = ""
+        Dim lsSql As String = ""
+        Dim lsStoTransType As mdConst.enumStoTransType
+        Dim nDocID As Integer = If(_Type = mdConst.enumRcvhdrLineType.RcvhdrLineReturn, mdConst.enumDocID.DocIDReturnItem,
+                                   If(_Type = mdConst.enumRcvhdrLineType.RcvhdrLineExpenses, mdConst.enumDocID.DocIDExpenses, mdConst.enumDocID.DocIDGoodRecv))
+
+        mdWait(True)
+        lsSql += " declare @gdRcvdtlid int " + vbCrLf
+        lsSql += " declare @gdRcvhdrid int " + vbCrLf
+        lsSql += " declare @Count int " + vbCrLf
+        lsSql += " declare @StoTransid int " + vbCrLf
+        lsSql += " declare @stoitmid int " + vbCrLf
+        lsSql += " declare @docUserNameid int " + vbCrLf
+        lsSql += " declare @gdRcvdtlItemNameDocid int " + vbCrLf
+        lsSql += " declare @gdRcvhdrRefid int " + vbCrLf
+        lsSql += " declare @sprid int " + vbCrLf
+        lsSql += " declare @stoitmMvAvg money " + vbCrLf
+        lsSql += " declare @NewstoitmMvAvg money " + vbCrLf
+        lsSql += " declare @QtyLeft float " + vbCrLf
+        lsSql += " declare @QtyTotal float " + vbCrLf
+        lsSql += " declare @docPrefix nvarchar(10) " + vbCrLf
+        lsSql += " declare @gdRcvdtlUnitNameDocid int " + vbCrLf
+        lsSql += " DECLARE @tmpTrans table (rowno int, StoTransQty float, StoTransCost money, trnhdrid int, trndtlid int, StoTransid int) " + vbCrLf
+        lsSql += " DECLARE @NumberRecords int " + vbCrLf
+        lsSql += " DECLARE @RowCount int " + vbCrLf
+        lsSql += " DECLARE @tmpQty float " + vbCrLf
+        lsSql += " DECLARE @StoQty float " + vbCrLf
+
+        lsSql += " begin transaction " + vbCrLf
+        lsSql += " EXEC sp_getapplock @Resource='mutexSQLGdRcv', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " + vbCrLf
+
+        ' Ids and the running number come from TDocPrefix as in Void.
+        lsSql += " SELECT @gdRcvhdrid=docHdrLastId, @gdRcvdtlid=docDtlLastId FROM TDocPrefix WHERE docid=" & mdConst.enumDocID.DocIDGoodRecv & " AND bchid=" & mdConst.gnBchid & " " & vbCrLf
+        lsSql += " IF @gdRcvhdrid=0 BEGIN SET @gdRcvhdrid=(ISNULL((select MAX(gdRcvhdrid) from TGdRcvHdr where bchid=" & mdConst.gnBchid & "),0)) END " + vbCrLf
+        lsSql += " SET @gdRcvhdrid=@gdRcvhdrid+1 " + vbCrLf
+        lsSql += " IF @gdRcvdtlid=0 BEGIN SET @gdRcvdtlid=(ISNULL((select MAX(gdRcvdtlid) from TGdRcvDtl where bchid=" & mdConst.gnBchid & "),0)) END" + vbCrLf
+        lsSql += " SET @gdRcvdtlid=@gdRcvdtlid+1 " + vbCrLf
+        lsSql += " SELECT @docPrefix=docPrefix, @gdRcvhdrRefid=ISNULL(docRunningNo,0) FROM TDocPrefix WHERE docid=" & nDocID & " AND bchid=" & mdConst.gnBchid & " " & vbCrLf
+        lsSql += " IF @gdRcvhdrRefid=0 BEGIN SET @gdRcvhdrRefid=(ISNULL((select MAX(gdRcvhdrRefid) from TGdRcvHdr where  bchid=" & mdConst.gnBchid & " and gdRcvhdrLineType=" & _Type & "),0)) END " + vbCrLf
+        lsSql += " SET @gdRcvhdrRefid=@gdRcvhdrRefid+1; " + vbCrLf
+        lsSql += " select @sprid=" & sluSpr.EditValue & "; " & vbCrLf
+
+        clsDBExec.SQLGetDocName(lsSql, "@docUserNameid", mdConst.glUsrName, False)
+
+        For lnRow As Integer = 0 To lcdtList.Rows.Count - 1
+            Dim dr As DataRow = lcdtList.Rows(lnRow)
+            If dr("gdRcvdtlUomRate") Is DBNull.Value Then dr("gdRcvdtlUomRate") = 1
+            lsSql += " select @stoitmid=" & dr.Item("stoitmid") & vbCrLf
+            lsSql += " SET @StoTransid=" & clsCommon.GetStoTransLastID(False, 1, "") & " " + vbCrLf
+            clsDBExec.SQLGetDocName(lsSql, "@gdRcvdtlItemNameDocid", dr.Item("gdRcvdtlItemName"), False)
+            clsDBExec.SQLGetDocName(lsSql, "@gdRcvdtlUnitNameDocid", If(dr.Item("UnitName") Is DBNull.Value, "", dr.Item("UnitName")), False)
+
+            lsFields = ""
+            lsValues = ""
+            lsSetValues = ""
+            mdDBInstString(lsFields, lsValues, "stoitmid", "@stoitmid", lsSetValues, True)
+            If _Type = mdConst.enumRcvhdrLineType.RcvhdrLineExpenses Then
+                mdDBInstString(lsFields, lsValues, "StoTransid", 0, lsSetValues, False)
+            Else
+                mdDBInstString(lsFields, lsValues, "StoTransid", "@StoTransid", lsSetValues, True)
+            End If
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlIndex", lnRow + 1, lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlQty", dr.Item("gdRcvdtlQty"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlUnitAmt", dr.Item("gdRcvdtlUnitAmt"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlLineAmt", dr.Item("gdRcvdtlLineAmt"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTCode", dr.Item("gdRcvdtlGSTCode"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTPercent", dr.Item("gdRcvdtlGSTPercent"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlOrgLineAmt", dr.Item("gdRcvdtlOrgLineAmt"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTLineAmt", dr.Item("gdRcvdtlGSTLineAmt"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTAmt", dr.Item("gdRcvdtlGSTAmt"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlUomRate", dr.Item("gdRcvdtlUomRate"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlUnitNameDocid", "@gdRcvdtlUnitNameDocid", lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlItemNameDocid", "@gdRcvdtlItemNameDocid", lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvhdrid", "@gdRcvhdrid", lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlid", "@gdRcvdtlid", lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "bchid", mdConst.gnBchid, lsSetValues, False)
+            mdSQLTransInsert(lsSql, "TGdRcvDtl", lsFields, lsValues)
+
+            ' A receipt puts stock in (qty 3 at UOM rate 12 adds 36), a return takes it out;
+            ' expenses move no stock.
+            If _Type <> mdConst.enumRcvhdrLineType.RcvhdrLineExpenses Then
+                If _Type = mdConst.enumRcvhdrLineType.RcvhdrLineRecv Then
+                    lrsTransAmt = mdVal(dr.Item("gdRcvdtlQty") * dr.Item("gdRcvdtlUomRate"))
+                    lsStoTransType = mdConst.enumStoTransType.RecvItem
+                Else
+                    lrsTransAmt = -mdVal(dr.Item("gdRcvdtlQty") * dr.Item("gdRcvdtlUomRate"))
+                    lsStoTransType = mdConst.enumStoTransType.ReturnItem
+                End If
+                clsStoTrans.InsertStoTrans(lsSql, True, False, mdConst.gCalCostType, lsStoTransType, dpInvDate.Value, lrsTransAmt, CDec(mdVal(dr.Item("gdRcvdtlUnitAmt"))), dr.Item("gdRcvdtlUomRate"), mdVal(dr.Item("ktnid")), 0, 0, 0, "@stoitmid", 0, "@gdRcvdtlid", 0, 0, 0, 0, 0, "@docUserNameid", mdConst.gnBchid)
+            End If
+
+            If lnRow < lcdtList.Rows.Count - 1 Then
+                lsSql += " Set @gdRcvdtlid=@gdRcvdtlid + 1; " + vbCrLf
+            End If
+        Next
+
+        lsFields = ""
+        lsValues = ""
+        lsSetValues = ""
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrDocDate", dpInvDate.Value, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrMemo", txtMemo.Text.Trim, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrAmt", mdVal(txtTotalAmt.Text), lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrRefNo", txtRefNo.Text, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrInvNo", txtInvNo.Text, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrGSTAmt", mdVal(lcdtList.Compute("SUM(gdRcvdtlGSTAmt)", "")), lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrRounding", mdVal(txtRounding.Text), lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrRoundAmt", mdVal(txtTotalAmt.Text), lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrGSTInclusive", ckLineAmtInclusive.Checked, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrGSTCostInclusive", ckCostInclusive.Checked, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrDiscountAmt", 0, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "Sprid", "@sprid", lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrModifyDate", "GetDate()", lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrModifyUserDocid", "@docUserNameid", lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "bchid", mdConst.gnBchid, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrQty", mdVal(lcdtList.Compute("SUM(gdRcvdtlQty)", "")), lsSetValues, False)
+        If _Type = mdConst.enumRcvhdrLineType.RcvhdrLineExpenses OrElse cbReturnType.SelectedIndex = -1 Then
+            mdDBInstString(lsFields, lsValues, "gdRcvhdrRetunType", 0, lsSetValues, False)
+        Else
+            mdDBInstString(lsFields, lsValues, "gdRcvhdrRetunType", cbReturnType.SelectedIndex, lsSetValues, False)
+        End If
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrRcpStr", "@docPrefix + RIGHT('000000' + CAST(@gdRcvhdrRefid AS varchar(6)), 6)", lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrCreatedUserDocid", "@docUserNameid", lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrLineType", _Type, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrRefid", "@gdRcvhdrRefid", lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrid", "@gdRcvhdrid", lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrDateCreated", "GetDate()", lsSetValues, True)
+        mdSQLTransInsert(lsSql, "TGdRcvHdr", lsFields, lsValues)
+
+        ' A document made from a delivery transfer is noted on the transfer as its receipt.
+        If _RefDocNo <> "" Then
+            lsSql += " UPDATE TDOTrnHdr SET dotrnhdrRefInvNo=@docPrefix + RIGHT('000000' + CAST(@gdRcvhdrRefid AS varchar(6)), 6) WHERE bchid=" & mdConst.gnBchid & " AND dotrnhdrRefDocNo=N'" & mdSQLMkStr(_RefDocNo) & "'; " + vbCrLf
+        End If
+
+        lsSql += " update TDocPrefix set docRunningNo=@gdRcvhdrRefid where docid=" & nDocID & " and bchid=" & mdConst.gnBchid & "; " + vbCrLf
+        lsSql += " update TDocPrefix set docHdrLastId=@gdRcvhdrid, docDtlLastId=@gdRcvdtlid where docid=" & mdConst.enumDocID.DocIDGoodRecv & " and bchid=" & mdConst.gnBchid & "; " + vbCrLf
+        lsSql += " EXEC sp_releaseapplock @Resource='mutexSQLGdRcv', @LockOwner='Transaction' " + vbCrLf
+        lsSql += " COMMIT TRANSACTION " + vbCrLf
+        lsSql += " Select @gdRcvhdrid " + vbCrLf
+        Try
+            Using lcdb As New clsSQLConn(mdGetSQLConnectString(False))
+                lcdb._nCmdTimeOut = 0
+                lrsval = lcdb.ExecuteScalar(lsSql)
+            End Using
+            If TypeOf lrsval Is Integer AndAlso CInt(lrsval) > 0 Then
+                _gdRcvHdrid = CInt(lrsval)
+                _bchid = mdConst.gnBchid
+            Else
+                MsgBox(lrsval, vbExclamation)
+                mdWait(False)
+                Exit Function
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation)
+            mdWait(False)
+            Exit Function
+        End Try
+
+        Save = True
+        mdWait(False)
+    End Function
+
+    ''' <summary>
+    ''' Shows the lines of a buffered branch purchase (TGRBuffDtl rows) in the list, with each
+    ''' item's code and department from the stock master.
+    ''' </summary>
+    Private Sub DoBuffDtl(ByVal dt As DataTable)
+        lcdtList.Clear()
+        If dt.Rows.Count = 0 Then Exit Sub
+
+        Dim dtStock As New DataTable
+        Dim szIds As String = String.Join(",", dt.Rows.Cast(Of DataRow)().Select(Function(r) CStr(CInt(r("stoitmid")))).Distinct())
+        mdSQLFillData("SELECT stoitmid, stoitmCode, ktnid FROM VStoItmAcc WHERE bchid=" & gnBchid & " AND stoitmid IN (" & szIds & ")", dtStock, False, Nothing)
+
+        For Each src As DataRow In dt.Select("", "grbuffdtlIndex")
+            Dim dr As DataRow = lcdtList.NewRow
+            dr("stoitmid") = src("stoitmid")
+            Dim aStock() As DataRow = dtStock.Select("stoitmid=" & CInt(src("stoitmid")))
+            If aStock.Length > 0 Then
+                dr("stoitmCode") = aStock(0)("stoitmCode")
+                dr("ktnid") = aStock(0)("ktnid")
+            End If
+            dr("StoTransid") = src("StoTransid")
+            dr("gdRcvdtlIndex") = src("grbuffdtlIndex")
+            dr("gdRcvdtlItemName") = src("grbuffdtlItemName")
+            dr("gdRcvdtlQty") = mdVal(src("grbuffdtlQty"))
+            dr("unitName") = src("grbuffdtlUnitName")
+            dr("gdRcvdtlUnitAmt") = mdVal(src("grbuffdtlUnitAmt"))
+            dr("gdRcvdtlUomRate") = If(src("grbuffdtlUomRate") Is DBNull.Value, 1, src("grbuffdtlUomRate"))
+            dr("gdRcvdtlGSTCode") = src("grbuffdtlGSTCode")
+            dr("gdRcvdtlGSTPercent") = mdVal(src("grbuffdtlGSTPercent"))
+            ' The GST-inclusive unit amount, as DispDetail reads it for saved receipts.
+            dr("gdRcvdtlUnitInclu") = mdVal(src("grbuffdtlUnitAmt")) * (100 + mdVal(src("grbuffdtlGSTPercent"))) / 100
+            dr("gdRcvdtlOrgLineAmt") = mdVal(src("grbuffdtlOrgLineAmt"))
+            dr("gdRcvdtlGSTLineAmt") = mdVal(src("grbuffdtlGSTLineAmt"))
+            dr("gdRcvdtlGSTAmt") = mdVal(src("grbuffdtlGSTAmt"))
+            dr("gdRcvdtlLineAmt") = mdVal(src("grbuffdtlLineAmt"))
+            lcdtList.Rows.Add(dr)
+        Next
+        lcdtList.AcceptChanges()
+    End Sub
+
+End Class
