@@ -662,9 +662,13 @@ Public Class clsCommon
         Return String.Join(", ", PropParse(szCode).Select(Function(x) PropText(x)))
     End Function
 
-    ''' <summary>One property a line.</summary>
-    Public Shared Function PropCodeToListText(ByVal szCode As String) As String
-        Return String.Join(vbCrLf, PropParse(szCode).Select(Function(x) PropText(x)))
+    ''' <summary>The chosen properties by name, each with its price.</summary>
+    Public Shared Function PropCodeToListText(ByVal szCode As String) As Hashtable
+        Dim hs As New Hashtable
+        For Each e As PropEntry In PropParse(szCode)
+            hs(e.Name) = e.Price
+        Next
+        Return hs
     End Function
 
     ''' <summary>Text that a receipt printer can print: control characters become spaces.</summary>
