@@ -1,0 +1,34 @@
+' Answers the modal windows (message boxes and dialogs) that a job opens while a test drives it, as a
+' user would: a WinForms timer on the test's thread closes each one with the answer that Answer gives
+' (by default Yes for a message box, Cancel for any other dialog) and notes its type and text in Seen.
+Public Class ModalAnswerer
+    Implements IDisposable
+
+    Public ReadOnly Seen As New List(Of String)
+    Public Answer As Func(Of Form, DialogResult) = Function(f) If(IsMessageBox(f), DialogResult.Yes, DialogResult.Cancel)
+    Private ReadOnly _timer As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        AddHandler _timer.Tick, AddressOf OnTick
+        _timer.Start()
+    End Sub
+
+    Public Shared Function IsMessageBox(ByVal f As Form) As Boolean
+        Return f.GetType().Name = "MessageBoxForm" OrElse f.GetType().Name = "dlgMsgBox"
+    End Function
+
+    Private Sub OnTick(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal AndAlso f.Visible Then
+                Seen.Add(f.GetType().Name & ": " & f.Text & " " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                f.DialogResult = Answer(f)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Stop()
+        _timer.Dispose()
+    End Sub
+End Class
