@@ -32,7 +32,7 @@ Partial Public Class frmOrder_Main_1
         InitCust()
     End Sub
 
-    ''' <summary>First show: the order tables and their grid, the menu categories (buttons or tiles as set), no table open.</summary>
+    ''' <summary>First show: the order tables and their grid, the promotions, the menu categories (buttons or tiles as set), no table open.</summary>
     Private Sub InitForm()
         clsMain.InitListItem(_dtOdrDtl, _dtOdrDtlRowVer, _dtOdrHdr, _dtTrnHdr)
         dgOrder.AutoGenerateColumns = True
@@ -76,6 +76,10 @@ Partial Public Class frmOrder_Main_1
         End If
         ctlMnCat._objParent = Me
         ctlMnItm._objParent = Me
+
+        ' the price promotions running now (as the retail screens load them)
+        _dtPmt.Clear()
+        mdSqlComm.mdSQLFillData(" Select * from VPmtSchdDtl  where pmtschdhdrActive=1 and pmtschdhdrDateFrom<Getdate() ", _dtPmt, False, Nothing)
 
         _dtMnCat.Clear()
         mdSqlComm.mdSQLFillData(" Select *, mncatName as DispName from VMnCatOrder where mncatParentid=0 and mncatActive<>0 order by mncatIndex ", _dtMnCat, False, Nothing)
