@@ -591,8 +591,10 @@ namespace DevExpress.XtraEditors
         public object StyleController { get; set; }
     }
 
-    public class PanelControl : Panel
+    public class PanelControl : Panel, System.ComponentModel.ISupportInitialize
     {
+        public void BeginInit() { }
+        public void EndInit() { }
         public PanelControl()
         {
             Appearance = new AppearanceObject();
