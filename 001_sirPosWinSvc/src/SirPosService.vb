@@ -172,13 +172,13 @@ Public Class SirPosService
                 tmSync.Interval = nInterval
                 If _bNeedSync Then
                     ' The tool runs run one after another, each waiting for the last to exit.
-                    Call Process.Start($"{My.Application.Info.DirectoryPath}\sirPosBack.exe", "-autosync").WaitForExit()
+                    Call Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "sirPosBack.exe"), "-autosync").WaitForExit()
                 End If
                 If _bNeedBackup Then
-                    Call Process.Start($"{My.Application.Info.DirectoryPath}\sirPosBack.exe", "-autobackup").WaitForExit()
+                    Call Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "sirPosBack.exe"), "-autobackup").WaitForExit()
                 End If
                 If _bNeedUpload Then
-                    Call Process.Start($"{My.Application.Info.DirectoryPath}\sirPosBack.exe", "-schedulebackup").WaitForExit()
+                    Call Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "sirPosBack.exe"), "-schedulebackup").WaitForExit()
                 End If
             End If
         Catch ex As Exception
