@@ -1,0 +1,240 @@
+// Stands in for the two SOAP 1.1 web services (namespace http://tempuri.org/, as ASMX services answer):
+// the HQ web service (WebSvcHQ.Service1: SQLFillData runs SQL on the merchant's HQ database on the SQL
+// Server stand-in, RestoreDB restores a database uploaded through upload.aspx) and the member web service
+// (MemberWebSvc.Service1: receipts sent by merchants, scanned by members, listed back to the merchant).
+// DataSets and DataTables go out as ASMX sends them: the schema followed by a diffgram.
+using System.Data;
+using System.Data.SqlClient;
+using System.IO.Compression;
+using System.Security.Cryptography;
+using System.Text;
+using System.Text.Json.Nodes;
+using System.Xml;
+using System.Xml.Linq;
+using System.Xml.Serialization;
+
+namespace WebSvcStandIn;
+
+static class Soap
+{
+    const string Tns = "http://tempuri.org/", Env = "http://schemas.xmlsoap.org/soap/envelope/";
+    const string Xsi = "http://www.w3.org/2001/XMLSchema-instance", Xsd = "http://www.w3.org/2001/XMLSchema";
+
+    public static (int, string) Dispatch(byte[] body, string action)
+    {
+        XElement op;
+        try { op = XDocument.Load(new MemoryStream(body)).Root.Element(XName.Get("Body", Env)).Elements().First(); }
+        catch (Exception e) { return (500, Fault("soap:Client", "Bad SOAP request: " + e.Message)); }
+        var a = op.Elements().ToDictionary(e => e.Name.LocalName, e => e.Value);
+        string Arg(string n) => a.TryGetValue(n, out var v) ? v : "";
+        try
+        {
+            switch (op.Name.LocalName)
+            {
+                case "SQLFillData": return (200, SQLFillData(Arg("szMchtCode"), Arg("szSQL")));
+                case "RestoreDB": return (200, Respond("RestoreDB", w => w.WriteElementString("RestoreDBResult", RestoreDB(Arg("szMchtCode"), Arg("szDBName"), Arg("szFileName")))));
+                case "MMMchtTrnRcp": return (200, Respond("MMMchtTrnRcp", w => w.WriteElementString("MMMchtTrnRcpResult", Member.TrnRcp(Arg("szMchtCode"), Arg("mchtHWHash"), Arg("mchttrnrcpKey"), Arg("mchttrnrcpData")))));
+                case "MMScanQRCode":
+                case "MMScanQRCode_1": return (200, Respond(op.Name.LocalName, w => w.WriteElementString(op.Name.LocalName + "Result", Member.ScanQRCode(Arg("szQRCode"), Arg("szPhoneNum")))));
+                case "MMUpdateProfile": return (200, Respond("MMUpdateProfile", w => w.WriteElementString("MMUpdateProfileResult", Member.UpdateProfile(Arg("szPhoneNumber"), Arg("szNickName")))));
+                case "MMMchtGetMbPtTrnList":
+                    var ds = Member.GetMbPtTrnList(Arg("szMchtCode"), Arg("szPhoneNumber"), Arg("refDateFrom"), Arg("refDateTo"));
+                    return (200, Respond("MMMchtGetMbPtTrnList", w => WriteData(w, "MMMchtGetMbPtTrnListResult", ds)));
+                default: return (500, Fault("soap:Client", $"Server did not recognize the value of HTTP Header SOAPAction: {action}."));
+            }
+        }
+        catch (Exception e) { return (500, Fault("soap:Server", "Server was unable to process request. ---> " + e.Message)); }
+    }
+
+    static string Respond(string op, Action<XmlWriter> content) => Envelope(w =>
+    {
+        w.WriteStartElement(op + "Response", Tns);
+        content(w);
+        w.WriteEndElement();
+    });
+
+    static string Fault(string code, string msg) => Envelope(w =>
+    {
+        w.WriteStartElement("soap", "Fault", Env);
+        w.WriteElementString("faultcode", code);
+        w.WriteElementString("faultstring", msg);
+        w.WriteElementString("detail", "");
+        w.WriteEndElement();
+    });
+
+    static string Envelope(Action<XmlWriter> body)
+    {
+        var ms = new MemoryStream();
+        using (var w = XmlWriter.Create(ms, new XmlWriterSettings { Encoding = new UTF8Encoding(false) }))
+        {
+            w.WriteStartElement("soap", "Envelope", Env);
+            w.WriteAttributeString("xmlns", "xsi", null, Xsi);
+            w.WriteAttributeString("xmlns", "xsd", null, Xsd);
+            w.WriteStartElement("soap", "Body", Env);
+            body(w);
+            w.WriteEndElement();
+            w.WriteEndElement();
+        }
+        return Encoding.UTF8.GetString(ms.ToArray());
+    }
+
+    // A DataSet or DataTable as XmlSerializer writes one: its schema, then the diffgram of its rows.
+    static void WriteData(XmlWriter w, string name, IXmlSerializable data)
+    {
+        if (data == null) return;
+        w.WriteStartElement(name);
+        data.WriteXml(w);
+        w.WriteEndElement();
+    }
+
+    public static string ConnTo(string db) => new SqlConnectionStringBuilder(Program.SqlConn) { InitialCatalog = db }.ConnectionString;
+
+    // The merchant's HQ database on the SQL Server stand-in (--hqdb, "{db}_{mcht}" by default).
+    static string HqName(string db, string mcht) => Program.HqDb.Replace("{db}", db).Replace("{mcht}", mcht);
+
+    static string SQLFillData(string mcht, string sql)
+    {
+        DataSet ds = new("NewDataSet");
+        string err = "";
+        try
+        {
+            using var cn = new SqlConnection(ConnTo(HqName("HQ", mcht)));
+            cn.Open();
+            using var da = new SqlDataAdapter(new SqlCommand(sql, cn) { CommandTimeout = 300 });
+            da.Fill(ds);
+        }
+        catch (Exception e) { err = e.Message; ds = null; }
+        var dt = ds == null ? null : ds.Tables.Count > 0 ? ds.Tables[0].Copy() : new DataTable("Table");
+        return Respond("SQLFillData", w =>
+        {
+            w.WriteStartElement("SQLFillDataResult");
+            w.WriteAttributeString("type", Xsi, "xsd:boolean");
+            w.WriteString(ds != null ? "true" : "false");
+            w.WriteEndElement();
+            WriteData(w, "dsFillSet", ds);
+            WriteData(w, "dtFillTable", dt);
+            w.WriteElementString("szError", err);
+        });
+    }
+
+    // The file uploaded as szFileName (a zip or gzip backup, or a bare one) becomes the database again.
+    static string RestoreDB(string mcht, string db, string fileName)
+    {
+        try
+        {
+            var file = Path.Combine(Program.Data, "upload", Path.GetFileName(fileName));
+            if (!File.Exists(file)) return "error|File not found: " + fileName;
+            var bak = Path.Combine(Program.Data, "restore", Path.GetFileNameWithoutExtension(file) + ".bak");
+            Directory.CreateDirectory(Path.GetDirectoryName(bak));
+            var head = new byte[2];
+            using (var fs = File.OpenRead(file)) fs.ReadExactly(head);
+            if (head[0] == 'P' && head[1] == 'K')
+            {
+                using var zip = ZipFile.OpenRead(file);
+                var entry = zip.Entries.FirstOrDefault(e => e.Name.EndsWith(".bak", StringComparison.OrdinalIgnoreCase)) ?? zip.Entries.First();
+                entry.ExtractToFile(bak, true);
+            }
+            else if (head[0] == 0x1f && head[1] == 0x8b)
+            {
+                using var gz = new GZipStream(File.OpenRead(file), CompressionMode.Decompress);
+                using var o = File.Create(bak);
+                gz.CopyTo(o);
+            }
+            else File.Copy(file, bak, true);
+            var name = HqName(db, mcht);
+            SqlConnection.ClearAllPools();
+            using var cn = new SqlConnection(ConnTo("master"));
+            cn.Open();
+            var q = "[" + name.Replace("]", "]]") + "]";
+            using var cmd = new SqlCommand($"IF DB_ID(@name) IS NOT NULL ALTER DATABASE {q} SET SINGLE_USER WITH ROLLBACK IMMEDIATE; " +
+                                           $"RESTORE DATABASE {q} FROM DISK=@file WITH REPLACE; ALTER DATABASE {q} SET MULTI_USER;", cn) { CommandTimeout = 600 };
+            cmd.Parameters.AddWithValue("@name", name);
+            cmd.Parameters.AddWithValue("@file", bak);
+            cmd.ExecuteNonQuery();
+            return "ok|" + name;
+        }
+        catch (Exception e) { return "error|" + e.Message; }
+    }
+}
+
+// The member service's data (member.json): receipts sent by merchants, members (phone, nickname) and
+// the point transactions made when a member scans a receipt's code.
+static class Member
+{
+    public static string TrnRcp(string mcht, string hw, string key, string data) => Store.Use("member.json", doc =>
+    {
+        var list = Store.List(doc, "receipts");
+        var r = list.FirstOrDefault(x => (string)x["mcht"] == mcht && (string)x["key"] == key)?.AsObject();
+        if (r == null) list.Add(r = new JsonObject { ["mcht"] = mcht, ["key"] = key });
+        r["hw"] = hw;
+        r["data"] = data;
+        r["sent"] = DateTime.Now;
+        return "ok";
+    });
+
+    public static string UpdateProfile(string phone, string nick) => Store.Use("member.json", doc =>
+    {
+        var members = (doc["members"] ??= new JsonObject()).AsObject();
+        members[phone] = nick;
+        return "ok";
+    });
+
+    // The code is the receipt's member key or its data; the data is read with the shared QR code key.
+    public static string ScanQRCode(string code, string phone) => Store.Use("member.json", doc =>
+    {
+        var r = Store.List(doc, "receipts").FirstOrDefault(x => (string)x["key"] == code || (string)x["data"] == code);
+        if (r == null) return "error|Receipt not found";
+        var f = Decrypt((string)r["data"])?.Split('|');
+        if (f == null || f.Length != 9) return "error|Receipt code cannot be read";
+        var trns = Store.List(doc, "trns");
+        if (trns.Any(t => (string)t["mcht"] == (string)r["mcht"] && (string)t["key"] == (string)r["key"])) return "error|Receipt already scanned";
+        int point = int.TryParse(f[6], out var p) && p > 0 ? p : (int)Math.Round(decimal.TryParse(f[7], System.Globalization.CultureInfo.InvariantCulture, out var d) ? d : 0);
+        var nick = (string)doc["members"]?[phone] ?? "";
+        trns.Add(new JsonObject
+        {
+            ["id"] = Store.NextId(doc, "trn"), ["mcht"] = (string)r["mcht"], ["key"] = (string)r["key"], ["phone"] = phone,
+            ["nick"] = nick, ["created"] = DateTime.Now, ["rcp"] = f[3], ["point"] = point
+        });
+        return "ok|" + point;
+    });
+
+    public static DataSet GetMbPtTrnList(string mcht, string phone, string from, string to)
+    {
+        var ds = new DataSet("NewDataSet");
+        var dt = ds.Tables.Add("Table");
+        dt.Columns.Add("mbptrecid", typeof(int));
+        dt.Columns.Add("mbinfNickNameDisp", typeof(string));
+        dt.Columns.Add("mbinfPhoneNumberDisp", typeof(string));
+        dt.Columns.Add("mbpttrnCreateDate", typeof(DateTime));
+        dt.Columns.Add("mbpttrnRcpNum", typeof(string));
+        dt.Columns.Add("mbpttrnPoint", typeof(int));
+        DateTime dFrom = DateTime.TryParse(from, out var a) ? a : DateTime.MinValue, dTo = DateTime.TryParse(to, out var b) ? b : DateTime.MaxValue;
+        Store.Use("member.json", doc =>
+        {
+            foreach (var t in Store.List(doc, "trns"))
+            {
+                var created = t["created"].GetValue<DateTime>();
+                if ((string)t["mcht"] != mcht || created < dFrom || created >= dTo) continue;
+                if (phone != "" && !((string)t["phone"]).Contains(phone)) continue;
+                var nick = (string)doc["members"]?[(string)t["phone"]] ?? (string)t["nick"];
+                dt.Rows.Add((int)(long)t["id"], nick, (string)t["phone"], created, (string)t["rcp"], (int)t["point"]);
+            }
+            return 0;
+        });
+        return ds;
+    }
+
+    // AES-256-CBC, the key being the SHA-256 of the shared key text; Base64 of IV + cipher text.
+    static string Decrypt(string code)
+    {
+        if (Program.QrKey == "") return null;
+        try
+        {
+            var bytes = Convert.FromBase64String(code);
+            using var aes = Aes.Create();
+            aes.Key = SHA256.HashData(Encoding.UTF8.GetBytes(Program.QrKey));
+            return Encoding.UTF8.GetString(aes.DecryptCbc(bytes.AsSpan(16), bytes.AsSpan(0, 16)));
+        }
+        catch (Exception) { return null; }
+    }
+}
