@@ -17,10 +17,10 @@ Public Class SqlServerFixture
 
     Public Sub New()
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(_szTmp, "registry"))
-        _szRoot = AppDomain.CurrentDomain.BaseDirectory
-        Do Until File.Exists(Path.Combine(_szRoot, "sirPos.slnx"))
-            _szRoot = Path.GetDirectoryName(_szRoot.TrimEnd(Path.DirectorySeparatorChar))
-        Loop
+        ' The checkout holds the tests' build, or is the directory they run from.
+        ' The checkout that the tests were built from (the project file names it).
+        _szRoot = GetType(SqlServerFixture).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyMetadataAttribute), False).
+            Cast(Of Reflection.AssemblyMetadataAttribute).First(Function(a) a.Key = "RepoRoot").Value
         Dim szProj As String = Path.Combine(_szRoot, "stubs", "sqlserver")
         Using p As Process = Process.Start(New ProcessStartInfo("dotnet", $"build ""{szProj}"" -nologo -v q") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim szOut As String = p.StandardOutput.ReadToEnd()
