@@ -1,0 +1,87 @@
+Imports System.Data.SqlClient
+Imports sirPosSvc
+
+' The foundation every save and read rests on: the connection that the settings give, the quoting of
+' mdDBUtil, the TDocName ids of clsDBExec.SQLGetDocName and the audit log of DoDBLog, against the SQL
+' Server stand-in.
+<Collection("SQL Server")>
+Public Class FoundationTests
+
+    Private Shared s_bCreated As Boolean
+    Private ReadOnly _oSql As SqlServerFixture
+
+    Public Sub New(ByVal oSql As SqlServerFixture)
+        _oSql = oSql
+        oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
+        If Not s_bCreated Then oSql.CreateDatabase("fndtest")
+        s_bCreated = True
+        gszDBName = "fndtest"
+    End Sub
+
+    Private Function Scalar(ByVal szSQL As String) As Object
+        Using db As New clsSQLConn(mdGetSQLConnectString(False))
+            Return db.ExecuteScalar(szSQL)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub TheSettingsGiveTheConnectionToTheServerAndDatabase()
+        Dim cs As New SqlConnectionStringBuilder(mdGetSQLConnectString(False))
+        Assert.Equal("127.0.0.1," & _oSql.Port, cs.DataSource)
+        Assert.Equal("fndtest", cs.InitialCatalog)
+        Assert.Equal("master", New SqlConnectionStringBuilder(mdGetMasterSQLConnectString()).InitialCatalog)
+        Using db As New clsSQLConn(mdGetSQLConnectString(False))
+            Assert.True(db.IsConnOK(False))
+        End Using
+        _oSql.SetMachineSetting("Server", "127.0.0.1,1")
+        Try
+            Using db As New clsSQLConn(mdGetSQLConnectString(False))
+                Assert.False(db.IsConnOK(False))
+            End Using
+        Finally
+            _oSql.SetMachineSetting("Server", "127.0.0.1," & _oSql.Port)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub InstStringValuesComeBackAsTheyWereGiven()
+        Dim szFields As String = "", szValues As String = "", szSet As String = ""
+        mdDBInstString(szFields, szValues, "unitID", 7, szSet)
+        mdDBInstString(szFields, szValues, "bchid", "@bchid", szSet, True)
+        mdDBInstString(szFields, szValues, "unitName", "O'Neil's", szSet)
+        mdDBInstString(szFields, szValues, "unitSyncFlag", True, szSet)
+        Assert.Equal("unitID,bchid,unitName,unitSyncFlag", szFields)
+        Assert.Equal("unitID=7,bchid=@bchid,unitName=N'O''Neil''s',unitSyncFlag=1", szSet)
+
+        Dim sql As String = " DECLARE @bchid int SET @bchid=0 " & mdSqlTSql.mdSQLTransStart()
+        mdSqlTSql.mdSQLTransInsert(sql, "TUnit", szFields, szValues)
+        sql &= " COMMIT TRANSACTION SELECT 1 "
+        Assert.Equal(1, mdSqlComm.mdSQLTransEndRet(sql))
+        Assert.Equal("O'Neil's", Scalar("SELECT unitName FROM TUnit WHERE unitID=7 AND unitSyncFlag=1"))
+        Assert.Equal("'2026-03-04 05:06:07'", mdSQLDateTime(New Date(2026, 3, 4, 5, 6, 7), True))
+        Assert.Equal("", mdSQLMkStr(DBNull.Value))
+    End Sub
+
+    <Fact>
+    Public Sub DocNameGivesOneIdPerTextAndNullForNoValue()
+        Dim sql As String = " DECLARE @a int, @b int, @c int, @n int "
+        clsDBExec.SQLGetDocName(sql, "@a", "Table 5")
+        clsDBExec.SQLGetDocName(sql, "@b", "Table 5")
+        clsDBExec.SQLGetDocName(sql, "@c", "Table 6")
+        clsDBExec.SQLGetDocName(sql, "@n", DBNull.Value)
+        sql &= " SELECT CAST(CASE WHEN @a=@b AND @a<>@c AND @n IS NULL THEN 1 ELSE 0 END AS int) "
+        Assert.Equal(1, Scalar(sql))
+        Assert.Equal(1, Scalar("SELECT COUNT(*) FROM TDocName WHERE docName=N'Table 5'"))
+    End Sub
+
+    <Fact>
+    Public Sub DBLogWritesTheLineThatTheLogListShows()
+        glUsrName = "Admin"
+        clsDBExec.DoDBLog(enumDBLog.LogReprintReceipt, "R000123", 12.5D, "POS1")
+        Dim dt As New DataTable
+        mdSqlComm.mdSQLFillData("SELECT LogTypeid, LogAmount, LogDevName, LogUsrName, LogMsg FROM VLog", dt, False, Nothing)
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(New Object() {CByte(enumDBLog.LogReprintReceipt), 12.5D, "POS1", "Admin", "R000123"}, dt.Rows(0).ItemArray)
+    End Sub
+
+End Class
