@@ -172,7 +172,7 @@ Public Class clsSQLBackupRestore
 
         ' PKZIPC.exe beside the running program is required even for .rbakx. Returning here skips
         ' SkipError because no work folder exists yet.
-        szPKZIP = Path.GetDirectoryName(Process.GetCurrentProcess.MainModule.FileName) & "\PKZIPC.exe"
+        szPKZIP = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\PKZIPC.exe"
         If File.Exists(szPKZIP) = False Then
             _szError = "PKZIPC.exe not found. '" & szPKZIP & "'"
             File.WriteAllText(szStatusFile, "error|" & _szError)
@@ -303,7 +303,7 @@ SkipError:
         If Directory.Exists(Path.GetDirectoryName(szStatusFile)) = False Then Directory.CreateDirectory(Path.GetDirectoryName(szStatusFile))
         File.WriteAllText(szStatusFile, "process")
 
-        Dim szPKZIP As String = Path.GetDirectoryName(Process.GetCurrentProcess.MainModule.FileName) & "\PKZIPC.exe"
+        Dim szPKZIP As String = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\PKZIPC.exe"
         If File.Exists(szPKZIP) = False Then
             _szError = "PKZIPC.exe Not found. '" & szPKZIP & "'"
             File.WriteAllText(szStatusFile, "error|" & _szError)
