@@ -30,10 +30,7 @@ Public Class clsEmailSmtp
         Try
             Dim username As String = cEmailRpt._szUserName
             Dim client As New SmtpClient(cEmailRpt._szSmtpServer, cEmailRpt._nSmtpPort)
-            client.UseDefaultCredentials = True
             client.EnableSsl = True
-            ' Assigning Credentials after UseDefaultCredentials replaces the default credentials,
-            ' so the server sees the stored user name and password.
             client.Credentials = New System.Net.NetworkCredential(username, cEmailRpt._szPassword)
 
 
@@ -41,6 +38,9 @@ Public Class clsEmailSmtp
             Dim from As New MailAddress(username)
             Dim [to] As New MailAddress(username)
             Dim message As New MailMessage(from, [to])
+            message.Subject = "Daily report " & dtFrom.ToString("yyyy-MM-dd") & " - " & dtTo.ToString("yyyy-MM-dd")
+            ' The cash closings of the period, one a line.
+            message.Body = String.Join(vbCrLf, GetChrTrn(dtFrom, dtTo).Rows.Cast(Of DataRow).Select(Function(dr) dr("MachineName") & " batch " & dr("chrtrnBatch") & " closed " & Format(dr("chrtrnCreateTime"), gszDateTimeLongFormat)))
 
             Call clsCommon.LogException("Send 3-" & username, Nothing, "")
 
