@@ -31,7 +31,7 @@ Public Class dlgEOrder_ScheduleEdit
         Dim _szSQL As String = " SELECT * FROM TOdrTrnHdr WHERE odrtrnhdrid=" & _lID
         Dim _dt As New DataTable
         Try
-            Using _sqlconn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", "sql.posvendor.example,56990", "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
+            Using _sqlconn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("EOrderSQLServer", "sql.posvendor.example,56990"), "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
                 _sqlconn.FillData(_szSQL, _dt, Nothing)
             End Using
             If _dt.Rows.Count = 0 Then
@@ -92,7 +92,7 @@ fin1:
 
             _szSQL = " UPDATE TOdrTrnHdr SET odrtrnhdrSchdDate=" & mdDBUtil.mdSQLDateTime(_dateNewSchd, True) & " WHERE odrtrnhdrid=" & _lID
 
-            Using _sqlConn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", "sql.posvendor.example,56990", "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
+            Using _sqlConn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("EOrderSQLServer", "sql.posvendor.example,56990"), "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
                 _sqlConn.ExecString(_szSQL)
             End Using
 

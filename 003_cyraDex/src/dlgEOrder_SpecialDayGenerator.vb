@@ -34,7 +34,7 @@ Public Class dlgEOrder_SpecialDayGenerator
         ' Single quotes are doubled so the merchant code cannot end the SQL literal.
         Dim szSQLstmt As String = "SELECT * FROM TOdrMchHdr WHERE odrmchhdrActive=1 AND odrmchhdrCode='" & Replace(gszEOderMchtCode, "'", "''") & "'"
 
-        Using oConn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", "sql.example,56990", "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
+        Using oConn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("EOrderSQLServer", "sql.example,56990"), "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
             oConn.FillData(szSQLstmt, _dtComp, Nothing)
             If _dtComp.Rows.Count = 0 Then
                 MsgBox("Merchant Not Found", vbExclamation + vbOKOnly)
@@ -86,7 +86,7 @@ Public Class dlgEOrder_SpecialDayGenerator
             Dim szSQLstmt As String = ""
             ' Rows(0) relies on Load closing the dialog when no merchant was found.
             szSQLstmt += " SELECT odrtmssnid, odrtmssnName FROM VOdrTmSsn WHERE odrmchhdrid=" & _dtComp.Rows(0)("odrmchhdrid") & " AND odrtmssnActive=1 AND odrtmschdDate=" & mdDBUtil.mdSQLDateTime(CDate(dpSchdDate.EditValue), False) & szSchdType
-            Using oConn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", "sql.example,56990", "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
+            Using oConn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("EOrderSQLServer", "sql.example,56990"), "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
                 oConn.FillData(szSQLstmt, dt, Nothing)
                 If dt.Rows.Count = 0 Then
                     MsgBox("Record Not Found", vbExclamation + vbOKOnly)

@@ -259,7 +259,7 @@ Public Class dlgPym_SmsPay
 
             ' The SMS row is written to the cloud database, not through the branch connection used
             ' for the other queries.
-            Dim szConnstring As String = String.Format("Server={0};Database={1};User ID=sa;Password={2}", "db.example,56990", "brasaLixMain", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud))
+            Dim szConnstring As String = String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("SMSSQLServer", "db.example,56990"), "brasaLixMain", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud))
             Using sqlConn As New clsSQLConn(szConnstring)
                 sqlConn.ExecString(szExQuery)
             End Using
@@ -299,7 +299,7 @@ Public Class dlgPym_SmsPay
         Try
 
             Using client As New System.Net.WebClient()
-                Dim szUrl As String = String.Format("https://smsapi.example/api/SmsHub/{0}?code={1}", "ChkBal", mdConst.gszSMSKeyCode)
+                Dim szUrl As String = String.Format("{0}/api/SmsHub/{1}?code={2}", mdRegistry.mdRegGetLocalMachineString("SMSApiURL", "https://smsapi.example"), "ChkBal", mdConst.gszSMSKeyCode)
 
                 Using stream As System.IO.Stream = client.OpenRead(szUrl)
                     Using reader As New System.IO.StreamReader(stream)

@@ -263,7 +263,7 @@ Public Class frmEOrder_OrderListing
         _dtList.Clear()
         Try
             ' The Using block closes the cloud connection even when the fill throws.
-            Using cn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", "sqlserver.example,56990", "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
+            Using cn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("EOrderSQLServer", "sqlserver.example,56990"), "gatethis", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud)))
                 cn.FillData(sCmd, _dtList, Nothing)
             End Using
 

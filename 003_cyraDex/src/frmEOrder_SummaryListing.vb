@@ -296,7 +296,7 @@ Public Class frmEOrder_SummaryListing
         ' than the previous results.
         _dtList.Clear()
         Try
-            Using csConn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", "db.example,56990", "gatethis", mdConst.mdGetSQLSaPw(enumSQLConnType.Cloud)))
+            Using csConn As New clsSQLConn(String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("EOrderSQLServer", "db.example,56990"), "gatethis", mdConst.mdGetSQLSaPw(enumSQLConnType.Cloud)))
                 ' The fill goes into the existing _dtList, so its typed columns and the grid
                 ' binding are kept.
                 csConn.FillData(szSQL, _dtList, Nothing)
