@@ -620,7 +620,7 @@ SkipError:
 
         PInfoZipJob.UseShellExecute = True
         PInfoZipJob.WorkingDirectory = Path.GetDirectoryName(Process.GetCurrentProcess.MainModule.FileName)
-        PInfoZipJob.FileName = Application.StartupPath & "\sirPosBack.exe"
+        PInfoZipJob.FileName = Path.Combine(Application.StartupPath, "sirPosBack.exe")
         PInfoZipJob.Arguments = " -runbackup "
 
         If szHandle <> "" Then PInfoZipJob.Arguments &= " -owner " & szHandle
