@@ -17,7 +17,6 @@ Public Class SqlServerFixture
 
     Public Sub New()
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(_szTmp, "registry"))
-        ' The checkout holds the tests' build, or is the directory they run from.
         ' The checkout that the tests were built from (the project file names it).
         _szRoot = GetType(SqlServerFixture).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyMetadataAttribute), False).
             Cast(Of Reflection.AssemblyMetadataAttribute).First(Function(a) a.Key = "RepoRoot").Value
