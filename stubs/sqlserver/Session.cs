@@ -129,6 +129,8 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
         db = Canonical(db);
         if (db == "temp" || _attached.Contains(db)) return;
         if (_tranCount > 0) throw new SqlErr(50000, 16, $"Database '{db}' must be named before BEGIN TRANSACTION in this stand-in.", true);
+        // SQLite attaches ten databases at most: a session that has named many lets go of the others.
+        if (_attached.Count >= 8) foreach (var d in _attached.Where(d => !d.Equals(CurrentDb, StringComparison.OrdinalIgnoreCase)).ToList()) Detach(d);
         _gens[db] = _server.Generation(db);
         NonQuery($"ATTACH DATABASE @f AS {Qn(db)}", new() { ["@f"] = _server.FileFor(db) });
         _attached.Add(db);
