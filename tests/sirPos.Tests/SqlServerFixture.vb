@@ -42,6 +42,8 @@ Public Class SqlServerFixture
         SetMachineSetting("Server", "127.0.0.1," & Port)
         SetMachineSetting("SaPassword", "sa")
         SetMachineSetting("WorkFolder", Path.Combine(_szTmp, "work"))
+        ' Linux has no shared-memory connection to SQL Server: the server is reached over TCP, as for a cloud server.
+        SetMachineSetting("IsCloud", "1")
     End Sub
 
     ''' <summary>A machine setting (HKEY_LOCAL_MACHINE\Software\sirPos) as the installer writes it.</summary>
