@@ -84,6 +84,53 @@ Public Class clsPrintDoc
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Prints a void ticket for the kitchen: the table, the lines of dtLines taken off the order
+    ''' (quantity, item, properties) and the reason.
+    ''' </summary>
+    Public Shared Sub KtnVoidPrint(ByVal fParent As Form, ByVal szTableNo As String, ByVal dtLines As DataTable, ByVal szReason As String)
+        If dtLines Is Nothing OrElse dtLines.Rows.Count = 0 Then Exit Sub
+        Try
+            Dim szPrinterName As String = GetPrinterName()
+            If szPrinterName = "" Then
+                clsCommon.LogException("clsPrintDoc.KtnVoidPrint : no receipt printer set for " & Environment.MachineName, Nothing, "")
+                Exit Sub
+            End If
+            Using doc As New PrintDocument
+                doc.PrinterSettings.PrinterName = szPrinterName
+                doc.DocumentName = "Kitchen Void"
+                doc.PrintController = New StandardPrintController
+                AddHandler doc.PrintPage, Sub(s As Object, e As PrintPageEventArgs)
+                                              Dim g As Graphics = e.Graphics
+                                              Dim nLeft As Single = e.MarginBounds.Left
+                                              Dim y As Single = e.MarginBounds.Top
+                                              Dim szFont As String = If(gszFontName = "", "Arial", gszFontName)
+                                              Using fTitle As New Font(szFont, 14, FontStyle.Bold), fText As New Font(szFont, 10), fItem As New Font(szFont, 11, FontStyle.Bold)
+                                                  For Each sz As String In {"*** VOID ***", "Table : " & szTableNo, Now.ToString(gszDateTimeLongFormat)}
+                                                      g.DrawString(sz, If(sz.StartsWith("*"), fTitle, fText), Brushes.Black, nLeft, y)
+                                                      y += g.MeasureString(sz, fTitle).Height
+                                                  Next
+                                                  For Each dr As DataRow In dtLines.Rows
+                                                      Dim sz As String = CDbl(mdUtil.mdVal(dr("odrdtlQty"))).ToString("##0.####") & " x " & CStr(dr("odrdtlDesp1") & "")
+                                                      g.DrawString(sz, fItem, Brushes.Black, nLeft, y)
+                                                      y += g.MeasureString(sz, fItem).Height
+                                                      Dim szProp As String = clsCommon.PropCodeToView(CStr(dr("odrdtlDesp2") & ""), enumPropListType.Comma)
+                                                      If szProp <> "" Then
+                                                          g.DrawString("    " & szProp, fText, Brushes.Black, nLeft, y)
+                                                          y += g.MeasureString(szProp, fText).Height
+                                                      End If
+                                                  Next
+                                                  g.DrawString("Reason : " & szReason, fText, Brushes.Black, nLeft, y)
+                                              End Using
+                                              e.HasMorePages = False
+                                          End Sub
+                doc.Print()
+            End Using
+        Catch ex As Exception
+            clsCommon.LogException("clsPrintDoc.KtnVoidPrint.Error : ", ex, "")
+        End Try
+    End Sub
+
     Private Shared Sub DrawKtnTicket(ByVal e As PrintPageEventArgs, ByVal adr() As DataRow, ByVal bReprint As Boolean)
         Dim g As Graphics = e.Graphics
         Dim nLeft As Single = e.MarginBounds.Left

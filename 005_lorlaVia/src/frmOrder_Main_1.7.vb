@@ -77,13 +77,62 @@ Partial Public Class frmOrder_Main_1
         ctlMnCat._objParent = Me
         ctlMnItm._objParent = Me
 
-        ' the price promotions running now (as the retail screens load them)
-        _dtPmt.Clear()
-        mdSqlComm.mdSQLFillData(" Select * from VPmtSchdDtl  where pmtschdhdrActive=1 and pmtschdhdrDateFrom<Getdate() ", _dtPmt, False, Nothing)
+        InitVal()
+        LoadMenuCat()
+        _bInit = True
+        EnableTable(False)
+    End Sub
 
+    ''' <summary>
+    ''' The branch settings the screen works with, as the retail screens read them: the running
+    ''' price promotions, TCommon 104/105/109/110/114 (total items shown, customer dialog, item
+    ''' price type, negative total, line text format), the menu button setting and whether preset
+    ''' discounts exist.
+    ''' </summary>
+    Private Sub InitVal()
+        Dim ds As New DataSet
+        Dim szSQL As String
+        szSQL = " Select * from VPmtSchdDtl  where pmtschdhdrActive=1 and pmtschdhdrDateFrom<Getdate() ;"
+        szSQL &= " Select comInt32  from TCommon where comid=" & 104 & " and bchid=" & gnBchid & "; "
+        szSQL &= " Select comInt32  from TCommon where comid=" & 105 & " and bchid=" & gnBchid & "; "
+        szSQL &= " Select comInt32  from TCommon where comid=" & 109 & " and bchid=" & gnBchid & "; "
+        szSQL &= " Select comString  from TSyncCommon where comid=" & 3 & " and bchid=" & gnBchid & "; "
+        szSQL &= " Select comInt32  from TCommon where comid=" & 110 & " and bchid=" & gnBchid & "; "
+        szSQL &= " Select comInt32  from TCommon where comid=" & 114 & " and bchid=" & gnBchid & "; "
+        szSQL &= " Select COUNT(*) from TDscntRef ; "
+        mdSQLFillData(szSQL, ds, False, Nothing)
+        If ds.Tables.Count < 8 Then Exit Sub
+
+        _dtPmt.Clear()
+        _dtPmt.Merge(ds.Tables(0), False, MissingSchemaAction.Add)
+        _nUIShowTotalItem = CInt(mdUtil.mdVal(FirstValue(ds.Tables(1))))
+        _nUIShowCustDlg = CInt(mdUtil.mdVal(FirstValue(ds.Tables(2))))
+        _nItmPriceType = CInt(mdUtil.mdVal(FirstValue(ds.Tables(3))))
+        _szMenuButton = FirstValue(ds.Tables(4)) & ""
+        _nNegativeTotalAmt = CInt(mdUtil.mdVal(FirstValue(ds.Tables(5))))
+        _nTrnDtlFormat = CInt(mdUtil.mdVal(FirstValue(ds.Tables(6))))
+        _bUseDiscountButton = mdUtil.mdVal(FirstValue(ds.Tables(7))) <> 0
+        If mdRegistry.mdRegGetValue("TimeFormat", 1) = 0 Then
+            gszTimeFormat = "hh:mm tt"
+            gszTimeSecFormat = "hh:mm:ss tt"
+        Else
+            gszTimeFormat = "HH:mm"
+            gszTimeSecFormat = "HH:mm:ss"
+        End If
+        gszDateTimeShortFormat = "dd/MM/yyyy " & gszTimeFormat
+    End Sub
+
+    Private Shared Function FirstValue(ByVal dt As DataTable) As Object
+        If dt.Rows.Count = 0 Then Return DBNull.Value
+        Return dt.Rows(0)(0)
+    End Function
+
+    ''' <summary>The top menu categories, as buttons or tiles.</summary>
+    Private Sub LoadMenuCat()
         _dtMnCat.Clear()
         mdSqlComm.mdSQLFillData(" Select *, mncatName as DispName from VMnCatOrder where mncatParentid=0 and mncatActive<>0 order by mncatIndex ", _dtMnCat, False, Nothing)
         ctlMnCat.Clear()
+        ctlMnItm.Clear()
         For Each dr As DataRow In _dtMnCat.Rows
             Dim bt As New clsBtItm
             bt._nType = enumBtnType.Cat
@@ -98,8 +147,6 @@ Partial Public Class frmOrder_Main_1
             ctlMnCat._cParentBtItm.Add(bt)
         Next
         ctlMnCat.ArrangeBtn(enumBtnType.Cat)
-        _bInit = True
-        EnableTable(False)
     End Sub
 
     ''' <summary>
