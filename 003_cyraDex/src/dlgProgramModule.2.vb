@@ -20,7 +20,7 @@ Partial Public Class dlgProgramModule
         Me.Close()
     End Sub
 
-    Private Sub dlgProgramModule_Load(sender As Object, e As EventArgs)
+    Private Sub dlgProgramModule_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Program Module"
         Call mdTools.mdChgCulture(Me, GetType(dlgProgramModule))
         Call mdUtil.mdEventLogging(Me, True)

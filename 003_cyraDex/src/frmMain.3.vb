@@ -319,7 +319,7 @@ Partial Public Class frmMain
         If (frmDlg.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel) Then Exit Sub
     End Sub
 
-    Private Sub MnMainStockControlStockType_Click(sender As Object, e As EventArgs) Handles MnMainStockControlStockType.Click
+    Private Sub MnMainStockControlStockType_Click(sender As Object, e As EventArgs) Handles MnMainStockControlStockType.Click, StockTypeToolStripMenuItem.Click
         If clsPkgCtrl.ChkPkg(Me, mdConst.enumSubPkg.InventoryFeature, True) = False Then Exit Sub
 
         ' The dialog is created before the caption is chosen. Only its Text depends on the mode.
@@ -415,7 +415,7 @@ Partial Public Class frmMain
         If (frmDlg.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel) Then Exit Sub
     End Sub
 
-    Private Sub MnMainLastClosingCash_Click(sender As Object, e As EventArgs)
+    Private Sub MnMainLastClosingCash_Click(sender As Object, e As EventArgs) Handles MnMainLastClosingCash.Click
         Dim sTitle As String = "Last Closing Cash Info"
         Dim frmDlg As dlgChrCtrlDelBatch = New dlgChrCtrlDelBatch
         frmDlg.Text = sTitle

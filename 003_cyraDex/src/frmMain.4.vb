@@ -659,7 +659,7 @@ Partial Public Class frmMain
 
 #Region "GARMELIX SERVER"
 
-    Private Sub MnMainStockControlStockAssemblyList_Click(sender As Object, e As EventArgs)
+    Private Sub MnMainStockControlStockAssemblyList_Click(sender As Object, e As EventArgs) Handles MnMainStockControlStockAssemblyList.Click
         If clsPkgCtrl.ChkPkg(Me, enumSubPkg.InventoryFeature, True) = False Then
             Exit Sub
         End If
@@ -680,7 +680,7 @@ Partial Public Class frmMain
         mdUtil.mdWait(False)
     End Sub
 
-    Private Sub ExportMenuStockItemToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ExportMenuStockItemToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportMenuStockItemToolStripMenuItem.Click, ExportItemToolStripMenuItem.Click
         Dim dlg As New dlgImportMenu
         ' _bIsExport is set before ShowDialog so the dialog starts in export mode. The same dialog
         ' class serves both import and export.

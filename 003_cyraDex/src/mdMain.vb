@@ -711,6 +711,8 @@ Exit_Function:
             Exit Sub
         End If
 
+        ' The kitchen display (frmKtnMain) is the front POS's own window: it runs there.
+        Process.Start("sirPos.exe", "-kitchen " & gszProgramArgs) : Exit Sub
         fMain.Icon = My.Resources.icoMain
 
         Application.DoEvents()
@@ -743,6 +745,7 @@ Exit_Function:
             Exit Sub
         End If
 
+        fMain = New frmTimeAttLog(clsTimeAtt.enumType.TimeAttnClockIn)
         fMain.Icon = My.Resources.icoMain
 
         Application.EnableVisualStyles()
