@@ -128,8 +128,8 @@ Public Class dlgChsList
             mdSqlComm.mdSQLFillData(lcQuery, lcds, False, Nothing)
 
             _dtCashIn.Merge(lcds.Tables(0), False)
-            _dtCashOut.Merge(lcds.Tables(2), False)
-            _dtExp.Merge(lcds.Tables(1), False)
+            _dtCashOut.Merge(lcds.Tables(1), False)
+            _dtExp.Merge(lcds.Tables(2), False)
 
             '개봉 : 데이타베이스에 출금을 양수로 설정한 관계로 여기리 음수로 출력, 필요에 따라서 부호를 설정한다.
             For i = 0 To _dtCashOut.Rows.Count - 1
