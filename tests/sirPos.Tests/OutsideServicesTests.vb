@@ -156,6 +156,45 @@ Public Class OutsideServicesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EndOfDayReportPrintsFromTheShiftScript()
+        ' A cash sale (2 x NASI LEMAK at 6.25) and the end of day that covers it, as the POS keeps
+        ' them; this machine's receipt printer is the PDF printer.
+        Exec("INSERT INTO TDocName(docnameid,bchid,docName) VALUES(902,0,N'NASI LEMAK') " &
+             "INSERT INTO TTrnHdr(trnhdrid,bchid,trnhdrRcpStr,trnhdrRoundAmt,trnhdrCreateDate) VALUES(1,0,N'R000001',12.50,GETDATE()) " &
+             "INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,trndtlDesp1id,trndtlQty,trndtlPrice,trndtlRcpLineAmt) VALUES(1,1,0,902,2,6.25,12.50) " &
+             "INSERT INTO TTrnPym(trnhdrid,bchid,pymtypeid,trnpymType,trnpymAmt) VALUES(1,0,1,1,12.50) " &
+             "INSERT INTO TChrTrn(bchid,chrtrnType,chrtrnBatch,chrtrnOpenBatch,chrtrnLasttrnhdrid,chrtrnAmount,chrtrnUserName,chrtrnCreateTime) VALUES(0,6,1,1,1,0,N'Admin',GETDATE()) " &
+             "INSERT INTO TPntInfo(bchid,piDevName,piPCName,piType) VALUES(0,N'PDF',N'" & Environment.MachineName & "',1)")
+        Dim dtFrom As Date = Now
+
+        ' What the POS's end of day prints once it has recorded batch 1.
+        Call New clsAxis().PrintEODReport(Nothing, 1, 0, True)
+
+        Dim szText As String = Printout(dtFrom, "END OF DAY REPORT")
+        Assert.Matches("CASH \(1\)\s+12\.50", szText)
+        Assert.Matches("Cash Total\s+12\.50", szText)
+        Assert.Matches("NASI LEMAK x2\s+12\.50", szText)
+    End Sub
+
+    ' The text of the first printout since dtFrom that holds szText: the PDF printer's files (in
+    ' /tmp/sirpos-pdf as .ci/run sets it up, or in ~/PDF, cups-pdf's own default), or "" after 30 s.
+    Private Shared Function Printout(ByVal dtFrom As Date, ByVal szText As String) As String
+        Dim lstDir As String() = {"/tmp/sirpos-pdf", Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")}
+        For i As Integer = 1 To 300
+            For Each fi As FileInfo In lstDir.Where(AddressOf Directory.Exists).SelectMany(Function(d) New DirectoryInfo(d).GetFiles("*.pdf")).Where(Function(x) x.LastWriteTime >= dtFrom.AddSeconds(-1))
+                Threading.Thread.Sleep(200)
+                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", $"-layout ""{fi.FullName}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Dim sz As String = p.StandardOutput.ReadToEnd()
+                    p.WaitForExit()
+                    If sz.Contains(szText) Then Return sz
+                End Using
+            Next
+            Threading.Thread.Sleep(100)
+        Next
+        Return ""
+    End Function
+
     ' What the pole display shows: szText, or what it shows after 10 s.
     Private Shared Function WaitFor(ByVal szFile As String, ByVal szText As String) As String
         Dim szShown As String = ""
