@@ -275,6 +275,8 @@ Public Class clsShare
         ' flags. Any failure is rethrown as a plain Exception carrying only the message.
         Dim dirInfo As DirectoryInfo
         Dim dirSecurity As System.Security.AccessControl.DirectorySecurity
+        ' Windows access rules exist only on Windows; elsewhere the database server reads the folder as it is.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Return True
         '/////////////////////////////////////////////////////////////////////////////////////
         Try
             dirInfo = New DirectoryInfo(szFolderName)
@@ -293,6 +295,7 @@ Public Class clsShare
     Public Shared Function SetFilePermission_NetworkService(ByVal szFileName As String) As Boolean
         Dim sr As System.Security.AccessControl.FileSecurity
         Dim FileRule As System.Security.AccessControl.FileSystemAccessRule
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Return True
         sr = File.GetAccessControl(szFileName)
 
         FileRule = New System.Security.AccessControl.FileSystemAccessRule("nt authority\NETWORK SERVICE", System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.InheritanceFlags.None, System.Security.AccessControl.PropagationFlags.InheritOnly, System.Security.AccessControl.AccessControlType.Allow)

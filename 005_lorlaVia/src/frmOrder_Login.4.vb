@@ -37,6 +37,20 @@ Partial Public Class frmOrder_Login
         End If
 
         txtPw.Focus()
+
+        ' Started by the back office for its signed-in user (-userid:), that user is signed in here
+        ' and goes on to the sales screen as after a password.
+        If gszInitUsrid <> "" Then
+            Dim szUsrid As String = gszInitUsrid
+            gszInitUsrid = ""
+            If DoLogonUserid(szUsrid) Then
+                btFormOrder.PerformClick()
+                DoAction()
+            Else
+                lbError.Text = "Error: Not match " & szUsrid
+                lbError.Visible = True
+            End If
+        End If
     End Sub
 
     Private Sub dlgLogin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -120,9 +120,9 @@ Module mdMain
                 End If
 
                 If (parsArgs(ni).ToLower = "-runbackup") Then
-                    Dim szPwd As String = ""
+                    Dim szDBBackupFolder As String = ""
                     Dim szBacFolder As String = ""
-                    Dim szDesc As String = ""
+                    Dim szDBName As String = ""
                     Dim ownerPnt As IntPtr = IntPtr.Zero
                     Dim bav2 As Boolean = True
 
@@ -145,36 +145,36 @@ Module mdMain
                     ' Passing -folder sets bav2 to False even if the value is empty after the
                     ' quotes are removed.
                     If (szBacFolder <> "") Then
-                        ' The -folder value is "password|description", for example "abc|daily"
-                        ' gives password "abc" and description "daily". A value with three or more
+                        ' The -folder value is "folder|database" (as clsSQLBackupRestore.DoBackup
+                        ' writes it), for example "D:\Bak\|sirPOS". A value with three or more
                         ' parts leaves both empty.
                         Dim pa() As String = szBacFolder.Split("|")
                         If (pa.Length = 1) Then
-                            szPwd = pa(0)
+                            szDBBackupFolder = pa(0)
                         ElseIf (pa.Length = 2) Then
-                            szPwd = pa(0)
-                            szDesc = pa(1)
+                            szDBBackupFolder = pa(0)
+                            szDBName = pa(1)
                         End If
                     End If
-                    clsSqlBacRes.Backup(szPwd, ownerPnt, bav2, szDesc)
+                    clsSqlBacRes.Backup(szDBBackupFolder, ownerPnt, bav2, szDBName)
                     Exit Sub
                 ElseIf (parsArgs(ni).ToLower = "-backup") Then
-                    ' This form takes exactly two arguments, "-backup password", and the password
-                    ' is always read from index 2.
+                    ' This form takes exactly two arguments, "-backup folder", and the backup
+                    ' folder is always read from index 2.
                     If parsArgs.Length <> 3 Then
                         ShowCmdMsg()
                         Exit Sub
                     End If
-                    Dim sPwd As String = ""
-                    sPwd = parsArgs(2)
-                    clsSQLBackupRestore.DoBackup("", sPwd)
+                    Dim szBackupFolder As String = ""
+                    szBackupFolder = parsArgs(2)
+                    clsSQLBackupRestore.DoBackup("", szBackupFolder)
                     Exit Sub
                 ElseIf (parsArgs(ni).ToLower = "-restore") Then
                     clsSQLBackupRestore.StartupRestore("", "")
                     Exit Sub
                 ElseIf (parsArgs(ni).ToLower = "-runrestore") Then
-                    Dim szPwd As String = ""
-                    Dim szBacFolder As String = ""
+                    Dim szDBBackupFolder As String = ""
+                    Dim szDBName As String = ""
                     Dim bav As Boolean = True
                     For ii As Integer = ni + 1 To parsArgs.Length - 1 Step 1
                         If (parsArgs(ii).ToLower = "-folder") Then
@@ -183,14 +183,15 @@ Module mdMain
                             sFolder = sFolder.Replace("""", "")
                             sFolder = sFolder.Replace("'", "")
                             If (sFolder <> "") Then
-                                ' The -folder value here is "password|folder"; one part sets only
-                                ' the password, and three or more parts set neither.
+                                ' The -folder value here is "backup file|database" (as
+                                ' clsSQLBackupRestore.StartupRestore writes it); one part sets only
+                                ' the file, and three or more parts set neither.
                                 Dim pa() As String = sFolder.Split("|")
                                 If (pa.Length = 1) Then
-                                    szPwd = pa(0)
+                                    szDBBackupFolder = pa(0)
                                 ElseIf (pa.Length = 2) Then
-                                    szPwd = pa(0)
-                                    szBacFolder = pa(1)
+                                    szDBBackupFolder = pa(0)
+                                    szDBName = pa(1)
                                 End If
                             End If
                             bav = False
@@ -198,7 +199,7 @@ Module mdMain
                     Next
 
                     Dim clsSqlBacRes As New clsSQLBackupRestore
-                    clsSqlBacRes.Restore(szPwd, szBacFolder, bav)
+                    clsSqlBacRes.Restore(szDBBackupFolder, szDBName, bav)
                     Exit Sub
                 ElseIf (parsArgs(ni).ToLower.Trim = "-restartsvc") Then
                     ' A restart counts as successful only if the service reports Running

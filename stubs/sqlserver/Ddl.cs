@@ -738,7 +738,8 @@ DROP TABLE temp.__cap_ins; DROP TABLE temp.__cap_del;");
     {
         var d = devs.FirstOrDefault() ?? throw new SqlErr(3206, 16, "No entry in sysdevices for backup device. Update sysdevices and rerun statement.");
         if (d.PhysicalDevice == null) throw new SqlErr(3206, 16, $"No entry in sysdevices for backup device '{d.LogicalDevice?.Value}'. Update sysdevices and rerun statement.");
-        return Convert.ToString(eval(d.PhysicalDevice));
+        // a Windows path from the client (backslashes) names the same file here
+        return Convert.ToString(eval(d.PhysicalDevice)).Replace('\\', Path.DirectorySeparatorChar);
     }
 
     string DbNameOf(IdentifierOrValueExpression n) => n.Identifier?.Value ?? Convert.ToString(Eval(n.ValueExpression).Item1);
