@@ -135,6 +135,8 @@ Public Class ServicesFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         ServicePointManager.ServerCertificateValidationCallback = Nothing
+        ' A display port left set would have later login screens look for the display that is gone.
+        If _oSql IsNot Nothing Then _oSql.SetMachineSetting("VFDport", "")
         For Each p As Process In _lstProc
             If Not p.HasExited Then p.Kill()
             p.WaitForExit()
