@@ -30,8 +30,9 @@ namespace torvaBex
 
         /// <summary>
         /// Appends T-SQL that sets szVar to the TDocName id of a text, adding the text to TDocName
-        /// when it is new. bRaw passes oValue as a T-SQL expression (an @variable); a value that is
-        /// DBNull or Nothing sets szVar to NULL.
+        /// when it is new, numbered by the doc-name counter (TDocPrefix docid 28) that the time
+        /// attendance also numbers its names by. bRaw passes oValue as a T-SQL expression (an
+        /// @variable); a value that is DBNull or Nothing sets szVar to NULL.
         /// </summary>
         public static void SQLGetDocName(ref string szSQL, string szVar, object oValue = null, bool bRaw = false)
         {
@@ -48,7 +49,9 @@ namespace torvaBex
             var sb = new StringBuilder();
             sb.AppendLine(" SET " + szVar + "=(SELECT TOP 1 docnameid FROM TDocName WHERE bchid=" + nBchid + " AND docName=" + szText + " ORDER BY docnameid) ");
             sb.AppendLine(" IF " + szVar + " IS NULL BEGIN ");
-            sb.AppendLine("  SET " + szVar + "=(SELECT ISNULL(MAX(docnameid),0)+1 FROM TDocName WHERE bchid=" + nBchid + ") ");
+            sb.AppendLine("  SET " + szVar + "=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=" + nBchid + ")+1,0) ");
+            sb.AppendLine("  IF " + szVar + "=0 SET " + szVar + "=(SELECT ISNULL(MAX(docnameid),0)+1 FROM TDocName WHERE bchid=" + nBchid + ") ");
+            sb.AppendLine("  UPDATE TDocPrefix SET docHdrLastId=" + szVar + " WHERE docid=28 AND bchid=" + nBchid + " ");
             sb.AppendLine("  INSERT INTO TDocName (docnameid, bchid, docName, docSyncFlag) VALUES (" + szVar + ", " + nBchid + ", " + szText + ", 0) ");
             sb.AppendLine(" END ");
             szSQL += sb.ToString();

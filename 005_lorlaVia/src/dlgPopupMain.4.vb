@@ -31,6 +31,45 @@ Partial Public Class dlgPopupMain
     End Function
 
 #Region "Table"
+    Private Sub btMoveTbl_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btMoveTbl.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoTableCtrl(frmOrder_TableCreate.enumTableSelType.TypeMove, False)
+    End Sub
+
+    Private Sub btJoinTbl_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btJoinTbl.ClickButtonArea, btGroupTbl.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoTableCtrl(frmOrder_TableCreate.enumTableSelType.TypeJoin, False)
+    End Sub
+
+    Private Sub btSplitTbl_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btSplitTbl.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoTableCtrl(frmOrder_TableCreate.enumTableSelType.TypeSplitOrCopyItem, False)
+    End Sub
+
+    Private Sub btCopyTblItem_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btCopyTblItem.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoTableCtrl(frmOrder_TableCreate.enumTableSelType.TypeSplitOrCopyItem, True)
+    End Sub
+
+    Private Sub btTblRefNo_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btTblRefNo.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoTblRefNo()
+    End Sub
+
+    Private Sub btQueueNo_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btQueueNo.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoQueueNo()
+    End Sub
+
+    Private Sub btEOderList_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btEOderList.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then
+            _fFnbParent.DoEOrderList()
+        Else
+            Dim f As New frmEOrder_OrderListing
+            f.ShowDialog(_fRtlParent)
+        End If
+    End Sub
 #End Region
 
 #Region "Finance"
@@ -104,6 +143,20 @@ Partial Public Class dlgPopupMain
 #End Region
 
 #Region "Delete / Bill / Cash"
+    Private Sub btCancelAll_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btCancelAll.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then
+            _fFnbParent.DoCancelAll()
+        ElseIf _fRtlParent IsNot Nothing Then
+            If dlgMsgBox.ShowMsg(_fRtlParent, mdTools.mdGetLangString("Global", "ClearOrder", "Clear this order?"), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then _fRtlParent.HoldBillClear()
+        End If
+    End Sub
+
+    Private Sub btMultiTableBill_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btMultiTableBill.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoMultiTableBill()
+    End Sub
+
     Private Sub btSplitBill_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btSplitBill.ClickButtonArea
         DoCash(enumBillType.SplitBill)
     End Sub
@@ -169,6 +222,29 @@ Partial Public Class dlgPopupMain
         ElseIf _fRtlParent IsNot Nothing Then
             _fRtlParent.DoCust()
         End If
+    End Sub
+
+    Private Sub btOpenItem_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btOpenItem.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then
+            _fFnbParent.DoOpenItem()
+        ElseIf _fRtlParent IsNot Nothing Then
+            _fRtlParent.DoOpenItem()
+        End If
+    End Sub
+
+    Private Sub btStoItmFind_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btStoItmFind.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then
+            _fFnbParent.DoFindItem()
+        ElseIf _fRtlParent IsNot Nothing Then
+            _fRtlParent.DoFindItem()
+        End If
+    End Sub
+
+    Private Sub btPax_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btPax.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoPax()
     End Sub
 
     Private Sub btNewStoDpst_Click(Sender As Object, e As EventArgs) Handles btNewStoDpst.Click
@@ -250,11 +326,15 @@ Partial Public Class dlgPopupMain
         dlg.ShowDialog(f)
     End Sub
 
-    ''' <summary>SMS top-up: a deposit (or payment) on a customer's account, in the customer payment dialog.</summary>
+    ''' <summary>SMS top-up of the order's customer's deposit balance.</summary>
     Private Sub btTopUpSms_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btTopUpSms.ClickButtonArea
-        Dim f As Form = BeginJob()
-        Dim dlg As New dlgCstPym
-        dlg.ShowDialog(f)
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoTopUpSms()
+    End Sub
+
+    Private Sub btMember_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btMember.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoMember()
     End Sub
 
     Private Sub btScnScreen_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btScnScreen.ClickButtonArea
@@ -264,6 +344,10 @@ Partial Public Class dlgPopupMain
         _gfDualScreen.Visible = Not _gfDualScreen.Visible
     End Sub
 
+    Private Sub btCoupon_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btCoupon.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoCoupon()
+    End Sub
 #End Region
 
 #Region "Report"
@@ -323,6 +407,54 @@ Partial Public Class dlgPopupMain
 #End Region
 
 #Region "Discount / tax"
+    Private Sub btDiscountButton_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btDiscountButton.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then
+            _fFnbParent.DoDiscountSelect()
+        ElseIf _fRtlParent IsNot Nothing Then
+            _fRtlParent.DoDiscountSelect()
+        End If
+    End Sub
+
+    Private Sub btPriceOverride_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btPriceOverride.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then
+            _fFnbParent.DoPriceOverride()
+        ElseIf _fRtlParent IsNot Nothing Then
+            _fRtlParent.DoPriceOverride()
+        End If
+    End Sub
+
+    Private Sub btFinalPrice_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btFinalPrice.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then
+            _fFnbParent.DoFinalPrice()
+        ElseIf _fRtlParent IsNot Nothing Then
+            _fRtlParent.DoFinalPrice()
+        End If
+    End Sub
+
+    Private Sub btSvcTax_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btSvcTax.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoSvcTax()
+    End Sub
+
+    Private Sub btGovTax_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btGovTax.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoGovTax()
+    End Sub
+
+    ''' <summary>Items of an earlier receipt returned (a void of those lines with the new sale).</summary>
+    Private Sub btReturnItem_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btReturnItem.ClickButtonArea
+        BeginJob()
+        If _fRtlParent IsNot Nothing Then _fRtlParent.DoReturnItem()
+    End Sub
+
+    Private Sub btRdmPsv_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btRdmPsv.ClickButtonArea
+        BeginJob()
+        If _fFnbParent IsNot Nothing Then _fFnbParent.DoRdmPsv()
+    End Sub
+
     Private Sub btLastTnsRdmPsv_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btLastTnsRdmPsv.ClickButtonArea
         Dim f As Form = BeginJob()
         Dim frm As New frmMbRdmPsvLastTns
