@@ -17,8 +17,8 @@ Public Class clsMbCom
         Dim nL As Integer
 
         ss = System.Windows.Forms.Application.CommonAppDataPath
-        nL = ss.LastIndexOf("\")
-        ss = ss.Substring(0, nL) + "\1.0.0.0"
+        nL = ss.LastIndexOf(Path.DirectorySeparatorChar)
+        ss = ss.Substring(0, nL + 1) + "1.0.0.0"
         If Not System.IO.Directory.Exists(ss) Then
             System.IO.Directory.CreateDirectory(ss)
         End If

@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 ''' The member receipts: every sale that printed a member code carries it in
 ''' TTrnHdr.trnhdrMbUniqueKey. Run sends the receipts not sent yet to the member service
 ''' (MMMchtTrnRcp), so that a member who scans the receipt gets its points there; the last receipt
-''' sent is kept in the machine setting "MbUploadLastTrnhdrid" (registry).
+''' sent is kept in the user setting "MbUploadLastTrnhdrid" (registry).
 ''' </summary>
 Public Class clsMbUploadRcpTrn
 
@@ -50,7 +50,7 @@ Public Class clsMbUploadRcpTrn
         Dim szMchtCode As String = clsMbCom.GetMchtCode()
         If szMchtCode = "" Then Exit Sub
 
-        Dim nLastId As Integer = CInt(mdUtil.mdVal(mdRegistry.mdRegGetLocalMachineString("MbUploadLastTrnhdrid", "0")))
+        Dim nLastId As Integer = CInt(mdUtil.mdVal(mdRegistry.mdRegGetString("MbUploadLastTrnhdrid", "0")))
         Dim dt As New DataTable
         Using cn As New SqlConnection(mdConst.mdGetSQLConnectString(False))
             cn.Open()

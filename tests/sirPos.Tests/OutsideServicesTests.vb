@@ -114,14 +114,22 @@ Public Class OutsideServicesTests
 
     <Fact>
     Public Sub MemberTransactionsListTheScannedReceipt()
-        ' Receipt R000501 goes to the member service as clsMbUploadRcpTrn sends it: its member key
-        ' and its code made with the machine's QR code key. (clsMbUploadRcpTrn.Run itself reads the
-        ' merchant code through clsMbCom's INI file, which needs kernel32 and a Windows path.)
-        Dim svc As New MemberWebSvc.Service1 With {.Url = mdGetMemberWebSvcURL("")}
-        Dim szCode As String = clsQRCode.GenEncryptCode("M001", "R000501", 501, 25.4D, Now, 0, 25D, 0)
-        Assert.Equal("ok", svc.MMMchtTrnRcp(mdTools.mdGetVersion(), "M001", clsHWUniqueCode.GetHash, "4242424242", szCode))
+        ' Receipt R000501 of a member, as the sale saves it, and the member merchant code in the member
+        ' settings; the sale screen's clock tick sends what is not sent yet (in the background).
+        Exec("INSERT INTO TTrnHdr(trnhdrid,bchid,trnhdrRcpStr,trnhdrRoundAmt,trnhdrPointPrice,trnhdrCreateDate,trnhdrMbUniqueKey) " &
+             "VALUES(501,0,N'R000501',25.4,25,GETDATE(),N'4242424242')")
+        clsMbCom.SetMchtCode("M001")
+        mdRegSetString("MbUploadLastTrnhdrid", "0")
+        clsMbUploadRcpTrn.Run()
+        For i As Integer = 1 To 100
+            If mdRegGetString("MbUploadLastTrnhdrid") = "501" Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        clsMbCom.SetMchtCode("")
+        Assert.Equal("501", mdRegGetString("MbUploadLastTrnhdrid"))
 
         ' The member names himself and scans the receipt's code with the phone.
+        Dim svc As New MemberWebSvc.Service1 With {.Url = mdGetMemberWebSvcURL("")}
         Assert.Equal("ok", svc.MMUpdateProfile("1", "60123456789", "ALI"))
         Assert.Equal("ok|25", svc.MMScanQRCode("1", "phone", "4242424242", "60123456789", "", "", ""))
 
