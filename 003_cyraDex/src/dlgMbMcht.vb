@@ -29,8 +29,13 @@ Public Class dlgMbMcht
 
         Select Case _DialogType
             Case enumDialogType.TypeRdmItem
-                Dim ds As DataSet = NewSvc().MMRdmInfoGetList(mdTools.mdGetVersion(), clsCommon.GetMchtCode())
-                If ds IsNot Nothing AndAlso ds.Tables.Count > 0 Then _dsRdm.Tables(0).Merge(ds.Tables(0), False, MissingSchemaAction.Ignore)
+                Try
+                    Dim ds As DataSet = NewSvc().MMRdmInfoGetList(mdTools.mdGetVersion(), clsCommon.GetMchtCode())
+                    If ds IsNot Nothing AndAlso ds.Tables.Count > 0 Then _dsRdm.Tables(0).Merge(ds.Tables(0), False, MissingSchemaAction.Ignore)
+                Catch ex As Exception
+                    clsCommon.LogException("dlgMbMcht.MMRdmInfoGetList : ", ex, "")
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                End Try
                 _dsRdm.AcceptChanges()
                 dgLV.DataSource = _dsRdm.Tables(0)
                 dgLV.Columns("mchtrdminfid").Visible = False
