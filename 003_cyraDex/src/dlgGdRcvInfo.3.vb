@@ -422,10 +422,9 @@ Partial Public Class dlgGdRcvInfo
 
         Dim lcview As DataView
         lcview = New DataView(lcdtList)
-        dgLV.DataSource = lcview
 
 
-        ' Columns are added after the view is bound while AutoGenerateColumns is still on, so the
+        ' The view is bound once its columns exist while AutoGenerateColumns is still on, so the
         ' grid creates one column per field. The name lookups below rely on those columns
         ' existing, and turning generation off afterwards keeps them and stops the grid from
         ' rebuilding its column set.
@@ -448,6 +447,7 @@ Partial Public Class dlgGdRcvInfo
         lcdtList.Columns.Add("gdRcvdtlGSTLineAmt", Type.GetType("System.Decimal"))
         lcdtList.Columns.Add("gdRcvdtlGSTAmt", Type.GetType("System.Decimal"))
         lcdtList.Columns.Add("gdRcvdtlLineAmt", Type.GetType("System.Decimal"))
+        dgLV.DataSource = lcview
 
         dgLV.AutoGenerateColumns = False
 

@@ -111,7 +111,6 @@ Public Class dlgSprInfo
         szSQL &= " begin transaction " & vbCrLf
         If _id = 0 Then
             szSQL &= " select @cstsprid=(ISNULL((Select max(cstsprid) From TCstSpr),0))+1 " & vbCrLf
-            mdDBUtil.mdDBInstString(szFields, szValues, "gstaccid", 0, szSet, False)
             mdDBUtil.mdDBInstString(szFields, szValues, "cstsprid", "@cstsprid", szSet, True)
             For Each nBchid As Integer In lstBch
                 Dim szF As String = szFields

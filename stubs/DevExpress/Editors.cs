@@ -607,11 +607,13 @@ namespace DevExpress.XtraEditors
 
     public class SplitterControl : Splitter { }
 
-    public class CheckedListBoxControl : CheckedListBox
+    public class CheckedListBoxControl : CheckedListBox, System.ComponentModel.ISupportInitialize
     {
         public CheckedListBoxControl() { CheckOnClick = true; Items = new CheckedListBoxControlItems(this); }
         public int ItemCount => base.Items.Count;
         public new CheckedListBoxControlItems Items { get; }
+        public void BeginInit() { }
+        public void EndInit() { }
     }
 
     /// <summary>The list's items; Add takes the check state too.</summary>

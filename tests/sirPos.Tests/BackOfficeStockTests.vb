@@ -1,0 +1,211 @@
+Imports System.Reflection
+Imports cyraDex
+Imports sirPosSvc
+
+' The jobs of the back office's stock control and menu/stock item screens, each opened as the menu
+' opens it, filled as a user would and checked in the database.
+<Collection("SQL Server")>
+Public Class BackOfficeStockTests
+    Implements IDisposable
+
+    Private Shared s_bCreated As Boolean
+
+    Public Sub New(ByVal oSql As SqlServerFixture)
+        oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
+        gszDBName = "stotest"
+        If Not s_bCreated Then
+            oSql.CreateDatabase("stotest")
+            ' The shop's settings (Program Control, Advance Setting): retail with inventory, the
+            ' offline pro package with UOM, BOM and stock deposit, costs by moving average.
+            V("UPDATE TCommon SET comInt32=" & enumStartUpType.POS_RetailBarcode & " WHERE comid=43 " &
+              "UPDATE TCommon SET comInt32=" & (enumModuleType.PkgOfflinePro Or enumModuleType.UOM Or enumModuleType.BOM Or enumModuleType.StockDeposit) & " WHERE comid=53 " &
+              "UPDATE TCommon SET comInt32=" & enumCalCostType.MovingAvgCost & " WHERE comid=103 SELECT 1")
+        End If
+        s_bCreated = True
+        clsPkgCtrl.SetModuleStartupType()
+        Assert.True(mdLogon.DoLogonUserid("1"))
+        fMain = New frmMain
+        fMain.Show()
+    End Sub
+
+    ' Clicks a menu item of the main window and gives the list it opens.
+    Private Shared Function Menu(Of T As Form)(ByVal item As ToolStripMenuItem) As T
+        item.PerformClick()
+        Application.DoEvents()
+        Return fMain.MdiChildren.OfType(Of T).Single()
+    End Function
+
+    Private Shared ReadOnly Property Main As frmMain
+        Get
+            Return CType(fMain, frmMain)
+        End Get
+    End Property
+
+    Private Shared Function Q(ByVal szSQL As String) As DataTable
+        Dim dt As New DataTable
+        Assert.True(mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing))
+        Return dt
+    End Function
+
+    Private Shared Function V(ByVal szSQL As String) As Object
+        Return Q(szSQL).Rows(0)(0)
+    End Function
+
+    ' Presses a button of a modal window from its message loop, so that the windows it opens are answered too.
+    Private Shared Function Press(ByVal b As Button) As DialogResult
+        Return Later(b.FindForm(), AddressOf b.PerformClick)
+    End Function
+
+    ' Does what a user does in a modal window, from its message loop.
+    Private Shared Function Later(ByVal f As Form, ByVal steps As Action) As DialogResult
+        f.BeginInvoke(steps)
+        Return DialogResult.None
+    End Function
+
+    ' Answers the modal windows of a job: each dialog type gets the user's input from its filler, a
+    ' message box Yes; the messages are kept in Msgs.
+    Private Class User
+        Inherits ModalAnswerer
+        Public ReadOnly Msgs As New List(Of String)
+        Private ReadOnly _fill As New Dictionary(Of Type, Func(Of Form, DialogResult))
+
+        Public Sub New()
+            Answer = Function(f)
+                         If IsMessageBox(f) Then
+                             Msgs.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)))
+                             Return DialogResult.Yes
+                         End If
+                         Dim fill As Func(Of Form, DialogResult) = Nothing
+                         If _fill.TryGetValue(f.GetType(), fill) Then Return fill(f)
+                         Return DialogResult.Cancel
+                     End Function
+        End Sub
+
+        Public Sub [On](Of T As Form)(ByVal fill As Func(Of T, DialogResult))
+            _fill(GetType(T)) = Function(f) fill(CType(f, T))
+        End Sub
+    End Class
+
+    ' A stock item as the stock list's Add makes it, with its opening quantity at a cost.
+    Private Shared Function NewStockItem(ByVal szName As String, ByVal szCat As String, ByVal decQty As Decimal, ByVal decCost As Decimal) As Integer
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainStockControlStockItems)
+        Using u As New User
+            u.On(Of dlgStoItmInfo)(Function(d)
+                                       d.txtName.Text = szName
+                                       d.cbCat.Focus()
+                                       d.cbCat.Text = szCat
+                                       d.txtQtyInStore.Focus()
+                                       d.txtQtyInStore.Text = decQty.ToString()
+                                       d.txtCostPrice.Text = decCost.ToString()
+                                       d.txtSellPrice.Text = (decCost * 2).ToString()
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            fList.btAdd.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        fList.Close()
+        Return CInt(V("SELECT stoitmid FROM TStoItmAcc WHERE stoitmName=N'" & szName & "'"))
+    End Function
+
+    Private Shared Function NewSupplier(ByVal szName As String) As Integer
+        Dim fList = Menu(Of frmSprList)(Main.MnMainStockControlSupplier)
+        Using u As New User
+            u.On(Of dlgSprInfo)(Function(d)
+                                    d.txtName.Text = szName
+                                    d.txtTel.Text = "03-1234"
+                                    Return Press(d.OK_Button)
+                                End Function)
+            fList.btAdd.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        fList.Close()
+        Return CInt(V("SELECT cstsprid FROM TCstSpr WHERE cstsprName=N'" & szName & "'"))
+    End Function
+
+    Private Shared Function Qty(ByVal nStoitmid As Integer) As Decimal
+        Return CDec(V("SELECT ISNULL(SUM(StoTransQty),0) FROM TStoTrans WHERE stoitmid=" & nStoitmid))
+    End Function
+
+    Private Shared Function MvAvg(ByVal nStoitmid As Integer) As Decimal
+        Return CDec(V("SELECT stoitmMvAvg FROM TStoItmMvg WHERE stoitmid=" & nStoitmid))
+    End Function
+
+    <Fact>
+    Public Sub StockItemAddedThroughTheListSavesItsOpeningStock()
+        Dim id = NewStockItem("SUGAR", "DRY", 10, 2.5D)
+        Assert.Equal(10D, Qty(id))
+        Assert.Equal(2.5D, MvAvg(id))
+        Assert.Equal("DRY", V("SELECT stoitmCatName FROM VStoItmAcc WHERE stoitmid=" & id))
+    End Sub
+
+    <Fact>
+    Public Sub SupplierIsAddedEditedAndDeletedFromItsList()
+        Dim id = NewSupplier("ACME")
+        Assert.Equal("03-1234", V("SELECT cstsprTel FROM TCstSpr WHERE cstsprid=" & id))
+        Dim fList = Menu(Of frmSprList)(Main.MnMainStockControlSupplier)
+        Using u As New User
+            u.On(Of dlgSprInfo)(Function(d)
+                                    d.txtTel.Text = "04-555"
+                                    Return Press(d.OK_Button)
+                                End Function)
+            Pick(fList.gvList, "cstsprid", id)
+            fList.btEdit.PerformClick()
+            Assert.Equal("04-555", V("SELECT cstsprTel FROM TCstSpr WHERE cstsprid=" & id))
+            fList.btDel.PerformClick()
+            Assert.Single(u.Msgs)
+        End Using
+        Assert.Equal(0, V("SELECT COUNT(*) FROM TCstSpr WHERE cstsprid=" & id))
+    End Sub
+
+    <Fact>
+    Public Sub GoodsReceivedRaiseStockAndMovingAverageAndTakeTheNextDocumentNumber()
+        V("UPDATE TDocPrefix SET docPrefix=N'GR', docRunningNo=41 WHERE docid=" & enumDocID.DocIDGoodRecv & " SELECT 1")
+        Dim nSpr = NewSupplier("FARM")
+        Dim id = NewStockItem("FLOUR", "DRY", 10, 2.5D)
+        Dim fList = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Using u As New User
+            u.On(Of dlgItmListSel)(Function(d)
+                                       d.txtSearch.Text = "FLOUR"
+                                       d.btSch.PerformClick()
+                                       d.dgLV.Rows(0).Selected = True
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            u.On(Of dlgGdRcvInfo)(Function(d) Later(d, Sub()
+                                                           d.sluSpr.EditValue = nSpr
+                                                           d.txtInvNo.Text = "INV-7"
+                                                           d.btItmAdd.PerformClick()
+                                                           TypeCell(d.dgLV, 0, "gdRcvdtlQty", "5")
+                                                           TypeCell(d.dgLV, 0, "gdRcvdtlUnitAmt", "4")
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            fList.btAddRecv.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(15D, Qty(id))
+        Assert.Equal(3D, MvAvg(id))
+        Dim hdr = Q("SELECT * FROM TGdRcvHdr").Rows(0)
+        Assert.Equal("GR000042", hdr("gdRcvhdrRcpStr"))
+        Assert.Equal(20D, CDec(hdr("gdRcvhdrAmt")))
+        Assert.Equal(42, V("SELECT docRunningNo FROM TDocPrefix WHERE docid=" & enumDocID.DocIDGoodRecv))
+        Assert.Equal(1, fList.gvList.DataRowCount)
+    End Sub
+
+    ' Clicks the row of a list whose field holds the value.
+    Private Shared Sub Pick(ByVal gv As DevExpress.XtraGrid.Views.Grid.GridView, ByVal szField As String, ByVal oValue As Object)
+        Dim h = Enumerable.Range(0, gv.DataRowCount).First(Function(i) Equals(gv.GetRowCellValue(i, szField), oValue))
+        gv.FocusedRowHandle = h
+    End Sub
+
+    ' Types a value into a grid cell and leaves it, as a user does.
+    Private Shared Sub TypeCell(ByVal g As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
+        g.CurrentCell = g.Rows(nRow).Cells(szCol)
+        g.BeginEdit(True)
+        g.EditingControl.Text = szValue
+        g.EndEdit()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        fMain.Close()
+        fMain.Dispose()
+    End Sub
+End Class
