@@ -174,7 +174,19 @@ sealed partial class Session
         TableDef def;
         string alias, from = null;
         var where = new List<string>();
-        if (spec.FromClause != null)
+        if (SelfDerived(spec) is QuerySpecification self)
+        {
+            // UPDATE t SET ... FROM (SELECT ... FROM t) t: the derived table is the target's own rows
+            // (with computed columns such as ROW_NUMBER()), matched to them by rowid.
+            def = Target(spec.Target, out alias);
+            var q = Query(self, null);
+            var dcols = string.Join(", ", q.Cols.Select(c => Qn(c.Alias) + " AS " + Qn(c.Name)));
+            sc.Srcs.Add(new Src { Name = alias, Cols = q.Cols.Select(c => (c.Name, c.T)).ToList() });
+            from = $"(SELECT \"__rid\", {dcols} FROM (SELECT rowid AS \"__rid\", {q.Sql.Substring(7)})) AS {Qn(alias)}";
+            where.Add($"{Qn(alias)}.\"__rid\" = \"__t\".rowid");
+            alias = "__t";
+        }
+        else if (spec.FromClause != null)
         {
             (def, alias, from) = FromWithoutTarget(spec.Target, spec.FromClause, sc, where);
         }
@@ -210,6 +222,13 @@ sealed partial class Session
         Done(0, Tds.CmdUpdate, n);
         EndCapture(def, cap);
     }
+
+    static QuerySpecification SelfDerived(UpdateSpecification spec) =>
+        spec.Target is NamedTableReference tn && spec.FromClause?.TableReferences.Count == 1 && spec.FromClause.TableReferences[0] is QueryDerivedTable d
+        && d.Columns.Count == 0 && d.Alias.Value.Equals(tn.SchemaObject.BaseIdentifier.Value, StringComparison.OrdinalIgnoreCase)
+        && d.QueryExpression is QuerySpecification qs && qs.UniqueRowFilter != UniqueRowFilter.Distinct && qs.GroupByClause == null && qs.TopRowFilter == null
+        && qs.FromClause?.TableReferences.Count == 1 && qs.FromClause.TableReferences[0] is NamedTableReference n
+        && n.SchemaObject.BaseIdentifier.Value.Equals(tn.SchemaObject.BaseIdentifier.Value, StringComparison.OrdinalIgnoreCase) ? qs : null;
 
     // UPDATE t ... FROM T t JOIN U ON ...: the target leaves the FROM list, its join condition goes to WHERE.
     (TableDef, string, string) FromWithoutTarget(TableReference target, FromClause f, Scope sc, List<string> where)

@@ -1,0 +1,256 @@
+Imports System.IO
+Imports System.Reflection
+Imports cyraDex
+Imports sirPosSvc
+
+' What the back-office job tests share: one database of sales made at the counter (a cash session with
+' a cash sale, closed and ended for the day), the back office signed in as the administrator, and the
+' ways a user drives a screen (open it as the menu does, fill its controls, press its buttons, answer
+' the windows it opens).
+Public MustInherit Class BackOfficeJobTests
+    Implements IDisposable
+
+    Private Shared s_bCreated As Boolean
+    Protected Shared ReadOnly Today0 As Date = Today
+
+    Public Sub New(ByVal oSql As SqlServerFixture)
+        oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
+        Dim bNew As Boolean = Not s_bCreated
+        s_bCreated = True
+        If bNew Then oSql.CreateDatabase("saletest")
+        gszDBName = "saletest"
+        clsPkgCtrl.SetModuleStartupType()
+        Assert.True(mdLogon.DoLogonUserid("1"))
+        If fMain Is Nothing OrElse fMain.IsDisposed Then
+            fMain = New Form With {.IsMdiContainer = True}
+            fMain.Show()
+        End If
+        If bNew Then Seed()
+    End Sub
+
+    ''' <summary>
+    ''' A customer ALICE (cstid 2), a stock item PEN (5.00, cost 2.00, SST 10%), and at the counter:
+    ''' cash opened with 100, receipt R000001 to ALICE of 2 PEN paid 10.00 cash, cash closed with 110
+    ''' and the day ended.
+    ''' </summary>
+    Private Shared Sub Seed()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstTel,cstActive,cstType,cstDateCreated) VALUES(2,0,0,N'ALICE',N'ALICE',N'0123',1,0,GETDATE())")
+        Exec("UPDATE TSSTAcc SET sstaccPercent=10 WHERE sstaccid=3")
+        Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,sstaccid,stoitmActive,stoitmCode,stoitmName,stoitmPrice,stoitmCostPrice,stoitmMvAvg,stoitmUnitID,stoitmUnit,stoitmIndex,stoitmType,stoitmCanSell) " &
+             "VALUES(1,0,1,3,1,N'P1',N'PEN',5,2,2,1,N'UNIT',1,0,1)")
+        Exec("INSERT INTO TStoItmMvg(bchid,stoitmid,stoitmCostPrice,stoitmMvAvg) VALUES(0,1,2,2)")
+        Dim oChr As New clsChrCtrl
+        Assert.True(oChr.SaveOpen(fMain, 100D, "", Nothing, enumChrType.TypeOpen, "", ""))
+        Dim s As String = " declare @u int, @i int, @m int " & vbCrLf
+        clsDBExec.SQLGetDocName(s, "@u", "Admin", False)
+        clsDBExec.SQLGetDocName(s, "@i", "PEN", False)
+        clsDBExec.SQLGetDocName(s, "@m", clsCommon.GetCashierMachineName(""), False)
+        s &= " INSERT INTO TTrnHdr(trnhdrid,bchid,cstid,trnhdrType,trnhdrRcpPrfx,trnhdrRcpid,trnhdrRcpStr,trnhdrDateTrans,trnhdrCreateDate,trnhdrCreateDateTime,trnhdrCreateUserDocid,trnhdrBillUserDocid,trnhdrMachineNameid," &
+             " trnhdrGrossAmt,trnhdrTotalAmt,trnhdrRoundAmt,trnhdrRounding,trnhdrTaxFee,trnhdrServiceFee,trnhdrCost,trnhdrProfit,trnhdrPymRecvAmt,trnhdrPymChgAmt,trnhdrPymType,trnknkoffid)" &
+             " VALUES(1,0,2,1,N'R',1,N'R000001',CAST(GETDATE() AS date),GETDATE(),GETDATE(),@u,@u,@m,10,10,10,0,0,0,4,6,10,0,1,0) " &
+             " INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,stoitmid,ktnid,trndtlIndex,trndtlLineType,trndtlDesp1id,trndtlRcpNameid,trndtlQty,trndtlPrice,trndtlLineAmt,trndtlRcpLineAmt,trndtlCost,trndtlCommission,trndtlGSTAmt,trndtlGSTPercent,trndtlOrderTime,trndtlOrderByUserDocid)" &
+             " VALUES(1,1,0,1,1,1,2,@i,@i,2,5,10,10,4,0.5,0,0,GETDATE(),@u) " &
+             " INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymCreateDate,trnpymType) VALUES(0,1,1,10,GETDATE(),1) "
+        Exec(s)
+        Assert.True(oChr.SaveOpen(fMain, 110D, "", Nothing, enumChrType.TypeClose, "", ""))
+        Exec("INSERT INTO TChrTrn(bchid,chrtrnBatch,chrtrnType,chrtrnAmount,chrtrnCreateTime,chrtrnLasttrnhdrid,chrtrnMachineNameid,chrtrnUserName,chrtrnSyncFlag) " &
+             "SELECT bchid,chrtrnBatch,6,0,GETDATE(),chrtrnLasttrnhdrid,chrtrnMachineNameid,chrtrnUserName,0 FROM TChrTrn WHERE chrtrnType=2")
+    End Sub
+
+    Protected Shared Sub Exec(ByVal szSQL As String)
+        Using db As New clsSQLConn(mdGetSQLConnectString(False))
+            db.ExecString(szSQL)
+        End Using
+    End Sub
+
+    Protected Shared Function Q(ByVal szSQL As String) As DataTable
+        Dim dt As New DataTable
+        Assert.True(mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing))
+        Return dt
+    End Function
+
+    Protected Shared Function V(ByVal szSQL As String) As Object
+        Return Q(szSQL).Rows(0)(0)
+    End Function
+
+    ''' <summary>Opens an MDI list as frmMain's menu item does (setup sets what the item sets first).</summary>
+    Protected Shared Function Mdi(Of T As {Form, New})(Optional ByVal setup As Action(Of T) = Nothing) As T
+        Dim f As New T
+        If setup IsNot Nothing Then setup(f)
+        mdUtil.mdMdiShow(f)
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>A control (or any field) of a form by its name.</summary>
+    Protected Shared Function Ctl(Of T)(ByVal f As Object, ByVal szName As String) As T
+        Const flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+        Dim fi As FieldInfo = f.GetType().GetField(szName, flags)
+        If fi IsNot Nothing Then Return CType(fi.GetValue(f), Object)
+        Return CType(f.GetType().GetProperty(szName, flags).GetValue(f), Object)
+    End Function
+
+    Protected Shared Sub Click(ByVal f As Object, ByVal szButton As String)
+        Dim b As Object = Ctl(Of Object)(f, szButton)
+        b.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The rows a list screen's grid (gcList) shows.</summary>
+    Protected Shared Function Grid(ByVal f As Object, Optional ByVal szGrid As String = "gcList") As DataTable
+        Dim o As Object = Ctl(Of Object)(f, szGrid).DataSource
+        If TypeOf o Is DataView Then Return CType(o, DataView).ToTable()
+        If TypeOf o Is BindingSource Then o = CType(o, BindingSource).List
+        If TypeOf o Is DataView Then Return CType(o, DataView).ToTable()
+        Return CType(o, DataTable)
+    End Function
+
+    ''' <summary>
+    ''' Answers a file dialog as a user would: types szPath as the file name and presses Save/Open.
+    ''' </summary>
+    Protected Shared Function AnswerFile(ByVal f As Form, ByVal szPath As String) As DialogResult
+        Dim all = AllControls(f)
+        Dim lbName As Label = all.OfType(Of Label).First(Function(l) l.Text.StartsWith("File name"))
+        Dim cbName As ComboBox = all.OfType(Of ComboBox).OrderBy(Function(c) Math.Abs(c.Top - lbName.Top)).First()
+        cbName.Text = szPath
+        all.OfType(Of Button).First(Function(b) b.Text.Contains("Save") OrElse b.Text.Contains("Open")).PerformClick()
+        Return f.DialogResult
+    End Function
+
+    ''' <summary>
+    ''' Answers the window that match picks when a step opens it while another answer is under way
+    ''' (a ModalAnswerer answers one window at a time); once.
+    ''' </summary>
+    Protected Shared Function WhenShown(ByVal match As Func(Of Form, Boolean), ByVal answer As Func(Of Form, DialogResult)) As IDisposable
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each w As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso match(x)).Take(1).ToList()
+                                    tm.Stop()
+                                    w.DialogResult = answer(w)
+                                    w.Close()
+                                Next
+                            End Sub
+        tm.Start()
+        Return tm
+    End Function
+
+    Protected Shared Function AllControls(ByVal c As Control) As List(Of Control)
+        Dim lst As New List(Of Control)
+        For Each ch As Control In c.Controls
+            lst.Add(ch)
+            lst.AddRange(AllControls(ch))
+        Next
+        Return lst
+    End Function
+
+    Protected Shared Function IsFileDialog(ByVal f As Form) As Boolean
+        Return AllControls(f).OfType(Of Label).Any(Function(l) l.Text.StartsWith("File name"))
+    End Function
+
+    Protected Shared Function TempFile(ByVal szExt As String) As String
+        Return Path.Combine(Path.GetTempPath(), "saletest-" & Guid.NewGuid().ToString("N") & szExt)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In fMain.MdiChildren
+            f.Close()
+        Next
+    End Sub
+End Class
+
+' The jobs of the sales report, invoicing and accounting screens.
+<Collection("SQL Server")>
+Public Class BackOfficeSalesTests
+    Inherits BackOfficeJobTests
+
+    Public Sub New(ByVal oSql As SqlServerFixture)
+        MyBase.New(oSql)
+    End Sub
+
+    ' The report bundle every list shares, on the daily sales summary: search, export to a file,
+    ' design a layout (kept in TXmlSto), print it (a preview of the report's data), manage (delete) it.
+    <Fact>
+    Public Sub DailySummaryReportSearchesExportsAndKeepsItsLayouts()
+        Dim f = Mdi(Of frmSalesDailySummaryReport)()
+        Click(f, "btSch")
+        Dim dt = Grid(f)
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(10D, CDec(dt.Rows(0)("trnhdrRoundAmt")))
+        Assert.Equal(10D, CDec(dt.Rows(0)("CASH")))
+
+        Dim szCsv = TempFile(".csv")
+        Using m As New ModalAnswerer
+            m.Answer = Function(w) If(IsFileDialog(w), AnswerFile(w, szCsv), DialogResult.Cancel)
+            Ctl(Of Object)(f, "cbExport").Text = "CSV"
+            Click(f, "btExport")
+        End Using
+        Assert.Contains("10.00", File.ReadAllText(szCsv))
+
+        Using m As New ModalAnswerer
+            ' The designer's Save asks for the layout's name.
+            m.Answer = Function(w)
+                           Using WhenShown(Function(d) TypeOf d Is dlgRptSaveAsName, Function(d)
+                                                                                       CType(d, dlgRptSaveAsName).txtName.Text = "Daily A"
+                                                                                       Return DialogResult.OK
+                                                                                   End Function)
+                               AllControls(w).OfType(Of ToolStrip).First().Items(0).PerformClick()
+                           End Using
+                           Return DialogResult.OK
+                       End Function
+            Click(f, "btReportDesign")
+        End Using
+        Assert.Equal("Daily A", V("SELECT xmlstoName FROM TXmlSto WHERE xmlstoType=" & CInt(clsXmlSto.enumXmlStoType.TypeRptDialySalesSummary)))
+
+        Click(f, "btReportPrint")
+        Dim fPreview = Application.OpenForms.Cast(Of Form).First(Function(w) w.GetType().Name = "ReportPreviewForm")
+        Dim dgTrans = AllControls(fPreview).OfType(Of DataGridView).First(Function(g) CType(g.DataSource, DataTable).TableName = "TransactionList")
+        Assert.Equal(1, dgTrans.Rows.Count)
+        fPreview.Close()
+
+        Using m As New ModalAnswerer
+            ' Delete asks to be sure.
+            m.Answer = Function(w)
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.OK)
+                               Click(w, "btDel")
+                           End Using
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btReportManage")
+        End Using
+        Assert.Equal(0, Q("SELECT * FROM TXmlSto").Rows.Count)
+    End Sub
+
+    ' Each sales report's own search finds the counter's sale (form, what the menu sets, a column, its value).
+    <Theory>
+    <InlineData("frmSalesSummaryReportByCust", "", "cstDispName", "ALICE")>
+    <InlineData("frmSalesClosingReport", "", "TotalCashSales", "10.0000")>
+    <InlineData("frmRptCashierStatus", "ckCurStatus.Checked=False", "chrtrnOpeningAmount", "100.0000")>
+    <InlineData("frmSalesTransactionReport", "", "trnhdrRcpStr", "R000001")>
+    <InlineData("frmSalesItemReport", "", "stoitmName", "PEN")>
+    <InlineData("frmSalesPaymentReport", "", "pymtypeName", "CASH")>
+    <InlineData("frmSalesSummaryReportByGST", "_nType=Sales", "Amount", "10.0000")>
+    <InlineData("frmRptFinancialDetail", "", "chrtrnAmount", "100.0000")>
+    <InlineData("frmRptCommissionReport", "", "commTtlCommission", "0.5000")>
+    <InlineData("frmRptLogList", "", "LogUsrName", "Admin")>
+    Public Sub SalesReportSearchFindsTheSale(ByVal szForm As String, ByVal szSet As String, ByVal szCol As String, ByVal szValue As String)
+        Dim t As Type = GetType(frmSalesInvoice).Assembly.GetType("cyraDex." & szForm)
+        Dim f As Form = Activator.CreateInstance(t)
+        If szSet.StartsWith("_") Then
+            Dim fi = t.GetField(szSet.Split("="c)(0))
+            fi.SetValue(f, [Enum].Parse(fi.FieldType, szSet.Split("="c)(1)))
+        End If
+        mdUtil.mdMdiShow(f)
+        If szSet.Contains(".") Then
+            Dim c As Object = Ctl(Of Object)(f, szSet.Split("."c)(0))
+            CallByName(c, szSet.Split("."c, "="c)(1), CallType.Let, szSet.Split("="c)(1))
+        End If
+        Using m As New ModalAnswerer
+            Click(f, "btSch")
+            Assert.Empty(m.Seen)
+        End Using
+        Dim dt = Grid(f)
+        Assert.NotEqual(0, dt.Rows.Count)
+        Assert.Equal(szValue, dt.Rows(0)(szCol).ToString())
+    End Sub
+End Class
