@@ -755,10 +755,11 @@ Partial Public Module mdConst
         StoclReleaseVoid = 4
         StockDateExpired = 5
     End Enum
+    ''' <summary>TMapItmPrice.mapItmPriceType: 0 the item's price list, 1 priced by rate (weight), 2 price keyed in.</summary>
     Public Enum enumMnItmPriceType
-        UseRate = 0
-        CustomPrice = 1
-        MultiplePrice = 2
+        MultiplePrice = 0
+        UseRate = 1
+        CustomPrice = 2
     End Enum
     Public Enum enumMnItmPropType
         SelectOnce = 0

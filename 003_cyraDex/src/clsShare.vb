@@ -16,7 +16,7 @@ Public Class clsShare
             Dim iPos As Integer
 
             szTemp = Application.CommonAppDataPath
-            iPos = szTemp.LastIndexOf("\")
+            iPos = szTemp.LastIndexOfAny({"\"c, "/"c})
             szTemp = szTemp.Substring(0, iPos) & "\1.0.0.0"
 
             If Not Directory.Exists(szTemp) Then

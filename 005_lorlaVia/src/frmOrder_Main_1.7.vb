@@ -35,7 +35,8 @@ Partial Public Class frmOrder_Main_1
     ''' <summary>First show: the order tables and their grid, the promotions, the menu categories (buttons or tiles as set), no table open.</summary>
     Private Sub InitForm()
         clsMain.InitListItem(_dtOdrDtl, _dtOdrDtlRowVer, _dtOdrHdr, _dtTrnHdr)
-        dgOrder.AutoGenerateColumns = True
+        dgOrder.AllowUserToAddRows = False
+        StyleOrderList()
         dgOrder.DataSource = New DataView(_dtOdrDtl) With {.AllowNew = False}
         dgOrder.RowHeadersVisible = False
         dgOrder.SelectionMode = DataGridViewSelectionMode.FullRowSelect
@@ -45,23 +46,6 @@ Partial Public Class frmOrder_Main_1
         dgOrder.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
         dgOrder.DefaultCellStyle.WrapMode = DataGridViewTriState.True
         dgOrder.Font = New Font(If(gszFontName = "", "Arial", gszFontName), gnOrderListFontSize + 5, FontStyle.Regular, GraphicsUnit.Point)
-        For Each col As DataGridViewColumn In dgOrder.Columns
-            col.Visible = False
-            col.SortMode = DataGridViewColumnSortMode.NotSortable
-        Next
-        Dim aCol() As String = {"odrdtlDisp", "Item", "odrdtlQty", "Qty", "odrdtlPrice", "U.Price", "odrdtlLineAmt", "Amount", "KtnEnd", ""}
-        For i As Integer = 0 To aCol.Length - 2 Step 2
-            With dgOrder.Columns(aCol(i))
-                .Visible = True
-                .DisplayIndex = i \ 2
-                .HeaderText = mdTools.mdGetLangString(Me.Name, aCol(i), aCol(i + 1))
-            End With
-        Next
-        dgOrder.Columns("odrdtlDisp").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-        dgOrder.Columns("odrdtlQty").DefaultCellStyle.Format = "##0.####"
-        dgOrder.Columns("odrdtlPrice").DefaultCellStyle.Format = "#,##0.00##;-#,##0.00##"
-        dgOrder.Columns("odrdtlLineAmt").DefaultCellStyle.Format = "#,##0.00;-#,##0.00"
-        dgOrder.Columns("KtnEnd").DefaultCellStyle.Font = New Font("Wingdings 2", dgOrder.Font.Size, FontStyle.Bold)
 
         If gnMenuUIMode = 0 Then
             pnlBtnCatMn.Visible = True
@@ -78,9 +62,34 @@ Partial Public Class frmOrder_Main_1
         ctlMnItm._objParent = Me
 
         InitVal()
-        LoadMenuCat()
+        If _bLoaded Then LoadMenuCat()
         _bInit = True
         EnableTable(False)
+    End Sub
+
+    ''' <summary>
+    ''' The order list shows the item, quantity, unit price, amount and the kitchen mark of each
+    ''' line, in that order; the line's other fields are hidden columns the edit code reads.
+    ''' </summary>
+    Private Sub StyleOrderList()
+        dgOrder.AutoGenerateColumns = False
+        dgOrder.Columns.Clear()
+        Dim aCol() As String = {"odrdtlDisp", "Item", "odrdtlQty", "Qty", "odrdtlPrice", "U.Price", "odrdtlLineAmt", "Amount", "KtnEnd", ""}
+        Dim lstShown As New List(Of String)
+        For i As Integer = 0 To aCol.Length - 2 Step 2
+            lstShown.Add(aCol(i))
+            dgOrder.Columns.Add(New DataGridViewTextBoxColumn With {.Name = aCol(i), .DataPropertyName = aCol(i), .SortMode = DataGridViewColumnSortMode.NotSortable,
+                                                                    .HeaderText = If(aCol(i + 1) = "", "", mdTools.mdGetLangString(Me.Name, aCol(i), aCol(i + 1))),
+                                                                    .AutoSizeMode = If(i = 0, DataGridViewAutoSizeColumnMode.Fill, DataGridViewAutoSizeColumnMode.AllCells)})
+        Next
+        For Each dc As DataColumn In _dtOdrDtl.Columns
+            If lstShown.Contains(dc.ColumnName) Then Continue For
+            dgOrder.Columns.Add(New DataGridViewTextBoxColumn With {.Name = dc.ColumnName, .DataPropertyName = dc.ColumnName, .Visible = False})
+        Next
+        dgOrder.Columns("odrdtlQty").DefaultCellStyle.Format = "##0.####"
+        dgOrder.Columns("odrdtlPrice").DefaultCellStyle.Format = "#,##0.00##;-#,##0.00##"
+        dgOrder.Columns("odrdtlLineAmt").DefaultCellStyle.Format = "#,##0.00;-#,##0.00"
+        dgOrder.Columns("KtnEnd").DefaultCellStyle.Font = New Font("Wingdings 2", dgOrder.Font.Size, FontStyle.Bold)
     End Sub
 
     ''' <summary>

@@ -26,6 +26,11 @@ Partial Public Class frmOrder_Main_1
         btFormReturn.Width = 1
         btFormReturn.SendToBack()
 
+        ' The totals stay under the order list whatever the screen's height.
+        Panel1.Anchor = AnchorStyles.Bottom Or AnchorStyles.Left
+        Panel1.Top = ClientSize.Height - Panel1.Height
+        dgOrder.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left
+        dgOrder.Height = Panel1.Top - dgOrder.Top - 2
         ArrangeCmdButtons()
 
         ' The quick quantity keys (+1 .. +10, Qty) and the service fee keys stand in a column left of the menu.
@@ -79,7 +84,7 @@ Partial Public Class frmOrder_Main_1
             ctlMnItm.Top = ctlMnCat.Bottom
             ctlMnItm.Height = ctlMnCat.Parent.Height - ctlMnItm.Top
         End If
-        ctlMnCat.ArrangeBtn(enumBtnType.Cat)
+        LoadMenuCat()
 
         lbTotalTitle.Text = "Total (" & gszCurrencySymbol & ")"
         lbBalTitle.Text = "Balances (" & gszCurrencySymbol & ")"
@@ -353,8 +358,8 @@ Partial Public Class frmOrder_Main_1
         tmMenu.Stop()
         If Not _bLoaded Then Exit Sub
         _sizeWindow = Size
-        ctlMnCat.ArrangeBtn(enumBtnType.Cat)
-        If ctlMnItm._cParentBtItm._lstBtItm.Count > 0 Then ctlMnItm.ArrangeBtn(enumBtnType.MnItm)
+        ctlMnCat.ResizeBtn(enumBtnType.Cat)
+        ctlMnItm.ResizeBtn(enumBtnType.MnItm)
     End Sub
 
     Private Sub frmOrder_Main_1_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
