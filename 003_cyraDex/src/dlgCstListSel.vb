@@ -118,7 +118,6 @@ Public Class dlgCstListSel
     Private Sub InitListItem()
         Dim dvList As New DataView(lcdtList)
 
-        dgLV.DataSource = dvList
         lcdtList.Columns.Add("cstid", System.Type.GetType("System.Int32"))
         lcdtList.Columns.Add("cstName", System.Type.GetType("System.String"))
         lcdtList.Columns.Add("cstDispName", System.Type.GetType("System.String"))
@@ -130,6 +129,10 @@ Public Class dlgCstListSel
         lcdtList.Columns.Add("cstPointBal", System.Type.GetType("System.Int32"))
         lcdtList.Columns.Add("cstBirthday", System.Type.GetType("System.DateTime"))
         lcdtList.Columns.Add("cstOutstanding", System.Type.GetType("System.Decimal"))
+        ' Bound once its columns exist (Mono's grid makes no columns for ones added later, nor one
+        ' for a picture held as bytes: an empty column takes the picture's place there).
+        dgLV.DataSource = dvList
+        If dgLV.Columns("cstSmlImg") Is Nothing Then dgLV.Columns.Add("cstSmlImg", "")
 
         dgLV.AutoGenerateColumns = False
         dgLV.Columns("cstid").Visible = False

@@ -3,8 +3,9 @@
 ''' when the dialog opens with 0. Its lines show what was sold, what earlier credit notes took
 ''' back and the balance; the quantities returned now are written as a credit note (TTrnHdr of
 ''' the invoice-return type, InvoiceCreditNote numbering) whose lines carry negative quantities
-''' and point at the invoice lines (trndtlCNRefid). Returned stock items go back to stock. An
-''' earlier credit note of the invoice can be deleted. On OK _trnhdrid is the invoice.
+''' and point at the invoice lines (trndtlCNRefid). Returned stock items go back to stock, and the
+''' tax of the invoice line goes back in proportion to the quantity. An earlier credit note of the
+''' invoice can be deleted. On OK _trnhdrid is the invoice.
 ''' </summary>
 Public Class dlgSalesCreditNote
 
@@ -40,12 +41,14 @@ Public Class dlgSalesCreditNote
         _dtList.Columns.Add("trndtlBalQty", Type.GetType("System.Decimal"))
         _dtList.Columns.Add("ReturnQty", Type.GetType("System.Decimal"))
         _dtList.Columns.Add("UnitCost", Type.GetType("System.Decimal"))
+        _dtList.Columns.Add("UnitNet", Type.GetType("System.Decimal"))
+        _dtList.Columns.Add("UnitTax", Type.GetType("System.Decimal"))
 
         dgLV.RowHeadersVisible = False
         dgLV.AllowUserToResizeRows = False
         dgLV.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
         dgLV.DataSource = _dtList
-        For Each szCol As String In New String() {"trndtlid", "stoitmid", "ktnid", "UnitCost"}
+        For Each szCol As String In New String() {"trndtlid", "stoitmid", "ktnid", "UnitCost", "UnitNet", "UnitTax"}
             dgLV.Columns(szCol).Visible = False
         Next
         dgLV.Columns("stoitmCode").HeaderText = mdTools.mdGetLangString(Me.Name, "ItemCode", "Item Code")
@@ -83,7 +86,7 @@ Public Class dlgSalesCreditNote
         Dim ds As New DataSet
         Dim szSQL As String = ""
         szSQL &= " SELECT * FROM VTrnHdr WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; " & vbCrLf
-        szSQL &= " SELECT a.trndtlid, a.stoitmid, a.ktnid, a.trndtlQty, a.trndtlPrice, a.trndtlCost, " &
+        szSQL &= " SELECT a.trndtlid, a.stoitmid, a.ktnid, a.trndtlQty, a.trndtlPrice, a.trndtlCost, a.trndtlLineAmt, a.trndtlGSTAmt, " &
                  " (SELECT ISNULL(SUM(b.trndtlQty),0) FROM TTrnDtl as b WHERE b.trndtlCNRefid=a.trndtlid AND b.bchid=a.bchid) as trndtlCNQty " &
                  " FROM TTrnDtl as a WHERE a.trnhdrid=" & _trnhdrid & " AND a.bchid=" & gnBchid & " ORDER BY a.trndtlIndex; " & vbCrLf
         szSQL &= " SELECT trndtlid, stoitmCode, trndtlDesp1, trndtlUOM FROM VTrnFullMapStoItm WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; " & vbCrLf
@@ -108,7 +111,8 @@ Public Class dlgSalesCreditNote
             Dim decCN As Decimal = CDec(mdUtil.mdVal(drDtl("trndtlCNQty")))
             _dtList.Rows.Add(drDtl("trndtlid"), drDtl("stoitmid"), drDtl("ktnid"),
                              If(aryName.Length > 0, aryName(0)("stoitmCode"), ""), If(aryName.Length > 0, aryName(0)("trndtlDesp1"), ""), If(aryName.Length > 0, aryName(0)("trndtlUOM"), ""),
-                             decQty, drDtl("trndtlPrice"), -decCN, decQty + decCN, 0D, If(decQty = 0, 0D, CDec(mdUtil.mdVal(drDtl("trndtlCost"))) / decQty))
+                             decQty, drDtl("trndtlPrice"), -decCN, decQty + decCN, 0D, If(decQty = 0, 0D, CDec(mdUtil.mdVal(drDtl("trndtlCost"))) / decQty),
+                             If(decQty = 0, 0D, CDec(mdUtil.mdVal(drDtl("trndtlLineAmt"))) / decQty), If(decQty = 0, 0D, CDec(mdUtil.mdVal(drDtl("trndtlGSTAmt"))) / decQty))
         Next
         clsLV.LVAutoColumn(dgLV)
 
@@ -120,10 +124,18 @@ Public Class dlgSalesCreditNote
         CalTotal()
     End Sub
 
+    ''' <summary>
+    ''' What decRet of a line gives back (without tax, its tax): the invoice line's amount per unit
+    ''' times the quantity, rounded to the cent.
+    ''' </summary>
+    Private Shared Function ReturnAmt(ByVal dr As DataRow, ByVal szUnitCol As String) As Decimal
+        Return Math.Round(CDec(mdUtil.mdVal(dr("ReturnQty"))) * CDec(mdUtil.mdVal(dr(szUnitCol))), 2, MidpointRounding.AwayFromZero)
+    End Function
+
     Private Sub CalTotal()
         Dim decTotal As Decimal = 0
         For Each dr As DataRow In _dtList.Rows
-            decTotal += Math.Round(CDec(mdUtil.mdVal(dr("ReturnQty"))) * CDec(mdUtil.mdVal(dr("trndtlPrice"))), 2)
+            decTotal += ReturnAmt(dr, "UnitNet") + ReturnAmt(dr, "UnitTax")
         Next
         txtTotal.Text = decTotal.ToString("#,##0.00")
     End Sub
@@ -181,13 +193,16 @@ Public Class dlgSalesCreditNote
 
     Private Function Save() As Boolean
         Dim nDocid As Integer = CInt(enumDocPrefix.InvoiceCreditNote)
-        Dim decTotal As Decimal = 0
+        Dim decNet As Decimal = 0
+        Dim decTax As Decimal = 0
         Dim decCost As Decimal = 0
         For Each dr As DataRow In _dtList.Rows
             Dim decRet As Decimal = CDec(mdUtil.mdVal(dr("ReturnQty")))
-            decTotal += Math.Round(decRet * CDec(mdUtil.mdVal(dr("trndtlPrice"))), 2)
+            decNet += ReturnAmt(dr, "UnitNet")
+            decTax += ReturnAmt(dr, "UnitTax")
             decCost += decRet * CDec(mdUtil.mdVal(dr("UnitCost")))
         Next
+        Dim decTotal As Decimal = decNet + decTax
 
         Dim szSQL As String = ""
         szSQL &= " declare @trnhdrid int " & vbCrLf
@@ -229,13 +244,14 @@ Public Class dlgSalesCreditNote
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateDateTime", "GETDATE()", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateUserDocid", "@docUserNameid", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrBillUserDocid", "@docUserNameid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrGrossAmt", -decTotal, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrGrossAmt", -decNet, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTaxFee", -decTax, szSet, False)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTotalAmt", -decTotal, szSet, False)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRoundAmt", -decTotal, szSet, False)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRounding", 0, szSet, False)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCost", -decCost, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrProfit", -(decTotal - decCost), szSet, False)
-        For Each szZero As String In New String() {"trnhdrFranchiseId", "trnhdrTaxFee", "trnhdrTaxPercent", "trnhdrServiceFee", "trnhdrServicePercent", "trnhdrPax", "trnhdrHide", "trnhdrPymType", "trnhdrPymRecvAmt",
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrProfit", -(decNet - decCost), szSet, False)
+        For Each szZero As String In New String() {"trnhdrFranchiseId", "trnhdrTaxPercent", "trnhdrServiceFee", "trnhdrServicePercent", "trnhdrPax", "trnhdrHide", "trnhdrPymType", "trnhdrPymRecvAmt",
                                                    "trnhdrPymChgAmt", "trnhdrMinusAmtBeforeTax", "trnhdrMinusAmtAfterTax", "trnhdrPointPrice", "trnhdrCstSchType", "trnhdrTaxType", "trnhdrMachineNameid",
                                                    "trnhdrDevNameDocid", "trnhdrOrderNoDocid", "trnhdrPymNoDocid", "trnhdrVoidUserDocid", "trnhdrDpstRefid", "trnknkoffid"}
             mdDBUtil.mdDBInstString(szFields, szValues, szZero, 0, szSet, False)
@@ -250,6 +266,8 @@ Public Class dlgSalesCreditNote
             Dim decPrice As Decimal = CDec(mdUtil.mdVal(dr("trndtlPrice")))
             Dim decUnitCost As Decimal = CDec(mdUtil.mdVal(dr("UnitCost")))
             Dim decLineAmt As Decimal = Math.Round(decRet * decPrice, 2)
+            Dim decLineNet As Decimal = ReturnAmt(dr, "UnitNet")
+            Dim decLineTax As Decimal = ReturnAmt(dr, "UnitTax")
             szSQL &= " SET @trndtlid=@trndtlid+1 " & vbCrLf
             szSQL &= " SET @stoitmid=" & CInt(mdUtil.mdVal(dr("stoitmid"))) & vbCrLf
 
@@ -271,13 +289,17 @@ Public Class dlgSalesCreditNote
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMRate", 1, szSet, False)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlQty", -decRet, szSet, False)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlPrice", decPrice, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineAmt", -decLineAmt, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineAmt", -decLineNet, szSet, False)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpLineAmt", -decLineAmt, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTAmt", -decLineTax, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTLineAmt", -(decLineNet + decLineTax), szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTCode", "(SELECT trndtlGSTCode FROM TTrnDtl WHERE trndtlid=" & CInt(dr("trndtlid")) & " AND bchid=" & gnBchid & ")", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTPercent", "(SELECT trndtlGSTPercent FROM TTrnDtl WHERE trndtlid=" & CInt(dr("trndtlid")) & " AND bchid=" & gnBchid & ")", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCost", -decRet * decUnitCost, szSet, False)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderTime", "GETDATE()", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderByUserDocid", "@docUserNameid", szSet, True)
             For Each szZero As String In New String() {"mnitmid", "catitmid", "odrdtlid", "odrhdrid", "trndtlSvcAmt", "trndtlSvcPercent", "trndtlPropAddAmt", "trndtlPropMinusAmt", "trndtlPropMinusPercent",
-                                                       "trndtlGSTAmt", "trndtlGSTPercent", "trndtlCommission", "trndtlPointPrice", "trndtlIsGovTax", "trndtlIsSvcChg", "trndtlTakeAway"}
+                                                       "trndtlCommission", "trndtlPointPrice", "trndtlIsGovTax", "trndtlIsSvcChg", "trndtlTakeAway"}
                 mdDBUtil.mdDBInstString(szFields, szValues, szZero, 0, szSet, False)
             Next
             mdSqlTSql.mdSQLTransInsert(szSQL, "TTrnDtl", szFields, szValues)

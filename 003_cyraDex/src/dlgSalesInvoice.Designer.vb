@@ -43,6 +43,8 @@ Partial Class dlgSalesInvoice
         Me.btDelItem = New System.Windows.Forms.Button()
         Me.dgLV = New System.Windows.Forms.DataGridView()
         Me.lbTotal = New System.Windows.Forms.Label()
+        Me.lbTax = New System.Windows.Forms.Label()
+        Me.txtTax = New System.Windows.Forms.TextBox()
         Me.txtTotal = New System.Windows.Forms.TextBox()
         Me.btVoid = New System.Windows.Forms.Button()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -244,6 +246,24 @@ Partial Class dlgSalesInvoice
         Me.lbTotal.TabIndex = 19
         Me.lbTotal.Text = "Total"
         '
+        'lbTax
+        '
+        Me.lbTax.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lbTax.AutoSize = True
+        Me.lbTax.Location = New System.Drawing.Point(250, 409)
+        Me.lbTax.Name = "lbTax"
+        Me.lbTax.Size = New System.Drawing.Size(25, 13)
+        Me.lbTax.Text = "Tax"
+        '
+        'txtTax
+        '
+        Me.txtTax.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtTax.Location = New System.Drawing.Point(300, 406)
+        Me.txtTax.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtTax.Name = "txtTax"
+        Me.txtTax.ReadOnly = True
+        Me.txtTax.Size = New System.Drawing.Size(100, 20)
+        '
         'txtTotal
         '
         Me.txtTotal.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -272,6 +292,8 @@ Partial Class dlgSalesInvoice
         Me.CancelButton = Me.Cancel_Button
         Me.ClientSize = New System.Drawing.Size(680, 480)
         Me.Controls.Add(Me.btVoid)
+        Me.Controls.Add(Me.txtTax)
+        Me.Controls.Add(Me.lbTax)
         Me.Controls.Add(Me.txtTotal)
         Me.Controls.Add(Me.lbTotal)
         Me.Controls.Add(Me.dgLV)
@@ -325,6 +347,8 @@ Partial Class dlgSalesInvoice
     Friend WithEvents dgLV As System.Windows.Forms.DataGridView
     Friend WithEvents lbTotal As System.Windows.Forms.Label
     Friend WithEvents txtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents lbTax As System.Windows.Forms.Label
+    Friend WithEvents txtTax As System.Windows.Forms.TextBox
     Friend WithEvents btVoid As System.Windows.Forms.Button
 
 End Class

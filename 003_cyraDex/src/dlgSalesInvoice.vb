@@ -3,7 +3,9 @@
 ''' for ViewType Franchise, to a franchise (a TBchInfo row that is not a branch); on OK _trnhdrid
 ''' holds the new id. An existing invoice is shown read-only and can be voided. Stock items leave
 ''' the stock when the invoice is saved and come back when it is voided. The number is the
-''' InvoiceIssue prefix and running number.
+''' InvoiceIssue prefix and running number. Each line carries the tax code and rate of its item
+''' (SST code with SST, supply GST code with GST): the tax is added to the line, or with GST on
+''' tax-inclusive prices taken out of it, rounded to the cent line by line.
 ''' </summary>
 Public Class dlgSalesInvoice
 
@@ -64,6 +66,9 @@ Public Class dlgSalesInvoice
         _dtList.Columns.Add("trndtlPrice", Type.GetType("System.Decimal"))
         _dtList.Columns.Add("trndtlLineAmt", Type.GetType("System.Decimal"))
         _dtList.Columns.Add("UnitCost", Type.GetType("System.Decimal"))
+        _dtList.Columns.Add("trndtlGSTCode", Type.GetType("System.String"))
+        _dtList.Columns.Add("trndtlGSTPercent", Type.GetType("System.Decimal"))
+        _dtList.Columns.Add("trndtlGSTAmt", Type.GetType("System.Decimal"))
 
         dgLV.RowHeadersVisible = False
         dgLV.AllowUserToResizeRows = False
@@ -74,18 +79,22 @@ Public Class dlgSalesInvoice
         dgLV.Columns("stoitmid").Visible = False
         dgLV.Columns("ktnid").Visible = False
         dgLV.Columns("UnitCost").Visible = False
+        dgLV.Columns("trndtlGSTPercent").Visible = False
+        dgLV.Columns("trndtlGSTCode").HeaderText = mdTools.mdGetLangString(Me.Name, "TaxCode", "Tax Code")
+        dgLV.Columns("trndtlGSTAmt").HeaderText = mdTools.mdGetLangString(Me.Name, "Tax", "Tax")
         dgLV.Columns("stoitmCode").HeaderText = mdTools.mdGetLangString(Me.Name, "ItemCode", "Item Code")
         dgLV.Columns("trndtlDesp1").HeaderText = mdTools.mdGetLangString(Me.Name, "Description", "Description")
         dgLV.Columns("trndtlUOM").HeaderText = mdTools.mdGetLangString(Me.Name, "UOM", "UOM")
         dgLV.Columns("trndtlQty").HeaderText = mdTools.mdGetLangString(Me.Name, "Qty", "Qty")
         dgLV.Columns("trndtlPrice").HeaderText = mdTools.mdGetLangString(Me.Name, "UnitPrice", "Unit Price")
         dgLV.Columns("trndtlLineAmt").HeaderText = mdTools.mdGetLangString(Me.Name, "Amount", "Amount")
-        For Each szCol As String In New String() {"trndtlQty", "trndtlPrice", "trndtlLineAmt"}
+        For Each szCol As String In New String() {"trndtlQty", "trndtlPrice", "trndtlLineAmt", "trndtlGSTAmt"}
             dgLV.Columns(szCol).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         Next
         dgLV.Columns("trndtlPrice").DefaultCellStyle.Format = "#,##0.00"
         dgLV.Columns("trndtlLineAmt").DefaultCellStyle.Format = "#,##0.00"
-        For Each szCol As String In New String() {"stoitmCode", "trndtlDesp1", "trndtlUOM", "trndtlLineAmt"}
+        dgLV.Columns("trndtlGSTAmt").DefaultCellStyle.Format = "#,##0.00"
+        For Each szCol As String In New String() {"stoitmCode", "trndtlDesp1", "trndtlUOM", "trndtlLineAmt", "trndtlGSTCode", "trndtlGSTAmt"}
             dgLV.Columns(szCol).ReadOnly = True
         Next
     End Sub
@@ -94,7 +103,7 @@ Public Class dlgSalesInvoice
         Dim ds As New DataSet
         mdSqlComm.mdSQLFillData(" SELECT * FROM VTrnHdr WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; " & vbCrLf &
                                 " SELECT cstid, trnhdrFranchiseId FROM TTrnHdr WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; " & vbCrLf &
-                                " SELECT trndtlid, stoitmid, stoitmCode, trndtlDesp1, trndtlUOM, trndtlQty, trndtlPrice, trndtlLineAmt, trndtlCost FROM VTrnFullMapStoItm WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & " ORDER BY trndtlIndex; " & vbCrLf &
+                                " SELECT trndtlid, stoitmid, stoitmCode, trndtlDesp1, trndtlUOM, trndtlQty, trndtlPrice, trndtlRcpLineAmt, trndtlCost, trndtlGSTCode, trndtlGSTPercent, trndtlGSTAmt FROM VTrnFullMapStoItm WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & " ORDER BY trndtlIndex; " & vbCrLf &
                                 " SELECT trndtlid, ktnid FROM TTrnDtl WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; ", ds, False, Nothing)
         If ds.Tables.Count < 4 OrElse ds.Tables(0).Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = ds.Tables(0).Rows(0)
@@ -115,7 +124,8 @@ Public Class dlgSalesInvoice
             Dim aryKtn() As DataRow = ds.Tables(3).Select("trndtlid=" & drDtl("trndtlid"))
             Dim decQty As Decimal = CDec(mdUtil.mdVal(drDtl("trndtlQty")))
             _dtList.Rows.Add(drDtl("trndtlid"), drDtl("stoitmid"), If(aryKtn.Length > 0, aryKtn(0)("ktnid"), 0), drDtl("stoitmCode"), drDtl("trndtlDesp1"), drDtl("trndtlUOM"),
-                             decQty, drDtl("trndtlPrice"), drDtl("trndtlLineAmt"), If(decQty = 0, 0D, CDec(mdUtil.mdVal(drDtl("trndtlCost"))) / decQty))
+                             decQty, drDtl("trndtlPrice"), drDtl("trndtlRcpLineAmt"), If(decQty = 0, 0D, CDec(mdUtil.mdVal(drDtl("trndtlCost"))) / decQty),
+                             mdUtil.mdStr(drDtl("trndtlGSTCode")), CDec(mdUtil.mdVal(drDtl("trndtlGSTPercent"))), CDec(mdUtil.mdVal(drDtl("trndtlGSTAmt"))))
         Next
         _dtList.AcceptChanges()
         CalTotal()
@@ -136,18 +146,37 @@ Public Class dlgSalesInvoice
         Cancel_Button.Text = mdTools.mdGetLangString("Global", "Close", "Close")
     End Sub
 
+    ''' <summary>
+    ''' The tax of a line amount at a rate: added on top, or with GST on tax-inclusive prices the
+    ''' part of it that is tax (106.00 at 6% has 6.00 in it), rounded to the cent.
+    ''' </summary>
+    Public Shared Function LineTax(ByVal decAmt As Decimal, ByVal decPercent As Decimal) As Decimal
+        If gbUseGST AndAlso Not gbUseSST AndAlso gbTaxInclusive Then Return Math.Round(decAmt * decPercent / (100D + decPercent), 2, MidpointRounding.AwayFromZero)
+        Return Math.Round(decAmt * decPercent / 100D, 2, MidpointRounding.AwayFromZero)
+    End Function
+
+    ''' <summary>
+    ''' The line amount without its tax: the same, unless the tax is in the price.
+    ''' </summary>
+    Public Shared Function LineNet(ByVal decAmt As Decimal, ByVal decTax As Decimal) As Decimal
+        If gbUseGST AndAlso Not gbUseSST AndAlso gbTaxInclusive Then Return decAmt - decTax
+        Return decAmt
+    End Function
+
     Private Sub CalTotal()
-        Dim decTotal As Decimal = 0
+        Dim decNet As Decimal = 0
+        Dim decTax As Decimal = 0
         For Each dr As DataRow In _dtList.Rows
             If dr.RowState = DataRowState.Deleted Then Continue For
-            decTotal += CDec(mdUtil.mdVal(dr("trndtlLineAmt")))
+            decTax += CDec(mdUtil.mdVal(dr("trndtlGSTAmt")))
+            decNet += LineNet(CDec(mdUtil.mdVal(dr("trndtlLineAmt"))), CDec(mdUtil.mdVal(dr("trndtlGSTAmt"))))
         Next
-        txtTotal.Text = decTotal.ToString("#,##0.00")
+        txtTax.Text = decTax.ToString("#,##0.00")
+        txtTotal.Text = (decNet + decTax).ToString("#,##0.00")
     End Sub
 
     Private Sub btSelCst_Click(sender As Object, e As EventArgs) Handles btSelCst.Click
         Dim frmSel As New dlgCstListSel
-        frmSel._nViewType = enumTCstViewType.Invoice
         If frmSel.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
             _nCstid = frmSel._id
             txtCst.Text = frmSel._szCstName
@@ -161,8 +190,17 @@ Public Class dlgSalesInvoice
         For i As Integer = 0 To dlgLs.dgLV.SelectedRows.Count - 1
             Dim row As DataGridViewRow = dlgLs.dgLV.SelectedRows(i)
             Dim decPrice As Decimal = CDec(mdUtil.mdVal(row.Cells("stoitmPrice").Value))
+            Dim szTaxCode As String = ""
+            Dim decTaxPercent As Decimal = 0
+            If gbUseSST Then
+                szTaxCode = mdUtil.mdStr(row.Cells("sstaccCode").Value)
+                decTaxPercent = CDec(mdUtil.mdVal(row.Cells("sstaccPercent").Value))
+            ElseIf gbUseGST Then
+                szTaxCode = mdUtil.mdStr(row.Cells("stoitmGSTSpyCode").Value)
+                decTaxPercent = CDec(mdUtil.mdVal(row.Cells("stoitmGSTSpyPercent").Value))
+            End If
             _dtList.Rows.Add(0, row.Cells("stoitmid").Value, row.Cells("ktnid").Value, row.Cells("stoitmCode").Value, row.Cells("stoitmName").Value, row.Cells("UnitName").Value,
-                             1D, decPrice, decPrice, CDec(mdUtil.mdVal(row.Cells("stoitmMvAvg").Value)))
+                             1D, decPrice, decPrice, CDec(mdUtil.mdVal(row.Cells("stoitmMvAvg").Value)), szTaxCode, decTaxPercent, LineTax(decPrice, decTaxPercent))
         Next
         CalTotal()
         clsLV.LVAutoColumn(dgLV)
@@ -179,6 +217,7 @@ Public Class dlgSalesInvoice
         If e.RowIndex < 0 Then Exit Sub
         Dim dr As DataRow = CType(dgLV.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
         dr("trndtlLineAmt") = Math.Round(CDec(mdUtil.mdVal(dr("trndtlQty"))) * CDec(mdUtil.mdVal(dr("trndtlPrice"))), 2)
+        dr("trndtlGSTAmt") = LineTax(CDec(dr("trndtlLineAmt")), CDec(mdUtil.mdVal(dr("trndtlGSTPercent"))))
         CalTotal()
     End Sub
 
@@ -248,12 +287,15 @@ Public Class dlgSalesInvoice
             Return False
         End If
 
-        Dim decTotal As Decimal = 0
+        Dim decNet As Decimal = 0
+        Dim decTax As Decimal = 0
         Dim decCost As Decimal = 0
         For Each dr As DataRow In lstRow
-            decTotal += CDec(mdUtil.mdVal(dr("trndtlLineAmt")))
+            decTax += CDec(mdUtil.mdVal(dr("trndtlGSTAmt")))
+            decNet += LineNet(CDec(mdUtil.mdVal(dr("trndtlLineAmt"))), CDec(mdUtil.mdVal(dr("trndtlGSTAmt"))))
             decCost += CDec(mdUtil.mdVal(dr("trndtlQty"))) * CDec(mdUtil.mdVal(dr("UnitCost")))
         Next
+        Dim decTotal As Decimal = decNet + decTax
         Dim nTrnType As Integer = If(_nViewType = ViewType.Franchise, CInt(enumTrnType.SalesFranchInvoice), CInt(enumTrnType.trnSalesInvoice))
         Dim nDocid As Integer = CInt(enumDocPrefix.InvoiceIssue)
 
@@ -293,13 +335,14 @@ Public Class dlgSalesInvoice
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateDateTime", "GETDATE()", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateUserDocid", "@docUserNameid", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrBillUserDocid", "@docUserNameid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrGrossAmt", decTotal, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrGrossAmt", decNet, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTaxFee", decTax, szSet, False)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTotalAmt", decTotal, szSet, False)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRoundAmt", decTotal, szSet, False)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRounding", 0, szSet, False)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCost", decCost, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrProfit", decTotal - decCost, szSet, False)
-        For Each szZero As String In New String() {"trnhdrTaxFee", "trnhdrTaxPercent", "trnhdrServiceFee", "trnhdrServicePercent", "trnhdrPax", "trnhdrHide", "trnhdrPymType", "trnhdrPymRecvAmt", "trnhdrPymChgAmt",
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrProfit", decNet - decCost, szSet, False)
+        For Each szZero As String In New String() {"trnhdrTaxPercent", "trnhdrServiceFee", "trnhdrServicePercent", "trnhdrPax", "trnhdrHide", "trnhdrPymType", "trnhdrPymRecvAmt", "trnhdrPymChgAmt",
                                                    "trnhdrMinusAmtBeforeTax", "trnhdrMinusAmtAfterTax", "trnhdrPointPrice", "trnhdrCstSchType", "trnhdrTaxType", "trnhdrMachineNameid", "trnhdrDevNameDocid",
                                                    "trnhdrOrderNoDocid", "trnhdrPymNoDocid", "trnhdrVoidUserDocid", "trnhdrDpstRefid", "trnknkoffid"}
             mdDBUtil.mdDBInstString(szFields, szValues, szZero, 0, szSet, False)
@@ -311,6 +354,9 @@ Public Class dlgSalesInvoice
             nIndex += 1
             Dim decQty As Decimal = CDec(mdUtil.mdVal(dr("trndtlQty")))
             Dim decUnitCost As Decimal = CDec(mdUtil.mdVal(dr("UnitCost")))
+            Dim decAmt As Decimal = CDec(mdUtil.mdVal(dr("trndtlLineAmt")))
+            Dim decLineTax As Decimal = CDec(mdUtil.mdVal(dr("trndtlGSTAmt")))
+            Dim decLineNet As Decimal = LineNet(decAmt, decLineTax)
             szSQL &= " SET @trndtlid=@trndtlid+1 " & vbCrLf
             szSQL &= " SET @stoitmid=" & CInt(mdUtil.mdVal(dr("stoitmid"))) & vbCrLf
             clsDBExec.SQLGetDocName(szSQL, "@docItemNameid", mdUtil.mdStr(dr("trndtlDesp1")), False)
@@ -332,13 +378,18 @@ Public Class dlgSalesInvoice
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMRate", 1, szSet, False)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlQty", decQty, szSet, False)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlPrice", CDec(mdUtil.mdVal(dr("trndtlPrice"))), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineAmt", CDec(mdUtil.mdVal(dr("trndtlLineAmt"))), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpLineAmt", CDec(mdUtil.mdVal(dr("trndtlLineAmt"))), szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineAmt", decLineNet, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpLineAmt", decAmt, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTCode", mdUtil.mdStr(dr("trndtlGSTCode")), szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTPercent", CDec(mdUtil.mdVal(dr("trndtlGSTPercent"))), szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTAmt", decLineTax, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTLineAmt", decLineNet + decLineTax, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTInclusive", gbUseGST AndAlso Not gbUseSST AndAlso gbTaxInclusive, szSet, False)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCost", decQty * decUnitCost, szSet, False)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderTime", "GETDATE()", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderByUserDocid", "@docUserNameid", szSet, True)
             For Each szZero As String In New String() {"mnitmid", "catitmid", "odrdtlid", "odrhdrid", "trndtlSvcAmt", "trndtlSvcPercent", "trndtlPropAddAmt", "trndtlPropMinusAmt", "trndtlPropMinusPercent",
-                                                       "trndtlGSTAmt", "trndtlGSTPercent", "trndtlCommission", "trndtlPointPrice", "trndtlIsGovTax", "trndtlIsSvcChg", "trndtlTakeAway", "trndtlCNRefid"}
+                                                       "trndtlCommission", "trndtlPointPrice", "trndtlIsGovTax", "trndtlIsSvcChg", "trndtlTakeAway", "trndtlCNRefid"}
                 mdDBUtil.mdDBInstString(szFields, szValues, szZero, 0, szSet, False)
             Next
             mdSqlTSql.mdSQLTransInsert(szSQL, "TTrnDtl", szFields, szValues)

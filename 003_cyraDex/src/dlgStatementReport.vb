@@ -20,7 +20,6 @@ Public Class dlgStatementReport
 
     Private Sub btSelCst_Click(sender As Object, e As EventArgs) Handles btSelCst.Click
         Dim frmSel As New dlgCstListSel
-        frmSel._nViewType = enumTCstViewType.Invoice
         If frmSel.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
             _nCstid = frmSel._id
             txtCst.Text = frmSel._szCstName

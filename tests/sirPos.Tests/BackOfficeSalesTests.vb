@@ -57,6 +57,25 @@ Public MustInherit Class BackOfficeJobTests
              "SELECT bchid,chrtrnBatch,6,0,GETDATE(),chrtrnLasttrnhdrid,chrtrnMachineNameid,chrtrnUserName,0 FROM TChrTrn WHERE chrtrnType=2")
     End Sub
 
+    ''' <summary>
+    ''' A tax invoice the counter issued on credit (type 4, unpaid): nQty PEN at 5.00 with SST 10% to
+    ''' customer nCstid. Its id.
+    ''' </summary>
+    Protected Shared Function PosInvoice(ByVal szRcp As String, ByVal nCstid As Integer, ByVal nQty As Integer) As Integer
+        Dim nId As Integer = CInt(V("SELECT ISNULL(MAX(trnhdrid),0)+1 FROM TTrnHdr"))
+        Dim nDtl As Integer = CInt(V("SELECT ISNULL(MAX(trndtlid),0)+1 FROM TTrnDtl"))
+        Dim decNet As Decimal = nQty * 5D, decTax As Decimal = nQty * 0.5D
+        Dim s As String = " declare @u int, @i int " & vbCrLf
+        clsDBExec.SQLGetDocName(s, "@u", "Admin", False)
+        clsDBExec.SQLGetDocName(s, "@i", "PEN", False)
+        s &= $" INSERT INTO TTrnHdr(trnhdrid,bchid,cstid,trnhdrType,trnhdrRcpStr,trnhdrDateTrans,trnhdrCreateDate,trnhdrCreateUserDocid,trnhdrBillUserDocid,trnhdrGrossAmt,trnhdrTaxFee,trnhdrTotalAmt,trnhdrRoundAmt,trnhdrRounding,trnhdrCost)" &
+             $" VALUES({nId},0,{nCstid},4,N'{szRcp}',CAST(GETDATE() AS date),GETDATE(),@u,@u,{decNet},{decTax},{decNet + decTax},{decNet + decTax},0,{nQty * 2}) " &
+             $" INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,stoitmid,ktnid,trndtlIndex,trndtlLineType,trndtlDesp1id,trndtlRcpNameid,trndtlQty,trndtlPrice,trndtlLineAmt,trndtlRcpLineAmt,trndtlGSTCode,trndtlGSTPercent,trndtlGSTAmt,trndtlCost)" &
+             $" VALUES({nDtl},{nId},0,1,1,1,2,@i,@i,{nQty},5,{decNet},{decNet},N'SST',10,{decTax},{nQty * 2}) "
+        Exec(s)
+        Return nId
+    End Function
+
     Protected Shared Sub Exec(ByVal szSQL As String)
         Using db As New clsSQLConn(mdGetSQLConnectString(False))
             db.ExecString(szSQL)
@@ -121,17 +140,42 @@ Public MustInherit Class BackOfficeJobTests
     ''' Answers the window that match picks when a step opens it while another answer is under way
     ''' (a ModalAnswerer answers one window at a time); once.
     ''' </summary>
+    Private Shared ReadOnly s_lstAnswered As New List(Of Form)
+
     Protected Shared Function WhenShown(ByVal match As Func(Of Form, Boolean), ByVal answer As Func(Of Form, DialogResult)) As IDisposable
         Dim tm As New Timer With {.Interval = 100}
         AddHandler tm.Tick, Sub()
                                 For Each w As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso match(x)).Take(1).ToList()
                                     tm.Stop()
-                                    w.DialogResult = answer(w)
+                                    Dim r As DialogResult = answer(w)
+                                    If w.IsDisposed OrElse Not w.Visible Then Continue For
+                                    w.DialogResult = r
                                     w.Close()
+                                    s_lstAnswered.Add(w)
                                 Next
                             End Sub
         tm.Start()
         Return tm
+    End Function
+
+    ''' <summary>Types a value into a grid cell as a user would (edit, type, leave).</summary>
+    Protected Shared Sub TypeCell(ByVal dg As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
+        dg.CurrentCell = dg.Rows(nRow).Cells(szCol)
+        dg.BeginEdit(True)
+        dg.EditingControl.Text = szValue
+        dg.EndEdit()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Picks the row of a picker's grid (dgLV) whose column holds the value, and presses OK.</summary>
+    Protected Shared Function Pick(ByVal w As Form, ByVal szCol As String, ByVal szValue As String) As DialogResult
+        Dim dg As DataGridView = Ctl(Of DataGridView)(w, "dgLV")
+        dg.ClearSelection()
+        Dim row = dg.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) mdUtil.mdStr(r.Cells(szCol).Value) = szValue)
+        If row Is Nothing Then Throw New Exception(w.Name & " has no " & szValue & " in " & szCol & " among " & dg.Rows.Count & " rows")
+        row.Selected = True
+        Click(w, "OK_Button")
+        Return DialogResult.OK
     End Function
 
     Protected Shared Function AllControls(ByVal c As Control) As List(Of Control)
@@ -152,6 +196,12 @@ Public MustInherit Class BackOfficeJobTests
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The windows answered go before their owners (Mono's finalizer of a window whose owner is
+        ' gone fails).
+        For Each w As Form In s_lstAnswered
+            w.Dispose()
+        Next
+        s_lstAnswered.Clear()
         For Each f As Form In fMain.MdiChildren
             f.Close()
         Next
@@ -175,8 +225,8 @@ Public Class BackOfficeSalesTests
         Click(f, "btSch")
         Dim dt = Grid(f)
         Assert.Equal(1, dt.Rows.Count)
-        Assert.Equal(10D, CDec(dt.Rows(0)("trnhdrRoundAmt")))
-        Assert.Equal(10D, CDec(dt.Rows(0)("CASH")))
+        Assert.Equal(V("SELECT SUM(trnhdrRoundAmt) FROM TTrnHdr WHERE trnhdrType IN (1,4,7,8)"), dt.Rows(0)("trnhdrRoundAmt"))
+        Assert.Equal(V("SELECT SUM(trnpymAmt) FROM TTrnPym"), dt.Rows(0)("CASH"))
 
         Dim szCsv = TempFile(".csv")
         Using m As New ModalAnswerer
@@ -249,8 +299,117 @@ Public Class BackOfficeSalesTests
             Click(f, "btSch")
             Assert.Empty(m.Seen)
         End Using
-        Dim dt = Grid(f)
-        Assert.NotEqual(0, dt.Rows.Count)
-        Assert.Equal(szValue, dt.Rows(0)(szCol).ToString())
+        Assert.Contains(szValue, Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
+    End Sub
+
+    ' A customer invoice (SST on) takes each item's tax line by line and totals it; its stock leaves.
+    <Fact>
+    Public Sub SalesInvoiceSavesLinesTaxAndStock()
+        Exec("UPDATE TCommon SET comInt32=" & CInt(enumModuleType.SST) & " WHERE comid=53")
+        clsPkgCtrl.SetModuleStartupType()
+        clsCommon.GetSSTTax()
+        Try
+            Dim f = Mdi(Of frmSalesInvoice)()
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "ALICE"))
+                                   Click(w, "btSelCst")
+                               End Using
+                               Using WhenShown(Function(d) TypeOf d Is dlgItmListSel, Function(d)
+                                                                                        Click(d, "btSch")
+                                                                                        Return Pick(d, "stoitmName", "PEN")
+                                                                                    End Function)
+                                   Click(w, "btAddItem")
+                               End Using
+                               TypeCell(Ctl(Of DataGridView)(w, "dgLV"), 0, "trndtlQty", "3")
+                               Assert.Equal("1.50", Ctl(Of TextBox)(w, "txtTax").Text)
+                               Click(w, "OK_Button")
+                               Return w.DialogResult
+                           End Function
+                Click(f, "btNewInv")
+            End Using
+            Dim hdr = Q("SELECT * FROM TTrnHdr WHERE trnhdrType=3").Rows(0)
+            Assert.Equal(2, CInt(hdr("cstid")))
+            Assert.Equal(15D, CDec(hdr("trnhdrGrossAmt")))
+            Assert.Equal(1.5D, CDec(hdr("trnhdrTaxFee")))
+            Assert.Equal(16.5D, CDec(hdr("trnhdrRoundAmt")))
+            Dim dtl = Q("SELECT * FROM TTrnDtl WHERE trnhdrid=" & CInt(hdr("trnhdrid"))).Rows(0)
+            Assert.Equal("SST", dtl("trndtlGSTCode"))
+            Assert.Equal(1.5D, CDec(dtl("trndtlGSTAmt")))
+            Assert.Equal(-3.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE trnhdrid=" & CInt(hdr("trnhdrid")))))
+            Assert.Equal(1, Grid(f).Rows.Count)
+        Finally
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=53")
+            clsPkgCtrl.SetModuleStartupType()
+            clsCommon.GetSSTTax()
+        End Try
+    End Sub
+
+    ' A credit note (Credit Note List > View) takes back part of an invoice with its share of the tax,
+    ' and no more than the balance left by earlier ones.
+    <Fact>
+    Public Sub CreditNoteTakesBackQuantityWithItsTax()
+        Dim nInv = PosInvoice("CN-INV", 2, 4)
+        Dim f = Mdi(Of frmSalesTransactionReport)(Sub(x) x._nViewType = frmSalesTransactionReport.enumViewType.CN)
+        Click(f, "btSch")
+        Dim gv As Object = Ctl(Of Object)(f, "gvList")
+        gv.FocusedRowHandle = Grid(f).Rows.IndexOf(Grid(f).Select("trnhdrid=" & nInv)(0))
+        Dim szSeen As String = ""
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Dim dg = Ctl(Of DataGridView)(w, "dgLV")
+                           TypeCell(dg, 0, "ReturnQty", "5")
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d)
+                                                                                    szSeen = "over"
+                                                                                    Return DialogResult.OK
+                                                                                End Function)
+                               Click(w, "OK_Button")
+                           End Using
+                           TypeCell(dg, 0, "ReturnQty", "1")
+                           Assert.Equal("5.50", Ctl(Of TextBox)(w, "txtTotal").Text)
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btView")
+        End Using
+        Assert.Equal("over", szSeen)
+        Dim cn = Q("SELECT * FROM TTrnHdr WHERE trnhdrType=8 AND trnhdrRefNo=N'CN-INV'").Rows(0)
+        Assert.Equal(-5.5D, CDec(cn("trnhdrRoundAmt")))
+        Assert.Equal(-0.5D, CDec(cn("trnhdrTaxFee")))
+        Assert.Equal(1.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE trnhdrid=" & CInt(cn("trnhdrid")))))
+    End Sub
+
+    ' A knock-off spreads the payment over the customer's open invoices, oldest first, and leaves the
+    ' balance the balance report shows.
+    <Fact>
+    Public Sub KnockOffPaysOldestInvoicesFirst()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(3,0,0,N'BOB',N'BOB',1,0)")
+        Dim nOld = PosInvoice("KO-1", 3, 2)
+        Dim nNew = PosInvoice("KO-2", 3, 2)
+        Exec("UPDATE TTrnHdr SET trnhdrCreateDate=DATEADD(day,-1,GETDATE()) WHERE trnhdrid=" & nOld)
+        Dim f = Mdi(Of frmKnockOffList)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "BOB"))
+                               Click(w, "btCustomer")
+                           End Using
+                           Ctl(Of TextBox)(w, "txtPayAmt").Text = "15"
+                           ' Print the payment? No.
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.No)
+                               Click(w, "OK_Button")
+                           End Using
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btAdd")
+        End Using
+        Assert.Equal(15D, CDec(V("SELECT trnknkoffTotalAmt FROM TTrnKnkOff WHERE cstid=3")))
+        Assert.Equal(11D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & nOld)))
+        Assert.Equal(4D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & nNew)))
+        Assert.Equal(1, Grid(f).Rows.Count)
+
+        Dim fBal = Mdi(Of frmInvBalReportByTrans)()
+        Click(fBal, "btSch")
+        Assert.Equal(7D, CDec(Grid(fBal).Select("trnhdrid=" & nNew)(0)("trnhdrBalanceAmt")))
+        Assert.Empty(Grid(fBal).Select("trnhdrid=" & nOld))
     End Sub
 End Class
