@@ -220,7 +220,7 @@ Public Class dlgStoAdjInfo
             mdSqlTSql.mdSQLTransInsert(szSQL, "TStoAdtDtl", szFields, szValues)
 
             szSQL &= " SET @StoTransid=" & clsCommon.GetStoTransLastID(False, 1, "") & " " & vbCrLf
-            clsStoTrans.InsertStoTrans(szSQL, False, False, gCalCostType, enumStoTransType.StoAdj, dpDocDate.Value.Date, decQty, decUnit, 1D, CInt(mdUtil.mdVal(dr("ktnid"))), 0, 0, 0, "@stoitmid", "@stoadthdrid", 0, 0, 0, 0, 0, 0, "@docUserNameid", gnBchid)
+            clsStoTrans.InsertStoTrans(szSQL, True, False, gCalCostType, enumStoTransType.StoAdj, dpDocDate.Value.Date, decQty, decUnit, 1D, CInt(mdUtil.mdVal(dr("ktnid"))), 0, 0, 0, "@stoitmid", "@stoadthdrid", 0, 0, 0, 0, 0, 0, "@docUserNameid", gnBchid)
         Next
 
         szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf

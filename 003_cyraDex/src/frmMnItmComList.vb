@@ -63,6 +63,7 @@ Public Class frmMnItmComList
             btDel.Visible = Not _FormType = enumFormType.TypeRecvStoItem
             btDn.Visible = Not _FormType = enumFormType.TypeRecvStoItem
             btUp.Visible = Not _FormType = enumFormType.TypeRecvStoItem
+            btRcvItem.Visible = True
         ElseIf _FormType = enumFormType.TypeStoTranfer Then         'Transfer Stock 
             btAdd.Visible = Not _FormType = enumFormType.TypeStoTranfer
             btEdit.Visible = Not _FormType = enumFormType.TypeStoTranfer
@@ -70,6 +71,7 @@ Public Class frmMnItmComList
             btDn.Visible = Not _FormType = enumFormType.TypeStoTranfer
             btUp.Visible = Not _FormType = enumFormType.TypeStoTranfer
             btRcvItem.Text = "Transfer"
+            btRcvItem.Visible = True
         ElseIf _FormType = enumFormType.TypeReOrderStoItem Then 'Reorder Stock Item.
             btAdd.Visible = Not _FormType = enumFormType.TypeReOrderStoItem
             btEdit.Visible = Not _FormType = enumFormType.TypeReOrderStoItem

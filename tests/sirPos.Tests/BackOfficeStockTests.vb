@@ -43,7 +43,9 @@ Public Class BackOfficeStockTests
 
     Private Shared Function Q(ByVal szSQL As String) As DataTable
         Dim dt As New DataTable
-        Assert.True(mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing))
+        Using db As New clsSQLConn(mdGetSQLConnectString(False))
+            db.FillData(szSQL, dt)
+        End Using
         Return dt
     End Function
 
@@ -67,19 +69,28 @@ Public Class BackOfficeStockTests
     Private Class User
         Inherits ModalAnswerer
         Public ReadOnly Msgs As New List(Of String)
+        Public Reply As Func(Of String, DialogResult) = Function(szMsg) DialogResult.Yes
         Private ReadOnly _fill As New Dictionary(Of Type, Func(Of Form, DialogResult))
 
         Public Sub New()
             Answer = Function(f)
                          If IsMessageBox(f) Then
-                             Msgs.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)))
-                             Return DialogResult.Yes
+                             Dim szMsg As String = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f))
+                             Msgs.Add(szMsg)
+                             Return Reply(szMsg)
                          End If
                          Dim fill As Func(Of Form, DialogResult) = Nothing
                          If _fill.TryGetValue(f.GetType(), fill) Then Return fill(f)
                          Return DialogResult.Cancel
                      End Function
         End Sub
+
+        Protected Overrides Sub Finalize()
+        End Sub
+
+        Public Overrides Function ToString() As String
+            Return String.Join(vbLf, Seen) & vbLf & String.Join(" | ", Msgs)
+        End Function
 
         Public Sub [On](Of T As Form)(ByVal fill As Func(Of T, DialogResult))
             _fill(GetType(T)) = Function(f) fill(CType(f, T))
@@ -157,43 +168,195 @@ Public Class BackOfficeStockTests
         Assert.Equal(0, V("SELECT COUNT(*) FROM TCstSpr WHERE cstsprid=" & id))
     End Sub
 
-    <Fact>
-    Public Sub GoodsReceivedRaiseStockAndMovingAverageAndTakeTheNextDocumentNumber()
-        V("UPDATE TDocPrefix SET docPrefix=N'GR', docRunningNo=41 WHERE docid=" & enumDocID.DocIDGoodRecv & " SELECT 1")
-        Dim nSpr = NewSupplier("FARM")
-        Dim id = NewStockItem("FLOUR", "DRY", 10, 2.5D)
-        Dim fList = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+    ' A new receipt (or return) of the Purchase In/Out list: the supplier, one item found by name, its
+    ' quantity and unit cost.
+    Private Shared Sub Receive(ByVal fList As frmStoPurchaseInOutTransaction, ByVal btNew As Button, ByVal nSpr As Integer, ByVal szItem As String, ByVal szQty As String, ByVal szCost As String)
         Using u As New User
             u.On(Of dlgItmListSel)(Function(d)
-                                       d.txtSearch.Text = "FLOUR"
+                                       d.txtSearch.Text = szItem
                                        d.btSch.PerformClick()
                                        d.dgLV.Rows(0).Selected = True
                                        Return Press(d.OK_Button)
                                    End Function)
             u.On(Of dlgGdRcvInfo)(Function(d) Later(d, Sub()
                                                            d.sluSpr.EditValue = nSpr
-                                                           d.txtInvNo.Text = "INV-7"
+                                                           d.txtInvNo.Text = "INV-" & szItem & "-" & szQty
                                                            d.btItmAdd.PerformClick()
-                                                           TypeCell(d.dgLV, 0, "gdRcvdtlQty", "5")
-                                                           TypeCell(d.dgLV, 0, "gdRcvdtlUnitAmt", "4")
+                                                           TypeCell(d.dgLV, 0, "gdRcvdtlQty", szQty)
+                                                           TypeCell(d.dgLV, 0, "gdRcvdtlUnitAmt", szCost)
                                                            d.OK_Button.PerformClick()
                                                        End Sub))
-            fList.btAddRecv.PerformClick()
+            btNew.PerformClick()
             Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub GoodsReceivedRaiseStockAndMovingAverageAndTakeTheNextDocumentNumber()
+        V("UPDATE TDocPrefix SET docPrefix=N'GR', docRunningNo=41 WHERE docid=" & enumDocID.DocIDGoodRecv & " SELECT 1")
+        Dim nSpr = NewSupplier("FARM")
+        Dim id = NewStockItem("FLOUR", "DRY", 10, 2.5D)
+        Dim fList = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Receive(fList, fList.btAddRecv, nSpr, "FLOUR", "5", "4")
         Assert.Equal(15D, Qty(id))
         Assert.Equal(3D, MvAvg(id))
-        Dim hdr = Q("SELECT * FROM TGdRcvHdr").Rows(0)
+        Dim hdr = Q("SELECT * FROM TGdRcvHdr WHERE gdRcvhdrInvNo=N'INV-FLOUR-5'").Rows(0)
         Assert.Equal("GR000042", hdr("gdRcvhdrRcpStr"))
         Assert.Equal(20D, CDec(hdr("gdRcvhdrAmt")))
         Assert.Equal(42, V("SELECT docRunningNo FROM TDocPrefix WHERE docid=" & enumDocID.DocIDGoodRecv))
         Assert.Equal(1, fList.gvList.DataRowCount)
     End Sub
 
+    <Fact>
+    Public Sub ReturnTakesStockOutAndVoidingAReceiptPutsItBack()
+        Dim nSpr = NewSupplier("MILL")
+        Dim id = NewStockItem("RICE", "DRY", 4, 3D)
+        Dim fList = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Receive(fList, fList.btAddRecv, nSpr, "RICE", "6", "3")
+        Receive(fList, fList.btAddReturn, nSpr, "RICE", "1", "3")
+        Assert.Equal(9D, Qty(id))
+        fList.btSch.PerformClick()
+        Pick(fList.gvList, "gdRcvhdrInvNo", "INV-RICE-6")
+        Using u As New User
+            u.Reply = Function(szMsg) If(szMsg.Contains("Print"), DialogResult.No, DialogResult.Yes)
+            u.On(Of dlgGdRcvInfo)(Function(d) Press(d.btVoid))
+            u.On(Of dlgPasswordInput)(Function(d)
+                                          d.txtPassword.Text = "8888"
+                                          Return Press(d.OK_Button)
+                                      End Function)
+            u.On(Of dlgGdRcvDate)(Function(d) Press(d.OK_Button))
+            fList.btView.PerformClick()
+        End Using
+        Assert.Equal(3D, Qty(id))
+        ' The receipt and its reversing document point at each other.
+        Dim dt = Q("SELECT gdRcvhdrRcpStr, gdRcvhdrVoidRefNo FROM TGdRcvHdr WHERE gdRcvhdrVoidDate IS NOT NULL AND Sprid=" & nSpr & " ORDER BY gdRcvhdrid")
+        Assert.Equal(2, dt.Rows.Count)
+        Assert.Equal(dt.Rows(0)(0), dt.Rows(1)(1))
+        Assert.Equal(dt.Rows(1)(0), dt.Rows(0)(1))
+    End Sub
+
+    <Fact>
+    Public Sub StockAdjustmentBooksItsQuantitiesAndTakesTheAdjustmentNumber()
+        V("UPDATE TDocPrefix SET docPrefix=N'SA' WHERE docid=" & enumDocPrefix.StockAdjustment & " SELECT 1")
+        Dim id = NewStockItem("SALT", "DRY", 8, 1D)
+        Dim fList = Menu(Of frmStoAdjustList)(Main.MnMainStockControlStockAdjustment)
+        Using u As New User
+            u.On(Of dlgItmListSel)(Function(d)
+                                       d.txtSearch.Text = "SALT"
+                                       d.btSch.PerformClick()
+                                       d.dgLV.Rows(0).Selected = True
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            u.On(Of dlgStoAdjInfo)(Function(d) Later(d, Sub()
+                                                            d.txtRefNo.Text = "COUNT"
+                                                            d.btAddItem.PerformClick()
+                                                            TypeCell(d.dgLV, 0, "stoadtdtlQty", "-3")
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub))
+            fList.btAddRecv.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(5D, Qty(id))
+        Assert.Equal(1D, MvAvg(id))
+        Assert.Equal("SA000001", V("SELECT stoadthdrRefDocNo FROM TStoAdtHdr WHERE stoadthdrRefNo=N'COUNT'"))
+        Assert.Equal(1, fList.gvList.DataRowCount)
+        Dim fDtl = Menu(Of frmStoAdjustDetailList)(Main.MnMainStockControlStockAdjustmentByDetails)
+        fDtl.btSch.PerformClick()
+        Assert.Equal(1, fDtl.gvList.DataRowCount)
+    End Sub
+
+    <Fact>
+    Public Sub BranchIssueTakesStockOutUnderTheIssueNumber()
+        V("IF NOT EXISTS(SELECT * FROM TBchInfo WHERE bchinfoid=2) INSERT TBchInfo(bchinfoid,bchid,bchinfoName,bchinfoCode,bchinfoActive) VALUES(2,0,N'Town',N'TWN',1) " &
+          "UPDATE TDocPrefix SET docPrefix=N'BI' WHERE docid=" & enumDocPrefix.StockBchIssue & " SELECT 1")
+        Dim id = NewStockItem("OIL", "WET", 10, 7D)
+        Dim fList = Menu(Of frmStoIssList)(Main.MnMainStockControlBranchesStockTransaction)
+        Using u As New User
+            u.On(Of dlgItmListSel)(Function(d)
+                                       d.txtSearch.Text = "OIL"
+                                       d.btSch.PerformClick()
+                                       d.dgLV.Rows(0).Selected = True
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            u.On(Of dlgStoBchStockTrans)(Function(d) Later(d, Sub()
+                                                                  d.cbBch.SelectedValue = 2
+                                                                  d.btAddItem.PerformClick()
+                                                                  TypeCell(d.dgLV, 0, "stoissdtlQty", "4")
+                                                                  d.OK_Button.PerformClick()
+                                                              End Sub))
+            fList.btAddIssue.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(6D, Qty(id))
+        Assert.Equal("BI000001", V("SELECT stoisshdrRefDocNo FROM TStoIssHdr WHERE stoisshdrBchid=2"))
+        Assert.Equal(1, fList.gvList.DataRowCount)
+        Dim fDtl = Menu(Of frmStoIssDtlList)(Main.BranchesStockTransactionByDetailsToolStripMenuItem)
+        fDtl.btSch.PerformClick()
+        Assert.Equal(1, fDtl.gvList.DataRowCount)
+    End Sub
+
+    <Fact>
+    Public Sub StockTransferMovesQuantityToAnotherItemAtTheAverageCost()
+        Dim idFrom = NewStockItem("BEANS BULK", "DRY", 20, 2D)
+        Dim idTo = NewStockItem("BEANS PACK", "DRY", 0, 0D)
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainStockControlStockTransfer)
+        Pick(fList.dgLV, "stoitmid", idFrom)
+        Using u As New User
+            u.On(Of dlgStockTransfer)(Function(d)
+                                          d.cbItm.SelectedValue = idTo
+                                          d.txtQty.Text = "5"
+                                          Return Press(d.OK_Button)
+                                      End Function)
+            fList.btRcvItem.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(15D, Qty(idFrom))
+        Assert.Equal(5D, Qty(idTo))
+        Assert.Equal(2D, MvAvg(idTo))
+    End Sub
+
+    <Fact>
+    Public Sub ReceiveStockItemAddsToStockAndAverage()
+        NewSupplier("DAIRY")
+        Dim id = NewStockItem("MILK", "WET", 10, 3D)
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainStockControlReceiveStockItem)
+        Pick(fList.dgLV, "stoitmid", id)
+        Using u As New User
+            u.On(Of dlgStoRecv)(Function(d)
+                                    d.cbSpr.Text = "DAIRY"
+                                    d.txtQtyRecv.Text = "10"
+                                    d.txtPrice.Text = "5"
+                                    Return Press(d.OK_Button)
+                                End Function)
+            fList.btRcvItem.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(20D, Qty(id))
+        Assert.Equal(4D, MvAvg(id))
+    End Sub
+
+    <Fact>
+    Public Sub ReorderListShowsItemsBelowTheirReorderLevel()
+        Dim id = NewStockItem("TEA", "DRY", 3, 1D)
+        Dim idFull = NewStockItem("COFFEE", "DRY", 30, 1D)
+        V("UPDATE TStoItmAcc SET stoitmReOrder=10, stoitmOrderQty=NULL WHERE stoitmid IN (" & id & "," & idFull & ") SELECT 1")
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainStockControlReorderStockItem)
+        Dim rows = fList.lcdtList.Select("stoitmid IN (" & id & "," & idFull & ")")
+        Assert.Single(rows)
+        Assert.Equal(7D, CDec(rows(0)("OrderQty")))
+    End Sub
+
     ' Clicks the row of a list whose field holds the value.
     Private Shared Sub Pick(ByVal gv As DevExpress.XtraGrid.Views.Grid.GridView, ByVal szField As String, ByVal oValue As Object)
         Dim h = Enumerable.Range(0, gv.DataRowCount).First(Function(i) Equals(gv.GetRowCellValue(i, szField), oValue))
         gv.FocusedRowHandle = h
+    End Sub
+
+    Private Shared Sub Pick(ByVal g As DataGridView, ByVal szCol As String, ByVal oValue As Object)
+        Dim r = g.Rows.Cast(Of DataGridViewRow).First(Function(x) Equals(x.Cells(szCol).Value, oValue))
+        g.ClearSelection()
+        g.CurrentCell = r.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        r.Selected = True
     End Sub
 
     ' Types a value into a grid cell and leaves it, as a user does.
