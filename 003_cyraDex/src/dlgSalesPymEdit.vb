@@ -64,7 +64,7 @@ Public Class dlgSalesPymEdit
             ' For example, 1234.5 shows as "1,234.50" and -1234.5 as "-1,234.50".
             txtTotalAmt.Text = Format(dp("trnpymAmt"), "#,##0.00;-#,##0.00")
             txtCurPymType.Text = dp("pymtypeName")
-            txtPymRefNo.Text = dp("trnpymNo")
+            txtPymRefNo.Text = mdUtil.mdStr(dp("trnpymNo"))
             cbNewPymType.Properties.DataSource = MyDs.Tables(1).DefaultView
             cbNewPymType.Properties.DisplayMember = "pymtypeName"
             cbNewPymType.Properties.ValueMember = "pymtypeid"

@@ -62,6 +62,11 @@ Public MustInherit Class BackOfficeJobTests
     ''' customer nCstid. Its id.
     ''' </summary>
     Protected Shared Function PosInvoice(ByVal szRcp As String, ByVal nCstid As Integer, ByVal nQty As Integer) As Integer
+        Return PosSale(szRcp, 4, nCstid, nQty)
+    End Function
+
+    ''' <summary>A sale the counter made, of type nType (a cash receipt is paid in cash).</summary>
+    Protected Shared Function PosSale(ByVal szRcp As String, ByVal nType As Integer, ByVal nCstid As Integer, ByVal nQty As Integer) As Integer
         Dim nId As Integer = CInt(V("SELECT ISNULL(MAX(trnhdrid),0)+1 FROM TTrnHdr"))
         Dim nDtl As Integer = CInt(V("SELECT ISNULL(MAX(trndtlid),0)+1 FROM TTrnDtl"))
         Dim decNet As Decimal = nQty * 5D, decTax As Decimal = nQty * 0.5D
@@ -69,9 +74,10 @@ Public MustInherit Class BackOfficeJobTests
         clsDBExec.SQLGetDocName(s, "@u", "Admin", False)
         clsDBExec.SQLGetDocName(s, "@i", "PEN", False)
         s &= $" INSERT INTO TTrnHdr(trnhdrid,bchid,cstid,trnhdrType,trnhdrRcpStr,trnhdrDateTrans,trnhdrCreateDate,trnhdrCreateUserDocid,trnhdrBillUserDocid,trnhdrGrossAmt,trnhdrTaxFee,trnhdrTotalAmt,trnhdrRoundAmt,trnhdrRounding,trnhdrCost)" &
-             $" VALUES({nId},0,{nCstid},4,N'{szRcp}',CAST(GETDATE() AS date),GETDATE(),@u,@u,{decNet},{decTax},{decNet + decTax},{decNet + decTax},0,{nQty * 2}) " &
+             $" VALUES({nId},0,{nCstid},{nType},N'{szRcp}',CAST(GETDATE() AS date),GETDATE(),@u,@u,{decNet},{decTax},{decNet + decTax},{decNet + decTax},0,{nQty * 2}) " &
              $" INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,stoitmid,ktnid,trndtlIndex,trndtlLineType,trndtlDesp1id,trndtlRcpNameid,trndtlQty,trndtlPrice,trndtlLineAmt,trndtlRcpLineAmt,trndtlGSTCode,trndtlGSTPercent,trndtlGSTAmt,trndtlCost)" &
              $" VALUES({nDtl},{nId},0,1,1,1,2,@i,@i,{nQty},5,{decNet},{decNet},N'SST',10,{decTax},{nQty * 2}) "
+        If nType = 1 Then s &= $" INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymCreateDate,trnpymType) VALUES(0,1,{nId},{decNet + decTax},GETDATE(),1) "
         Exec(s)
         Return nId
     End Function
@@ -158,6 +164,19 @@ Public MustInherit Class BackOfficeJobTests
         Return tm
     End Function
 
+    ''' <summary>Selects the row of a list screen's grid (gvList) whose column holds the value.</summary>
+    Protected Shared Sub FocusRow(ByVal f As Object, ByVal szCol As String, ByVal oValue As Object)
+        Dim gv As Object = Ctl(Of Object)(f, "gvList")
+        For h As Integer = 0 To CInt(gv.RowCount) - 1
+            If CStr(gv.GetDataRow(h)(szCol)) = CStr(oValue) Then
+                gv.ClearSelection()
+                gv.SelectRow(h)
+                Return
+            End If
+        Next
+        Throw New Exception("No row with " & szCol & " " & CStr(oValue))
+    End Sub
+
     ''' <summary>Types a value into a grid cell as a user would (edit, type, leave).</summary>
     Protected Shared Sub TypeCell(ByVal dg As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
         dg.CurrentCell = dg.Rows(nRow).Cells(szCol)
@@ -176,6 +195,26 @@ Public MustInherit Class BackOfficeJobTests
         row.Selected = True
         Click(w, "OK_Button")
         Return DialogResult.OK
+    End Function
+
+    ''' <summary>
+    ''' The text of the first printout since dtFrom that holds szText: the PDF printer's files (in
+    ''' /tmp/sirpos-pdf as .ci/run sets it up, or cups-pdf's own ~/PDF), or "" after 30 s.
+    ''' </summary>
+    Protected Shared Function Printout(ByVal dtFrom As Date, ByVal szText As String) As String
+        Dim lstDir As String() = {"/tmp/sirpos-pdf", Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")}
+        For i As Integer = 1 To 150
+            For Each fi As FileInfo In lstDir.Where(AddressOf Directory.Exists).SelectMany(Function(d) New DirectoryInfo(d).GetFiles("*.pdf")).Where(Function(x) x.LastWriteTime >= dtFrom.AddSeconds(-1))
+                Threading.Thread.Sleep(200)
+                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & fi.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Dim sz As String = p.StandardOutput.ReadToEnd()
+                    p.WaitForExit()
+                    If sz.Contains(szText) Then Return sz
+                End Using
+            Next
+            Threading.Thread.Sleep(200)
+        Next
+        Return ""
     End Function
 
     Protected Shared Function AllControls(ByVal c As Control) As List(Of Control)
@@ -352,8 +391,7 @@ Public Class BackOfficeSalesTests
         Dim nInv = PosInvoice("CN-INV", 2, 4)
         Dim f = Mdi(Of frmSalesTransactionReport)(Sub(x) x._nViewType = frmSalesTransactionReport.enumViewType.CN)
         Click(f, "btSch")
-        Dim gv As Object = Ctl(Of Object)(f, "gvList")
-        gv.FocusedRowHandle = Grid(f).Rows.IndexOf(Grid(f).Select("trnhdrid=" & nInv)(0))
+        FocusRow(f, "trnhdrid", nInv)
         Dim szSeen As String = ""
         Using m As New ModalAnswerer
             m.Answer = Function(w)
@@ -411,5 +449,108 @@ Public Class BackOfficeSalesTests
         Click(fBal, "btSch")
         Assert.Equal(7D, CDec(Grid(fBal).Select("trnhdrid=" & nNew)(0)("trnhdrBalanceAmt")))
         Assert.Empty(Grid(fBal).Select("trnhdrid=" & nOld))
+    End Sub
+    ' The sales list reprints a receipt: its preview prints on the receipt printer.
+    <Fact>
+    Public Sub TransactionReportReprintsAReceipt()
+        Dim f = Mdi(Of frmSalesTransactionReport)()
+        Click(f, "btSch")
+        FocusRow(f, "trnhdrRcpStr", "R000001")
+        Dim dtFrom As Date = Now
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           ' The preview's Print: on the printer, no longer to the preview.
+                           Dim doc As Printing.PrintDocument = CType(w, PrintPreviewDialog).Document
+                           doc.PrintController = New Printing.StandardPrintController
+                           doc.Print()
+                           Return DialogResult.OK
+                       End Function
+            Click(f, "btPrintRcp")
+        End Using
+        Dim szText As String = Printout(dtFrom, "R000001")
+        Assert.Matches("PEN", szText)
+        Assert.Matches("TOTAL\s+10\.00", szText)
+        Assert.Matches("CASH\s+10\.00", szText)
+    End Sub
+
+    ' The closing and end-of-day reports print a batch picked from the list; the daily closing report
+    ' prints a day's takings.
+    <Fact>
+    Public Sub ClosingReportsPrintTheBatchAndTheDay()
+        Dim dtFrom As Date = Now
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of DataGridView)(w, "dgLV").Rows(0).Selected = True
+                           Click(w, "OK_Button")
+                           Return DialogResult.Cancel
+                       End Function
+            Using dlg As New dlgRptChrBackSel With {._bEOD = True}
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        Dim szText As String = Printout(dtFrom, "END OF DAY REPORT")
+        Assert.Matches("CASH \(1\)\s+10\.00", szText)
+        Assert.Matches("Cash Total\s+10\.00", szText)
+        Assert.Matches("PEN x2\s+10\.00", szText)
+
+        dtFrom = Now
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Click(w, "btPrint")
+                           Return DialogResult.Cancel
+                       End Function
+            Using dlg As New dlgDailyClosingReport
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        szText = Printout(dtFrom, "DAILY SALES REPORT")
+        Dim decCash As Decimal = CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnknkoffid IS NULL"))
+        Assert.Matches("TOTAL\s+" & decCash.ToString("#,##0.00").Replace(".", "\."), szText)
+    End Sub
+
+    ' A receipt's payment type is changed from the sales list; the list shows it.
+    <Fact>
+    Public Sub PaymentTypeOfAReceiptIsChanged()
+        Exec("INSERT INTO TPymType(pymtypeid,bchid,cmpid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeIsSystemCtrl,pymtypeInternalUse) VALUES(2,0,0,N'CARD',2,1,0,0)")
+        Dim nId = PosSale("PT-1", 1, 1, 1)
+        Dim f = Mdi(Of frmSalesTransactionReport)()
+        Click(f, "btSch")
+        FocusRow(f, "trnhdrid", nId)
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of Object)(w, "cbNewPymType").EditValue = 2
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btEditPymType")
+        End Using
+        Assert.Equal(2, CInt(V("SELECT pymtypeid FROM TTrnPym WHERE trnhdrid=" & nId)))
+        Assert.Equal(2, CInt(V("SELECT trnhdrPymType FROM TTrnHdr WHERE trnhdrid=" & nId)))
+        Assert.Equal("CARD", Grid(f).Select("trnhdrid=" & nId)(0)("pymtypeName"))
+    End Sub
+
+    ' The statement of a customer: invoices and credit notes against payments, with the running balance.
+    <Fact>
+    Public Sub StatementShowsTheRunningBalance()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(4,0,0,N'CAROL',N'CAROL',1,0)")
+        PosInvoice("ST-1", 4, 2)
+        Exec("INSERT INTO TTrnKnkOff(trnknkoffid,bchid,cstid,trnhdrid,trnknkoffType,trnknkoffDocNo,trnknkoffDocDate,trnknkoffTotalAmt) VALUES(90,0,4,0," & CInt(enumKnockOffType.Payment) & ",N'OR-9',GETDATE(),3)")
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "CAROL"))
+                               Click(w, "btSelCst")
+                           End Using
+                           Click(w, "OK_Button")
+                           Return DialogResult.Cancel
+                       End Function
+            Using dlg As New dlgStatementReport
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        Dim fPreview = Application.OpenForms.Cast(Of Form).First(Function(w) w.GetType().Name = "ReportPreviewForm")
+        Dim dt = AllControls(fPreview).OfType(Of DataGridView).Select(Function(g) CType(g.DataSource, DataTable)).First(Function(t) t.TableName = "VStatementReport")
+        fPreview.Close()
+        Assert.Equal(11D, CDec(dt.Select("DocNo='ST-1'")(0)("Balance")))
+        Assert.Equal(8D, CDec(dt.Select("DocNo='OR-9'")(0)("Balance")))
     End Sub
 End Class
