@@ -166,6 +166,10 @@ Public Class dlgSetupList
             ' A table gets its number, group and size from the table number dialog; it starts at
             ' the top left of the plan.
             Dim dlg As New dlgOrder_CreateTableNumber
+            dlg._szTableNum = (_dtList.Select("", "", DataViewRowState.CurrentRows).Length + 1).ToString
+            dlg._nTableGrpId = mdUtil.mdVal(dr("tblgrpid"))
+            dlg._nLenX = 80
+            dlg._nLenY = 80
             If dlg.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             dr("tblposNum") = dlg._szTableNum
             dr("tblgrpid") = dlg._nTableGrpId

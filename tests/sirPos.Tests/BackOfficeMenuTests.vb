@@ -35,15 +35,64 @@ Public Class BackOfficeMenuTests
         Return _fMain
     End Function
 
-    ''' <summary>Clicks the menu item, letting answer deal with each modal window it opens.</summary>
-    Private Function Click(ByVal item As ToolStripMenuItem, ByVal answer As Func(Of Form, DialogResult)) As List(Of String)
-        Using m As New ModalAnswerer
-            m.Answer = Function(f) If(ModalAnswerer.IsMessageBox(f), DialogResult.Yes, answer(f))
+    ''' <summary>
+    ''' Answers the modal windows that a click opens, on the test's thread: act deals with a window
+    ''' and returns True, or leaves it to the default (Yes to a message box, else Cancel). A window
+    ''' that act opens meanwhile is answered by a new timer, as a timer busy in its tick ticks no more.
+    ''' </summary>
+    Private Class Answers
+        Implements IDisposable
+
+        Private ReadOnly _timer As New Timer With {.Interval = 100}
+        Private ReadOnly _act As Func(Of Form, Boolean)
+        Private ReadOnly _seen As HashSet(Of Form)
+
+        Public Sub New(ByVal act As Func(Of Form, Boolean), ByVal seen As HashSet(Of Form))
+            _act = act
+            _seen = seen
+            AddHandler _timer.Tick, AddressOf OnTick
+            _timer.Start()
+        End Sub
+
+        Private Sub OnTick(sender As Object, e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If f.Modal AndAlso f.Visible AndAlso _seen.Add(f) Then
+                    Using inner As New Answers(_act, _seen)
+                        ' A window that act left open is closed too, so a failed step ends the test.
+                        If Not _act(f) OrElse f.Visible Then
+                            f.DialogResult = If(ModalAnswerer.IsMessageBox(f), DialogResult.Yes, DialogResult.Cancel)
+                            f.Close()
+                        End If
+                    End Using
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _timer.Stop()
+            _timer.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>Clicks the menu item; act deals with the modal windows it opens (see Answers).</summary>
+    Private Sub Click(ByVal item As ToolStripMenuItem, ByVal act As Func(Of Form, Boolean))
+        Using New Answers(act, New HashSet(Of Form))
             item.PerformClick()
             Application.DoEvents()
-            Return m.Seen
         End Using
-    End Function
+    End Sub
+
+    ''' <summary>Clicks the item and fills the window of type T that it opens, as the user would.</summary>
+    Private Sub Fill(Of T As Form)(ByVal item As ToolStripMenuItem, ByVal act As Action(Of T))
+        Dim bDone As Boolean = False
+        Click(item, Function(dlg)
+                        If Not (TypeOf dlg Is T) OrElse bDone Then Return False
+                        bDone = True
+                        act(CType(dlg, T))
+                        Return True
+                    End Function)
+        Assert.True(bDone, GetType(T).Name & " did not open")
+    End Sub
 
     Private Function Query(ByVal szSQL As String) As DataTable
         Dim dt As New DataTable
@@ -95,8 +144,8 @@ Public Class BackOfficeMenuTests
             Dim tSeen As Type = Nothing
             Try
                 Click(item, Function(dlg)
-                                If tSeen Is Nothing Then tSeen = dlg.GetType()
-                                Return DialogResult.Cancel
+                                If tSeen Is Nothing AndAlso Not ModalAnswerer.IsMessageBox(dlg) Then tSeen = dlg.GetType()
+                                Return False
                             End Function)
             Catch ex As Exception
                 ' A fault inside the screen is the screen's own; here only its opening counts.
@@ -127,10 +176,226 @@ Public Class BackOfficeMenuTests
         Assert.False(f.MnMainAdministrationCompanyInformation.Enabled)
         Assert.False(f.MnMainToolsBackup.Enabled)
         ' No key drive: the closing reports stay hidden once the timer has looked.
-        Threading.Thread.Sleep(700)
-        Application.DoEvents()
+        Dim dtEnd As Date = Now.AddSeconds(3)
+        Do While f.ClosingReportToolStripMenuItem.Available AndAlso Now < dtEnd
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
         Assert.False(f.ClosingReportToolStripMenuItem.Available)
         Assert.False(gbAlternateRcp)
+    End Sub
+
+    Private Function Scalar(ByVal szSQL As String) As Object
+        Dim dt As DataTable = Query(szSQL)
+        Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0)(0))
+    End Function
+
+    <Fact>
+    Public Sub CompanyInformationSavesTheCompany()
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgCompInfo)(f.MnMainAdministrationCompanyInformation, Sub(d)
+                                                                          d.txtCompName.Text = "Kedai Ali Sdn Bhd"
+                                                                          d.txtRegNo.Text = "123456-X"
+                                                                          d.OK_Button.PerformClick()
+                                                                      End Sub)
+        Assert.Equal("Kedai Ali Sdn Bhd|123456-X", CStr(Scalar("SELECT cmpActComName + '|' + cmpRegNo FROM TCompany WHERE bchid=0")))
+    End Sub
+
+    <Fact>
+    Public Sub UnitSetupAddsAUnitAfterTheLast()
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgSetupList)(f.MnMainUnitSetup, Sub(d)
+                                                    d.btAdd.PerformClick()
+                                                    d.dgLV.EditingControl.Text = "BOX"
+                                                    d.OK_Button.PerformClick()
+                                                End Sub)
+        Assert.Equal("BOX 2", CStr(Scalar("SELECT unitName + ' ' + CAST(unitIndex AS nvarchar(10)) FROM TUnit WHERE unitName=N'BOX' AND bchid=0")))
+    End Sub
+
+    <Fact>
+    Public Sub DepartmentSetupKeepsADepartmentThatAMenuItemUses()
+        Query("DELETE FROM TMnItem WHERE mnitmid=901; INSERT INTO TMnItem(mnitmid,bchid,ktnid) VALUES(901,0,1); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgSetupList)(f.MnMainKitchenSetup, Sub(d)
+                                                       d.dgLV.Rows(0).Selected = True
+                                                       d.btDel.PerformClick()
+                                                       d.OK_Button.PerformClick()
+                                                       Assert.True(d.Visible, "saved although the department is in use")
+                                                       d.Cancel_Button.PerformClick()
+                                                   End Sub)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TKitchen WHERE ktnid=1 AND bchid=0")))
+        Query("DELETE FROM TMnItem WHERE mnitmid=901; SELECT 1")
+    End Sub
+
+    <Fact>
+    Public Sub CreateTableAddsATableOfTheGroup()
+        Query("DELETE FROM TTblGrp WHERE tblgrpid=5; INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(5,0,1,N'Hall'); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Click(f.CreateTableToolStripMenuItem, Function(dlg)
+                                                  If TypeOf dlg Is dlgSetupList Then
+                                                      CType(dlg, dlgSetupList).btAdd.PerformClick()
+                                                      CType(dlg, dlgSetupList).OK_Button.PerformClick()
+                                                  ElseIf TypeOf dlg Is dlgOrder_CreateTableNumber Then
+                                                      Dim dn As dlgOrder_CreateTableNumber = CType(dlg, dlgOrder_CreateTableNumber)
+                                                      dn.txtTableNum.Text = "T7"
+                                                      dn.txtLenX.Text = "60"
+                                                      dn.txtLenY.Text = "40"
+                                                      dn.OK_Button.PerformClick()
+                                                  Else
+                                                      Return False
+                                                  End If
+                                                  Return True
+                                              End Function)
+        Assert.Equal("T7 5 60 40", CStr(Scalar("SELECT tblposNum + ' ' + CAST(tblgrpid AS nvarchar(9)) + ' ' + tblposidW + ' ' + tblposidH FROM TTblPos WHERE bchid=0")))
+    End Sub
+
+    ''' <summary>Runs a click inside an open screen, act dealing with the modal windows it opens.</summary>
+    Private Sub Press(ByVal bt As Button, ByVal act As Func(Of Form, Boolean))
+        Using New Answers(act, New HashSet(Of Form))
+            bt.PerformClick()
+            Application.DoEvents()
+        End Using
+    End Sub
+
+    Private Sub AddUser(ByVal nId As Integer, ByVal szName As String, ByVal szPassword As String)
+        Query($"DELETE FROM TUser WHERE usrid={nId}; INSERT INTO TUser(usrid,bchid,usrName,usrPassword,usrActive,usrLevel,usrLevel2,usrRptLevel,usrRptLevel2) " &
+              $"VALUES({nId},0,N'{szName}',N'{clsKeyCode.GetPasswordEncrypt(szPassword)}',1,0,0,0,0); SELECT 1")
+    End Sub
+
+    <Fact>
+    Public Sub UserAccountsAddsAUserWhoCanLogIn()
+        Dim f As frmMain = Login("8888")
+        f.MnMainUserAccounts.PerformClick()
+        Dim fList As frmUserList = f.MdiChildren.OfType(Of frmUserList).Single()
+        Press(fList.btAdd, Function(dlg)
+                               Dim d As dlgUserInfo = TryCast(dlg, dlgUserInfo)
+                               If d Is Nothing Then Return False
+                               d.txtName.Text = "Siti"
+                               d.txtPw.Text = "2468"
+                               d.txtVerPw.Text = "2468"
+                               d.OK_Button.PerformClick()
+                               Return True
+                           End Function)
+        Assert.Contains("Siti", fList.lcdtList.AsEnumerable().Select(Function(r) CStr(r("usrName"))))
+        Assert.True(DoLogon("2468"))
+        Assert.Equal("Siti", glUsrName)
+    End Sub
+
+    <Fact>
+    Public Sub UserLevelPermissionGivesTheUserTheMenuItem()
+        AddUser(11, "Raju", "1357")
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgUserRptLevel)(f.UserLevelPermissionToolStripMenuItem, Sub(d)
+                                                                            Dim row As DataGridViewRow = d.dgLVHdr.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("usrName").Value) = "Raju")
+                                                                            d.dgLVHdr.CurrentCell = row.Cells("usrName")
+                                                                            Dim dtl As DataRow = d._dtListDtl.Select("Name='Unit Setup' AND Field='usrRptLevel'").Single()
+                                                                            dtl("Active") = True
+                                                                            d.OK_Button.PerformClick()
+                                                                        End Sub)
+        f = Login("1357")
+        Assert.True(f.MnMainUnitSetup.Enabled)
+        Assert.False(f.MnMainUserAccounts.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ChangePasswordChangesTheUsersLogin()
+        AddUser(12, "Mei", "1122")
+        Dim f As frmMain = Login("1122")
+        Fill(Of dlgChangePassword)(f.ChangePasswordToolStripMenuItem, Sub(d)
+                                                                         d.txtPw.Text = "3344"
+                                                                         d.txtVerPw.Text = "3344"
+                                                                         d.OK_Button.PerformClick()
+                                                                     End Sub)
+        Assert.False(DoLogon("1122"))
+        Assert.True(DoLogon("3344"))
+        Assert.Equal("Mei", glUsrName)
+    End Sub
+
+    <Fact>
+    Public Sub PaymentTypeListAddsAPaymentType()
+        Dim f As frmMain = Login("8888")
+        Click(f.PaymentTypeListToolStripMenuItem, Function(dlg)
+                                                      If TypeOf dlg Is dlgPymTypeList Then
+                                                          CType(dlg, dlgPymTypeList).btAdd.PerformClick()
+                                                      ElseIf TypeOf dlg Is dlgPymTypeInfo Then
+                                                          CType(dlg, dlgPymTypeInfo).txtName.Text = "Touch n Go"
+                                                          CType(dlg, dlgPymTypeInfo).OK_Button.PerformClick()
+                                                      Else
+                                                          Return False
+                                                      End If
+                                                      Return True
+                                                  End Function)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TPymType WHERE pymtypeName=N'Touch n Go' AND bchid=0")))
+    End Sub
+
+    <Fact>
+    Public Sub AdvanceSettingSavesTheCurrencySymbol()
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
+                                                          d.txtCurrencySymbol.Text = "S$"
+                                                          d.OK_Button.PerformClick()
+                                                      End Sub)
+        Assert.Equal("S$", CStr(Scalar("SELECT comString FROM TCommon WHERE comid=118 AND bchid=0")))
+    End Sub
+
+    <Fact>
+    Public Sub ProgramControlSavesTheModules()
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgProgramModule)(f.ProgramControlToolStripMenuItem, Sub(d)
+                                                                        d.ckCoupon.Checked = True
+                                                                        d.OK_Button.PerformClick()
+                                                                    End Sub)
+        Assert.NotEqual(0, CInt(Scalar("SELECT comInt32 FROM TCommon WHERE comid=53 AND bchid=0")) And CInt(enumModuleType.Coupon))
+    End Sub
+
+    <Fact>
+    Public Sub ManageDBDeletesTheTransactionsAndDeleteLogTheLog()
+        Query("INSERT INTO TTrnHdr(trnhdrid,bchid) VALUES(77,0); INSERT INTO TLog(LogTime) VALUES(GETDATE()); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgDBManage)(f.MnMainToolsManageDB, Sub(d) Press(d.btDelTrans, Function(m) False))
+        Fill(Of dlgLogDel)(f.DeleteLogToolStripMenuItem, Sub(d)
+                                                            CType(d.GroupBox1.Controls("rbnAll"), RadioButton).Checked = True
+                                                            Press(d.btDelete, Function(m) False)
+                                                        End Sub)
+        Assert.Equal(0, CInt(Scalar("SELECT (SELECT COUNT(*) FROM TTrnHdr) + (SELECT COUNT(*) FROM TLog)")))
+    End Sub
+
+    <Fact>
+    Public Sub SalesPersonAndSalesTargetAreSaved()
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgSalesPerson)(f.SalesPersonToolStripMenuItem, Sub(d)
+                                                                   CType(d.gcList.DataSource, DataTable).Rows.Add(DBNull.Value, "Ahmad")
+                                                                   d.OK_Button.PerformClick()
+                                                               End Sub)
+        Fill(Of dlgSalesTarget)(f.SalesTargetToolStripMenuItem, Sub(d)
+                                                                   CType(d.dgLV.DataSource, DataView).Table.Rows.Add(5000D, 1D, 2D, 0)
+                                                                   d.OK_Button.PerformClick()
+                                                               End Sub)
+        Assert.Equal("Ahmad", CStr(Scalar("SELECT refvalValue FROM TRefVal WHERE refvalName=N'SalesPerson' AND bchid=0")))
+        Assert.Equal(5000D, CDec(Scalar("SELECT salestrgAmount FROM TSalesTrg WHERE bchid=0")))
+    End Sub
+
+    <Fact>
+    Public Sub ChangeBranchNameAndTableGroupAreSaved()
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgBranchNameEdit)(f.ChangeBranchNameToolStripMenuItem, Sub(d)
+                                                                           Dim row As DataGridViewRow = d.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("bchinfoid").Value) = 0)
+                                                                           row.Cells("bchinfoCode").Value = "BSR"
+                                                                           row.Cells("bchinfoName").Value = "Bangsar"
+                                                                           ' Leaving the row, as the click on OK does, ends its edit.
+                                                                           CType(row.DataBoundItem, DataRowView).EndEdit()
+                                                                           d.OK_Button.PerformClick()
+                                                                       End Sub)
+        f.TableGroupToolStripMenuItem.PerformClick()
+        Press(f.MdiChildren.OfType(Of frmTableGroup).Single().btAdd, Function(dlg)
+                                                                         Dim d As dlgEditInfo = TryCast(dlg, dlgEditInfo)
+                                                                         If d Is Nothing Then Return False
+                                                                         d.txtName.Text = "Terrace"
+                                                                         d.OK_Button.PerformClick()
+                                                                         Return True
+                                                                     End Function)
+        Assert.Equal("Bangsar", CStr(Scalar("SELECT bchinfoName FROM TBchInfo WHERE bchinfoid=0")))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TTblGrp WHERE tblgrpName=N'Terrace' AND bchid=0")))
     End Sub
 
 End Class

@@ -67,9 +67,9 @@ CREATE TABLE [{0}]..TPntHdr(pnthdrid int, pnthdrCreateTime datetime, pnthdrIndex
 CREATE TABLE [{0}]..TPntInfo(pidbid int IDENTITY(1,1), bchid int, piCCPort nvarchar(255), piCCType int, piCmd nvarchar(255), piDevName nvarchar(255), piOPOS nvarchar(255), piPCName nvarchar(255), piSyncFlag int, piType int);
 CREATE TABLE [{0}]..TPymType(pymtypeid int, bchid int, cmpid int, pymtypeAccCode nvarchar(255), pymtypeActive bit, pymtypeAllowMultipym bit, pymtypeCardPrefixNo nvarchar(255), pymtypeEinvSubmit bit, pymtypeExFee money, pymtypeExpenses bit, pymtypeGovTax bit, pymtypeIndex int, pymtypeInternalUse nvarchar(255), pymtypeIsSystemCtrl bit, pymtypeName nvarchar(255), pymtypeOpenDrw bit, pymtypeOthersText nvarchar(255), pymtypeShowCardName bit, pymtypeSignBill bit, pymtypeSvcTax float, pymtypeSyncFlag int, pymtypeValue money);
 CREATE TABLE [{0}]..TRefLocal(RefLocalid int IDENTITY(1,1), bchid int, RefLocalName nvarchar(255), RefLocalType int, RefLocalValUInt641 bigint, RefLocalValUInt642 bigint, RefLocalValUInt643 bigint, RefLocalValUInt644 bigint);
-CREATE TABLE [{0}]..TRefVal(refvalid int IDENTITY(1,1), bchid int, refvalName nvarchar(255), refvalValue money);
+CREATE TABLE [{0}]..TRefVal(refvalid int IDENTITY(1,1), bchid int, refvalName nvarchar(255), refvalValue nvarchar(255));
 CREATE TABLE [{0}]..TRepym(repymid int, bchid int, repymBalAmt money, repymCreateDate datetime, repymCstid int, repymCstName nvarchar(255), repymLsUpdate datetime, repymMemo nvarchar(max), repymRcpStr nvarchar(255), repymRepayAmt money, repymTotalAmt money);
-CREATE TABLE [{0}]..TSalesTrg(salestrgid int IDENTITY(1,1), bchid int, salestrgAmount money, salestrgNormalRate float, salestrgPromotionRate float);
+CREATE TABLE [{0}]..TSalesTrg(salestrgid int IDENTITY(1,1), bchid int, salestrgAmount money, salestrgNormalRate float, salestrgPromotionRate float, salestrgSyncFlag int);
 CREATE TABLE [{0}]..TSmsBlock(smsblockNumber nvarchar(255), bchid int);
 CREATE TABLE [{0}]..TSMSSend(bchid int, cstid int, SMSCreateDate datetime, SMSCstName nvarchar(255), SMSKey nvarchar(255), SMSMsg nvarchar(max), SMSPhoneNumber nvarchar(255), SMSType int);
 CREATE TABLE [{0}]..TSqlCol(bchid int, sqlcolGridCtrlName nvarchar(255), sqlcolSortIndex int, sqlcolTblColName nvarchar(255), sqlcolVisible bit, usrLoginName nvarchar(255));
