@@ -39,6 +39,11 @@ Public MustInherit Class BackOfficeJobTests
         Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,sstaccid,stoitmActive,stoitmCode,stoitmName,stoitmPrice,stoitmCostPrice,stoitmMvAvg,stoitmUnitID,stoitmUnit,stoitmIndex,stoitmType,stoitmCanSell) " &
              "VALUES(1,0,1,3,1,N'P1',N'PEN',5,2,2,1,N'UNIT',1,0,1)")
         Exec("INSERT INTO TStoItmMvg(bchid,stoitmid,stoitmCostPrice,stoitmMvAvg) VALUES(0,1,2,2)")
+        ' A menu item NASI: made of one PEN, with a property SPICY, printed in the kitchen for HALL.
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mnitmActive,mnitmName,mnitmPLU) VALUES(1,0,1,1,N'NASI',N'N1') " &
+             "INSERT INTO TMapMnItmStoItm(bchid,mnitmid,stoitmid,mapMnItmStoItmQty) VALUES(0,1,1,1) " &
+             "INSERT INTO TMnProp(mnpropid,bchid,mnpropName,mnpropPrice) VALUES(1,0,N'SPICY',0.5) INSERT INTO TMapItmProp(bchid,mnitmid,mnpropid) VALUES(0,1,1) " &
+             "INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(1,0,1,N'HALL') INSERT INTO TMapItmPnt(bchid,ktnid,mnitmid,tblgrpid) VALUES(0,1,1,1)")
         Dim oChr As New clsChrCtrl
         Assert.True(oChr.SaveOpen(fMain, 100D, "", Nothing, enumChrType.TypeOpen, "", ""))
         Dim s As String = " declare @u int, @i int, @m int " & vbCrLf
@@ -322,6 +327,9 @@ Public Class BackOfficeSalesTests
     <InlineData("frmRptFinancialDetail", "", "chrtrnAmount", "100.0000")>
     <InlineData("frmRptCommissionReport", "", "commTtlCommission", "0.5000")>
     <InlineData("frmRptLogList", "", "LogUsrName", "Admin")>
+    <InlineData("frmRptMnItemMapStoItemList", "", "stoitmName", "PEN")>
+    <InlineData("frmRptMnItemMapPropList", "", "mnpropName", "SPICY")>
+    <InlineData("frmRptMnItemMapPntList", "", "tblgrpName", "HALL")>
     Public Sub SalesReportSearchFindsTheSale(ByVal szForm As String, ByVal szSet As String, ByVal szCol As String, ByVal szValue As String)
         Dim t As Type = GetType(frmSalesInvoice).Assembly.GetType("cyraDex." & szForm)
         Dim f As Form = Activator.CreateInstance(t)
@@ -552,5 +560,55 @@ Public Class BackOfficeSalesTests
         fPreview.Close()
         Assert.Equal(11D, CDec(dt.Select("DocNo='ST-1'")(0)("Balance")))
         Assert.Equal(8D, CDec(dt.Select("DocNo='OR-9'")(0)("Balance")))
+    End Sub
+    ' A repayment is added for a customer (its balance worked out) and deleted from the list.
+    <Fact>
+    Public Sub RepaymentIsAddedAndDeleted()
+        Dim f = Mdi(Of frmCustRepaymentList)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           If ModalAnswerer.IsMessageBox(w) Then Return DialogResult.Yes
+                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "ALICE"))
+                               Click(w, "btNewCust")
+                           End Using
+                           Ctl(Of TextBox)(w, "txtRcpNo").Text = "R000001"
+                           Ctl(Of TextBox)(w, "txTtlAmt").Text = "100"
+                           Ctl(Of TextBox)(w, "txtRepayAmt").Text = "30"
+                           Click(w, "btOK")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btAdd")
+            Dim dr = Q("SELECT * FROM TRepym").Rows(0)
+            Assert.Equal(2, CInt(dr("repymCstid")))
+            Assert.Equal(70D, CDec(dr("repymBalAmt")))
+            Click(f, "btSch")
+            Assert.Equal(1, Grid(f).Rows.Count)
+            FocusRow(f, "repymRcpStr", "R000001")
+            Click(f, "btDel")
+        End Using
+        Assert.Equal(0, Q("SELECT * FROM TRepym").Rows.Count)
+    End Sub
+
+    ' The debtors list gives each customer's invoiced, paid and owed amounts; one who owes nothing is
+    ' taken off it.
+    <Fact>
+    Public Sub DebtorListShowsWhatIsOwed()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(5,0,0,N'DAVE',N'DAVE',1,0),(6,0,0,N'EVE',N'EVE',1,0)")
+        Dim nInv = PosInvoice("DB-1", 5, 2)
+        Exec("INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymType,trnknkoffid) VALUES(0,1," & nInv & ",4,1,91)")
+        Dim nPaid = PosInvoice("DB-2", 6, 2)
+        Exec("INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymType,trnknkoffid) VALUES(0,1," & nPaid & ",11,1,92)")
+        Dim f = Mdi(Of frmDebtorList)()
+        Dim dg = Ctl(Of DataGridView)(f, "dgLV")
+        Dim rowDave = dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("cstName").Value) = "DAVE")
+        Assert.Equal(7D, CDec(rowDave.Cells("BalanceAmt").Value))
+        Assert.Equal(CDec(V("SELECT SUM(trnhdrRoundAmt) FROM TTrnHdr WHERE trnhdrType=4 AND trnhdrVoidDate IS NULL")).ToString("#,##0.00"), Ctl(Of TextBox)(f, "txtHdrTotal").Text)
+        dg.ClearSelection()
+        dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("cstName").Value) = "EVE").Selected = True
+        Using m As New ModalAnswerer
+            Click(f, "btDel")
+        End Using
+        Assert.False(CBool(V("SELECT cstActive FROM TCst WHERE cstid=6")))
+        Assert.DoesNotContain("EVE", dg.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cstName").Value)))
     End Sub
 End Class
