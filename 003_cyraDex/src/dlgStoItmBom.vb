@@ -101,8 +101,6 @@ Public Class dlgStoItmBom
         Dim dV As New DataView(_dtList)
 
 
-        dgLV.DataSource = dV
-
         _dtList.Columns.Add("stoitmbomid", Type.GetType("System.Int32"))
 
         _dtList.Columns.Add("stoitmid", Type.GetType("System.Int32"))
@@ -115,6 +113,8 @@ Public Class dlgStoItmBom
         _dtList.Columns.Add("stoitmName", Type.GetType("System.String"))
         _dtList.Columns.Add("stoitmbomQty", Type.GetType("System.Decimal"))
         _dtList.Columns.Add("stoitmbomUnit", Type.GetType("System.String"))
+        ' Bound once its columns exist: the grid makes its columns from them.
+        dgLV.DataSource = dV
 
         dgLV.AutoGenerateColumns = False
 

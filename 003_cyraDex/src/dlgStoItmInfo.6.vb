@@ -23,18 +23,15 @@ Partial Public Class dlgStoItmInfo
             " SELECT * FROM TSyncCommon WHERE comid=" & 20 & "; "
         mdSqlComm.mdSQLFillData(szSQL, ds, False, Nothing)
 
+        ' Binding selects the first department (cbDept_SelectedIndexChanged), so the one asked for
+        ' is kept aside.
+        Dim nKtnId As Integer = _nKtnId
         cbDept.DataSource = ds.Tables(0)
         cbDept.DisplayMember = "ktnName"
         cbDept.ValueMember = "ktnid"
-        If _nKtnId <> 0 Then cbDept.SelectedValue = _nKtnId
+        If nKtnId <> 0 Then cbDept.SelectedValue = nKtnId
         If cbDept.SelectedValue IsNot Nothing Then _nKtnId = CInt(cbDept.SelectedValue)
         LoadCategory()
-        ' The department decides the categories offered and where a new category goes.
-        AddHandler cbDept.SelectedIndexChanged, Sub(s, e)
-                                                    If cbDept.SelectedValue Is Nothing OrElse Not IsNumeric(cbDept.SelectedValue) Then Exit Sub
-                                                    _nKtnId = CInt(cbDept.SelectedValue)
-                                                    LoadCategory()
-                                                End Sub
 
         cbUnit.DataSource = ds.Tables(1)
         cbUnit.DisplayMember = "unitName"
@@ -101,6 +98,17 @@ Partial Public Class dlgStoItmInfo
             If ds.Tables(8).Rows(0).Item("comMoney") IsNot DBNull.Value Then _decDefaultCommAmt = mdVal(ds.Tables(8).Rows(0).Item("comMoney"))
             If ds.Tables(8).Rows(0).Item("comString") IsNot DBNull.Value Then _szDefaultCommType = ds.Tables(8).Rows(0).Item("comString")
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The department decides the categories offered and where a new category goes (Save and
+    ''' cbCat_LostFocus key on _nKtnId). It follows the department that DispDetail or a new item
+    ''' sets too; while the list is being bound the value is not yet a department id.
+    ''' </summary>
+    Private Sub cbDept_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbDept.SelectedIndexChanged
+        If cbDept.SelectedValue Is Nothing OrElse Not IsNumeric(cbDept.SelectedValue) Then Exit Sub
+        _nKtnId = CInt(cbDept.SelectedValue)
+        LoadCategory()
     End Sub
 
     Private Shared Sub FillItems(ByVal cb As DevExpress.XtraEditors.ComboBoxEdit, ByVal dt As DataTable)

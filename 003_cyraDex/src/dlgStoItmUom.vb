@@ -116,10 +116,9 @@ Public Class dlgStoItmUom
 
     Private Sub InitListItem()
         Dim dv As New DataView(_dtList)
-        Me.dgLV.DataSource = dv
 
-        ' The grid columns are generated from these table columns, so every Columns("...") lookup
-        ' in this class depends on these names.
+        ' The grid columns are generated from these table columns (the grid is bound once they
+        ' exist), so every Columns("...") lookup in this class depends on these names.
         _dtList.Columns.Add("InUses", System.Type.GetType("System.String"))
         _dtList.Columns.Add("stoitmuomid", System.Type.GetType("System.Int32"))
         _dtList.Columns.Add("stoitmid", System.Type.GetType("System.Int32"))
@@ -139,6 +138,7 @@ Public Class dlgStoItmUom
         _dtList.Columns("stoitmuomActive").DefaultValue = True
         _dtList.Columns("stoitmuomSpyDefault").DefaultValue = False
         _dtList.Columns("stoitmuomPchDefault").DefaultValue = False
+        Me.dgLV.DataSource = dv
 
         dgLV.AutoGenerateColumns = False
 

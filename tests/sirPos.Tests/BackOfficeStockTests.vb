@@ -30,8 +30,14 @@ Public Class BackOfficeStockTests
 
     ' Clicks a menu item of the main window and gives the list it opens.
     Private Shared Function Menu(Of T As Form)(ByVal item As ToolStripMenuItem) As T
-        item.PerformClick()
-        Application.DoEvents()
+        Using u As New User
+            Try
+                item.PerformClick()
+                Application.DoEvents()
+            Finally
+                Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+            End Try
+        End Using
         Return fMain.MdiChildren.OfType(Of T).Single()
     End Function
 
@@ -60,7 +66,13 @@ Public Class BackOfficeStockTests
 
     ' Does what a user does in a modal window, from its message loop.
     Private Shared Function Later(ByVal f As Form, ByVal steps As Action) As DialogResult
-        f.BeginInvoke(steps)
+        f.BeginInvoke(New Action(Sub()
+                                     Try
+                                         steps()
+                                     Catch ex As Exception
+                                         Console.WriteLine("STEP FAILED in " & f.GetType().Name & ": " & ex.ToString())
+                                     End Try
+                                 End Sub))
         Return DialogResult.None
     End Function
 
@@ -359,6 +371,120 @@ Public Class BackOfficeStockTests
         r.Selected = True
     End Sub
 
+    <Fact>
+    Public Sub StockItemOfAnotherDepartmentWithACartonIsReceivedAtTheCartonRate()
+        V("IF NOT EXISTS(SELECT * FROM TKitchen WHERE ktnid=2) INSERT TKitchen(ktnid,bchid,ktnName,ktnIndex,ktnActive) VALUES(2,0,N'BAR',2,1) SELECT 1")
+        Dim nSpr = NewSupplier("BREWERY")
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainStockControlStockItems)
+        Using u As New User
+            u.On(Of dlgStoItmUom)(Function(d) Later(d, Sub()
+                                                           NewGridRow(d.dgLV, "stoitmuomUnit", "CTN", "stoitmuomRate", 24D)
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            u.On(Of dlgStoItmInfo)(Function(d) Later(d, Sub()
+                                                            d.cbDept.SelectedValue = 2
+                                                            d.txtName.Text = "BEER"
+                                                            d.cbCat.Focus()
+                                                            d.cbCat.Text = "CANS"
+                                                            d.txtSellPrice.Focus()
+                                                            d.txtSellPrice.Text = "5"
+                                                            d.btUOM.PerformClick()
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub))
+            fList.btAdd.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim dr = Q("SELECT stoitmid, ktnid, stoitmCatName FROM VStoItmAcc WHERE stoitmName=N'BEER'").Rows(0)
+        Assert.Equal(2, dr("ktnid"))
+        Assert.Equal("CANS", dr("stoitmCatName"))
+        Dim id As Integer = dr("stoitmid")
+        Assert.Equal(24D, CDec(V("SELECT stoitmuomRate FROM TStoItmUom WHERE stoitmuomUnit=N'CTN' AND stoitmid=" & id)))
+
+        Dim fPur = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Using u As New User
+            u.On(Of dlgItmListSel)(Function(d)
+                                       d.txtSearch.Text = "BEER"
+                                       d.btSch.PerformClick()
+                                       d.dgLV.Rows(0).Selected = True
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            u.On(Of dlgUomSelect)(Function(d)
+                                      Pick(d.gvList, "unitName", "CTN")
+                                      Return Press(d.OK_Button)
+                                  End Function)
+            u.On(Of dlgGdRcvInfo)(Function(d) Later(d, Sub()
+                                                           d.sluSpr.EditValue = nSpr
+                                                           d.btItmAdd.PerformClick()
+                                                           DoubleClickCell(d.dgLV, 0, "unitName")
+                                                           TypeCell(d.dgLV, 0, "gdRcvdtlQty", "2")
+                                                           TypeCell(d.dgLV, 0, "gdRcvdtlUnitAmt", "48")
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            fPur.btAddRecv.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(48D, Qty(id))
+        Assert.Equal(2D, MvAvg(id))
+    End Sub
+
+    <Fact>
+    Public Sub MenuItemIsSavedWithItsNewPriceAndTheStockItUses()
+        Dim nSto = NewStockItem("CHICKEN", "MEAT", 50, 6D)
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
+        Using u As New User
+            u.On(Of dlgMnPriceEdit)(Function(d)
+                                        d.txtName.Text = "Normal"
+                                        Return Press(d.OK_Button)
+                                    End Function)
+            u.On(Of dlgMapList)(Function(d) Later(d, Sub()
+                                                         d.btAdd.PerformClick()
+                                                         d.OK_Button.PerformClick()
+                                                     End Sub))
+            u.On(Of dlgMapMnItmStoItm)(Function(d) Later(d, Sub()
+                                                                d.cbStoItmCat.SelectedIndex = d.cbStoItmCat.FindStringExact("MEAT")
+                                                                d.cbStoItmItem.SelectedValue = nSto
+                                                                d.txtQty.Text = "0.25"
+                                                                d.btAdd.PerformClick()
+                                                                d.OK_Button.PerformClick()
+                                                            End Sub))
+            u.On(Of dlgMnItmInfo)(Function(d) Later(d, Sub()
+                                                           d.txtName.Text = "CHICKEN RICE"
+                                                           d.txtPLU.Text = "101"
+                                                           d.btAddItmPrice.PerformClick()
+                                                           TypeCell(d.dgLVItmPrice, 0, "mapItmPricePrice", "8.5")
+                                                           d.btStock.PerformClick()
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            fList.btAdd.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim nMn As Integer = V("SELECT mnitmid FROM TMnItem WHERE mnitmName=N'CHICKEN RICE' AND mnitmPLU=N'101'")
+        Dim dr = Q("SELECT mapItmPricePrice, mapItmPriceDefault, mnPriceName FROM VMapItmPrice WHERE mnitmid=" & nMn).Rows(0)
+        Assert.Equal(8.5D, CDec(dr(0)))
+        Assert.True(CBool(dr(1)))
+        Assert.Equal("Normal", dr(2))
+        Assert.Equal(0.25D, CDec(V("SELECT mapMnItmStoItmQty FROM TMapMnItmStoItm WHERE mnitmid=" & nMn & " AND stoitmid=" & nSto)))
+        Assert.Equal(1, fList.lcdtList.Select("mnitmid=" & nMn).Length)
+    End Sub
+
+    ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
+    ' entered from code, so the row goes to the grid's table as the grid would put it there).
+    Private Shared Sub NewGridRow(ByVal g As DataGridView, ParamArray ByVal aNameValue() As Object)
+        Dim dt As DataTable = CType(g.DataSource, DataView).Table
+        Dim dr As DataRow = dt.NewRow()
+        For i As Integer = 0 To aNameValue.Length - 1 Step 2
+            dr(CStr(aNameValue(i))) = aNameValue(i + 1)
+        Next
+        dt.Rows.Add(dr)
+    End Sub
+
+    ' Double-clicks a grid cell, as a user does.
+    Private Shared Sub DoubleClickCell(ByVal g As DataGridView, ByVal nRow As Integer, ByVal szCol As String)
+        Dim c = g.Rows(nRow).Cells(szCol)
+        GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g,
+            {New DataGridViewCellMouseEventArgs(c.ColumnIndex, nRow, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))})
+    End Sub
+
     ' Types a value into a grid cell and leaves it, as a user does.
     Private Shared Sub TypeCell(ByVal g As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
         g.CurrentCell = g.Rows(nRow).Cells(szCol)
@@ -368,7 +494,15 @@ Public Class BackOfficeStockTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        fMain.Close()
-        fMain.Dispose()
+        ' The dialogs that the jobs leave undisposed stay owned by their windows; they go with them
+        ' while the display is still there (Mono's finalizer of a form lays out its owner).
+        Dim dispose As Action(Of Form) = Nothing
+        dispose = Sub(f)
+                      For Each o In f.OwnedForms.Concat(f.MdiChildren).ToList()
+                          dispose(o)
+                      Next
+                      f.Dispose()
+                  End Sub
+        dispose(fMain)
     End Sub
 End Class
