@@ -317,7 +317,7 @@ Module mdMain
                     dlg.ShowDialog()
                     Exit Sub
                 ElseIf szArgs(k).ToLower.Trim = "-exportxmlsto" Then
-                    clsXmlSto.ExportXmlSto("F:\Projects\Cynerel\vb\Cynerel2022\sirPosBack\XmlSto.xml")
+                    clsXmlSto.ExportXmlSto(IO.Path.Combine(Application.StartupPath, "XmlSto.xml"))
                     Exit Sub
                 ElseIf szArgs(k).ToLower.Trim = "-demo" Then
                     MsgBox("Demo mode not available now.")
@@ -711,8 +711,8 @@ Exit_Function:
             Exit Sub
         End If
 
-        ' The kitchen display (frmKtnMain) is the front POS's own window: it runs there.
-        Process.Start("sirPos.exe", "-kitchen " & gszProgramArgs) : Exit Sub
+        ' The kitchen display (frmKtnMain) is the front POS's own window: it runs there, beside this program.
+        Process.Start(IO.Path.Combine(Application.StartupPath, "sirPos.exe"), "-kitchen " & gszProgramArgs) : Exit Sub
         fMain.Icon = My.Resources.icoMain
 
         Application.DoEvents()
