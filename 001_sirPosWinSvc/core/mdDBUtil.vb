@@ -30,10 +30,11 @@ Public Module mdDBUtil
     ''' </summary>
     Private Function mdSQLValue(ByVal oValue As Object, ByVal bRaw As Boolean) As String
         If oValue Is Nothing OrElse IsDBNull(oValue) Then Return "NULL"
+        ' A date is never SQL text of its own, even where a caller marks it raw (trndtlOrderTime, Now).
+        If TypeOf oValue Is Date Then Return mdSQLDateTime(oValue, True)
         If bRaw Then Return CStr(oValue)
         If TypeOf oValue Is String OrElse TypeOf oValue Is Char Then Return "N'" & mdSQLMkStr(oValue) & "'"
         If TypeOf oValue Is Boolean Then Return If(CBool(oValue), "1", "0")
-        If TypeOf oValue Is Date Then Return mdSQLDateTime(oValue, True)
         If TypeOf oValue Is [Enum] Then Return Convert.ToInt64(oValue).ToString(CultureInfo.InvariantCulture)
         If TypeOf oValue Is Byte() Then
             Dim ab As Byte() = CType(oValue, Byte())

@@ -263,8 +263,9 @@ Public Class clsXmlSto
             If System.IO.File.Exists(szPath) Then
                 Throw New Exception("Name in used.")
             End If
-            ' Despite the .txt extension, the file holds the DataSet as XML.
-            ds.WriteXml(szPath)
+            ' Despite the .txt extension, the file holds the DataSet as XML, with its schema so that
+            ' the order's typed columns come back as they were held.
+            ds.WriteXml(szPath, XmlWriteMode.WriteSchema)
             the = True
 
             Return the

@@ -194,10 +194,8 @@ Partial Public Class dlgAxisDeposit
 
     End Sub
     Private Sub InitListItem()
-        ' The grid is bound before the columns exist. The lookups below rely on the grid having
-        ' built one column for each DataColumn added here.
+        ' The lookups below rely on the grid having built one column for each DataColumn added here.
         Dim vw As New DataView(_dtList)
-        dgLV.DataSource = vw
 
         _dtList.Columns.Add("trndtlid", System.Type.GetType("System.Int32"))
         _dtList.Columns.Add("stoitmid", System.Type.GetType("System.Int32"))
@@ -221,6 +219,8 @@ Partial Public Class dlgAxisDeposit
         _dtList.Columns.Add("trndtlGSTPercent", System.Type.GetType("System.Decimal"))
         _dtList.Columns.Add("trndtlGSTAmt", System.Type.GetType("System.Decimal"))
         _dtList.Columns.Add("trndtlClassificationCode", System.Type.GetType("System.String"))
+        ' Bound once its columns exist: Mono's grid makes no columns for ones added later.
+        dgLV.DataSource = vw
 
         ' Turned off only after the columns are built, so later schema changes to _dtList add no
         ' further grid columns.

@@ -266,6 +266,7 @@ Public Class frmAxisDpstList
         If dlg.ShowDialog(Me) = DialogResult.OK Then
             DispDetail(0)
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub btPayment_Click(sender As Object, e As EventArgs) Handles btPayment.Click

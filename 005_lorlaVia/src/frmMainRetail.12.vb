@@ -111,8 +111,8 @@ Partial Public Class frmMainRetail
             btCash.PerformClick()
         ElseIf e.KeyCode = Keys.F4 AndAlso btAddDiscount.Enabled Then
             btAddDiscount.PerformClick()
-        ElseIf (e.KeyCode = Keys.F5 OrElse e.KeyCode = Keys.F6) AndAlso dgOrder.CurrentRow IsNot Nothing Then
-            dgOrder.CurrentCell = dgOrder.CurrentRow.Cells(If(e.KeyCode = Keys.F5, "odrdtlQty", "odrdtlPrice"))
+        ElseIf (e.KeyCode = Keys.F5 OrElse e.KeyCode = Keys.F6) AndAlso dgOrder.SelectedRows.Count > 0 Then
+            dgOrder.CurrentCell = dgOrder.SelectedRows(0).Cells(If(e.KeyCode = Keys.F5, "odrdtlQty", "odrdtlPrice"))
             dgOrder.Focus()
             dgOrder.BeginEdit(True)
         ElseIf e.KeyCode = Keys.F7 Then
@@ -274,7 +274,7 @@ Partial Public Class frmMainRetail
         dlg._nCstid = CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid")))
         dlg._bIsHdrRoom = False
         dlg._nFormType = dlgStoItmHistoryInfo.enumFormType.Sales
-        dlg._nStoitmid = If(dgOrder.CurrentRow Is Nothing, 0, CInt(mdUtil.mdVal(dgOrder.CurrentRow.Cells("stoitmid").Value)))
+        dlg._nStoitmid = If(dgOrder.SelectedRows.Count = 0, 0, CInt(mdUtil.mdVal(dgOrder.SelectedRows(0).Cells("stoitmid").Value)))
         dlg.ShowDialog(Me)
     End Sub
 

@@ -317,11 +317,12 @@ Partial Public Class frmMainRetail
 #Region "Deposit"
     ''' <summary>A new deposit (items chosen and paid for in advance) in the deposit dialog.</summary>
     Public Sub DoNewDeposit()
-        Dim dlg As New dlgAxisDeposit
-        dlg._nTrnhdrid = 0
-        dlg._dtTrnHdr = _dtTrnHdr.Copy
-        dlg.StartPosition = FormStartPosition.CenterParent
-        dlg.ShowDialog(Me)
+        Using dlg As New dlgAxisDeposit
+            dlg._nTrnhdrid = 0
+            dlg._dtTrnHdr = _dtTrnHdr.Copy
+            dlg.StartPosition = FormStartPosition.CenterParent
+            dlg.ShowDialog(Me)
+        End Using
         txtBarcode.Focus()
     End Sub
 

@@ -57,8 +57,8 @@ Partial Public Class frmMainRetailTouch
     End Sub
 
     Private Sub btEdit_ClickButtonArea(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles btEdit.ClickButtonArea
-        If dgOrder.CurrentRow Is Nothing Then Exit Sub
-        Dim nRow As Integer = dgOrder.CurrentRow.Index
+        If dgOrder.SelectedRows.Count = 0 Then Exit Sub
+        Dim nRow As Integer = dgOrder.SelectedRows(0).Index
         Dim dlg As New dlgOrder_Qty
         dlg._Type = dlgOrder_Qty.enumFormType.FormPrice
         dlg.Text = btEdit.Text
@@ -68,8 +68,8 @@ Partial Public Class frmMainRetailTouch
     End Sub
 
     Private Sub btQty_ClickButtonArea(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles btQty.ClickButtonArea
-        If dgOrder.CurrentRow Is Nothing Then Exit Sub
-        Dim nRow As Integer = dgOrder.CurrentRow.Index
+        If dgOrder.SelectedRows.Count = 0 Then Exit Sub
+        Dim nRow As Integer = dgOrder.SelectedRows(0).Index
         Dim dlg As New dlgOrder_Qty
         dlg._Type = dlgOrder_Qty.enumFormType.FormQty
         If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
@@ -78,8 +78,8 @@ Partial Public Class frmMainRetailTouch
     End Sub
 
     Private Sub btQtyX_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btQtyX1.Click, btQtyX2.Click, btQtyX3.Click
-        If dgOrder.CurrentRow Is Nothing Then Exit Sub
-        Dim nRow As Integer = dgOrder.CurrentRow.Index
+        If dgOrder.SelectedRows.Count = 0 Then Exit Sub
+        Dim nRow As Integer = dgOrder.SelectedRows(0).Index
         Dim decAdd As Decimal = If(sender Is btQtyX3, 3D, If(sender Is btQtyX2, 2D, 1D))
         DoEditQty(decAdd, True, CDec(mdUtil.mdVal(dgOrder.Rows(nRow).Cells("odrdtlQty").Value)), nRow)
         txtBarcode.Focus()
@@ -125,7 +125,7 @@ Partial Public Class frmMainRetailTouch
 
     Private Sub btDtlUpDn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btDtlUp.Click, btDtlDn.Click
         If dgOrder.Rows.Count = 0 Then Exit Sub
-        Dim nRow As Integer = If(dgOrder.CurrentRow Is Nothing, 0, dgOrder.CurrentRow.Index) + If(sender Is btDtlUp, -1, 1)
+        Dim nRow As Integer = If(dgOrder.SelectedRows.Count = 0, 0, dgOrder.SelectedRows(0).Index) + If(sender Is btDtlUp, -1, 1)
         nRow = Math.Max(0, Math.Min(dgOrder.Rows.Count - 1, nRow))
         dgOrder.CurrentCell = dgOrder.Rows(nRow).Cells("odrdtlDisp")
         dgOrder.Rows(nRow).Selected = True
@@ -287,11 +287,12 @@ Partial Public Class frmMainRetailTouch
 #Region "Deposit"
     ''' <summary>A new deposit (items chosen and paid for in advance) in the deposit dialog.</summary>
     Public Sub DoNewDeposit()
-        Dim dlg As New dlgAxisDeposit
-        dlg._nTrnhdrid = 0
-        dlg._dtTrnHdr = _dtTrnHdr.Copy
-        dlg.StartPosition = FormStartPosition.CenterParent
-        dlg.ShowDialog(Me)
+        Using dlg As New dlgAxisDeposit
+            dlg._nTrnhdrid = 0
+            dlg._dtTrnHdr = _dtTrnHdr.Copy
+            dlg.StartPosition = FormStartPosition.CenterParent
+            dlg.ShowDialog(Me)
+        End Using
         txtBarcode.Focus()
     End Sub
 
