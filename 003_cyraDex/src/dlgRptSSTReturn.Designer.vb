@@ -30,6 +30,8 @@ Partial Class dlgRptSSTReturn
         Me.Label3 = New System.Windows.Forms.Label()
         Me.dpFrom = New System.Windows.Forms.DateTimePicker()
         Me.btPrint = New System.Windows.Forms.Button()
+        Me.btGenerate = New System.Windows.Forms.Button()
+        Me.txtGenData = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.dpDueDate = New System.Windows.Forms.DateTimePicker()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -103,6 +105,24 @@ Partial Class dlgRptSSTReturn
         Me.dpFrom.Size = New System.Drawing.Size(106, 20)
         Me.dpFrom.TabIndex = 1
         '
+        'btGenerate
+        '
+        Me.btGenerate.Location = New System.Drawing.Point(130, 118)
+        Me.btGenerate.Name = "btGenerate"
+        Me.btGenerate.Size = New System.Drawing.Size(78, 23)
+        Me.btGenerate.Text = "Generate"
+        Me.btGenerate.UseVisualStyleBackColor = True
+        '
+        'txtGenData
+        '
+        Me.txtGenData.BackColor = System.Drawing.SystemColors.Info
+        Me.txtGenData.Location = New System.Drawing.Point(23, 197)
+        Me.txtGenData.Multiline = True
+        Me.txtGenData.Name = "txtGenData"
+        Me.txtGenData.ReadOnly = True
+        Me.txtGenData.Size = New System.Drawing.Size(269, 42)
+        Me.txtGenData.Visible = False
+        '
         'btPrint
         '
         Me.btPrint.Location = New System.Drawing.Point(214, 118)
@@ -137,7 +157,9 @@ Partial Class dlgRptSSTReturn
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.Cancel_Button
-        Me.ClientSize = New System.Drawing.Size(329, 203)
+        Me.ClientSize = New System.Drawing.Size(329, 247)
+        Me.Controls.Add(Me.txtGenData)
+        Me.Controls.Add(Me.btGenerate)
         Me.Controls.Add(Me.dpDueDate)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.btPrint)
@@ -166,6 +188,8 @@ Partial Class dlgRptSSTReturn
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents dpFrom As System.Windows.Forms.DateTimePicker
     Friend WithEvents btPrint As System.Windows.Forms.Button
+    Friend WithEvents btGenerate As System.Windows.Forms.Button
+    Friend WithEvents txtGenData As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents dpDueDate As System.Windows.Forms.DateTimePicker
 

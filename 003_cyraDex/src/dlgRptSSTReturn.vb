@@ -139,8 +139,7 @@ Public Class dlgRptSSTReturn
         _drRow("EndDateDay2") = dpTo.Value.Day.ToString("00").Substring(1, 1)
         _dsData.Tables("OthersInfo").Rows.Add(_drRow)
 
-        ' btGenerate_Click sets this flag and never resets it, so from then on the data is built
-        ' but no report is shown.
+        ' btGenerate_Click sets this flag: the figures are then shown as a line instead of the report.
         If _bGenData = False Then
             Dim clsDevReportServer As clsPrintDevRpt = New clsPrintDevRpt
 
@@ -155,11 +154,17 @@ Public Class dlgRptSSTReturn
             End If
 
             clsDevReportServer.DevReportPrint(Me, _dsData, clsXmlSto.enumXmlStoType.TypeRptSSTReturn, True, False)
+        Else
+            ' Generate: the return's figures as one line to key into the SST-02 form (taxable sales
+            ' value, then the tax on it), for this one click.
+            txtGenData.Text = decSumAmtSaleSixPerc.ToString("#,##0.00;-#,##0.00") & "|" & decSumAmtGST.ToString("#,##0.00;-#,##0.00") & "|"
+            txtGenData.Visible = True
+            _bGenData = False
         End If
 
     End Sub
 
-    Private Sub btGenerate_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btGenerate_Click(sender As System.Object, e As System.EventArgs) Handles btGenerate.Click
         _bGenData = True
         btPrint.PerformClick()
     End Sub

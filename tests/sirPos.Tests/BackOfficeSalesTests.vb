@@ -188,6 +188,8 @@ Public MustInherit Class BackOfficeJobTests
         dg.BeginEdit(True)
         dg.EditingControl.Text = szValue
         dg.EndEdit()
+        ' Leaving the grid commits the row (.NET's grid does so when it loses the focus).
+        If dg.DataSource IsNot Nothing Then dg.BindingContext(dg.DataSource, dg.DataMember).EndCurrentEdit()
         Application.DoEvents()
     End Sub
 
@@ -610,5 +612,135 @@ Public Class BackOfficeSalesTests
         End Using
         Assert.False(CBool(V("SELECT cstActive FROM TCst WHERE cstid=6")))
         Assert.DoesNotContain("EVE", dg.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cstName").Value)))
+    End Sub
+    ' Tax codes are added from their lists; a code already there is refused.
+    <Fact>
+    Public Sub TaxCodesAreAddedOnce()
+        Dim f = Mdi(Of frmSSTAccList)()
+        Dim szMsg As String = ""
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of TextBox)(w, "txtCode").Text = "SV6"
+                           Ctl(Of TextBox)(w, "txtPercentage").Text = "6"
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d)
+                                                                                    szMsg = "refused"
+                                                                                    Return DialogResult.OK
+                                                                                End Function)
+                               Click(w, "btOK")
+                           End Using
+                           Return DialogResult.Cancel
+                       End Function
+            Click(f, "btAdd")
+            Assert.Equal("", szMsg)
+            Click(f, "btAdd")
+        End Using
+        Assert.Equal("refused", szMsg)
+        Assert.Equal(6.0, CDbl(V("SELECT sstaccPercent FROM TSSTAcc WHERE sstaccCode=N'SV6'")))
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TSSTAcc WHERE sstaccCode=N'SV6'")))
+
+        Dim fGst = Mdi(Of frmGSTAccList)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of TextBox)(w, "txtCode").Text = "ZRL"
+                           Ctl(Of TextBox)(w, "txtPercentage").Text = "0"
+                           Click(w, "btOK")
+                           Return w.DialogResult
+                       End Function
+            Click(fGst, "btAdd")
+        End Using
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TGSTAcc WHERE gstaccCode=N'ZRL'")))
+        Assert.Contains("ZRL", Grid(fGst).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("gstaccCode"))))
+    End Sub
+
+    ' The SST return's Generate gives the period's taxable cash sales and their tax; the GST return's
+    ' gives its line of figures.
+    <Fact>
+    Public Sub TaxReturnsGenerateTheirFigures()
+        PosSale("SST-1", 1, 1, 4)
+        Dim decSales = CDec(V("SELECT SUM(trnhdrGrossAmt) FROM TTrnHdr WHERE trnhdrTaxFee<>0 AND trnhdrType IN (1,7)"))
+        Dim decTax = CDec(V("SELECT SUM(trnhdrTaxFee) FROM TTrnHdr WHERE trnhdrTaxFee<>0 AND trnhdrType IN (1,7)"))
+        Dim szLine As String = ""
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Click(w, "btGenerate")
+                           szLine = Ctl(Of TextBox)(w, "txtGenData").Text
+                           Return DialogResult.Cancel
+                       End Function
+            Using dlg As New dlgRptSSTReturn
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        Assert.Equal(decSales.ToString("#,##0.00") & "|" & decTax.ToString("#,##0.00") & "|", szLine)
+
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Click(w, "Button1")
+                           szLine = Ctl(Of TextBox)(w, "txtGenData").Text
+                           Return DialogResult.Cancel
+                       End Function
+            Using dlg As New dlgRptGSTReturn
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        Assert.Equal(25, szLine.Split("|"c).Length)
+    End Sub
+
+    ' The GST audit file of a period is generated and exported as XML.
+    <Fact>
+    Public Sub AuditFileIsGeneratedAndExported()
+        Dim szDir As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Path.GetDirectoryName(GetType(frmAccGAF).Assembly.Location)
+        Try
+            Dim f = Mdi(Of frmAccGAF)()
+            Using m As New ModalAnswerer
+                Click(f, "btGenerate")
+            End Using
+            Assert.NotEqual(0, Grid(f, "gcSupplies").Rows.Count)
+            Dim szXml = TempFile(".xml")
+            Using m As New ModalAnswerer
+                m.Answer = Function(w) AnswerFile(w, szXml)
+                Click(f, "btExportXml")
+            End Using
+            Assert.Contains("R000001", File.ReadAllText(szXml))
+        Finally
+            Environment.CurrentDirectory = szDir
+        End Try
+    End Sub
+
+    ' The day's takings are posted to AutoCount: generated from the closed batches and exported.
+    <Fact>
+    Public Sub AutoCountPostingIsGeneratedAndExported()
+        Dim szDir As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Path.GetDirectoryName(GetType(frmPostAutoCount).Assembly.Location)
+        ' The user's mapping of payment types to AutoCount accounts.
+        Directory.CreateDirectory(clsCommon.GetTmpFolder())
+        File.WriteAllText(Path.Combine(clsCommon.GetTmpFolder(), "PaymentMethod.txt"), "CASH|310-000|0|0" & vbCrLf)
+        Try
+            Dim f = Mdi(Of frmPostAutoCount)(Sub(x) x._nFormType = frmPostAutoCount.enumFormType.AutoCount)
+            ' The branch's accounts first (Setting), then the posting.
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               Dim dg = Ctl(Of DataGridView)(w, "dgLV")
+                               TypeCell(dg, 0, "bchinfoDebtorCode", "300-C001")
+                               TypeCell(dg, 0, "bchinfoInvoiceAccNo", "500-000")
+                               Click(w, "OK_Button")
+                               Return w.DialogResult
+                           End Function
+                Click(f, "btSetting")
+            End Using
+            Assert.Equal("300-C001", V("SELECT bchinfoDebtorCode FROM TBchInfo WHERE bchinfoid=0"))
+            Using m As New ModalAnswerer
+                Click(f, "btGenerate")
+            End Using
+            Assert.NotEqual(0, Grid(f, "gcARPayment").Rows.Count)
+            Dim szXml = TempFile(".xml")
+            Using m As New ModalAnswerer
+                m.Answer = Function(w) AnswerFile(w, szXml)
+                Click(f, "btExport")
+            End Using
+            Assert.Contains("310-000", File.ReadAllText(szXml))
+        Finally
+            Environment.CurrentDirectory = szDir
+        End Try
     End Sub
 End Class
