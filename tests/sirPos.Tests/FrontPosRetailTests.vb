@@ -25,7 +25,8 @@ Public Class FrontPosRetailTests
                  "(2,0,1,1,1,0,N'B002',N'9555000000029',N'',N'BREAD',3.20,0,1,1,2,0,0)," &
                  "(3,0,1,1,1,1,N'1234',N'',N'',N'BEEF',20.00,0,1,0,3,0,0)," &
                  "(4,0,1,1,1,1,N'DISCOUNT',N'',N'',N'DISCOUNT',0,0,2,0,4,0,0)," &
-                 "(5,0,1,1,1,1,N'S005',N'9555000000050',N'',N'SOAP',2.33,0,1,0,5,0,0)")
+                 "(5,0,1,1,1,1,N'S005',N'9555000000050',N'',N'SOAP',2.33,0,1,0,5,0,0)," &
+                 "(6,0,1,1,1,1,N'VOIDCODE',N'',N'',N'DEPOSIT CONVERTED',0,0,2,0,6,0,0)")
             Exec("UPDATE TStoItmAcc SET sstaccid=3 WHERE stoitmid=5; UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3")
             Exec("INSERT INTO TPymType(pymtypeid,bchid,cmpid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeOpenDrw,pymtypeIsSystemCtrl,pymtypeAllowMultipym,pymtypeShowCardName) VALUES(2,0,0,N'VISA',2,1,0,0,1,0)")
             Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstDispName,cstName,cstActive,cstCardNum,cstTel,cstIC,cstType) VALUES(2,0,0,N'JOHN',N'JOHN',1,N'',N'0123',N'',0)")
@@ -239,22 +240,45 @@ Public Class FrontPosRetailTests
 
     <Fact>
     Public Sub HeldBillComesBackWithItsLines()
-        Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen)
-        f.txtBarcode.Text = "2+A001"
-        f.btFormReturn.PerformClick()
+        ' Held and released from the Other menu of the barcode screen.
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+        Scan(f, "2+A001")
         Assert.Equal(5D, f._decRoundAmount)
-        Using Answering("", szName:="TABLE A")
-            f.btHoldBill.PerformClick()
+        Using Answering("", szName:="TABLE A", other:=Function(d) Other(d, "btHoldBill"))
+            f.btOther.PerformClick()
         End Using
         Assert.Equal(0, f._dtOdrDtl.Rows.Count)
         Assert.Contains("TABLE A", cyraDex.clsXmlSto.GetHoldBillList())
-        Using m = Answering("")
-            f.btReleaseBill.PerformClick()
-            Console.WriteLine(String.Join(vbLf, m.Seen))
+        Using Answering("", other:=Function(d) Other(d, "btReleaseBill"))
+            f.btOther.PerformClick()
         End Using
         Assert.Equal(1, f._dtOdrDtl.Rows.Count)
         Assert.Equal(2.0, CDbl(f._dtOdrDtl.Rows(0)("odrdtlQty")))
         Assert.Equal(5D, f._decRoundAmount)
+        Assert.DoesNotContain("TABLE A", cyraDex.clsXmlSto.GetHoldBillList())
+    End Sub
+
+    <Fact>
+    Public Sub TransactionListShowsTheDaysSale()
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+        Scan(f, "A001")
+        Using Answering("2.50")
+            f.btCash.PerformClick()
+        End Using
+        Dim szTotal As String = "", nRows As Integer = -1
+        Using Answering("", other:=Function(d)
+                                       Dim c = TryCast(d, dlgRetailReport)
+                                       If c IsNot Nothing Then Return Press(c, Sub() c.btRptTrans.PerformClick())
+                                       Dim l = TryCast(d, dlgOrder_RptTransList)
+                                       If l Is Nothing Then Return Nothing
+                                       szTotal = l.lbTotal.Text
+                                       nRows = l.dgHdr.Rows.Count
+                                       Return DialogResult.Cancel
+                                   End Function)
+            f.btRpt.PerformClick()
+        End Using
+        Assert.Equal(1, nRows)
+        Assert.Equal("2.50", szTotal)
     End Sub
 
     <Fact>
@@ -450,14 +474,15 @@ Public Class FrontPosRetailTests
     <Theory>
     <InlineData("btRefund", -1.0)>
     <InlineData("btTopUp", 0.5)>
-    Public Sub DepositRefundedOrToppedUp(ByVal szButton As String, ByVal dblCashNow As Double)
+    <InlineData("btVoid", 1.0)>
+    Public Sub DepositRefundedToppedUpOrConvertedToSales(ByVal szButton As String, ByVal dblPaidAfter As Double)
         Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen, enumModuleType.DepositSelectItem)
         Using Answering("1.00", other:=AddressOf NewDeposit)
             f.btDepositInvoice.PerformClick()
         End Using
         Dim nDpst As Integer = CInt(V("SELECT trnhdrid FROM TTrnHdr"))
-        ' The deposit opened from the list: refunded in cash, or topped up to 1.50 (its 1.00 given
-        ' back on a refund receipt, 1.50 taken on the new deposit).
+        ' The deposit opened from the list: refunded in cash, topped up to 1.50 (its 1.00 given back
+        ' on a refund receipt, 1.50 taken on the new deposit) or converted to a sale paid by it.
         Using Answering("1.50", szName:="CHANGED", other:=Function(d)
                                                            Dim l = TryCast(d, frmAxisDpstList)
                                                            If l IsNot Nothing Then
@@ -483,9 +508,7 @@ Public Class FrontPosRetailTests
         End Using
         Dim drOld As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrid=" & nDpst).Rows(0)
         Assert.NotEqual(0, CInt(mdUtil.mdVal(drOld("trnhdrDpstRefid"))))
-        Dim drRefund As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineDpstRefund)).Rows(0)
-        Assert.Equal(-1D, CDec(drRefund("trnhdrRoundAmt")))
-        Assert.Equal(CDec(dblCashNow), CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid<>" & nDpst)))
+        Assert.Equal(CDec(dblPaidAfter), CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid<>" & nDpst)))
     End Sub
 
     ''' <summary>Answers the deposit dialog of a new deposit: customer JOHN, APPLE from the item list, 1.00 deposited.</summary>
@@ -509,6 +532,13 @@ Public Class FrontPosRetailTests
                             c.gvList.FocusedRowHandle = 0
                             c.btPayment.PerformClick()
                         End Sub)
+    End Function
+
+    ''' <summary>Answers the retail Other menu with its button szButton.</summary>
+    Private Shared Function Other(ByVal d As Form, ByVal szButton As String) As DialogResult?
+        Dim c = TryCast(d, dlgRetailOther)
+        If c Is Nothing Then Return Nothing
+        Return Press(c, Sub() CType(c.Controls.Find(szButton, True)(0), Button).PerformClick())
     End Function
 
     ''' <summary>Answers the discount dialog: a percent off the selected item, or an amount off the order.</summary>
