@@ -2,8 +2,8 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Sends one SMS text to the customers in _lstCst. "{NAME}" in the text becomes each customer's
-''' name. The messages are queued in TSMSSend of the SMS database on the cloud server, as the
-''' redeem-code SMS is, and the sender is then triggered.
+''' name. The messages are queued in TSMSSend of the SMS database (the SMSSQLServer setting), as
+''' the redeem-code SMS is, and the sender is then triggered; numbers on the SMS block list are left out.
 ''' </summary>
 Public Class dlgSMS
 
@@ -39,9 +39,20 @@ Public Class dlgSMS
         If _lstCst.Count = 0 Then Exit Sub
         If MsgBox(mdTools.mdGetLangString(Me.Name, "ConfirmSend", "Send SMS to") & " " & _lstCst.Count & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
 
+        ' Numbers on the SMS block list get nothing.
+        Dim dtBlock As New DataTable
+        Using cn As New SqlConnection(mdGetSQLConnectString(False))
+            Using da As New SqlDataAdapter("SELECT smsblockNumber FROM TSmsBlock WHERE bchid=@bchid", cn)
+                da.SelectCommand.Parameters.AddWithValue("@bchid", gnBchid)
+                da.Fill(dtBlock)
+            End Using
+        End Using
+        Dim lstBlock As List(Of String) = dtBlock.AsEnumerable().Select(Function(r) mdUtil.mdStr(r(0)).Trim).ToList()
+
         Dim szSQL As String = ""
         szSQL &= " begin transaction " & vbCrLf
         For Each cst As clsSMSCst In _lstCst
+            If lstBlock.Contains(cst.szSMS.Trim.Replace(" ", "").Replace("-", "")) Then Continue For
             Dim szFields As String = ""
             Dim szValues As String = ""
             Dim szSet As String = ""
@@ -60,9 +71,8 @@ Public Class dlgSMS
 
         mdUtil.mdWait(True)
         Try
-            Dim csb As New SqlConnectionStringBuilder(mdGetCloudSvrSQLConnectString())
-            csb.InitialCatalog = "brasaLixMain"
-            Using sqlConn As New clsSQLConn(csb.ConnectionString)
+            Dim szConnstring As String = String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("SMSSQLServer", "db.example,56990"), "brasaLixMain", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud))
+            Using sqlConn As New clsSQLConn(szConnstring)
                 sqlConn.ExecString(szSQL)
             End Using
             clsCommon.TriggerSendSMS()
