@@ -5,7 +5,7 @@ Partial Public Class dlgAxisCustEyeInfo
     ''' Sets the caption, date formats, lookup filtering and starting panel before the field values
     ''' are initialised.
     ''' </summary>
-    Private Sub dlgAxisCustEyeInfo_Load(sender As Object, e As EventArgs)
+    Private Sub dlgAxisCustEyeInfo_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Customer Prescription Record Info"
         mdUtil.mdEventLogging(Me, True)
 
