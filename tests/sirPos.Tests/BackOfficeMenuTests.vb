@@ -183,6 +183,18 @@ Public Class BackOfficeMenuTests
         Loop
         Assert.False(f.ClosingReportToolStripMenuItem.Available)
         Assert.False(gbAlternateRcp)
+
+        ' The customer whose key code has no stock control gets no Stock Control menu.
+        Dim bUseStock As Boolean = gbUseStock
+        gszKeyCode = "jAfD6T"
+        Try
+            f = Login("4321")
+            Assert.False(f.MnMainStockControl.Available)
+            Assert.False(gbUseStock)
+        Finally
+            gszKeyCode = ""
+            gbUseStock = bUseStock
+        End Try
     End Sub
 
     Private Function Scalar(ByVal szSQL As String) As Object
