@@ -68,7 +68,7 @@ Partial Public Class frmStockPriceAdj
     ''' The categories offered are those of the chosen department ("ALL": every department), with
     ''' "ALL" (id -1) first.
     ''' </summary>
-    Private Sub cbKtn_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbKtn.SelectedIndexChanged
+    Private Sub cbKtn_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbKtn.SelectedIndexChanged, cbKtn.Click
         Dim dt As New DataTable
         Dim szSQL As String = " SELECT stoitmCatid, stoitmCatName FROM TStoItmCat WHERE bchid=" & gnBchid
         If cbKtn.SelectedIndex > 0 AndAlso _htDept.ContainsKey(cbKtn.Text) Then szSQL &= " AND ktnid=" & CInt(_htDept(cbKtn.Text))

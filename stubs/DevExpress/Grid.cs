@@ -639,7 +639,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         public void SetRowCellValue(int rowHandle, string fieldName, object value)
         {
             var row = GetRow(rowHandle);
-            if (row is DataRowView v) v[fieldName] = value ?? DBNull.Value;
+            if (row is DataRowView v) { v[fieldName] = value ?? DBNull.Value; v.EndEdit(); }
             else if (row != null) TypeDescriptor.GetProperties(row).Find(fieldName, true)?.SetValue(row, value);
             else if (_grid != null && rowHandle >= 0 && rowHandle < _grid.Dgv.Rows.Count && _grid.Dgv.Columns.Contains(fieldName))
                 _grid.Dgv.Rows[rowHandle].Cells[fieldName].Value = value;

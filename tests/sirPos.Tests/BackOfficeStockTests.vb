@@ -30,6 +30,7 @@ Public Class BackOfficeStockTests
 
     ' Clicks a menu item of the main window and gives the list it opens.
     Private Shared Function Menu(Of T As Form)(ByVal item As ToolStripMenuItem) As T
+        Dim lstOpen = fMain.MdiChildren.OfType(Of T).ToList()
         Using u As New User
             Try
                 item.PerformClick()
@@ -38,7 +39,7 @@ Public Class BackOfficeStockTests
                 Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
             End Try
         End Using
-        Return fMain.MdiChildren.OfType(Of T).Single()
+        Return fMain.MdiChildren.OfType(Of T).Except(lstOpen).Single()
     End Function
 
     Private Shared ReadOnly Property Main As frmMain
@@ -427,9 +428,9 @@ Public Class BackOfficeStockTests
         Assert.Equal(2D, MvAvg(id))
     End Sub
 
-    <Fact>
-    Public Sub MenuItemIsSavedWithItsNewPriceAndTheStockItUses()
-        Dim nSto = NewStockItem("CHICKEN", "MEAT", 50, 6D)
+    ' A menu item as the Menu Items list's Add makes it: a new price of the department ("Normal")
+    ' at the price given and, with a stock item, the quantity of it the item uses.
+    Private Shared Function NewMenuItem(ByVal szName As String, ByVal szPrice As String, ByVal nSto As Integer, ByVal szStoCat As String, ByVal szStoQty As String) As Integer
         Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
         Using u As New User
             u.On(Of dlgMnPriceEdit)(Function(d)
@@ -437,34 +438,90 @@ Public Class BackOfficeStockTests
                                         Return Press(d.OK_Button)
                                     End Function)
             u.On(Of dlgMapList)(Function(d) Later(d, Sub()
-                                                         d.btAdd.PerformClick()
+                                                         If d.lcdtList.Rows.Count = 0 Then d.btAdd.PerformClick() Else d.lcdtList.Rows(0)("Active") = True
                                                          d.OK_Button.PerformClick()
                                                      End Sub))
             u.On(Of dlgMapMnItmStoItm)(Function(d) Later(d, Sub()
-                                                                d.cbStoItmCat.SelectedIndex = d.cbStoItmCat.FindStringExact("MEAT")
+                                                                d.cbStoItmCat.SelectedIndex = d.cbStoItmCat.FindStringExact(szStoCat)
                                                                 d.cbStoItmItem.SelectedValue = nSto
-                                                                d.txtQty.Text = "0.25"
+                                                                d.txtQty.Text = szStoQty
                                                                 d.btAdd.PerformClick()
                                                                 d.OK_Button.PerformClick()
                                                             End Sub))
             u.On(Of dlgMnItmInfo)(Function(d) Later(d, Sub()
-                                                           d.txtName.Text = "CHICKEN RICE"
-                                                           d.txtPLU.Text = "101"
+                                                           d.txtName.Text = szName
                                                            d.btAddItmPrice.PerformClick()
-                                                           TypeCell(d.dgLVItmPrice, 0, "mapItmPricePrice", "8.5")
-                                                           d.btStock.PerformClick()
+                                                           TypeCell(d.dgLVItmPrice, 0, "mapItmPricePrice", szPrice)
+                                                           If nSto <> 0 Then d.btStock.PerformClick()
                                                            d.OK_Button.PerformClick()
                                                        End Sub))
             fList.btAdd.PerformClick()
             Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
         End Using
-        Dim nMn As Integer = V("SELECT mnitmid FROM TMnItem WHERE mnitmName=N'CHICKEN RICE' AND mnitmPLU=N'101'")
+        Dim nMn As Integer = V("SELECT mnitmid FROM TMnItem WHERE mnitmName=N'" & szName & "'")
+        Assert.Equal(1, fList.lcdtList.Select("mnitmid=" & nMn).Length)
+        fList.Close()
+        Return nMn
+    End Function
+
+    <Fact>
+    Public Sub MenuItemIsSavedWithItsNewPriceAndTheStockItUses()
+        Dim nSto = NewStockItem("CHICKEN", "MEAT", 50, 6D)
+        Dim nMn = NewMenuItem("CHICKEN RICE", "8.5", nSto, "MEAT", "0.25")
         Dim dr = Q("SELECT mapItmPricePrice, mapItmPriceDefault, mnPriceName FROM VMapItmPrice WHERE mnitmid=" & nMn).Rows(0)
         Assert.Equal(8.5D, CDec(dr(0)))
         Assert.True(CBool(dr(1)))
         Assert.Equal("Normal", dr(2))
         Assert.Equal(0.25D, CDec(V("SELECT mapMnItmStoItmQty FROM TMapMnItmStoItm WHERE mnitmid=" & nMn & " AND stoitmid=" & nSto)))
-        Assert.Equal(1, fList.lcdtList.Select("mnitmid=" & nMn).Length)
+    End Sub
+
+    <Fact>
+    Public Sub MenuItemNamesAndPricesAreEditedInTheirLists()
+        Dim nMn = NewMenuItem("TEH", "2", 0, "", "")
+        Dim fName = Menu(Of frmMnItmPriceAdj)(Main.ItemNameToolStripMenuItem)
+        Dim h = Enumerable.Range(0, fName.gvList.DataRowCount).First(Function(i) CInt(fName.gvList.GetRowCellValue(i, "mnitmid")) = nMn)
+        fName.gvList.SetRowCellValue(h, "mnitmName", "TEH TARIK")
+        Using u As New User
+            fName.OK_Button.PerformClick()
+        End Using
+        Assert.Equal("TEH TARIK", V("SELECT mnitmName FROM TMnItem WHERE mnitmid=" & nMn))
+
+        Dim fPrice = Menu(Of frmMnItmPriceAdj)(Main.ItemPriceToolStripMenuItem)
+        h = Enumerable.Range(0, fPrice.gvList.DataRowCount).First(Function(i) CInt(fPrice.gvList.GetRowCellValue(i, "mnitmid")) = nMn)
+        fPrice.gvList.SetRowCellValue(h, "mapItmNewPrice", 2.2D)
+        Using u As New User
+            fPrice.OK_Button.PerformClick()
+        End Using
+        Assert.Equal(2.2D, CDec(V("SELECT mapItmPricePrice FROM TMapItmPrice WHERE mnitmid=" & nMn)))
+    End Sub
+
+    <Fact>
+    Public Sub StockPriceAdjustmentRaisesTheFoundItemsByTheRule()
+        Dim id = NewStockItem("JAM", "SPREAD", 1, 3D)
+        Dim fAdj = Menu(Of frmStockPriceAdj)(Main.StockPriceAdjustMenuItem)
+        fAdj.txtSch.Text = "JAM"
+        fAdj.btSch.PerformClick()
+        Assert.Equal(1, fAdj.gvList.DataRowCount)
+        fAdj.cbTypePrice.SelectedIndex = 1
+        fAdj.txtValPrice.Text = "10"
+        fAdj.btGenNewPrice.PerformClick()
+        Using u As New User
+            fAdj.btUpdate.PerformClick()
+        End Using
+        Assert.Equal(6.6D, CDec(V("SELECT stoitmPrice FROM TStoItmAcc WHERE stoitmid=" & id)))
+    End Sub
+
+    <Fact>
+    Public Sub StockItemsSortedToTheTopKeepTheirPlace()
+        Dim id = NewStockItem("ZUCCHINI", "VEG", 1, 1D)
+        Dim fSort = Menu(Of frmSortOrder)(Main.MnMainStockControlSortingStockItem)
+        Pick(fSort.dgLV, "stoitmid", id)
+        fSort.btUpUp.PerformClick()
+        Using u As New User
+            fSort.Close()
+            Assert.Single(u.Msgs)
+        End Using
+        Assert.Equal(1, V("SELECT stoitmIndex FROM TStoItmAcc WHERE stoitmid=" & id))
     End Sub
 
     ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
