@@ -524,7 +524,8 @@ Partial Public Class dlgImportMenu
 
     ''' <summary>
     ''' Writes a sheet in the import layout: cell A1 is the type marker, the header row names the
-    ''' columns from B on with "##" closing each section, and the data rows follow from row 2.
+    ''' columns from B on with "##" closing each section, and the data rows follow from row 2 up to
+    ''' a "##" row.
     ''' </summary>
     Private Sub WriteSheet(ByVal szFile As String, ByVal szMarker As String, ByVal lstHeader As List(Of String), ByVal lstRow As List(Of Object()))
         Dim xlApp As New Excel.Application
@@ -540,6 +541,8 @@ Partial Public Class dlgImportMenu
                 If v IsNot Nothing AndAlso v IsNot DBNull.Value Then xlSheet.Cells(r + 2, c + 2).Value = v
             Next
         Next
+        ' "##" in column B after the last row ends the data for the import.
+        xlSheet.Cells(lstRow.Count + 2, 2).Value = "##"
         If System.IO.File.Exists(szFile) Then System.IO.File.Delete(szFile)
         xlBook.SaveAs(szFile)
         xlApp.Workbooks.Close()

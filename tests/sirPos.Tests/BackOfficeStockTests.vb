@@ -9,8 +9,15 @@ Public Class BackOfficeStockTests
     Implements IDisposable
 
     Private Shared s_bCreated As Boolean
+    Private ReadOnly _oSql As SqlServerFixture
+    Private Shared ReadOnly s_szFiles As String = IO.Path.Combine(IO.Path.GetTempPath(), "stotest-" & Process.GetCurrentProcess().Id)
 
     Public Sub New(ByVal oSql As SqlServerFixture)
+        _oSql = oSql
+        ' Mono's file dialogs open on the desktop folder, which a server lacks: the tests' files go to
+        ' a folder of their own.
+        IO.Directory.CreateDirectory(s_szFiles)
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", s_szFiles)
         oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
         gszDBName = "stotest"
         If Not s_bCreated Then
@@ -83,6 +90,8 @@ Public Class BackOfficeStockTests
         Inherits ModalAnswerer
         Public ReadOnly Msgs As New List(Of String)
         Public Reply As Func(Of String, DialogResult) = Function(szMsg) DialogResult.Yes
+        ' The path a file dialog is given.
+        Public File As String
         Private ReadOnly _fill As New Dictionary(Of Type, Func(Of Form, DialogResult))
 
         Public Sub New()
@@ -92,6 +101,7 @@ Public Class BackOfficeStockTests
                              Msgs.Add(szMsg)
                              Return Reply(szMsg)
                          End If
+                         If File IsNot Nothing AndAlso IsFileDialog(f) Then Return AnswerFile(f, File)
                          Dim fill As Func(Of Form, DialogResult) = Nothing
                          If _fill.TryGetValue(f.GetType(), fill) Then Return fill(f)
                          Return DialogResult.Cancel
@@ -109,6 +119,35 @@ Public Class BackOfficeStockTests
             _fill(GetType(T)) = Function(f) fill(CType(f, T))
         End Sub
     End Class
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Private Shared Function IsFileDialog(ByVal f As Form) As Boolean
+        Return AllControls(f).OfType(Of Label).Any(Function(l) l.Text.StartsWith("File name"))
+    End Function
+
+    ' Types the path into the file dialog's name box and presses Save or Open.
+    Private Shared Function AnswerFile(ByVal f As Form, ByVal szPath As String) As DialogResult
+        Dim all = AllControls(f).ToList()
+        Dim lbName As Label = all.OfType(Of Label).First(Function(l) l.Text.StartsWith("File name"))
+        all.OfType(Of ComboBox).OrderBy(Function(c) Math.Abs(c.Top - lbName.Top)).First().Text = szPath
+        Return Press(all.OfType(Of Button).First(Function(b) b.Text.Contains("Save") OrElse b.Text.Contains("Open")))
+    End Function
+
+    ' Presses the import/export dialog's button for a file and waits for its work to end.
+    Private Shared Function RunImportMenu(ByVal d As dlgImportMenu) As DialogResult
+        Return Later(d, Sub()
+                            d.btBrowser.PerformClick()
+                            Do While d.BackgroundWorker1.IsBusy
+                                Application.DoEvents()
+                                Threading.Thread.Sleep(50)
+                            Loop
+                            Application.DoEvents()
+                            d.OK_Button.PerformClick()
+                        End Sub)
+    End Function
 
     ' A stock item as the stock list's Add makes it, with its opening quantity at a cost.
     Private Shared Function NewStockItem(ByVal szName As String, ByVal szCat As String, ByVal decQty As Decimal, ByVal decCost As Decimal) As Integer
@@ -524,6 +563,58 @@ Public Class BackOfficeStockTests
         Assert.Equal(1, V("SELECT stoitmIndex FROM TStoItmAcc WHERE stoitmid=" & id))
     End Sub
 
+    ' The stock list goes out to Excel; the user keeps one item's row with a new price, adds a row for
+    ' a new item with its opening stock, and imports the sheet back.
+    <Fact>
+    Public Sub StockItemsExportedToExcelAndEditedThereImportBack()
+        Dim id = NewStockItem("SOAP BAR", "CLEAN", 7, 1.5D)
+        Dim szFile As String = IO.Path.Combine(s_szFiles, "items.xlsx")
+        Using u As New User With {.File = szFile}
+            u.On(Of dlgImportMenu)(AddressOf RunImportMenu)
+            Main.ExportMenuStockItemToolStripMenuItem.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+
+        Dim xl As New Microsoft.Office.Interop.Excel.Application
+        Dim wsIn As Microsoft.Office.Interop.Excel.Worksheet = xl.Workbooks.Open(szFile).Sheets(1)
+        Dim lstHead As New List(Of String)
+        Do
+            lstHead.Add(CStr(wsIn.Cells(1, lstHead.Count + 1).Value))
+        Loop Until lstHead.Last() = "##"
+        Dim nRow As Integer = 2
+        Do Until CStr(wsIn.Cells(nRow, lstHead.IndexOf("Name") + 1).Value) = "SOAP BAR"
+            nRow += 1
+        Loop
+        Dim wsOut As Microsoft.Office.Interop.Excel.Worksheet = xl.Workbooks.Add().Sheets(1)
+        For c As Integer = 1 To lstHead.Count
+            wsOut.Cells(1, c).Value = wsIn.Cells(1, c).Value
+            wsOut.Cells(2, c).Value = wsIn.Cells(nRow, c).Value
+            wsOut.Cells(3, c).Value = wsIn.Cells(nRow, c).Value
+        Next
+        wsOut.Cells(2, lstHead.IndexOf("Price") + 1).Value = 3.5
+        wsOut.Cells(3, lstHead.IndexOf("stoitmid") + 1).Value = Nothing
+        wsOut.Cells(3, lstHead.IndexOf("Name") + 1).Value = "SOAP LIQUID"
+        wsOut.Cells(3, lstHead.IndexOf("Receipt Name") + 1).Value = "SOAP LIQUID"
+        wsOut.Cells(3, lstHead.IndexOf("ItemCode") + 1).Value = "SL-1"
+        wsOut.Cells(3, lstHead.IndexOf("Cost") + 1).Value = 2
+        wsOut.Cells(3, lstHead.Count).Value = 12
+        wsOut.Cells(1, lstHead.Count).Value = "Qty"
+        wsOut.Cells(1, lstHead.Count + 1).Value = "##"
+        wsOut.Cells(4, 2).Value = "##"
+        IO.File.Delete(szFile)
+        wsOut.SaveAs(szFile)
+
+        Using u As New User With {.File = szFile}
+            u.On(Of dlgImportMenu)(AddressOf RunImportMenu)
+            Main.MnMainStockControlImportMenu.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(3.5D, CDec(V("SELECT stoitmPrice FROM TStoItmAcc WHERE stoitmid=" & id)))
+        Dim idNew As Integer = V("SELECT stoitmid FROM VStoItmAcc WHERE stoitmName=N'SOAP LIQUID' AND stoitmCatName=N'CLEAN'")
+        Assert.Equal(12D, Qty(idNew))
+        Assert.Equal(2D, MvAvg(idNew))
+    End Sub
+
     ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
     ' entered from code, so the row goes to the grid's table as the grid would put it there).
     Private Shared Sub NewGridRow(ByVal g As DataGridView, ParamArray ByVal aNameValue() As Object)
@@ -561,5 +652,8 @@ Public Class BackOfficeStockTests
                       f.Dispose()
                   End Sub
         dispose(fMain)
+        ' The rest (the file dialogs' windows) are finalized now, too.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 End Class
