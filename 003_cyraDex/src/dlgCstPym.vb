@@ -116,9 +116,9 @@ Public Class dlgCstPym
                 Exit Function
             End If
         End Using
-        ' Save counts as done only when the new id comes back as an Integer above 1; anything else
-        ' leaves the dialog open.
-        If TypeOf oDataTable.Rows(0)(0) Is Integer AndAlso oDataTable(0)(0) > 1 Then
+        ' Save counts as done only when the new id comes back as an Integer; anything else leaves
+        ' the dialog open.
+        If TypeOf oDataTable.Rows(0)(0) Is Integer AndAlso oDataTable(0)(0) > 0 Then
             bRes = True
         End If
 

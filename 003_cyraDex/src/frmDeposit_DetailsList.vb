@@ -230,7 +230,7 @@ FROM    #tempfull {2} ;
 DROP TABLE #temptable; 
 DROP TABLE #tempfull; 
 
-        ]]></a>.@value
+        ]]></a>.Value
 
         'datetime
         sCriteria &= "VTrnHdr.trnhdrCreateDate " & clsCommon.SQLGetDayShiftedTime(dpFrom.Value, dpTo.Value, False, True)

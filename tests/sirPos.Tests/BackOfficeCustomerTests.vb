@@ -171,4 +171,129 @@ Public Class BackOfficeCustomerTests
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal("Hi IVY", dt.Rows(0)("SMSMsg"))
     End Sub
+    ' A member earns a point per daily amount spent, once a day; a redemption takes no more than the
+    ' balance; the balance list shows what is left.
+    <Fact>
+    Public Sub PointsAreEarnedOnceAndRedeemedWithinTheBalance()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstCardNum,cstActive,cstType) VALUES(30,0,0,N'KATE',N'KATE',N'M30',1,0)")
+        Exec("UPDATE TCommon SET comMoney=5 WHERE comid=" & CInt(enumTCommon.DailyAmountGiveForAutoGenCustPoint))
+        Dim nId = PosSale("PT-K", 1, 30, 2)
+        Exec("UPDATE TTrnHdr SET trnhdrCreateDate=DATEADD(day,-1,GETDATE()) WHERE trnhdrid=" & nId)
+        For i As Integer = 1 To 2
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.OK)
+                                   Click(w, "OK_Button")
+                               End Using
+                               Return DialogResult.Cancel
+                           End Function
+                Using dlg As New dlgCustPoint_GivePoint
+                    dlg.ShowDialog(fMain)
+                End Using
+            End Using
+        Next
+        Assert.Equal(2, CInt(V("SELECT SUM(cstpointDebit) FROM TCstPoint WHERE cstid=30")))
+
+        Dim szRefused As String = ""
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "KATE"))
+                               Click(w, "btSelCust")
+                           End Using
+                           Ctl(Of TextBox)(w, "txtAdjPoint").Text = "-5"
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d)
+                                                                                    szRefused = "refused"
+                                                                                    Return DialogResult.OK
+                                                                                End Function)
+                               Click(w, "OK_Button")
+                           End Using
+                           Ctl(Of TextBox)(w, "txtAdjPoint").Text = "-1"
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.OK)
+                               Click(w, "OK_Button")
+                           End Using
+                           Return DialogResult.OK
+                       End Function
+            Using dlg As New dlgCustPoint_Adjustment
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        Assert.Equal("refused", szRefused)
+        Assert.Equal(1, clsCustPoint.CheckBalancePoint(30))
+
+        Dim f = Mdi(Of frmCustPoint_Balance)()
+        Click(f, "btSch")
+        Assert.Equal("1", CDec(Grid(f).Select("cstid=30")(0)("Balance")).ToString("0"))
+    End Sub
+
+    ' A member's top-up is adjusted (Member Adjustment); the top-up balance list shows it.
+    <Fact>
+    Public Sub TopUpAdjustmentShowsInTheBalance()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstCardNum,cstActive,cstType) VALUES(31,0,0,N'LEO',N'LEO',N'M31',1,0)")
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of Object)(w, "txtCstId").Text = "31"
+                           Ctl(Of Object)(w, "cbPymType").SelectedItem = "Deposit"
+                           Ctl(Of Object)(w, "txtAmt").Text = "50"
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Using dlg As New dlgCstPym
+                Assert.Equal(DialogResult.OK, dlg.ShowDialog(fMain))
+            End Using
+        End Using
+        Assert.Equal(50D, CDec(V("SELECT SUM(cstpymDeposit) FROM TCstPym WHERE cstid=31")))
+        Dim f = Mdi(Of frmTopup_Balance)()
+        Click(f, "btSch")
+        Assert.Equal(50D, CDec(Grid(f).Select("cstid=31")(0)("Balance")))
+        Dim fHist = Mdi(Of frmTopup_TransactionHistory)()
+        Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "LEO"))
+            Click(fHist, "btCustomer")
+        End Using
+        Click(fHist, "btSch")
+        Assert.Equal(50D, CDec(Grid(fHist).Rows(0)("cstpymDeposit")))
+    End Sub
+    ' Each member, loyalty, coupon and deposit list's own search finds its member's rows (form, what the
+    ' menu sets, a column, its value).
+    <Theory>
+    <InlineData("frmCustPoint_PointSummary", "", "Debit", "10.0000")>
+    <InlineData("frmCustPoint_TransHistory", "txtCardNum.Text=M40", "cstpointRemarks", "MIA-PT")>
+    <InlineData("frmCustPoint_TransHistorySum", "", "cstpointRemarks", "MIA-PT")>
+    <InlineData("frmCustPoint_Commission", "", "TypeStr", "Commission 1")>
+    <InlineData("frmC2B_MonthlyPointAmtList", "", "HQPoint", "3.0000")>
+        <InlineData("frmC2B_IbInfoList", "", "ibinfoLot", "LOT-1")>
+    <InlineData("frmC2B_IbTransList", "", "ibtrnRemarks", "MIA-IB")>
+    <InlineData("frmC2B_IbBalanceList", "", "Balance", "12.0000")>
+        <InlineData("frmCouponTrnasactionReport", "", "vchtrnSerialNo", "SN-1")>
+    <InlineData("frmDeposit_SummaryList", "", "trnhdrRcpStr", "DP-1")>
+    <InlineData("frmDeposit_DetailsList", "", "trnhdrRcpStr", "DP-1")>
+    <InlineData("frmDpstList", "", "dpsthdrRefNo", "DP-1")>
+    Public Sub MemberListSearchFindsItsRows(ByVal szForm As String, ByVal szSet As String, ByVal szCol As String, ByVal szValue As String)
+        If CInt(V("SELECT COUNT(*) FROM TCst WHERE cstid=40")) = 0 Then
+            Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstCardNum,cstActive,cstType) VALUES(40,0,0,N'MIA',N'MIA',N'M40',1,0) " &
+                 "INSERT INTO TCstPoint(cstpointid,bchid,cstid,trnhdrid,cstpointDebit,cstpointCredit,cstpointBalance,cstpointCreateDate,cstpointType,cstpointRemarks) VALUES(4000,0,40,0,7,0,7,GETDATE(),3,N'MIA-PT'),(4001,0,40,0,3,0,3,GETDATE(),7,N'MIA-C1') " &
+                 "INSERT INTO TCstPym(cstpymid,bchid,cstid,cstpymDeposit,cstpymDepositActual,cstpymPay,cstpymCreateDate,cstpymType,cstpymDocStr) VALUES(4000,0,40,30,30,0,GETDATE(),2,N'MIA-TP') " &
+                 "INSERT INTO TIbInfo(ibinfoid,bchid,cstid,ibinfoCreateDate,ibinfoLot,ibinfoShare) VALUES(1,0,40,GETDATE(),N'LOT-1',N'2') " &
+                 "INSERT INTO TIbTrn(bchid,cstid,trnhdrid,ibtrnCreateDate,ibtrnDebit,ibtrnCredit,ibtrnType,ibtrnRemarks) VALUES(0,40,0,GETDATE(),12,0,1,N'MIA-IB') " &
+                 "INSERT INTO TVchInfo(vchinfoid,bchid,vchinfoActive,vchinfoName,vchinfoPrice,vchinfoValidDay,vchinfoValue) VALUES(1,0,1,N'V10',9,30,10) " &
+                 "INSERT INTO TVchTrn(bchid,vchtrnCreateDate,vchtrnName,vchtrnPrice,vchtrnValue,vchtrnSerialNo,vchtrnType,vchtrnExpiredDate) VALUES(0,GETDATE(),N'V10',9,10,N'SN-1',1,DATEADD(day,30,GETDATE()))")
+            Dim nDpst = PosSale("DP-1", 2, 40, 1)
+            Exec("INSERT INTO TDpstHdr(dpsthdrid,bchid,trnhdrid,dpsthdrAmt,dpsthdrCreateDate,dpsthdrDocDate,dpsthdrRefNo) VALUES(1,0," & nDpst & ",5.5,GETDATE(),GETDATE(),N'DP-1')")
+        End If
+        Assert.Contains(szValue, SearchList(szForm, szSet).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
+    End Sub
+
+    ' A coupon is added to the coupon list and saved.
+    <Fact>
+    Public Sub CouponIsAddedToTheList()
+        Dim f = Mdi(Of frmCouponInfoList)()
+        Click(f, "btAdd")
+        Dim gv As Object = Ctl(Of Object)(f, "gvList")
+        Dim h As Integer = gv.FocusedRowHandle
+        gv.SetRowCellValue(h, "vchinfoName", "V20")
+        gv.SetRowCellValue(h, "vchinfoValue", 20D)
+        gv.SetRowCellValue(h, "vchinfoPrice", 18D)
+        Click(f, "btSave")
+        Assert.Equal(20D, CDec(V("SELECT vchinfoValue FROM TVchInfo WHERE vchinfoName=N'V20'")))
+        Assert.Contains("V20", Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r("vchinfoName").ToString()))
+    End Sub
 End Class

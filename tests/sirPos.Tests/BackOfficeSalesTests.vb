@@ -139,11 +139,17 @@ Public MustInherit Class BackOfficeJobTests
     ''' Answers a file dialog as a user would: types szPath as the file name and presses Save/Open.
     ''' </summary>
     Protected Shared Function AnswerFile(ByVal f As Form, ByVal szPath As String) As DialogResult
+        ' Mono's file dialog starts in the user's Desktop folder and refuses a name while that
+        ' folder is missing (as it is on a machine with no desktop session).
+        Directory.CreateDirectory(Path.Combine(Environment.GetEnvironmentVariable("HOME"), "Desktop"))
         Dim all = AllControls(f)
         Dim lbName As Label = all.OfType(Of Label).First(Function(l) l.Text.StartsWith("File name"))
         Dim cbName As ComboBox = all.OfType(Of ComboBox).OrderBy(Function(c) Math.Abs(c.Top - lbName.Top)).First()
         cbName.Text = szPath
-        all.OfType(Of Button).First(Function(b) b.Text.Contains("Save") OrElse b.Text.Contains("Open")).PerformClick()
+        ' A message the dialog gives (no such file, ...) is answered so that the test fails rather than waits.
+        Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.OK)
+            all.OfType(Of Button).First(Function(b) b.Text.Contains("Save") OrElse b.Text.Contains("Open")).PerformClick()
+        End Using
         Return f.DialogResult
     End Function
 
@@ -181,6 +187,29 @@ Public MustInherit Class BackOfficeJobTests
         Next
         Throw New Exception("No row with " & szCol & " " & CStr(oValue))
     End Sub
+
+    ''' <summary>
+    ''' Opens a list screen as the menu does (szSet: "_field=value" set first, or "control.Property=value"
+    ''' typed in), searches (btSch) and gives the rows it shows; no message may come up.
+    ''' </summary>
+    Protected Shared Function SearchList(ByVal szForm As String, ByVal szSet As String) As DataTable
+        Dim t As Type = GetType(frmSalesInvoice).Assembly.GetType("cyraDex." & szForm)
+        Dim f As Form = Activator.CreateInstance(t)
+        If szSet.StartsWith("_") Then
+            Dim fi = t.GetField(szSet.Split("="c)(0))
+            fi.SetValue(f, [Enum].Parse(fi.FieldType, szSet.Split("="c)(1)))
+        End If
+        mdUtil.mdMdiShow(f)
+        If szSet.Contains(".") Then
+            Dim c As Object = Ctl(Of Object)(f, szSet.Split("."c)(0))
+            CallByName(c, szSet.Split("."c, "="c)(1), CallType.Let, szSet.Split("="c)(1))
+        End If
+        Using m As New ModalAnswerer
+            Click(f, "btSch")
+            Assert.Empty(m.Seen)
+        End Using
+        Return Grid(f)
+    End Function
 
     ''' <summary>Types a value into a grid cell as a user would (edit, type, leave).</summary>
     Protected Shared Sub TypeCell(ByVal dg As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
@@ -333,22 +362,7 @@ Public Class BackOfficeSalesTests
     <InlineData("frmRptMnItemMapPropList", "", "mnpropName", "SPICY")>
     <InlineData("frmRptMnItemMapPntList", "", "tblgrpName", "HALL")>
     Public Sub SalesReportSearchFindsTheSale(ByVal szForm As String, ByVal szSet As String, ByVal szCol As String, ByVal szValue As String)
-        Dim t As Type = GetType(frmSalesInvoice).Assembly.GetType("cyraDex." & szForm)
-        Dim f As Form = Activator.CreateInstance(t)
-        If szSet.StartsWith("_") Then
-            Dim fi = t.GetField(szSet.Split("="c)(0))
-            fi.SetValue(f, [Enum].Parse(fi.FieldType, szSet.Split("="c)(1)))
-        End If
-        mdUtil.mdMdiShow(f)
-        If szSet.Contains(".") Then
-            Dim c As Object = Ctl(Of Object)(f, szSet.Split("."c)(0))
-            CallByName(c, szSet.Split("."c, "="c)(1), CallType.Let, szSet.Split("="c)(1))
-        End If
-        Using m As New ModalAnswerer
-            Click(f, "btSch")
-            Assert.Empty(m.Seen)
-        End Using
-        Assert.Contains(szValue, Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
+        Assert.Contains(szValue, SearchList(szForm, szSet).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
     End Sub
 
     ' A customer invoice (SST on) takes each item's tax line by line and totals it; its stock leaves.
