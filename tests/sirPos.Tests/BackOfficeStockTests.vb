@@ -469,7 +469,7 @@ Public Class BackOfficeStockTests
 
     ' A menu item as the Menu Items list's Add makes it: a new price of the department ("Normal")
     ' at the price given and, with a stock item, the quantity of it the item uses.
-    Private Shared Function NewMenuItem(ByVal szName As String, ByVal szPrice As String, ByVal nSto As Integer, ByVal szStoCat As String, ByVal szStoQty As String) As Integer
+    Private Shared Function NewMenuItem(ByVal szName As String, ByVal szPrice As String, ByVal nSto As Integer, ByVal szStoCat As String, ByVal szStoQty As String, Optional ByVal bMnCat As Boolean = False) As Integer
         Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
         Using u As New User
             u.On(Of dlgMnPriceEdit)(Function(d)
@@ -491,6 +491,7 @@ Public Class BackOfficeStockTests
                                                            d.txtName.Text = szName
                                                            d.btAddItmPrice.PerformClick()
                                                            TypeCell(d.dgLVItmPrice, 0, "mapItmPricePrice", szPrice)
+                                                           If bMnCat Then d.btAddMnCat.PerformClick()
                                                            If nSto <> 0 Then d.btStock.PerformClick()
                                                            d.OK_Button.PerformClick()
                                                        End Sub))
@@ -613,6 +614,51 @@ Public Class BackOfficeStockTests
         Dim idNew As Integer = V("SELECT stoitmid FROM VStoItmAcc WHERE stoitmName=N'SOAP LIQUID' AND stoitmCatName=N'CLEAN'")
         Assert.Equal(12D, Qty(idNew))
         Assert.Equal(2D, MvAvg(idNew))
+    End Sub
+
+    <Fact>
+    Public Sub StockGroupsAndTypesAreAddedInTheirLists()
+        Using u As New User
+            u.On(Of dlgStockGroup)(Function(d) Later(d, Sub()
+                                                            d.btAdd.PerformClick()
+                                                            d.dgLV.EditingControl.Text = "IMPORTED"
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub))
+            u.On(Of dlgStockType)(Function(d) Later(d, Sub()
+                                                           d.btAdd.PerformClick()
+                                                           d.dgLV.EditingControl.Text = "FROZEN"
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            Main.MnMainStockControlStockGroup.PerformClick()
+            Main.MnMainStockControlStockType.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(1, V("SELECT COUNT(*) FROM TItmGrp WHERE itmgrpName=N'IMPORTED' AND bchid=0"))
+        Assert.Equal(1, V("SELECT COUNT(*) FROM TItmType WHERE itmtypeName=N'FROZEN' AND bchid=0"))
+    End Sub
+
+    ' A department category typed for a menu item is made (dlgMnKtnDtlCatInfo) and mapped.
+    <Fact>
+    Public Sub KitchenItemCategoryTypedForAnItemIsMadeAndMapped()
+        V("IF NOT EXISTS(SELECT * FROM TMnCat WHERE mncatid=1) INSERT TMnCat(mncatid,bchid,ktnid,mncatName,mncatHierachyName,mncatHierachyActive,mncatIndex,mncatParentid) VALUES(1,0,1,N'MAINS',N'MAINS',1,1,0) SELECT 1")
+        Dim nMn = NewMenuItem("SATAY", "1", 0, "", "", True)
+        Using u As New User
+            u.On(Of dlgMnKtnDtlCatInfo)(Function(d) Press(d.OK_Button))
+            u.On(Of dlgMnKtnDtlCat)(Function(d) Later(d, Sub()
+                                                             Dim r = d.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(x) Equals(x.Cells("mnitmid").Value, nMn))
+                                                             d.dgLV.CurrentCell = r.Cells.Cast(Of DataGridViewCell).First(Function(c) c.OwningColumn.Visible AndAlso TypeOf c Is DataGridViewComboBoxCell)
+                                                             d.dgLV.BeginEdit(True)
+                                                             d.dgLV.EditingControl.Text = "GRILL"
+                                                             GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.dgLV.EditingControl, {New ComponentModel.CancelEventArgs})
+                                                             Do Until d._dtCat.Select("mnktndtlcatName='GRILL'").Length > 0 AndAlso Not d.tmAddCat.Enabled AndAlso d.OwnedForms.All(Function(o) Not o.Visible)
+                                                                 Application.DoEvents()
+                                                             Loop
+                                                             d.OK_Button.PerformClick()
+                                                         End Sub))
+            Main.MnMainKtnCategory.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal("GRILL", V("SELECT mnktndtlcatName FROM VMapMnItmKtnDtlCat WHERE mnitmid=" & nMn))
     End Sub
 
     ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
