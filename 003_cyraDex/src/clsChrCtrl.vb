@@ -46,17 +46,18 @@ Public Class clsChrCtrl
     ''' <summary>
     ''' The business days (end-of-day periods) of branch {0}: one row a day, from its first opening
     ''' batch and time to the end-of-day batch and time (NULL while the day is not ended); {1} is a
-    ''' WHERE clause on those columns.
+    ''' WHERE clause on those columns. A day's rows are those written after the previous end of
+    ''' day (end-of-day rows number their batches apart from the cashiers').
     ''' </summary>
     Public Shared ReadOnly szSQL_GetEODList As String =
         " SELECT * FROM ( " &
         "   SELECT o.chrtrndbid, o.MachineName, o.chrtrnBatch AS chrtrnOpenBatch, o.chrtrnCreateTime AS chrtrnOpenTime, " &
         "          e.chrtrnBatch AS chrtrnCloseBatch, e.chrtrnCreateTime AS chrtrnCloseTime " &
         "   FROM VChrTrn AS o " &
-        "   LEFT JOIN VChrTrn AS e ON e.bchid=o.bchid AND e.chrtrnType=6 AND e.chrtrnBatch=(SELECT MIN(n.chrtrnBatch) FROM TChrTrn AS n WHERE n.bchid=o.bchid AND n.chrtrnType=6 AND n.chrtrnBatch>=o.chrtrnBatch) " &
+        "   LEFT JOIN VChrTrn AS e ON e.bchid=o.bchid AND e.chrtrnType=6 AND e.chrtrndbid=(SELECT MIN(n.chrtrndbid) FROM TChrTrn AS n WHERE n.bchid=o.bchid AND n.chrtrnType=6 AND n.chrtrndbid>o.chrtrndbid) " &
         "   WHERE o.bchid={0} AND o.chrtrnType=1 " &
-        "     AND NOT EXISTS (SELECT 1 FROM TChrTrn AS p WHERE p.bchid=o.bchid AND p.chrtrnType=1 AND p.chrtrnBatch<o.chrtrnBatch " &
-        "                     AND p.chrtrnBatch>ISNULL((SELECT MAX(q.chrtrnBatch) FROM TChrTrn AS q WHERE q.bchid=o.bchid AND q.chrtrnType=6 AND q.chrtrnBatch<o.chrtrnBatch),0)) " &
+        "     AND NOT EXISTS (SELECT 1 FROM TChrTrn AS p WHERE p.bchid=o.bchid AND p.chrtrnType=1 AND p.chrtrndbid<o.chrtrndbid " &
+        "                     AND p.chrtrndbid>ISNULL((SELECT MAX(q.chrtrndbid) FROM TChrTrn AS q WHERE q.bchid=o.bchid AND q.chrtrnType=6 AND q.chrtrndbid<o.chrtrndbid),0)) " &
         " ) AS eod {1} " &
         " ORDER BY chrtrnOpenBatch DESC "
 
@@ -90,7 +91,7 @@ Public Class clsChrCtrl
         Dim dr As DataRow = GetLastSessionRow(szMachineName)
         If dr Is Nothing Then Return enumChrStatus.ChrNotOpen
         If CInt(dr("chrtrnType")) <> 1 Then Return enumChrStatus.ChrClosed
-        If CDate(dr("chrtrnCreateTime")) < clsCommon.GetDayShiftedTime(Now, True) Then Return enumChrStatus.ChrPendingClose
+        If CDate(dr("chrtrnCreateTime")) < clsCommon.GetDayShiftedTime(clsCommon.DoDayShiftedTime(Now), True) Then Return enumChrStatus.ChrPendingClose
         Return enumChrStatus.ChrOpen
     End Function
 

@@ -13,6 +13,9 @@ Public Class dlgRpt
     Private _dtTo As Date
     Private _szMachineName As String = ""
     Private _nBatch As Integer = 0
+    ' A shift's or a day's sales: the transactions after _nTrnFrom up to _nTrnTo.
+    Private _nTrnFrom As Integer = 0
+    Private _nTrnTo As Integer = 0
 
     Private Sub dlgRpt_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Report"
@@ -52,18 +55,29 @@ Public Class dlgRpt
             _dtFrom = f._dateBatchFrom
             _dtTo = If(f._dateBatchTo = Date.MinValue, mdConst.mdGetTime(), f._dateBatchTo)
             lbTitle.Text = If(f._bEOD, "EOD ", "Cashier " & _szMachineName & " ") & "#" & _nBatch & "  " & _dtFrom.ToString(gszDateTimeFormat) & " - " & _dtTo.ToString(gszDateTimeFormat)
+            ' As the closing and end-of-day reports take them: the transactions after the last one
+            ' recorded by the opening row, up to the one recorded by the closing (or end-of-day)
+            ' row, or all since while it is still open.
+            _nTrnFrom = CInt(mdUtil.mdVal(mdSQLScalarParam("SELECT TOP 1 chrtrnLasttrnhdrid FROM VChrTrn WHERE bchid=@bchid AND chrtrnType=1 AND chrtrnBatch=@batch" &
+                                                           If(f._bEOD, "", " AND MachineName=@machine") & " ORDER BY chrtrndbid", "@bchid", gnBchid, "@batch", f._nBatchFrom, "@machine", f._szMachineName)))
+            Dim oTo As Object = mdSQLScalarParam(If(f._bEOD, "SELECT TOP 1 chrtrnLasttrnhdrid FROM VChrTrn WHERE bchid=@bchid AND chrtrnType=6 AND chrtrnBatch=@batch",
+                                                    "SELECT TOP 1 chrtrnLasttrnhdrid FROM VChrTrn WHERE bchid=@bchid AND chrtrnType IN (2,7) AND chrtrnBatch=@batch AND MachineName=@machine"),
+                                                 "@bchid", gnBchid, "@batch", If(f._bEOD, f._nBatchTo, f._nBatchFrom), "@machine", f._szMachineName)
+            _nTrnTo = If(oTo Is Nothing OrElse oTo Is DBNull.Value, Integer.MaxValue, CInt(oTo))
         End If
         LoadReport()
         Return True
     End Function
 
     Private Sub LoadReport()
+        Dim szPeriod As String = If(_nType = dlgRptChoose.enumReportChoese.TypeDate, " AND trnhdrCreateDate>=@from AND trnhdrCreateDate<@to", " AND trnhdrid>@idfrom AND trnhdrid<=@idto")
         Dim szSQL As String = "SELECT pymtypeName AS Payment, COUNT(DISTINCT trnhdrid) AS Bills, SUM(trnpymAmt) AS Amount FROM VTrnPym " &
-                              "WHERE bchid=@bchid AND trnhdrCreateDate>=@from AND trnhdrCreateDate<@to AND trnhdrVoidDate IS NULL" &
+                              "WHERE bchid=@bchid" & szPeriod & " AND trnhdrVoidDate IS NULL" &
                               If(_szMachineName <> "", " AND MachineName=@machine", "") & " GROUP BY pymtypeName ORDER BY pymtypeName;" & vbCrLf &
-                              "SELECT COUNT(*), ISNULL(SUM(trnhdrRoundAmt),0) FROM TTrnHdr WHERE bchid=@bchid AND trnhdrCreateDate>=@from AND trnhdrCreateDate<@to AND trnhdrVoidDate IS NOT NULL"
+                              "SELECT COUNT(*), ISNULL(SUM(trnhdrRoundAmt),0) FROM VTrnHdr WHERE bchid=@bchid" & szPeriod & " AND trnhdrVoidDate IS NOT NULL" &
+                              If(_szMachineName <> "", " AND MachineName=@machine", "")
         Dim ds As New DataSet
-        mdSQLFillParam(szSQL, ds, "@bchid", gnBchid, "@from", _dtFrom, "@to", _dtTo, "@machine", _szMachineName)
+        mdSQLFillParam(szSQL, ds, "@bchid", gnBchid, "@from", _dtFrom, "@to", _dtTo, "@machine", _szMachineName, "@idfrom", _nTrnFrom, "@idto", _nTrnTo)
         _dtRpt = If(ds.Tables.Count > 0, ds.Tables(0), New DataTable)
         dgRpt.DataSource = _dtRpt
         If _dtRpt.Columns.Contains("Amount") Then dgRpt.Columns("Amount").DefaultCellStyle.Format = "#,##0.00"

@@ -1,0 +1,326 @@
+Imports System.IO
+Imports System.Reflection
+Imports lorlaVia
+Imports sirPosSvc
+Imports cyraDex
+
+' The cashier jobs of the front POS: the shift (cash open, expenses, skim, additional cash, close)
+' and the end of day, pressed on the table order screen's Finance popup as a cashier does, the
+' screen opened as the login opens it after its checks (the licence check refuses here); then the
+' reports of the shift and the reprint. Checked in TChrTrn and on the PDF printer.
+<Collection("SQL Server")>
+Public Class FrontPosCashierTests
+    Implements IDisposable
+
+    Private Shared s_bCreated As Boolean
+
+    Public Sub New(ByVal oSql As SqlServerFixture)
+        oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
+        If Not s_bCreated Then
+            oSql.CreateDatabase("chrtest")
+            Exec("INSERT INTO TPntInfo(bchid,piType,piPCName,piDevName) VALUES(0,1,N'" & Environment.MachineName & "',N'PDF')")
+        End If
+        s_bCreated = True
+        gszDBName = "chrtest"
+        gbAutoTakeAway = True
+        Exec("DELETE FROM TChrTrn; DELETE FROM TTrnHdr; DELETE FROM TTrnDtl; DELETE FROM TTrnPym; DELETE FROM TOdrHdr; DELETE FROM TOdrDtl")
+    End Sub
+
+    Private Shared Sub Exec(ByVal szSQL As String)
+        Using db As New clsSQLConn(mdGetSQLConnectString(False))
+            db.ExecString(szSQL)
+        End Using
+    End Sub
+
+    Private Shared Function Q(ByVal szSQL As String) As DataTable
+        Dim dt As New DataTable
+        Assert.True(mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing))
+        Return dt
+    End Function
+
+    ''' <summary>The cash rows of the shifts as "type:amount", oldest first.</summary>
+    Private Shared Function Moves() As String
+        Return String.Join(" ", Q("SELECT chrtrnType, chrtrnAmount FROM TChrTrn ORDER BY chrtrndbid").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)) & ":" & CDec(r(1)).ToString("0.00")))
+    End Function
+
+    ''' <summary>Logs the administrator in on the login screen and opens the table order screen as the login does after its checks.</summary>
+    Private Shared Function OpenScreen() As frmOrder_Main_1
+        Exec("UPDATE TCommon SET comInt32=" & CInt(enumStartUpType.POS_Retail) & " WHERE comid=43")
+        cyraDex.clsPkgCtrl.SetModuleStartupType()
+        Dim fLogin As New frmOrder_Login
+        fMain = fLogin
+        Using m As New ModalAnswerer
+            fLogin.Show()
+            Application.DoEvents()
+            fLogin.txtPw.Text = "8888"
+            fLogin.btOK.PerformClick()
+            ' The login goes on to the licence check, which refuses here.
+            Dim dtEnd As Date = Now.AddSeconds(10)
+            Do Until m.Seen.Count > 0 OrElse Now > dtEnd
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+        End Using
+        GetType(frmOrder_Login).GetMethod("DoOrder", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fLogin, Nothing)
+        Application.DoEvents()
+        Assert.True(lorlaVia.mdMain._fOrder_Main.Visible)
+        Return lorlaVia.mdMain._fOrder_Main
+    End Function
+
+    ''' <summary>
+    ''' Opens the screen's popup with btOpen and presses its button szButton, the windows the job
+    ''' opens answered by answer (a question Yes, any other window Cancel when it gives none);
+    ''' what the windows showed.
+    ''' </summary>
+    Private Shared Function Popup(ByVal btOpen As Button, ByVal szButton As String, Optional ByVal answer As Func(Of Form, DialogResult?) = Nothing) As List(Of String)
+        btOpen.PerformClick()
+        Dim p As dlgPopupMain = Application.OpenForms.OfType(Of dlgPopupMain).First(Function(x) x.Visible)
+        Dim bt As Button = p.Controls.OfType(Of Button).First(Function(x) x.Name = szButton AndAlso x.Visible)
+        Using m As New ModalAnswerer
+            m.Answer = Function(f)
+                           Dim r As DialogResult? = If(answer Is Nothing, Nothing, answer(f))
+                           If r.HasValue Then Return r.Value
+                           ' A question is answered Yes (its first button).
+                           If TypeOf f Is dlgMsgBox Then
+                               CType(f, dlgMsgBox).btOK.PerformClick()
+                               Return DialogResult.OK
+                           End If
+                           Return If(ModalAnswerer.IsMessageBox(f), DialogResult.Yes, DialogResult.Cancel)
+                       End Function
+            bt.PerformClick()
+            Assert.False(p.Visible)
+            Return m.Seen
+        End Using
+    End Function
+
+    ''' <summary>The cash dialog's amount and memo typed in and OK pressed.</summary>
+    Private Shared Function Amount(ByVal szAmt As String, Optional ByVal szMemo As String = "") As Func(Of Form, DialogResult?)
+        Return Function(f)
+                   Dim d = TryCast(f, dlgChrOpen)
+                   If d Is Nothing Then Return Nothing
+                   d.txtAmt.Text = szAmt
+                   d.txtMemo.Text = szMemo
+                   d.btOK.PerformClick()
+                   Return DialogResult.OK
+               End Function
+    End Function
+
+    ''' <summary>A take-away order of one open item (SOUP 12.30) paid with 20 in cash.</summary>
+    Private Shared Sub SellSoup(ByVal f As frmOrder_Main_1)
+        Using m As New ModalAnswerer
+            f.btTableSel.PerformClick()
+        End Using
+        Popup(f.btMore, "btOpenItem", Function(d)
+                                          Dim dItem = TryCast(d, dlgOrder_PropAdd)
+                                          If dItem Is Nothing Then Return Nothing
+                                          dItem.txtProp.Text = "SOUP"
+                                          dItem.OK_Button.PerformClick()
+                                          dItem.txtPrice.Text = "12.30"
+                                          dItem.OK_Button.PerformClick()
+                                          Return DialogResult.OK
+                                      End Function)
+        Using m As New ModalAnswerer
+            m.Answer = Function(d)
+                           Dim dPay = TryCast(d, dlgOrder_CashRecv)
+                           If dPay Is Nothing Then Return If(ModalAnswerer.IsMessageBox(d), DialogResult.Yes, DialogResult.Cancel)
+                           dPay.txtPaymentAmt.Text = "20"
+                           dPay.btOK.PerformClick()
+                           Return DialogResult.OK
+                       End Function
+            f.btCash.PerformClick()
+        End Using
+        Assert.Equal("12.30", CDec(Q("SELECT trnhdrRoundAmt FROM TTrnHdr WHERE trnhdrid=(SELECT MAX(trnhdrid) FROM TTrnHdr)").Rows(0)(0)).ToString("0.00"))
+    End Sub
+
+    ''' <summary>The text of a printout since dtFrom that matches szPattern ("" when none comes in 30 s).</summary>
+    Private Shared Function Printed(ByVal dtFrom As Date, ByVal szPattern As String) As String
+        Dim lstDir As String() = {"/tmp/sirpos-pdf", Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")}
+        Dim lstSeen As New List(Of String)
+        For i As Integer = 1 To 300
+            For Each fi In lstDir.Where(AddressOf Directory.Exists).SelectMany(Function(d) New DirectoryInfo(d).GetFiles("*.pdf")).Where(Function(x) x.LastWriteTime >= dtFrom AndAlso Not lstSeen.Contains(x.FullName)).ToList()
+                Threading.Thread.Sleep(200)
+                lstSeen.Add(fi.FullName)
+                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & fi.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Dim sz As String = p.StandardOutput.ReadToEnd()
+                    p.WaitForExit()
+                    If Text.RegularExpressions.Regex.IsMatch(sz, szPattern) Then Return sz
+                End Using
+            Next
+            Threading.Thread.Sleep(100)
+        Next
+        Return ""
+    End Function
+
+    <Fact>
+    Public Sub ShiftOpenedMovedAndClosedPrintsItsClosingReportWithTheSale()
+        Dim f = OpenScreen()
+        Popup(f.btFinance, "btCashOpen", Amount("100", "FLOAT"))
+        Popup(f.btFinance, "btCashExpenses", Amount("12.50", "ICE"))
+        Popup(f.btFinance, "btCashBankIn", Amount("50"))
+        Popup(f.btFinance, "btAdditionalCash", Amount("20"))
+        SellSoup(f)
+        Dim dtFrom As Date = Now.AddSeconds(-1)
+        Popup(f.btFinance, "btCashClose", Amount("70.30"))
+
+        Assert.Equal("1:100.00 3:12.50 4:50.00 5:20.00 2:70.30", Moves())
+        Assert.Equal(1, Q("SELECT DISTINCT chrtrnBatch FROM TChrTrn").Rows.Count)
+        Dim szRpt As String = Printed(dtFrom, "CLOSING REPORT")
+        Assert.Matches("Open\s+100\.00", szRpt)
+        Assert.Matches("Expenses\s+12\.50", szRpt)
+        Assert.Matches("Bank In\s+50\.00", szRpt)
+        Assert.Matches("CASH \(1\)\s+12\.30", szRpt)
+        Assert.Matches("SOUP x1\s+12\.30", szRpt)
+        Assert.Matches("Close\s+70\.30", szRpt)
+    End Sub
+
+    <Fact>
+    Public Sub EndOfDayClosesTheOpenShiftFirstAndPrintsTheDay()
+        Dim f = OpenScreen()
+        Popup(f.btFinance, "btCashOpen", Amount("100"))
+        SellSoup(f)
+        Dim dtFrom As Date = Now.AddSeconds(-1)
+        Dim lstSeen = Popup(f.btFinance, "btCashEOD", Amount("112.30"))
+
+        Assert.Contains(lstSeen, Function(s) s.Contains("still open"))
+        Assert.Equal("1:100.00 2:112.30 6:0.00", Moves())
+        ' The end of day ends the batch of the shift it closed and keeps the last sale it covers.
+        Dim dr As DataRow = Q("SELECT chrtrnBatch, chrtrnLasttrnhdrid FROM TChrTrn WHERE chrtrnType=6").Rows(0)
+        Assert.Equal(1, CInt(dr(0)))
+        Assert.Equal(CInt(Q("SELECT MAX(trnhdrid) FROM TTrnHdr").Rows(0)(0)), CInt(dr(1)))
+        Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT")
+        Assert.Matches("CASH \(1\)\s+12\.30", szRpt)
+    End Sub
+
+    <Fact>
+    Public Sub CashListShowsExpensesAndSkimEachInItsOwnList()
+        Dim f = OpenScreen()
+        Popup(f.btFinance, "btCashOpen", Amount("100"))
+        Popup(f.btFinance, "btCashExpenses", Amount("7"))
+        Popup(f.btFinance, "btCashBankIn", Amount("9"))
+        Dim lstExp As New List(Of Decimal), lstSkim As New List(Of Decimal), lstOpen As New List(Of Decimal)
+        Popup(f.btFinance, "btCashList", Function(d)
+                                               Dim dList = TryCast(d, dlgChsList)
+                                               If dList Is Nothing Then Return Nothing
+                                               For Each pair In {Tuple.Create(dList.dgLVExp, lstExp), Tuple.Create(dList.dgLVCashOut, lstSkim), Tuple.Create(dList.dgLVCashIn, lstOpen)}
+                                                   For Each row As DataGridViewRow In pair.Item1.Rows
+                                                       pair.Item2.Add(CDec(row.Cells("chrtrnAmount").Value))
+                                                   Next
+                                               Next
+                                               Return DialogResult.Cancel
+                                           End Function)
+        Assert.Equal({100D}, lstOpen)
+        Assert.Equal({-7D}, lstExp)
+        Assert.Equal({-9D}, lstSkim)
+    End Sub
+
+    <Fact>
+    Public Sub CashMovesNeedAnOpenShiftAndAShiftOpensOnce()
+        Dim f = OpenScreen()
+        Dim lstSeen = Popup(f.btFinance, "btCashExpenses", Amount("5"))
+        Assert.DoesNotContain(lstSeen, Function(s) s.StartsWith("dlgChrOpen"))
+        Assert.Equal("", Moves())
+
+        Popup(f.btFinance, "btCashOpen", Amount("100"))
+        lstSeen = Popup(f.btFinance, "btCashOpen", Amount("30"))
+        Assert.DoesNotContain(lstSeen, Function(s) s.StartsWith("dlgChrOpen"))
+        Assert.Equal("1:100.00", Moves())
+    End Sub
+
+    <Fact>
+    Public Sub ShiftReportAndTransactionListShowTheSaleAndReprintItsReceipt()
+        Dim f = OpenScreen()
+        Popup(f.btFinance, "btCashOpen", Amount("100"))
+        SellSoup(f)
+        Popup(f.btFinance, "btCashClose", Amount("112.30"))
+
+        ' The sales report of the cashier's shift.
+        Dim szTotal As String = ""
+        Popup(f.btRpt, "btRptReport", Function(d)
+                                           If TypeOf d Is dlgRptChoose Then
+                                               CType(d, dlgRptChoose).btRptCashier.PerformClick()
+                                               Return DialogResult.OK
+                                           End If
+                                           If TypeOf d Is dlgRptChrSel Then
+                                               CType(d, dlgRptChrSel).btOK.PerformClick()
+                                               Return DialogResult.OK
+                                           End If
+                                           If TypeOf d Is dlgRpt Then
+                                               ' The report shows once its kind and shift are chosen (in the windows it opens): read, then closed.
+                                               Dim fRpt As dlgRpt = CType(d, dlgRpt)
+                                               Dim tm As New Timer With {.Interval = 100}
+                                               AddHandler tm.Tick, Sub()
+                                                                       If fRpt.lbTitle.Text = "" Then Exit Sub
+                                                                       tm.Stop()
+                                                                       szTotal = fRpt.lbTotal.Text
+                                                                       fRpt.Close()
+                                                                   End Sub
+                                               tm.Start()
+                                               Return DialogResult.None
+                                           End If
+                                           Return Nothing
+                                       End Function)
+        Assert.Equal("12.30", szTotal)
+
+        ' The day's transactions, the receipt printed again.
+        Dim dtFrom As Date = Now.AddSeconds(-1)
+        Popup(f.btRpt, "btRptTrans", Function(d)
+                                          Dim dList = TryCast(d, dlgOrder_RptTransList)
+                                          If dList Is Nothing Then Return Nothing
+                                          Assert.Equal("12.30", dList.lbTotal.Text)
+                                          dList.btReprint.PerformClick()
+                                          Return DialogResult.Cancel
+                                      End Function)
+        Dim szRcp As String = Printed(dtFrom, "Receipt\s*:[\s\S]*SOUP")
+        Assert.Matches("TOTAL\s+12\.30", szRcp)
+    End Sub
+
+    <Fact>
+    Public Sub DayReportTakesEveryShiftOfTheDay()
+        Dim f = OpenScreen()
+        For i As Integer = 1 To 2
+            Popup(f.btFinance, "btCashOpen", Amount("100"))
+            SellSoup(f)
+            Popup(f.btFinance, "btCashClose", Amount("112.30"))
+        Next
+        Popup(f.btFinance, "btCashEOD")
+
+        Dim nDays As Integer = -1
+        Dim szTotal As String = ""
+        Popup(f.btRpt, "btRptReport", Function(d)
+                                           If TypeOf d Is dlgRptChoose Then
+                                               CType(d, dlgRptChoose).btRptEOD.PerformClick()
+                                               Return DialogResult.OK
+                                           End If
+                                           If TypeOf d Is dlgRptChrSel Then
+                                               nDays = CType(d, dlgRptChrSel).dgLV.Rows.Count
+                                               CType(d, dlgRptChrSel).btOK.PerformClick()
+                                               Return DialogResult.OK
+                                           End If
+                                           If TypeOf d Is dlgRpt Then
+                                               Dim fRpt As dlgRpt = CType(d, dlgRpt)
+                                               Dim tm As New Timer With {.Interval = 100}
+                                               AddHandler tm.Tick, Sub()
+                                                                       If fRpt.lbTitle.Text = "" Then Exit Sub
+                                                                       tm.Stop()
+                                                                       szTotal = fRpt.lbTotal.Text
+                                                                       fRpt.Close()
+                                                                   End Sub
+                                               tm.Start()
+                                               Return DialogResult.None
+                                           End If
+                                           Return Nothing
+                                       End Function)
+        Assert.Equal(1, nDays)
+        Assert.Equal("24.60", szTotal)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If TypeOf f Is dlgPopupMain Then f.Hide()
+            If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
+        Next
+        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
+        lorlaVia.mdMain._fOrder_Main = Nothing
+        gbAutoTakeAway = False
+    End Sub
+End Class

@@ -1,0 +1,196 @@
+Imports System.IO
+Imports System.Reflection
+Imports lorlaVia
+Imports sirPosSvc
+Imports cyraDex
+
+' The front POS's start: the login (password, the back office's user id) up to the licence check,
+' which refuses here and so keeps the sales screens closed; the sales screen that the start-up
+' type picks, opened as the login opens it after the check; and the start modes that run without
+' the sales screens: backup and restore from the command line, the kitchen display and the time
+' clock.
+<Collection("SQL Server")>
+Public Class FrontPosStartTests
+    Implements IDisposable
+
+    Private Shared s_bCreated As Boolean
+    Private ReadOnly _oSql As SqlServerFixture
+
+    Public Sub New(ByVal oSql As SqlServerFixture)
+        _oSql = oSql
+        oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
+        If Not s_bCreated Then oSql.CreateDatabase("starttest")
+        s_bCreated = True
+        gszDBName = "starttest"
+        glUsrName = ""
+    End Sub
+
+    Private Shared Sub Exec(ByVal szSQL As String)
+        Using db As New clsSQLConn(mdGetSQLConnectString(False))
+            db.ExecString(szSQL)
+        End Using
+    End Sub
+
+    Private Shared Function V(ByVal szSQL As String) As Object
+        Dim dt As New DataTable
+        Assert.True(mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing))
+        Return dt.Rows(0)(0)
+    End Function
+
+    ''' <summary>The login screen of a POS of start-up type nType, shown as DoMainOrder shows it.</summary>
+    Private Shared Function ShowLogin(ByVal nType As enumStartUpType, ByVal m As ModalAnswerer) As frmOrder_Login
+        Exec("UPDATE TCommon SET comInt32=" & CInt(nType) & " WHERE comid=43")
+        cyraDex.clsPkgCtrl.SetModuleStartupType()
+        Dim fLogin As New frmOrder_Login
+        fMain = fLogin
+        fLogin.Show()
+        Pump(Function() fLogin.Visible)
+        Return fLogin
+    End Function
+
+    ''' <summary>Lets the screen's timers and messages run until bDone (at most 10 s).</summary>
+    Private Shared Sub Pump(ByVal bDone As Func(Of Boolean))
+        Dim dtEnd As Date = Now.AddSeconds(10)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop Until bDone() OrElse Now > dtEnd
+    End Sub
+
+    <Fact>
+    Public Sub PasswordLogsInButTheUnregisteredCopyKeepsTheSalesScreenShut()
+        Using m As New ModalAnswerer
+            Dim fLogin = ShowLogin(enumStartUpType.POS_Retail, m)
+            fLogin.btFormOrder.PerformClick()
+            fLogin.txtPw.Text = "8888"
+            fLogin.btOK.PerformClick()
+            Pump(Function() m.Seen.Count > 0)
+            Assert.Equal("Admin", glUsrName)
+            Assert.Contains(m.Seen, Function(s) s.StartsWith("dlgMsgBox") AndAlso s.Contains("not registered"))
+            Assert.False(lorlaVia.mdMain._fOrder_Main.Visible)
+            Assert.True(fLogin.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordIsRefused()
+        Using m As New ModalAnswerer
+            Dim fLogin = ShowLogin(enumStartUpType.POS_Retail, m)
+            fLogin.txtPw.Text = "1234"
+            fLogin.btOK.PerformClick()
+            Assert.Equal("", glUsrName)
+            Assert.True(fLogin.lbError.Visible)
+            Assert.Equal("", fLogin.txtPw.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BackOfficeUserIdLogsInWithoutPasswordUpToTheLicenceCheck()
+        Using m As New ModalAnswerer
+            gszInitUsrid = "1"
+            Dim fLogin = ShowLogin(enumStartUpType.POS_Retail, m)
+            Pump(Function() m.Seen.Count > 0)
+            Assert.Equal("Admin", glUsrName)
+            Assert.Contains(m.Seen, Function(s) s.Contains("not registered"))
+            Assert.Equal("", gszInitUsrid)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(enumStartUpType.POS_Retail, "frmOrder_Main_1")>
+    <InlineData(enumStartUpType.POS_RetailBarcode, "frmMainRetail")>
+    <InlineData(enumStartUpType.POS_RetailTouchScreen, "frmMainRetailTouch")>
+    Public Sub StartUpTypeGivesItsSalesScreen(ByVal nType As enumStartUpType, ByVal szForm As String)
+        Using m As New ModalAnswerer
+            Dim fLogin = ShowLogin(nType, m)
+            fLogin.txtPw.Text = "8888"
+            fLogin.btOK.PerformClick()
+            Pump(Function() m.Seen.Count > 0)
+            GetType(frmOrder_Login).GetMethod("DoOrder", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fLogin, Nothing)
+            Application.DoEvents()
+        End Using
+        Dim lstShown = New Form() {lorlaVia.mdMain._fOrder_Main, lorlaVia.mdMain._fOrder_Retail, lorlaVia.mdMain._fOrder_RtlTouch}.Where(Function(f) f IsNot Nothing AndAlso f.Visible).Select(Function(f) f.GetType().Name).ToList()
+        Assert.Equal({szForm}, lstShown)
+    End Sub
+
+    ''' <summary>sirPos.exe run with args (the test's settings and display), its exit code.</summary>
+    Private Shared Function RunPos(ByVal szArgs As String) As Integer
+        Dim szExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sirPos.exe")
+        Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & szExe & """ " & szArgs) With {.UseShellExecute = False})
+            Assert.True(p.WaitForExit(120000))
+            Return p.ExitCode
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub CommandLineBackupAndRestoreBringTheDataBack()
+        Dim szDir As String = Path.Combine(Path.GetTempPath(), "sirPosTests-bak-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(szDir)
+        Exec("DELETE FROM TItmType; INSERT INTO TItmType(itmtypeid,bchid,itmtypeName) VALUES(7,0,N'KEPT')")
+
+        ' -runbackup -folder "folder|database" as the back office's DoBackup starts it.
+        Assert.Equal(0, RunPos("-runbackup -folder """ & szDir & "/|starttest"""))
+        Dim szBak As String = Directory.GetFiles(szDir, "*.rbak").Single()
+
+        Exec("DELETE FROM TItmType")
+        _oSql.SetMachineSetting("BypassRestore", "1")
+        ' -runrestore -folder "backup file|database" as StartupRestore starts it.
+        Assert.Equal(0, RunPos("-runrestore -folder """ & szBak & "|starttest"""))
+        _oSql.SetMachineSetting("BypassRestore", "0")
+        ' The restore put a new database in place: this process's pooled connections were to the old one.
+        Data.SqlClient.SqlConnection.ClearAllPools()
+        Assert.Equal("KEPT", CStr(V("SELECT itmtypeName FROM TItmType WHERE itmtypeid=7")))
+        Directory.Delete(szDir, True)
+    End Sub
+
+    <Fact>
+    Public Sub KitchenDisplayListsTheSentLinesUntilTheCookMarksThemDone()
+        Exec("DELETE FROM TOdrHdr; DELETE FROM TOdrDtl; " &
+             "INSERT INTO TOdrHdr(odrhdrid,bchid,cstid,odrhdrOrderNo,odrhdrFinish,odrhdrTime) VALUES(1,0,1,N'9',0,GETDATE()); " &
+             "INSERT INTO TOdrDtl(odrdtlid,odrhdrid,bchid,ktnid,pnthdrid,odrdtlDesp1,odrdtlQty,odrdtlCreateTime,odrdtlKtnPrepared) VALUES" &
+             "(1,1,0,1,1,N'NOODLE',2,GETDATE(),0),(2,1,0,1,0,N'NOT SENT',1,GETDATE(),0)")
+        ' As -kitchen starts it.
+        Dim f As New frmKtnMain
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal(1, f.dgLV.Rows.Count)
+        Assert.Contains("NOODLE", CStr(f.dgLV.Rows(0).Cells("Item").Value))
+        f.dgLV.Rows(0).Selected = True
+        f.btDone.PerformClick()
+        Assert.Equal(1, CInt(V("SELECT odrdtlKtnPrepared FROM TOdrDtl WHERE odrdtlid=1")))
+        Assert.Equal(0, f.dgLV.Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ClockInIsLoggedAndItsNamesStayApartFromTheCashierNames()
+        Exec("DELETE FROM TTmAttLog; DELETE FROM TChrTrn")
+        glUsrName = "Admin"
+        ' The cash drawer's first row names this machine and the user, then the clock-in names its own.
+        Assert.True(New clsChrCtrl().SaveOpen(Nothing, 50D, "", Nothing, enumChrType.TypeOpen, "", ""))
+        ' As -timeatt opens it for clock-in; the password typed and Enter pressed.
+        Dim f As New frmTimeAttLog(clsTimeAtt.enumType.TimeAttnClockIn, clsTimeAtt.enumLvlType.Non, 0)
+        f.Show()
+        Application.DoEvents()
+        f.txtPsw.Text = "8888"
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtPsw, {New KeyEventArgs(Keys.Enter)})
+        Application.DoEvents()
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=1")))
+        Assert.True(New clsChrCtrl().SaveOpen(Nothing, 10D, "", Nothing, enumChrType.TypeExpenses, "", ""))
+        ' Each name has its own id: the cash rows read one machine each.
+        Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM (SELECT docnameid FROM TDocName GROUP BY bchid, docnameid HAVING COUNT(*)>1) AS d")))
+        Assert.Equal(2, CInt(V("SELECT COUNT(*) FROM VChrTrn")))
+        f.Close()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        gszInitUsrid = ""
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
+        Next
+        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
+        lorlaVia.mdMain._fOrder_Main = Nothing
+        lorlaVia.mdMain._fOrder_Retail = Nothing
+        lorlaVia.mdMain._fOrder_RtlTouch = Nothing
+    End Sub
+End Class
