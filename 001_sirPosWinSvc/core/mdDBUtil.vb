@@ -76,9 +76,9 @@ Public Module mdDBUtil
         mdAppend(sbSet, szCol & "=" & szVal)
     End Sub
 
-    ''' <summary>As mdDBInstString, with an empty value (Nothing, DBNull or "") stored as NULL.</summary>
+    ''' <summary>As mdDBInstString, with an empty value (Nothing, DBNull, "" or the word "null") stored as NULL.</summary>
     Public Sub mdDBInstStringDoNull(ByRef szFields As String, ByRef szValues As String, ByVal szCol As String, ByVal oValue As Object, Optional ByRef szSet As String = "")
-        If oValue IsNot Nothing AndAlso TypeOf oValue Is String AndAlso CStr(oValue) = "" Then oValue = Nothing
+        If oValue IsNot Nothing AndAlso TypeOf oValue Is String AndAlso (CStr(oValue) = "" OrElse String.Equals(CStr(oValue), "null", StringComparison.OrdinalIgnoreCase)) Then oValue = Nothing
         mdDBInstString(szFields, szValues, szCol, oValue, szSet, False)
     End Sub
 

@@ -757,4 +757,109 @@ Public Class BackOfficeSalesTests
             Environment.CurrentDirectory = szDir
         End Try
     End Sub
+    ' A promotion (10% off all items) is set up with its detail line; the promotion list shows it.
+    <Fact>
+    Public Sub PromotionIsSetUpWithItsLines()
+        Dim f = Mdi(Of frmPmtSchdSetupList)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of Object)(w, "txtName").Text = "PROMO10"
+                           Ctl(Of Object)(w, "dpDateFrom").EditValue = Today
+                           Ctl(Of Object)(w, "dpDateTo").EditValue = Today.AddDays(30)
+                           Using WhenShown(Function(d) TypeOf d Is dlgPmtSchdDtl, Function(d)
+                                                                                    Ctl(Of Object)(d, "cbItemType").Text = "All Item"
+                                                                                    Ctl(Of Object)(d, "cbPricingType").Text = "Simple Price"
+                                                                                    Ctl(Of Object)(d, "cbSinglePriceType").Text = "Discount(%)"
+                                                                                    Ctl(Of Object)(d, "txtSinglePrice").Text = "10"
+                                                                                    Click(d, "OK_Button")
+                                                                                    Return DialogResult.OK
+                                                                                End Function)
+                               Click(w, "btAdd")
+                           End Using
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.OK)
+                               Click(w, "OK_Button")
+                           End Using
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btAdd")
+        End Using
+        Dim nHdr As Integer = CInt(V("SELECT pmtschdhdrid FROM TPmtSchdHdr WHERE pmtschdhdrName=N'PROMO10'"))
+        Dim dtl = Q("SELECT * FROM TPmtSchdDtl WHERE pmtschdhdrid=" & nHdr).Rows(0)
+        Assert.Equal(10D, CDec(dtl("pmtschdItmSinglePrice")))
+        Assert.True(CBool(dtl("pmtschdItmSinglePriceUseDiscount")))
+        Assert.Contains("PROMO10", SearchList("frmPmtSchd", "").Rows.Cast(Of DataRow).Select(Function(r) r("pmtschdhdrName").ToString()))
+    End Sub
+
+    ' A discount is set up, allowed to a cashier, and the cashier's limits are set.
+    <Fact>
+    Public Sub DiscountIsSetUpAndGrantedToACashier()
+        Exec("INSERT INTO TUser(usrid,bchid,usrName,usrLoginName,usrFullName,usrActive,usrLevel,usrLevel2,usrRptLevel,usrRptLevel2) VALUES(2,0,N'CASHIER',N'CASHIER',N'CASHIER',1,0,0,0,0)")
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Click(w, "btAdd")
+                           TypeCell(Ctl(Of DataGridView)(w, "dgLV"), 0, "dscntrefName", "STAFF")
+                           TypeCell(Ctl(Of DataGridView)(w, "dgLV"), 0, "dscntrefVal", "10")
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Using dlg As New dlgDiscountInfo
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        Dim nRef As Integer = CInt(V("SELECT dscntrefid FROM TDscntRef WHERE dscntrefName=N'STAFF'"))
+        Assert.Equal(10.0, CDbl(V("SELECT dscntrefVal FROM TDscntRef WHERE dscntrefid=" & nRef)))
+
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of ComboBox)(w, "cbUser").SelectedValue = 2
+                           Dim dg = Ctl(Of DataGridView)(w, "dgLV")
+                           dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("dscntrefName").Value) = "STAFF").Cells("Allow").Value = True
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Using dlg As New dlgDiscountPermission
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        Assert.True(CBool(V("SELECT dscntpermissionAllow FROM TDscntPermission WHERE usrid=2 AND dscntrefid=" & nRef)))
+
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           TypeCell(Ctl(Of DataGridView)(w, "dgLV"), 0, "dscntoptionMaxPercent", "15")
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Using dlg As New dlgDiscountOption
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        Assert.Equal(15.0, CDbl(V("SELECT dscntoptionMaxPercent FROM TDscntOption WHERE usrid=2")))
+    End Sub
+
+    ' A clock-in is added by hand to the time attendance list; a dated work schedule is added.
+    <Fact>
+    Public Sub TimeAttendanceTakesAPunchAndASchedule()
+        Dim f = Mdi(Of frmTimeAttList)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of ComboBox)(w, "cbUser").SelectedItem = "Admin"
+                           Ctl(Of TextBox)(w, "txtReason").Text = "forgot the card"
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btAdd")
+        End Using
+        Assert.Equal(1, Q("SELECT * FROM TTmAttLog").Rows.Count)
+        Assert.NotEqual(0, Ctl(Of DataGridView)(f, "dgLV").Rows.Count)
+
+        Dim fSchd = Mdi(Of frmTmtSchd)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Click(w, "btOK")
+                           Return DialogResult.OK
+                       End Function
+            Click(fSchd, "btAdd")
+        End Using
+        Assert.Equal(1, Q("SELECT * FROM TTmAttSchd WHERE tmattschdDate IS NOT NULL").Rows.Count)
+    End Sub
 End Class
