@@ -3,16 +3,19 @@ Imports System.IO
 Imports cyraDex
 Imports sirPosSvc
 
-' The jobs of the customer screens: customer details, the customer list, passwords, imports and SMS.
+' The jobs of the customer, member, loyalty and e-order screens (these against the e-order API's
+' stand-in that ServicesFixture starts).
 <Collection("SQL Server")>
 Public Class BackOfficeCustomerTests
     Inherits BackOfficeJobTests
+    Implements IClassFixture(Of ServicesFixture)
 
     Private ReadOnly _oSql As SqlServerFixture
 
-    Public Sub New(ByVal oSql As SqlServerFixture)
+    Public Sub New(ByVal oSql As SqlServerFixture, ByVal oSvc As ServicesFixture)
         MyBase.New(oSql)
         _oSql = oSql
+        oSvc.Start(oSql)
     End Sub
 
     ' A customer is added, changed and taken off in Customer Info (its details panel and list).
@@ -295,5 +298,89 @@ Public Class BackOfficeCustomerTests
         Click(f, "btSave")
         Assert.Equal(20D, CDec(V("SELECT vchinfoValue FROM TVchInfo WHERE vchinfoName=N'V20'")))
         Assert.Contains("V20", Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r("vchinfoName").ToString()))
+    End Sub
+
+    ' A table's QR code is made through the e-order API, listed, and deleted (with a password).
+    <Fact>
+    Public Sub TableQRCodeIsMadeListedAndDeleted()
+        gszEOderMchtCode = "EO-TQ"
+        Try
+            Dim f = Mdi(Of frmEOrder_TableQRList)()
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               Ctl(Of TextBox)(w, "txtTblNo").Text = "T1"
+                               Click(w, "btGen")
+                               Assert.NotEqual("", Ctl(Of TextBox)(w, "txtToken").Text)
+                               Return DialogResult.Cancel
+                           End Function
+                Click(f, "btAdd")
+            End Using
+            Assert.Equal(1, Grid(f).Rows.Count)
+            Assert.Equal("T1", Grid(f).Rows(0)("odrtblTblNo"))
+            FocusRow(f, "odrtblTblNo", "T1")
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               If ModalAnswerer.IsMessageBox(w) Then Return DialogResult.Yes
+                               Ctl(Of TextBox)(w, "txtPassword").Text = "8888"
+                               Click(w, "OK_Button")
+                               Return w.DialogResult
+                           End Function
+                Click(f, "btDelete")
+            End Using
+            Dim dt As New DataTable
+            Assert.True(lorlaVia.clsApiSvc.GetTableQRList(dt))
+            Assert.Equal(0, dt.Rows.Count)
+        Finally
+            gszEOderMchtCode = ""
+        End Try
+    End Sub
+
+    ' A time session of the e-order menu is added through the API and listed.
+    <Fact>
+    Public Sub EOrderTimeSessionIsAdded()
+        gszEOderMchtCode = "EO-TS"
+        Try
+            Dim f = Mdi(Of frmEOrder_TimeSsn)()
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               Ctl(Of Object)(w, "txtName").Text = "LUNCH"
+                               Ctl(Of Object)(w, "dpTimeFrom").Value = New Date(2000, 1, 1, 11, 0, 0)
+                               Ctl(Of Object)(w, "dpTimeTo").Value = New Date(2000, 1, 1, 15, 0, 0)
+                               Click(w, "OK_Button")
+                               Return w.DialogResult
+                           End Function
+                Click(f, "btAdd")
+            End Using
+            Click(f, "btRefresh")
+            Assert.Contains("LUNCH", Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r("lb").ToString()))
+        Finally
+            gszEOderMchtCode = ""
+        End Try
+    End Sub
+
+    ' The e-order settings are kept; the cashier account must be a user.
+    <Fact>
+    Public Sub EOrderSettingsAreKept()
+        Dim szRefused As String = ""
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           ' A cashier account that is no user is refused.
+                           Ctl(Of TextBox)(w, "txtCashierUsername").Text = "NOBODY"
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d)
+                                                                                    szRefused = "refused"
+                                                                                    Return DialogResult.OK
+                                                                                End Function)
+                               Click(w, "OK_Button")
+                           End Using
+                           Ctl(Of TextBox)(w, "txtCashierUsername").Text = "Admin"
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Using dlg As New dlgEOrder_Setting2
+                Assert.Equal(DialogResult.OK, dlg.ShowDialog(fMain))
+            End Using
+        End Using
+        Assert.Equal("refused", szRefused)
+        Assert.Equal("Admin", V("SELECT comString FROM TCommon WHERE bchid=0 AND comid=" & CInt(mdCommonIDRef.eCommonID.eOrderCashierUsername)))
     End Sub
 End Class
