@@ -243,10 +243,9 @@ Public Class dlgAxisDeposit
 
     Private Sub InitListItem()
         Dim da As New DataView(_dtList)
-        dgLV.DataSource = da
-        ' The grid is already bound to this table. The Columns(...) lookups below rely on the grid
-        ' having generated a column for each name added here. Automatic generation is switched off
-        ' only afterwards.
+        ' The grid is bound once the columns are added (Mono's grid makes no columns for ones added
+        ' later). The Columns(...) lookups below rely on the grid having generated a column for each
+        ' name added here. Automatic generation is switched off only afterwards.
         _dtList.Columns.Add("trndtlid", Type.GetType("System.Int32"))
         _dtList.Columns.Add("stoitmid", Type.GetType("System.Int32"))
         _dtList.Columns.Add("trndtlIndex", Type.GetType("System.Int32"))
@@ -261,6 +260,7 @@ Public Class dlgAxisDeposit
         _dtList.Columns.Add("ApprovalUser", Type.GetType("System.String"))
         _dtList.Columns.Add("OrderByUser", Type.GetType("System.String"))
         _dtList.Columns.Add("trndtlVerifyMethod", Type.GetType("System.Int32"))
+        dgLV.DataSource = da
 
         dgLV.AutoGenerateColumns = False
         dgLV.Columns("trndtlid").Visible = False

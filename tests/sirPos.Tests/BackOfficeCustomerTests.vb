@@ -383,4 +383,30 @@ Public Class BackOfficeCustomerTests
         Assert.Equal("refused", szRefused)
         Assert.Equal("Admin", V("SELECT comString FROM TCommon WHERE bchid=0 AND comid=" & CInt(mdCommonIDRef.eCommonID.eOrderCashierUsername)))
     End Sub
+    ' A deposit is opened from the deposit summary with its lines (a branch re-prints no receipt).
+    <Fact>
+    Public Sub DepositIsViewedWithItsLines()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstCardNum,cstActive,cstType) VALUES(41,0,0,N'NOAH',N'NOAH',N'M41',1,0)")
+        Dim nDpst = PosSale("DP-NOAH", 2, 41, 3)
+        Dim f = Mdi(Of frmDeposit_SummaryList)()
+        Click(f, "btSch")
+        FocusRow(f, "trnhdrid", nDpst)
+        Dim dtLines As DataTable = Nothing
+        Dim bPrint As Boolean = True
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           dtLines = CType(Ctl(Of DataGridView)(w, "dgLV").DataSource, DataView).ToTable()
+                           bPrint = Ctl(Of Button)(w, "btPrint").Visible
+                           ' Closing asks to be sure.
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.Yes)
+                               Click(w, "Cancel_Button")
+                           End Using
+                           Return DialogResult.Cancel
+                       End Function
+            Click(f, "btView")
+        End Using
+        Assert.Equal("PEN", dtLines.Rows(0)("Desp1"))
+        Assert.Equal(3D, CDec(dtLines.Rows(0)("trndtlQty")))
+        Assert.False(bPrint)
+    End Sub
 End Class
