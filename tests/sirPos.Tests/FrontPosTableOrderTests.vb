@@ -1,0 +1,509 @@
+Imports System.IO
+Imports System.Reflection
+Imports lorlaVia
+Imports sirPosSvc
+
+' The jobs of the front POS's table order screen (frmOrder_Main_1), the screen opened as the login
+' opens it once a user has logged in (the licence check, which refuses here, is passed over as the
+' login would pass it), driven by its buttons and the dialogs a user answers, and checked in the
+' database and on the printer; then the rules the jobs rest on.
+<Collection("SQL Server")>
+Public Class FrontPosTableOrderTests
+    Implements IDisposable
+
+    Private Shared s_bCreated As Boolean
+
+    Public Sub New(ByVal oSql As SqlServerFixture)
+        oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
+        If Not s_bCreated Then
+            oSql.CreateDatabase("tbltest")
+            ' A menu category with two dishes (service charge on the rice, which may be made less
+            ' spicy), a bottled drink sold from stock, the discount item, a member with a deposit,
+            ' a card payment type and the receipt printer of this computer.
+            Exec("INSERT INTO TMnCat(mncatid,bchid,ktnid,mncatName,mncatParentid,mncatActive,mncatHierachyActive,mncatIndex) VALUES(1,0,1,N'FOOD',0,1,1,1)")
+            Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration) VALUES" &
+                 "(1,0,1,1,N'FRIED RICE',1,0,1,0,1,0),(2,0,1,1,N'ICED TEA',1,0,0,0,2,0)")
+            Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,1),(0,1,1,2)")
+            Exec("INSERT INTO TMnPrice(mnPriceid,bchid,ktnid,mnPriceName,mnPriceIndex) VALUES(1,0,1,N'REGULAR',1)")
+            Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES" &
+                 "(0,1,1,1,1,12.50,0,0,0,1),(0,1,2,1,1,3.00,0,0,0,1)")
+            Exec("INSERT INTO TMnProp(mnpropid,bchid,ktnid,mnpropName,mnpropPrice,mnpropIndex,mnpropType,mnpropBackColor,mnpropForeColor) VALUES(1,0,1,N'LESS SPICY',0.50,1,1,0,0)")
+            Exec("INSERT INTO TMapItmProp(bchid,mnitmid,mnpropid) VALUES(0,1,1)")
+            Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,stoitmActive,stoitmCanSell,stoitmCanPrint,stoitmHide,stoitmCode,stoitmBarCode,stoitmPLU,stoitmName,stoitmPrice,stoitmType,stoitmCatid,stoitmSvcChg,stoitmGovTax) VALUES" &
+                 "(1,0,1,1,1,1,0,N'W01',N'9555000000111',N'77',N'MINERAL WATER',2.00,1,0,0,0)," &
+                 "(2,0,0,1,1,0,1,N'DISCOUNT',N'',N'',N'DISCOUNT',0,2,0,1,0)")
+            Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstCardNum,cstTel) VALUES(2,0,1,N'ALI',N'ALI',0,N'M001',N'0123')")
+            Exec("INSERT INTO TCstPym(cstpymid,bchid,cstid,cstpymDeposit,cstpymPay,cstpymDocStr,cstpymCreateDate) VALUES(1,0,2,100,0,N'TOPUP1',GETDATE())")
+            Exec("INSERT INTO TPymType(pymtypeid,bchid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeOpenDrw,pymtypeIsSystemCtrl,pymtypeAllowMultipym,pymtypeShowCardName) VALUES(2,0,N'VISA',2,1,0,0,1,1)")
+            Exec("INSERT INTO TPntInfo(bchid,piType,piPCName,piDevName) VALUES(0,1,N'" & Environment.MachineName & "',N'PDF')")
+            ' 10 % service charge
+            Exec("UPDATE TCommon SET comFloat=10, comString=N'SVC' WHERE comid=3")
+        End If
+        s_bCreated = True
+        gszDBName = "tbltest"
+    End Sub
+
+    Private Shared Sub Exec(ByVal szSQL As String)
+        Using db As New clsSQLConn(mdGetSQLConnectString(False))
+            db.ExecString(szSQL)
+        End Using
+    End Sub
+
+    Private Shared Function Q(ByVal szSQL As String) As DataTable
+        Dim dt As New DataTable
+        Assert.True(mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing))
+        Return dt
+    End Function
+
+    Private Shared Function V(ByVal szSQL As String) As Object
+        Return Q(szSQL).Rows(0)(0)
+    End Function
+
+    ''' <summary>Starts the POS as a restaurant, logs the administrator in on the login screen and opens the table order screen as the login does after its checks.</summary>
+    Private Shared Function OpenScreen() As frmOrder_Main_1
+        Exec("UPDATE TCommon SET comInt32=0 WHERE comid=43")
+        cyraDex.clsPkgCtrl.SetModuleStartupType()
+        Dim fLogin As New frmOrder_Login
+        fMain = fLogin
+        Using m As New ModalAnswerer
+            fLogin.Show()
+            Application.DoEvents()
+            fLogin.txtPw.Text = "8888"
+            fLogin.btOK.PerformClick()
+            Application.DoEvents()
+        End Using
+        Assert.Equal("Admin", glUsrName)
+        GetType(frmOrder_Login).GetMethod("DoOrder", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fLogin, Nothing)
+        Application.DoEvents()
+        Dim f As frmOrder_Main_1 = lorlaVia.mdMain._fOrder_Main
+        Assert.True(f.Visible)
+        Return f
+    End Function
+
+#Region "Answers"
+    ''' <summary>
+    ''' The user's answers to the windows a job opens: the first of aAnswer that knows the window
+    ''' answers it; a message box is answered Yes, any other window Cancel.
+    ''' </summary>
+    Private Shared Function Answers(ByVal ParamArray aAnswer() As Func(Of Form, DialogResult?)) As Func(Of Form, DialogResult)
+        Return Function(d)
+                   For Each a In aAnswer
+                       Dim r As DialogResult? = a(d)
+                       If r.HasValue Then Return r.Value
+                   Next
+                   Return If(ModalAnswerer.IsMessageBox(d), DialogResult.Yes, DialogResult.Cancel)
+               End Function
+    End Function
+
+    ''' <summary>Picks table szTable on the table map (the first time only when bOnce: the map that comes back after the job is closed).</summary>
+    Private Shared Function Table(ByVal szTable As String, Optional ByVal bOnce As Boolean = False) As Func(Of Form, DialogResult?)
+        Dim bDone As Boolean = False
+        Return Function(d)
+                   Dim dTbl = TryCast(d, frmOrder_TableCreate)
+                   If dTbl Is Nothing OrElse (bOnce AndAlso bDone) Then Return Nothing
+                   bDone = True
+                   dTbl._szTableNum = szTable
+                   dTbl._nID = CInt(mdUtil.mdVal(V("SELECT ISNULL(MAX(odrhdrid),0) FROM TOdrHdr WHERE odrhdrOrderNo=N'" & szTable & "' AND ISNULL(odrhdrFinish,0)=0")))
+                   Return DialogResult.OK
+               End Function
+    End Function
+
+    ''' <summary>Pays szPayment in the payment dialog, by the payment type button szType when given (its card number: 4111).</summary>
+    Private Shared Function Pay(ByVal szPayment As String, Optional ByVal szType As String = "") As Func(Of Form, DialogResult?)
+        Return Function(d)
+                   Dim dPay = TryCast(d, dlgOrder_CashRecv)
+                   If dPay Is Nothing Then Return Nothing
+                   If szType <> "" Then Descendants(dPay.pnlPymType).OfType(Of Button).First(Function(b) b.Text = szType).PerformClick()
+                   dPay.txtPaymentAmt.Text = szPayment
+                   Run(Sub() dPay.btOK.PerformClick(), OnWindow(Of cyraDex.dlgOrder_PymCardNum)(Sub(c)
+                                                                                                  c.txtNum.Text = "4111"
+                                                                                                  c.btOK.PerformClick()
+                                                                                              End Sub))
+                   Return DialogResult.OK
+               End Function
+    End Function
+
+    ''' <summary>Answers window type T by fnDo (which presses its buttons) with OK.</summary>
+    Private Shared Function OnWindow(Of T As Form)(ByVal fnDo As Action(Of T)) As Func(Of Form, DialogResult?)
+        Return Function(d)
+                   If Not TypeOf d Is T Then Return Nothing
+                   fnDo(CType(d, T))
+                   Return DialogResult.OK
+               End Function
+    End Function
+
+    ''' <summary>Does job on the screen with the user's answers; the windows it showed are written out. An answer that opens another window answers it with Run of its own (a timer does not tick again while its tick runs).</summary>
+    Private Shared Sub Run(ByVal job As Action, ByVal ParamArray aAnswer() As Func(Of Form, DialogResult?))
+        Using m As New ModalAnswerer
+            m.Answer = Answers(aAnswer)
+            job()
+            For i As Integer = 1 To 20
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Next
+            Console.WriteLine(String.Join(vbLf, m.Seen))
+        End Using
+    End Sub
+#End Region
+
+#Region "Screen"
+    ''' <summary>Opens table szTable as the user does: the Table button, then the table on the map.</summary>
+    Private Shared Sub OpenTable(ByVal f As frmOrder_Main_1, ByVal szTable As String)
+        Run(Sub() f.btTableSel.PerformClick(), Table(szTable))
+        Assert.Equal(szTable, f.lbTableNo.Text)
+    End Sub
+
+    ''' <summary>Taps the menu button or tile with text szText (category or item), as a finger does.</summary>
+    Private Shared Sub Tap(ByVal f As frmOrder_Main_1, ByVal szText As String, ByVal ParamArray aAnswer() As Func(Of Form, DialogResult?))
+        Dim bt As Button = Descendants(f).OfType(Of Button).First(Function(b) b.Visible AndAlso b.Text = szText)
+        Run(Sub() bt.PerformClick(), aAnswer)
+    End Sub
+
+    ''' <summary>Selects the order line of item szItem.</summary>
+    Private Shared Sub SelectLine(ByVal f As frmOrder_Main_1, ByVal szItem As String)
+        For Each r As DataGridViewRow In f.dgOrder.Rows
+            If CStr(r.Cells("odrdtlDesp1").Value) = szItem Then
+                r.Selected = True
+                Exit Sub
+            End If
+        Next
+        Assert.Fail("no line " & szItem)
+    End Sub
+
+    ''' <summary>Presses the button szButton of the popup that the screen shows.</summary>
+    Private Shared Sub Popup(ByVal szButton As String, ByVal ParamArray aAnswer() As Func(Of Form, DialogResult?))
+        Dim p As dlgPopupMain = Application.OpenForms.OfType(Of dlgPopupMain).First(Function(x) x.Visible)
+        Dim bt As Button = Descendants(p).OfType(Of Button).First(Function(b) b.Visible AndAlso b.Name = szButton)
+        Run(Sub() bt.PerformClick(), aAnswer)
+    End Sub
+
+    Private Shared Function Descendants(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Descendants(x)))
+    End Function
+
+    ''' <summary>The open order of table szTable: its lines.</summary>
+    Private Shared Function Lines(ByVal szTable As String) As DataTable
+        Return Q("SELECT d.* FROM TOdrDtl d JOIN TOdrHdr h ON h.odrhdrid=d.odrhdrid WHERE h.odrhdrOrderNo=N'" & szTable & "' AND ISNULL(h.odrhdrFinish,0)=0 ORDER BY d.odrdtlid")
+    End Function
+
+    ''' <summary>The sales (TTrnHdr) of the orders of table szTable.</summary>
+    Private Shared Function Sales(ByVal szTable As String) As DataTable
+        Return Q("SELECT * FROM TTrnHdr WHERE trnhdrid IN (SELECT d.trnhdrid FROM TTrnDtl d JOIN TOdrHdr o ON o.odrhdrid=d.odrhdrid WHERE o.odrhdrOrderNo=N'" & szTable & "') ORDER BY trnhdrid")
+    End Function
+#End Region
+
+#Region "Printer"
+    ''' <summary>The printouts of the PDF printer (CUPS + cups-pdf): its CI folder, else the user's.</summary>
+    Private Shared Function Printouts() As List(Of String)
+        Dim lst As New List(Of String)
+        For Each szDir As String In {"/tmp/sirpos-pdf", Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")}
+            If Directory.Exists(szDir) Then lst.AddRange(Directory.GetFiles(szDir, "*.pdf"))
+        Next
+        Return lst
+    End Function
+
+    ''' <summary>The text of the first new printout (not in lstBefore) that holds szText; waits for the printer up to 30 s.</summary>
+    Private Shared Function Printed(ByVal lstBefore As List(Of String), ByVal szText As String) As String
+        For i As Integer = 1 To 60
+            For Each szFile As String In Printouts().Except(lstBefore)
+                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & szFile & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Dim sz As String = p.StandardOutput.ReadToEnd()
+                    p.WaitForExit()
+                    If sz.Contains(szText) Then Return sz
+                End Using
+            Next
+            Threading.Thread.Sleep(500)
+        Next
+        Return ""
+    End Function
+#End Region
+
+#Region "Jobs"
+    <Fact>
+    Public Sub TableOrderWithQuantityAndPropertiesIsSentToTheKitchenAndItsTicketPrinted()
+        ' the menu as tiles, the property dialog opening for an item with properties
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid=211")
+        Dim oReg = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\sirPos")
+        oReg.SetValue("propdlgdefaultopen", "1")
+        Try
+            Dim f = OpenScreen()
+            OpenTable(f, "5")
+            Tap(f, "FOOD")
+            Tap(f, "FRIED RICE", OnWindow(Of dlgOrder_Prop)(Sub(d)
+                                                                Descendants(d).OfType(Of Button).First(Function(b) b.Text = "LESS SPICY").PerformClick()
+                                                                d.OK_Button.PerformClick()
+                                                            End Sub))
+            Tap(f, "ICED TEA")
+            SelectLine(f, "ICED TEA")
+            Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
+                                                                          d.txtQty.Text = "2"
+                                                                          d.btOK.PerformClick()
+                                                                      End Sub))
+            ' 12.50 + 0.50 with 10 % service charge, 2 x 3.00: 20.30
+            Assert.Equal(20.3D, f._decRoundAmount)
+            Dim lstBefore = Printouts()
+            Run(Sub() f.btSendToKtn.PerformClick())
+            Assert.False(f.btSendToKtn.Enabled)
+
+            Dim dt = Lines("5")
+            Assert.Equal(2, dt.Rows.Count)
+            Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.NotEqual(0, CInt(mdUtil.mdVal(r("pnthdrid")))))
+            Assert.Equal(2.0, CDbl(dt.Rows(1)("odrdtlQty")))
+            Dim szTicket As String = Printed(lstBefore, "FRIED RICE")
+            Assert.Contains("Table : 5", szTicket)
+            Assert.Contains("LESS SPICY", szTicket)
+            Assert.Contains("2 x ICED TEA", szTicket)
+        Finally
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=211")
+            oReg.DeleteValue("propdlgdefaultopen", False)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TableBillPaidInCashIsSavedWithChangeStockAndReceipt()
+        Dim f = OpenScreen()
+        OpenTable(f, "7")
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        f.btPLU.PerformClick()
+        For Each c As String In {"7", "7", "enter"}
+            Run(Sub() Descendants(f.CtlPadNum1).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick())
+        Next
+        Assert.Equal(2, f._dtOdrDtl.Rows.Count)
+        ' 12.50 with 10 % service charge and 2.00 without: 15.75
+        Assert.Equal(15.75D, f._decRoundAmount)
+        Dim lstBefore = Printouts()
+        Run(Sub() f.btCash.PerformClick(), Pay("20"))
+
+        Dim dtHdr = Sales("7")
+        Assert.Equal(1, dtHdr.Rows.Count)
+        Assert.Equal(20D, CDec(dtHdr.Rows(0)("trnhdrPymRecvAmt")))
+        Assert.Equal(4.25D, CDec(dtHdr.Rows(0)("trnhdrPymChgAmt")))
+        Assert.Equal(1.25D, CDec(dtHdr.Rows(0)("trnhdrServiceFee")))
+        Assert.Equal(15.75D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
+        Assert.Equal(-1.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=1 AND trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
+        Assert.Equal(0, Lines("7").Rows.Count)
+        Assert.Equal("", f.lbTableNo.Text)
+        Dim szRcp As String = Printed(lstBefore, "MINERAL WATER")
+        Assert.Matches("Service Charge +1\.25", szRcp)
+        Assert.Matches("Change +4\.25", szRcp)
+    End Sub
+
+    <Fact>
+    Public Sub MemberOnTheOrderPaysByCard()
+        Dim f = OpenScreen()
+        OpenTable(f, "8")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btCstList.PerformClick(), OnWindow(Of cyraDex.dlgCstListSel)(Sub(d)
+                                                                                      For Each r As DataGridViewRow In d.dgLV.Rows
+                                                                                          r.Selected = CStr(r.Cells("cstName").Value) = "ALI"
+                                                                                      Next
+                                                                                      d.OK_Button.PerformClick()
+                                                                                  End Sub))
+        Assert.Equal("ALI", f.lbCst.Text)
+        Run(Sub() f.btCash.PerformClick(), Pay("3.00", "VISA"))
+        Dim dtHdr = Sales("8")
+        Assert.Equal(1, dtHdr.Rows.Count)
+        Assert.Equal(2, CInt(dtHdr.Rows(0)("cstid")))
+        Assert.Equal(0D, CDec(dtHdr.Rows(0)("trnhdrPymChgAmt")))
+        Dim dtPym = Q("SELECT * FROM TTrnPym WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))
+        Assert.Equal(2, CInt(dtPym.Rows(0)("pymtypeid")))
+        Assert.Equal(3D, CDec(dtPym.Rows(0)("trnpymAmt")))
+    End Sub
+
+    <Fact>
+    Public Sub MemberPaysFromTheDeposit()
+        Dim f = OpenScreen()
+        OpenTable(f, "9")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btCst.PerformClick(), OnWindow(Of dlgOrder_Cst)(Sub(d)
+                                                                         d.txtSch.Text = "0123"
+                                                                         d.btOK.PerformClick()
+                                                                     End Sub))
+        Run(Sub() f.DoCash(enumBillType.DepositPoint), Pay("3.00", "Member Card"))
+        Dim dtHdr = Sales("9")
+        Assert.Equal(1, dtHdr.Rows.Count)
+        Assert.Equal(CInt(enumPymType.MemberCard), CInt(dtHdr.Rows(0)("trnhdrPymType")))
+        Dim decBal As Decimal
+        Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decBal))
+        Assert.Equal(97D, decBal)
+    End Sub
+
+    <Fact>
+    Public Sub SplitBillPaysThePickedLinesAndKeepsTheRestOnTheTable()
+        Dim f = OpenScreen()
+        OpenTable(f, "10")
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btCashOpt.PerformClick())
+        Popup("btSplitCash", OnWindow(Of dlgSplitBillList)(Sub(d)
+                                                                d.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("odrdtlDesp1").Value) = "ICED TEA").Cells("odrdtlDisp").Selected = True
+                                                                d.GetType().GetMethod("dgLV_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d,
+                                                                    {d.dgLV, New DataGridViewCellEventArgs(0, d.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("odrdtlDesp1").Value) = "ICED TEA").Index)})
+                                                                Run(Sub() d.btPay.PerformClick(), Pay("5"))
+                                                                d.btExit.PerformClick()
+                                                            End Sub))
+        Dim dtHdr = Sales("10")
+        Assert.Equal(1, dtHdr.Rows.Count)
+        Assert.Equal(3D, CDec(dtHdr.Rows(0)("trnhdrRoundAmt")))
+        Assert.Equal(2D, CDec(dtHdr.Rows(0)("trnhdrPymChgAmt")))
+        Dim dt = Lines("10")
+        Assert.Equal(1.0, CDbl(dt.Select("mnitmid=2")(0)("odrdtlQtyPaid")))
+        Assert.Equal(0.0, CDbl(mdUtil.mdVal(dt.Select("mnitmid=1")(0)("odrdtlQtyPaid"))))
+    End Sub
+
+    <Fact>
+    Public Sub TablesBilledAndPaidTogether()
+        Dim f = OpenScreen()
+        OpenTable(f, "11")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btHoldBill.PerformClick())
+        OpenTable(f, "12")
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        Dim n11 As Integer = CInt(V("SELECT odrhdrid FROM TOdrHdr WHERE odrhdrOrderNo=N'11' AND ISNULL(odrhdrFinish,0)=0"))
+        Dim lstBefore = Printouts()
+        Run(Sub() f.btBill.PerformClick())
+        Popup("btMultiTableBill", OnWindow(Of frmOrder_TableCreate)(Sub(d) d._lstSelhdrid = New List(Of Integer)({n11})))
+        Assert.Contains("ICED TEA", Printed(lstBefore, "ICED TEA"))
+        Run(Sub() f.btCash.PerformClick(), Pay("20"))
+        Dim dtHdr = Sales("11")
+        Assert.Equal(1, dtHdr.Rows.Count)
+        Assert.Equal(dtHdr.Rows(0)("trnhdrid"), Sales("12").Rows(0)("trnhdrid"))
+        ' 3.00, and 12.50 with 10 % service charge: 16.75
+        Assert.Equal(16.75D, CDec(dtHdr.Rows(0)("trnhdrRoundAmt")))
+        Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TOdrHdr WHERE odrhdrOrderNo IN (N'11',N'12') AND ISNULL(odrhdrFinish,0)=0")))
+    End Sub
+
+    <Fact>
+    Public Sub OrderMovedToAnotherTableAndJoinedWithAThird()
+        Dim f = OpenScreen()
+        OpenTable(f, "13")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btSendToKtn.PerformClick())
+        OpenTable(f, "14")
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        Run(Sub() f.btTblCtrl.PerformClick())
+        Popup("btMoveTbl", Table("15"))
+        Assert.Equal("15", f.lbTableNo.Text)
+        Assert.Equal(0, Lines("14").Rows.Count)
+        Run(Sub() f.btTblCtrl.PerformClick())
+        Popup("btJoinTbl", Table("13"))
+        Dim dt = Lines("15")
+        Assert.Equal(2, dt.Rows.Count)
+        Assert.Equal(0, Q("SELECT * FROM TOdrHdr WHERE odrhdrOrderNo=N'13'").Rows.Count)
+        Assert.Equal(2, f._dtOdrDtl.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SentLineVoidedWithItsReasonOnTheLogAndAKitchenSlip()
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid=144")
+        Try
+            Dim f = OpenScreen()
+            OpenTable(f, "16")
+            Tap(f, "FOOD")
+            Tap(f, "FRIED RICE")
+            Tap(f, "ICED TEA")
+            Run(Sub() f.btSendToKtn.PerformClick())
+            OpenTable(f, "16")
+            SelectLine(f, "ICED TEA")
+            Dim lstBefore = Printouts()
+            Run(Sub() f.btDelRow.PerformClick(), OnWindow(Of dlgReason)(Sub(d)
+                                                                             d.dgLV.Rows(1).Selected = True
+                                                                             d.btOK.PerformClick()
+                                                                         End Sub))
+            Dim dt = Lines("16")
+            Assert.Equal(1, dt.Rows.Count)
+            Assert.Equal("FRIED RICE", CStr(dt.Rows(0)("odrdtlDesp1")))
+            Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM VLog WHERE LogMsg LIKE N'Void 1 x ICED TEA table 16 : Wrong Order%'")))
+            Dim szSlip As String = Printed(lstBefore, "VOID")
+            Assert.Contains("ICED TEA", szSlip)
+            Assert.Contains("Wrong Order", szSlip)
+        Finally
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=144")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DiscountOnTheBillAndOnALine()
+        Dim f = OpenScreen()
+        OpenTable(f, "17")
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        Tap(f, "ICED TEA")
+        SelectLine(f, "ICED TEA")
+        Run(Sub() f.btAddDiscount.PerformClick())
+        Popup("btPriceOverride", OnWindow(Of dlgOrder_Discount)(Sub(d)
+                                                                     d.btOneItem.PerformClick()
+                                                                     d.btAmount.PerformClick()
+                                                                     d.txtAmt.Text = "1"
+                                                                     d.btOK.PerformClick()
+                                                                 End Sub))
+        Run(Sub() f.btAddDiscount.PerformClick())
+        Popup("btPriceOverride", OnWindow(Of dlgOrder_Discount)(Sub(d)
+                                                                     d.btExtraDiscount.PerformClick()
+                                                                     d.btDiscount.PerformClick()
+                                                                     d.txtAmt.Text = "10"
+                                                                     d.btOK.PerformClick()
+                                                                 End Sub))
+        ' 12.50 + (3.00 - 1.00) = 14.50; 10 % off the bill: -1.45 (a discount the service charge
+        ' counts too); service charge 10 % of 12.50 - 1.45: 1.11; 13.05 + 1.11 = 14.16
+        Assert.Equal(14.16D, f._decRoundAmount)
+        Run(Sub() f.btCash.PerformClick(), Pay("20"))
+        Dim dtHdr = Sales("17")
+        Assert.Equal(14.16D, CDec(dtHdr.Rows(0)("trnhdrRoundAmt")))
+        Assert.Equal(-1.45D, CDec(V("SELECT trndtlLineAmt FROM TTrnDtl WHERE stoitmid=2 AND trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
+    End Sub
+
+    <Fact>
+    Public Sub HeldOrderStaysOnTheTableUntilPaid()
+        Dim f = OpenScreen()
+        OpenTable(f, "18")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btHoldBill.PerformClick())
+        Assert.Equal(0, f._dtOdrDtl.Rows.Count)
+        Dim dt = Lines("18")
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(0, CInt(mdUtil.mdVal(dt.Rows(0)("pnthdrid"))))
+        ' the user logs out and back in: the table still has its order
+        Run(Sub() f.btExit.PerformClick())
+        Assert.False(f.Visible)
+        f = OpenScreen()
+        OpenTable(f, "18")
+        Assert.Equal(3D, f._decGrossAmount)
+        Run(Sub() f.btCash.PerformClick(), Pay("3"))
+        Assert.Equal(1, Sales("18").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub QueueNumberNamesTheOrder()
+        Dim f = OpenScreen()
+        OpenTable(f, "19")
+        Run(Sub() f.DoQueueNo(), OnWindow(Of dlgOrder_Queue)(Sub(d)
+                                                                 d.btTakeAway.PerformClick()
+                                                                 d.txtNumber.Text = "42"
+                                                                 d.btOK.PerformClick()
+                                                             End Sub))
+        Assert.Equal("TA42", f.lbTableNo.Text)
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btHoldBill.PerformClick())
+        Assert.Equal(1, Lines("TA42").Rows.Count)
+    End Sub
+#End Region
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
+        Next
+        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
+        lorlaVia.mdMain._fOrder_Main = Nothing
+    End Sub
+End Class
