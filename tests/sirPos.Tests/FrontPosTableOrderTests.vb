@@ -499,6 +499,138 @@ Public Class FrontPosTableOrderTests
     End Sub
 #End Region
 
+#Region "Rules"
+    ''' <summary>An order line as the menu adds it: qty of decPrice (plus decProp of properties), service charge and tax as flagged.</summary>
+    Private Shared Function AddLine(ByVal f As frmOrder_Main_1, ByVal szName As String, ByVal dblQty As Double, ByVal decPrice As Decimal, ByVal decProp As Decimal,
+                                    ByVal bSvc As Boolean, ByVal bTax As Boolean, Optional ByVal stoitmid As Integer = 0, Optional ByVal bNoKitchen As Boolean = False) As DataRow
+        Dim dr As DataRow = f._dtOdrDtl.NewRow
+        For Each col As DataColumn In f._dtOdrDtl.Columns
+            If col.DataType Is GetType(String) Then dr(col) = "" Else If col.DataType IsNot GetType(DateTime) AndAlso col.DataType IsNot GetType(Boolean) Then dr(col) = 0
+        Next
+        dr("odrdtlDesp1") = szName
+        dr("odrdtlQty") = dblQty
+        dr("odrdtlPrice") = decPrice
+        dr("odrdtlPropAddAmt") = decProp
+        dr("odrdtlIsSvcChg") = bSvc
+        dr("odrdtlIsGovTax") = bTax
+        dr("odrdtlKtnEnd") = bNoKitchen
+        dr("odrdtlTakeAway") = False
+        dr("stoitmid") = stoitmid
+        dr("ktnid") = 1
+        dr("odrdtlLineType") = If(stoitmid > 0, enumTrnDtlLineType.LineSto, enumTrnDtlLineType.LineMn)
+        f._dtOdrDtl.Rows.Add(dr)
+        Return dr
+    End Function
+
+    Private Shared Function NewOrder(ByVal szTable As String) As frmOrder_Main_1
+        Dim f As New frmOrder_Main_1
+        clsMain.InitListItem(f._dtOdrDtl, f._dtOdrDtlRowVer, f._dtOdrHdr, f._dtTrnHdr)
+        f._dtOdrHdr.Rows.Add(clsMain.NewOdrHdrRow(f._dtOdrHdr, szTable))
+        f._dtOdrHdr.Rows(0)("cstid") = 1
+        Return f
+    End Function
+
+    Private Shared Sub Totals(ByVal f As frmOrder_Main_1)
+        clsMain.LVRefresh(f, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub LineAmountsServiceChargeTaxAndRounding()
+        Dim aSave() As Object = {gdecSvcChgFee, gdecTaxFee, gnRoundAmtType, gbAutoSvcFee}
+        Try
+            gdecSvcChgFee = 10D : gdecTaxFee = 6D : gnRoundAmtType = 1 : gbAutoSvcFee = True
+            Dim f = NewOrder("5")
+            ' a line is (price + properties) x quantity, less its percent discount, to the cent
+            Dim drRice = AddLine(f, "RICE", 3, 2.35D, 0.5D, True, True)
+            drRice("odrdtlPropMinusPercent") = -10.0
+            AddLine(f, "TEA", 1, 1.99D, 0D, False, False)
+            Totals(f)
+            Assert.Equal(7.7D, CDec(drRice("odrdtlLineAmt")))                      ' 2.85 x 3 = 8.55, less 10 %: 7.695
+            Assert.Equal(9.69D, f._decGrossAmount)
+            ' service charge and tax only on the lines marked for them: 0.77 + 0.46
+            Assert.Equal(9.69D + 0.77D, f._decGrossBeforeTaxAmount)
+            Assert.Equal(10.92D, f._decGrossAfterTaxAmount)
+            ' paid to the nearest 0.05
+            Assert.Equal(10.9D, f._decRoundAmount)
+
+            ' the table's own service percent wins over the branch's
+            f._dtOdrHdr.Rows(0)("odrhdrSvcPercent") = 5D
+            Totals(f)
+            Assert.Equal(9.69D + 0.39D, f._decGrossBeforeTaxAmount)
+
+            ' a take-away order pays no service charge when the fee is automatic
+            Dim fTA = NewOrder("TA1")
+            AddLine(fTA, "RICE", 1, 10D, 0D, True, False)
+            Totals(fTA)
+            Assert.Equal(10D, fTA._decRoundAmount)
+            gbAutoSvcFee = False
+            Totals(fTA)
+            Assert.Equal(11D, fTA._decRoundAmount)
+        Finally
+            gdecSvcChgFee = CDec(aSave(0)) : gdecTaxFee = CDec(aSave(1)) : gnRoundAmtType = CInt(aSave(2)) : gbAutoSvcFee = CBool(aSave(3))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub KitchenGetsOnlyTheNewLinesMeantForIt()
+        glUsrName = "Admin"
+        Dim f = NewOrder("30")
+        AddLine(f, "RICE", 1, 10D, 0D, False, False)
+        AddLine(f, "WATER", 1, 2D, 0D, False, False, 1, bNoKitchen:=True)
+        Dim szErr As String = "", lstKtn As New List(Of Integer)
+        ' kept, not sent
+        Assert.True(clsDBExec.SendSaveOrder(f._dtOdrHdr, f._dtOdrDtl, f._dtOdrDtlRowVer, "Order", glUsrName, szErr, lstKtn, enumReceiptPaperType.UseDefault, "", "", False, False, ""), szErr)
+        Assert.Empty(lstKtn)
+        Assert.Equal(0, Lines("30").Select("pnthdrid>0").Length)
+        ' sent: the kitchen line gets its ticket, the line not for the kitchen none
+        Assert.True(clsDBExec.SendSaveOrder(f._dtOdrHdr, f._dtOdrDtl, f._dtOdrDtlRowVer, "Send", glUsrName, szErr, lstKtn, enumReceiptPaperType.UseDefault, "", "", False, False, ""), szErr)
+        Assert.Single(lstKtn)
+        Dim dt = Lines("30")
+        Assert.Equal(lstKtn(0), CInt(dt.Select("odrdtlDesp1='RICE'")(0)("pnthdrid")))
+        Assert.Equal(0, CInt(mdUtil.mdVal(dt.Select("odrdtlDesp1='WATER'")(0)("pnthdrid"))))
+        ' a second send has nothing new; a line added later goes on a ticket of its own
+        lstKtn.Clear()
+        Assert.True(clsDBExec.SendSaveOrder(f._dtOdrHdr, f._dtOdrDtl, f._dtOdrDtlRowVer, "Send", glUsrName, szErr, lstKtn, enumReceiptPaperType.UseDefault, "", "", False, False, ""), szErr)
+        Assert.Empty(lstKtn)
+        AddLine(f, "TEA", 2, 3D, 0D, False, False)
+        Assert.True(clsDBExec.SendSaveOrder(f._dtOdrHdr, f._dtOdrDtl, f._dtOdrDtlRowVer, "Send", glUsrName, szErr, lstKtn, enumReceiptPaperType.UseDefault, "", "", False, False, ""), szErr)
+        Assert.Single(lstKtn)
+        Assert.Equal(lstKtn(0), CInt(Lines("30").Select("odrdtlDesp1='TEA'")(0)("pnthdrid")))
+    End Sub
+
+    <Fact>
+    Public Sub PartPaymentTakesItsShareOfTheLineAndOfTheStock()
+        glUsrName = "Admin"
+        Dim f = NewOrder("31")
+        AddLine(f, "WATER", 3, 2D, 0D, False, False, 1)
+        AddLine(f, "RICE", 1, 10D, 0D, False, False)
+        Totals(f)
+        Dim szErr As String = ""
+        Assert.True(clsDBExec.SendSaveOrder(f._dtOdrHdr, f._dtOdrDtl, f._dtOdrDtlRowVer, "Order", glUsrName, szErr, New List(Of Integer), enumReceiptPaperType.UseDefault, "", "", False, False, ""), szErr)
+        Dim nWater As Integer = CInt(Lines("31").Select("odrdtlDesp1='WATER'")(0)("odrdtlid"))
+        f._dtTrnHdr.Rows(0)("trnhdrRoundAmt") = 4D
+        f._dtTrnHdr.Rows(0)("trnhdrTotalAmt") = 4D
+        Dim lstTrn As New List(Of Integer)
+        ' two of the three bottles
+        Assert.True(clsDBExec.SplitCashNew(f._dtOdrHdr, f._dtOdrDtl, f._dtOdrDtlRowVer, New List(Of Integer)({nWater}), New List(Of Decimal)({2D}), "SplitCash", glUsrName, szErr, lstTrn,
+                                           f._dtTrnHdr, Nothing, True, False, "", ""), szErr)
+        Dim dtDtl = Q("SELECT * FROM TTrnDtl WHERE trnhdrid=" & lstTrn(0))
+        Assert.Equal(1, dtDtl.Rows.Count)
+        Assert.Equal(4D, CDec(dtDtl.Rows(0)("trndtlLineAmt")))
+        Assert.Equal(-2.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE trnhdrid=" & lstTrn(0))))
+        Assert.Equal(4D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & lstTrn(0))))
+        Assert.False(CBool(V("SELECT odrhdrFinish FROM TOdrHdr WHERE odrhdrOrderNo=N'31'")))
+        ' the rest: the last bottle and the rice, no stock for the dish
+        f._dtTrnHdr.Rows(0)("trnhdrRoundAmt") = 12D
+        f._dtTrnHdr.Rows(0)("trnhdrTotalAmt") = 12D
+        lstTrn.Clear()
+        Assert.True(clsDBExec.SplitCashNew(f._dtOdrHdr, f._dtOdrDtl, f._dtOdrDtlRowVer, Nothing, Nothing, "SplitCash", glUsrName, szErr, lstTrn, f._dtTrnHdr, Nothing, True, False, "", ""), szErr)
+        Assert.Equal(12D, CDec(V("SELECT SUM(trndtlLineAmt) FROM TTrnDtl WHERE trnhdrid=" & lstTrn(0))))
+        Assert.Equal(-1.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE trnhdrid=" & lstTrn(0))))
+        Assert.True(CBool(V("SELECT odrhdrFinish FROM TOdrHdr WHERE odrhdrOrderNo=N'31'")))
+    End Sub
+#End Region
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
