@@ -332,6 +332,32 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceForTheMemberIsLeftToPayLater()
+        Dim f = OpenScreen()
+        OpenTable(f, "20")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.DoCash(enumBillType.Invoice), OnWindow(Of cyraDex.dlgCstListSel)(Sub(d)
+                                                                                          For Each r As DataGridViewRow In d.dgLV.Rows
+                                                                                              r.Selected = CStr(r.Cells("cstName").Value) = "ALI"
+                                                                                          Next
+                                                                                          d.OK_Button.PerformClick()
+                                                                                      End Sub),
+            OnWindow(Of dlgOrder_InvRemark)(Sub(d)
+                                                d.txtMsg.Text = "PO 7"
+                                                d.btOK.PerformClick()
+                                            End Sub))
+        Dim dtHdr = Sales("20")
+        Assert.Equal(1, dtHdr.Rows.Count)
+        Assert.Equal(CInt(enumTrnHdrLineType.HdrLineInvoice), CInt(dtHdr.Rows(0)("trnhdrType")))
+        Assert.Equal(2, CInt(dtHdr.Rows(0)("cstid")))
+        Assert.Equal("PO 7", CStr(dtHdr.Rows(0)("trnhdrRemarks")))
+        Assert.Equal(3D, CDec(dtHdr.Rows(0)("trnhdrRoundAmt")))
+        ' nothing paid yet: the whole amount is outstanding for the knock-off
+        Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TTrnPym WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
+    End Sub
+
+    <Fact>
     Public Sub SplitBillPaysThePickedLinesAndKeepsTheRestOnTheTable()
         Dim f = OpenScreen()
         OpenTable(f, "10")
