@@ -10,6 +10,10 @@ Public Class BackOfficeStockTests
 
     Private Shared s_bCreated As Boolean
     Private ReadOnly _oSql As SqlServerFixture
+    ' The modal windows the jobs opened, disposed when a test ends (they stay owned by the window
+    ' below them, and Mono's finalizer of a form lays out its owner, which fails once the display
+    ' is gone).
+    Private Shared ReadOnly s_lstWindows As New List(Of Form)
     Private Shared ReadOnly s_szFiles As String = IO.Path.Combine(IO.Path.GetTempPath(), "stotest-" & Process.GetCurrentProcess().Id)
 
     Public Sub New(ByVal oSql As SqlServerFixture)
@@ -96,6 +100,7 @@ Public Class BackOfficeStockTests
 
         Public Sub New()
             Answer = Function(f)
+                         s_lstWindows.Add(f)
                          If IsMessageBox(f) Then
                              Dim szMsg As String = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f))
                              Msgs.Add(szMsg)
@@ -688,8 +693,10 @@ Public Class BackOfficeStockTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The dialogs that the jobs leave undisposed stay owned by their windows; they go with them
-        ' while the display is still there (Mono's finalizer of a form lays out its owner).
+        For i As Integer = s_lstWindows.Count - 1 To 0 Step -1
+            s_lstWindows(i).Dispose()
+        Next
+        s_lstWindows.Clear()
         Dim dispose As Action(Of Form) = Nothing
         dispose = Sub(f)
                       For Each o In f.OwnedForms.Concat(f.MdiChildren).ToList()
