@@ -159,12 +159,11 @@ Public Class dlgStoDoTransfer
     End Sub
 
     ''' <summary>
-    ''' The columns are added after binding, while AutoGenerateColumns is still True, so the grid
+    ''' The grid is bound once the columns exist, while AutoGenerateColumns is still True, so it
     ''' creates a named column for each one. The lookups by name below depend on that order.
     ''' </summary>
     Private Sub InitListItem()
         Dim dt As New DataView(lcdtList)
-        dgLV.DataSource = dt
 
         lcdtList.Columns.Add("dotrndtlid", System.Type.GetType("System.Int32"))
         lcdtList.Columns.Add("dotrnhdrRefDocNo", System.Type.GetType("System.String"))
@@ -176,6 +175,7 @@ Public Class dlgStoDoTransfer
         lcdtList.Columns.Add("dotrndtlQty", System.Type.GetType("System.Decimal"))
         lcdtList.Columns.Add("dotrndtlUnitAmt", System.Type.GetType("System.Decimal"))
         lcdtList.Columns.Add("dotrndtlLineAmt", System.Type.GetType("System.Decimal"))
+        dgLV.DataSource = dt
 
         dgLV.AutoGenerateColumns = False
 

@@ -666,6 +666,74 @@ Public Class BackOfficeStockTests
         Assert.Equal("GRILL", V("SELECT mnktndtlcatName FROM VMapMnItmKtnDtlCat WHERE mnitmid=" & nMn))
     End Sub
 
+    ' A customer leaves two of an item with the shop; the deposit is released later; the balance
+    ' report shows what is still kept.
+    <Fact>
+    Public Sub StockDepositIsKeptUntilReleased()
+        V("IF NOT EXISTS(SELECT * FROM TCstStoDpst WHERE cstid=7) INSERT TCstStoDpst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstTel) VALUES(7,0,1,N'ALI',N'ALI',0,N'012') SELECT 1")
+        Dim id = NewStockItem("WHISKY", "SPIRIT", 5, 80D)
+        Dim fList = Menu(Of frmStoDpstList)(Main.MnMainStockDepositList)
+        Using u As New User
+            u.On(Of dlgCstListSel)(Function(d)
+                                       d.txtSch.Text = "ALI"
+                                       d.btSearch.PerformClick()
+                                       d.dgLV.Rows(0).Selected = True
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            u.On(Of dlgItmListSel)(Function(d)
+                                       d.txtSearch.Text = "WHISKY"
+                                       d.btSch.PerformClick()
+                                       d.dgLV.Rows(0).Selected = True
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            u.On(Of dlgStoDepositInfo)(Function(d) Later(d, Sub()
+                                                                d.btSelCst.PerformClick()
+                                                                d.btAddItem.PerformClick()
+                                                                TypeCell(d.dgLV, 0, "stodpstdtlQty", "2")
+                                                                d.OK_Button.PerformClick()
+                                                            End Sub))
+            fList.btNewDeposit.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim fBal = Menu(Of frmStoDpstBalanceReport)(Main.MnMainStockDepositBalanceReport)
+        fBal.btSch.PerformClick()
+        Assert.Equal(2D, CDec(fBal.gvList.GetRowCellValue(0, "Balance")))
+
+        fList.btSch.PerformClick()
+        Pick(fList.gvList, "stodpsthdrCstid", 7)
+        Using u As New User
+            u.On(Of dlgStoDepositInfo)(Function(d) Press(d.btRelease))
+            fList.btView.PerformClick()
+            Assert.True(u.Msgs.Count = 1, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(0D, CDec(V("SELECT SUM(stodpsttrnIn)-SUM(stodpsttrnOut) FROM TStoDpstTrn WHERE cstid=7 AND stoitmid=" & id)))
+        Assert.False(IsDBNull(V("SELECT stodpsthdrDateRelease FROM TStoDpstHdr WHERE stodpsthdrCstid=7")))
+    End Sub
+
+    ' A delivery order that head office sends (synchronised into TDOTrnHdr/TDOTrnDtl) is accepted from
+    ' the DO Transfer Listing: the stock comes in under a branch receive and the DO leaves the list.
+    <Fact>
+    Public Sub DeliveryOrderFromHeadOfficeIsAcceptedIntoStock()
+        Dim id = NewStockItem("NAPKIN", "PAPER", 0, 0D)
+        V("INSERT TDOTrnHdr(bchid,dotrnhdrRefDocNo,dotrnhdrType,dotrnhdrBchid,dotrnhdrDocDate,dotrnhdrAmt,dotrnhdrMemo,dotrnhdrRefNo,dotrnhdrRefInvNo,dotrnhdrVoidRefNo,dotrnhdrReturnType,dotrnhdrIsAccept) " &
+          "VALUES(0,N'HQDO000001'," & enumTDOTransferType.HQStockIssueToBranch & ",9999,GETDATE(),30,N'',N'',N'',N'',0,0) " &
+          "INSERT TDOTrnDtl(dotrndtlid,bchid,stoitmid,dotrnhdrRefDocNo,dotrndtlIndex,dotrndtlItemName,dotrndtlQty,dotrndtlUnitAmt,dotrndtlLineAmt,dotrndtlUnitName,dotrndtlUomRate) " &
+          "VALUES(1,0," & id & ",N'HQDO000001',1,N'NAPKIN',100,0.3,30,N'UNIT',1) SELECT 1")
+        Dim fList = Menu(Of frmStoDoTransfer)(Main.DOTransferListingToolStripMenuItem)
+        fList.btSch.PerformClick()
+        Pick(fList.gvList, "dotrnhdrRefDocNo", "HQDO000001")
+        Using u As New User
+            u.Reply = Function(szMsg) If(szMsg.Contains("Print"), DialogResult.No, DialogResult.Yes)
+            u.On(Of dlgStoDoTransfer)(Function(d) Press(d.OK_Button))
+            fList.btView.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(100D, Qty(id))
+        Assert.Equal(0, V("SELECT COUNT(*) FROM TDOTrnHdr WHERE dotrnhdrRefDocNo=N'HQDO000001'"))
+        Assert.Equal(100D, CDec(V("SELECT SUM(stoissdtlQty) FROM TStoIssDtl WHERE stoitmid=" & id)))
+        Assert.Equal(0, fList.gvList.DataRowCount)
+    End Sub
+
     ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
     ' entered from code, so the row goes to the grid's table as the grid would put it there).
     Private Shared Sub NewGridRow(ByVal g As DataGridView, ParamArray ByVal aNameValue() As Object)
