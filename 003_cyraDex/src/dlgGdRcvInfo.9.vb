@@ -241,4 +241,35 @@ Partial Public Class dlgGdRcvInfo
         lcdtList.AcceptChanges()
     End Sub
 
+    ''' <summary>
+    ''' Deletes a branch purchase that head office keeps in the buffer (TGRBuffHdr/TGRBuffDtl) for
+    ''' its branch, lines and header in one transaction, and closes with OK.
+    ''' </summary>
+    Private Sub btDelete_Click(sender As Object, e As EventArgs) Handles btDelete.Click
+        If Not _bIsBchPur OrElse _gdRcvHdrid = 0 Then Exit Sub
+        If MsgBox(mdTools.mdGetLangString("Global", "AreYouSureToDeleteThisDocument", "Are you sure to delete this document?"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+        Try
+            mdWait(True)
+            Using cn As New System.Data.SqlClient.SqlConnection(mdGetSQLConnectString(False))
+                cn.Open()
+                Using cmd As New System.Data.SqlClient.SqlCommand(" BEGIN TRANSACTION " &
+                                                                  " DELETE FROM TGRBuffDtl WHERE grbuffhdrid=@id " &
+                                                                  " DELETE FROM TGRBuffHdr WHERE grbuffhdrid=@id " &
+                                                                  " COMMIT TRANSACTION ", cn)
+                    cmd.Parameters.AddWithValue("@id", _gdRcvHdrid)
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Using
+        Catch ex As Exception
+            clsCommon.LogException("dlgGdRcvInfo.btDelete_Click.Error : ", ex, "")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
+        Finally
+            mdWait(False)
+        End Try
+        _bForceClose = True
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
 End Class

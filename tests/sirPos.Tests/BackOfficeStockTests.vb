@@ -734,6 +734,44 @@ Public Class BackOfficeStockTests
         Assert.Equal(0, fList.gvList.DataRowCount)
     End Sub
 
+    ' A purchase for a branch waits in the buffer for that branch; before it is taken it can be
+    ' deleted from its window.
+    <Fact>
+    Public Sub BranchPurchaseIsKeptForTheBranchAndCanBeDeleted()
+        V("IF NOT EXISTS(SELECT * FROM TBchInfo WHERE bchinfoid=2) INSERT TBchInfo(bchinfoid,bchid,bchinfoName,bchinfoCode,bchinfoActive) VALUES(2,0,N'Town',N'TWN',1) SELECT 1")
+        Dim nSpr = NewSupplier("CANNERY")
+        NewStockItem("TUNA", "CAN", 0, 0D)
+        Dim fList = Menu(Of frmStoBranchesPurchaseInOut)(Main.MnMainStockControlBranchesPurchaseInOut)
+        Using u As New User
+            u.On(Of dlgItmListSel)(Function(d)
+                                       d.txtSearch.Text = "TUNA"
+                                       d.btSch.PerformClick()
+                                       d.dgLV.Rows(0).Selected = True
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            u.On(Of dlgGdRcvInfo)(Function(d) Later(d, Sub()
+                                                           d.sluBch.EditValue = 2
+                                                           d.sluSpr.EditValue = nSpr
+                                                           d.btItmAdd.PerformClick()
+                                                           TypeCell(d.dgLV, 0, "gdRcvdtlQty", "24")
+                                                           TypeCell(d.dgLV, 0, "gdRcvdtlUnitAmt", "5")
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            fList.btAddRecv.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim nHdr As Integer = V("SELECT grbuffhdrid FROM TGRBuffHdr WHERE bchid=2 AND Sprid=" & nSpr)
+        Assert.Equal(24D, CDec(V("SELECT grbuffdtlQty FROM TGRBuffDtl WHERE grbuffhdrid=" & nHdr)))
+        Assert.Equal(1, fList.gvList.DataRowCount)
+
+        Using u As New User
+            u.On(Of dlgGdRcvInfo)(Function(d) Press(d.btDelete))
+            fList.btView.PerformClick()
+            Assert.Single(u.Msgs)
+        End Using
+        Assert.Equal(0, V("SELECT COUNT(*) FROM TGRBuffHdr WHERE grbuffhdrid=" & nHdr) + V("SELECT COUNT(*) FROM TGRBuffDtl WHERE grbuffhdrid=" & nHdr))
+    End Sub
+
     ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
     ' entered from code, so the row goes to the grid's table as the grid would put it there).
     Private Shared Sub NewGridRow(ByVal g As DataGridView, ParamArray ByVal aNameValue() As Object)
