@@ -535,14 +535,55 @@ Public Class clsCommon
         Return " BETWEEN " & mdSQLDateTime(d1, True) & " AND " & mdSQLDateTime(d2, True) & " "
     End Function
 
-    ''' <summary>SQL of the stock movements of a period (view 0 all, 1 sales, 2 receipts ...).</summary>
+    ''' <summary>
+    ''' SQL of the stock of each item over a period (the Stock Transaction Enquiry): the quantity
+    ''' and cost carried forward (CF), the period's sales (with their selling amount), receipts and
+    ''' returns, adjustments, transfers, voided sales and refunds, and the balance at its end (BL).
+    ''' nView 0 leaves out items with no movement in the period, 1 items with no balance, 2 none;
+    ''' nKtnid (above 0) keeps one department, szCond adds a condition on the items.
+    ''' </summary>
     Public Shared Function SQLStoreTransList(ByVal dtFrom As Date, ByVal dtTo As Date, ByVal nView As Integer, ByVal nKtnid As Integer, ByVal nBchid As Integer, ByVal bSummary As Boolean, ByVal szCond As String, ByVal bDayShift As Boolean) As String
+        Dim szBetween As String = SQLGetDayShiftedTime(dtFrom, dtTo, True, bDayShift)
+        Dim szPeriod As String = " t.StoTransCreateDate" & szBetween
+        Dim nAnd As Integer = szBetween.LastIndexOf(" AND ")
+        Dim szFrom As String = szBetween.Substring(szBetween.IndexOf("BETWEEN ") + 8, nAnd - szBetween.IndexOf("BETWEEN ") - 8)
+        Dim szTo As String = szBetween.Substring(nAnd + 5)
+        Dim Sum = Function(szWhat As String, szWhere As String) "ISNULL((SELECT SUM(" & szWhat & ") FROM TStoTrans t WHERE t.stoitmid=s.stoitmid AND t.bchid=s.bchid AND " & szWhere & "),0)"
+        Dim Types = Function(a() As enumStoTransType) szPeriod & " AND t.StoTransType IN (" & String.Join(",", a.Select(Function(x) CInt(x))) & ")"
         Dim sb As New StringBuilder
-        sb.Append("SELECT * FROM VStoTrans WHERE bchid=").Append(nBchid)
-        sb.Append(" AND StoTransCreateDate").Append(SQLGetDayShiftedTime(dtFrom, dtTo, False, bDayShift))
-        If nKtnid > 0 Then sb.Append(" AND ktnid=").Append(nKtnid)
+        sb.Append("SELECT * FROM (SELECT s.stoitmid, s.stoitmCatid, s.ktnid, k.ktnName, c.stoitmCatName, s.stoitmName, ")
+        sb.Append(Sum("t.StoTransQty", "t.StoTransCreateDate<" & szFrom)).Append(" AS CF, ")
+        sb.Append(Sum("t.StoTransQty*t.StoTransCost", "t.StoTransCreateDate<" & szFrom)).Append(" AS CFCost, ")
+        Dim aSales() As enumStoTransType = {enumStoTransType.TransInvMn, enumStoTransType.TransInvSto}
+        sb.Append(Sum("t.StoTransQty", Types(aSales))).Append(" AS TransInvQty, ")
+        sb.Append("ISNULL((SELECT SUM(d.trndtlPrice*-t.StoTransQty) FROM TStoTrans t JOIN TTrnDtl d ON d.trndtlid=t.trndtlid AND d.bchid=t.bchid WHERE t.stoitmid=s.stoitmid AND t.bchid=s.bchid AND ").Append(Types(aSales)).Append("),0) AS TransInvSumPrice, ")
+        sb.Append(Sum("t.StoTransQty*t.StoTransCost", Types(aSales))).Append(" AS TransInvCost, ")
+        Dim aRecv() As enumStoTransType = {enumStoTransType.RecvItem, enumStoTransType.ReturnItem}
+        sb.Append(Sum("t.StoTransQty", Types(aRecv))).Append(" AS TransRecvQty, ")
+        sb.Append(Sum("t.StoTransQty*t.StoTransCost", Types(aRecv))).Append(" AS TransRecvCost, ")
+        Dim aAdj() As enumStoTransType = {enumStoTransType.StoAdj, enumStoTransType.StoAdjVoid, enumStoTransType.StoAssembly}
+        sb.Append(Sum("t.StoTransQty", Types(aAdj))).Append(" AS TransAdjQty, ")
+        sb.Append(Sum("t.StoTransQty*t.StoTransCost", Types(aAdj))).Append(" AS TransAdjCost, ")
+        Dim aTrf() As enumStoTransType = {enumStoTransType.StoTransSrc, enumStoTransType.StoTransDst, enumStoTransType.StoIssue, enumStoTransType.StoIssueVoid, enumStoTransType.StoRecv, enumStoTransType.StoRecvVoid}
+        sb.Append(Sum("t.StoTransQty", Types(aTrf))).Append(" AS TransferQty, ")
+        sb.Append(Sum("t.StoTransQty*t.StoTransCost", Types(aTrf))).Append(" AS TransferCost, ")
+        Dim aVoid() As enumStoTransType = {enumStoTransType.TransVoidInvMn, enumStoTransType.TransVoidInvSto}
+        sb.Append(Sum("t.StoTransQty", Types(aVoid))).Append(" AS TransVoidQty, ")
+        sb.Append(Sum("t.StoTransQty*t.StoTransCost", Types(aVoid))).Append(" AS TransVoidCost, ")
+        Dim aRefund() As enumStoTransType = {enumStoTransType.ReturnItemRefundMn, enumStoTransType.ReturnItemRefundSto}
+        sb.Append(Sum("t.StoTransQty", Types(aRefund))).Append(" AS TransRefundQty, ")
+        sb.Append(Sum("t.StoTransQty*t.StoTransCost", Types(aRefund))).Append(" AS TransRefundCost, ")
+        sb.Append(Sum("t.StoTransQty", "t.StoTransCreateDate<=" & szTo)).Append(" AS BL, ")
+        sb.Append(Sum("t.StoTransQty*t.StoTransCost", "t.StoTransCreateDate<=" & szTo)).Append(" AS BLCost, ")
+        sb.Append(Sum("1", szPeriod)).Append(" AS MoveCount ")
+        sb.Append("FROM TStoItmAcc s LEFT JOIN TKitchen k ON k.ktnid=s.ktnid AND k.bchid=s.bchid LEFT JOIN TStoItmCat c ON c.stoitmCatid=s.stoitmCatid AND c.bchid=s.bchid ")
+        sb.Append("WHERE s.bchid=").Append(nBchid)
+        If nKtnid > 0 Then sb.Append(" AND s.ktnid=").Append(nKtnid)
         If szCond <> "" Then sb.Append(" AND (").Append(szCond).Append(")")
-        sb.Append(" ORDER BY StoTransCreateDate")
+        sb.Append(") x")
+        If nView = 0 Then sb.Append(" WHERE x.MoveCount<>0")
+        If nView = 1 Then sb.Append(" WHERE x.BL<>0")
+        sb.Append(" ORDER BY x.ktnName, x.stoitmCatName, x.stoitmName")
         Return sb.ToString
     End Function
 #End Region

@@ -31,9 +31,34 @@ Public Class dlgRptStockPhyWorksheet
         cbKtn.ValueMember = "ktnid"
         _bInit = True
     End Sub
+    ''' <summary>
+    ''' Prints the physical stock worksheet on the default printer: the stock items of the chosen
+    ''' department and category (with stock only, or all), each with its code, unit and quantity
+    ''' in the system and a line to write the counted quantity on.
+    ''' </summary>
     Private Function PrintData() As Boolean
-        PrintData = True
-
+        If cbKtn.SelectedValue Is Nothing Then Return False
+        Dim szWhere As String = " sia.stoitmActive=1 AND sia.stoitmType IN (0,3,4) AND sia.bchid=" & gnBchid & " AND sia.ktnid=" & CInt(cbKtn.SelectedValue)
+        If cbCat.SelectedValue IsNot Nothing AndAlso IsNumeric(cbCat.SelectedValue) Then szWhere &= " AND sia.stoitmCatid=" & CInt(cbCat.SelectedValue)
+        Dim dt As New DataTable
+        mdSqlComm.mdSQLFillData(" SELECT sia.stoitmCode, sia.stoitmName, sia.unitName, ISNULL((SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=sia.stoitmid AND bchid=sia.bchid),0) AS QtyStock " &
+                                " FROM VStoItmAcc sia WHERE " & szWhere & " ORDER BY sia.stoitmIndex, sia.stoitmName ", dt, False, Nothing)
+        Dim lstLine As New List(Of String)
+        lstLine.Add("PHYSICAL STOCK WORKSHEET")
+        lstLine.Add(cbKtn.Text & If(cbCat.Text <> "", " / " & cbCat.Text, ""))
+        lstLine.Add(Now.ToString("dd/MM/yyyy HH:mm"))
+        lstLine.Add(New String("-"c, 64))
+        lstLine.Add("Code".PadRight(12) & "Item".PadRight(28) & "Unit".PadRight(6) & "System".PadLeft(8) & "  Physical")
+        For Each dr As DataRow In dt.Rows
+            Dim decQty As Decimal = CDec(mdUtil.mdVal(dr("QtyStock")))
+            If cbView.SelectedIndex = 0 AndAlso decQty = 0 Then Continue For
+            lstLine.Add(Strings.Left(mdUtil.mdStr(dr("stoitmCode")), 11).PadRight(12) & Strings.Left(mdUtil.mdStr(dr("stoitmName")), 27).PadRight(28) &
+                        Strings.Left(mdUtil.mdStr(dr("unitName")), 5).PadRight(6) & decQty.ToString("##0.##").PadLeft(8) & "  ________")
+        Next
+        lstLine.Add(New String("-"c, 64))
+        lstLine.Add("Counted by: ____________________   Date: ____________")
+        clsPrintShare.PrintLines(Me, lstLine, New Printing.PrinterSettings().PrinterName, False)
+        Return True
     End Function
 
     Private Sub cbKtn_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbKtn.SelectedIndexChanged

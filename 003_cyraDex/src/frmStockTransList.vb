@@ -441,7 +441,41 @@ Public Class frmStockTransList
     Private Sub cmLVPrintList_Click(sender As Object, e As EventArgs) Handles cmLVPrintList.Click
         PrintData(mdConst.enumPntDrw.StockTransaction)
     End Sub
+    ''' <summary>
+    ''' Prints the listed items on this computer's printer for the list (TPntInfo piType PntDrw),
+    ''' else its receipt printer: the item list shows each item's stock brought forward, in, out
+    ''' and balance; the selling-price list each item's sales quantity and amount, with the total.
+    ''' </summary>
     Private Function PrintData(ByVal PntDrw As mdConst.enumPntDrw) As Boolean
+        Dim lstLine As New List(Of String)
+        Dim bSales As Boolean = (PntDrw = mdConst.enumPntDrw.StockTransactionTotalSellingPrice)
+        lstLine.Add(If(bSales, "STOCK TRANSACTION - SELLING PRICE", "STOCK TRANSACTION"))
+        lstLine.Add(cbKtn.Text)
+        lstLine.Add(dpFrom.Value.ToString("dd/MM/yyyy") & " - " & dpTo.Value.ToString("dd/MM/yyyy"))
+        lstLine.Add(New String("-"c, 40))
+        lstLine.Add(If(bSales, "Item".PadRight(24) & "Qty".PadLeft(6) & "Amount".PadLeft(10), "Item".PadRight(22) & "B/F".PadLeft(6) & "Move".PadLeft(6) & "Bal".PadLeft(6)))
+        Dim decTotal As Decimal = 0
+        For Each dr As DataRow In lcdtList.Rows
+            Dim szName As String = mdUtil.mdStr(dr("stoitmName"))
+            If bSales Then
+                Dim decQty As Decimal = -CDec(mdUtil.mdVal(dr("TransInvQty")))
+                If decQty = 0 Then Continue For
+                Dim decAmt As Decimal = CDec(mdUtil.mdVal(dr("TransInvSumPrice")))
+                decTotal += decAmt
+                lstLine.Add(Strings.Left(szName, 23).PadRight(24) & decQty.ToString("##0.##").PadLeft(6) & decAmt.ToString("#,##0.00").PadLeft(10))
+            Else
+                Dim decCF As Decimal = CDec(mdUtil.mdVal(dr("CF")))
+                Dim decBL As Decimal = CDec(mdUtil.mdVal(dr("BL")))
+                lstLine.Add(Strings.Left(szName, 21).PadRight(22) & decCF.ToString("##0.##").PadLeft(6) & (decBL - decCF).ToString("##0.##").PadLeft(6) & decBL.ToString("##0.##").PadLeft(6))
+            End If
+        Next
+        lstLine.Add(New String("-"c, 40))
+        If bSales Then lstLine.Add("TOTAL".PadRight(30) & decTotal.ToString("#,##0.00").PadLeft(10))
+        lstLine.Add("Printed " & Now.ToString("dd/MM/yyyy HH:mm") & " " & glUsrName)
+
+        Dim dt As New DataTable
+        mdSqlComm.mdSQLFillData(" SELECT TOP 1 piDevName FROM TPntInfo WHERE piType=" & CInt(PntDrw) & " AND piPCName=N'" & mdDBUtil.mdSQLMkStr(Environment.MachineName) & "' ", dt, False, Nothing)
+        clsPrintShare.PrintLines(Me, lstLine, If(dt.Rows.Count > 0, mdUtil.mdStr(dt.Rows(0)(0)), ""), False)
         Return True
     End Function
 End Class

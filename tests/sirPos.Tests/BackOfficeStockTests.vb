@@ -772,6 +772,76 @@ Public Class BackOfficeStockTests
         Assert.Equal(0, V("SELECT COUNT(*) FROM TGRBuffHdr WHERE grbuffhdrid=" & nHdr) + V("SELECT COUNT(*) FROM TGRBuffDtl WHERE grbuffhdrid=" & nHdr))
     End Sub
 
+    ' The stock reports find what the stock screens booked: an item received once and sold short.
+    <Fact>
+    Public Sub StockReportsListTheItemsAndTheirMovements()
+        Dim nSpr = NewSupplier("REPORT SUPPLIER")
+        Dim id = NewStockItem("REPORTED", "DRY", 3, 2D)
+        Dim fPur = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Receive(fPur, fPur.btAddRecv, nSpr, "REPORTED", "2", "2")
+        V("UPDATE TStoItmAcc SET stoitmReOrder=1 WHERE stoitmid=" & id & " SELECT 1")
+        For Each item In {Main.MnMainStockControlStockItemReport, Main.StockItemSalesReportToolStripMenuItem, Main.PurchaseHistoryReportToolStripMenuItem,
+                          Main.StockBalanceReportToolStripMenuItem, Main.StockCardsTransactionToolStripMenuItem, Main.StockCardsSummarryTransactionToolStripMenuItem}
+            Dim f As Form = Nothing
+            Using u As New User
+                item.PerformClick()
+                f = fMain.ActiveMdiChild
+                CType(f.GetType().GetField("_btSch", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button).PerformClick()
+                Assert.True(u.Msgs.Count = 0, item.Text & ": " & String.Join(" | ", u.Msgs))
+            End Using
+            Dim gv As DevExpress.XtraGrid.Views.Grid.GridView = f.GetType().GetField("_gvList", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+            Dim lstText = Enumerable.Range(0, gv.DataRowCount).SelectMany(Function(h) gv.GetDataRow(h).ItemArray).Select(Function(o) Convert.ToString(o)).ToList()
+            Assert.True(lstText.Contains("REPORTED"), item.Text & " does not list the item")
+            f.Close()
+        Next
+    End Sub
+
+    ' The text of the first PDF printout (CUPS' PDF printer, as .ci/run sets it up) since dtFrom that
+    ' holds szText, or "" after 30 s.
+    Private Shared Function Printout(ByVal dtFrom As Date, ByVal szText As String) As String
+        For i As Integer = 1 To 150
+            For Each szDir In {"/tmp/sirpos-pdf", IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")}.Where(AddressOf IO.Directory.Exists)
+                For Each fi In New IO.DirectoryInfo(szDir).GetFiles("*.pdf").Where(Function(x) x.LastWriteTime >= dtFrom.AddSeconds(-1))
+                    Threading.Thread.Sleep(200)
+                    Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & fi.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                        Dim sz As String = p.StandardOutput.ReadToEnd()
+                        p.WaitForExit()
+                        If sz.Contains(szText) Then Return sz
+                    End Using
+                Next
+            Next
+            Threading.Thread.Sleep(200)
+        Next
+        Return ""
+    End Function
+
+    ' The stock transaction enquiry lists each item's stock over the period and prints the list; the
+    ' physical stock worksheet prints a department's items for counting.
+    <Fact>
+    Public Sub StockTransactionListAndWorksheetArePrinted()
+        Dim id = NewStockItem("COUNTED JAR", "GLASS", 6, 1D)
+        Dim f = Menu(Of frmStockTransList)(Main.MnMainStockControlStockTransactionList)
+        f.btSch.PerformClick()
+        Dim dr = f.lcdtList.Select("stoitmid=" & id).Single()
+        Assert.Equal(0D, CDec(dr("CF")))
+        Assert.Equal(6D, CDec(dr("BL")))
+        Dim dtFrom As Date = Now
+        f.cmLVPrintList.PerformClick()
+        Assert.Matches("COUNTED JAR\s+0\s+6\s+6", Printout(dtFrom, "COUNTED JAR"))
+
+        dtFrom = Now
+        Using u As New User
+            u.On(Of dlgRptStockPhyWorksheet)(Function(d)
+                                                 d.cbCat.SelectedIndex = d.cbCat.FindStringExact("GLASS")
+                                                 Return Press(d.OK_Button)
+                                             End Function)
+            Main.MnMainStockControlPhysicalStockWorksheet.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim szSheet As String = Printout(dtFrom, "PHYSICAL STOCK WORKSHEET")
+        Assert.Matches("COUNTED JAR\s+UNIT\s+6\s+_+", szSheet)
+    End Sub
+
     ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
     ' entered from code, so the row goes to the grid's table as the grid would put it there).
     Private Shared Sub NewGridRow(ByVal g As DataGridView, ParamArray ByVal aNameValue() As Object)
