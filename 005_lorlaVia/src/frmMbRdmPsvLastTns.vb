@@ -101,6 +101,10 @@ Public Class frmMbRdmPsvLastTns
         Dim ds As DataSet
         Dim cdt As DataTable
 
+        ' The merchant's last passive redemptions, from the member service.
+        Dim wsvc As New MemberWebSvc.Service1
+        wsvc.Url = mdGetMemberWebSvcURL(wsvc.Url)
+        ds = wsvc.MMGetMchtMbPtRdmPsvLastTns("0.0.0.0", clsCommon.GetMchtCode(), "")
         cdt = ds.Tables(0)
 
         ' Incoming columns that are not in lcdtList are dropped. With preserveChanges set to
