@@ -146,13 +146,30 @@ Public Class FrontPosStartTests
     <Fact>
     Public Sub KitchenDisplayListsTheSentLinesUntilTheCookMarksThemDone()
         Exec("DELETE FROM TOdrHdr; DELETE FROM TOdrDtl; " &
-             "INSERT INTO TOdrHdr(odrhdrid,bchid,cstid,odrhdrOrderNo,odrhdrFinish,odrhdrTime) VALUES(1,0,1,N'9',0,GETDATE()); " &
+             "INSERT INTO TOdrHdr(odrhdrid,bchid,cstid,odrhdrOrderNo,odrhdrFinish,odrhdrTime) VALUES(1,0,1,N'9',0,GETDATE()),(2,0,1,N'10',0,GETDATE()); " &
              "INSERT INTO TOdrDtl(odrdtlid,odrhdrid,bchid,ktnid,pnthdrid,odrdtlDesp1,odrdtlQty,odrdtlCreateTime,odrdtlKtnPrepared) VALUES" &
-             "(1,1,0,1,1,N'NOODLE',2,GETDATE(),0),(2,1,0,1,0,N'NOT SENT',1,GETDATE(),0)")
+             "(1,1,0,1,1,N'NOODLE',2,GETDATE(),0),(2,1,0,1,0,N'NOT SENT',1,GETDATE(),0),(3,2,0,1,2,N'SOUP',1,GETDATE(),0)")
         ' As -kitchen starts it.
         Dim f As New frmKtnMain
         f.Show()
         Application.DoEvents()
+        Assert.Equal(2, f.dgLV.Rows.Count)
+        ' The cook picks table 9 from the open tables.
+        Dim lstTables As New List(Of String)
+        Using m As New ModalAnswerer
+            m.Answer = Function(d)
+                           Dim dSel = TryCast(d, dlgPCKtnSelTbl)
+                           If dSel Is Nothing Then Return DialogResult.Cancel
+                           For Each row As DataGridViewRow In dSel.dgLV.Rows
+                               lstTables.Add(CStr(row.Cells("Table").Value) & " " & CStr(row.Cells("Qty").Value))
+                               row.Selected = (CStr(row.Cells("Table").Value) = "9")
+                           Next
+                           dSel.btOK.PerformClick()
+                           Return DialogResult.OK
+                       End Function
+            f.btTable.PerformClick()
+        End Using
+        Assert.Equal({"9 1 / 1 / 0", "10 1 / 1 / 0"}, lstTables)
         Assert.Equal(1, f.dgLV.Rows.Count)
         Assert.Contains("NOODLE", CStr(f.dgLV.Rows(0).Cells("Item").Value))
         f.dgLV.Rows(0).Selected = True
