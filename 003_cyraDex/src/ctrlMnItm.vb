@@ -119,6 +119,9 @@ Public Class ctrlMnItm
     Dim mnKate As TreeNode = Nothing
 
     For i As Integer = 0 To _dtCat.Rows.Count - 1
+      ' Set items' categories (kitchen 0) belong to no kitchen; the items picked into a set's
+      ' groups are in the kitchens' categories, so those are left out of the tree.
+      If IsDBNull(_dtCat.Rows(i)("ktnName")) Then Continue For
       If sName <> _dtCat.Rows(i)("ktnName") Then
         sName = _dtCat.Rows(i)("ktnName")
         mnKate = tvCat.Nodes.Add(sName)

@@ -323,8 +323,9 @@ Public Class dlgMapList
     Private Sub LoadMnCat()
         Dim szSQL As String
 
+        ' Set items' categories (kitchen 0) are offered with the kitchen's own.
         szSQL = " Select * from VCatHierachy" &
-                " where ktnid=" & _nKtnId & " and bchid=" & _nRefBchid &
+                " where (ktnid=" & _nKtnId & " or ktnid=0) and bchid=" & _nRefBchid &
                 " Order by mncatid"
 
 

@@ -18,7 +18,7 @@ Partial Public Class dlgMnCmbInfo
         Me.Close()
     End Sub
 
-    Private Sub dlgMnCmbInfo_Load(sender As Object, e As EventArgs)
+    Private Sub dlgMnCmbInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Text = "Menu Combo Info"
         Call mdEventLogging(Me, True)
@@ -26,6 +26,7 @@ Partial Public Class dlgMnCmbInfo
 
         ' Each slot binds one group's controls. Slot n holds group number n + 1, which is what
         ' DispDetail relies on when it subtracts one from the stored group.
+        ReDim _cItem(14)
         _cItem(0) = New clsItem(1, Me.dgLV1, Me.btAdd1, Me.btDel1, Me.txtMin1, Me.txtMax1, Me.txtFreeQty1, Me.txtCmbName1, Me.btImg1, Me.txtCmbDesp1, Me.txtMaxPerItem1)
         _cItem(1) = New clsItem(2, Me.dgLV2, Me.btAdd2, Me.btDel2, Me.txtMin2, Me.txtMax2, Me.txtFreeQty2, Me.txtCmbName2, Me.btImg2, Me.txtCmbDesp2, Me.txtMaxPerItem2)
         _cItem(2) = New clsItem(3, Me.dgLV3, Me.btAdd3, Me.btDel3, Me.txtMin3, Me.txtMax3, Me.txtFreeQty3, Me.txtCmbName3, Me.btImg3, Me.txtCmbDesp3, Me.txtMaxPerItem3)

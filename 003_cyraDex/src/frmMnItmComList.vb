@@ -521,11 +521,13 @@ Public Class frmMnItmComList
 
     Private Sub btAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAdd.Click
         If _FormType = enumFormType.TypeMnItem Then
-            ' Cancelling the set-type dialog aborts the add.
+            ' Cancelling the set-type dialog aborts the add. A set item gets its groups of items
+            ' (dlgMnCmbInfo) once it is saved.
+            Dim bType As Boolean = False
             If _bContainSetItm Then
                 Dim dlgSetTyp As New dlgMnItmSetType
                 If dlgSetTyp.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
-                Dim bType As Boolean = dlgSetTyp._bType
+                bType = dlgSetTyp._bType
             End If
             Dim dlg As New dlgMnItmInfo
             dlg._nId = 0
@@ -534,6 +536,11 @@ Public Class frmMnItmComList
                 ' The dialog returns the new item's id in _nId, so only that row is fetched and
                 ' added.
                 Call DispDetail_MnItem(dlg._nId)
+                If bType Then
+                    Dim dlgCmb As New dlgMnCmbInfo
+                    dlgCmb._mnitmid = dlg._nId
+                    dlgCmb.ShowDialog(Me)
+                End If
             End If
         ElseIf _FormType = enumFormType.TypeStoItem Then
             Dim dlg As New dlgStoItmInfo

@@ -477,6 +477,7 @@ Public Class BackOfficeStockTests
     Private Shared Function NewMenuItem(ByVal szName As String, ByVal szPrice As String, ByVal nSto As Integer, ByVal szStoCat As String, ByVal szStoQty As String, Optional ByVal bMnCat As Boolean = False) As Integer
         Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
         Using u As New User
+            u.On(Of dlgMnItmSetType)(Function(d) Press(d.btNormal))
             u.On(Of dlgMnPriceEdit)(Function(d)
                                         d.txtName.Text = "Normal"
                                         Return Press(d.OK_Button)
@@ -840,6 +841,54 @@ Public Class BackOfficeStockTests
         End Using
         Dim szSheet As String = Printout(dtFrom, "PHYSICAL STOCK WORKSHEET")
         Assert.Matches("COUNTED JAR\s+UNIT\s+6\s+_+", szSheet)
+    End Sub
+
+    ' With a set category (department 0) a new menu item is asked whether it is a set; a set then
+    ' gets its groups of items (dlgMnCmbInfo), picked from the menu (dlgMnItmSel).
+    <Fact>
+    Public Sub SetItemGetsItsGroupOfItems()
+        V("IF NOT EXISTS(SELECT * FROM TMnCat WHERE mncatid=1) INSERT TMnCat(mncatid,bchid,ktnid,mncatName,mncatHierachyName,mncatHierachyActive,mncatIndex,mncatParentid) VALUES(1,0,1,N'MAINS',N'MAINS',1,1,0) " &
+          "IF NOT EXISTS(SELECT * FROM TMnCat WHERE mncatid=2) INSERT TMnCat(mncatid,bchid,ktnid,mncatName,mncatHierachyName,mncatHierachyActive,mncatIndex,mncatParentid) VALUES(2,0,0,N'SETS',N'SETS',1,2,0) SELECT 1")
+        Dim nEgg = NewMenuItem("FRIED EGG", "1.5", 0, "", "", True)
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
+        Using u As New User
+            u.On(Of dlgMnItmSetType)(Function(d) Press(d.btSel))
+            u.On(Of dlgMapList)(Function(d) Later(d, Sub()
+                                                         If d.lcdtList.Columns.Contains("mncatid") Then
+                                                             d.lcdtList.Select("mncatHierachyName='SETS'").Single()("Active") = True
+                                                         Else
+                                                             d.lcdtList.Rows(0)("Active") = True
+                                                         End If
+                                                         d.OK_Button.PerformClick()
+                                                     End Sub))
+            u.On(Of dlgMnItmInfo)(Function(d) Later(d, Sub()
+                                                           d.txtName.Text = "BREAKFAST SET"
+                                                           d.btAddMnCat.PerformClick()
+                                                           d.btAddItmPrice.PerformClick()
+                                                           TypeCell(d.dgLVItmPrice, 0, "mapItmPricePrice", "9")
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            u.On(Of dlgMnItmSel)(Function(d) Later(d, Sub()
+                                                          Dim ctl = d.ctlMnItm
+                                                          ctl.tvCat.SelectedNode = ctl.tvCat.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = "MAINS")
+                                                          Pick(ctl.dgLV, "mnitmid", nEgg)
+                                                          ctl.AddItem()
+                                                          d.btClose.PerformClick()
+                                                      End Sub))
+            u.On(Of dlgMnCmbInfo)(Function(d) Later(d, Sub()
+                                                           d.txtCmbName1.Text = "CHOOSE AN EGG"
+                                                           d.btAdd1.PerformClick()
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            fList.btAdd.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim nSet As Integer = V("SELECT mnitmid FROM TMnItem WHERE mnitmName=N'BREAKFAST SET'")
+        Dim dr = Q("SELECT mncmbChildid, mncmbName, mnitmChildName FROM VMnCmb WHERE mncmbParentid=" & nSet).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(nEgg, dr("mncmbChildid"))
+        Assert.Equal("CHOOSE AN EGG", dr("mncmbName"))
+        Assert.Equal("FRIED EGG", dr("mnitmChildName"))
+        Assert.Equal(2, V("SELECT mncatid FROM TMapItmCat WHERE mnitmid=" & nSet))
     End Sub
 
     ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
