@@ -409,6 +409,7 @@ sealed class Tds
             try { session.Login(db); }
             catch (SqlErr e)
             {
+                Console.Error.WriteLine($"login to {db} refused: {e.Message}");
                 Message(true, e.Number, 1, e.Severity, e.Message, 1);
                 Message(true, 18456, 1, 14, $"Login failed for user '{user}'.", 1);
                 Done(DoneError, 0, 0, 0xFD);

@@ -13,7 +13,7 @@ Public Class BackOfficeCustomerTests
     Private ReadOnly _oSql As SqlServerFixture
 
     Public Sub New(ByVal oSql As SqlServerFixture, ByVal oSvc As ServicesFixture)
-        MyBase.New(oSql)
+        MyBase.New(oSql, "custtest")
         _oSql = oSql
         oSvc.Start(oSql)
     End Sub

@@ -10,15 +10,16 @@ Imports sirPosSvc
 Public MustInherit Class BackOfficeJobTests
     Implements IDisposable
 
-    Private Shared s_bCreated As Boolean
+    ' The databases made so far: each class of tests has its own, so one class's sales leave the
+    ' other's totals alone whatever order the classes run in.
+    Private Shared ReadOnly s_oCreated As New HashSet(Of String)
     Protected Shared ReadOnly Today0 As Date = Today
 
-    Public Sub New(ByVal oSql As SqlServerFixture)
+    Public Sub New(ByVal oSql As SqlServerFixture, ByVal szDB As String)
         oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
-        Dim bNew As Boolean = Not s_bCreated
-        s_bCreated = True
-        If bNew Then oSql.CreateDatabase("saletest")
-        gszDBName = "saletest"
+        Dim bNew As Boolean = s_oCreated.Add(szDB)
+        If bNew Then oSql.CreateDatabase(szDB)
+        gszDBName = szDB
         clsPkgCtrl.SetModuleStartupType()
         Assert.True(mdLogon.DoLogonUserid("1"))
         If fMain Is Nothing OrElse fMain.IsDisposed Then
@@ -289,7 +290,7 @@ Public Class BackOfficeSalesTests
     Inherits BackOfficeJobTests
 
     Public Sub New(ByVal oSql As SqlServerFixture)
-        MyBase.New(oSql)
+        MyBase.New(oSql, "saletest")
     End Sub
 
     ' The report bundle every list shares, on the daily sales summary: search, export to a file,

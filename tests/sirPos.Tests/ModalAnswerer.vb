@@ -10,6 +10,7 @@ Public Class ModalAnswerer
     Public Answer As Func(Of Form, DialogResult) = Function(f) If(IsMessageBox(f), DialogResult.Yes, DialogResult.Cancel)
     Private ReadOnly _timer As New Timer With {.Interval = 100}
     Private ReadOnly _left As New Dictionary(Of Form, Integer)
+    Private ReadOnly _answered As New HashSet(Of Form)
 
     Public Sub New()
         AddHandler _timer.Tick, AddressOf OnTick
@@ -22,7 +23,9 @@ Public Class ModalAnswerer
 
     Private Sub OnTick(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.Modal AndAlso f.Visible AndAlso _left.ContainsKey(f) Then
+            If f.IsDisposed OrElse _answered.Contains(f) Then
+                Continue For
+            ElseIf f.Modal AndAlso f.Visible AndAlso _left.ContainsKey(f) Then
                 _left(f) += 1
                 If _left(f) < 50 Then Continue For
                 Seen.Add(f.GetType().Name & ": left open")
@@ -33,10 +36,17 @@ Public Class ModalAnswerer
                                          End Sub))
             ElseIf f.Modal AndAlso f.Visible Then
                 Seen.Add(f.GetType().Name & ": " & f.Text & " " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-                Dim r As DialogResult = Answer(f)
+                ' An answer that presses the window's buttons lets messages run: the window is not answered twice.
+                _answered.Add(f)
+                Dim r As DialogResult
+                Try
+                    r = Answer(f)
+                Finally
+                    _answered.Remove(f)
+                End Try
                 If r = DialogResult.None Then
                     _left(f) = 0
-                Else
+                ElseIf Not f.IsDisposed Then
                     f.DialogResult = r
                     f.Close()
                 End If
