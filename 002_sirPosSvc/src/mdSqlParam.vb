@@ -1,10 +1,10 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' Runs the front POS's own queries with their values as SQL parameters. aParam holds name and
+''' Runs the programs' own queries with their values as SQL parameters. aParam holds name and
 ''' value pairs, e.g. ("@cstid", 12, "@from", Today).
 ''' </summary>
-Friend Module mdSqlParam
+Public Module mdSqlParam
 
     Private Function NewCommand(ByVal cn As SqlConnection, ByVal szSQL As String, ByVal aParam() As Object) As SqlCommand
         Dim cmd As New SqlCommand(szSQL, cn)
@@ -15,9 +15,14 @@ Friend Module mdSqlParam
     End Function
 
     ''' <summary>Fills a DataTable or DataSet; False (and a log line) when the query fails.</summary>
-    Friend Function mdSQLFillParam(ByVal szSQL As String, ByVal oData As Object, ByVal ParamArray aParam() As Object) As Boolean
+    Public Function mdSQLFillParam(ByVal szSQL As String, ByVal oData As Object, ByVal ParamArray aParam() As Object) As Boolean
+        Return mdSQLFillParamByConn(mdGetSQLConnectString(False), szSQL, oData, aParam)
+    End Function
+
+    ''' <summary>As mdSQLFillParam, on the database that szConn names.</summary>
+    Public Function mdSQLFillParamByConn(ByVal szConn As String, ByVal szSQL As String, ByVal oData As Object, ByVal ParamArray aParam() As Object) As Boolean
         Try
-            Using cn As New SqlConnection(mdGetSQLConnectString(False))
+            Using cn As New SqlConnection(szConn)
                 Using da As New SqlDataAdapter(NewCommand(cn, szSQL, aParam))
                     If TypeOf oData Is DataSet Then
                         da.Fill(CType(oData, DataSet))
@@ -34,7 +39,7 @@ Friend Module mdSqlParam
     End Function
 
     ''' <summary>Runs a statement and returns the first column of the first row (Nothing when none).</summary>
-    Friend Function mdSQLScalarParam(ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Object
+    Public Function mdSQLScalarParam(ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Object
         Using cn As New SqlConnection(mdGetSQLConnectString(False))
             Using cmd As SqlCommand = NewCommand(cn, szSQL, aParam)
                 cn.Open()
