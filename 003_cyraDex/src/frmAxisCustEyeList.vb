@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Customer prescription records (VAxisCstEye) of a period. New and opened records go through
 ''' dlgAxisCustEyeInfo; a saved record is read again by its id.
@@ -39,11 +37,11 @@ Public Class frmAxisCustEyeList
     ''' With id 0 the list is searched again; with an id only that record is read again in place.
     ''' </summary>
     Private Sub DispDetail(ByVal nId As Integer)
-        Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@bchid", gnBchid)}
+        Dim lstPrm As New List(Of Object) From {"@bchid", gnBchid}
         Dim szSQL As String = " SELECT * FROM VAxisCstEye WHERE bchid=@bchid "
         If nId <> 0 Then
             szSQL &= " AND axiscsteyeid=@id "
-            lstPrm.Add(New SqlParameter("@id", nId))
+            lstPrm.AddRange({"@id", nId})
             If _dtList.Columns.Contains("axiscsteyeid") Then
                 For Each dr As DataRow In _dtList.Select("axiscsteyeid=" & nId)
                     _dtList.Rows.Remove(dr)
@@ -51,18 +49,18 @@ Public Class frmAxisCustEyeList
             End If
         Else
             szSQL &= " AND axiscsteyeDocDate>=@dtFrom AND axiscsteyeDocDate<@dtTo "
-            lstPrm.Add(New SqlParameter("@dtFrom", dpFrom.Value.Date))
-            lstPrm.Add(New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1)))
+            lstPrm.AddRange({"@dtFrom", dpFrom.Value.Date})
+            lstPrm.AddRange({"@dtTo", dpTo.Value.Date.AddDays(1)})
             If txtSch.Text.Trim <> "" Then
                 szSQL &= " AND (cstDispName like @sch OR cstTel like @sch OR cstSMS like @sch OR axiscsteyeRxRef like @sch) "
-                lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+                lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")})
             End If
             szSQL &= " ORDER BY axiscsteyeDocDate "
             _dtList.Clear()
             _szSearching = "From Date " & Format(dpFrom.Value, "dd/MM/yyyy") & " To " & Format(dpTo.Value, "dd/MM/yyyy")
         End If
         mdUtil.mdWait(True)
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         mdUtil.mdWait(False)
     End Sub
 
@@ -192,30 +190,5 @@ Public Class frmAxisCustEyeList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Investor bonus holders (VIbInfo): each member's bonus share and lot per company, searched by
 ''' card number, name or phone.
@@ -33,17 +31,17 @@ Public Class frmC2B_IbInfoList
     End Sub
 
     Private Sub DoSch_TransAll()
-        Dim lstPrm As New List(Of SqlParameter)
+        Dim lstPrm As New List(Of Object)
         Dim szSQL As String = " SELECT * FROM VIbInfo "
         If txtMemberID.Text.Trim <> "" Then
             szSQL &= " WHERE (cstCardNum like @sch OR cstName like @sch OR cstTel like @sch) "
-            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtMemberID.Text.Trim).Replace("''", "'")))
+            lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtMemberID.Text.Trim).Replace("''", "'")})
         End If
         szSQL &= " ORDER BY cstName, bchinfoName "
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         _szSearching = "As At " & Format(Now, "dd/MM/yyyy")
         mdUtil.mdWait(False)
     End Sub
@@ -143,30 +141,5 @@ Public Class frmC2B_IbInfoList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

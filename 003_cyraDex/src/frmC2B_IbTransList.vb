@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Investor bonus transactions (VIbTrn) of a period, searched by card number, name or receipt,
 ''' with the amounts totalled in the footer.
@@ -41,19 +39,19 @@ Public Class frmC2B_IbTransList
     End Sub
 
     Private Sub DoSch_TransAll()
-        Dim lstPrm As New List(Of SqlParameter) From {
-            New SqlParameter("@dtFrom", dpFrom.Value.Date),
-            New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1))}
+        Dim lstPrm As New List(Of Object) From {
+            "@dtFrom", dpFrom.Value.Date,
+            "@dtTo", dpTo.Value.Date.AddDays(1)}
         Dim szSQL As String = " SELECT * FROM VIbTrn WHERE ibtrnCreateDate>=@dtFrom AND ibtrnCreateDate<@dtTo "
         If txtMemberID.Text.Trim <> "" Then
             szSQL &= " AND (cstCardNum like @sch OR cstName like @sch OR ibtrnRcpNo like @sch) "
-            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtMemberID.Text.Trim).Replace("''", "'")))
+            lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtMemberID.Text.Trim).Replace("''", "'")})
         End If
         szSQL &= " ORDER BY ibtrnCreateDate "
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         _szSearching = "From Date " & Format(dpFrom.Value, "dd/MM/yyyy") & " To " & Format(dpTo.Value, "dd/MM/yyyy")
         mdUtil.mdWait(False)
     End Sub
@@ -153,30 +151,5 @@ Public Class frmC2B_IbTransList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

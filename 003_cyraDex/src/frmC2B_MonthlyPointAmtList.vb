@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Monthly totals, per company, of the two shares held back from the member point earnings: type 7
 ''' goes to HQ and type 8 to the branch that made the sale.
@@ -67,8 +65,8 @@ Public Class frmC2B_MonthlyPointAmtList
                               " ORDER BY nYear, nMonth, bchinfoName "
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, New SqlParameter("@dtFrom", DateSerial(dpFrom.Value.Year, dpFrom.Value.Month, 1)),
-                 New SqlParameter("@dtTo", DateSerial(dpTo.Value.Year, dpTo.Value.Month, 1).AddMonths(1)))
+        mdSQLFillParamByConn(_szConString, szSQL, _dtList, "@dtFrom", DateSerial(dpFrom.Value.Year, dpFrom.Value.Month, 1),
+                             "@dtTo", DateSerial(dpTo.Value.Year, dpTo.Value.Month, 1).AddMonths(1))
         For Each dr As DataRow In _dtList.Rows
             dr("MonthStr") = Format(DateSerial(CInt(dr("nYear")), CInt(dr("nMonth")), 1), "yyyy-MM")
         Next
@@ -171,30 +169,5 @@ Public Class frmC2B_MonthlyPointAmtList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(_szConString)
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

@@ -52,7 +52,7 @@ Public Class frmCouponInfoList
 
     Private Sub DispDetail()
         _dtList.Clear()
-        FillData(" SELECT vchinfoid, vchinfoName, vchinfoValue, vchinfoPrice, vchinfoValidDay, vchinfoActive FROM TVchInfo WHERE bchid=@bchid ORDER BY vchinfoName ", _dtList, New SqlParameter("@bchid", gnBchid))
+        mdSQLFillParam(" SELECT vchinfoid, vchinfoName, vchinfoValue, vchinfoPrice, vchinfoValidDay, vchinfoActive FROM TVchInfo WHERE bchid=@bchid ORDER BY vchinfoName ", _dtList, "@bchid", gnBchid)
         _dtList.AcceptChanges()
     End Sub
 
@@ -150,31 +150,6 @@ Public Class frmCouponInfoList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
     ''' <summary>
     ''' Runs the commands in one transaction; nothing is kept when one of them fails.

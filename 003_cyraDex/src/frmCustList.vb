@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Customer list (VCst) of the branch, searched by name, IC, phone or card number. New and opened
 ''' customers go through dlgCstInfo; a saved customer is read again by its id.
@@ -36,11 +34,11 @@ Public Class frmCustList
     ''' With id 0 the list is searched again; with an id only that customer is read again in place.
     ''' </summary>
     Private Sub DispDetail(ByVal nId As Integer)
-        Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@bchid", gnBchid)}
+        Dim lstPrm As New List(Of Object) From {"@bchid", gnBchid}
         Dim szSQL As String = " SELECT * FROM VCst WHERE bchid=@bchid "
         If nId <> 0 Then
             szSQL &= " AND cstid=@id "
-            lstPrm.Add(New SqlParameter("@id", nId))
+            lstPrm.AddRange({"@id", nId})
             If _dtList.Columns.Contains("cstid") Then
                 For Each dr As DataRow In _dtList.Select("cstid=" & nId)
                     _dtList.Rows.Remove(dr)
@@ -49,7 +47,7 @@ Public Class frmCustList
         Else
             If txtSch.Text.Trim <> "" Then
                 szSQL &= " AND (cstDispName like @sch OR cstName like @sch OR cstIC like @sch OR cstTel like @sch OR cstSMS like @sch OR cstCardNum like @sch) "
-                lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+                lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")})
             End If
             If ckActiveOnly.Checked Then szSQL &= " AND cstActive=1 "
             szSQL &= " ORDER BY cstDispName "
@@ -57,7 +55,7 @@ Public Class frmCustList
             _szSearching = "As At " & Format(Now, "dd/MM/yyyy")
         End If
         mdUtil.mdWait(True)
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         mdUtil.mdWait(False)
     End Sub
 
@@ -187,30 +185,5 @@ Public Class frmCustList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Member point commission listing: the held-back shares of the point earnings (point types 7 and
 ''' 8, written with every earning of 100 points or more), per receipt, for a period.
@@ -60,20 +58,20 @@ Public Class frmCustPoint_Commission
     End Sub
 
     Private Sub DoSch_TransAll()
-        Dim lstPrm As New List(Of SqlParameter) From {
-            New SqlParameter("@dtFrom", dpFrom.Value.Date),
-            New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1))}
+        Dim lstPrm As New List(Of Object) From {
+            "@dtFrom", dpFrom.Value.Date,
+            "@dtTo", dpTo.Value.Date.AddDays(1)}
         Dim szSQL As String = " SELECT * FROM VCstPoint WHERE cstpointType IN (7,8) " &
                               " AND cstpointCreateDate>=@dtFrom AND cstpointCreateDate<@dtTo "
         If txtMemberID.Text.Trim <> "" Then
             szSQL &= " AND (cstCardNum like @sch OR cstpointRcpNo like @sch) "
-            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtMemberID.Text.Trim).Replace("''", "'")))
+            lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtMemberID.Text.Trim).Replace("''", "'")})
         End If
         szSQL &= " ORDER BY cstpointCreateDate, cstpointType "
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParamByConn(_szConString, szSQL, _dtList, lstPrm.ToArray())
         For Each dr As DataRow In _dtList.Rows
             dr("TypeStr") = If(CInt(dr("cstpointType")) = 7, "Commission 1", "Commission 2")
         Next
@@ -176,30 +174,5 @@ Public Class frmCustPoint_Commission
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(_szConString)
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Code-behind half of the partial class; controls come from InitializeComponent.
 ''' The debtors: the customers of this branch with tax invoices on credit (TTrnHdr type 4, not
@@ -33,7 +31,7 @@ Public Class frmDebtorList
             "    FROM TTrnHdr AS a WHERE a.trnhdrType=@type AND a.trnhdrVoidDate IS NULL AND a.bchid=@bchid) AS i GROUP BY i.cstid) AS h ON h.cstid=c.cstid " &
             " WHERE c.bchid=@bchid AND c.cstActive=1 ORDER BY c.cstName "
         Dim dt As New DataTable
-        If Not FillData(szSQL, dt, New SqlParameter("@type", CInt(enumTrnType.InvoiceCash)), New SqlParameter("@bchid", gnBchid)) Then Exit Sub
+        If Not mdSQLFillParam(szSQL, dt, "@type", CInt(enumTrnType.InvoiceCash), "@bchid", gnBchid) Then Exit Sub
         _dtList = dt
         dgLV.DataSource = _dtList
         dgLV.Columns("cstid").Visible = False
@@ -79,31 +77,10 @@ Public Class frmDebtorList
         End If
         If MsgBox(mdTools.mdGetLangString("Global", "AreYouSureToDelete", "Are you sure to delete?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
         Dim dt As New DataTable
-        If FillData(" UPDATE TCst SET cstActive=0, cstLastModifiedDate=GETDATE(), cstLastModifiedUser=@user WHERE cstid=@cstid AND bchid=@bchid; SELECT @@ROWCOUNT ", dt,
-                    New SqlParameter("@user", glUsrName), New SqlParameter("@cstid", nId), New SqlParameter("@bchid", gnBchid)) Then
+        If mdSQLFillParam(" UPDATE TCst SET cstActive=0, cstLastModifiedDate=GETDATE(), cstLastModifiedUser=@user WHERE cstid=@cstid AND bchid=@bchid; SELECT @@ROWCOUNT ", dt,
+                          "@user", glUsrName, "@cstid", nId, "@bchid", gnBchid) Then
             clsCommon.DoSyncNow()
             DispDetail()
         End If
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable from szSQL with the values bound as the given parameters. Logs and returns
-    ''' False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal dtFill As DataTable, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        da.Fill(dtFill)
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 End Class

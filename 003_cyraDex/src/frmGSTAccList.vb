@@ -50,16 +50,16 @@ Public Class frmGSTAccList
             szCol &= szKey
         Next
 
-        Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@bchid", gnBchid)}
+        Dim lstPrm As New List(Of Object) From {"@bchid", gnBchid}
         Dim szSQL As String = " SELECT " & szCol & " FROM TGSTAcc WHERE bchid=@bchid"
         If id > 0 Then
             szSQL &= " AND gstaccid=@id"
-            lstPrm.Add(New SqlParameter("@id", id))
+            lstPrm.AddRange({"@id", id})
         Else
             _dtList.Clear()
             szSQL &= " ORDER BY gstaccCode"
         End If
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
     End Sub
 
     Private Sub btAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAdd.Click
@@ -98,9 +98,9 @@ Public Class frmGSTAccList
 
         ' A code still set on a stock item, menu item or supplier is kept.
         Dim dtUse As New DataTable
-        FillData(" SELECT (SELECT COUNT(*) FROM TStoItmAcc WHERE stoitmGSTPchid=@id OR stoitmGSTSpyid=@id) + " &
-                 " (SELECT COUNT(*) FROM TMnItem WHERE gstaccid=@id) + (SELECT COUNT(*) FROM TCstSpr WHERE gstaccid=@id) ",
-                 dtUse, New SqlParameter("@id", id))
+        mdSQLFillParam(" SELECT (SELECT COUNT(*) FROM TStoItmAcc WHERE stoitmGSTPchid=@id OR stoitmGSTSpyid=@id) + " &
+                       " (SELECT COUNT(*) FROM TMnItem WHERE gstaccid=@id) + (SELECT COUNT(*) FROM TCstSpr WHERE gstaccid=@id) ",
+                       dtUse, "@id", id)
         If dtUse.Rows.Count = 0 OrElse CInt(dtUse.Rows(0)(0)) > 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "CodeInUsed", "GST Code Already In Use. Cannot Delete."), MsgBoxStyle.Exclamation)
             Exit Sub
@@ -121,31 +121,6 @@ Public Class frmGSTAccList
         End If
         mdUtil.mdWait(False)
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
     ''' <summary>
     ''' Runs the commands in one transaction; nothing is kept when one of them fails.

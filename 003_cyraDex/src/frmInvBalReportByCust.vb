@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Outstanding invoice balances summed per customer: the invoices (type 4, not voided) up to a
 ''' date less what was paid on them, for customers whose balance is not zero.
@@ -15,7 +13,7 @@ Public Class frmInvBalReportByCust
         ' Only HQ (9999) picks a branch; "(All)" (-1) leaves the branch out of the filter.
         If gnBchid = 9999 Then
             Dim dtBch As New DataTable
-            FillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, New SqlParameter("@bchid", gnBchid))
+            mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, "@bchid", gnBchid)
             Dim drBch As DataRow = dtBch.NewRow
             drBch("bchinfoid") = -1
             drBch("bchinfoCode") = "(All)"
@@ -65,17 +63,17 @@ Public Class frmInvBalReportByCust
     Private Sub DoSch_TransAll()
         Dim nBchid As Integer = GetBchFilter()
         Dim szWhere As String = ""
-        Dim lstPrm As New List(Of SqlParameter) From {
-            New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1)),
-            New SqlParameter("@ownbchid", gnBchid)}
+        Dim lstPrm As New List(Of Object) From {
+            "@dtTo", dpTo.Value.Date.AddDays(1),
+            "@ownbchid", gnBchid}
         If nBchid <> -1 Then
             szWhere &= " AND a.bchid=@bchid "
-            lstPrm.Add(New SqlParameter("@bchid", nBchid))
+            lstPrm.AddRange({"@bchid", nBchid})
         End If
         Dim szCstWhere As String = ""
         If txtSch.Text.Trim <> "" Then
             szCstWhere = " AND (c.cstDispName like @sch OR c.cstCardNum like @sch) "
-            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+            lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")})
         End If
 
         ' Paid is what TTrnPym holds for each invoice, as in the balance report by transaction.
@@ -94,7 +92,7 @@ Public Class frmInvBalReportByCust
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         _szSearching = "As At " & Format(dpTo.Value, "dd/MM/yyyy")
         mdUtil.mdWait(False)
     End Sub
@@ -205,30 +203,5 @@ Public Class frmInvBalReportByCust
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

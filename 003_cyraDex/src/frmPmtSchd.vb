@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The promoted items (VPmtSchdDtl) of the active promotion schedules that run on a date, one row
 ''' per item or group with its promotion price. A row opens its schedule in dlgPmtSchdInfo.
@@ -40,7 +38,7 @@ Public Class frmPmtSchd
     End Sub
 
     Private Sub DoSch_TransAll()
-        Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@dtDate", dpFrom.Value.Date)}
+        Dim lstPrm As New List(Of Object) From {"@dtDate", dpFrom.Value.Date}
         ' The schedule's name, end and times come from its header.
         Dim szSQL As String = " SELECT d.*, h.pmtschdhdrName, h.pmtschdhdrDateTo, h.pmtschdhdrTimeFrom, h.pmtschdhdrTimeTo " &
                               " FROM VPmtSchdDtl d INNER JOIN TPmtSchdHdr h ON h.pmtschdhdrid=d.pmtschdhdrid AND h.bchid=d.bchid " &
@@ -48,13 +46,13 @@ Public Class frmPmtSchd
         ' HQ sees every branch; a shop its own.
         If gnBchid <> 9999 Then
             szSQL &= " AND d.bchid=@bchid "
-            lstPrm.Add(New SqlParameter("@bchid", gnBchid))
+            lstPrm.AddRange({"@bchid", gnBchid})
         End If
         szSQL &= " ORDER BY h.pmtschdhdrName, d.pmtschddtlid "
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         LVRefreshHeader()
         mdUtil.mdWait(False)
     End Sub
@@ -132,30 +130,5 @@ Public Class frmPmtSchd
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

@@ -20,7 +20,7 @@ Public Class frmPmtSchdSetupList
         ' Only HQ (9999) picks a branch; "(All)" (-1) leaves the branch out of the filter.
         If gnBchid = 9999 Then
             Dim dtBch As New DataTable
-            FillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, New SqlParameter("@bchid", gnBchid))
+            mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, "@bchid", gnBchid)
             Dim drBch As DataRow = dtBch.NewRow
             drBch("bchinfoid") = -1
             drBch("bchinfoCode") = "(All)"
@@ -74,18 +74,18 @@ Public Class frmPmtSchdSetupList
     ''' </summary>
     Private Sub DispDetail(ByVal nId As Integer)
         Dim nBchid As Integer = GetBchFilter()
-        Dim lstPrm As New List(Of SqlParameter)
+        Dim lstPrm As New List(Of Object)
         Dim szSQL As String = " SELECT pmtschdhdrid, bchid, pmtschdhdrName, pmtschdhdrActive, pmtschdhdrDateFrom, pmtschdhdrDateTo, pmtschdhdrTimeFrom, pmtschdhdrTimeTo, pmtschdhdrIsMbrPmt FROM TPmtSchdHdr WHERE 1=1 "
         If nId <> 0 Then
             szSQL &= " AND pmtschdhdrid=@id "
-            lstPrm.Add(New SqlParameter("@id", nId))
+            lstPrm.AddRange({"@id", nId})
             For Each dr As DataRow In _dtList.Select("pmtschdhdrid=" & nId)
                 _dtList.Rows.Remove(dr)
             Next
         Else
             If nBchid <> -1 Then
                 szSQL &= " AND bchid=@bchid "
-                lstPrm.Add(New SqlParameter("@bchid", nBchid))
+                lstPrm.AddRange({"@bchid", nBchid})
             End If
             If ckActiveOnly.Checked Then szSQL &= " AND pmtschdhdrActive=1 "
             szSQL &= " ORDER BY pmtschdhdrDateFrom, pmtschdhdrName "
@@ -93,7 +93,7 @@ Public Class frmPmtSchdSetupList
             _szSearching = "As At " & Format(Now, "dd/MM/yyyy")
         End If
         mdUtil.mdWait(True)
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         mdUtil.mdWait(False)
     End Sub
 
@@ -245,31 +245,6 @@ Public Class frmPmtSchdSetupList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
     ''' <summary>
     ''' Runs the commands in one transaction; nothing is kept when one of them fails.

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The cashier cash records of a period (VChrTrn): opening cash, closings, expenses and cash-outs
 ''' with their denominations, amounts and memos, optionally of one record type.
@@ -23,7 +21,7 @@ Public Class frmRptFinancialDetail
         ' Only HQ (9999) picks a branch; "(All)" (-1) leaves the branch out of the filter.
         If gnBchid = 9999 Then
             Dim dtBch As New DataTable
-            FillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, New SqlParameter("@bchid", gnBchid))
+            mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, "@bchid", gnBchid)
             Dim drBch As DataRow = dtBch.NewRow
             drBch("bchinfoid") = -1
             drBch("bchinfoCode") = "(All)"
@@ -66,23 +64,23 @@ Public Class frmRptFinancialDetail
 
     Private Sub DoSch_TransAll()
         Dim nBchid As Integer = GetBchFilter()
-        Dim lstPrm As New List(Of SqlParameter) From {
-            New SqlParameter("@dtFrom", dpFrom.Value.Date),
-            New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1))}
+        Dim lstPrm As New List(Of Object) From {
+            "@dtFrom", dpFrom.Value.Date,
+            "@dtTo", dpTo.Value.Date.AddDays(1)}
         Dim szSQL As String = " SELECT * FROM VChrTrn WHERE chrtrnCreateTime>=@dtFrom AND chrtrnCreateTime<@dtTo "
         If nBchid <> -1 Then
             szSQL &= " AND bchid=@bchid "
-            lstPrm.Add(New SqlParameter("@bchid", nBchid))
+            lstPrm.AddRange({"@bchid", nBchid})
         End If
         If cbType.SelectedIndex > 0 Then
             szSQL &= " AND chrtrnType=@type "
-            lstPrm.Add(New SqlParameter("@type", cbType.SelectedIndex))
+            lstPrm.AddRange({"@type", cbType.SelectedIndex})
         End If
         szSQL &= " ORDER BY chrtrnCreateTime "
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         For Each dr As DataRow In _dtList.Rows
             If Not IsDBNull(dr("chrtrnType")) AndAlso CInt(dr("chrtrnType")) >= 1 AndAlso CInt(dr("chrtrnType")) <= 4 Then
                 dr("TypeStr") = cbType.Items(CInt(dr("chrtrnType"))).ToString
@@ -138,30 +136,5 @@ Public Class frmRptFinancialDetail
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Menu items with the properties mapped to them (TMapItmProp) and the property prices, by
 ''' department. Items without a property are listed too on request.
@@ -27,7 +25,7 @@ Public Class frmRptMnItemMapPropList
     ''' </summary>
     Private Sub InitDept()
         Dim dtKtn As New DataTable
-        FillData(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid AND ktnActive=1 ORDER BY ktnName ", dtKtn, New SqlParameter("@bchid", gnBchid))
+        mdSQLFillParam(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid AND ktnActive=1 ORDER BY ktnName ", dtKtn, "@bchid", gnBchid)
         Dim dr As DataRow = dtKtn.NewRow
         dr("ktnid") = 0
         dr("ktnName") = "(All)"
@@ -48,7 +46,7 @@ Public Class frmRptMnItemMapPropList
     End Sub
 
     Private Sub DoSch_TransAll()
-        Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@bchid", gnBchid)}
+        Dim lstPrm As New List(Of Object) From {"@bchid", gnBchid}
         Dim szSQL As String = " SELECT k.ktnName, m.mnitmid, m.mnitmPLU, m.mnitmName, p.mnpropName, p.mnpropPrice " &
                               " FROM TMnItem m " & If(ckAllItem.Checked, "LEFT", "INNER") & " JOIN TMapItmProp map ON map.mnitmid=m.mnitmid AND map.bchid=m.bchid " &
                               "   LEFT JOIN TMnProp p ON p.mnpropid=map.mnpropid AND p.bchid=map.bchid " &
@@ -56,17 +54,17 @@ Public Class frmRptMnItemMapPropList
                               " WHERE m.bchid=@bchid "
         If cbKtn.SelectedValue IsNot Nothing AndAlso CInt(cbKtn.SelectedValue) <> 0 Then
             szSQL &= " AND m.ktnid=@ktnid "
-            lstPrm.Add(New SqlParameter("@ktnid", CInt(cbKtn.SelectedValue)))
+            lstPrm.AddRange({"@ktnid", CInt(cbKtn.SelectedValue)})
         End If
         If txtSch.Text.Trim <> "" Then
             szSQL &= " AND (m.mnitmName like @sch OR m.mnitmPLU like @sch OR p.mnpropName like @sch) "
-            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+            lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")})
         End If
         szSQL &= " ORDER BY k.ktnName, m.mnitmName, p.mnpropIndex "
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         _szSearching = "As At " & Format(Now, "dd/MM/yyyy")
         mdUtil.mdWait(False)
     End Sub
@@ -166,30 +164,5 @@ Public Class frmRptMnItemMapPropList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

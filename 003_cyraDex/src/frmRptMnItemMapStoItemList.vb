@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Menu items with the stock items they deduct (TMapMnItmStoItm) and the quantity per sale, by
 ''' department. Items without a stock item are listed too on request.
@@ -27,7 +25,7 @@ Public Class frmRptMnItemMapStoItemList
     ''' </summary>
     Private Sub InitDept()
         Dim dtKtn As New DataTable
-        FillData(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid AND ktnActive=1 ORDER BY ktnName ", dtKtn, New SqlParameter("@bchid", gnBchid))
+        mdSQLFillParam(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid AND ktnActive=1 ORDER BY ktnName ", dtKtn, "@bchid", gnBchid)
         Dim dr As DataRow = dtKtn.NewRow
         dr("ktnid") = 0
         dr("ktnName") = "(All)"
@@ -49,7 +47,7 @@ Public Class frmRptMnItemMapStoItemList
     End Sub
 
     Private Sub DoSch_TransAll()
-        Dim lstPrm As New List(Of SqlParameter) From {New SqlParameter("@bchid", gnBchid)}
+        Dim lstPrm As New List(Of Object) From {"@bchid", gnBchid}
         Dim szSQL As String = " SELECT k.ktnName, m.mnitmid, m.mnitmPLU, m.mnitmName, s.stoitmCode, s.stoitmName, map.mapMnItmStoItmQty " &
                               " FROM TMnItem m " & If(ckAllItem.Checked, "LEFT", "INNER") & " JOIN TMapMnItmStoItm map ON map.mnitmid=m.mnitmid AND map.bchid=m.bchid " &
                               "   LEFT JOIN TStoItmAcc s ON s.stoitmid=map.stoitmid AND s.bchid=map.bchid " &
@@ -57,17 +55,17 @@ Public Class frmRptMnItemMapStoItemList
                               " WHERE m.bchid=@bchid "
         If cbKtn.SelectedValue IsNot Nothing AndAlso CInt(cbKtn.SelectedValue) <> 0 Then
             szSQL &= " AND m.ktnid=@ktnid "
-            lstPrm.Add(New SqlParameter("@ktnid", CInt(cbKtn.SelectedValue)))
+            lstPrm.AddRange({"@ktnid", CInt(cbKtn.SelectedValue)})
         End If
         If txtSch.Text.Trim <> "" Then
             szSQL &= " AND (m.mnitmName like @sch OR m.mnitmPLU like @sch OR s.stoitmName like @sch OR s.stoitmCode like @sch) "
-            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+            lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")})
         End If
         szSQL &= " ORDER BY k.ktnName, m.mnitmName, s.stoitmName "
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         _szSearching = "As At " & Format(Now, "dd/MM/yyyy")
         mdUtil.mdWait(False)
     End Sub
@@ -167,30 +165,5 @@ Public Class frmRptMnItemMapStoItemList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

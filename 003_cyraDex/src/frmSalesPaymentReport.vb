@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Payments received in a period (VTrnPym), one row per payment of a receipt, optionally of one
 ''' payment type, with the total in the footer.
@@ -24,7 +22,7 @@ Public Class frmSalesPaymentReport
         ' Only HQ (9999) picks a branch; "(All)" (-1) leaves the branch out of the filter.
         If gnBchid = 9999 Then
             Dim dtBch As New DataTable
-            FillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, New SqlParameter("@bchid", gnBchid))
+            mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, "@bchid", gnBchid)
             Dim drBch As DataRow = dtBch.NewRow
             drBch("bchinfoid") = -1
             drBch("bchinfoCode") = "(All)"
@@ -46,7 +44,7 @@ Public Class frmSalesPaymentReport
         dpTo.Value = Today
         ' "(All)" (0) leaves the payment type out of the filter.
         Dim dtPym As New DataTable
-        FillData(" SELECT pymtypeid, pymtypeName FROM TPymType WHERE bchid=@bchid ORDER BY pymtypeIndex ", dtPym, New SqlParameter("@bchid", gnBchid))
+        mdSQLFillParam(" SELECT pymtypeid, pymtypeName FROM TPymType WHERE bchid=@bchid ORDER BY pymtypeIndex ", dtPym, "@bchid", gnBchid)
         Dim dr As DataRow = dtPym.NewRow
         dr("pymtypeid") = 0
         dr("pymtypeName") = "(All)"
@@ -69,17 +67,17 @@ Public Class frmSalesPaymentReport
 
     Private Sub DoSch_TransAll()
         Dim nBchid As Integer = GetBchFilter()
-        Dim lstPrm As New List(Of SqlParameter) From {
-            New SqlParameter("@dtFrom", dpFrom.Value.Date),
-            New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1))}
+        Dim lstPrm As New List(Of Object) From {
+            "@dtFrom", dpFrom.Value.Date,
+            "@dtTo", dpTo.Value.Date.AddDays(1)}
         Dim szSQL As String = " SELECT * FROM VTrnPym WHERE trnhdrCreateDate>=@dtFrom AND trnhdrCreateDate<@dtTo "
         If nBchid <> -1 Then
             szSQL &= " AND bchid=@bchid "
-            lstPrm.Add(New SqlParameter("@bchid", nBchid))
+            lstPrm.AddRange({"@bchid", nBchid})
         End If
         If cbPymType.SelectedValue IsNot Nothing AndAlso CInt(cbPymType.SelectedValue) <> 0 Then
             szSQL &= " AND pymtypeid=@pymtypeid "
-            lstPrm.Add(New SqlParameter("@pymtypeid", CInt(cbPymType.SelectedValue)))
+            lstPrm.AddRange({"@pymtypeid", CInt(cbPymType.SelectedValue)})
         End If
         ' Voided receipts are listed only on request.
         If Not ckShowVoid.Checked Then szSQL &= " AND trnhdrVoidDate IS NULL "
@@ -87,7 +85,7 @@ Public Class frmSalesPaymentReport
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         _szSearching = "From Date " & Format(dpFrom.Value, "dd/MM/yyyy") & " To " & Format(dpTo.Value, "dd/MM/yyyy")
         mdUtil.mdWait(False)
     End Sub
@@ -198,30 +196,5 @@ Public Class frmSalesPaymentReport
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Sales or purchase amounts of a period summed by tax code. Sales take the same receipts as the
 ''' GST audit file (frmAccGAF); purchases take the goods received and returned (returns count
@@ -26,7 +24,7 @@ Public Class frmSalesSummaryReportByGST
         ' Only HQ (9999) picks a branch; "(All)" (-1) leaves the branch out of the filter.
         If gnBchid = 9999 Then
             Dim dtBch As New DataTable
-            FillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, New SqlParameter("@bchid", gnBchid))
+            mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, "@bchid", gnBchid)
             Dim drBch As DataRow = dtBch.NewRow
             drBch("bchinfoid") = -1
             drBch("bchinfoCode") = "(All)"
@@ -77,11 +75,11 @@ Public Class frmSalesSummaryReportByGST
         Dim szSQL As String
         Dim nBchid As Integer = GetBchFilter()
         ' The day-shift setting moves both ends of the range, as the GST return does.
-        Dim lstPrm As New List(Of SqlParameter) From {
-            New SqlParameter("@dtFrom", clsCommon.GetDayShiftedTime(dpFrom.Value.Date, True)),
-            New SqlParameter("@dtTo", clsCommon.GetDayShiftedTime(dpTo.Value.Date, False)),
-            New SqlParameter("@bchid", nBchid),
-            New SqlParameter("@IsPurchase", _nType = enumViewType.Purchase)}
+        Dim lstPrm As New List(Of Object) From {
+            "@dtFrom", clsCommon.GetDayShiftedTime(dpFrom.Value.Date, True),
+            "@dtTo", clsCommon.GetDayShiftedTime(dpTo.Value.Date, False),
+            "@bchid", nBchid,
+            "@IsPurchase", _nType = enumViewType.Purchase}
 
         If _nType = enumViewType.Purchase Then
             szSQL = " SELECT d.gdRcvdtlGSTCode as GSTCode, MAX(d.gdRcvdtlGSTPercent) as GSTPercent, " &
@@ -106,11 +104,11 @@ Public Class frmSalesSummaryReportByGST
                  " FROM #tmpGST as t LEFT JOIN TGSTAcc as g ON g.gstaccCode=t.GSTCode AND g.bchid=" & If(nBchid <> -1, "@bchid", "@ownbchid") & " AND g.gstaccIsPurchaseCode=@IsPurchase " &
                  " ORDER BY t.GSTCode; " &
                  " DROP TABLE #tmpGST; "
-        lstPrm.Add(New SqlParameter("@ownbchid", gnBchid))
+        lstPrm.AddRange({"@ownbchid", gnBchid})
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         _szSearching = "From Date " & Format(dpFrom.Value, "dd/MM/yyyy") & " To " & Format(dpTo.Value, "dd/MM/yyyy")
         mdUtil.mdWait(False)
     End Sub
@@ -226,30 +224,5 @@ Public Class frmSalesSummaryReportByGST
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

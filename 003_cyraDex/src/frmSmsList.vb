@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' SMS messages queued by this shop (TSMSSend rows under its SMS key) in a period, searched by
 ''' phone number, name or text. The queue is in the SMS database, where dlgPym_SmsPay writes it.
@@ -29,21 +27,21 @@ Public Class frmSmsList
     End Sub
 
     Private Sub DoSch_TransAll()
-        Dim lstPrm As New List(Of SqlParameter) From {
-            New SqlParameter("@key", gszSMSKeyCode),
-            New SqlParameter("@dtFrom", dpFrom.Value.Date),
-            New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1))}
+        Dim lstPrm As New List(Of Object) From {
+            "@key", gszSMSKeyCode,
+            "@dtFrom", dpFrom.Value.Date,
+            "@dtTo", dpTo.Value.Date.AddDays(1)}
         Dim szSQL As String = " SELECT SMSCreateDate, SMSPhoneNumber, SMSCstName, SMSMsg, SMSType, cstid FROM TSMSSend " &
                               " WHERE SMSKey=@key AND SMSCreateDate>=@dtFrom AND SMSCreateDate<@dtTo "
         If txtSch.Text.Trim <> "" Then
             szSQL &= " AND (SMSPhoneNumber like @sch OR SMSCstName like @sch OR SMSMsg like @sch) "
-            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+            lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")})
         End If
         szSQL &= " ORDER BY SMSCreateDate "
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParamByConn(_szConString, szSQL, _dtList, lstPrm.ToArray())
         mdUtil.mdWait(False)
     End Sub
 
@@ -83,30 +81,5 @@ Public Class frmSmsList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(_szConString)
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

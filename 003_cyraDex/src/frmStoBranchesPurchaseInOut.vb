@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Branch purchases and returns (VGRBuffHdr) of a period, searched by document, reference or
 ''' invoice number. New receives and returns, and opened documents, go through dlgGdRcvInfo as
@@ -25,7 +23,7 @@ Public Class frmStoBranchesPurchaseInOut
         ' Only HQ (9999) picks a branch; "(All)" (-1) leaves the branch out of the filter.
         If gnBchid = 9999 Then
             Dim dtBch As New DataTable
-            FillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, New SqlParameter("@bchid", gnBchid))
+            mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, "@bchid", gnBchid)
             Dim drBch As DataRow = dtBch.NewRow
             drBch("bchinfoid") = -1
             drBch("bchinfoCode") = "(All)"
@@ -62,11 +60,11 @@ Public Class frmStoBranchesPurchaseInOut
     ''' </summary>
     Private Sub DispDetail(ByVal nId As Integer)
         Dim nBchid As Integer = GetBchFilter()
-        Dim lstPrm As New List(Of SqlParameter)
+        Dim lstPrm As New List(Of Object)
         Dim szSQL As String = " SELECT * FROM VGRBuffHdr WHERE "
         If nId <> 0 Then
             szSQL &= " grbuffhdrid=@id "
-            lstPrm.Add(New SqlParameter("@id", nId))
+            lstPrm.AddRange({"@id", nId})
             If _dtList.Columns.Contains("grbuffhdrid") Then
                 For Each dr As DataRow In _dtList.Select("grbuffhdrid=" & nId)
                     _dtList.Rows.Remove(dr)
@@ -74,22 +72,22 @@ Public Class frmStoBranchesPurchaseInOut
             End If
         Else
             szSQL &= " grbuffhdrDocDate>=@dtFrom AND grbuffhdrDocDate<@dtTo "
-            lstPrm.Add(New SqlParameter("@dtFrom", dpFrom.Value.Date))
-            lstPrm.Add(New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1)))
+            lstPrm.AddRange({"@dtFrom", dpFrom.Value.Date})
+            lstPrm.AddRange({"@dtTo", dpTo.Value.Date.AddDays(1)})
             If nBchid <> -1 Then
                 szSQL &= " AND bchid=@bchid "
-                lstPrm.Add(New SqlParameter("@bchid", nBchid))
+                lstPrm.AddRange({"@bchid", nBchid})
             End If
             If txtSch.Text.Trim <> "" Then
                 szSQL &= " AND (grbuffhdrRcpStr like @sch OR grbuffhdrRefNo like @sch OR grbuffhdrInvNo like @sch OR grbuffhdrMemo like @sch) "
-                lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+                lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")})
             End If
             szSQL &= " ORDER BY grbuffhdrDocDate, grbuffhdrRcpStr "
             _dtList.Clear()
             _szSearching = "From Date " & Format(dpFrom.Value, "dd/MM/yyyy") & " To " & Format(dpTo.Value, "dd/MM/yyyy")
         End If
         mdUtil.mdWait(True)
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         mdUtil.mdWait(False)
     End Sub
 
@@ -240,30 +238,5 @@ Public Class frmStoBranchesPurchaseInOut
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

@@ -89,7 +89,7 @@ Public Class frmStoCommLvlList
             Select Case dr.RowState
                 Case DataRowState.Deleted
                     Dim dtUse As New DataTable
-                    FillData(" SELECT COUNT(*) FROM TStoItmAcc WHERE stocommlvlid=@id ", dtUse, New SqlParameter("@id", dr("stocommlvlid", DataRowVersion.Original)))
+                    mdSQLFillParam(" SELECT COUNT(*) FROM TStoItmAcc WHERE stocommlvlid=@id ", dtUse, "@id", dr("stocommlvlid", DataRowVersion.Original))
                     If dtUse.Rows.Count = 0 OrElse CInt(dtUse.Rows(0)(0)) > 0 Then
                         MsgBox(mdTools.mdGetLangString(Me.Name, "LevelInUsed", "Commission level already in use. Cannot delete.") & " : " & dr("stocommlvlName", DataRowVersion.Original).ToString, MsgBoxStyle.Exclamation)
                         Exit Sub
@@ -216,31 +216,6 @@ Public Class frmStoCommLvlList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
     ''' <summary>
     ''' Runs the commands in one transaction; nothing is kept when one of them fails.

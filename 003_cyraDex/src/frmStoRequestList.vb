@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Stock requests (VStoReqHdr) raised in a period, searched by document number, reference or memo.
 ''' Voided requests are listed only on request.
@@ -24,7 +22,7 @@ Public Class frmStoRequestList
         ' Only HQ (9999) picks a branch; "(All)" (-1) leaves the branch out of the filter.
         If gnBchid = 9999 Then
             Dim dtBch As New DataTable
-            FillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, New SqlParameter("@bchid", gnBchid))
+            mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, "@bchid", gnBchid)
             Dim drBch As DataRow = dtBch.NewRow
             drBch("bchinfoid") = -1
             drBch("bchinfoCode") = "(All)"
@@ -57,24 +55,24 @@ Public Class frmStoRequestList
 
     Private Sub DoSch_TransAll()
         Dim nBchid As Integer = GetBchFilter()
-        Dim lstPrm As New List(Of SqlParameter) From {
-            New SqlParameter("@dtFrom", dpFrom.Value.Date),
-            New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1))}
+        Dim lstPrm As New List(Of Object) From {
+            "@dtFrom", dpFrom.Value.Date,
+            "@dtTo", dpTo.Value.Date.AddDays(1)}
         Dim szSQL As String = " SELECT * FROM VStoReqHdr WHERE storeqhdrDateCreated>=@dtFrom AND storeqhdrDateCreated<@dtTo "
         If nBchid <> -1 Then
             szSQL &= " AND bchid=@bchid "
-            lstPrm.Add(New SqlParameter("@bchid", nBchid))
+            lstPrm.AddRange({"@bchid", nBchid})
         End If
         If txtSch.Text.Trim <> "" Then
             szSQL &= " AND (storeqhdrDocNo like @sch OR storeqhdrRefNo like @sch OR storeqhdrMemo like @sch) "
-            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+            lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")})
         End If
         If Not ckShowVoid.Checked Then szSQL &= " AND storeqhdrVoidDate IS NULL "
         szSQL &= " ORDER BY storeqhdrDateCreated, storeqhdrDocNo "
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         _szSearching = "From Date " & Format(dpFrom.Value, "dd/MM/yyyy") & " To " & Format(dpTo.Value, "dd/MM/yyyy")
         mdUtil.mdWait(False)
     End Sub
@@ -185,30 +183,5 @@ Public Class frmStoRequestList
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Stock card of a period. The detail view lists every stock movement (VStoTrans) with its
 ''' document; the summary view (_bSummary) gives one row per item with the opening balance, the
@@ -30,7 +28,7 @@ Public Class frmStockItemsStoCard
         ' Only HQ (9999) picks a branch; "(All)" (-1) leaves the branch out of the filter.
         If gnBchid = 9999 Then
             Dim dtBch As New DataTable
-            FillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, New SqlParameter("@bchid", gnBchid))
+            mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where bchid=@bchid and bchinfoActive=1 order by bchinfoid ", dtBch, "@bchid", gnBchid)
             Dim drBch As DataRow = dtBch.NewRow
             drBch("bchinfoid") = -1
             drBch("bchinfoCode") = "(All)"
@@ -95,17 +93,17 @@ Public Class frmStockItemsStoCard
         Dim nBchid As Integer = GetBchFilter()
         Dim szWhere As String = ""
         Dim szSQL As String
-        Dim lstPrm As New List(Of SqlParameter) From {
-            New SqlParameter("@dtFrom", dpFrom.Value.Date),
-            New SqlParameter("@dtTo", dpTo.Value.Date.AddDays(1))}
+        Dim lstPrm As New List(Of Object) From {
+            "@dtFrom", dpFrom.Value.Date,
+            "@dtTo", dpTo.Value.Date.AddDays(1)}
 
         If nBchid <> -1 Then
             szWhere &= " AND sia.bchid=@bchid"
-            lstPrm.Add(New SqlParameter("@bchid", nBchid))
+            lstPrm.AddRange({"@bchid", nBchid})
         End If
         If txtSch.Text.Trim <> "" Then
             szWhere &= " AND (sia.stoitmCode like @sch OR sia.stoitmName like @sch OR sia.stoitmBarCode like @sch)"
-            lstPrm.Add(New SqlParameter("@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")))
+            lstPrm.AddRange({"@sch", mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'")})
         End If
 
         If _bSummary Then
@@ -127,7 +125,7 @@ Public Class frmStockItemsStoCard
 
         mdUtil.mdWait(True)
         _dtList.Clear()
-        FillData(szSQL, _dtList, lstPrm.ToArray())
+        mdSQLFillParam(szSQL, _dtList, lstPrm.ToArray())
         If Not _bSummary Then LVRefreshHeader()
         _szSearching = "From Date " & Format(dpFrom.Value, "dd/MM/yyyy") & " To " & Format(dpTo.Value, "dd/MM/yyyy")
         mdUtil.mdWait(False)
@@ -262,30 +260,5 @@ Public Class frmStockItemsStoCard
             Case "XLSX" : gcList.ExportToXlsx(dlg.FileName)
         End Select
     End Sub
-
-    ''' <summary>
-    ''' Fills a DataTable or DataSet from szSQL with the values bound as the given parameters.
-    ''' Logs and returns False on a failure, as mdSQLFillData does.
-    ''' </summary>
-    Private Function FillData(ByVal szSQL As String, ByVal objFill As Object, ByVal ParamArray arrPrm() As SqlParameter) As Boolean
-        Try
-            Using cn As New SqlConnection(mdGetSQLConnectString())
-                Using cmd As New SqlCommand(szSQL, cn)
-                    cmd.Parameters.AddRange(arrPrm)
-                    Using da As New SqlDataAdapter(cmd)
-                        If TypeOf objFill Is DataSet Then
-                            da.Fill(CType(objFill, DataSet))
-                        Else
-                            da.Fill(CType(objFill, DataTable))
-                        End If
-                    End Using
-                End Using
-            End Using
-            Return True
-        Catch ex As Exception
-            mdLogException(ex, False, False, "SQL: " & szSQL)
-            Return False
-        End Try
-    End Function
 
 End Class
