@@ -9,17 +9,6 @@ Public Class clsAxis
 
     Private Const WIDTH As Integer = 40
 
-    Private Shared Function ScalarOf(ByVal szSQL As String, ByVal nBatch As Integer, ByVal nBchid As Integer) As Object
-        Using cn As New SqlConnection(mdConst.mdGetSQLConnectString(False))
-            cn.Open()
-            Using cmd As New SqlCommand(szSQL, cn)
-                cmd.Parameters.AddWithValue("@batch", nBatch)
-                cmd.Parameters.AddWithValue("@bchid", nBchid)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     ''' <summary>
     ''' Prints the closing report of cashier batch nBatch of branch nBchid, or with bEOD the
     ''' end-of-day report that ends with that batch: the cash movements, the takings by payment
@@ -31,9 +20,9 @@ Public Class clsAxis
         Dim szMachine As String = clsCommon.GetCashierMachineName("")
         Dim nBatchFrom As Integer = nBatch
         If bEOD Then
-            nBatchFrom = CInt(ScalarOf("SELECT ISNULL(MAX(chrtrnBatch),0)+1 FROM TChrTrn WHERE chrtrnType=6 AND chrtrnBatch<@batch AND bchid=@bchid", nBatch, nBchid))
+            nBatchFrom = CInt(mdSQLScalarParam("SELECT ISNULL(MAX(chrtrnBatch),0)+1 FROM TChrTrn WHERE chrtrnType=6 AND chrtrnBatch<@batch AND bchid=@bchid", "@batch", nBatch, "@bchid", nBchid))
         Else
-            Dim obj As Object = ScalarOf("SELECT TOP 1 MachineName FROM VChrTrn WHERE chrtrnBatch=@batch AND bchid=@bchid AND chrtrnType IN (1,2)", nBatch, nBchid)
+            Dim obj As Object = mdSQLScalarParam("SELECT TOP 1 MachineName FROM VChrTrn WHERE chrtrnBatch=@batch AND bchid=@bchid AND chrtrnType IN (1,2)", "@batch", nBatch, "@bchid", nBchid)
             If obj IsNot Nothing AndAlso obj IsNot DBNull.Value Then szMachine = CStr(obj)
         End If
 

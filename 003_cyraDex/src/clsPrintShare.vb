@@ -109,18 +109,7 @@ Public Class clsPrintShare
 
     Private Shared Function GetOrderRows(ByVal szSQL As String, ByVal nOdrhdrid As Integer) As DataTable
         Dim dt As New DataTable
-        Try
-            Using cn As New SqlConnection(mdConst.mdGetSQLConnectString(False))
-                cn.Open()
-                Using da As New SqlDataAdapter(szSQL, cn)
-                    da.SelectCommand.Parameters.AddWithValue("@id", nOdrhdrid)
-                    da.Fill(dt)
-                End Using
-            End Using
-        Catch ex As Exception
-            clsCommon.LogException("clsPrintShare.GetOrderRows.Error : ", ex, "")
-            Return Nothing
-        End Try
+        If Not mdSQLFillParam(szSQL, dt, "@id", nOdrhdrid) Then Return Nothing
         Return dt
     End Function
 
