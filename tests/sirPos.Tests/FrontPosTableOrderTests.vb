@@ -70,7 +70,13 @@ Public Class FrontPosTableOrderTests
             Application.DoEvents()
             fLogin.txtPw.Text = "8888"
             fLogin.btOK.PerformClick()
-            Application.DoEvents()
+            ' The login goes on to the licence check, which refuses here (no key).
+            For i As Integer = 1 To 100
+                If m.Seen.Any(Function(x) x.Contains("not registered")) Then Exit For
+                Threading.Thread.Sleep(50)
+                Application.DoEvents()
+            Next
+            Assert.Contains(m.Seen, Function(x) x.Contains("not registered"))
         End Using
         Assert.Equal("Admin", glUsrName)
         GetType(frmOrder_Login).GetMethod("DoOrder", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fLogin, Nothing)
@@ -658,10 +664,12 @@ Public Class FrontPosTableOrderTests
 #End Region
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The program ends with its login; the screens of this test go with it (their timers too).
+        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
+            If TypeOf f Is frmOrder_Main_1 OrElse TypeOf f Is dlgPopupMain Then f.Dispose()
         Next
-        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
         lorlaVia.mdMain._fOrder_Main = Nothing
     End Sub
 End Class

@@ -179,7 +179,9 @@ Public Class OutsideServicesTests
         ' What the POS's end of day prints once it has recorded batch 1.
         Call New clsAxis().PrintEODReport(Nothing, 1, 0, True)
 
-        Dim szText As String = Printout(dtFrom, "END OF DAY REPORT")
+        ' Other programs on this machine print end-of-day reports too: this one is the report of its sale.
+        Dim szText As String = Printout(dtFrom, "NASI LEMAK x2")
+        Assert.Contains("END OF DAY REPORT", szText)
         Assert.Matches("CASH \(1\)\s+12\.50", szText)
         Assert.Matches("Cash Total\s+12\.50", szText)
         Assert.Matches("NASI LEMAK x2\s+12\.50", szText)
