@@ -800,10 +800,11 @@ Public Class BackOfficeStockTests
     ' The text of the first PDF printout (CUPS' PDF printer, as .ci/run sets it up) since dtFrom that
     ' holds szText, or "" after 30 s.
     Private Shared Function Printout(ByVal dtFrom As Date, ByVal szText As String) As String
+        ' Others print to the same printer: each file is read once, when CUPS has written it.
+        Dim lstRead As New HashSet(Of String)
         For i As Integer = 1 To 150
             For Each szDir In {"/tmp/sirpos-pdf", IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")}.Where(AddressOf IO.Directory.Exists)
-                For Each fi In New IO.DirectoryInfo(szDir).GetFiles("*.pdf").Where(Function(x) x.LastWriteTime >= dtFrom.AddSeconds(-1))
-                    Threading.Thread.Sleep(200)
+                For Each fi In New IO.DirectoryInfo(szDir).GetFiles("*.pdf").Where(Function(x) x.LastWriteTime >= dtFrom.AddSeconds(-1) AndAlso x.LastWriteTime < Now.AddSeconds(-1) AndAlso lstRead.Add(x.FullName))
                     Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & fi.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                         Dim sz As String = p.StandardOutput.ReadToEnd()
                         p.WaitForExit()
@@ -889,6 +890,30 @@ Public Class BackOfficeStockTests
         Assert.Equal("CHOOSE AN EGG", dr("mncmbName"))
         Assert.Equal("FRIED EGG", dr("mnitmChildName"))
         Assert.Equal(2, V("SELECT mncatid FROM TMapItmCat WHERE mnitmid=" & nSet))
+    End Sub
+
+    ' Print Barcode: the items found, each with its number of labels, are printed one label a copy
+    ' (the report stand-in prints the labels' rows as a table, its cells cut to the page's width).
+    <Fact>
+    Public Sub PrintBarcodePrintsTheLabels()
+        NewStockItem("LABELLED JAR", "GLASS", 1, 1D)
+        Dim f = Menu(Of frmPrintBarcode)(Main.MnMainStockControlPrintBarcode)
+        f.txtSch.Text = "LABELLED"
+        f.btSch.PerformClick()
+        Assert.Equal(1, f.dgLV.Rows.Count)
+        TypeCell(f.dgLV, 0, "Qty", "3")
+        f.btReportPrint.PerformClick()
+        Dim fPreview = Application.OpenForms.Cast(Of Form).First(Function(w) w.GetType().Name = "ReportPreviewForm")
+        s_lstWindows.Add(fPreview)
+        Dim dt = CType(AllControls(fPreview).OfType(Of DataGridView).Single().DataSource, DataTable)
+        Assert.Equal({"LABELLED JAR", "LABELLED JAR", "LABELLED JAR"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ItemName"))))
+        Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(2D, CDec(r("Price"))))
+        Dim dtFrom = Date.Now
+        Using u As New User
+            u.Answer = Function(w) Press(AllControls(w).OfType(Of Button).First(Function(b) b.Text = "OK"))
+            AllControls(fPreview).OfType(Of ToolStrip).First().Items(0).PerformClick()
+        End Using
+        Assert.Equal(3, Text.RegularExpressions.Regex.Matches(Printout(dtFrom, "dsPrintBarcode"), "(?m)^\s*\d\u2026?\s+LA").Count)
     End Sub
 
     ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
