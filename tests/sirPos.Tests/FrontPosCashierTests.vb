@@ -164,7 +164,7 @@ Public Class FrontPosCashierTests
 
         Assert.Equal("1:100.00 3:12.50 4:50.00 5:20.00 2:70.30", Moves())
         Assert.Equal(1, Q("SELECT DISTINCT chrtrnBatch FROM TChrTrn").Rows.Count)
-        Dim szRpt As String = Printed(dtFrom, "CLOSING REPORT")
+        Dim szRpt As String = Printed(dtFrom, "CLOSING REPORT[\s\S]*SOUP x1")
         Assert.Matches("Open\s+100\.00", szRpt)
         Assert.Matches("Expenses\s+12\.50", szRpt)
         Assert.Matches("Bank In\s+50\.00", szRpt)
@@ -187,7 +187,7 @@ Public Class FrontPosCashierTests
         Dim dr As DataRow = Q("SELECT chrtrnBatch, chrtrnLasttrnhdrid FROM TChrTrn WHERE chrtrnType=6").Rows(0)
         Assert.Equal(1, CInt(dr(0)))
         Assert.Equal(CInt(Q("SELECT MAX(trnhdrid) FROM TTrnHdr").Rows(0)(0)), CInt(dr(1)))
-        Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT")
+        Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT[\s\S]*SOUP x1")
         Assert.Matches("CASH \(1\)\s+12\.30", szRpt)
     End Sub
 
@@ -315,11 +315,12 @@ Public Class FrontPosCashierTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If TypeOf f Is dlgPopupMain Then f.Hide()
-            If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
-        Next
+        ' The program ends with its login; the screens of this test go with it (their timers too).
         If TypeOf fMain Is frmOrder_Login Then fMain.Close()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
+            If TypeOf f Is frmOrder_Main_1 OrElse TypeOf f Is dlgPopupMain Then f.Dispose()
+        Next
         lorlaVia.mdMain._fOrder_Main = Nothing
         gbAutoTakeAway = False
     End Sub

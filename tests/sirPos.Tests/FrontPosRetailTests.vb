@@ -560,11 +560,13 @@ Public Class FrontPosRetailTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Exec("UPDATE TCommon SET comInt32=0 WHERE comid IN (53,55,100)")
+        ' The program ends with its login; the screens of this test go with it (their timers too).
+        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is frmMainRetail Then CType(f, frmMainRetail).RunExit()
             If TypeOf f Is frmMainRetailTouch Then CType(f, frmMainRetailTouch).RunExit()
+            If TypeOf f Is frmMainRetail OrElse TypeOf f Is frmMainRetailTouch Then f.Dispose()
         Next
-        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
         lorlaVia.mdMain._fOrder_Retail = Nothing
         lorlaVia.mdMain._fOrder_RtlTouch = Nothing
     End Sub

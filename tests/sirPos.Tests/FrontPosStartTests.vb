@@ -202,10 +202,12 @@ Public Class FrontPosStartTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         gszInitUsrid = ""
+        ' The program ends with its login; the screens of this test go with it (their timers too).
+        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
+            If TypeOf f Is frmOrder_Main_1 OrElse TypeOf f Is frmMainRetail OrElse TypeOf f Is frmMainRetailTouch Then f.Dispose()
         Next
-        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
         lorlaVia.mdMain._fOrder_Main = Nothing
         lorlaVia.mdMain._fOrder_Retail = Nothing
         lorlaVia.mdMain._fOrder_RtlTouch = Nothing

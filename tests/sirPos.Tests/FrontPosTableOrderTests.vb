@@ -664,8 +664,11 @@ Public Class FrontPosTableOrderTests
 #End Region
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The program ends with its login; the screens of this test go with it (their timers too).
-        If TypeOf fMain Is frmOrder_Login Then fMain.Close()
+        ' The program ends with its logins (a user who logged out and in again left one); the screens
+        ' of this test go with them (their timers too).
+        For Each f As frmOrder_Login In Application.OpenForms.OfType(Of frmOrder_Login).ToList()
+            f.Close()
+        Next
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
             If TypeOf f Is frmOrder_Main_1 OrElse TypeOf f Is dlgPopupMain Then f.Dispose()
