@@ -409,4 +409,39 @@ Public Class BackOfficeCustomerTests
         Assert.Equal(3D, CDec(dtLines.Rows(0)("trndtlQty")))
         Assert.False(bPrint)
     End Sub
+    ' At head office a branch's deposit is viewed from the deposit summary and re-printed.
+    <Fact>
+    Public Sub HeadOfficeReprintsABranchDeposit()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(42,1,0,N'OLGA',N'OLGA',1,0)")
+        Dim nBchid As Integer = gnBchid
+        Try
+            ' Branch 1's deposit (its names kept for branch 1), and the head office's own settings as the shop's.
+            gnBchid = 1
+            Dim nDpst = PosSale("DP-OLGA", 2, 42, 4)
+            Exec("UPDATE TTrnHdr SET bchid=1 WHERE trnhdrid=" & nDpst & " UPDATE TTrnDtl SET bchid=1 WHERE trnhdrid=" & nDpst &
+                 " INSERT INTO TCommon(comid,bchid,comInt32,comInt64,comFloat,comMoney,comString) SELECT comid,9999,comInt32,comInt64,comFloat,comMoney,comString FROM TCommon WHERE bchid=0")
+            gnBchid = 9999
+            Dim f = Mdi(Of frmDeposit_SummaryList)()
+            Ctl(Of Object)(f, "sluBch").EditValue = -1
+            Click(f, "btSch")
+            FocusRow(f, "trnhdrid", nDpst)
+            Dim dtFrom As Date = Now
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               Click(w, "btPrint")
+                               Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.Yes)
+                                   Click(w, "Cancel_Button")
+                               End Using
+                               Return DialogResult.Cancel
+                           End Function
+                Click(f, "btView")
+            End Using
+            Dim szText As String = Printout(dtFrom, "DP-OLGA")
+            Assert.Contains("DEPOSIT RECEIPT", szText)
+            Assert.Matches("Cashier : Admin", szText)
+            Assert.Matches("PEN\s+4 x 5\.00\s+20\.00", szText)
+        Finally
+            gnBchid = nBchid
+        End Try
+    End Sub
 End Class

@@ -240,9 +240,11 @@ Public MustInherit Class BackOfficeJobTests
     ''' </summary>
     Protected Shared Function Printout(ByVal dtFrom As Date, ByVal szText As String) As String
         Dim lstDir As String() = {"/tmp/sirpos-pdf", Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")}
+        ' Others print to the same printer: each file is read once, when CUPS has written it.
+        Dim lstRead As New HashSet(Of String)
         For i As Integer = 1 To 150
-            For Each fi As FileInfo In lstDir.Where(AddressOf Directory.Exists).SelectMany(Function(d) New DirectoryInfo(d).GetFiles("*.pdf")).Where(Function(x) x.LastWriteTime >= dtFrom.AddSeconds(-1))
-                Threading.Thread.Sleep(200)
+            For Each fi As FileInfo In lstDir.Where(AddressOf Directory.Exists).SelectMany(Function(d) New DirectoryInfo(d).GetFiles("*.pdf")).
+                    Where(Function(x) x.LastWriteTime >= dtFrom.AddSeconds(-1) AndAlso x.LastWriteTime < Now.AddSeconds(-1) AndAlso lstRead.Add(x.FullName))
                 Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & fi.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                     Dim sz As String = p.StandardOutput.ReadToEnd()
                     p.WaitForExit()
