@@ -94,9 +94,12 @@ Public MustInherit Class BackOfficeJobTests
         End Using
     End Sub
 
+    ' (An error fails the test; the program's fill would show it in a message box that no one answers.)
     Protected Shared Function Q(ByVal szSQL As String) As DataTable
         Dim dt As New DataTable
-        Assert.True(mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing))
+        Using db As New clsSQLConn(mdGetSQLConnectString(False))
+            db.FillData(szSQL, dt)
+        End Using
         Return dt
     End Function
 
