@@ -238,10 +238,11 @@ Public MustInherit Class BackOfficeJobTests
     End Function
 
     ''' <summary>
-    ''' The text of the first printout since dtFrom that holds szText: the PDF printer's files (in
-    ''' /tmp/sirpos-pdf as .ci/run sets it up, or cups-pdf's own ~/PDF), or "" after 30 s.
+    ''' The text of the first printout since dtFrom that holds every one of aszText (other programs
+    ''' print their own reports and receipts meanwhile): the PDF printer's files (in /tmp/sirpos-pdf
+    ''' as .ci/run sets it up, or cups-pdf's own ~/PDF), or "" after 30 s.
     ''' </summary>
-    Protected Shared Function Printout(ByVal dtFrom As Date, ByVal szText As String) As String
+    Protected Shared Function Printout(ByVal dtFrom As Date, ByVal ParamArray aszText() As String) As String
         Dim lstDir As String() = {"/tmp/sirpos-pdf", Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")}
         ' Others print to the same printer: each file is read once, when CUPS has written it.
         Dim lstRead As New HashSet(Of String)
@@ -251,7 +252,7 @@ Public MustInherit Class BackOfficeJobTests
                 Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & fi.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                     Dim sz As String = p.StandardOutput.ReadToEnd()
                     p.WaitForExit()
-                    If sz.Contains(szText) Then Return sz
+                    If aszText.All(AddressOf sz.Contains) Then Return sz
                 End Using
             Next
             Threading.Thread.Sleep(200)
@@ -497,7 +498,7 @@ Public Class BackOfficeSalesTests
                        End Function
             Click(f, "btPrintRcp")
         End Using
-        Dim szText As String = Printout(dtFrom, "R000001")
+        Dim szText As String = Printout(dtFrom, "R000001", "PEN")
         Assert.Matches("PEN", szText)
         Assert.Matches("TOTAL\s+10\.00", szText)
         Assert.Matches("CASH\s+10\.00", szText)
@@ -518,7 +519,7 @@ Public Class BackOfficeSalesTests
                 dlg.ShowDialog(fMain)
             End Using
         End Using
-        Dim szText As String = Printout(dtFrom, "END OF DAY REPORT")
+        Dim szText As String = Printout(dtFrom, "END OF DAY REPORT", "PEN x")
         Assert.Matches("CASH \(1\)\s+10\.00", szText)
         Assert.Matches("Cash Total\s+10\.00", szText)
         Assert.Matches("PEN x2\s+10\.00", szText)
@@ -533,7 +534,7 @@ Public Class BackOfficeSalesTests
                 dlg.ShowDialog(fMain)
             End Using
         End Using
-        szText = Printout(dtFrom, "DAILY SALES REPORT")
+        szText = Printout(dtFrom, "DAILY SALES REPORT", "PEN x")
         Dim decCash As Decimal = CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnknkoffid IS NULL"))
         Assert.Matches("TOTAL\s+" & decCash.ToString("#,##0.00").Replace(".", "\."), szText)
     End Sub
