@@ -519,7 +519,7 @@ Public Class clsCommon
 
     ''' <summary>
     ''' " BETWEEN 'from' AND 'to' ": with bTime the times given are kept, else whole days; with
-    ''' bDayShift the days start at the branch's day start.
+    ''' bDayShift whole days that start at the branch's day start.
     ''' </summary>
     Public Shared Function SQLGetDayShiftedTime(ByVal dtFrom As Date, ByVal dtTo As Date, ByVal bTime As Boolean, ByVal bDayShift As Boolean) As String
         Dim d1 As Date = If(bTime, dtFrom, dtFrom.Date)
@@ -527,10 +527,6 @@ Public Class clsCommon
         If bDayShift Then
             d1 = GetDayShiftedTime(dtFrom, True)
             d2 = GetDayShiftedTime(dtTo, False)
-            If bTime Then
-                d1 = d1.Date.Add(dtFrom.TimeOfDay)
-                d2 = dtTo.Date.Add(dtTo.TimeOfDay)
-            End If
         End If
         Return " BETWEEN " & mdSQLDateTime(d1, True) & " AND " & mdSQLDateTime(d2, True) & " "
     End Function
