@@ -529,6 +529,62 @@ Public Class FrontPosTableOrderTests
         Run(Sub() f.btHoldBill.PerformClick())
         Assert.Equal(1, Lines("TA42").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub WholeOrderCancelledWithItsReasonFreesTheTable()
+        Dim f = OpenScreen()
+        OpenTable(f, "21")
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btSendToKtn.PerformClick())
+        OpenTable(f, "21")
+        Run(Sub() f.btDelRowOpt.PerformClick())
+        Popup("btCancelAll", OnWindow(Of dlgReason)(Sub(d)
+                                                         d.dgLV.Rows(1).Selected = True
+                                                         d.btOK.PerformClick()
+                                                     End Sub))
+        Assert.Equal(0, Q("SELECT * FROM TOdrHdr WHERE odrhdrOrderNo=N'21'").Rows.Count)
+        Assert.Equal(2, CInt(V("SELECT COUNT(*) FROM VLog WHERE LogMsg LIKE N'Void 1 x % table 21 : Wrong Order%'")))
+        Assert.Equal("", f.lbTableNo.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PaxKeptWithTheOrderAndTheOrderListPrinted()
+        ' the branch prints table order lists
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid=51")
+        Try
+            PaxAndOrderList()
+        Finally
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=51")
+        End Try
+    End Sub
+
+    Private Shared Sub PaxAndOrderList()
+        Dim f = OpenScreen()
+        OpenTable(f, "22")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        SelectLine(f, "ICED TEA")
+        Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
+                                                                      d.txtQty.Text = "4"
+                                                                      d.btOK.PerformClick()
+                                                                  End Sub))
+        Run(Sub() f.btHoldBill.PerformClick())
+        OpenTable(f, "22")
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btPax", OnWindow(Of dlgOrder_Number)(Sub(d)
+                                                         d.txtPrice.Text = "3"
+                                                         d.btOK.PerformClick()
+                                                     End Sub))
+        Assert.Equal(3, CInt(V("SELECT odrhdrPax FROM TOdrHdr WHERE odrhdrOrderNo=N'22' AND ISNULL(odrhdrFinish,0)=0")))
+        Dim lstBefore = Printouts()
+        Run(Sub() f.btRpt.PerformClick())
+        Popup("btPntOrderList")
+        Dim szList As String = Printed(lstBefore, "ORDER LIST")
+        Assert.Contains("Table : 22", szList)
+        Assert.Matches("4 x +12\.00", szList)
+    End Sub
 #End Region
 
 #Region "Rules"
