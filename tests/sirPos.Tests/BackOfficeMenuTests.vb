@@ -224,6 +224,48 @@ Public Class BackOfficeMenuTests
         Assert.Equal("BOX 2", CStr(Scalar("SELECT unitName + ' ' + CAST(unitIndex AS nvarchar(10)) FROM TUnit WHERE unitName=N'BOX' AND bchid=0")))
     End Sub
 
+    ' Menu and stock categories are added in their setup lists, under the first department.
+    <Theory>
+    <InlineData("MnMainMenuCategories", "SELECT ktnid FROM TMnCat WHERE mncatName=N'DRINKS' AND bchid=0")>
+    <InlineData("MnMainStockControlStockCategories", "SELECT ktnid FROM TStoItmCat WHERE stoitmCatName=N'DRINKS' AND bchid=0")>
+    Public Sub CategorySetupAddsACategoryOfADepartment(ByVal szItem As String, ByVal szSQL As String)
+        Dim f As frmMain = Login("8888")
+        Dim item As ToolStripMenuItem = CType(GetType(frmMain).GetProperty(szItem, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem)
+        Fill(Of dlgSetupList)(item, Sub(d)
+                                        d.btAdd.PerformClick()
+                                        d.dgLV.EditingControl.Text = "DRINKS"
+                                        d.OK_Button.PerformClick()
+                                    End Sub)
+        Assert.Equal(1, CInt(Scalar(szSQL)))
+    End Sub
+
+    <Fact>
+    Public Sub ScheduleBackupKeepsTheInterval()
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgScheduleBackup)(f.ScheduleBackupToolStripMenuItem, Sub(d)
+                                                                         d.nuInterval.Value = 60
+                                                                         d.OK_Button.PerformClick()
+                                                                     End Sub)
+        Assert.Equal(60, CInt(Scalar("SELECT comInt32 FROM TCommon WHERE comid=" & CInt(enumTCommon.ScheduleBackup) & " AND bchid=0")))
+    End Sub
+
+    ' Last Closing Cash deletes this computer's last closing (its close and end-of-day rows), no other.
+    <Fact>
+    Public Sub LastClosingCashDeletesTheLastClosing()
+        Dim f As frmMain = Login("8888")
+        Dim oChr As New clsChrCtrl
+        For Each decAmt As Decimal In {50D, 70D}
+            Assert.True(oChr.SaveOpen(f, 10D, "", Nothing, enumChrType.TypeOpen, "", ""))
+            Assert.True(oChr.SaveOpen(f, decAmt, "", Nothing, enumChrType.TypeClose, "", ""))
+        Next
+        Fill(Of dlgChrCtrlDelBatch)(f.MnMainLastClosingCash, Sub(d)
+                                                                Assert.Equal("70.00", d.txtAmt.Text)
+                                                                Press(d.btDelete, Function(m) False)
+                                                            End Sub)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TChrTrn WHERE chrtrnType=2")))
+        Assert.Equal(50D, CDec(Scalar("SELECT chrtrnAmount FROM TChrTrn WHERE chrtrnType=2")))
+    End Sub
+
     <Fact>
     Public Sub DepartmentSetupKeepsADepartmentThatAMenuItemUses()
         Query("DELETE FROM TMnItem WHERE mnitmid=901; INSERT INTO TMnItem(mnitmid,bchid,ktnid) VALUES(901,0,1); SELECT 1")

@@ -368,6 +368,8 @@ Public Class BackOfficeSalesTests
     <InlineData("frmRptMnItemMapStoItemList", "", "stoitmName", "PEN")>
     <InlineData("frmRptMnItemMapPropList", "", "mnpropName", "SPICY")>
     <InlineData("frmRptMnItemMapPntList", "", "tblgrpName", "HALL")>
+    <InlineData("frmSalesReport", "", "trndtlRcpName", "PEN")>
+    <InlineData("frmSalesPivot", "", "Department", "KITCHEN")>
     Public Sub SalesReportSearchFindsTheSale(ByVal szForm As String, ByVal szSet As String, ByVal szCol As String, ByVal szValue As String)
         Assert.Contains(szValue, SearchList(szForm, szSet).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
     End Sub

@@ -264,6 +264,38 @@ Public Class BackOfficeStockTests
         Assert.Equal(1, fList.gvList.DataRowCount)
     End Sub
 
+    ' Recalculate Moving Average goes through the item's movements in date order: a sale booked at no
+    ' cost takes the average of the stock before it, and the item keeps the final average.
+    <Fact>
+    Public Sub RecalculatingTheMovingAverageCostsTheSalesAgain()
+        Dim nSpr = NewSupplier("INK SUPPLIER")
+        Dim id = NewStockItem("INK", "DRY", 10, 2D)
+        Dim fList = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Receive(fList, fList.btAddRecv, nSpr, "INK", "10", "4")
+        ' The counter's sale of 2 INK, its cost not booked.
+        V("DECLARE @h int = (SELECT ISNULL(MAX(trnhdrid),0)+1 FROM TTrnHdr), @d int = (SELECT ISNULL(MAX(trndtlid),0)+1 FROM TTrnDtl) " &
+          "INSERT INTO TTrnHdr(trnhdrid,bchid,trnhdrType,trnhdrRcpStr,trnhdrCost) VALUES(@h,0,1,N'R-INK',0) " &
+          $"INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,stoitmid,trndtlQty,trndtlCost) VALUES(@d,@h,0,{id},2,0) " &
+          "INSERT INTO TStoTrans(StoTransid,bchid,stoitmid,trndtlid,trnhdrid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate) " &
+          $"SELECT MAX(StoTransid)+1,0,{id},@d,@h,-2,0,{CInt(enumStoTransType.TransInvSto)},DATEADD(second,5,GETDATE()) FROM TStoTrans " &
+          $"UPDATE TStoItmMvg SET stoitmMvAvg=0 WHERE stoitmid={id} SELECT 1")
+        Using u As New User
+            u.On(Of dlgCostRecalculate)(Function(d) Later(d, Sub()
+                                                                 d.btStart.PerformClick()
+                                                                 Do While d.bgwkSync.IsBusy
+                                                                     Application.DoEvents()
+                                                                     Threading.Thread.Sleep(50)
+                                                                 Loop
+                                                                 Application.DoEvents()
+                                                                 Assert.Equal("Completed", d.lbStatus.Text)
+                                                                 d.Cancel_Button.PerformClick()
+                                                             End Sub))
+            Main.RecalculateMovingAverageToolStripMenuItem.PerformClick()
+        End Using
+        Assert.Equal(3D, MvAvg(id))
+        Assert.Equal(6D, CDec(V("SELECT trnhdrCost FROM TTrnHdr WHERE trnhdrRcpStr=N'R-INK'")))
+    End Sub
+
     <Fact>
     Public Sub ReturnTakesStockOutAndVoidingAReceiptPutsItBack()
         Dim nSpr = NewSupplier("MILL")
@@ -709,6 +741,18 @@ Public Class BackOfficeStockTests
         End Using
         Assert.Equal(0D, CDec(V("SELECT SUM(stodpsttrnIn)-SUM(stodpsttrnOut) FROM TStoDpstTrn WHERE cstid=7 AND stoitmid=" & id)))
         Assert.False(IsDBNull(V("SELECT stodpsthdrDateRelease FROM TStoDpstHdr WHERE stodpsthdrCstid=7")))
+        ' The customer's history shows the deposit kept and released.
+        Dim fHis = Menu(Of frmStoDpstTransactionHistory)(Main.MnMainStockDepositTransactionReport)
+        Using u As New User
+            u.On(Of dlgCstListSel)(Function(d)
+                                       d.txtSch.Text = "ALI"
+                                       d.btSearch.PerformClick()
+                                       d.dgLV.Rows(0).Selected = True
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            fHis.btCustomer.PerformClick()
+        End Using
+        Assert.Equal({"Deposit", "Release"}, Enumerable.Range(0, fHis.gvList.DataRowCount).Select(Function(h) CStr(fHis.gvList.GetDataRow(h)("TypeStr"))).OrderBy(Function(x) x))
     End Sub
 
     ' A delivery order that head office sends (synchronised into TDOTrnHdr/TDOTrnDtl) is accepted from
