@@ -249,6 +249,24 @@ Public Class BackOfficeMenuTests
         Assert.Equal(60, CInt(Scalar("SELECT comInt32 FROM TCommon WHERE comid=" & CInt(enumTCommon.ScheduleBackup) & " AND bchid=0")))
     End Sub
 
+    ' The language chosen is the next start's (mdSetCulture) and this window's.
+    <Fact>
+    Public Sub LanguageIsKeptForTheNextStart()
+        Dim f As frmMain = Login("8888")
+        Dim oCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            f.MnMainLanguageChinese.PerformClick()
+            Assert.True(f.MnMainLanguageChinese.Checked)
+            sirPosSvc.mdTools.mdSetCulture()
+            Assert.Equal(New Globalization.CultureInfo("zh-CHS").Name, Threading.Thread.CurrentThread.CurrentUICulture.Name)
+        Finally
+            f.MnMainLanguageEnglish.PerformClick()
+            Threading.Thread.CurrentThread.CurrentCulture = oCulture
+            Threading.Thread.CurrentThread.CurrentUICulture = oCulture
+        End Try
+        Assert.Equal("en-US", mdRegistry.mdRegGetString("Language"))
+    End Sub
+
     ' Last Closing Cash deletes this computer's last closing (its close and end-of-day rows), no other.
     <Fact>
     Public Sub LastClosingCashDeletesTheLastClosing()

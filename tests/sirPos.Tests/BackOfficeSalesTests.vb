@@ -482,6 +482,9 @@ Public Class BackOfficeSalesTests
         Click(fBal, "btSch")
         Assert.Equal(7D, CDec(Grid(fBal).Select("trnhdrid=" & nNew)(0)("trnhdrBalanceAmt")))
         Assert.Empty(Grid(fBal).Select("trnhdrid=" & nOld))
+        Dim fCst = Mdi(Of frmInvBalReportByCust)()
+        Click(fCst, "btSch")
+        Assert.Equal(7D, CDec(Grid(fCst).Select("cstid=3")(0)("trnhdrBalanceAmt")))
     End Sub
     ' The sales list reprints a receipt: its preview prints on the receipt printer.
     <Fact>
