@@ -863,6 +863,13 @@ Public Class BackOfficeSalesTests
         End Using
         Assert.Equal(1, Q("SELECT * FROM TTmAttLog").Rows.Count)
         Assert.NotEqual(0, Ctl(Of DataGridView)(f, "dgLV").Rows.Count)
+        ' The lists by in/out and by name show the punch too.
+        Dim fInOut = Mdi(Of frmTimeAttListByInOut)()
+        Click(fInOut, "btSch")
+        Assert.NotEqual(0, Ctl(Of DataGridView)(fInOut, "dgLV").Rows.Count)
+        Dim fName = Mdi(Of frmTimeAttListByName)()
+        Click(fName, "btSch")
+        Assert.Contains("Admin", Grid(fName).Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray).Select(Function(o) o.ToString()))
 
         Dim fSchd = Mdi(Of frmTmtSchd)()
         Using m As New ModalAnswerer
