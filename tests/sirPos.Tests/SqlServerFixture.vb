@@ -48,9 +48,13 @@ Public Class SqlServerFixture
 
     ''' <summary>A machine setting (HKEY_LOCAL_MACHINE\Software\sirPos) as the installer writes it.</summary>
     Public Sub SetMachineSetting(ByVal szName As String, ByVal szValue As String)
-        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\sirPos")
-            key.SetValue(szName, szValue)
-        End Using
+        ' Under the hive's lock, as mdRegistry reads it: in Mono's registry a thread that closes its key
+        ' takes the values away from another thread's open key of the same path.
+        SyncLock Registry.LocalMachine
+            Using key As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\sirPos")
+                key.SetValue(szName, szValue)
+            End Using
+        End SyncLock
     End Sub
 
     ''' <summary>Creates the database with the creation script and makes it the one the code uses.</summary>
