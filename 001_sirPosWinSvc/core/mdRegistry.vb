@@ -8,21 +8,27 @@ Imports Microsoft.Win32
 Public Module mdRegistry
     Private Const REG_KEY As String = "Software\sirPos"
 
+    ' One thread at a time in a hive: Mono keeps one entry for all the open keys of a path, so a thread
+    ' that closes its key takes the values away from another thread's key, which then reads nothing.
     Private Function mdRegRead(ByVal hive As RegistryKey, ByVal szName As String) As Object
-        Try
-            Using key As RegistryKey = hive.OpenSubKey(REG_KEY, False)
-                If key Is Nothing Then Return Nothing
-                Return key.GetValue(szName, Nothing)
-            End Using
-        Catch ex As Exception
-            Return Nothing
-        End Try
+        SyncLock hive
+            Try
+                Using key As RegistryKey = hive.OpenSubKey(REG_KEY, False)
+                    If key Is Nothing Then Return Nothing
+                    Return key.GetValue(szName, Nothing)
+                End Using
+            Catch ex As Exception
+                Return Nothing
+            End Try
+        End SyncLock
     End Function
 
     Private Sub mdRegWrite(ByVal hive As RegistryKey, ByVal szName As String, ByVal oValue As Object, ByVal kind As RegistryValueKind)
-        Using key As RegistryKey = hive.CreateSubKey(REG_KEY)
-            key.SetValue(szName, oValue, kind)
-        End Using
+        SyncLock hive
+            Using key As RegistryKey = hive.CreateSubKey(REG_KEY)
+                key.SetValue(szName, oValue, kind)
+            End Using
+        End SyncLock
     End Sub
 
     ''' <summary>A machine setting as text, or szDefault when it is not set.</summary>

@@ -12,8 +12,10 @@ Public Class FrontPosTableOrderTests
     Implements IDisposable
 
     Private Shared s_bCreated As Boolean
+    Private ReadOnly _oSql As SqlServerFixture
 
     Public Sub New(ByVal oSql As SqlServerFixture)
+        _oSql = oSql
         oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
         If Not s_bCreated Then
             oSql.CreateDatabase("tbltest")
@@ -229,8 +231,7 @@ Public Class FrontPosTableOrderTests
     Public Sub TableOrderWithQuantityAndPropertiesIsSentToTheKitchenAndItsTicketPrinted()
         ' the menu as tiles, the property dialog opening for an item with properties
         Exec("UPDATE TCommon SET comInt32=1 WHERE comid=211")
-        Dim oReg = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\sirPos")
-        oReg.SetValue("propdlgdefaultopen", "1")
+        _oSql.SetMachineSetting("propdlgdefaultopen", "1")
         Try
             Dim f = OpenScreen()
             OpenTable(f, "5")
@@ -261,7 +262,7 @@ Public Class FrontPosTableOrderTests
             Assert.Contains("2 x ICED TEA", szTicket)
         Finally
             Exec("UPDATE TCommon SET comInt32=0 WHERE comid=211")
-            oReg.DeleteValue("propdlgdefaultopen", False)
+            _oSql.SetMachineSetting("propdlgdefaultopen", "2")
         End Try
     End Sub
 
