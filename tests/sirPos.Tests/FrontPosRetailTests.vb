@@ -535,6 +535,47 @@ Public Class FrontPosRetailTests
     End Function
 
     ''' <summary>Answers the retail Other menu with its button szButton.</summary>
+    <Fact>
+    Public Sub CashierShiftOpenedAndClosedFromTheOtherMenuAroundASaleWithALineDeleted()
+        Exec("DELETE FROM TChrTrn")
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+        Using Answering("", other:=Function(d) If(Other(d, "btFinancial"), If(Financial(d, "btOpen"), CashCount(d, "100"))))
+            f.btOther.PerformClick()
+        End Using
+        Scan(f, "A001")
+        Scan(f, "B002")
+        f.dgOrder.CurrentCell = f.dgOrder.Rows(0).Cells("odrdtlQty")
+        Using Answering("")
+            f.btDelRow.PerformClick()
+        End Using
+        Assert.Equal(3.2D, f._decRoundAmount)
+        Using Answering("5")
+            f.btCash.PerformClick()
+        End Using
+        Using Answering("", other:=Function(d) If(Other(d, "btFinancial"), If(Financial(d, "btClose"), CashCount(d, "103.20"))))
+            f.btOther.PerformClick()
+        End Using
+        Assert.Equal(2, CInt(V("SELECT stoitmid FROM TTrnDtl")))
+        Assert.Equal("1:100.00 2:103.20", String.Join(" ", Q("SELECT chrtrnType, chrtrnAmount FROM TChrTrn ORDER BY chrtrndbid").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)) & ":" & CDec(r(1)).ToString("0.00"))))
+    End Sub
+
+    ''' <summary>Answers the cashier's Financial menu: its button szButton.</summary>
+    Private Shared Function Financial(ByVal d As Form, ByVal szButton As String) As DialogResult?
+        Dim c = TryCast(d, dlgRetailFinancial)
+        If c Is Nothing Then Return Nothing
+        Return Press(c, Sub() CType(c.Controls.Find(szButton, True)(0), Button).PerformClick())
+    End Function
+
+    ''' <summary>Answers the cash amount dialog (open, close) with szAmt.</summary>
+    Private Shared Function CashCount(ByVal d As Form, ByVal szAmt As String) As DialogResult?
+        Dim c = TryCast(d, dlgChrOpen)
+        If c Is Nothing Then Return Nothing
+        Return Press(c, Sub()
+                            c.txtAmt.Text = szAmt
+                            c.btOK.PerformClick()
+                        End Sub)
+    End Function
+
     Private Shared Function Other(ByVal d As Form, ByVal szButton As String) As DialogResult?
         Dim c = TryCast(d, dlgRetailOther)
         If c Is Nothing Then Return Nothing
