@@ -122,7 +122,7 @@ Public Class clsPkgCtrl
         Dim bRet As Boolean = GetPkgVal(gModuleType, nSubPkg)
         If bShowError AndAlso bRet = False Then
             Try
-                Dim jTokenPkg = _jsonPkg(nSubPkg)
+                Dim jTokenPkg = _jsonPkg(CStr(nSubPkg))
                 If jTokenPkg Is Nothing Then
                     Exit Try
                 End If
@@ -207,7 +207,7 @@ Public Class clsPkgCtrl
                     If strExtractModule = "" Then
                         Exit Try
                     End If
-                    Dim jTokenPkg = _jsonPkg(nSubPkg)
+                    Dim jTokenPkg = _jsonPkg(CStr(nSubPkg))
                     If jTokenPkg Is Nothing Then
                         Exit Try
                     End If
