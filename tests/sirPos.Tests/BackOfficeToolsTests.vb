@@ -29,6 +29,34 @@ Public Class BackOfficeToolsTests
         Return fMain.MdiChildren.OfType(Of T).Except(lstOpen).Single()
     End Function
 
+    ''' <summary>
+    ''' Clicks the main window's menu item and fills the dialog of type T that it opens as a user would
+    ''' (message boxes it shows meanwhile are answered Yes); gives the messages seen.
+    ''' </summary>
+    Private Shared Function Dialog(Of T As Form)(ByVal szItem As String, ByVal fill As Action(Of T)) As List(Of String)
+        Dim lstMsg As New List(Of String)
+        Dim bDone As Boolean = False
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           If ModalAnswerer.IsMessageBox(w) Then Return DialogResult.Yes
+                           If Not TypeOf w Is T Then Return DialogResult.Cancel
+                           bDone = True
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d)
+                                                                                      lstMsg.Add(String.Join(" ", AllControls(d).Select(Function(c) c.Text)))
+                                                                                      Return DialogResult.Yes
+                                                                                  End Function)
+                               fill(CType(w, T))
+                           End Using
+                           Return w.DialogResult
+                       End Function
+            Ctl(Of ToolStripMenuItem)(fMain, szItem).PerformClick()
+            Application.DoEvents()
+            lstMsg.AddRange(m.Seen.Where(Function(x) Not x.StartsWith(GetType(T).Name)))
+        End Using
+        Assert.True(bDone, GetType(T).Name & " did not open")
+        Return lstMsg
+    End Function
+
     ' Each list found from the menu shows the row its search finds (menu item, form, the row put in,
     ' a column, its value).
     <Theory>
@@ -54,5 +82,74 @@ Public Class BackOfficeToolsTests
             Assert.Empty(m.Seen)
         End Using
         Assert.Contains(szValue, Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
+    End Sub
+
+    ' Item Price Group adds the group typed in.
+    <Fact>
+    Public Sub ItemPriceGroupAddsAGroup()
+        Dim lstMsg = Dialog(Of dlgMnPriceGroup)("ItemPriceGroupToolStripMenuItem", Sub(d)
+                                                                                   Click(d, "btAdd")
+                                                                                   TypeCell(Ctl(Of DataGridView)(d, "dgLV"), 0, "mnpricegrpName", "MEMBER")
+                                                                                   Click(d, "OK_Button")
+                                                                               End Sub)
+        Assert.Empty(lstMsg)
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TMnPriceGrp WHERE mnpricegrpName=N'MEMBER'")))
+    End Sub
+
+    ' Kitchen Category Sorting keeps the index typed for a category.
+    <Fact>
+    Public Sub KitchenCategorySortingKeepsTheIndex()
+        Exec("INSERT INTO TMnKtnDtlCat(mnktndtlcatid,bchid,mnktndtlcatIndex,mnktndtlcatName) VALUES(1,0,1,N'GRILL') " &
+             "INSERT INTO TMnKtnDtlCat(mnktndtlcatid,bchid,mnktndtlcatIndex,mnktndtlcatName) VALUES(2,0,2,N'SOUP')")
+        Dim lstMsg = Dialog(Of dlgSetupList)("MnMainKtnCatSorting", Sub(d)
+                                                                        Dim dg = Ctl(Of DataGridView)(d, "dgLV")
+                                                                        Dim nRow = dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("mnktndtlcatName").Value) = "SOUP").Index
+                                                                        TypeCell(dg, nRow, "mnktndtlcatIndex", "0")
+                                                                        Click(d, "OK_Button")
+                                                                    End Sub)
+        Assert.Empty(lstMsg)
+        Assert.Equal("SOUP", V("SELECT TOP 1 mnktndtlcatName FROM TMnKtnDtlCat ORDER BY mnktndtlcatIndex"))
+    End Sub
+
+    ' Reindex Database rebuilds every table's indexes and says so.
+    <Fact>
+    Public Sub ReindexDatabaseSaysItIsDone()
+        Dim szMsg As String = ""
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           szMsg = CStr(w.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(w))
+                           Return DialogResult.OK
+                       End Function
+            Ctl(Of ToolStripMenuItem)(fMain, "ReindexDatabaseToolStripMenuItem").PerformClick()
+            Application.DoEvents()
+        End Using
+        Assert.Equal("Reindex completed.", szMsg)
+    End Sub
+
+    ' Report Maintenance lists the stored layouts by report type and deletes the one chosen.
+    <Fact>
+    Public Sub ReportMaintenanceDeletesALayout()
+        Exec("INSERT INTO TXmlSto(bchid,xmlstoName,xmlstoType,xmlstoData,xmlstoModifyDate) VALUES(0,N'Daily B'," & CInt(clsXmlSto.enumXmlStoType.TypeRptDialySalesSummary) & ",N'<x/>',GETDATE())")
+        Dim f = Menu(Of frmRptMaintainance)("ReportMaintainanceToolStripMenuItem")
+        Assert.Equal("TypeRptDialySalesSummary", Grid(f).Select("xmlstoName='Daily B'")(0)("TypeStr"))
+        FocusRow(f, "xmlstoName", "Daily B")
+        Using m As New ModalAnswerer
+            Click(f, "btDel")
+        End Using
+        Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TXmlSto WHERE xmlstoName=N'Daily B'")))
+        Assert.Empty(Grid(f).Select("xmlstoName='Daily B'"))
+    End Sub
+
+    ' Last Sync Date shows each branch's last download and upload.
+    <Fact>
+    Public Sub LastSyncDateShowsTheBranchesDates()
+        Exec("UPDATE TBchInfo SET bchinfoLastUploadDate='2024-05-06 07:08:00' WHERE bchid=0 AND bchinfoid<>9999")
+        Dim lstUp As New List(Of Object)
+        Dialog(Of dlgLastSyncDate)("LastSyncDateToolStripMenuItem", Sub(d)
+                                                                        lstUp.AddRange(Ctl(Of DataGridView)(d, "dgLV").Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("bchinfoLastUploadDate").Value))
+                                                                        Click(d, "Cancel_Button")
+                                                                    End Sub)
+        Assert.Equal(CInt(V("SELECT COUNT(*) FROM TBchInfo WHERE bchid=0 AND bchinfoid<>9999")), lstUp.Count)
+        Assert.All(lstUp, Sub(o) Assert.Equal(#5/6/2024 7:08:00 AM#, o))
     End Sub
 End Class
