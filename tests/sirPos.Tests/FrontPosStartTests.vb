@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Runtime.InteropServices
 Imports lorlaVia
 Imports sirPosSvc
 Imports cyraDex
@@ -198,6 +199,88 @@ Public Class FrontPosStartTests
         Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM (SELECT docnameid FROM TDocName GROUP BY bchid, docnameid HAVING COUNT(*)>1) AS d")))
         Assert.Equal(2, CInt(V("SELECT COUNT(*) FROM VChrTrn")))
         f.Close()
+    End Sub
+
+    ' Mono's runtime keeps the arguments that Environment.GetCommandLineArgs gives: the program's
+    ' Main is run in this process as it is started with them.
+    <DllImport("__Internal")>
+    Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, <MarshalAs(UnmanagedType.LPArray, ArraySubType:=UnmanagedType.LPStr)> ByVal argv As String()) As Integer
+    End Function
+
+    ''' <summary>The front POS's Main run as "sirPos.exe szArgs" (arguments split at blanks).</summary>
+    Private Shared Sub RunMain(ByVal szArgs As String)
+        Dim lstOld As String() = Environment.GetCommandLineArgs()
+        Dim lstArgs As String() = {"sirPos.exe"}.Concat(szArgs.Split(" "c)).ToArray()
+        mono_runtime_set_main_args(lstArgs.Length, lstArgs)
+        Try
+            lorlaVia.mdMain.Main()
+        Finally
+            mono_runtime_set_main_args(lstOld.Length, lstOld)
+        End Try
+    End Sub
+
+    <Theory>
+    <InlineData("-timeatthqmode", "True starttest 0 False")>
+    <InlineData("-hqmode -timeatt", "True starttest 0 False")>
+    <InlineData("-dbnamehq:hqdb -timeatt", "True hqdb 0 False")>
+    <InlineData("-defaultplu -timeatt", "False starttest 1 False")>
+    <InlineData("-defaultplu -defaultbarcode -timeatt", "False starttest 2 False")>
+    <InlineData("-autotakeaway -timeatt", "False starttest 0 True")>
+    Public Sub StartSwitchesSetTheirModeBeforeTheTimeClockOpens(ByVal szArgs As String, ByVal szMode As String)
+        gbRunHQMode = False
+        gbAutoTakeAway = False
+        gbOrderDefault_NonPLUBarcode = 0
+        Try
+            Using m As New ModalAnswerer
+                RunMain(szArgs)
+                Assert.Equal(szMode, gbRunHQMode & " " & gszDBName & " " & gbOrderDefault_NonPLUBarcode & " " & gbAutoTakeAway)
+                ' The clock's choice of in or out (cancelled here) opens on the database named; none on a database not there.
+                Assert.Equal(Not szArgs.Contains("hqdb"), m.Seen.Any(Function(s) s.StartsWith("dlgTimeAttSel")))
+            End Using
+        Finally
+            gbRunHQMode = False
+            gbAutoTakeAway = False
+            gbOrderDefault_NonPLUBarcode = 0
+        End Try
+    End Sub
+
+    ''' <summary>sirPos.exe -timeatt: the clock's choice (in or out) and then the password typed in its window; the message it shows.</summary>
+    Private Shared Function ClockMode(ByVal bIn As Boolean) As String
+        ' The clock's own window runs as the program's main window: the password typed, Enter, then closed.
+        Dim tm As New Timer With {.Interval = 100}
+        Dim szMsg As String = ""
+        AddHandler tm.Tick, Sub()
+                                Dim f = lorlaVia.mdMain._fTimeAtt
+                                If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                                tm.Stop()
+                                f.txtPsw.Text = "8888"
+                                GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtPsw, {New KeyEventArgs(Keys.Enter)})
+                                szMsg = f.lbMsg.Text
+                                f.Close()
+                            End Sub
+        Using m As New ModalAnswerer
+            m.Answer = Function(d)
+                           Dim dSel = TryCast(d, dlgTimeAttSel)
+                           If dSel Is Nothing Then Return DialogResult.Cancel
+                           tm.Start()
+                           If bIn Then dSel.btClockIn.PerformClick() Else dSel.btClockOut.PerformClick()
+                           Return DialogResult.OK
+                       End Function
+            RunMain("-timeatt")
+        End Using
+        tm.Dispose()
+        lorlaVia.mdMain._fTimeAtt = Nothing
+        Return szMsg
+    End Function
+
+    <Fact>
+    Public Sub TimeClockModeClocksOutOnlyAfterAClockIn()
+        Exec("DELETE FROM TTmAttLog")
+        Assert.Equal("Error: Already Clock Out", ClockMode(False))
+        Assert.Equal("Successful: Admin", ClockMode(True))
+        Assert.Equal("Successful: Admin", ClockMode(False))
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=1")))
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=2")))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
