@@ -111,6 +111,10 @@ Public Class clsMain
         For Each drSrc As DataRow In ds.Tables(1).Rows
             Dim dr As DataRow = dtOdrDtl.NewRow
             CopyRow(drSrc, dr)
+            ' a line without properties or price name has them empty, as the menu adds it (the edit reads them as text)
+            For Each sz As String In {"odrdtlDesp1", "odrdtlDesp2", "odrdtlDesp3"}
+                If dr(sz) Is DBNull.Value Then dr(sz) = ""
+            Next
             dr("TakeAway") = If(CBool(mdUtil.mdVal(drSrc("odrdtlTakeAway"))), "P", "")
             dr("KtnEnd") = If(CBool(mdUtil.mdVal(drSrc("odrdtlKtnEnd"))), "P", "")
             If dtOdrDtl.Columns.Contains("Select") Then dr("Select") = False

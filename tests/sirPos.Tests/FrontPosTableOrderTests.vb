@@ -586,6 +586,88 @@ Public Class FrontPosTableOrderTests
         Assert.Contains("Table : 22", szList)
         Assert.Matches("4 x +12\.00", szList)
     End Sub
+
+    <Fact>
+    Public Sub LineSplitAndCopiedToAnotherTable()
+        Dim f = OpenScreen()
+        OpenTable(f, "40")
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btSendToKtn.PerformClick())
+        OpenTable(f, "40")
+        SelectLine(f, "ICED TEA")
+        Run(Sub() f.btTblCtrl.PerformClick())
+        Popup("btSplitTbl", Table("41"))
+        SelectLine(f, "FRIED RICE")
+        Run(Sub() f.btTblCtrl.PerformClick())
+        Popup("btCopyTblItem", Table("41"))
+        Assert.Equal({"FRIED RICE"}, Lines("40").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("odrdtlDesp1"))))
+        Assert.Equal(1, f._dtOdrDtl.Rows.Count)
+        ' the tea moves with its kitchen ticket; the copy of the rice is a new order for the kitchen
+        Dim dt = Lines("41")
+        Assert.Equal({"ICED TEA", "FRIED RICE"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("odrdtlDesp1"))))
+        Assert.NotEqual(0, CInt(mdUtil.mdVal(dt.Rows(0)("pnthdrid"))))
+        Assert.Equal(0, CInt(mdUtil.mdVal(dt.Rows(1)("pnthdrid"))))
+    End Sub
+
+    <Fact>
+    Public Sub TableReferenceNumberKeptWithTheOrder()
+        Dim f = OpenScreen()
+        OpenTable(f, "42")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btHoldBill.PerformClick())
+        OpenTable(f, "42")
+        Run(Sub() f.btTblCtrl.PerformClick())
+        Popup("btTblRefNo", OnWindow(Of cyraDex.dlgVoidReasonInput)(Sub(d)
+                                                                 d.txtReason.Text = "PAGER 7"
+                                                                 d.btOK.PerformClick()
+                                                             End Sub))
+        Assert.Equal("PAGER 7", f.lbTblRefNo.Text)
+        Assert.Equal("PAGER 7", CStr(V("SELECT odrhdrTblRefNo FROM TOdrHdr WHERE odrhdrOrderNo=N'42' AND ISNULL(odrhdrFinish,0)=0")))
+    End Sub
+
+    <Fact>
+    Public Sub SentLineEditedWithAProperty()
+        Dim f = OpenScreen()
+        OpenTable(f, "43")
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btSendToKtn.PerformClick())
+        OpenTable(f, "43")
+        SelectLine(f, "FRIED RICE")
+        Run(Sub() f.btEdit.PerformClick(), OnWindow(Of dlgOrder_Prop)(Sub(d)
+                                                                            Descendants(d).OfType(Of Button).First(Function(b) b.Text = "LESS SPICY").PerformClick()
+                                                                            d.OK_Button.PerformClick()
+                                                                        End Sub))
+        ' (12.50 + 0.50) with 10 % service charge, and 3.00: 17.30
+        Assert.Equal(17.3D, f._decRoundAmount)
+        Assert.Equal(0.5D, CDec(Lines("43").Select("odrdtlDesp1='FRIED RICE'")(0)("odrdtlPropAddAmt")))
+    End Sub
+
+    <Fact>
+    Public Sub TableServiceChargePercentKeyedInAndReset()
+        Dim f = OpenScreen()
+        OpenTable(f, "44")
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        Run(Sub() f.btSvcFee01.PerformClick(), OnWindow(Of dlgOrder_Number)(Sub(d)
+                                                                                  d.txtPrice.Text = "20"
+                                                                                  d.btOK.PerformClick()
+                                                                              End Sub))
+        ' 12.50 with 20 % service charge
+        Assert.Equal(15D, f._decRoundAmount)
+        Run(Sub() f.btHoldBill.PerformClick())
+        Assert.Equal(20D, CDec(V("SELECT odrhdrSvcPercent FROM TOdrHdr WHERE odrhdrOrderNo=N'44' AND ISNULL(odrhdrFinish,0)=0")))
+        OpenTable(f, "44")
+        Assert.Equal(15D, f._decRoundAmount)
+        ' back to the branch's 10 %
+        Run(Sub() f.btSvcFeeReset.PerformClick())
+        Assert.Equal(13.75D, f._decRoundAmount)
+        Assert.Equal(0D, CDec(mdUtil.mdVal(V("SELECT odrhdrSvcPercent FROM TOdrHdr WHERE odrhdrOrderNo=N'44' AND ISNULL(odrhdrFinish,0)=0"))))
+    End Sub
 #End Region
 
 #Region "Rules"
