@@ -6,9 +6,14 @@ Imports sirPosSvc
 <Collection("SQL Server")>
 Public Class BackOfficeToolsTests
     Inherits BackOfficeJobTests
+    Implements IClassFixture(Of ServicesFixture)
 
-    Public Sub New(ByVal oSql As SqlServerFixture)
+    Private ReadOnly _oSvc As ServicesFixture
+
+    Public Sub New(ByVal oSql As SqlServerFixture, ByVal oSvc As ServicesFixture)
         MyBase.New(oSql, "tooltest")
+        _oSvc = oSvc
+        oSvc.Start(oSql)
         ' The stock screens are for a shop with inventory (Program Control's package).
         Exec("UPDATE TCommon SET comInt32=" & CInt(enumModuleType.PkgOfflinePro) & " WHERE comid=53")
         clsPkgCtrl.SetModuleStartupType()
@@ -29,6 +34,11 @@ Public Class BackOfficeToolsTests
         Return fMain.MdiChildren.OfType(Of T).Except(lstOpen).Single()
     End Function
 
+    ''' <summary>The text of a message box.</summary>
+    Private Shared Function MsgText(ByVal w As Form) As String
+        Return CStr(w.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(w))
+    End Function
+
     ''' <summary>
     ''' Clicks the main window's menu item and fills the dialog of type T that it opens as a user would
     ''' (message boxes it shows meanwhile are answered Yes); gives the messages seen.
@@ -42,7 +52,7 @@ Public Class BackOfficeToolsTests
                            If Not TypeOf w Is T Then Return DialogResult.Cancel
                            bDone = True
                            Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d)
-                                                                                      lstMsg.Add(String.Join(" ", AllControls(d).Select(Function(c) c.Text)))
+                                                                                      lstMsg.Add(MsgText(d))
                                                                                       Return DialogResult.Yes
                                                                                   End Function)
                                fill(CType(w, T))
@@ -117,7 +127,7 @@ Public Class BackOfficeToolsTests
         Dim szMsg As String = ""
         Using m As New ModalAnswerer
             m.Answer = Function(w)
-                           szMsg = CStr(w.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(w))
+                           szMsg = MsgText(w)
                            Return DialogResult.OK
                        End Function
             Ctl(Of ToolStripMenuItem)(fMain, "ReindexDatabaseToolStripMenuItem").PerformClick()
@@ -151,5 +161,28 @@ Public Class BackOfficeToolsTests
                                                                     End Sub)
         Assert.Equal(CInt(V("SELECT COUNT(*) FROM TBchInfo WHERE bchid=0 AND bchinfoid<>9999")), lstUp.Count)
         Assert.All(lstUp, Sub(o) Assert.Equal(#5/6/2024 7:08:00 AM#, o))
+    End Sub
+
+    ' Database Maintenance runs the statement typed in against the shop's database.
+    <Fact>
+    Public Sub DatabaseMaintenanceRunsTheStatement()
+        Dim f = Menu(Of frmSQLQuery)("DatabaseMaintananceToolStripMenuItem")
+        Ctl(Of TextBox)(f, "txtSQL").Text = "UPDATE TCst SET cstTel=N'0129998888' WHERE cstid=2"
+        Click(f, "btRun")
+        Assert.Equal("Command(s) completed successfully.", Ctl(Of Label)(f, "lbMsg").Text)
+        Assert.Equal("0129998888", V("SELECT cstTel FROM TCst WHERE cstid=2"))
+    End Sub
+
+    ' Send Log File puts the log files on the support FTP server (the stand-in's folder).
+    <Fact>
+    Public Sub SendLogFilePutsTheLogsOnTheServer()
+        Dim szName As String = "tooltest-" & Guid.NewGuid().ToString("N") & ".log"
+        Dim szLog As String = IO.Path.Combine(clsCommon.GetTmpFolder(), "Log", szName)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(szLog))
+        IO.File.WriteAllText(szLog, "the day's exceptions")
+        Dim lstMsg = Dialog(Of dlgSendLogFile)("SendLogFileToolStripMenuItem", Sub(d) Click(d, "OK_Button"))
+        Assert.Equal("Complete", Assert.Single(lstMsg))
+        Dim szSent = IO.Directory.GetFiles(IO.Path.Combine(_oSvc.Data, "websvc", "ftp"), "*" & szName, IO.SearchOption.AllDirectories)
+        Assert.Equal("the day's exceptions", IO.File.ReadAllText(Assert.Single(szSent)))
     End Sub
 End Class
