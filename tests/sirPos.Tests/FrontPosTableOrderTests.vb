@@ -116,6 +116,27 @@ Public Class FrontPosTableOrderTests
                End Function
     End Function
 
+    ''' <summary>Does job with the branch's module nModule on (the modules are read when the user logs in).</summary>
+    Private Shared Sub WithModule(ByVal nModule As enumModuleType, ByVal job As Action)
+        Dim nSave As Integer = CInt(mdUtil.mdVal(V("SELECT ISNULL(comInt32,0) FROM TCommon WHERE comid=53")))
+        Exec("UPDATE TCommon SET comInt32=" & (nSave Or CInt(nModule)) & " WHERE comid=53")
+        Try
+            job()
+        Finally
+            Exec("UPDATE TCommon SET comInt32=" & nSave & " WHERE comid=53")
+        End Try
+    End Sub
+
+    ''' <summary>Picks customer szName in the customer list.</summary>
+    Private Shared Function Customer(ByVal szName As String) As Func(Of Form, DialogResult?)
+        Return OnWindow(Of cyraDex.dlgCstListSel)(Sub(d)
+                                                      For Each r As DataGridViewRow In d.dgLV.Rows
+                                                          r.Selected = CStr(r.Cells("cstName").Value) = szName
+                                                      Next
+                                                      d.OK_Button.PerformClick()
+                                                  End Sub)
+    End Function
+
     ''' <summary>Pays szPayment in the payment dialog, by the payment type button szType when given (its card number: 4111).</summary>
     Private Shared Function Pay(ByVal szPayment As String, Optional ByVal szType As String = "") As Func(Of Form, DialogResult?)
         Return Function(d)
@@ -131,10 +152,14 @@ Public Class FrontPosTableOrderTests
                End Function
     End Function
 
+    ''' <summary>The windows the test answered, disposed at its end before the screen that owned them.</summary>
+    Private Shared ReadOnly s_lstAnswered As New List(Of Form)
+
     ''' <summary>Answers window type T by fnDo (which presses its buttons) with OK.</summary>
     Private Shared Function OnWindow(Of T As Form)(ByVal fnDo As Action(Of T)) As Func(Of Form, DialogResult?)
         Return Function(d)
                    If Not TypeOf d Is T Then Return Nothing
+                   s_lstAnswered.Add(d)
                    fnDo(CType(d, T))
                    Return DialogResult.OK
                End Function
@@ -668,6 +693,39 @@ Public Class FrontPosTableOrderTests
         Assert.Equal(13.75D, f._decRoundAmount)
         Assert.Equal(0D, CDec(mdUtil.mdVal(V("SELECT odrhdrSvcPercent FROM TOdrHdr WHERE odrhdrOrderNo=N'44' AND ISNULL(odrhdrFinish,0)=0"))))
     End Sub
+
+    <Fact>
+    Public Sub InvoicePaidByAKnockOffFromTheScreen()
+        WithModule(enumModuleType.Invoicing, AddressOf KnockOff)
+    End Sub
+
+    Private Shared Sub KnockOff()
+        Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType) VALUES(4,0,1,N'KOFF',N'KOFF',0)")
+        Dim f = OpenScreen()
+        OpenTable(f, "45")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.DoCash(enumBillType.Invoice), Customer("KOFF"), OnWindow(Of dlgOrder_InvRemark)(Sub(d) d.btOK.PerformClick()))
+        Dim nInv As Integer = CInt(Sales("45").Rows(0)("trnhdrid"))
+        Run(Sub() f.btKnockOff.PerformClick(),
+            OnWindow(Of cyraDex.frmKnockOffList)(Sub(k) Run(Sub() k.btAdd.PerformClick(),
+                OnWindow(Of cyraDex.dlgKnockoffInv)(Sub(d)
+                                                       Run(Sub() d.btCustomer.PerformClick(), Customer("KOFF"))
+                                                       d.txtPayAmt.Text = "3"
+                                                       ' the payment slip: not printed
+                                                       Run(Sub() d.OK_Button.PerformClick(), Function(w) If(ModalAnswerer.IsMessageBox(w), DialogResult.No, CType(Nothing, DialogResult?)))
+                                                   End Sub))))
+        Assert.Equal(3D, CDec(V("SELECT trnknkoffTotalAmt FROM TTrnKnkOff WHERE cstid=4")))
+        Assert.Equal(3D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & nInv)))
+    End Sub
+
+    <Fact>
+    Public Sub DrawerOpenedIsLogged()
+        Dim f = OpenScreen()
+        Dim n As Integer = CInt(V("SELECT COUNT(*) FROM VLog WHERE LogMsg LIKE N'Open drawer%'"))
+        Run(Sub() f.btOpenDrawer.PerformClick())
+        Assert.Equal(n + 1, CInt(V("SELECT COUNT(*) FROM VLog WHERE LogMsg LIKE N'Open drawer%'")))
+    End Sub
 #End Region
 
 #Region "Rules"
@@ -808,6 +866,10 @@ Public Class FrontPosTableOrderTests
         For Each f As frmOrder_Login In Application.OpenForms.OfType(Of frmOrder_Login).ToList()
             f.Close()
         Next
+        For i As Integer = s_lstAnswered.Count - 1 To 0 Step -1
+            s_lstAnswered(i).Dispose()
+        Next
+        s_lstAnswered.Clear()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is frmOrder_Main_1 Then CType(f, frmOrder_Main_1).RunExit()
             If TypeOf f Is frmOrder_Main_1 OrElse TypeOf f Is dlgPopupMain Then f.Dispose()
