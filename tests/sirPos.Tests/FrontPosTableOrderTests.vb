@@ -726,6 +726,35 @@ Public Class FrontPosTableOrderTests
         Run(Sub() f.btOpenDrawer.PerformClick())
         Assert.Equal(n + 1, CInt(V("SELECT COUNT(*) FROM VLog WHERE LogMsg LIKE N'Open drawer%'")))
     End Sub
+
+    <Fact>
+    Public Sub CouponSoldIsIssuedAndOrdered()
+        ' coupons are created at the POS when sold
+        Exec("DELETE FROM TSyncCommon WHERE comid=18")
+        Exec("INSERT INTO TSyncCommon(bchid,comid,comInt32) VALUES(0,18,1)")
+        Exec("INSERT INTO TVchInfo(vchinfoid,bchid,vchinfoActive,vchinfoName,vchinfoPrice,vchinfoValidDay,vchinfoValue) VALUES(1,0,1,N'GIFT 10',9.00,30,10.00)")
+        Try
+            WithModule(enumModuleType.Coupon, AddressOf SellCoupon)
+        Finally
+            Exec("DELETE FROM TSyncCommon WHERE comid=18")
+        End Try
+    End Sub
+
+    Private Shared Sub SellCoupon()
+        Dim f = OpenScreen()
+        OpenTable(f, "46")
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btCoupon", OnWindow(Of dlgCouponCreateAdd)(Sub(d)
+                                                               d.cbCoupon.SelectedIndex = 0
+                                                               d.txtSerialNo.Text = "C001"
+                                                               d.btOK.PerformClick()
+                                                           End Sub))
+        Dim dt = Q("SELECT * FROM TVchTrn WHERE vchtrnSerialNo=N'C001'")
+        Assert.Equal(10D, CDec(dt.Rows(0)("vchtrnValue")))
+        Assert.Equal(Today.AddDays(30), CDate(dt.Rows(0)("vchtrnExpiredDate")).Date)
+        Assert.Equal(9D, f._decRoundAmount)
+        Assert.Equal("GIFT 10 C001", CStr(f._dtOdrDtl.Rows(0)("odrdtlDesp1")))
+    End Sub
 #End Region
 
 #Region "Rules"
