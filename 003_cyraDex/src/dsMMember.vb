@@ -25,6 +25,10 @@ Partial Public Class dsMMember
             Columns.Add("mchtrdminfPoint", GetType(Integer))
             Columns.Add("mchtrdminfActive", GetType(Boolean))
             PrimaryKey = New DataColumn() {Columns("mchtrdminfid")}
+            ' An item added in the grid counts down from -1 until the member service gives it its id.
+            Columns("mchtrdminfid").AutoIncrement = True
+            Columns("mchtrdminfid").AutoIncrementSeed = -1
+            Columns("mchtrdminfid").AutoIncrementStep = -1
         End Sub
     End Class
 

@@ -1,7 +1,8 @@
 // Stands in for the two SOAP 1.1 web services (namespace http://tempuri.org/, as ASMX services answer):
 // the HQ web service (WebSvcHQ.Service1: SQLFillData runs SQL on the merchant's HQ database on the SQL
 // Server stand-in, RestoreDB restores a database uploaded through upload.aspx) and the member web service
-// (MemberWebSvc.Service1: receipts sent by merchants, scanned by members, listed back to the merchant).
+// (MemberWebSvc.Service1: receipts sent by merchants, scanned by members, listed back to the merchant with
+// its members; its redeem items, push messages and activation requests).
 // DataSets and DataTables go out as ASMX sends them: the schema followed by a diffgram.
 using System.Data;
 using System.Data.SqlClient;
@@ -40,6 +41,15 @@ static class Soap
                 case "MMMchtGetMbPtTrnList":
                     var ds = Member.GetMbPtTrnList(Arg("szMchtCode"), Arg("szPhoneNumber"), Arg("refDateFrom"), Arg("refDateTo"));
                     return (200, Respond("MMMchtGetMbPtTrnList", w => WriteData(w, "MMMchtGetMbPtTrnListResult", ds)));
+                case "MMMchtGetMbList":
+                    var mb = Member.GetMbList(Arg("szMchtCode"));
+                    return (200, Respond("MMMchtGetMbList", w => WriteData(w, "MMMchtGetMbListResult", mb)));
+                case "MMRdmInfoGetList":
+                    var rdm = Member.RdmInfoGetList(Arg("szMchtCode"));
+                    return (200, Respond("MMRdmInfoGetList", w => WriteData(w, "MMRdmInfoGetListResult", rdm)));
+                case "MMMchtRdmInfoSet": return (200, Respond("MMMchtRdmInfoSet", w => w.WriteElementString("MMMchtRdmInfoSetResult", Member.RdmInfoSet(Arg("szMchtCode"), Arg("szDataset")))));
+                case "MMMchtSendPushMsg": return (200, Respond("MMMchtSendPushMsg", w => w.WriteElementString("MMMchtSendPushMsgResult", Member.SendPushMsg(Arg("szMchtCode"), Arg("szMultiplePhoneNum"), Arg("szMsg")))));
+                case "MMActivation": return (200, Respond("MMActivation", w => w.WriteElementString("MMActivationResult", Member.Activation(Arg("szCompanyName"), Arg("szMchtCode"), Arg("szHWKey")))));
                 default: return (500, Fault("soap:Client", $"Server did not recognize the value of HTTP Header SOAPAction: {action}."));
             }
         }
@@ -157,8 +167,9 @@ static class Soap
     }
 }
 
-// The member service's data (member.json): receipts sent by merchants, members (phone, nickname) and
-// the point transactions made when a member scans a receipt's code.
+// The member service's data (member.json): receipts sent by merchants, members (phone, nickname),
+// the point transactions made when a member scans a receipt's code, the merchants' redeem items, push
+// messages and activation requests.
 static class Member
 {
     public static string TrnRcp(string mcht, string hw, string key, string data) => Store.Use("member.json", doc =>
@@ -223,6 +234,97 @@ static class Member
         });
         return ds;
     }
+
+    // The members of a merchant: those who scanned its receipts, with their points there and last scan.
+    public static DataSet GetMbList(string mcht)
+    {
+        var ds = new DataSet("NewDataSet");
+        var dt = ds.Tables.Add("Table");
+        dt.Columns.Add("mbinfPhoneNumberDisp", typeof(string));
+        dt.Columns.Add("mbinfNickNameDisp", typeof(string));
+        dt.Columns.Add("mbptPoint", typeof(int));
+        dt.Columns.Add("mbptLastScanDate", typeof(DateTime));
+        Store.Use("member.json", doc =>
+        {
+            foreach (var g in Store.List(doc, "trns").Where(t => (string)t["mcht"] == mcht).GroupBy(t => (string)t["phone"]))
+                dt.Rows.Add(g.Key, (string)doc["members"]?[g.Key] ?? (string)g.Last()["nick"], g.Sum(t => (int)t["point"]), g.Max(t => t["created"].GetValue<DateTime>()));
+            return 0;
+        });
+        return ds;
+    }
+
+    // The redeem items a merchant set (the columns of the back office's dsMMember.TMchtRdmInfo).
+    public static DataSet RdmInfoGetList(string mcht)
+    {
+        var ds = new DataSet("dsMMember");
+        var dt = ds.Tables.Add("TMchtRdmInfo");
+        dt.Columns.Add("mchtrdminfid", typeof(int));
+        dt.Columns.Add("mchtrdminfName", typeof(string));
+        dt.Columns.Add("mchtrdminfDesp", typeof(string));
+        dt.Columns.Add("mchtrdminfPoint", typeof(int));
+        dt.Columns.Add("mchtrdminfActive", typeof(bool));
+        Store.Use("member.json", doc =>
+        {
+            foreach (var r in Store.List(doc, "rdminfo").Where(x => (string)x["mcht"] == mcht))
+                dt.Rows.Add((int)r["id"], (string)r["name"], (string)r["desp"], (int)r["point"], (bool)r["active"]);
+            return 0;
+        });
+        return ds;
+    }
+
+    // The merchant's whole list of redeem items as the back office holds it (DataSet.GetXml): items left
+    // out are taken off, rows without a name skipped, items without an id of this merchant's get a new one.
+    public static string RdmInfoSet(string mcht, string xml) => Store.Use("member.json", doc =>
+    {
+        var list = Store.List(doc, "rdminfo");
+        var mine = list.Where(x => (string)x["mcht"] == mcht).ToList();
+        var kept = new List<JsonObject>();
+        foreach (var row in XElement.Parse(xml).Elements())
+        {
+            string F(string n) => row.Element(n)?.Value ?? "";
+            var name = F("mchtrdminfName").Trim();
+            if (name == "") continue; // a row the grid added and left blank
+            if (!int.TryParse(F("mchtrdminfPoint"), out var point) || point < 0) return $"error|{name}: the points are not a number";
+            long id = long.TryParse(F("mchtrdminfid"), out var i) && mine.Any(x => (long)x["id"] == i) ? i : 0;
+            kept.Add(new JsonObject
+            {
+                ["id"] = id > 0 ? id : Store.NextId(doc, "rdminfo"), ["mcht"] = mcht, ["name"] = name, ["desp"] = F("mchtrdminfDesp"),
+                ["point"] = point, ["active"] = F("mchtrdminfActive").Equals("true", StringComparison.OrdinalIgnoreCase)
+            });
+        }
+        foreach (var x in mine) list.Remove(x);
+        foreach (var x in kept) list.Add(x);
+        return "ok|" + list.Count(x => (string)x["mcht"] == mcht);
+    });
+
+    // A message to the merchant's members of the given phone numbers (comma, semicolon or space
+    // separated; none: all its members), kept for each member to read.
+    public static string SendPushMsg(string mcht, string phones, string msg) => Store.Use("member.json", doc =>
+    {
+        var mine = Store.List(doc, "trns").Where(t => (string)t["mcht"] == mcht).Select(t => (string)t["phone"]).Distinct().ToList();
+        var to = phones.Split(new[] { ',', ';', ' ', '\r', '\n' }, StringSplitOptions.RemoveEmptyEntries).ToList();
+        var unknown = to.Where(p => !mine.Contains(p)).ToList();
+        if (unknown.Count > 0) return "error|Not a member of this merchant: " + string.Join(",", unknown);
+        if (to.Count == 0) to = mine;
+        if (to.Count == 0) return "error|This merchant has no members";
+        var msgs = Store.List(doc, "pushmsgs");
+        foreach (var p in to)
+            msgs.Add(new JsonObject { ["id"] = Store.NextId(doc, "pushmsg"), ["mcht"] = mcht, ["phone"] = p, ["msg"] = msg, ["sent"] = DateTime.Now });
+        return "ok|" + to.Count;
+    });
+
+    // A product activation request of a merchant's machine: kept for the service's staff; the answer
+    // says it was received (it grants nothing).
+    public static string Activation(string company, string mcht, string hw) => Store.Use("member.json", doc =>
+    {
+        if (mcht == "") return "error|No merchant code";
+        var list = Store.List(doc, "activations");
+        var r = list.FirstOrDefault(x => (string)x["mcht"] == mcht && (string)x["hw"] == hw)?.AsObject();
+        if (r == null) list.Add(r = new JsonObject { ["id"] = Store.NextId(doc, "activation"), ["mcht"] = mcht, ["hw"] = hw });
+        r["company"] = company;
+        r["requested"] = DateTime.Now;
+        return $"Activation request {(long)r["id"]} received for {company} ({mcht}).";
+    });
 
     // AES-256-CBC, the key being the SHA-256 of the shared key text; Base64 of IV + cipher text.
     static string Decrypt(string code)

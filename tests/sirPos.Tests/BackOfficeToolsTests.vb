@@ -185,4 +185,75 @@ Public Class BackOfficeToolsTests
         Dim szSent = IO.Directory.GetFiles(IO.Path.Combine(_oSvc.Data, "websvc", "ftp"), "*" & szName, IO.SearchOption.AllDirectories)
         Assert.Equal("the day's exceptions", IO.File.ReadAllText(Assert.Single(szSent)))
     End Sub
+    ''' <summary>
+    ''' Receipt szKey of this shop (TTrnHdr, as the sale saves it) sent to the member service as the upload
+    ''' sends it, and scanned there (once a class) by the member of phone szPhone named szNick.
+    ''' </summary>
+    Private Shared Sub MemberScans(ByVal nTrnhdrid As Integer, ByVal szKey As String, ByVal szPhone As String, ByVal szNick As String)
+        Exec("UPDATE TCompany SET cmpMchtId=N'MTOOL', cmpActComName=N'TOOL SHOP'")
+        If CInt(V("SELECT COUNT(*) FROM TTrnHdr WHERE trnhdrid=" & nTrnhdrid)) > 0 Then Exit Sub
+        Exec($"INSERT INTO TTrnHdr(trnhdrid,bchid,trnhdrRcpStr,trnhdrRoundAmt,trnhdrPointPrice,trnhdrCreateDate,trnhdrMbUniqueKey) VALUES({nTrnhdrid},0,N'R{nTrnhdrid}',12,12,GETDATE(),N'{szKey}')")
+        Dim svc As New MemberWebSvc.Service1 With {.Url = mdGetMemberWebSvcURL("")}
+        svc.MMMchtTrnRcp("1", "MTOOL", "hw", szKey, clsQRCode.GenEncryptCode("MTOOL", "R" & nTrnhdrid, nTrnhdrid, 12D, Now, 0, 12D, 0))
+        Assert.Equal("ok", svc.MMUpdateProfile("1", szPhone, szNick))
+        Assert.Equal("ok|12", svc.MMScanQRCode("1", "phone", szKey, szPhone, "", "", ""))
+    End Sub
+
+    ' The loyalty lists: Member List shows the members who scanned this shop's receipts (from the member
+    ' service), Code Upload List the member codes its receipts carry.
+    <Theory>
+    <InlineData("mnMainLoyeltyMemberList", "frmMbMbList", "mbinfNickNameDisp", "BAKAR")>
+    <InlineData("CodeUploadListToolStripMenuItem", "frmMbUploadCodeList", "Key", "7100000001")>
+    Public Sub LoyaltyListFromTheMenuShowsTheMember(ByVal szItem As String, ByVal szForm As String, ByVal szCol As String, ByVal szValue As String)
+        MemberScans(7101, "7100000001", "60171000001", "BAKAR")
+        Dim f As Form = Menu(Of Form)(szItem)
+        Assert.Equal(szForm, f.GetType().Name)
+        Using m As New ModalAnswerer
+            Click(f, "btGO")
+            Assert.Empty(m.Seen)
+        End Using
+        Assert.Contains(szValue, Grid(f, "dgLV").Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
+    End Sub
+
+    ' Upload Redeem Item keeps the item added on the member service: the dialog opened again lists it.
+    <Fact>
+    Public Sub UploadRedeemItemKeepsTheItem()
+        Dim lstMsg = Dialog(Of dlgMbMcht)("cmsUploadRedeemItem", Sub(d)
+                                                                     Dim dg = Ctl(Of DataGridView)(d, "dgLV")
+                                                                     TypeCell(dg, dg.NewRowIndex, "mchtrdminfName", "FREE COFFEE")
+                                                                     TypeCell(dg, dg.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("mchtrdminfName").Value.ToString() = "FREE COFFEE").Index, "mchtrdminfPoint", "50")
+                                                                     Click(d, "OK_Button")
+                                                                 End Sub)
+        Assert.Empty(lstMsg)
+        Dim lstItem As New List(Of String)
+        Dialog(Of dlgMbMcht)("cmsUploadRedeemItem", Sub(d)
+                                                        lstItem.AddRange(Ctl(Of DataGridView)(d, "dgLV").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).
+                                                                         Select(Function(r) r.Cells("mchtrdminfName").Value.ToString() & "/" & r.Cells("mchtrdminfPoint").Value.ToString()))
+                                                        Click(d, "Cancel_Button")
+                                                    End Sub)
+        Assert.Equal("FREE COFFEE/50", Assert.Single(lstItem))
+    End Sub
+
+    ' Send Msg pushes the message typed to the member of the phone number typed.
+    <Fact>
+    Public Sub SendMsgReachesTheMember()
+        MemberScans(7201, "7200000001", "60172000001", "CHONG")
+        Dim lstMsg = Dialog(Of dlgMbMcht)("mnMainLoyaltySendMsg", Sub(d)
+                                                                      Ctl(Of TextBox)(d, "txtPhone").Text = "60172000001"
+                                                                      Ctl(Of TextBox)(d, "txtMsg").Text = "Double points this weekend"
+                                                                      Click(d, "OK_Button")
+                                                                  End Sub)
+        Assert.Empty(lstMsg)
+        ' The member service keeps it for the member (member.json's pushmsgs).
+        Assert.Matches("""pushmsgs"": \[\s*\{[^}]*""phone"": ""60172000001"",\s*""msg"": ""Double points this weekend""",
+                       IO.File.ReadAllText(IO.Path.Combine(_oSvc.Data, "websvc", "member.json")))
+    End Sub
+
+    ' Activate Product sends this shop's request and shows the member service's answer.
+    <Fact>
+    Public Sub ActivateProductShowsTheAnswer()
+        Exec("UPDATE TCompany SET cmpMchtId=N'MTOOL', cmpActComName=N'TOOL SHOP'")
+        Dim lstMsg = Dialog(Of dlgMbMcht)("mnMainLoyaltyActivateProduct", Sub(d) Click(d, "OK_Button"))
+        Assert.Matches("^Activation request \d+ received for TOOL SHOP \(MTOOL\)\.$", Assert.Single(lstMsg))
+    End Sub
 End Class
