@@ -669,7 +669,9 @@ Public Class FrontPosTableOrderTests
                                                                         End Sub))
         ' (12.50 + 0.50) with 10 % service charge, and 3.00: 17.30
         Assert.Equal(17.3D, f._decRoundAmount)
-        Assert.Equal(0.5D, CDec(Lines("43").Select("odrdtlDesp1='FRIED RICE'")(0)("odrdtlPropAddAmt")))
+        Dim r = Lines("43").Select("odrdtlDesp1='FRIED RICE'")(0)
+        Assert.Equal(0.5D, CDec(r("odrdtlPropAddAmt")))
+        Assert.StartsWith("LESS SPICY", CStr(V("SELECT docName FROM TDocName WHERE docnameid=" & CInt(r("odrdtlDesp2id")))))
     End Sub
 
     <Fact>
