@@ -210,7 +210,7 @@ Public Class FrontPosStartTests
     ''' <summary>The front POS's Main run as "sirPos.exe szArgs" (arguments split at blanks).</summary>
     Private Shared Sub RunMain(ByVal szArgs As String)
         Dim lstOld As String() = Environment.GetCommandLineArgs()
-        Dim lstArgs As String() = {"sirPos.exe"}.Concat(szArgs.Split(" "c)).ToArray()
+        Dim lstArgs As String() = {Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sirPos.exe")}.Concat(szArgs.Split(" "c)).ToArray()
         mono_runtime_set_main_args(lstArgs.Length, lstArgs)
         Try
             lorlaVia.mdMain.Main()
@@ -281,6 +281,43 @@ Public Class FrontPosStartTests
         Assert.Equal("Successful: Admin", ClockMode(False))
         Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=1")))
         Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=2")))
+    End Sub
+
+    <Fact>
+    Public Sub NewDatabaseModeMakesTheDatabaseOfTheStartUpTypeChosen()
+        Using m As New ModalAnswerer
+            m.Answer = Function(d)
+                           Dim dg = TryCast(d, cyraDex.dlgProgramModule)
+                           If dg Is Nothing Then Return If(ModalAnswerer.IsMessageBox(d), DialogResult.OK, DialogResult.Cancel)
+                           dg.BeginInvoke(Sub()
+                                              dg.cbStartupType.SelectedIndex = 4
+                                              dg.OK_Button.PerformClick()
+                                          End Sub)
+                           Return DialogResult.None
+                       End Function
+            RunMain("-dbname:newdbtest -newdb")
+        End Using
+        ' The login refused before the database was there is not kept in the pool.
+        Data.SqlClient.SqlConnection.ClearAllPools()
+        Using db As New clsSQLConn(mdGetMasterSQLConnectString())
+            Assert.Equal(1, CInt(db.ExecuteScalar("SELECT COUNT(*) FROM master.dbo.sysdatabases WHERE name='newdbtest'")))
+        End Using
+        Assert.Equal(CInt(enumStartUpType.POS_RetailBarcode), CInt(V("SELECT comInt32 FROM TCommon WHERE comid=43")))
+    End Sub
+
+    <Fact>
+    Public Sub BackupModeLeavesTheBackupInTheFolderGiven()
+        Dim szDir As String = Path.Combine(Path.GetTempPath(), "sirPosTests-bakmode-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(szDir)
+        ' The back office's backup that it starts takes the machine's database.
+        _oSql.SetMachineSetting("Database", "starttest")
+        Try
+            RunMain("-backup " & szDir & "/")
+        Finally
+            _oSql.SetMachineSetting("Database", "")
+        End Try
+        Assert.Single(Directory.GetFiles(szDir, "*.rbak"))
+        Directory.Delete(szDir, True)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
