@@ -315,16 +315,9 @@ static class Member
 
     // A product activation request of a merchant's machine: kept for the service's staff; the answer
     // says it was received (it grants nothing).
-    public static string Activation(string company, string mcht, string hw) => Store.Use("member.json", doc =>
-    {
-        if (mcht == "") return "error|No merchant code";
-        var list = Store.List(doc, "activations");
-        var r = list.FirstOrDefault(x => (string)x["mcht"] == mcht && (string)x["hw"] == hw)?.AsObject();
-        if (r == null) list.Add(r = new JsonObject { ["id"] = Store.NextId(doc, "activation"), ["mcht"] = mcht, ["hw"] = hw });
-        r["company"] = company;
-        r["requested"] = DateTime.Now;
-        return $"Activation request {(long)r["id"]} received for {company} ({mcht}).";
-    });
+    // Product activation is a licence service: this stand-in refuses every request.
+    public static string Activation(string company, string mcht, string hw) =>
+        mcht == "" ? "error|No merchant code" : $"error|Activation refused for {company} ({mcht}).";
 
     // AES-256-CBC, the key being the SHA-256 of the shared key text; Base64 of IV + cipher text.
     static string Decrypt(string code)

@@ -249,11 +249,18 @@ Public Class BackOfficeToolsTests
                        IO.File.ReadAllText(IO.Path.Combine(_oSvc.Data, "websvc", "member.json")))
     End Sub
 
-    ' Activate Product sends this shop's request and shows the member service's answer.
+    ' Activate Product sends this shop's request and shows the member service's answer (its stand-in,
+    ' a licence service, refuses).
     <Fact>
     Public Sub ActivateProductShowsTheAnswer()
         Exec("UPDATE TCompany SET cmpMchtId=N'MTOOL', cmpActComName=N'TOOL SHOP'")
-        Dim lstMsg = Dialog(Of dlgMbMcht)("mnMainLoyaltyActivateProduct", Sub(d) Click(d, "OK_Button"))
-        Assert.Matches("^Activation request \d+ received for TOOL SHOP \(MTOOL\)\.$", Assert.Single(lstMsg))
+        ' The answer is shown, then shown again as an error, and the dialog stays open.
+        Dim lstMsg = Dialog(Of dlgMbMcht)("mnMainLoyaltyActivateProduct", Sub(d)
+                                                                                  Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(w) DialogResult.OK)
+                                                                                      Click(d, "OK_Button")
+                                                                                  End Using
+                                                                                  Click(d, "Cancel_Button")
+                                                                              End Sub)
+        Assert.Contains(lstMsg, Function(s) s.Contains("error|Activation refused for TOOL SHOP (MTOOL)."))
     End Sub
 End Class
