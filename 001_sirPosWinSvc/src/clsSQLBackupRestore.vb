@@ -690,7 +690,7 @@ SkipError:
 
         PInfoZipJob.UseShellExecute = True
         PInfoZipJob.WorkingDirectory = Path.GetDirectoryName(Process.GetCurrentProcess.MainModule.FileName)
-        PInfoZipJob.FileName = Process.GetCurrentProcess.MainModule.FileName
+        PInfoZipJob.FileName = Application.ExecutablePath
         PInfoZipJob.Arguments = "  -runrestore  "
 
         If szFolder <> "" Then
