@@ -153,7 +153,7 @@ Partial Public Class dlgPopupMain
 
 
                 If (gStartUpType = enumStartUpType.POS_RetailBarcode OrElse gStartUpType = enumStartUpType.POS_RetailNoInventory) Or gStartUpType = enumStartUpType.POS_Eyewear OrElse gStartUpType = enumStartUpType.POS_RetailTouchScreen OrElse gStartUpType = enumStartUpType.POS_RetailTouchScreenNoInventory Then
-                    pButtonList.AddRange(New CButtonLib.CButton() {btHoldBill, btReleaseBill, btCust, btOpenItem, btStoItmFind})
+                    pButtonList.AddRange(New CButtonLib.CButton() {btHoldBill, btReleaseBill, btCust, btOpenItem, btStoItmFind, btReturnItem})
                 ElseIf gStartUpType = enumStartUpType.POS_MSSG Then
                     pButtonList.AddRange(New CButtonLib.CButton() {btPax, btCust, btOpenItem, btTopUpSms})
                 Else

@@ -276,12 +276,13 @@ Public Class dlgVoidNewList
         _dtTrnHdr.Merge(dsTrn.Tables(1))
 
         'excl combo parent
-        Dim dvStoItm As New DataView(_dtStoItm)
+        ' The grid's own view of _dtStoItm is filtered (Mono's grid drops its columns when it is
+        ' bound anew with automatic generation off).
+        Dim dvStoItm As DataView = CType(dgLV.DataSource, DataView)
         ' Combo parents are hidden from the grid but stay in _dtStoItm, so OK, Set All and Clear
         ' All still reach them.
         dvStoItm.RowFilter = "trndtlLineType<>" & enumTrnDtlLineType.LineCmbParent ' 4
 
-        dgLV.DataSource = dvStoItm
         clsLV.LVAutoColumn(dgLV)
 
     End Sub

@@ -559,6 +559,67 @@ Public Class FrontPosRetailTests
         Assert.Equal("1:100.00 2:103.20", String.Join(" ", Q("SELECT chrtrnType, chrtrnAmount FROM TChrTrn ORDER BY chrtrndbid").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)) & ":" & CDec(r(1)).ToString("0.00"))))
     End Sub
 
+    <Fact>
+    Public Sub EndOfDayFromTheOtherMenuRecordsTheDayAndPrintsItsSales()
+        Exec("DELETE FROM TChrTrn")
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+        Scan(f, "B002")
+        Using Answering("5")
+            f.btCash.PerformClick()
+        End Using
+        Dim dtFrom As Date = Now.AddSeconds(-1)
+        Using Answering("", other:=Function(d) If(Other(d, "btFinancial"), Financial(d, "btEOD")))
+            f.btOther.PerformClick()
+        End Using
+        Dim dr As DataRow = Q("SELECT * FROM TChrTrn WHERE chrtrnType=6").Rows(0)
+        Assert.Equal(1, CInt(dr("chrtrnBatch")))
+        Assert.Equal(CInt(V("SELECT trnhdrid FROM TTrnHdr")), CInt(dr("chrtrnLasttrnhdrid")))
+        Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT")
+        Assert.Matches("CASH \(1\)\s+3\.20", szRpt)
+        Assert.Matches("BREAD x1\s+3\.20", szRpt)
+    End Sub
+
+    <Fact>
+    ' Returned from the touch screen's More menu (Return Item).
+    Public Sub ItemReturnedFromItsReceiptIsExchangedAndBackInStock()
+        Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen)
+        For Each sz As String In {"A001", "B002"}
+            f.txtBarcode.Text = sz
+            f.btFormReturn.PerformClick()
+        Next
+        Using Answering("10")
+            f.btCash.PerformClick()
+        End Using
+        Dim drSale As DataRow = Q("SELECT * FROM TTrnHdr").Rows(0)
+        ' The receipt's number keyed in, its APPLE picked to be returned.
+        Using Answering("", szName:=CStr(drSale("trnhdrRcpStr")), other:=Function(d)
+                                                                         Dim c = TryCast(d, dlgVoidNewList)
+                                                                         If c Is Nothing Then Return Nothing
+                                                                         Return Press(c, Sub()
+                                                                                             c._dtStoItm.Select("stoitmid=1")(0)("VoidQty") = 1
+                                                                                             c.OK_Button.PerformClick()
+                                                                                         End Sub)
+                                                                     End Function)
+            f.btMore.PerformClick()
+            Application.OpenForms.OfType(Of dlgPopupMain)().First().btReturnItem.PerformClick()
+        End Using
+        Assert.Equal(-2.5D, f._decRoundAmount)
+        ' Exchanged for a BREAD: the sale pays the difference.
+        f.txtBarcode.Text = "B002"
+        f.btFormReturn.PerformClick()
+        Assert.Equal(0.7D, f._decRoundAmount)
+        Using Answering("1")
+            f.btCash.PerformClick()
+        End Using
+        Dim drNew As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrid<>" & CInt(drSale("trnhdrid"))).Rows(0)
+        Assert.Equal(0.7D, CDec(drNew("trnhdrRoundAmt")))
+        Dim drRfn As DataRow = Q("SELECT * FROM TTrnDtl WHERE stoitmid=1 AND trnhdrid=" & CInt(drNew("trnhdrid"))).Rows(0)
+        Assert.Equal(-1.0, CDbl(drRfn("trndtlQty")))
+        Assert.Equal(CInt(drSale("trnhdrid")), CInt(drRfn("trndtlRfnHdrId")))
+        ' The APPLE sold and returned leaves the stock as it was.
+        Assert.Equal(0.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=1")))
+    End Sub
+
     ''' <summary>Answers the cashier's Financial menu: its button szButton.</summary>
     Private Shared Function Financial(ByVal d As Form, ByVal szButton As String) As DialogResult?
         Dim c = TryCast(d, dlgRetailFinancial)
