@@ -579,8 +579,8 @@ Public Class FrontPosRetailTests
         Assert.Matches("BREAD x1\s+3\.20", szRpt)
     End Sub
 
-    <Fact>
     ' Returned from the touch screen's More menu (Return Item).
+    <Fact>
     Public Sub ItemReturnedFromItsReceiptIsExchangedAndBackInStock()
         Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen)
         For Each sz As String In {"A001", "B002"}
