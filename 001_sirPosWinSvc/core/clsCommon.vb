@@ -522,14 +522,20 @@ Public Class clsCommon
     ''' bDayShift whole days that start at the branch's day start.
     ''' </summary>
     Public Shared Function SQLGetDayShiftedTime(ByVal dtFrom As Date, ByVal dtTo As Date, ByVal bTime As Boolean, ByVal bDayShift As Boolean) As String
-        Dim d1 As Date = If(bTime, dtFrom, dtFrom.Date)
-        Dim d2 As Date = If(bTime, dtTo, dtTo.Date.AddDays(1).AddSeconds(-1))
+        Dim d1, d2 As Date
+        DayShiftedRange(dtFrom, dtTo, bTime, bDayShift, d1, d2)
+        Return " BETWEEN " & mdSQLDateTime(d1, True) & " AND " & mdSQLDateTime(d2, True) & " "
+    End Function
+
+    ''' <summary>The first and last moment of the range that SQLGetDayShiftedTime gives.</summary>
+    Private Shared Sub DayShiftedRange(ByVal dtFrom As Date, ByVal dtTo As Date, ByVal bTime As Boolean, ByVal bDayShift As Boolean, ByRef d1 As Date, ByRef d2 As Date)
+        d1 = If(bTime, dtFrom, dtFrom.Date)
+        d2 = If(bTime, dtTo, dtTo.Date.AddDays(1).AddSeconds(-1))
         If bDayShift Then
             d1 = GetDayShiftedTime(dtFrom, True)
             d2 = GetDayShiftedTime(dtTo, False)
         End If
-        Return " BETWEEN " & mdSQLDateTime(d1, True) & " AND " & mdSQLDateTime(d2, True) & " "
-    End Function
+    End Sub
 
     ''' <summary>
     ''' SQL of the stock of each item over a period (the Stock Transaction Enquiry): the quantity
@@ -539,11 +545,11 @@ Public Class clsCommon
     ''' nKtnid (above 0) keeps one department, szCond adds a condition on the items.
     ''' </summary>
     Public Shared Function SQLStoreTransList(ByVal dtFrom As Date, ByVal dtTo As Date, ByVal nView As Integer, ByVal nKtnid As Integer, ByVal nBchid As Integer, ByVal bSummary As Boolean, ByVal szCond As String, ByVal bDayShift As Boolean) As String
-        Dim szBetween As String = SQLGetDayShiftedTime(dtFrom, dtTo, True, bDayShift)
-        Dim szPeriod As String = " t.StoTransCreateDate" & szBetween
-        Dim nAnd As Integer = szBetween.LastIndexOf(" AND ")
-        Dim szFrom As String = szBetween.Substring(szBetween.IndexOf("BETWEEN ") + 8, nAnd - szBetween.IndexOf("BETWEEN ") - 8)
-        Dim szTo As String = szBetween.Substring(nAnd + 5)
+        Dim d1, d2 As Date
+        DayShiftedRange(dtFrom, dtTo, True, bDayShift, d1, d2)
+        Dim szFrom As String = mdSQLDateTime(d1, True)
+        Dim szTo As String = mdSQLDateTime(d2, True)
+        Dim szPeriod As String = " t.StoTransCreateDate BETWEEN " & szFrom & " AND " & szTo & " "
         Dim Sum = Function(szWhat As String, szWhere As String) "ISNULL((SELECT SUM(" & szWhat & ") FROM TStoTrans t WHERE t.stoitmid=s.stoitmid AND t.bchid=s.bchid AND " & szWhere & "),0)"
         Dim Types = Function(a() As enumStoTransType) szPeriod & " AND t.StoTransType IN (" & String.Join(",", a.Select(Function(x) CInt(x))) & ")"
         Dim sb As New StringBuilder
