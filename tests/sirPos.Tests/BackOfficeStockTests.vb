@@ -76,6 +76,16 @@ Public Class BackOfficeStockTests
         Return Later(b.FindForm(), AddressOf b.PerformClick)
     End Function
 
+    ' The item picker's answer: the first item its search for szItem finds.
+    Private Shared Function ItemFound(ByVal szItem As String) As Func(Of dlgItmListSel, DialogResult)
+        Return Function(d)
+                   d.txtSearch.Text = szItem
+                   d.btSch.PerformClick()
+                   d.dgLV.Rows(0).Selected = True
+                   Return Press(d.OK_Button)
+               End Function
+    End Function
+
     ' Does what a user does in a modal window, from its message loop.
     Private Shared Function Later(ByVal f As Form, ByVal steps As Action) As DialogResult
         f.BeginInvoke(New Action(Sub()
@@ -229,12 +239,7 @@ Public Class BackOfficeStockTests
     ' quantity and unit cost.
     Private Shared Sub Receive(ByVal fList As frmStoPurchaseInOutTransaction, ByVal btNew As Button, ByVal nSpr As Integer, ByVal szItem As String, ByVal szQty As String, ByVal szCost As String)
         Using u As New User
-            u.On(Of dlgItmListSel)(Function(d)
-                                       d.txtSearch.Text = szItem
-                                       d.btSch.PerformClick()
-                                       d.dgLV.Rows(0).Selected = True
-                                       Return Press(d.OK_Button)
-                                   End Function)
+            u.On(Of dlgItmListSel)(ItemFound(szItem))
             u.On(Of dlgGdRcvInfo)(Function(d) Later(d, Sub()
                                                            d.sluSpr.EditValue = nSpr
                                                            d.txtInvNo.Text = "INV-" & szItem & "-" & szQty
@@ -330,12 +335,7 @@ Public Class BackOfficeStockTests
         Dim id = NewStockItem("SALT", "DRY", 8, 1D)
         Dim fList = Menu(Of frmStoAdjustList)(Main.MnMainStockControlStockAdjustment)
         Using u As New User
-            u.On(Of dlgItmListSel)(Function(d)
-                                       d.txtSearch.Text = "SALT"
-                                       d.btSch.PerformClick()
-                                       d.dgLV.Rows(0).Selected = True
-                                       Return Press(d.OK_Button)
-                                   End Function)
+            u.On(Of dlgItmListSel)(ItemFound("SALT"))
             u.On(Of dlgStoAdjInfo)(Function(d) Later(d, Sub()
                                                             d.txtRefNo.Text = "COUNT"
                                                             d.btAddItem.PerformClick()
@@ -361,12 +361,7 @@ Public Class BackOfficeStockTests
         Dim id = NewStockItem("OIL", "WET", 10, 7D)
         Dim fList = Menu(Of frmStoIssList)(Main.MnMainStockControlBranchesStockTransaction)
         Using u As New User
-            u.On(Of dlgItmListSel)(Function(d)
-                                       d.txtSearch.Text = "OIL"
-                                       d.btSch.PerformClick()
-                                       d.dgLV.Rows(0).Selected = True
-                                       Return Press(d.OK_Button)
-                                   End Function)
+            u.On(Of dlgItmListSel)(ItemFound("OIL"))
             u.On(Of dlgStoBchStockTrans)(Function(d) Later(d, Sub()
                                                                   d.cbBch.SelectedValue = 2
                                                                   d.btAddItem.PerformClick()
@@ -479,12 +474,7 @@ Public Class BackOfficeStockTests
 
         Dim fPur = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
         Using u As New User
-            u.On(Of dlgItmListSel)(Function(d)
-                                       d.txtSearch.Text = "BEER"
-                                       d.btSch.PerformClick()
-                                       d.dgLV.Rows(0).Selected = True
-                                       Return Press(d.OK_Button)
-                                   End Function)
+            u.On(Of dlgItmListSel)(ItemFound("BEER"))
             u.On(Of dlgUomSelect)(Function(d)
                                       Pick(d.gvList, "unitName", "CTN")
                                       Return Press(d.OK_Button)
@@ -713,12 +703,7 @@ Public Class BackOfficeStockTests
                                        d.dgLV.Rows(0).Selected = True
                                        Return Press(d.OK_Button)
                                    End Function)
-            u.On(Of dlgItmListSel)(Function(d)
-                                       d.txtSearch.Text = "WHISKY"
-                                       d.btSch.PerformClick()
-                                       d.dgLV.Rows(0).Selected = True
-                                       Return Press(d.OK_Button)
-                                   End Function)
+            u.On(Of dlgItmListSel)(ItemFound("WHISKY"))
             u.On(Of dlgStoDepositInfo)(Function(d) Later(d, Sub()
                                                                 d.btSelCst.PerformClick()
                                                                 d.btAddItem.PerformClick()
@@ -788,12 +773,7 @@ Public Class BackOfficeStockTests
         NewStockItem("TUNA", "CAN", 0, 0D)
         Dim fList = Menu(Of frmStoBranchesPurchaseInOut)(Main.MnMainStockControlBranchesPurchaseInOut)
         Using u As New User
-            u.On(Of dlgItmListSel)(Function(d)
-                                       d.txtSearch.Text = "TUNA"
-                                       d.btSch.PerformClick()
-                                       d.dgLV.Rows(0).Selected = True
-                                       Return Press(d.OK_Button)
-                                   End Function)
+            u.On(Of dlgItmListSel)(ItemFound("TUNA"))
             u.On(Of dlgGdRcvInfo)(Function(d) Later(d, Sub()
                                                            d.sluBch.EditValue = 2
                                                            d.sluSpr.EditValue = nSpr
