@@ -8,10 +8,12 @@ Public Class BackOfficeToolsTests
     Inherits BackOfficeJobTests
     Implements IClassFixture(Of ServicesFixture)
 
+    Private ReadOnly _oSql As SqlServerFixture
     Private ReadOnly _oSvc As ServicesFixture
 
     Public Sub New(ByVal oSql As SqlServerFixture, ByVal oSvc As ServicesFixture)
         MyBase.New(oSql, "tooltest")
+        _oSql = oSql
         _oSvc = oSvc
         oSvc.Start(oSql)
         ' The stock screens are for a shop with inventory (Program Control's package).
@@ -171,6 +173,96 @@ Public Class BackOfficeToolsTests
         Click(f, "btRun")
         Assert.Equal("Command(s) completed successfully.", Ctl(Of Label)(f, "lbMsg").Text)
         Assert.Equal("0129998888", V("SELECT cstTel FROM TCst WHERE cstid=2"))
+    End Sub
+
+    ' Mono's runtime keeps the arguments that Environment.GetCommandLineArgs (and so Application.StartupPath) gives.
+    <Runtime.InteropServices.DllImport("__Internal")>
+    Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPArray, ArraySubType:=Runtime.InteropServices.UnmanagedType.LPStr)> ByVal argv As String()) As Integer
+    End Function
+
+    ' Patch Transaction GST Code backs the database up, then gives the sales lines of the code chosen
+    ' the new code.
+    <Fact>
+    Public Sub PatchGstCodeBacksUpAndPatchesTheLines()
+        Exec("INSERT INTO TGSTAcc(gstaccid,bchid,gstaccCode,gstaccIsPurchaseCode,gstaccPercent) VALUES(21,0,N'ES',0,0), (22,0,N'ZRL',0,0)")
+        Dim nId As Integer = PosSale("RGST01", 1, 2, 1)
+        Exec("UPDATE TTrnDtl SET trndtlGSTCode=N'ES' WHERE trnhdrid=" & nId)
+        ' The backup is of the machine's database (as installed), into the work folder.
+        _oSql.SetMachineSetting("Database", "tooltest")
+        Dim szDir As String = clsCommon.GetWorkFolder()
+        Dim aszBefore = If(IO.Directory.Exists(szDir), IO.Directory.GetFiles(szDir, "mPos_*.rbak"), {})
+        ' The backup runs the back office's exe beside the running one (-runbackup): the program's
+        ' arguments are those of the back office started from its folder.
+        Dim lstOld As String() = Environment.GetCommandLineArgs()
+        mono_runtime_set_main_args(1, {IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sirPosBack.exe")})
+        Dim lstMsg As List(Of String)
+        Try
+            lstMsg = Dialog(Of dlgPatchGSTCode)("PatchTransactionGSTCodeToolStripMenuItem", Sub(d) Click(d, "OK_Button"))
+        Finally
+            mono_runtime_set_main_args(lstOld.Length, lstOld)
+        End Try
+        Assert.Equal("Patch Complete", Assert.Single(lstMsg))
+        Assert.Equal("ZRL", V("SELECT trndtlGSTCode FROM TTrnDtl WHERE trnhdrid=" & nId))
+        Assert.Single(IO.Directory.GetFiles(szDir, "mPos_*.rbak").Except(aszBefore))
+    End Sub
+
+    ' Branch Check Data writes this branch's rows of the tables to sync (TSyncCtrl) to the HQ database
+    ' and deletes there those gone here; Sync Member Only does so for the customer tables alone.
+    <Theory>
+    <InlineData("BranchCheckDataToolStripMenuItem", "TStoItmAcc", "TCst")>
+    <InlineData("SyncMemberOnlyToolStripMenuItem", "TCst", "TStoItmAcc")>
+    Public Sub SyncWritesTheBranchRowsToHq(ByVal szItem As String, ByVal szSynced As String, ByVal szLeft As String)
+        If CInt(V("SELECT COUNT(*) FROM master.dbo.sysdatabases WHERE name='toolhq'")) = 0 Then
+            _oSql.CreateDatabase("toolhq")
+            gszDBName = "tooltest"
+        End If
+        _oSql.SetMachineSetting("CloudServer", "127.0.0.1," & _oSql.Port)
+        _oSql.SetMachineSetting("CloudDatabase", "toolhq")
+        _oSql.SetMachineSetting("CloudSaPassword", "sa")
+        Exec("DELETE FROM TSyncCtrl INSERT INTO TSyncCtrl(syncTblName,syncUniqueCol,syncType,bchid) VALUES(N'TCst',N'cstid',1,0), (N'TStoItmAcc',N'stoitmid',0,0)")
+        ' HQ still holds a row of this branch that is gone here.
+        Exec("DELETE FROM toolhq..TCst DELETE FROM toolhq..TStoItmAcc " &
+             "INSERT INTO toolhq..TCst(cstid,bchid,cstName) VALUES(99,0,N'GONE') INSERT INTO toolhq..TStoItmAcc(stoitmid,bchid,stoitmName) VALUES(99,0,N'GONE')")
+        Dim szCol As String = If(szSynced = "TCst", "cstName", "stoitmName")
+        Dim lstMsg = Dialog(Of dlgDBDataSync)(szItem, Sub(d)
+                                                          Dim bt = Ctl(Of Button)(d, "btSync")
+                                                          ' The check runs when the dialog opens; Sync then writes.
+                                                          For Each bClick In {False, True}
+                                                              Dim dtEnd = Now.AddSeconds(30)
+                                                              Do Until bt.Enabled OrElse Now > dtEnd
+                                                                  Application.DoEvents()
+                                                                  Threading.Thread.Sleep(20)
+                                                              Loop
+                                                              If bClick Then Click(d, "btSync")
+                                                          Next
+                                                      End Sub)
+        Assert.Empty(lstMsg)
+        Dim names = Function(szDB As String) String.Join(",", Q($"SELECT {szCol} FROM {szDB}{szSynced} WHERE bchid=0 ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+        Assert.Equal(names(""), names("toolhq.."))
+        ' The other table is left as it was.
+        Assert.Equal(1, CInt(V($"SELECT COUNT(*) FROM toolhq..{szLeft}")))
+    End Sub
+
+    ' Stock Commission Level saves the level added and then the change made to it.
+    <Fact>
+    Public Sub StockCommissionLevelIsAddedAndEdited()
+        Dim f = Menu(Of frmStoCommLvlList)("MnMainStockControlStockCommLvl")
+        Click(f, "btAdd")
+        Dim h As Integer = f.gvList.FocusedRowHandle
+        f.gvList.SetRowCellValue(h, "stocommlvlName", "GOLD")
+        f.gvList.SetRowCellValue(h, "stocommlvlLevel1", 5)
+        Using m As New ModalAnswerer
+            Click(f, "btSave")
+            Assert.Empty(m.Seen)
+        End Using
+        FocusRow(f, "stocommlvlName", "GOLD")
+        f.gvList.SetRowCellValue(f.gvList.GetSelectedRows()(0), "stocommlvlLevel2", 3)
+        Using m As New ModalAnswerer
+            Click(f, "btSave")
+            Assert.Empty(m.Seen)
+        End Using
+        Assert.Equal("GOLD 5 3 0 True", String.Join(" ", Q("SELECT stocommlvlName, stocommlvlLevel1, stocommlvlLevel2, stocommlvlLevel3, stocommlvlActive FROM TStoCommLvl").Rows.Cast(Of DataRow).Single().ItemArray))
+        Assert.Equal(1, Grid(f).Rows.Count)
     End Sub
 
     ' Send Log File puts the log files on the support FTP server (the stand-in's folder).
