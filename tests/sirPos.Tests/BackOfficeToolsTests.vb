@@ -247,16 +247,15 @@ Public Class BackOfficeToolsTests
     <Fact>
     Public Sub StockCommissionLevelIsAddedAndEdited()
         Dim f = Menu(Of frmStoCommLvlList)("MnMainStockControlStockCommLvl")
+        Dim dg = Ctl(Of DataGridView)(f.gcList, "Dgv")
         Click(f, "btAdd")
-        Dim h As Integer = f.gvList.FocusedRowHandle
-        f.gvList.SetRowCellValue(h, "stocommlvlName", "GOLD")
-        f.gvList.SetRowCellValue(h, "stocommlvlLevel1", 5)
+        TypeCell(dg, dg.CurrentRow.Index, "stocommlvlName", "GOLD")
+        TypeCell(dg, dg.CurrentRow.Index, "stocommlvlLevel1", "5")
         Using m As New ModalAnswerer
             Click(f, "btSave")
             Assert.Empty(m.Seen)
         End Using
-        FocusRow(f, "stocommlvlName", "GOLD")
-        f.gvList.SetRowCellValue(f.gvList.GetSelectedRows()(0), "stocommlvlLevel2", 3)
+        TypeCell(dg, dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("stocommlvlName").Value) = "GOLD").Index, "stocommlvlLevel2", "3")
         Using m As New ModalAnswerer
             Click(f, "btSave")
             Assert.Empty(m.Seen)
