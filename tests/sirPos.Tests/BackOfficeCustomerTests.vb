@@ -444,4 +444,37 @@ Public Class BackOfficeCustomerTests
             gnBchid = nBchid
         End Try
     End Sub
+
+    ''' <summary>Clicks an item of the back office's main window's menu as a user would.</summary>
+    Private Shared Sub MenuClick(ByVal szItem As String)
+        If Not TypeOf fMain Is frmMain Then
+            fMain = New frmMain
+            fMain.Show()
+        End If
+        Ctl(Of ToolStripMenuItem)(fMain, szItem).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ' Member > Point > Redeem Check List: the company's cash receipts of the period, less those of the
+    ' cards that the CSV file's AC-No. column names.
+    <Fact>
+    Public Sub RedeemCheckListLeavesOutTheFilesCards()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstCardNum,cstCmpRegNo,cstActive,cstType) VALUES(50,0,0,N'PAM',N'PAM',N'RC-50',N'DEDM',1,0),(51,0,0,N'QUIN',N'QUIN',N'RC-51',N'DEDM',1,0)")
+        PosSale("RC-PAM", 1, 50, 1)
+        PosSale("RC-QUIN", 1, 51, 1)
+        Dim szCsv = TempFile(".csv")
+        File.WriteAllText(szCsv, "No.,AC-No.,Name" & vbLf & "1,RC-50,PAM" & vbLf & "2,RC-50,PAM" & vbLf)
+        MenuClick("RedeemCheckListToolStripMenuItem")
+        Dim f = fMain.MdiChildren.OfType(Of frmCustPoint_RedeemCheckList).Single()
+        Using WhenShown(AddressOf IsFileDialog, Function(d) AnswerFile(d, szCsv))
+            Click(f, "btBrowse")
+        End Using
+        Using m As New ModalAnswerer
+            Click(f, "btSch")
+            Assert.Empty(m.Seen)
+        End Using
+        Dim aszRcp = Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r("trnhdrRcpStr").ToString()).ToList()
+        Assert.Contains("RC-QUIN", aszRcp)
+        Assert.DoesNotContain("RC-PAM", aszRcp)
+    End Sub
 End Class
