@@ -477,7 +477,7 @@ Public Class clsCustPoint_C2B
             If bStatus Then
                 If TypeOf dt(0)(0) Is Integer AndAlso mdVal(dt(0)(0)) > 0 Then
                     bRes = True
-                    Exit Function
+                    Return bRes
                 Else
                     ' When the batch returns a rejection message, that text becomes the error
                     ' shown to the caller.

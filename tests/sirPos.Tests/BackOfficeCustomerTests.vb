@@ -16,6 +16,10 @@ Public Class BackOfficeCustomerTests
         MyBase.New(oSql, "custtest")
         _oSql = oSql
         oSvc.Start(oSql)
+        If Not TypeOf fMain Is frmMain Then
+            fMain = New frmMain
+            fMain.Show()
+        End If
     End Sub
 
     ' A customer is added, changed and taken off in Customer Info (its details panel and list).
@@ -447,10 +451,6 @@ Public Class BackOfficeCustomerTests
 
     ''' <summary>Clicks an item of the back office's main window's menu as a user would.</summary>
     Private Shared Sub MenuClick(ByVal szItem As String)
-        If Not TypeOf fMain Is frmMain Then
-            fMain = New frmMain
-            fMain.Show()
-        End If
         Ctl(Of ToolStripMenuItem)(fMain, szItem).PerformClick()
         Application.DoEvents()
     End Sub
@@ -476,5 +476,109 @@ Public Class BackOfficeCustomerTests
         Dim aszRcp = Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r("trnhdrRcpStr").ToString()).ToList()
         Assert.Contains("RC-QUIN", aszRcp)
         Assert.DoesNotContain("RC-PAM", aszRcp)
+    End Sub
+
+    ' Member > Member Point > Point Transfer: at head office, points go from the pool account (the
+    ' member with the pool's telephone number) to the member picked.
+    <Fact>
+    Public Sub PointTransferMovesPointsFromThePool()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstTel,cstActive,cstType) VALUES(52,9999,0,N'POOL',N'POOL',N'0100000000',1,0),(53,9999,0,N'RITA',N'RITA',N'0175',1,0)")
+        Dim nBchid As Integer = gnBchid
+        Try
+            gnBchid = 9999
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               If Not TypeOf w Is dlgCustPoint_ArenaPointTransfer Then Return DialogResult.Cancel
+                               Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "RITA"))
+                                   Click(w, "btSelCust")
+                               End Using
+                               Ctl(Of Object)(w, "txtAdjPoint").Text = "25"
+                               Ctl(Of TextBox)(w, "txtRemarks").Text = "GIFT"
+                               Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.OK)
+                                   Click(w, "OK_Button")
+                               End Using
+                               Return DialogResult.Cancel
+                           End Function
+                MenuClick("MnCustPointTransfer")
+            End Using
+        Finally
+            gnBchid = nBchid
+        End Try
+        Dim dt = Q("SELECT cstid,cstpointDebit,cstpointCredit,cstpointRemarks FROM TCstPoint WHERE bchid=9999 AND cstid IN (52,53) ORDER BY cstid")
+        Assert.Equal(2, dt.Rows.Count)
+        Assert.Equal({25D, "0175 RITA"}, {CDec(dt.Rows(0)("cstpointCredit")), dt.Rows(0)("cstpointRemarks")})
+        Assert.Equal({25D, "GIFT"}, {CDec(dt.Rows(1)("cstpointDebit")), dt.Rows(1)("cstpointRemarks")})
+    End Sub
+
+    ' C2B > Investor Bonus: IB Generate Bonus shares a percent of a branch's sales among its investors
+    ' by their shares; IB Adjustment then takes from one investor's bonus.
+    <Fact>
+    Public Sub InvestorBonusIsSharedAndAdjusted()
+        Exec("INSERT INTO TBchInfo(bchinfoid,bchid,bchinfoActive,bchinfoCode,bchinfoName) VALUES(2,0,1,N'B2',N'BRANCH 2') " &
+             "INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(54,0,0,N'SAM',N'SAM',1,0),(55,0,0,N'TINA',N'TINA',1,0),(54,2,0,N'SAM',N'SAM',1,0),(55,2,0,N'TINA',N'TINA',1,0) " &
+             "INSERT INTO TIbInfo(ibinfoid,bchid,cstid,ibinfoCreateDate,ibinfoLot,ibinfoShare) VALUES(54,2,54,GETDATE(),N'LOT-S',N'1'),(55,2,55,GETDATE(),N'LOT-T',N'3')")
+        Dim nId = PosSale("IB-1", 1, 2, 4)
+        Exec("UPDATE TTrnHdr SET bchid=2 WHERE trnhdrid=" & nId & " UPDATE TTrnDtl SET bchid=2 WHERE trnhdrid=" & nId)
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           If Not TypeOf w Is dlgC2B_IbGenBonus Then Return DialogResult.Cancel
+                           Ctl(Of Object)(w, "sluBch").EditValue = 2
+                           Ctl(Of DateTimePicker)(w, "dpFrom").Value = Today
+                           Ctl(Of DateTimePicker)(w, "dpTo").Value = Today
+                           Ctl(Of TextBox)(w, "txtPercent").Text = "10"
+                           Click(w, "btCalc")
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.Yes)
+                               Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.OK)
+                                   Click(w, "OK_Button")
+                               End Using
+                           End Using
+                           Return w.DialogResult
+                       End Function
+            MenuClick("IBGenerateBonusToolStripMenuItem")
+        End Using
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           If Not TypeOf w Is dlgC2B_IBAdjustment Then Return DialogResult.Cancel
+                           Ctl(Of Object)(w, "sluBch").EditValue = 2
+                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "TINA"))
+                               Click(w, "btSelCust")
+                           End Using
+                           Ctl(Of TextBox)(w, "txtAdjAmt").Text = "-0.65"
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            MenuClick("IBAdjustmentToolStripMenuItem")
+        End Using
+        Dim dt = Q("SELECT cstid,SUM(ibtrnDebit)-SUM(ibtrnCredit) AS Bal FROM TIbTrn WHERE bchid=2 GROUP BY cstid ORDER BY cstid")
+        Assert.Equal({54, 55}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("cstid"))).ToArray())
+        Assert.Equal({0.55D, 1D}, dt.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("Bal"))).ToArray())
+    End Sub
+
+    ' Post Chat > Send Message sends nothing while its message is blank (the full send is 199 test
+    ' messages 3 s apart); the message box says so and the dialog stays open.
+    <Fact>
+    Public Sub PostChatSendsNothingWithoutAMessage()
+        Dim bMsg As Boolean = False, bOpen As Boolean = False
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           If Not TypeOf w Is dlgPostChatSend Then Return DialogResult.Cancel
+                           Ctl(Of TextBox)(w, "txtChatAccToken").Text = "ACC-PC"
+                           Ctl(Of TextBox)(w, "txtSenderToken").Text = "SND-PC"
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d)
+                                                                                    bMsg = True
+                                                                                    Return DialogResult.OK
+                                                                                End Function)
+                               Click(w, "OK_Button")
+                           End Using
+                           bOpen = w.Visible
+                           Return DialogResult.Cancel
+                       End Function
+            MenuClick("SendToolStripMenuItem")
+        End Using
+        Assert.True(bMsg)
+        Assert.True(bOpen)
+        Using wc As New Net.WebClient
+            Assert.Equal("[]", wc.DownloadString(mdRegistry.mdRegGetLocalMachineString("PostchatURL", "") & "?accountToken=ACC-PC"))
+        End Using
     End Sub
 End Class
