@@ -16,6 +16,7 @@ Public Class BackOfficeCustomerTests
         MyBase.New(oSql, "custtest")
         _oSql = oSql
         oSvc.Start(oSql)
+        ' The back office's main window, whose menu opens the member, C2B and Post Chat jobs.
         If Not TypeOf fMain Is frmMain Then
             fMain = New frmMain
             fMain.Show()
@@ -555,7 +556,7 @@ Public Class BackOfficeCustomerTests
     End Sub
 
     ' Post Chat > Send Message sends nothing while its message is blank (the full send is 199 test
-    ' messages 3 s apart); the message box says so and the dialog stays open.
+    ' messages 3 s apart): a message box comes up and the dialog stays open.
     <Fact>
     Public Sub PostChatSendsNothingWithoutAMessage()
         Dim bMsg As Boolean = False, bOpen As Boolean = False
