@@ -1,19 +1,21 @@
 Imports cyraDex
 Imports System.Data.SqlClient
+Imports Newtonsoft.Json.Linq
 
 ' The back office's main window as a logged-in user meets it: the menu items open their screens, the
 ' user's rights enable the menu, and the Administration screens save what the user types.
 <Collection("SQL Server")>
 Public Class BackOfficeMenuTests
-    Implements IDisposable
+    Implements IClassFixture(Of ServicesFixture), IDisposable
 
     Private Shared s_bCreated As Boolean
     Private ReadOnly _oSql As SqlServerFixture
     Private _fMain As frmMain
 
-    Public Sub New(ByVal oSql As SqlServerFixture)
+    Public Sub New(ByVal oSql As SqlServerFixture, ByVal oSvc As ServicesFixture)
         _oSql = oSql
         oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
+        oSvc.Start(oSql)
         gszDBName = "bomenu"
         If Not s_bCreated Then
             oSql.CreateDatabase("bomenu")
@@ -468,6 +470,97 @@ Public Class BackOfficeMenuTests
                                                                      End Function)
         Assert.Equal("Bangsar", CStr(Scalar("SELECT bchinfoName FROM TBchInfo WHERE bchinfoid=0")))
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TTblGrp WHERE tblgrpName=N'Terrace' AND bchid=0")))
+    End Sub
+
+    ' The e-order cloud's database (gatethis, an outside server: here a database of the SQL stand-in
+    ' with the merchant's orders put in) feeds both order listings; the schedule edit moves an order
+    ' there and Mark Delete deletes it at the e-order service.
+    <Fact>
+    Public Sub EOrderListingsShowTheMerchantsOrdersAndTheScheduleEditMovesOne()
+        _oSql.SetMachineSetting("EOrderSQLServer", "127.0.0.1," & _oSql.Port)
+        _oSql.SetMachineSetting("CloudSaPassword", "sa")
+        gszEOderMchtCode = "EO01"
+        Dim dtSchd As Date = Today.AddHours(1)
+        ' The customer's order as the e-order service took it: its id is the order's id in gatethis.
+        Dim nId As Long = EOrderApi("Order/PlaceOrder", New JObject From {{"ListOfTrnHdr", New JArray(New JObject From {{"ma", "EO-1"}})}})("lf")
+        Query("CREATE DATABASE gatethis; SELECT 1")
+        Dim szGate As String = New SqlConnectionStringBuilder(mdGetSQLConnectString()) With {.InitialCatalog = "gatethis"}.ConnectionString
+        Using cn As New SqlConnection(szGate)
+            cn.Open()
+            For Each szSQL As String In {"CREATE TABLE TOdrTrnHdr(odrtrnhdrid int, odrmchhdrCode nvarchar(50), odrtrnhdrRcpStr nvarchar(50), odrtrnhdrSchdDate datetime, odrtrnhdrSchdType int, " &
+                    "odrtrnhdrCreateDate datetime, odrtrnhdrEndDate datetime, odrtrnhdrDeleteDate datetime, odrtrnhdrPymAmt money, odrtrnhdrDvType int, paymentCompleteDate datetime); " &
+                    "CREATE TABLE TOdrTrnDtl(dtlhdrid int, odrtrndtlIndex int, odrtrndtlDesp1 nvarchar(50), odrtrndtlQty float)",
+                    "EXEC sp_executesql N'CREATE VIEW VOdrTrnHdrMapPym AS SELECT * FROM TOdrTrnHdr'",
+                    "EXEC sp_executesql N'CREATE VIEW VOdrTrnFull AS SELECT h.*, d.odrtrndtlIndex, d.odrtrndtlDesp1, d.odrtrndtlQty FROM TOdrTrnHdr h JOIN TOdrTrnDtl d ON d.dtlhdrid=h.odrtrnhdrid'",
+                    "INSERT INTO TOdrTrnHdr VALUES(@id,N'EO01',N'EO-1',@schd,1,GETDATE(),NULL,NULL,0,0,NULL), (2,N'EO01',N'EO-2',@schd,1,GETDATE(),NULL,GETDATE(),0,0,NULL), " &
+                    "(3,N'EO02',N'EO-3',@schd,1,GETDATE(),NULL,NULL,0,0,NULL); INSERT INTO TOdrTrnDtl VALUES(@id,1,N'NASI LEMAK',2), (2,1,N'ROTI',1), (3,1,N'TEH',1)"}
+                Using cmd As New SqlCommand(szSQL, cn)
+                    cmd.Parameters.AddWithValue("@schd", dtSchd)
+                    cmd.Parameters.AddWithValue("@id", nId)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        Dim f As frmMain = Login("8888")
+        f.PreOrderListingToolStripMenuItem.PerformClick()
+        Dim fPre As frmEOrder_OrderListing = f.MdiChildren.OfType(Of frmEOrder_OrderListing).Single()
+        fPre.btSch.PerformClick()
+        Assert.Equal({"EO-1 NASI LEMAK 2"}, CType(fPre.gcList.DataSource, DataTable).AsEnumerable().Select(Function(r) $"{r("odrtrnhdrRcpStr")} {r("odrtrndtlDesp1")} {r("odrtrndtlQty")}"))
+
+        f.OrderSummaryListingToolStripMenuItem.PerformClick()
+        Dim fSum As frmEOrder_SummaryListing = f.MdiChildren.OfType(Of frmEOrder_SummaryListing).Single()
+        fSum.btSch.PerformClick()
+        Dim dt As DataTable = CType(fSum.gcList.DataSource, DataTable)
+        Assert.Equal({"EO-1"}, dt.AsEnumerable().Select(Function(r) CStr(r("odrtrnhdrRcpStr"))))
+        Assert.True(fSum.btChgSchd.Enabled)
+        Press(fSum.btChgSchd, Function(dlg)
+                                  Dim d As dlgEOrder_ScheduleEdit = TryCast(dlg, dlgEOrder_ScheduleEdit)
+                                  If d Is Nothing Then Return False
+                                  d.dpNewSchd.EditValue = dtSchd.AddDays(1).AddSeconds(30)
+                                  d.OK_Button.PerformClick()
+                                  Return True
+                              End Function)
+        Assert.Equal(dtSchd.AddDays(1), CDate(dt.Rows(0)("odrtrnhdrSchdDate")))
+        Using cn As New SqlConnection(szGate)
+            Using cmd As New SqlCommand("SELECT odrtrnhdrSchdDate FROM TOdrTrnHdr WHERE odrtrnhdrid=" & nId, cn)
+                cn.Open()
+                Assert.Equal(dtSchd.AddDays(1), CDate(cmd.ExecuteScalar()))
+            End Using
+        End Using
+
+        Press(fSum.btMarkDelete, Function(m) False)
+        Assert.NotEqual(JTokenType.Null, EOrderApi("Order/GetOrderList", New JObject From {{"lf", nId}})("ListOfTrnHdr")(0)("DeleteDate").Type)
+        Assert.Equal(0, fSum.gvList.DataRowCount)
+    End Sub
+
+    ''' <summary>A call to the e-order service (its stand-in) for the merchant, as clsApiSvc makes it.</summary>
+    Private Shared Function EOrderApi(ByVal szOp As String, ByVal body As JObject) As JObject
+        body("av") = "5000"
+        body("f") = 40000
+        body("kp") = gszEOderMchtCode
+        Return JObject.Parse(lorlaVia.clsApiSvc.GetJsonResponse(mdGetEOrderURL() & "/api/" & szOp, body).ToString())
+    End Function
+
+    ' The web menu's categories and items are put in a new order, saved at the e-order service and
+    ' come back in it.
+    <Theory>
+    <InlineData("MnEOrderSortingCat", 0)>
+    <InlineData("MnEOrderSortingItem", 1)>
+    Public Sub EOrderSortingSavesTheNewOrder(ByVal szItem As String, ByVal nType As Integer)
+        gszEOderMchtCode = "EO-SORT"
+        EOrderApi("Order/ImportItem", New JObject From {{"gm", nType}, {"ListOfItem", New JArray(New JObject From {{"kt", ""}, {"lu", "1"}, {"nm", "FIRST"}},
+                                                                                                New JObject From {{"kt", ""}, {"lu", "2"}, {"nm", "SECOND"}})}})
+        Dim f As frmMain = Login("8888")
+        Dim item As ToolStripMenuItem = CType(GetType(frmMain).GetProperty(szItem, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem)
+        item.PerformClick()
+        Dim fSort As frmEOrder_Sorting = f.MdiChildren.OfType(Of frmEOrder_Sorting).Single()
+        fSort.gvList.FocusedRowHandle = 1
+        fSort.btTop.PerformClick()
+        Press(fSort.btSave, Function(m) False)
+        fSort.Close()
+        item.PerformClick()
+        fSort = f.MdiChildren.OfType(Of frmEOrder_Sorting).Single()
+        Assert.Equal({"SECOND", "FIRST"}, CType(fSort.gcList.DataSource, DataTable).AsEnumerable().Select(Function(r) CStr(r("nm"))))
     End Sub
 
 End Class
