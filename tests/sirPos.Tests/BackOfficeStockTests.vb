@@ -940,6 +940,64 @@ Public Class BackOfficeStockTests
         Assert.Equal(3, Text.RegularExpressions.Regex.Matches(Printout(dtFrom, "dsPrintBarcode"), "(?m)^\s*\d\u2026?\s+LA").Count)
     End Sub
 
+    ' Under the eyewear start-up type Generate Stock Lens makes a copy of a lens item for each power
+    ' (sphere x cylinder, in steps of 25) at the lens's cost, and its Delete takes them away again.
+    <Fact>
+    Public Sub GenerateLensMakesAnItemOfEachPowerAndDeletesThem()
+        Dim id = NewStockItem("CLEAR LENS", "LENS", 0, 20D)
+        V("UPDATE TStoItmAcc SET stoitmCode=N'CL' WHERE stoitmid=" & id & " SELECT 1")
+        gStartUpType = enumStartUpType.POS_Eyewear
+        Dim fill = Function(btn As Func(Of dlgAxisStoLenGen, Button)) Function(d As dlgAxisStoLenGen) Later(d, Sub()
+                                                                                                                 d.sluStoitm.EditValue = id
+                                                                                                                 d.txtSPHPFrom.Text = "0"
+                                                                                                                 d.txtSPHPTo.Text = "50"
+                                                                                                                 d.txtCYLPFrom.Text = "0"
+                                                                                                                 d.txtCYLPTo.Text = "25"
+                                                                                                                 d.btGenerate.PerformClick()
+                                                                                                                 btn(d).PerformClick()
+                                                                                                             End Sub)
+        Using u As New User
+            u.On(Of dlgAxisStoLenGen)(fill(Function(d) d.OK_Button))
+            Main.MnMainStockControlAxisGenerateLens.PerformClick()
+            Assert.Equal({"Successful Save"}, u.Msgs)
+        End Using
+        Dim dt = Q("SELECT a.stoitmCode, a.stoitmName, m.stoitmMvAvg FROM TStoItmAcc a JOIN TStoItmMvg m ON m.stoitmid=a.stoitmid WHERE a.stoitmCode LIKE 'CL-%' ORDER BY a.stoitmCode")
+        Assert.Equal({"CL-0000-000", "CL-0000-025", "CL-0025-000", "CL-0025-025", "CL-0050-000", "CL-0050-025"}, dt.AsEnumerable().Select(Function(r) CStr(r(0))))
+        Assert.Equal("CLEAR LENS -0050 -025", dt.Rows(5)(1))
+        Assert.All(dt.AsEnumerable(), Sub(r) Assert.Equal(20D, CDec(r(2))))
+        Using u As New User
+            u.On(Of dlgAxisStoLenGen)(fill(Function(d) d.btDelete))
+            Main.MnMainStockControlAxisGenerateLens.PerformClick()
+            Assert.Equal({"Are you sure to delete records? ", "Successful Delete"}, u.Msgs)
+        End Using
+        Assert.Equal(0, V("SELECT COUNT(*) FROM TStoItmAcc WHERE stoitmCode LIKE 'CL-%'"))
+    End Sub
+
+    ' Stock Lens Balance lists each power of a lens in the sphere range with its stock.
+    <Fact>
+    Public Sub StockLensBalanceListsThePowersInRangeWithTheirStock()
+        V("INSERT INTO TStoItmAcc(stoitmid,bchid,stoitmCode,stoitmName,stoitmActive) VALUES(9001,0,N'BL-0025-050',N'BLUE LENS -0025 -050',1), " &
+          "(9002,0,N'BL-0050-000',N'BLUE LENS -0050 -000',1), (9003,0,N'BL-0100-000',N'BLUE LENS -0100 -000',1) " &
+          "INSERT INTO TStoTrans(StoTransid,bchid,stoitmid,StoTransQty) SELECT ISNULL(MAX(StoTransid),0)+1,0,9001,4 FROM TStoTrans SELECT 1")
+        Dim dt As DataTable = Nothing
+        Using u As New User
+            u.On(Of dlgStoLensBal)(Function(d) Later(d, Sub()
+                                                            d.sluStoitm.EditValue = "BL"
+                                                            d.txtSPHPFrom.Text = "0"
+                                                            d.txtSPHPTo.Text = "50"
+                                                            d.btReportPrint.PerformClick()
+                                                            Dim fPreview = Application.OpenForms.Cast(Of Form).First(Function(w) w.GetType().Name = "ReportPreviewForm")
+                                                            s_lstWindows.Add(fPreview)
+                                                            dt = AllControls(fPreview).OfType(Of DataGridView).Select(Function(g) CType(g.DataSource, DataTable)).First(Function(t) t.TableName = "ItemTransactionList")
+                                                            fPreview.Close()
+                                                            d.Cancel_Button.PerformClick()
+                                                        End Sub))
+            Main.StockLensBalanceReportToolStripMenuItem.PerformClick()
+            Assert.Empty(u.Msgs)
+        End Using
+        Assert.Equal({"BL-0025-050 0025 050 4", "BL-0050-000 0050 000 0"}, dt.AsEnumerable().Select(Function(r) $"{r("stoitmCode")} {r("stoitmCodeX")} {r("stoitmCodeY")} {r("BL")}"))
+    End Sub
+
     ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
     ' entered from code, so the row goes to the grid's table as the grid would put it there).
     Private Shared Sub NewGridRow(ByVal g As DataGridView, ParamArray ByVal aNameValue() As Object)
