@@ -109,6 +109,7 @@ Public Class BackOfficeMenuTests
     Public Sub Dispose() Implements IDisposable.Dispose
         If _fMain IsNot Nothing Then _fMain.Close()
         fMain = Nothing
+        gszEOderMchtCode = ""
     End Sub
 
     <Fact>

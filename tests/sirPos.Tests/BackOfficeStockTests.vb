@@ -973,6 +973,27 @@ Public Class BackOfficeStockTests
         Assert.Equal(0, V("SELECT COUNT(*) FROM TStoItmAcc WHERE stoitmCode LIKE 'CL-%'"))
     End Sub
 
+    ' Outside the eyewear start-up type the same menu item generates a matrix of the item (sizes x
+    ' colours) at its cost.
+    <Fact>
+    Public Sub GenerateStockMakesAnItemOfEachSizeAndColour()
+        Dim id = NewStockItem("TEE", "SHIRTS", 0, 8D)
+        V("UPDATE TStoItmAcc SET stoitmCode=N'TEE' WHERE stoitmid=" & id & " SELECT 1")
+        Using u As New User
+            u.On(Of dlgMatrixGen)(Function(d) Later(d, Sub()
+                                                           d.sluStoitm.EditValue = id
+                                                           d.txtValueX.Text = "S, M"
+                                                           d.txtValueY.Text = "RED"
+                                                           d.btGenerate.PerformClick()
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            Main.MnMainStockControlAxisGenerateLens.PerformClick()
+            Assert.Equal({"2 item(s) generated."}, u.Msgs)
+        End Using
+        Dim dt = Q("SELECT a.stoitmCode, a.stoitmName, m.stoitmMvAvg FROM TStoItmAcc a JOIN TStoItmMvg m ON m.stoitmid=a.stoitmid WHERE a.stoitmCode LIKE 'TEE-%' ORDER BY a.stoitmCode")
+        Assert.Equal({"TEE-M-RED TEE M RED 8", "TEE-S-RED TEE S RED 8"}, dt.AsEnumerable().Select(Function(r) $"{r(0)} {r(1)} {CDec(r(2)):0.##}"))
+    End Sub
+
     ' Stock Lens Balance lists each power of a lens in the sphere range with its stock.
     <Fact>
     Public Sub StockLensBalanceListsThePowersInRangeWithTheirStock()
