@@ -307,7 +307,7 @@ Public Class clsCustPoint_C2B
                 nAvailPoint = 0
                 If bContinue = False Then
                     bRes = True
-                    Exit Function
+                    Return bRes
                 End If
             End If
             ' A voided sale that was partly paid by redeem also writes a type 4 row for the
@@ -345,7 +345,7 @@ Public Class clsCustPoint_C2B
                             ' The receipt remark is written only after the batch commits.
                             UpdateBalanceOnTransRemarks(nTrnhdrid, nAvailPoint)
                             bRes = True
-                            Exit Function
+                            Return bRes
                         Else
                             bRollBack = True
                         End If
@@ -362,7 +362,7 @@ Public Class clsCustPoint_C2B
                             nCstpymid = dt(0)(0)
                             UpdateBalanceOnTransRemarks(nTrnhdrid, nAvailPoint)
                             bRes = True
-                            Exit Function
+                            Return bRes
                         Else
                             bRollBack = True
                         End If
