@@ -757,6 +757,43 @@ Public Class FrontPosTableOrderTests
         Assert.Equal(9D, f._decRoundAmount)
         Assert.Equal("GIFT 10 C001", CStr(f._dtOdrDtl.Rows(0)("odrdtlDesp1")))
     End Sub
+
+    <Fact>
+    Public Sub StockDepositLeftByTheMemberAndReleasedFromTheList()
+        WithModule(enumModuleType.StockDeposit, AddressOf StockDeposit)
+    End Sub
+
+    Private Shared Sub StockDeposit()
+        ' the stock deposit keeps its own customers
+        Exec("INSERT INTO TCstStoDpst(bchid,cstid,cstActive,cstName,cstDispName,cstType) VALUES(0,7,1,N'BOB',N'BOB',0)")
+        Dim f = OpenScreen()
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btNewStoDpst", OnWindow(Of cyraDex.dlgStoDepositInfo)(Sub(d)
+                                                                          Run(Sub() d.btSelCst.PerformClick(), Customer("BOB"))
+                                                                          Run(Sub() d.btAddItem.PerformClick(), OnWindow(Of cyraDex.dlgItmListSel)(Sub(s)
+                                                                                                                                                      s.txtSearch.Text = "MINERAL"
+                                                                                                                                                      s.btSch.PerformClick()
+                                                                                                                                                      s.dgLV.Rows(0).Selected = True
+                                                                                                                                                      s.OK_Button.PerformClick()
+                                                                                                                                                  End Sub))
+                                                                          d.dgLV.Rows(0).Cells("stodpstdtlQty").Value = 2D
+                                                                          d.txtTblNo.Text = "23"
+                                                                          Run(Sub() d.OK_Button.PerformClick())
+                                                                      End Sub))
+        Dim dtHdr = Q("SELECT * FROM TStoDpstHdr WHERE stodpsthdrCstid=7")
+        Assert.Equal(1, dtHdr.Rows.Count)
+        Assert.Equal("23", CStr(dtHdr.Rows(0)("stodpsthdrRcvTblNo")))
+        Assert.Equal(2D, CDec(V("SELECT SUM(stodpsttrnIn) FROM TStoDpstTrn WHERE cstid=7 AND stoitmid=1")))
+        ' the member takes the bottles back: the deposit opened from the list is released
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btStoDpstList", OnWindow(Of cyraDex.frmStoDpstList)(Sub(l)
+                                                                        l.btSch.PerformClick()
+                                                                        l.gvList.SelectRow(0)
+                                                                        Run(Sub() l.btView.PerformClick(), OnWindow(Of cyraDex.dlgStoDepositInfo)(Sub(d) Run(Sub() d.btRelease.PerformClick())))
+                                                                    End Sub))
+        Assert.NotEqual(DBNull.Value, V("SELECT stodpsthdrDateRelease FROM TStoDpstHdr WHERE stodpsthdrCstid=7"))
+        Assert.Equal(2D, CDec(V("SELECT SUM(stodpsttrnOut) FROM TStoDpstTrn WHERE cstid=7 AND stoitmid=1")))
+    End Sub
 #End Region
 
 #Region "Rules"
