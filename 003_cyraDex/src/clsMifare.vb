@@ -1,7 +1,9 @@
 ''' <summary>
 ''' The Mifare (NFC) card reader that the stored-value and table-tag screens poll (the reader the
-''' machine setting DebitMifare names). Plain wrapper: no card reader driver is on this machine, so
-''' the reader never has a card: Connect answers "Error: No Card" and the screens keep waiting.
+''' machine setting DebitMifare names). Stand-in reader (no card reader driver is on this machine):
+''' the reader is the file DebitMifare names, which holds the serial number of the card on it; a card
+''' is tagged by writing its serial there. With no such file, or an empty one, there is no card:
+''' Connect answers "Error: No Card" and the screens keep waiting.
 ''' </summary>
 Public Class clsMifare
 
@@ -11,7 +13,9 @@ Public Class clsMifare
     ''' </summary>
     Public Function Connect(ByVal szReader As String, ByRef szSerial As String) As String
         szSerial = ""
-        Return "Error: No Card"
+        If IO.File.Exists(szReader) Then szSerial = IO.File.ReadAllText(szReader).Trim
+        If szSerial = "" Then Return "Error: No Card"
+        Return ""
     End Function
 
     Public Sub Disconnect()

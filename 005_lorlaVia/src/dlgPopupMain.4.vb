@@ -318,12 +318,19 @@ Partial Public Class dlgPopupMain
         DoDebitCard(dlgRcvCashDebit.enumFormType.CheckBalance)
     End Sub
 
-    ''' <summary>The prepaid (top-up) card: replace a card, top it up or show its balance.</summary>
+    ''' <summary>The prepaid (top-up) card: replace a card (the card tagged becomes the order's customer's), top it up or show its balance.</summary>
     Private Sub DoDebitCard(ByVal nType As dlgRcvCashDebit.enumFormType)
         Dim f As Form = BeginJob()
         Dim dlg As New dlgRcvCashDebit
         dlg._formType = nType
-        dlg.ShowDialog(f)
+        dlg._nCstid = OrderCstid()
+        If nType = dlgRcvCashDebit.enumFormType.CardReplacement AndAlso dlg._nCstid <= 1 Then
+            dlgMsgBox.ShowMsg(f, mdTools.mdGetLangString("Global", "PleaseInputCustomer", ""), MsgBoxStyle.OkOnly)
+            Exit Sub
+        End If
+        If dlg.ShowDialog(f) = DialogResult.OK AndAlso nType = dlgRcvCashDebit.enumFormType.CheckBalance Then
+            dlgMsgBox.ShowMsg(f, clsMain.GetCustomerName(dlg._nCstid) & " : " & dlg._decBalanceAmt.ToString(gszCurrencyFormat), MsgBoxStyle.OkOnly)
+        End If
     End Sub
 
     ''' <summary>SMS top-up of the order's customer's deposit balance.</summary>

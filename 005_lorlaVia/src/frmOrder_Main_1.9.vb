@@ -716,10 +716,14 @@ Partial Public Class frmOrder_Main_1
         dlg.ShowDialog(Me)
     End Sub
 
-    ''' <summary>A new or replacement prepaid card.</summary>
+    ''' <summary>A new or replacement prepaid card for the order's customer (asked for when the order has none).</summary>
     Private Sub btReplaceCard_ClickButtonArea(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles btReplaceCard.ClickButtonArea
+        If Not IsOrderOpen() Then Exit Sub
+        If CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))) <= 1 Then DoCust()
+        If CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))) <= 1 Then Exit Sub
         Dim dlg As New dlgRcvCashDebit
         dlg._formType = dlgRcvCashDebit.enumFormType.CardReplacement
+        dlg._nCstid = CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid")))
         dlg.ShowDialog(Me)
     End Sub
 

@@ -794,6 +794,32 @@ Public Class FrontPosTableOrderTests
         Assert.NotEqual(DBNull.Value, V("SELECT stodpsthdrDateRelease FROM TStoDpstHdr WHERE stodpsthdrCstid=7"))
         Assert.Equal(2D, CDec(V("SELECT SUM(stodpsttrnOut) FROM TStoDpstTrn WHERE cstid=7 AND stoitmid=1")))
     End Sub
+
+    <Fact>
+    Public Sub LostCardReplacedForTheMemberOnTheOrder()
+        ' the card reader, with the new card on it; the card was another customer's
+        Dim szReader As String = Path.GetTempFileName()
+        File.WriteAllText(szReader, "04A1B2C3")
+        _oSql.SetMachineSetting("DebitMifare", szReader)
+        Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstRfidSerial) VALUES(5,0,1,N'OLD',N'OLD',0,N'04A1B2C3')")
+        Try
+            WithModule(enumModuleType.TopUpCard, AddressOf ReplaceCard)
+        Finally
+            _oSql.SetMachineSetting("DebitMifare", "")
+            File.Delete(szReader)
+        End Try
+    End Sub
+
+    Private Shared Sub ReplaceCard()
+        Dim f = OpenScreen()
+        OpenTable(f, "24")
+        Run(Sub() f.btCstList.PerformClick(), Customer("ALI"))
+        Run(Sub() f.btMore.PerformClick())
+        ' the dialog waits for the card and closes when it has read it
+        Popup("btCardReplace", Function(d) If(TypeOf d Is cyraDex.dlgRcvCashDebit, DialogResult.None, CType(Nothing, DialogResult?)))
+        Assert.Equal("04A1B2C3", CStr(V("SELECT cstRfidSerial FROM TCst WHERE cstid=2")))
+        Assert.Equal("", CStr(V("SELECT cstRfidSerial FROM TCst WHERE cstid=5")))
+    End Sub
 #End Region
 
 #Region "Rules"
