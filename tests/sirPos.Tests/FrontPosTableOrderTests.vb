@@ -820,6 +820,33 @@ Public Class FrontPosTableOrderTests
         Assert.Equal("04A1B2C3", CStr(V("SELECT cstRfidSerial FROM TCst WHERE cstid=2")))
         Assert.Equal("", CStr(V("SELECT cstRfidSerial FROM TCst WHERE cstid=5")))
     End Sub
+
+    <Fact>
+    Public Sub EOrderTakenFromTheEOrderListAndPaid()
+        ' the branch takes e-orders; two came in for one pick-up and wait under its number
+        Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T')")
+        Try
+            glUsrName = "Admin"
+            Dim fE = NewOrder("#101")
+            fE._dtOdrHdr.Rows(0)("odrhdrEodrRefid") = "101,102"
+            AddLine(fE, "ICED TEA", 1, 3D, 0D, False, False)
+            Dim szErr As String = ""
+            Assert.True(clsDBExec.SendSaveOrder(fE._dtOdrHdr, fE._dtOdrDtl, fE._dtOdrDtlRowVer, "Order", glUsrName, szErr, New List(Of Integer), enumReceiptPaperType.UseDefault, "", "", False, False, ""), szErr)
+            fE.Dispose()
+            Dim f = OpenScreen()
+            Assert.True(clsApiSvc.PendingOrderStatus())
+            Run(Sub() f.btMore.PerformClick())
+            Popup("btEOderList", Table("#101"))
+            Assert.Equal("#101", f.lbTableNo.Text)
+            Assert.Equal(3D, f._decRoundAmount)
+            Run(Sub() f.btCash.PerformClick(), Pay("3"))
+            Assert.Equal(1, Sales("#101").Rows.Count)
+            Assert.False(clsApiSvc.PendingOrderStatus())
+        Finally
+            Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0")
+            gszEOderMchtCode = ""
+        End Try
+    End Sub
 #End Region
 
 #Region "Rules"
