@@ -1,7 +1,7 @@
 // Stands in for the outside services that the programs reach over the network, all on this machine:
 // one HTTP listener (on one or more ports) for the HQ web service and the member web service (SOAP,
 // told apart by the operation), the e-order HTTP API, the cloud upload page, Postchat, the Fiuu QR
-// gateway and the SMS hub; an SMTP server that keeps each mail it receives; an FTP server that keeps
+// gateway, the SMS hub and the C2B pay service; an SMTP server that keeps each mail it receives; an FTP server that keeps
 // each file it is sent. What they answer comes from what they were sent, kept in the data folder.
 // Usage: [OPENSSL_CONF=tls1.cnf] websvc [--http 8081,8082,8083,8092] [--smtp 2525] [--ftp 2121] [--data folder]
 //               [--sql "Data Source=127.0.0.1,14330;User ID=sa;Password=x"] [--hqdb "{db}_{mcht}"] [--qrkey key]
@@ -85,6 +85,8 @@ static class Program
                 if (File.Exists(file)) Reply(ctx, 200, "application/octet-stream", File.ReadAllBytes(file));
                 else Reply(ctx, 404, "text/plain", "not found");
             }
+            else if (path.StartsWith("/c2b/api/", StringComparison.OrdinalIgnoreCase))
+                Reply(ctx, 200, "application/json", C2B.Handle(path.Substring(9), Encoding.UTF8.GetString(body)));
             else if (path.StartsWith("/api/", StringComparison.OrdinalIgnoreCase))
                 Reply(ctx, 200, "application/json", EOrder.Handle(path.Substring(5), req.ContentType, body, BaseUrl(req)));
             else Reply(ctx, 404, "text/plain", "not found");

@@ -847,6 +847,49 @@ Public Class FrontPosTableOrderTests
             gszEOderMchtCode = ""
         End Try
     End Sub
+
+    <Fact>
+    Public Sub MemberPointsPayTheBillOnceTheMemberApprovesOnThePhone()
+        ' the company's members redeem points through the member app's pay service (a point pays 0.01)
+        Exec("UPDATE TCompany SET cmpMchtId=N'arena' UPDATE TSyncCommon SET comMoney=0.01 WHERE comid=6")
+        Exec("INSERT INTO TPymType(pymtypeid,bchid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeOpenDrw,pymtypeIsSystemCtrl,pymtypeAllowMultipym,pymtypeShowCardName) VALUES(9,0,N'Redeem',9,1,0,0,0,0)")
+        Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstCardNum,cstTel) VALUES(6,0,1,N'VIC',N'VIC',0,N'V006',N'012-345 6789')")
+        Using oSvc As New ServicesFixture
+            oSvc.Start(_oSql)
+            Dim szApi As String = "http://127.0.0.1:" & oSvc.HttpPort & "/c2b/api"
+            _oSql.SetMachineSetting("C2BApiUrl", szApi)
+            Try
+                Dim f = OpenScreen()
+                OpenTable(f, "25")
+                Tap(f, "FOOD")
+                Tap(f, "ICED TEA")
+                Run(Sub() f.btCstList.PerformClick(), Customer("VIC"))
+                Run(Sub() f.btCashOpt.PerformClick())
+                Dim lstBefore = Printouts()
+                ' the member approves the request on the phone; the payment goes on when the POS sees it
+                Popup("btPointRedeem", Function(d)
+                                           If Not TypeOf d Is dlgC2B_IBPay Then Return Nothing
+                                           Using wc As New Net.WebClient
+                                               For i As Integer = 1 To 50
+                                                   If wc.UploadString(szApi & "/IBPay/Reply", "{""PhoneNo"":""60123456789"",""Approve"":true}").Contains("approved") Then Exit For
+                                                   ' (the dialog's worker sends the request through the dialog's thread)
+                                                   Application.DoEvents()
+                                                   Threading.Thread.Sleep(100)
+                                               Next
+                                           End Using
+                                           Return DialogResult.None
+                                       End Function)
+                Dim dtHdr = Sales("25")
+                Assert.Equal(9, CInt(dtHdr.Rows(0)("trnhdrPymType")))
+                Assert.Equal(3D, CDec(dtHdr.Rows(0)("trnhdrPymRecvAmt")))
+                Assert.Matches("Redeem +3\.00", Printed(lstBefore, "Customer: VIC"))
+                Assert.Matches("""Points"": 300,[^}]*""Status"": ""approved""", File.ReadAllText(Path.Combine(oSvc.Data, "websvc", "c2b.json")))
+            Finally
+                Exec("UPDATE TCompany SET cmpMchtId=N''")
+                gszSyncMchtCode = ""
+            End Try
+        End Using
+    End Sub
 #End Region
 
 #Region "Rules"
