@@ -757,6 +757,139 @@ Public Class FrontPosTableOrderTests
         Assert.Equal(9D, f._decRoundAmount)
         Assert.Equal("GIFT 10 C001", CStr(f._dtOdrDtl.Rows(0)("odrdtlDesp1")))
     End Sub
+
+    <Fact>
+    Public Sub StockDepositLeftByTheMemberAndReleasedFromTheList()
+        WithModule(enumModuleType.StockDeposit, AddressOf StockDeposit)
+    End Sub
+
+    Private Shared Sub StockDeposit()
+        ' the stock deposit keeps its own customers
+        Exec("INSERT INTO TCstStoDpst(bchid,cstid,cstActive,cstName,cstDispName,cstType) VALUES(0,7,1,N'BOB',N'BOB',0)")
+        Dim f = OpenScreen()
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btNewStoDpst", OnWindow(Of cyraDex.dlgStoDepositInfo)(Sub(d)
+                                                                          Run(Sub() d.btSelCst.PerformClick(), Customer("BOB"))
+                                                                          Run(Sub() d.btAddItem.PerformClick(), OnWindow(Of cyraDex.dlgItmListSel)(Sub(s)
+                                                                                                                                                      s.txtSearch.Text = "MINERAL"
+                                                                                                                                                      s.btSch.PerformClick()
+                                                                                                                                                      s.dgLV.Rows(0).Selected = True
+                                                                                                                                                      s.OK_Button.PerformClick()
+                                                                                                                                                  End Sub))
+                                                                          d.dgLV.Rows(0).Cells("stodpstdtlQty").Value = 2D
+                                                                          d.txtTblNo.Text = "23"
+                                                                          Run(Sub() d.OK_Button.PerformClick())
+                                                                      End Sub))
+        Dim dtHdr = Q("SELECT * FROM TStoDpstHdr WHERE stodpsthdrCstid=7")
+        Assert.Equal(1, dtHdr.Rows.Count)
+        Assert.Equal("23", CStr(dtHdr.Rows(0)("stodpsthdrRcvTblNo")))
+        Assert.Equal(2D, CDec(V("SELECT SUM(stodpsttrnIn) FROM TStoDpstTrn WHERE cstid=7 AND stoitmid=1")))
+        ' the member takes the bottles back: the deposit opened from the list is released
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btStoDpstList", OnWindow(Of cyraDex.frmStoDpstList)(Sub(l)
+                                                                        l.btSch.PerformClick()
+                                                                        l.gvList.SelectRow(0)
+                                                                        Run(Sub() l.btView.PerformClick(), OnWindow(Of cyraDex.dlgStoDepositInfo)(Sub(d) Run(Sub() d.btRelease.PerformClick())))
+                                                                    End Sub))
+        Assert.NotEqual(DBNull.Value, V("SELECT stodpsthdrDateRelease FROM TStoDpstHdr WHERE stodpsthdrCstid=7"))
+        Assert.Equal(2D, CDec(V("SELECT SUM(stodpsttrnOut) FROM TStoDpstTrn WHERE cstid=7 AND stoitmid=1")))
+    End Sub
+
+    <Fact>
+    Public Sub LostCardReplacedForTheMemberOnTheOrder()
+        ' the card reader, with the new card on it; the card was another customer's
+        Dim szReader As String = Path.GetTempFileName()
+        File.WriteAllText(szReader, "04A1B2C3")
+        _oSql.SetMachineSetting("DebitMifare", szReader)
+        Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstRfidSerial) VALUES(5,0,1,N'OLD',N'OLD',0,N'04A1B2C3')")
+        Try
+            WithModule(enumModuleType.TopUpCard, AddressOf ReplaceCard)
+        Finally
+            _oSql.SetMachineSetting("DebitMifare", "")
+            File.Delete(szReader)
+        End Try
+    End Sub
+
+    Private Shared Sub ReplaceCard()
+        Dim f = OpenScreen()
+        OpenTable(f, "24")
+        Run(Sub() f.btCstList.PerformClick(), Customer("ALI"))
+        Run(Sub() f.btMore.PerformClick())
+        ' the dialog waits for the card and closes when it has read it
+        Popup("btCardReplace", Function(d) If(TypeOf d Is cyraDex.dlgRcvCashDebit, DialogResult.None, CType(Nothing, DialogResult?)))
+        Assert.Equal("04A1B2C3", CStr(V("SELECT cstRfidSerial FROM TCst WHERE cstid=2")))
+        Assert.Equal("", CStr(V("SELECT cstRfidSerial FROM TCst WHERE cstid=5")))
+    End Sub
+
+    <Fact>
+    Public Sub EOrderTakenFromTheEOrderListAndPaid()
+        ' the branch takes e-orders; two came in for one pick-up and wait under its number
+        Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T')")
+        Try
+            glUsrName = "Admin"
+            Dim fE = NewOrder("#101")
+            fE._dtOdrHdr.Rows(0)("odrhdrEodrRefid") = "101,102"
+            AddLine(fE, "ICED TEA", 1, 3D, 0D, False, False)
+            Dim szErr As String = ""
+            Assert.True(clsDBExec.SendSaveOrder(fE._dtOdrHdr, fE._dtOdrDtl, fE._dtOdrDtlRowVer, "Order", glUsrName, szErr, New List(Of Integer), enumReceiptPaperType.UseDefault, "", "", False, False, ""), szErr)
+            fE.Dispose()
+            Dim f = OpenScreen()
+            Assert.True(clsApiSvc.PendingOrderStatus())
+            Run(Sub() f.btMore.PerformClick())
+            Popup("btEOderList", Table("#101"))
+            Assert.Equal("#101", f.lbTableNo.Text)
+            Assert.Equal(3D, f._decRoundAmount)
+            Run(Sub() f.btCash.PerformClick(), Pay("3"))
+            Assert.Equal(1, Sales("#101").Rows.Count)
+            Assert.False(clsApiSvc.PendingOrderStatus())
+        Finally
+            Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0")
+            gszEOderMchtCode = ""
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MemberPointsPayTheBillOnceTheMemberApprovesOnThePhone()
+        ' the company's members redeem points through the member app's pay service (a point pays 0.01)
+        Exec("UPDATE TCompany SET cmpMchtId=N'arena' UPDATE TSyncCommon SET comMoney=0.01 WHERE comid=6")
+        Exec("INSERT INTO TPymType(pymtypeid,bchid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeOpenDrw,pymtypeIsSystemCtrl,pymtypeAllowMultipym,pymtypeShowCardName) VALUES(9,0,N'Redeem',9,1,0,0,0,0)")
+        Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstCardNum,cstTel) VALUES(6,0,1,N'VIC',N'VIC',0,N'V006',N'012-345 6789')")
+        Using oSvc As New ServicesFixture
+            oSvc.Start(_oSql)
+            Dim szApi As String = "http://127.0.0.1:" & oSvc.HttpPort & "/c2b/api"
+            _oSql.SetMachineSetting("C2BApiUrl", szApi)
+            Try
+                Dim f = OpenScreen()
+                OpenTable(f, "25")
+                Tap(f, "FOOD")
+                Tap(f, "ICED TEA")
+                Run(Sub() f.btCstList.PerformClick(), Customer("VIC"))
+                Run(Sub() f.btCashOpt.PerformClick())
+                Dim lstBefore = Printouts()
+                ' the member approves the request on the phone; the payment goes on when the POS sees it
+                Popup("btPointRedeem", Function(d)
+                                           If Not TypeOf d Is dlgC2B_IBPay Then Return Nothing
+                                           Using wc As New Net.WebClient
+                                               For i As Integer = 1 To 50
+                                                   If wc.UploadString(szApi & "/IBPay/Reply", "{""PhoneNo"":""60123456789"",""Approve"":true}").Contains("approved") Then Exit For
+                                                   ' (the dialog's worker sends the request through the dialog's thread)
+                                                   Application.DoEvents()
+                                                   Threading.Thread.Sleep(100)
+                                               Next
+                                           End Using
+                                           Return DialogResult.None
+                                       End Function)
+                Dim dtHdr = Sales("25")
+                Assert.Equal(9, CInt(dtHdr.Rows(0)("trnhdrPymType")))
+                Assert.Equal(3D, CDec(dtHdr.Rows(0)("trnhdrPymRecvAmt")))
+                Assert.Matches("Redeem +3\.00", Printed(lstBefore, "Customer: VIC"))
+                Assert.Matches("""Points"": 300,[^}]*""Status"": ""approved""", File.ReadAllText(Path.Combine(oSvc.Data, "websvc", "c2b.json")))
+            Finally
+                Exec("UPDATE TCompany SET cmpMchtId=N''")
+                gszSyncMchtCode = ""
+            End Try
+        End Using
+    End Sub
 #End Region
 
 #Region "Rules"
