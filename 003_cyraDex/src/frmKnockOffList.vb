@@ -273,7 +273,6 @@ Public Class frmKnockOffList
     End Sub
 
     Private Sub btAdd_Click(sender As Object, e As EventArgs) Handles btAdd.Click
-        Dim tfrm As dlgKnockoffInv
         ' The cashier check is skipped for branch 9999 or when gbMustOpenCash is off. A status of
         ' 0 or 1 blocks adding.
         If (gnBchid <> 9999 AndAlso gbMustOpenCash) Then
@@ -283,13 +282,14 @@ Public Class frmKnockOffList
                 Exit Sub
             End If
         End If
-        tfrm = New dlgKnockoffInv
-        tfrm._nknkoffid = 0
+        Using tfrm As New dlgKnockoffInv
+            tfrm._nknkoffid = 0
 
-        If (tfrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
-            ' Only the newly saved entry is fetched and merged into the list.
-            DispDetail(tfrm._nknkoffid)
-        End If
+            If (tfrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
+                ' Only the newly saved entry is fetched and merged into the list.
+                DispDetail(tfrm._nknkoffid)
+            End If
+        End Using
 
     End Sub
 

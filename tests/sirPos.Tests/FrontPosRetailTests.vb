@@ -620,6 +620,74 @@ Public Class FrontPosRetailTests
         Assert.Equal(0.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=1")))
     End Sub
 
+    ' An invoice sold to JOHN, then paid off from the screen (touch: Knock Off; barcode: Other, Knock
+    ' Off Invoice): the payment goes on the invoice, and its slip prints from the report's preview.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub InvoiceSoldIsKnockedOffFromTheScreenAndItsSlipPrints(ByVal bTouch As Boolean)
+        Exec("DELETE FROM TTrnKnkOff")
+        Dim f As Form = If(bTouch, CType(OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen, enumModuleType.Invoicing), Form),
+                                   OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode, enumModuleType.Invoicing))
+        Dim click = Sub(szName As String) CType(f.Controls.Find(szName, True)(0), Button).PerformClick()
+        f.Controls.Find("txtBarcode", True)(0).Text = "A001"
+        click("btFormReturn")
+        ' The customer: on the touch screen from its More menu, on the barcode screen as the invoice asks for one.
+        Using Answering("", other:=Function(d) If(TypeOf d Is dlgOrder_InvRemark, DialogResult.OK, John(d)))
+            If bTouch Then
+                click("btMore")
+                Application.OpenForms.OfType(Of dlgPopupMain)().First().btCust.PerformClick()
+            End If
+            click("btInvoice")
+        End Using
+        Dim nInv As Integer = CInt(V("SELECT trnhdrid FROM TTrnHdr WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineInvoice) & " AND cstid=2"))
+        Using Answering("", other:=AddressOf KnockOffOfTwo)
+            click(If(bTouch, "btKnockOff", "btOther"))
+        End Using
+        Assert.Equal(2D, CDec(V("SELECT trnknkoffTotalAmt FROM TTrnKnkOff WHERE cstid=2")))
+        Assert.Equal(2D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & nInv)))
+        ' The slip's preview shows the payment on the invoice; printed from it.
+        Dim fPreview = Application.OpenForms.Cast(Of Form).First(Function(w) w.GetType().Name = "ReportPreviewForm")
+        Try
+            Dim dt = CType(fPreview.Controls.OfType(Of TabControl).First().TabPages.Cast(Of TabPage).First(Function(t) t.Text = "VTrnKnkOffMapPym").Controls.OfType(Of DataGridView).First().DataSource, DataTable)
+            Assert.Equal({nInv & " 2.00"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("trnhdrid") & " " & CDec(r("trnpymAmt")).ToString("0.00")))
+            Dim dtFrom As Date = Now.AddSeconds(-1)
+            Using m As New ModalAnswerer
+                m.Answer = Function(w) Press(w, Sub() CType(w.AcceptButton, Button).PerformClick())
+                fPreview.Controls.OfType(Of ToolStrip).First().Items(0).PerformClick()
+            End Using
+            Assert.NotEqual("", Printed(dtFrom, "VTrnKnkO"))
+        Finally
+            fPreview.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Answers the customer list: JOHN.</summary>
+    Private Shared Function John(ByVal d As Form) As DialogResult?
+        Dim c = TryCast(d, cyraDex.dlgCstListSel)
+        If c Is Nothing Then Return Nothing
+        Return Press(c, Sub()
+                            c.dgLV.ClearSelection()
+                            c.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("cstName").Value) = "JOHN").Selected = True
+                            c.OK_Button.PerformClick()
+                        End Sub)
+    End Function
+
+    ''' <summary>Answers the way to the knock-off (the Other menu's button), its list (Add) and the knock-off: JOHN pays 2.00, the slip printed.</summary>
+    Private Shared Function KnockOffOfTwo(ByVal d As Form) As DialogResult?
+        Dim o = If(Other(d, "btKnockOffInv"), John(d))
+        If o.HasValue Then Return o
+        Dim l = TryCast(d, cyraDex.frmKnockOffList)
+        If l IsNot Nothing Then Return Press(l, Sub() l.btAdd.PerformClick())
+        Dim k = TryCast(d, cyraDex.dlgKnockoffInv)
+        If k Is Nothing Then Return Nothing
+        Return Press(k, Sub()
+                            k.btCustomer.PerformClick()
+                            k.txtPayAmt.Text = "2"
+                            k.OK_Button.PerformClick()
+                        End Sub)
+    End Function
+
     ''' <summary>Answers the cashier's Financial menu: its button szButton.</summary>
     Private Shared Function Financial(ByVal d As Form, ByVal szButton As String) As DialogResult?
         Dim c = TryCast(d, dlgRetailFinancial)
@@ -664,6 +732,10 @@ Public Class FrontPosRetailTests
         Exec("UPDATE TCommon SET comInt32=0 WHERE comid IN (53,55,100)")
         ' The program ends with its login; the screens of this test go with it (their timers too).
         If TypeOf fMain Is frmOrder_Login Then fMain.Close()
+        ' The touch screen's popup menu (hidden, owned by its screen) goes before its screen.
+        For Each f As Form In Application.OpenForms.OfType(Of dlgPopupMain).ToList()
+            f.Dispose()
+        Next
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is frmMainRetail Then CType(f, frmMainRetail).RunExit()
             If TypeOf f Is frmMainRetailTouch Then CType(f, frmMainRetailTouch).RunExit()
