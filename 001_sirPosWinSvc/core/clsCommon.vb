@@ -244,9 +244,12 @@ Public Class clsCommon
             Dim nPid As Integer = SvcPid()
             If (nStatus = ServiceStatus.Stopped OrElse nStatus = ServiceStatus.Restart) AndAlso nPid > 0 Then
                 Process.Start("kill", "-TERM " & nPid).WaitForExit()
-                Dim p As Process = Process.GetProcessById(nPid)
-                p.WaitForExit(30000)
-                nPid = SvcPid()
+                ' Mono does not wait for the end of a process it did not start: the lock file tells it.
+                For i As Integer = 1 To 300
+                    nPid = SvcPid()
+                    If nPid = 0 Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
             End If
             If (nStatus = ServiceStatus.Running OrElse nStatus = ServiceStatus.Restart) AndAlso nPid = 0 Then
                 Process.Start("mono-service", "-l:""" & SvcLockFile() & """ -d:""" & Application.StartupPath & """ """ & szExe & """").WaitForExit()

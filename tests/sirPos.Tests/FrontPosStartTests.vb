@@ -144,6 +144,113 @@ Public Class FrontPosStartTests
         Directory.Delete(szDir, True)
     End Sub
 
+    ''' <summary>sirPos.exe started with args (the test's settings and display; szTmp: its temporary folder; sbOut: what it and the programs it starts write out).</summary>
+    Private Shared Function StartPos(ByVal szArgs As String, Optional ByVal szTmp As String = Nothing, Optional ByVal sbOut As Text.StringBuilder = Nothing) As Process
+        Dim szExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sirPos.exe")
+        Dim psi As New ProcessStartInfo("mono", """" & szExe & """ " & szArgs) With {.UseShellExecute = False, .RedirectStandardOutput = sbOut IsNot Nothing}
+        If szTmp IsNot Nothing Then psi.EnvironmentVariables("TMPDIR") = szTmp
+        Dim p As Process = Process.Start(psi)
+        If sbOut IsNot Nothing Then
+            AddHandler p.OutputDataReceived, Sub(o, e)
+                                                 SyncLock sbOut
+                                                     sbOut.AppendLine(e.Data)
+                                                 End SyncLock
+                                             End Sub
+            p.BeginOutputReadLine()
+        End If
+        Return p
+    End Function
+
+    ''' <summary>The processes that p started (their parent, in /proc/pid/stat, is p).</summary>
+    Private Shared Function Children(ByVal p As Process) As List(Of Process)
+        Return Process.GetProcesses().Where(Function(c)
+                                                Try
+                                                    Dim sz As String = File.ReadAllText("/proc/" & c.Id & "/stat")
+                                                    Return sz.Substring(sz.LastIndexOf(")"c) + 2).Split(" "c)(1) = CStr(p.Id)
+                                                Catch
+                                                    Return False
+                                                End Try
+                                            End Function).ToList()
+    End Function
+
+    <Fact>
+    Public Sub RestoreModeRelaunchesTheProgramIntoItsRestore()
+        _oSql.SetMachineSetting("BypassRestore", "1")
+        ' -restore starts the program again as -runrestore and waits for it: its restore asks for
+        ' the backup file, which nobody chooses here; that program is ended, and -restore with it.
+        Dim sbOut As New Text.StringBuilder
+        Dim p As Process = StartPos("-restore", sbOut:=sbOut)
+        Dim lstRun As New List(Of Process)
+        Try
+            Dim dtEnd As Date = Now.AddSeconds(30)
+            Do Until lstRun.Count > 0 OrElse p.HasExited OrElse Now > dtEnd
+                Threading.Thread.Sleep(200)
+                lstRun = Children(p)
+            Loop
+            Assert.Single(lstRun)
+            Assert.Matches("sirPos\.exe\s+-runrestore\s*$", File.ReadAllText("/proc/" & lstRun(0).Id & "/cmdline").Replace(ChrW(0), " "))
+            ' Open at its question: Mono writes out where each of its threads is (SIGQUIT).
+            Dim szAt As String = ""
+            dtEnd = Now.AddSeconds(30)
+            Do Until szAt.Contains("CommonDialog.ShowDialog") OrElse Now > dtEnd
+                Threading.Thread.Sleep(1000)
+                Process.Start("kill", "-QUIT " & lstRun(0).Id).WaitForExit()
+                Threading.Thread.Sleep(500)
+                SyncLock sbOut
+                    szAt = sbOut.ToString()
+                End SyncLock
+            Loop
+            Assert.Matches("(?s)CommonDialog\.ShowDialog.*clsSQLBackupRestore\.Restore.*mdMain\.Main", szAt)
+            Assert.False(p.HasExited)
+            lstRun(0).Kill()
+            Assert.True(p.WaitForExit(30000))
+        Finally
+            For Each x As Process In lstRun.Append(p)
+                If Not x.HasExited Then x.Kill()
+                x.Dispose()
+            Next
+            _oSql.SetMachineSetting("BypassRestore", "0")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RestartSvcModeStopsTheServiceAndStartsItAgain()
+        ' The service's lock file (its pid) in a folder of this test's own.
+        Dim szTmp As String = Path.Combine(Path.GetTempPath(), "sirPosTests-svc-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(szTmp)
+        Dim szLock As String = Path.Combine(szTmp, "sirPosSvc.exe.lock")
+        Dim szDir As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim lockPid = Function(nNot As Integer) As Integer
+                          Dim dtEnd As Date = Now.AddSeconds(30), n As Integer = 0
+                          Do Until (n > 0 AndAlso n <> nNot) OrElse Now > dtEnd
+                              Threading.Thread.Sleep(200)
+                              If File.Exists(szLock) Then Integer.TryParse(File.ReadAllText(szLock).Trim, n)
+                          Loop
+                          Return n
+                      End Function
+        ' The service running, as the machine starts it.
+        Process.Start("mono-service", "-l:""" & szLock & """ -d:""" & szDir & """ """ & Path.Combine(szDir, "sirPosSvc.exe") & """").WaitForExit()
+        Dim nOld As Integer = lockPid(0)
+        Dim nNew As Integer = 0
+        Try
+            Assert.True(nOld > 0, "no service")
+            ' The mode ends at its message ("Service restart completed"), which nobody answers here.
+            Using p As Process = StartPos("-restartsvc", szTmp)
+                nNew = lockPid(nOld)
+                p.Kill()
+                p.WaitForExit()
+            End Using
+            ' The old service took its lock file away as it stopped; the new one holds it.
+            Assert.True(nNew > 0 AndAlso nNew <> nOld, "the service was not started again")
+            Assert.False(Process.GetProcessById(nNew).HasExited)
+        Finally
+            For Each n As Integer In {nOld, nNew}
+                If n > 0 AndAlso Process.GetProcesses().Any(Function(x) x.Id = n) Then Process.GetProcessById(n).Kill()
+            Next
+            Directory.Delete(szTmp, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub KitchenDisplayListsTheSentLinesUntilTheCookMarksThemDone()
         Exec("DELETE FROM TOdrHdr; DELETE FROM TOdrDtl; " &
