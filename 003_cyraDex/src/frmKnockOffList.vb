@@ -273,6 +273,7 @@ Public Class frmKnockOffList
     End Sub
 
     Private Sub btAdd_Click(sender As Object, e As EventArgs) Handles btAdd.Click
+        Dim tfrm As dlgKnockoffInv
         ' The cashier check is skipped for branch 9999 or when gbMustOpenCash is off. A status of
         ' 0 or 1 blocks adding.
         If (gnBchid <> 9999 AndAlso gbMustOpenCash) Then
@@ -282,14 +283,15 @@ Public Class frmKnockOffList
                 Exit Sub
             End If
         End If
-        Using tfrm As New dlgKnockoffInv
-            tfrm._nknkoffid = 0
+        tfrm = New dlgKnockoffInv
+        tfrm._nknkoffid = 0
 
-            If (tfrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
-                ' Only the newly saved entry is fetched and merged into the list.
-                DispDetail(tfrm._nknkoffid)
-            End If
-        End Using
+        If (tfrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
+            ' Only the newly saved entry is fetched and merged into the list.
+            DispDetail(tfrm._nknkoffid)
+        End If
+        ' Disposed here: left to the finalizer while the list still owns it, Mono lays the list out with freed fonts.
+        tfrm.Dispose()
 
     End Sub
 
