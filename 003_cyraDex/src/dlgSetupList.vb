@@ -99,8 +99,8 @@ Public Class dlgSetupList
         dgLV.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(249, 244, 232)
 
         Dim ds As New DataSet
-        FillData(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid ORDER BY ktnIndex, ktnName; " &
-                 " SELECT tblgrpid, tblgrpName FROM TTblGrp WHERE bchid=@bchid ORDER BY tblgrpName; ", ds)
+        mdSQLFillParam(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid ORDER BY ktnIndex, ktnName; " &
+                       " SELECT tblgrpid, tblgrpName FROM TTblGrp WHERE bchid=@bchid ORDER BY tblgrpName; ", ds, "@bchid", gnBchid)
 
         _dtList.Columns.Add(_szId, GetType(Integer))
         For Each aCol As String() In _aCol
@@ -138,7 +138,7 @@ Public Class dlgSetupList
             szCol &= ", " & aCol(0)
         Next
         _dtList.Clear()
-        FillData(" SELECT " & szCol & " FROM " & _szTable & " WHERE bchid=@bchid ORDER BY " & _szOrder, _dtList)
+        mdSQLFillParam(" SELECT " & szCol & " FROM " & _szTable & " WHERE bchid=@bchid ORDER BY " & _szOrder, _dtList, "@bchid", gnBchid)
         ' Rows read from the table count as unchanged; Save writes only what is edited after.
         _dtList.AcceptChanges()
         clsLV.LVAutoColumn(dgLV)
@@ -300,18 +300,5 @@ Public Class dlgSetupList
         Next
         Return cmd
     End Function
-
-    Private Sub FillData(ByVal szSQL As String, ByVal objFill As Object)
-        Using cn As New SqlConnection(mdGetSQLConnectString())
-            Using da As New SqlDataAdapter(szSQL, cn)
-                da.SelectCommand.Parameters.AddWithValue("@bchid", gnBchid)
-                If TypeOf objFill Is DataSet Then
-                    da.Fill(CType(objFill, DataSet))
-                Else
-                    da.Fill(CType(objFill, DataTable))
-                End If
-            End Using
-        End Using
-    End Sub
 
 End Class

@@ -86,6 +86,16 @@ Public Class BackOfficeStockTests
                End Function
     End Function
 
+    ' The customer picker's answer: the first customer its search for szCustomer finds.
+    Private Shared Function CustomerFound(ByVal szCustomer As String) As Func(Of dlgCstListSel, DialogResult)
+        Return Function(d)
+                   d.txtSch.Text = szCustomer
+                   d.btSearch.PerformClick()
+                   d.dgLV.Rows(0).Selected = True
+                   Return Press(d.OK_Button)
+               End Function
+    End Function
+
     ' Does what a user does in a modal window, from its message loop.
     Private Shared Function Later(ByVal f As Form, ByVal steps As Action) As DialogResult
         f.BeginInvoke(New Action(Sub()
@@ -697,12 +707,7 @@ Public Class BackOfficeStockTests
         Dim id = NewStockItem("WHISKY", "SPIRIT", 5, 80D)
         Dim fList = Menu(Of frmStoDpstList)(Main.MnMainStockDepositList)
         Using u As New User
-            u.On(Of dlgCstListSel)(Function(d)
-                                       d.txtSch.Text = "ALI"
-                                       d.btSearch.PerformClick()
-                                       d.dgLV.Rows(0).Selected = True
-                                       Return Press(d.OK_Button)
-                                   End Function)
+            u.On(Of dlgCstListSel)(CustomerFound("ALI"))
             u.On(Of dlgItmListSel)(ItemFound("WHISKY"))
             u.On(Of dlgStoDepositInfo)(Function(d) Later(d, Sub()
                                                                 d.btSelCst.PerformClick()
@@ -729,12 +734,7 @@ Public Class BackOfficeStockTests
         ' The customer's history shows the deposit kept and released.
         Dim fHis = Menu(Of frmStoDpstTransactionHistory)(Main.MnMainStockDepositTransactionReport)
         Using u As New User
-            u.On(Of dlgCstListSel)(Function(d)
-                                       d.txtSch.Text = "ALI"
-                                       d.btSearch.PerformClick()
-                                       d.dgLV.Rows(0).Selected = True
-                                       Return Press(d.OK_Button)
-                                   End Function)
+            u.On(Of dlgCstListSel)(CustomerFound("ALI"))
             fHis.btCustomer.PerformClick()
         End Using
         Assert.Equal({"Deposit", "Release"}, Enumerable.Range(0, fHis.gvList.DataRowCount).Select(Function(h) CStr(fHis.gvList.GetDataRow(h)("TypeStr"))).OrderBy(Function(x) x))
