@@ -52,7 +52,7 @@ Public Class dlgLogin
         If opEng.Checked Then
             Culture = New System.Globalization.CultureInfo("en-US")
         Else
-            ' Anything other than English checked gives Chinese, including both options hidden.
+            ' The options are hidden: the load checks English when the chosen language (mdSetCulture) is English.
             Culture = New System.Globalization.CultureInfo("zh-CHS")
         End If
         System.Threading.Thread.CurrentThread.CurrentCulture = Culture
@@ -64,6 +64,7 @@ Public Class dlgLogin
 
         mdEventLogging(Me, True)
         mdChgCulture(Me, GetType(dlgLogin))
+        opEng.Checked = (System.Threading.Thread.CurrentThread.CurrentCulture.Name = "en-US")
 
         btCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         AcceptButton = btOK
