@@ -252,22 +252,41 @@ Public Class BackOfficeMenuTests
         Assert.Equal(60, CInt(Scalar("SELECT comInt32 FROM TCommon WHERE comid=" & CInt(enumTCommon.ScheduleBackup) & " AND bchid=0")))
     End Sub
 
-    ' The language chosen is the next start's (mdSetCulture) and this window's.
-    <Fact>
-    Public Sub LanguageIsKeptForTheNextStart()
+    ' The language chosen in the menu is the next start's: after the restart (mdSetCulture, the login,
+    ' the main window, as mdMain does) the login, the menus and the messages are in that language.
+    <Theory>
+    <InlineData("MnMainLanguageChinese", "密码：", "语言", "此用户不能登录后台。")>
+    <InlineData("MnMainLanguageEnglish", "Password:", "Language", "This user cannot log in to the back office.")>
+    Public Sub LanguageIsKeptForTheNextStart(ByVal szItem As String, ByVal szPassword As String, ByVal szMenu As String, ByVal szMsg As String)
         Dim f As frmMain = Login("8888")
         Dim oCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Try
-            f.MnMainLanguageChinese.PerformClick()
-            Assert.True(f.MnMainLanguageChinese.Checked)
+            CType(GetType(frmMain).GetProperty(szItem, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()
+            f.Close()
             sirPosSvc.mdTools.mdSetCulture()
-            Assert.Equal(New Globalization.CultureInfo("zh-CHS").Name, Threading.Thread.CurrentThread.CurrentUICulture.Name)
+            Dim szLogin As String = ""
+            Using m As New ModalAnswerer
+                m.Answer = Function(dlg)
+                               Dim d As dlgLogin = CType(dlg, dlgLogin)
+                               szLogin = d.lbPassword.Text
+                               d.txtPassword.Text = "8888"
+                               d.btOK.PerformClick()
+                               Return d.DialogResult
+                           End Function
+                Assert.Equal(DialogResult.OK, New dlgLogin().ShowDialog())
+            End Using
+            _fMain = New frmMain
+            fMain = _fMain
+            _fMain.Show()
+            Application.DoEvents()
+            Assert.Equal(szPassword, szLogin)
+            Assert.Equal(szMenu, _fMain.MnMainLanguage.Text)
+            Assert.Equal(szMsg, sirPosSvc.mdTools.mdGetLangString("Global", "UserCannotLoginToBackOffice"))
         Finally
-            f.MnMainLanguageEnglish.PerformClick()
+            mdRegistry.mdRegSetString("Language", "en-US")
             Threading.Thread.CurrentThread.CurrentCulture = oCulture
             Threading.Thread.CurrentThread.CurrentUICulture = oCulture
         End Try
-        Assert.Equal("en-US", mdRegistry.mdRegGetString("Language"))
     End Sub
 
     ' Last Closing Cash deletes this computer's last closing (its close and end-of-day rows), no other.

@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports sirPosSvc
+Imports System.Text.RegularExpressions
 
 ' The foundation every save and read rests on: the connection that the settings give, the quoting of
 ' mdDBUtil, the TDocName ids of clsDBExec.SQLGetDocName and the audit log of DoDBLog, against the SQL
@@ -82,6 +83,36 @@ Public Class FoundationTests
         mdSqlComm.mdSQLFillData("SELECT LogTypeid, LogAmount, LogDevName, LogUsrName, LogMsg FROM VLog", dt, False, Nothing)
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal(New Object() {CByte(enumDBLog.LogReprintReceipt), 12.5D, "POS1", "Admin", "R000123"}, dt.Rows(0).ItemArray)
+    End Sub
+
+    ' Every literal (file, key) pair that the code passes to mdGetLangString has its text in the file's
+    ' string table; the file is a literal, a form's Name as its designer sets it, or a class's constant.
+    <Fact>
+    Public Sub EveryLanguageStringTheCodeAsksForHasItsText()
+        Dim szRoot As String = GetType(FoundationTests).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyMetadataAttribute), False).
+            Cast(Of Reflection.AssemblyMetadataAttribute).First(Function(a) a.Key = "RepoRoot").Value
+        Dim dicText As Dictionary(Of String, String) = {"001_sirPosWinSvc", "002_sirPosSvc", "003_cyraDex", "005_lorlaVia"}.
+            SelectMany(Function(d) IO.Directory.GetFiles(IO.Path.Combine(szRoot, d), "*.vb", IO.SearchOption.AllDirectories)).
+            ToDictionary(Function(f) f, Function(f) IO.File.ReadAllText(f))
+        Dim szClass As Func(Of String, String) = Function(t) Regex.Match(t, "\bClass\s+(\w+)").Groups(1).Value
+        Dim dicName As New Dictionary(Of String, String)
+        For Each t As String In dicText.Values
+            Dim m As Match = Regex.Match(t, "(?m)^\s*(?:Me\.)?Name = ""(\w+)""")
+            If m.Success Then dicName(szClass(t)) = m.Groups(1).Value
+        Next
+        Dim lstMissing As New List(Of String), nCalls As Integer
+        For Each t As String In dicText.Values
+            For Each m As Match In Regex.Matches(t, "(?m)(?<!^[ \t]*'.*)mdGetLangString\(\s*(""\w+""|Me\.Name|Name|_sz\w+)\s*,\s*""([^""]*)""\s*[,)]")
+                Dim szArg As String = m.Groups(1).Value
+                nCalls += 1
+                Dim szFile As String = If(szArg.StartsWith(""""), szArg.Trim(""""c),
+                    If(szArg.StartsWith("_"), Regex.Match(t, "Const " & szArg & " As String = ""(\w+)""").Groups(1).Value, dicName(szClass(t))))
+                ' A missing table or key gives back the default.
+                If mdTools.mdGetLangString(szFile, m.Groups(2).Value, vbNullChar) = vbNullChar Then lstMissing.Add(szFile & "." & m.Groups(2).Value)
+            Next
+        Next
+        Assert.Empty(lstMissing.Distinct())
+        Assert.True(nCalls > 1000)
     End Sub
 
 End Class
