@@ -668,15 +668,18 @@ Partial Public Module mdConst
         TypeRpt = 6
         TypeDiscount = 7
     End Enum
-    ''' <summary>TChrTrn.chrtrnType.</summary>
+    ''' <summary>
+    ''' TChrTrn.chrtrnType (6 is the end of day). TypePendingClose is the closing (7) of a session left
+    ''' open from an earlier day, written before the new opening (1).
+    ''' </summary>
     Public Enum enumChrType
         TypeNon = 0
         TypeOpen = 1
         TypeClose = 2
-        TypePendingClose = 3
-        TypeExpenses = 4
-        TypeBankIn = 5
-        TypeAdditionalCash = 6
+        TypeExpenses = 3
+        TypeBankIn = 4
+        TypeAdditionalCash = 5
+        TypePendingClose = 7
     End Enum
     Public Enum enumCashierStatus
         Unknown = 0

@@ -39,7 +39,7 @@ Public Class clsAxis
         If Not bEOD Then lst.Add("Cashier : " & szMachine)
         lst.Add(New String("-"c, WIDTH))
         For Each dr As DataRow In ds.Tables(2).Rows
-            lst.Add(Cols(CStr(dr("chrtrnUserName")) & " " & ChrTypeName(CInt(dr("chrtrnType"))), Amt(dr("chrtrnAmount"))))
+            lst.Add(Cols(CStr(dr("chrtrnUserName")) & " " & ChrTypeName(CInt(dr("chrtrnType"))), Amt(Math.Abs(CDec(dr("chrtrnAmount"))))))
         Next
         lst.Add(New String("-"c, WIDTH))
         lst.Add("SALES BY PAYMENT")

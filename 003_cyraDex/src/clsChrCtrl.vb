@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 ''' The cash drawer (cashier) of a machine: its sessions in TChrTrn. A session is a batch number;
 ''' chrtrnType 1 opens it and 2 closes it (7 closes one left open from an earlier day), 3 records
 ''' expenses, 4 a bank-in (skim) and 5 additional cash; 6 is the end of day, whose batch ends the
-''' day's sessions. chrtrnLasttrnhdrid holds the last transaction at the time of the row, so a
+''' day's sessions. Close, expenses and bank-in amounts are stored negative. chrtrnLasttrnhdrid holds the last transaction at the time of the row, so a
 ''' session's sales are the transactions between its open and close rows.
 ''' </summary>
 Public Class clsChrCtrl
@@ -142,22 +142,10 @@ Public Class clsChrCtrl
     End Function
 
     ''' <summary>
-    ''' chrtrnType of a cash movement.
+    ''' chrtrnType of a cash movement (an opening after a pending close is an opening).
     ''' </summary>
     Private Shared Function ChrTrnTypeOf(ByVal nType As mdConst.enumChrType) As Integer
-        Select Case nType
-            Case mdConst.enumChrType.TypeOpen, mdConst.enumChrType.TypePendingClose
-                Return 1
-            Case mdConst.enumChrType.TypeClose
-                Return 2
-            Case mdConst.enumChrType.TypeExpenses
-                Return 3
-            Case mdConst.enumChrType.TypeBankIn
-                Return 4
-            Case mdConst.enumChrType.TypeAdditionalCash
-                Return 5
-        End Select
-        Return 0
+        Return If(nType = mdConst.enumChrType.TypePendingClose, mdConst.enumChrType.TypeOpen, nType)
     End Function
 
     ''' <summary>
@@ -213,7 +201,8 @@ Public Class clsChrCtrl
                     cmd.Parameters.AddWithValue("@bchid", gnBchid)
                     cmd.Parameters.AddWithValue("@openbatch", nOpenBatch)
                     cmd.Parameters.AddWithValue("@type", nChrType)
-                    cmd.Parameters.AddWithValue("@amt", decAmt)
+                    ' Cash that leaves the drawer (close, expenses, bank-in) is stored negative, as the reports add the amounts.
+                    cmd.Parameters.AddWithValue("@amt", If(nChrType >= 2 AndAlso nChrType <= 4, -decAmt, decAmt))
                     cmd.Parameters.AddWithValue("@user", szUser)
                     cmd.Parameters.AddWithValue("@memo", If(szMemo, ""))
                     If lstCashCount IsNot Nothing AndAlso lstCashCount.Count = aDenom.Length Then

@@ -284,7 +284,7 @@ Public Class BackOfficeMenuTests
                                                                 Press(d.btDelete, Function(m) False)
                                                             End Sub)
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TChrTrn WHERE chrtrnType=2")))
-        Assert.Equal(50D, CDec(Scalar("SELECT chrtrnAmount FROM TChrTrn WHERE chrtrnType=2")))
+        Assert.Equal(-50D, CDec(Scalar("SELECT chrtrnAmount FROM TChrTrn WHERE chrtrnType=2")))
     End Sub
 
     <Fact>

@@ -357,7 +357,9 @@ Public Class BackOfficeSalesTests
     <Theory>
     <InlineData("frmSalesSummaryReportByCust", "", "cstDispName", "ALICE")>
     <InlineData("frmSalesClosingReport", "", "TotalCashSales", "10.0000")>
+    <InlineData("frmSalesClosingReport", "", "TotalDifferent", "0.0000")>
     <InlineData("frmRptCashierStatus", "ckCurStatus.Checked=False", "chrtrnOpeningAmount", "100.0000")>
+    <InlineData("frmRptCashierStatus", "ckCurStatus.Checked=False", "chrtrnClosingAmount", "110.0000")>
     <InlineData("frmSalesTransactionReport", "", "trnhdrRcpStr", "R000001")>
     <InlineData("frmSalesItemReport", "", "stoitmName", "PEN")>
     <InlineData("frmSalesPaymentReport", "", "pymtypeName", "CASH")>

@@ -162,7 +162,7 @@ Public Class FrontPosCashierTests
         Dim dtFrom As Date = Now.AddSeconds(-1)
         Popup(f.btFinance, "btCashClose", Amount("70.30"))
 
-        Assert.Equal("1:100.00 3:12.50 4:50.00 5:20.00 2:70.30", Moves())
+        Assert.Equal("1:100.00 3:-12.50 4:-50.00 5:20.00 2:-70.30", Moves())
         Assert.Equal(1, Q("SELECT DISTINCT chrtrnBatch FROM TChrTrn").Rows.Count)
         Dim szRpt As String = Printed(dtFrom, "CLOSING REPORT[\s\S]*SOUP x1")
         Assert.Matches("Open\s+100\.00", szRpt)
@@ -182,7 +182,7 @@ Public Class FrontPosCashierTests
         Dim lstSeen = Popup(f.btFinance, "btCashEOD", Amount("112.30"))
 
         Assert.Contains(lstSeen, Function(s) s.Contains("still open"))
-        Assert.Equal("1:100.00 2:112.30 6:0.00", Moves())
+        Assert.Equal("1:100.00 2:-112.30 6:0.00", Moves())
         ' The end of day ends the batch of the shift it closed and keeps the last sale it covers.
         Dim dr As DataRow = Q("SELECT chrtrnBatch, chrtrnLasttrnhdrid FROM TChrTrn WHERE chrtrnType=6").Rows(0)
         Assert.Equal(1, CInt(dr(0)))
@@ -209,8 +209,33 @@ Public Class FrontPosCashierTests
                                                Return DialogResult.Cancel
                                            End Function)
         Assert.Equal({100D}, lstOpen)
-        Assert.Equal({-7D}, lstExp)
-        Assert.Equal({-9D}, lstSkim)
+        Assert.Equal({7D}, lstExp)
+        Assert.Equal({9D}, lstSkim)
+    End Sub
+
+    <Fact>
+    Public Sub CashierStatusShowsTheCashSalesAndTheCashInHand()
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid=" & CInt(enumTCommon.UseMultiCashier))
+        Try
+            Dim f = OpenScreen()
+            Popup(f.btFinance, "btCashOpen", Amount("150"))
+            Popup(f.btFinance, "btAdditionalCash", Amount("25"))
+            Popup(f.btFinance, "btCashExpenses", Amount("8.50"))
+            Popup(f.btFinance, "btCashBankIn", Amount("60"))
+            SellSoup(f)
+            Dim szStatus As String = ""
+            Popup(f.btFinance, "btCashierStatus", Function(d)
+                                                      Dim dStatus = TryCast(d, dlgChsStatus)
+                                                      If dStatus Is Nothing Then Return Nothing
+                                                      Dim row As DataGridViewRow = dStatus.dgLVCashIn.Rows(0)
+                                                      szStatus = CDec(row.Cells("TotalCashSales").Value).ToString("0.00") & " " & CDec(row.Cells("CashInHand").Value).ToString("0.00")
+                                                      Return DialogResult.Cancel
+                                                  End Function)
+            ' 150 + 25 - 8.50 - 60 + the sale's 12.30 in cash.
+            Assert.Equal("12.30 118.80", szStatus)
+        Finally
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=" & CInt(enumTCommon.UseMultiCashier))
+        End Try
     End Sub
 
     <Fact>

@@ -556,7 +556,7 @@ Public Class FrontPosRetailTests
             f.btOther.PerformClick()
         End Using
         Assert.Equal(2, CInt(V("SELECT stoitmid FROM TTrnDtl")))
-        Assert.Equal("1:100.00 2:103.20", String.Join(" ", Q("SELECT chrtrnType, chrtrnAmount FROM TChrTrn ORDER BY chrtrndbid").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)) & ":" & CDec(r(1)).ToString("0.00"))))
+        Assert.Equal("1:100.00 2:-103.20", String.Join(" ", Q("SELECT chrtrnType, chrtrnAmount FROM TChrTrn ORDER BY chrtrndbid").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)) & ":" & CDec(r(1)).ToString("0.00"))))
     End Sub
 
     <Fact>
