@@ -831,9 +831,10 @@ Partial Public Module mdConst
         TypeModify = 2
     End Enum
 
+    ''' <summary>TTmAttLog.tmattLogType, as the punch screen writes it.</summary>
     Public Enum enumTmAttLogType
-        TypeClockIn = 0
-        TypeClockOut = 1
+        TypeClockIn = 1
+        TypeClockOut = 2
     End Enum
     Public Enum enumTmAttLogPunchType
         TypePassword = 0

@@ -883,4 +883,32 @@ Public Class BackOfficeSalesTests
         End Using
         Assert.Equal(1, Q("SELECT * FROM TTmAttSchd WHERE tmattschdDate IS NOT NULL").Rows.Count)
     End Sub
+
+    ' A clock-in and a clock-out added by hand an hour apart give an hour's work in the list by in/out.
+    <Fact>
+    Public Sub TimeAttendanceByInOutCountsTheHoursWorked()
+        Exec("DELETE FROM TTmAttLog")
+        Dim dtIn As Date = Now.AddMinutes(-90)
+        Dim f = Mdi(Of frmTimeAttList)()
+        For Each n As Integer In {0, 1}
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               Ctl(Of ComboBox)(w, "cbUser").SelectedItem = "Admin"
+                               Ctl(Of ComboBox)(w, "cbType").SelectedIndex = n
+                               Ctl(Of DateTimePicker)(w, "dpDate").Value = dtIn.AddHours(n).Date
+                               Ctl(Of DateTimePicker)(w, "dpTime").Value = dtIn.AddHours(n)
+                               Ctl(Of TextBox)(w, "txtReason").Text = "forgot the card"
+                               Click(w, "OK_Button")
+                               Return w.DialogResult
+                           End Function
+                Click(f, "btAdd")
+            End Using
+        Next
+        Dim fInOut = Mdi(Of frmTimeAttListByInOut)()
+        Ctl(Of DateTimePicker)(fInOut, "dpFrom").Value = Today.AddDays(-7)
+        Click(fInOut, "btSch")
+        Dim dt As DataTable = Grid(fInOut, "gcDtlList")
+        Exec("DELETE FROM TTmAttLog")
+        Assert.Equal(TimeSpan.FromHours(1), dt.Rows(0)("WorkHourInTime"))
+    End Sub
 End Class
