@@ -59,7 +59,6 @@ Public Class dlgSetupList
                 _htDefault.Add("mncatBackColor", gaBackColor(0))
                 _htDefault.Add("mncatForeColor", gaForeColor(0))
                 _htDefault.Add("mncatParentid", 0)
-                _htDefault.Add("mncatHierachyActive", 0)
                 _htDefault.Add("mncatSyncFlag", 0)
                 _szInUse = " SELECT COUNT(*) FROM TMnItem WHERE mncatid=@id AND bchid=@bchid "
             Case enumDialogType.TypeStoItmCat
@@ -101,6 +100,8 @@ Public Class dlgSetupList
         Dim ds As New DataSet
         mdSQLFillParam(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid ORDER BY ktnIndex, ktnName; " &
                        " SELECT tblgrpid, tblgrpName FROM TTblGrp WHERE bchid=@bchid ORDER BY tblgrpName; ", ds, "@bchid", gnBchid)
+        ' Department 0 holds the set items' menu categories.
+        If _DialogType = enumDialogType.TypeMnCat Then ds.Tables(0).Rows.Add(0, mdTools.mdGetLangString(Me.Name, "SetItem", "Set Item"))
 
         _dtList.Columns.Add(_szId, GetType(Integer))
         For Each aCol As String() In _aCol
@@ -269,6 +270,8 @@ Public Class dlgSetupList
                                 cmd.ExecuteNonQuery()
                         End Select
                     Next
+                    ' The categories of this list are top ones: their hierarchy name and state are their own.
+                    If _DialogType = enumDialogType.TypeMnCat Then NewCommand(" UPDATE TMnCat SET mncatHierachyName=mncatName, mncatHierachyActive=mncatActive WHERE bchid=@bchid AND ISNULL(mncatParentid,0)=0 ", cn, tr, 0).ExecuteNonQuery()
                     tr.Commit()
                 End Using
             End Using

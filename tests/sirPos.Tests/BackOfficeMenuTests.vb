@@ -242,6 +242,25 @@ Public Class BackOfficeMenuTests
         Assert.Equal(1, CInt(Scalar(szSQL)))
     End Sub
 
+    ' Menu categories made in their setup list, one of a department and one of the set items
+    ' (department 0), are listed by name and active in Sorting > Category.
+    <Fact>
+    Public Sub MenuCategoriesAreListedByNameAndActiveForSorting()
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgSetupList)(f.MnMainMenuCategories, Sub(d)
+                                                         d.btAdd.PerformClick()
+                                                         d.dgLV.EditingControl.Text = "NOODLES"
+                                                         d.btAdd.PerformClick()
+                                                         d.dgLV.EditingControl.Text = "LUNCH SETS"
+                                                         Dim cb = CType(d.dgLV.Columns("ktnid"), DataGridViewComboBoxColumn)
+                                                         d.dgLV.CurrentRow.Cells("ktnid").Value = CType(cb.DataSource, DataTable).Select("ktnName='Set Item'").Single()("ktnid")
+                                                         d.OK_Button.PerformClick()
+                                                     End Sub)
+        f.CategoryToolStripMenuItem.PerformClick()
+        Dim fSort = f.MdiChildren.OfType(Of frmSortOrder).Single()
+        Assert.Equal("1 NOODLES P|0 LUNCH SETS P", String.Join("|", fSort.lcdtList.Select("mncatName IN ('NOODLES','LUNCH SETS')", "mncatIndex").Select(Function(r) r("ktnid") & " " & r("mncatHierachyName").ToString() & " " & r("Active"))))
+    End Sub
+
     <Fact>
     Public Sub ScheduleBackupKeepsTheInterval()
         Dim f As frmMain = Login("8888")
