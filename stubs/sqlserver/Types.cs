@@ -279,7 +279,8 @@ static class Conv
                     return (ToDateTime(t) - Base).TotalDays;
                 if (dst.K is K.Money or K.SmallMoney) t = t.TrimStart('$').Replace(",", "");
                 if (dst.IsInt && !(dst.K == K.Bit) && (t.Contains('.') || t.Contains('e') || t.Contains('E'))) throw Fail(v, src, dst);
-                if (t == "" && dst.IsInt) return 0;
+                // As SQL Server does, an empty string is 0 for the integer, float and money types (not for decimal).
+                if (t == "" && (dst.IsInt || dst.IsApprox || dst.K is K.Money or K.SmallMoney)) return 0;
                 if (double.TryParse(t, NumberStyles.Float, Inv, out var parsed)) return parsed;
                 throw Fail(v, src, dst);
         }

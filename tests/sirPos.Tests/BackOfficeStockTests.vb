@@ -553,6 +553,24 @@ Public Class BackOfficeStockTests
         Assert.Equal(0.25D, CDec(V("SELECT mapMnItmStoItmQty FROM TMapMnItmStoItm WHERE mnitmid=" & nMn & " AND stoitmid=" & nSto)))
     End Sub
 
+    ' A saved menu item opens for editing with its name and price.
+    <Fact>
+    Public Sub MenuItemOpensForEditingWithItsPrice()
+        Dim nMn = NewMenuItem("KOPI", "2.2", 0, "", "")
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
+        Dim szSeen As String = ""
+        Using u As New User
+            u.On(Of dlgMnItmInfo)(Function(d) Later(d, Sub()
+                                                           szSeen = d.txtName.Text & " " & CDec(d.dgLVItmPrice.Rows(0).Cells("mapItmPricePrice").Value).ToString("0.00")
+                                                           d.Cancel_Button.PerformClick()
+                                                       End Sub))
+            Pick(fList.dgLV, "mnitmid", nMn)
+            fList.btEdit.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal("KOPI 2.20", szSeen)
+    End Sub
+
     <Fact>
     Public Sub MenuItemNamesAndPricesAreEditedInTheirLists()
         Dim nMn = NewMenuItem("TEH", "2", 0, "", "")
