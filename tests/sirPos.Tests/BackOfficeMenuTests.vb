@@ -122,7 +122,7 @@ Public Class BackOfficeMenuTests
             {"TimeScheduleToolStripMenuItem", GetType(frmTmtSchd)}, {"SalesPersonToolStripMenuItem", GetType(dlgSalesPerson)}, {"MnMainSalesReport", GetType(frmSalesReport)},
             {"mnMainMultidimensionalSales", GetType(frmSalesPivot)}, {"mnMainEODReport", GetType(dlgRptChrBackSel)}, {"MnMainOrderTransaction", GetType(frmOrderTransList)},
             {"MnMainMenuItems", GetType(frmMnItmComList)}, {"MnMainMenuCategories", GetType(dlgSetupList)}, {"MnMainItemProperties", GetType(dlgMapList)},
-            {"MnMainItemPriceProperties", GetType(dlgMapList)}, {"OrderListToolStripMenuItem", GetType(frmSortOrder)}, {"KitchenListToolStripMenuItem", GetType(frmSortOrder)},
+            {"MnMainItemPriceProperties", GetType(dlgKtnSel)}, {"OrderListToolStripMenuItem", GetType(frmSortOrder)}, {"KitchenListToolStripMenuItem", GetType(frmSortOrder)},
             {"ReceiptListToolStripMenuItem", GetType(frmSortOrder)}, {"CategoryToolStripMenuItem", GetType(frmSortOrder)}, {"MnMainKtnCategory", GetType(dlgMnKtnDtlCat)},
             {"MnMainKtnCatSorting", GetType(dlgSetupList)}, {"ExportItemToolStripMenuItem", GetType(dlgImportMenu)}, {"MnMainStockControlStockItems", GetType(frmMnItmComList)},
             {"MnMainStockControlStockCategories", GetType(dlgSetupList)}, {"MnMainStockControlStockTransfer", GetType(frmMnItmComList)},
@@ -259,6 +259,27 @@ Public Class BackOfficeMenuTests
         f.CategoryToolStripMenuItem.PerformClick()
         Dim fSort = f.MdiChildren.OfType(Of frmSortOrder).Single()
         Assert.Equal("1 NOODLES P|0 LUNCH SETS P", String.Join("|", fSort.lcdtList.Select("mncatName IN ('NOODLES','LUNCH SETS')", "mncatIndex").Select(Function(r) r("ktnid") & " " & r("mncatHierachyName").ToString() & " " & r("Active"))))
+    End Sub
+
+    ' A price type made from Item Price Properties belongs to the department picked for it.
+    <Fact>
+    Public Sub ItemPricePropertyBelongsToTheDepartmentPicked()
+        Dim f As frmMain = Login("8888")
+        Click(f.MnMainItemPriceProperties, Function(dlg)
+                                               If TypeOf dlg Is dlgKtnSel Then
+                                                   CType(dlg, dlgKtnSel).OK_Button.PerformClick()
+                                               ElseIf TypeOf dlg Is dlgMapList Then
+                                                   CType(dlg, dlgMapList).btAdd.PerformClick()
+                                                   CType(dlg, dlgMapList).OK_Button.PerformClick()
+                                               ElseIf TypeOf dlg Is dlgMnPriceEdit Then
+                                                   CType(dlg, dlgMnPriceEdit).txtName.Text = "TAKEAWAY"
+                                                   CType(dlg, dlgMnPriceEdit).OK_Button.PerformClick()
+                                               Else
+                                                   Return False
+                                               End If
+                                               Return True
+                                           End Function)
+        Assert.Equal(1, CInt(Scalar("SELECT ktnid FROM TMnPrice WHERE mnPriceName=N'TAKEAWAY' AND bchid=0")))
     End Sub
 
     <Fact>
