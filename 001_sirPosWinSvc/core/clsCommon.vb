@@ -608,22 +608,20 @@ Public Class clsCommon
         dt.Rows(n2).ItemArray = a1
     End Sub
 
-    ''' <summary>Copies drSrc's values into row nRow of dt (a new row when past the end).</summary>
-    Public Shared Sub RowCopy(ByVal dt As DataTable, ByVal nRow As Integer, ByVal drSrc As DataRow)
-        Dim dr As DataRow
-        If nRow >= dt.Rows.Count Then
-            dr = dt.NewRow
-            dt.Rows.Add(dr)
-        Else
-            dr = dt.Rows(nRow)
-        End If
+    ''' <summary>Copies the values of row nRow of dt into drDst (the columns drDst's table has).</summary>
+    Public Shared Sub RowCopy(ByVal dt As DataTable, ByVal nRow As Integer, ByVal drDst As DataRow)
         For Each col As DataColumn In dt.Columns
-            If drSrc.Table.Columns.Contains(col.ColumnName) Then dr(col.ColumnName) = drSrc(col.ColumnName)
+            If drDst.Table.Columns.Contains(col.ColumnName) Then drDst(col.ColumnName) = dt.Rows(nRow)(col.ColumnName)
         Next
     End Sub
 
+    ''' <summary>Adds to dt a new row with drSrc's values (the columns dt has).</summary>
     Public Shared Sub AddRow(ByVal dt As DataTable, ByVal drSrc As DataRow)
-        RowCopy(dt, dt.Rows.Count, drSrc)
+        Dim dr As DataRow = dt.NewRow
+        dt.Rows.Add(dr)
+        For Each col As DataColumn In dt.Columns
+            If drSrc.Table.Columns.Contains(col.ColumnName) Then dr(col.ColumnName) = drSrc(col.ColumnName)
+        Next
     End Sub
 #End Region
 

@@ -282,6 +282,29 @@ Public Class BackOfficeMenuTests
         Assert.Equal(1, CInt(Scalar("SELECT ktnid FROM TMnPrice WHERE mnPriceName=N'TAKEAWAY' AND bchid=0")))
     End Sub
 
+    ' Sorting > Order List, Sort by Name (A to Z): the list takes the names' order.
+    <Fact>
+    Public Sub SortingByNamePutsTheItemsInNameOrder()
+        Query("DELETE FROM TMnItem WHERE mnitmid IN (911,912,913); INSERT INTO TMnItem(mnitmid,bchid,ktnid,mnitmName,mnitmSortOrder) VALUES(911,0,1,N'TEA',1),(912,0,1,N'COFFEE',2),(913,0,1,N'BUN',3); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        f.OrderListToolStripMenuItem.PerformClick()
+        Dim fSort = f.MdiChildren.OfType(Of frmSortOrder).Single()
+        Using New Answers(Function(dlg)
+                              If Not TypeOf dlg Is dlgSortOrder Then Return False
+                              CType(dlg, dlgSortOrder).cbLv1.SelectedItem = "Name"
+                              CType(dlg, dlgSortOrder).OK_Button.PerformClick()
+                              Return True
+                          End Function, New HashSet(Of Form))
+            fSort.btSort.PerformClick()
+        End Using
+        Dim szOrder As String = String.Join(" ", fSort.lcdtList.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("mnitmName"))).Where(Function(sz) {"TEA", "COFFEE", "BUN"}.Contains(sz)))
+        ' Closing asks to save the new order: Yes.
+        Using New Answers(Function(dlg) False, New HashSet(Of Form))
+            fSort.Close()
+        End Using
+        Assert.Equal("BUN COFFEE TEA", szOrder)
+    End Sub
+
     <Fact>
     Public Sub ScheduleBackupKeepsTheInterval()
         Dim f As frmMain = Login("8888")
