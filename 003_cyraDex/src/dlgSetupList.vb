@@ -33,6 +33,8 @@ Public Class dlgSetupList
     Private _htDefault As New Dictionary(Of String, Object)
     ''' <summary>Counts the uses of @id in this branch; empty: nothing refers to the row.</summary>
     Private _szInUse As String = ""
+    ''' <summary>The condition of this branch's rows; none for the kitchen item categories, which their dialog writes for every branch.</summary>
+    Private _szBch As String = " AND bchid=@bchid "
 
     Private Sub dlgSetupList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
@@ -74,6 +76,7 @@ Public Class dlgSetupList
                 _aCol = {({"mnktndtlcatName", "Category", "R"}), ({"mnktndtlcatIndex", "Index", "I"})}
                 btAdd.Visible = False
                 btDel.Visible = False
+                _szBch = ""
             Case enumDialogType.TypeTable
                 _szTable = "TTblPos" : _szId = "tblposid" : _szOrder = "tblgrpid, tblposNum"
                 _aCol = {({"tblposNum", "Table", "S"}), ({"tblgrpid", "Table Group", "G"}), ({"tblposidX", "X", "S"}), ({"tblposidY", "Y", "S"}),
@@ -139,7 +142,7 @@ Public Class dlgSetupList
             szCol &= ", " & aCol(0)
         Next
         _dtList.Clear()
-        mdSQLFillParam(" SELECT " & szCol & " FROM " & _szTable & " WHERE bchid=@bchid ORDER BY " & _szOrder, _dtList, "@bchid", gnBchid)
+        mdSQLFillParam(" SELECT " & szCol & " FROM " & _szTable & " WHERE 1=1 " & _szBch & " ORDER BY " & _szOrder, _dtList, "@bchid", gnBchid)
         ' Rows read from the table count as unchanged; Save writes only what is edited after.
         _dtList.AcceptChanges()
         clsLV.LVAutoColumn(dgLV)
@@ -250,7 +253,7 @@ Public Class dlgSetupList
                                 For i As Integer = 0 To _aCol.Length - 1
                                     szSet &= If(szSet = "", "", ", ") & _aCol(i)(0) & "=@c" & i
                                 Next
-                                AddValues(NewCommand(" UPDATE " & _szTable & " SET " & szSet & " WHERE " & _szId & "=@id AND bchid=@bchid ", cn, tr, CInt(dr(_szId))), dr).ExecuteNonQuery()
+                                AddValues(NewCommand(" UPDATE " & _szTable & " SET " & szSet & " WHERE " & _szId & "=@id " & _szBch, cn, tr, CInt(dr(_szId))), dr).ExecuteNonQuery()
                             Case DataRowState.Added
                                 Dim nId As Integer = CInt(NewCommand(" SELECT ISNULL(MAX(" & _szId & "),0)+1 FROM " & _szTable, cn, tr, 0).ExecuteScalar())
                                 Dim szCols As String = _szId & ", bchid"

@@ -693,7 +693,8 @@ Public Class BackOfficeStockTests
         Assert.Equal(1, V("SELECT COUNT(*) FROM TItmType WHERE itmtypeName=N'FROZEN' AND bchid=0"))
     End Sub
 
-    ' A department category typed for a menu item is made (dlgMnKtnDtlCatInfo) and mapped.
+    ' A department category typed for a menu item is made (dlgMnKtnDtlCatInfo) and mapped, and
+    ' Kitchen Category Sorting lists it.
     <Fact>
     Public Sub KitchenItemCategoryTypedForAnItemIsMadeAndMapped()
         V("IF NOT EXISTS(SELECT * FROM TMnCat WHERE mncatid=1) INSERT TMnCat(mncatid,bchid,ktnid,mncatName,mncatHierachyName,mncatHierachyActive,mncatIndex,mncatParentid) VALUES(1,0,1,N'MAINS',N'MAINS',1,1,0) SELECT 1")
@@ -715,6 +716,15 @@ Public Class BackOfficeStockTests
             Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
         End Using
         Assert.Equal("GRILL", V("SELECT mnktndtlcatName FROM VMapMnItmKtnDtlCat WHERE mnitmid=" & nMn))
+        Dim lstSort As New List(Of String)
+        Using u As New User
+            u.On(Of dlgSetupList)(Function(d)
+                                      lstSort.AddRange(d.dgLV.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("mnktndtlcatName").Value)))
+                                      Return DialogResult.Cancel
+                                  End Function)
+            Main.MnMainKtnCatSorting.PerformClick()
+        End Using
+        Assert.Contains("GRILL", lstSort)
     End Sub
 
     ' A customer leaves two of an item with the shop; the deposit is released later; the balance
