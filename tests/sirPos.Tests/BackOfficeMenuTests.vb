@@ -449,12 +449,15 @@ Public Class BackOfficeMenuTests
         Assert.Equal("Mei", glUsrName)
     End Sub
 
+    ' The payment type added is saved and listed with the seeded CASH.
     <Fact>
     Public Sub PaymentTypeListAddsAPaymentType()
         Dim f As frmMain = Login("8888")
+        Dim lstShown As New List(Of String)
         Click(f.PaymentTypeListToolStripMenuItem, Function(dlg)
                                                       If TypeOf dlg Is dlgPymTypeList Then
                                                           CType(dlg, dlgPymTypeList).btAdd.PerformClick()
+                                                          lstShown.AddRange(CType(dlg, dlgPymTypeList).dgLV.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("pymtypeName").Value)))
                                                       ElseIf TypeOf dlg Is dlgPymTypeInfo Then
                                                           CType(dlg, dlgPymTypeInfo).txtName.Text = "Touch n Go"
                                                           CType(dlg, dlgPymTypeInfo).OK_Button.PerformClick()
@@ -464,6 +467,7 @@ Public Class BackOfficeMenuTests
                                                       Return True
                                                   End Function)
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TPymType WHERE pymtypeName=N'Touch n Go' AND bchid=0")))
+        Assert.Equal({"CASH", "Touch n Go"}, lstShown)
     End Sub
 
     <Fact>
