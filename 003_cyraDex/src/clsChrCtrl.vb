@@ -4,8 +4,9 @@ Imports System.Data.SqlClient
 ''' The cash drawer (cashier) of a machine: its sessions in TChrTrn. A session is a batch number;
 ''' chrtrnType 1 opens it and 2 closes it (7 closes one left open from an earlier day), 3 records
 ''' expenses, 4 a bank-in (skim) and 5 additional cash; 6 is the end of day, whose batch ends the
-''' day's sessions. Close, expenses and bank-in amounts are stored negative. chrtrnLasttrnhdrid holds the last transaction at the time of the row, so a
-''' session's sales are the transactions between its open and close rows.
+''' day's sessions. Close, expenses and bank-in amounts are stored negative. chrtrnLasttrnhdrid
+''' holds the last transaction at the time of the row, so a session's sales are the transactions
+''' between its open and close rows.
 ''' </summary>
 Public Class clsChrCtrl
 
