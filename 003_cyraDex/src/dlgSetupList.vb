@@ -33,6 +33,8 @@ Public Class dlgSetupList
     Private _htDefault As New Dictionary(Of String, Object)
     ''' <summary>Counts the uses of @id in this branch; empty: nothing refers to the row.</summary>
     Private _szInUse As String = ""
+    ''' <summary>The condition of this branch's rows; none for the kitchen item categories, which their dialog writes for every branch.</summary>
+    Private _szBch As String = " AND bchid=@bchid "
 
     Private Sub dlgSetupList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
@@ -59,7 +61,6 @@ Public Class dlgSetupList
                 _htDefault.Add("mncatBackColor", gaBackColor(0))
                 _htDefault.Add("mncatForeColor", gaForeColor(0))
                 _htDefault.Add("mncatParentid", 0)
-                _htDefault.Add("mncatHierachyActive", 0)
                 _htDefault.Add("mncatSyncFlag", 0)
                 _szInUse = " SELECT COUNT(*) FROM TMnItem WHERE mncatid=@id AND bchid=@bchid "
             Case enumDialogType.TypeStoItmCat
@@ -75,6 +76,7 @@ Public Class dlgSetupList
                 _aCol = {({"mnktndtlcatName", "Category", "R"}), ({"mnktndtlcatIndex", "Index", "I"})}
                 btAdd.Visible = False
                 btDel.Visible = False
+                _szBch = ""
             Case enumDialogType.TypeTable
                 _szTable = "TTblPos" : _szId = "tblposid" : _szOrder = "tblgrpid, tblposNum"
                 _aCol = {({"tblposNum", "Table", "S"}), ({"tblgrpid", "Table Group", "G"}), ({"tblposidX", "X", "S"}), ({"tblposidY", "Y", "S"}),
@@ -101,6 +103,8 @@ Public Class dlgSetupList
         Dim ds As New DataSet
         mdSQLFillParam(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid ORDER BY ktnIndex, ktnName; " &
                        " SELECT tblgrpid, tblgrpName FROM TTblGrp WHERE bchid=@bchid ORDER BY tblgrpName; ", ds, "@bchid", gnBchid)
+        ' Department 0 holds the set items' menu categories.
+        If _DialogType = enumDialogType.TypeMnCat Then ds.Tables(0).Rows.Add(0, mdTools.mdGetLangString(Me.Name, "SetItem", "Set Item"))
 
         _dtList.Columns.Add(_szId, GetType(Integer))
         For Each aCol As String() In _aCol
@@ -138,7 +142,7 @@ Public Class dlgSetupList
             szCol &= ", " & aCol(0)
         Next
         _dtList.Clear()
-        mdSQLFillParam(" SELECT " & szCol & " FROM " & _szTable & " WHERE bchid=@bchid ORDER BY " & _szOrder, _dtList, "@bchid", gnBchid)
+        mdSQLFillParam(" SELECT " & szCol & " FROM " & _szTable & " WHERE 1=1 " & _szBch & " ORDER BY " & _szOrder, _dtList, "@bchid", gnBchid)
         ' Rows read from the table count as unchanged; Save writes only what is edited after.
         _dtList.AcceptChanges()
         clsLV.LVAutoColumn(dgLV)
@@ -249,7 +253,7 @@ Public Class dlgSetupList
                                 For i As Integer = 0 To _aCol.Length - 1
                                     szSet &= If(szSet = "", "", ", ") & _aCol(i)(0) & "=@c" & i
                                 Next
-                                AddValues(NewCommand(" UPDATE " & _szTable & " SET " & szSet & " WHERE " & _szId & "=@id AND bchid=@bchid ", cn, tr, CInt(dr(_szId))), dr).ExecuteNonQuery()
+                                AddValues(NewCommand(" UPDATE " & _szTable & " SET " & szSet & " WHERE " & _szId & "=@id " & _szBch, cn, tr, CInt(dr(_szId))), dr).ExecuteNonQuery()
                             Case DataRowState.Added
                                 Dim nId As Integer = CInt(NewCommand(" SELECT ISNULL(MAX(" & _szId & "),0)+1 FROM " & _szTable, cn, tr, 0).ExecuteScalar())
                                 Dim szCols As String = _szId & ", bchid"
@@ -269,6 +273,8 @@ Public Class dlgSetupList
                                 cmd.ExecuteNonQuery()
                         End Select
                     Next
+                    ' The categories of this list are top ones: their hierarchy name and state are their own.
+                    If _DialogType = enumDialogType.TypeMnCat Then NewCommand(" UPDATE TMnCat SET mncatHierachyName=mncatName, mncatHierachyActive=mncatActive WHERE bchid=@bchid AND ISNULL(mncatParentid,0)=0 ", cn, tr, 0).ExecuteNonQuery()
                     tr.Commit()
                 End Using
             End Using

@@ -122,7 +122,7 @@ Public Class BackOfficeMenuTests
             {"TimeScheduleToolStripMenuItem", GetType(frmTmtSchd)}, {"SalesPersonToolStripMenuItem", GetType(dlgSalesPerson)}, {"MnMainSalesReport", GetType(frmSalesReport)},
             {"mnMainMultidimensionalSales", GetType(frmSalesPivot)}, {"mnMainEODReport", GetType(dlgRptChrBackSel)}, {"MnMainOrderTransaction", GetType(frmOrderTransList)},
             {"MnMainMenuItems", GetType(frmMnItmComList)}, {"MnMainMenuCategories", GetType(dlgSetupList)}, {"MnMainItemProperties", GetType(dlgMapList)},
-            {"MnMainItemPriceProperties", GetType(dlgMapList)}, {"OrderListToolStripMenuItem", GetType(frmSortOrder)}, {"KitchenListToolStripMenuItem", GetType(frmSortOrder)},
+            {"MnMainItemPriceProperties", GetType(dlgKtnSel)}, {"OrderListToolStripMenuItem", GetType(frmSortOrder)}, {"KitchenListToolStripMenuItem", GetType(frmSortOrder)},
             {"ReceiptListToolStripMenuItem", GetType(frmSortOrder)}, {"CategoryToolStripMenuItem", GetType(frmSortOrder)}, {"MnMainKtnCategory", GetType(dlgMnKtnDtlCat)},
             {"MnMainKtnCatSorting", GetType(dlgSetupList)}, {"ExportItemToolStripMenuItem", GetType(dlgImportMenu)}, {"MnMainStockControlStockItems", GetType(frmMnItmComList)},
             {"MnMainStockControlStockCategories", GetType(dlgSetupList)}, {"MnMainStockControlStockTransfer", GetType(frmMnItmComList)},
@@ -242,6 +242,69 @@ Public Class BackOfficeMenuTests
         Assert.Equal(1, CInt(Scalar(szSQL)))
     End Sub
 
+    ' Menu categories made in their setup list, one of a department and one of the set items
+    ' (department 0), are listed by name and active in Sorting > Category.
+    <Fact>
+    Public Sub MenuCategoriesAreListedByNameAndActiveForSorting()
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgSetupList)(f.MnMainMenuCategories, Sub(d)
+                                                         d.btAdd.PerformClick()
+                                                         d.dgLV.EditingControl.Text = "NOODLES"
+                                                         d.btAdd.PerformClick()
+                                                         d.dgLV.EditingControl.Text = "LUNCH SETS"
+                                                         Dim cb = CType(d.dgLV.Columns("ktnid"), DataGridViewComboBoxColumn)
+                                                         d.dgLV.CurrentRow.Cells("ktnid").Value = CType(cb.DataSource, DataTable).Select("ktnName='Set Item'").Single()("ktnid")
+                                                         d.OK_Button.PerformClick()
+                                                     End Sub)
+        f.CategoryToolStripMenuItem.PerformClick()
+        Dim fSort = f.MdiChildren.OfType(Of frmSortOrder).Single()
+        Assert.Equal("1 NOODLES P|0 LUNCH SETS P", String.Join("|", fSort.lcdtList.Select("mncatName IN ('NOODLES','LUNCH SETS')", "mncatIndex").Select(Function(r) r("ktnid") & " " & r("mncatHierachyName").ToString() & " " & r("Active"))))
+    End Sub
+
+    ' A price type made from Item Price Properties belongs to the department picked for it.
+    <Fact>
+    Public Sub ItemPricePropertyBelongsToTheDepartmentPicked()
+        Dim f As frmMain = Login("8888")
+        Click(f.MnMainItemPriceProperties, Function(dlg)
+                                               If TypeOf dlg Is dlgKtnSel Then
+                                                   CType(dlg, dlgKtnSel).OK_Button.PerformClick()
+                                               ElseIf TypeOf dlg Is dlgMapList Then
+                                                   CType(dlg, dlgMapList).btAdd.PerformClick()
+                                                   CType(dlg, dlgMapList).OK_Button.PerformClick()
+                                               ElseIf TypeOf dlg Is dlgMnPriceEdit Then
+                                                   CType(dlg, dlgMnPriceEdit).txtName.Text = "TAKEAWAY"
+                                                   CType(dlg, dlgMnPriceEdit).OK_Button.PerformClick()
+                                               Else
+                                                   Return False
+                                               End If
+                                               Return True
+                                           End Function)
+        Assert.Equal(1, CInt(Scalar("SELECT ktnid FROM TMnPrice WHERE mnPriceName=N'TAKEAWAY' AND bchid=0")))
+    End Sub
+
+    ' Sorting > Order List, Sort by Name (A to Z): the list takes the names' order.
+    <Fact>
+    Public Sub SortingByNamePutsTheItemsInNameOrder()
+        Query("DELETE FROM TMnItem WHERE mnitmid IN (911,912,913); INSERT INTO TMnItem(mnitmid,bchid,ktnid,mnitmName,mnitmSortOrder) VALUES(911,0,1,N'TEA',1),(912,0,1,N'COFFEE',2),(913,0,1,N'BUN',3); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        f.OrderListToolStripMenuItem.PerformClick()
+        Dim fSort = f.MdiChildren.OfType(Of frmSortOrder).Single()
+        Using New Answers(Function(dlg)
+                              If Not TypeOf dlg Is dlgSortOrder Then Return False
+                              CType(dlg, dlgSortOrder).cbLv1.SelectedItem = "Name"
+                              CType(dlg, dlgSortOrder).OK_Button.PerformClick()
+                              Return True
+                          End Function, New HashSet(Of Form))
+            fSort.btSort.PerformClick()
+        End Using
+        Dim szOrder As String = String.Join(" ", fSort.lcdtList.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("mnitmName"))).Where(Function(sz) {"TEA", "COFFEE", "BUN"}.Contains(sz)))
+        ' Closing asks to save the new order: Yes.
+        Using New Answers(Function(dlg) False, New HashSet(Of Form))
+            fSort.Close()
+        End Using
+        Assert.Equal("BUN COFFEE TEA", szOrder)
+    End Sub
+
     <Fact>
     Public Sub ScheduleBackupKeepsTheInterval()
         Dim f As frmMain = Login("8888")
@@ -303,7 +366,7 @@ Public Class BackOfficeMenuTests
                                                                 Press(d.btDelete, Function(m) False)
                                                             End Sub)
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TChrTrn WHERE chrtrnType=2")))
-        Assert.Equal(50D, CDec(Scalar("SELECT chrtrnAmount FROM TChrTrn WHERE chrtrnType=2")))
+        Assert.Equal(-50D, CDec(Scalar("SELECT chrtrnAmount FROM TChrTrn WHERE chrtrnType=2")))
     End Sub
 
     <Fact>
@@ -405,12 +468,15 @@ Public Class BackOfficeMenuTests
         Assert.Equal("Mei", glUsrName)
     End Sub
 
+    ' The payment type added is saved and listed with the seeded CASH.
     <Fact>
     Public Sub PaymentTypeListAddsAPaymentType()
         Dim f As frmMain = Login("8888")
+        Dim lstShown As New List(Of String)
         Click(f.PaymentTypeListToolStripMenuItem, Function(dlg)
                                                       If TypeOf dlg Is dlgPymTypeList Then
                                                           CType(dlg, dlgPymTypeList).btAdd.PerformClick()
+                                                          lstShown.AddRange(CType(dlg, dlgPymTypeList).dgLV.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("pymtypeName").Value)))
                                                       ElseIf TypeOf dlg Is dlgPymTypeInfo Then
                                                           CType(dlg, dlgPymTypeInfo).txtName.Text = "Touch n Go"
                                                           CType(dlg, dlgPymTypeInfo).OK_Button.PerformClick()
@@ -420,6 +486,7 @@ Public Class BackOfficeMenuTests
                                                       Return True
                                                   End Function)
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TPymType WHERE pymtypeName=N'Touch n Go' AND bchid=0")))
+        Assert.Equal({"CASH", "Touch n Go"}, lstShown)
     End Sub
 
     <Fact>
