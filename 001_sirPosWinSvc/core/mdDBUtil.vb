@@ -84,13 +84,14 @@ Public Module mdDBUtil
 
     ''' <summary>
     ''' HQ side: marks the rows of szTable for branch nBchid (every branch when empty) as changed,
-    ''' through the table's sync flag, so that the branch takes them on its next sync.
+    ''' through the table's sync flag, so that the branch takes them on its next sync. nBchid may be
+    ''' the name of a parameter that holds it (@p0).
     ''' </summary>
     Public Sub mdDBUpdateChangeTable(ByRef szSQL As String, ByVal szTable As String, ByVal nBchid As Object)
         Dim szPrefix As String = szTable.Substring(1).ToLower
         szSQL = szSQL & " UPDATE " & szTable & " SET " & szPrefix & "SyncFlag=1"
         If nBchid IsNot Nothing AndAlso Not IsDBNull(nBchid) AndAlso CStr(nBchid) <> "" Then
-            szSQL = szSQL & " WHERE bchid=" & CLng(nBchid).ToString(CultureInfo.InvariantCulture)
+            szSQL = szSQL & " WHERE bchid=" & If(CStr(nBchid).StartsWith("@"), CStr(nBchid), CLng(nBchid).ToString(CultureInfo.InvariantCulture))
         End If
         szSQL = szSQL & ";" & vbNewLine
     End Sub

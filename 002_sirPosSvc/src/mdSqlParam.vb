@@ -38,9 +38,47 @@ Public Module mdSqlParam
         End Try
     End Function
 
+    ''' <summary>
+    ''' The name (@p0, @p1 ...) under which oValue goes into a batch built piece by piece: lstParam
+    ''' gathers the name and value pairs for the helpers here, and an equal value keeps its name. A
+    ''' date goes to the second, as mdSQLDateTime writes it; an enum as its number.
+    ''' </summary>
+    Public Function mdSQLAddParam(ByVal lstParam As List(Of Object), ByVal oValue As Object) As String
+        If oValue Is Nothing Then oValue = DBNull.Value
+        If TypeOf oValue Is [Enum] Then oValue = Convert.ToInt32(oValue)
+        If TypeOf oValue Is Char Then oValue = CStr(oValue)
+        If TypeOf oValue Is Date Then oValue = CDate(oValue).AddTicks(-(CDate(oValue).Ticks Mod TimeSpan.TicksPerSecond))
+        For i As Integer = 1 To lstParam.Count - 1 Step 2
+            If lstParam(i).GetType Is oValue.GetType AndAlso lstParam(i).Equals(oValue) Then Return CStr(lstParam(i - 1))
+        Next
+        Dim szName As String = "@p" & (lstParam.Count \ 2)
+        lstParam.Add(szName) : lstParam.Add(oValue)
+        Return szName
+    End Function
+
+    ''' <summary>As mdSQLTransEndRet: the batch's first value, Nothing (and a log line) when it fails.</summary>
+    Public Function mdSQLTransEndRetParam(ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Object
+        Return mdSQLTransEndRetParamByConn(mdGetSQLConnectString(False), szSQL, aParam)
+    End Function
+
+    ''' <summary>As mdSQLTransEndRetParam, on the database that szConn names.</summary>
+    Public Function mdSQLTransEndRetParamByConn(ByVal szConn As String, ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Object
+        Try
+            Return mdSQLScalarParamByConn(szConn, szSQL, aParam)
+        Catch ex As Exception
+            clsCommon.LogException("mdSQLTransEndRetParam.Error : " & szSQL, ex, "")
+            Return Nothing
+        End Try
+    End Function
+
     ''' <summary>Runs a statement and returns the first column of the first row (Nothing when none).</summary>
     Public Function mdSQLScalarParam(ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Object
-        Using cn As New SqlConnection(mdGetSQLConnectString(False))
+        Return mdSQLScalarParamByConn(mdGetSQLConnectString(False), szSQL, aParam)
+    End Function
+
+    ''' <summary>As mdSQLScalarParam, on the database that szConn names.</summary>
+    Public Function mdSQLScalarParamByConn(ByVal szConn As String, ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Object
+        Using cn As New SqlConnection(szConn)
             Using cmd As SqlCommand = NewCommand(cn, szSQL, aParam)
                 cn.Open()
                 Return cmd.ExecuteScalar()
