@@ -181,7 +181,7 @@ Public Class clsChrCtrl
 
         Dim aDenom() As String = {"0d01", "0d05", "0d10", "0d20", "0d50", "1d00", "2d00", "5d00", "10d00", "20d00", "50d00", "100d00"}
         Dim szSQL As String = " DECLARE @machineid int, @batch int, @lastid int " & vbCrLf
-        clsDBExec.SQLGetDocName(szSQL, "@machineid", szMachine, False)
+        clsDBExec.SQLGetDocName(szSQL, "@machineid", "@machine", True)
         szSQL &= " SET @lastid=ISNULL((SELECT MAX(trnhdrid) FROM TTrnHdr),0) " & vbCrLf
         szSQL &= " BEGIN TRANSACTION " & vbCrLf
         If nChrType = 1 Then
@@ -211,6 +211,7 @@ Public Class clsChrCtrl
                 cn.Open()
                 Using cmd As New SqlCommand(szSQL, cn)
                     cmd.Parameters.AddWithValue("@bchid", gnBchid)
+                    cmd.Parameters.AddWithValue("@machine", szMachine)
                     cmd.Parameters.AddWithValue("@openbatch", nOpenBatch)
                     cmd.Parameters.AddWithValue("@type", nChrType)
                     cmd.Parameters.AddWithValue("@amt", decAmt)

@@ -157,7 +157,7 @@ Public Class ctrlCustInfo
         Clear()
         If lid = 0 Then Exit Sub
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData("SELECT * FROM " & TableName & " WHERE cstid=" & lid & " AND bchid=" & nBchid, dt, False, Nothing)
+        mdSQLFillParam("SELECT * FROM " & TableName & " WHERE cstid=@cstid AND bchid=@bchid", dt, "@cstid", lid, "@bchid", nBchid)
         If dt.Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = dt.Rows(0)
         txtName.Text = mdUtil.mdStr(dr("cstName"))
@@ -208,65 +208,65 @@ Public Class ctrlCustInfo
     ''' <summary>
     ''' The save batch of the shown customer: a new one takes the branch's highest cstid plus one
     ''' (or nForceId), an edited one keeps its id; the card number must not belong to another
-    ''' customer of the branch. The batch returns the id, or a message.
+    ''' customer of the branch. The batch returns the id, or a message; lstParam gets its values.
     ''' </summary>
-    Private Function BuildSaveSQL(ByVal nForceId As Long) As String
+    Private Function BuildSaveSQL(ByVal nForceId As Long, ByVal lstParam As List(Of Object)) As String
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
         Dim nCstType As Integer = If(cbType.SelectedIndex = 1, CInt(enumTCstType.Company), CInt(enumTCstType.Personal))
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstName", txtName.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstDispName", txtDispName.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstIC", txtIC.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstTel", txtTel.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstSMS", txtSMS.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstCardNum", txtCardNum.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr2", txtAddr2.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr3", txtAddr3.Text.Trim, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstName", mdSQLAddParam(lstParam, txtName.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstDispName", mdSQLAddParam(lstParam, txtDispName.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstIC", mdSQLAddParam(lstParam, txtIC.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstTel", mdSQLAddParam(lstParam, txtTel.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstSMS", mdSQLAddParam(lstParam, txtSMS.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstCardNum", mdSQLAddParam(lstParam, txtCardNum.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr2", mdSQLAddParam(lstParam, txtAddr2.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr3", mdSQLAddParam(lstParam, txtAddr3.Text.Trim), szSet, True)
         If dpBirthday.Checked Then
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstBirthday", dpBirthday.Value.Date, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstBirthday", mdSQLAddParam(lstParam, dpBirthday.Value.Date), szSet, True)
         Else
             mdDBUtil.mdDBInstString(szFields, szValues, "cstBirthday", "null", szSet, True)
         End If
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstActive", If(ckActive.Checked, 1, 0), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstType", nCstType, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstActive", mdSQLAddParam(lstParam, If(ckActive.Checked, 1, 0)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstType", mdSQLAddParam(lstParam, nCstType), szSet, True)
         If _nViewType <> enumTCstViewType.StoDpst Then
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr1", txtAddr1.Text.Trim, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstEmail", txtEmail.Text.Trim, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstMale", cbGender.SelectedIndex, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstCmpRegNo", txtRegNo.Text.Trim, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstGSTNo", txtGSTNo.Text.Trim, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstDebtorCode", txtDebtorCode.Text.Trim, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstMemo", txtMemo.Text.Trim, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr1", mdSQLAddParam(lstParam, txtAddr1.Text.Trim), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstEmail", mdSQLAddParam(lstParam, txtEmail.Text.Trim), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstMale", mdSQLAddParam(lstParam, cbGender.SelectedIndex), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstCmpRegNo", mdSQLAddParam(lstParam, txtRegNo.Text.Trim), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstGSTNo", mdSQLAddParam(lstParam, txtGSTNo.Text.Trim), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstDebtorCode", mdSQLAddParam(lstParam, txtDebtorCode.Text.Trim), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstMemo", mdSQLAddParam(lstParam, txtMemo.Text.Trim), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "cstLastModifiedDate", "GETDATE()", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstLastModifiedUser", glUsrName, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstLastModifiedUser", mdSQLAddParam(lstParam, glUsrName), szSet, True)
         End If
 
         Dim nId As Long = If(nForceId <> 0, nForceId, _nId)
         Dim szSQL As String = " declare @cstid int " & vbCrLf & " declare @Count int " & vbCrLf
         If txtCardNum.Text.Trim <> "" Then
-            szSQL &= " select @Count=(Select count(*) From " & TableName & " Where cstCardNum=N'" & mdDBUtil.mdSQLMkStr(txtCardNum.Text.Trim) & "' AND cstid<>" & nId & " AND bchid=" & gnBchid & ") " & vbCrLf
-            szSQL &= " if @Count>0 BEGIN select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString("Global", "CardNumAlreadyExist", "Card number already exist.")) & "' RETURN END " & vbCrLf
+            szSQL &= " select @Count=(Select count(*) From " & TableName & " Where cstCardNum=" & mdSQLAddParam(lstParam, txtCardNum.Text.Trim) & " AND cstid<>" & mdSQLAddParam(lstParam, nId) & " AND bchid=" & mdSQLAddParam(lstParam, gnBchid) & ") " & vbCrLf
+            szSQL &= " if @Count>0 BEGIN select " & mdSQLAddParam(lstParam, mdTools.mdGetLangString("Global", "CardNumAlreadyExist", "Card number already exist.")) & " RETURN END " & vbCrLf
         End If
         szSQL &= " begin transaction " & vbCrLf
         If nId = 0 Then
-            szSQL &= " select @cstid=(ISNULL((Select max(cstid) From " & TableName & " where bchid=" & gnBchid & "),0))+1 " & vbCrLf
+            szSQL &= " select @cstid=(ISNULL((Select max(cstid) From " & TableName & " where bchid=" & mdSQLAddParam(lstParam, gnBchid) & "),0))+1 " & vbCrLf
         Else
-            szSQL &= " select @cstid=" & nId & vbCrLf
+            szSQL &= " select @cstid=" & mdSQLAddParam(lstParam, nId) & vbCrLf
         End If
         ' A new customer, or one saved on the cloud that is not yet here, is inserted; a known one
         ' is updated.
-        szSQL &= " IF EXISTS(SELECT 1 FROM " & TableName & " WHERE cstid=@cstid AND bchid=" & gnBchid & ") BEGIN " & vbCrLf
-        mdSqlTSql.mdSQLTransSet(szSQL, TableName, szSet, "cstid=@cstid AND bchid=" & gnBchid)
+        szSQL &= " IF EXISTS(SELECT 1 FROM " & TableName & " WHERE cstid=@cstid AND bchid=" & mdSQLAddParam(lstParam, gnBchid) & ") BEGIN " & vbCrLf
+        mdSqlTSql.mdSQLTransSet(szSQL, TableName, szSet, "cstid=@cstid AND bchid=" & mdSQLAddParam(lstParam, gnBchid))
         szSQL &= " END ELSE BEGIN " & vbCrLf
         mdDBUtil.mdDBInstString(szFields, szValues, "cstid", "@cstid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(lstParam, gnBchid), szSet, True)
         If _nViewType <> enumTCstViewType.StoDpst Then
             For Each szCol As String In New String() {"cstAddr4", "cstAddr5", "cstAddr6", "cstAddr7", "cstCitizen", "cstRace", "cstRfidSerial"}
-                mdDBUtil.mdDBInstString(szFields, szValues, szCol, "", szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, szCol, mdSQLAddParam(lstParam, ""), szSet, True)
             Next
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstPriceGroup", 0, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstCreatedUser", glUsrName, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstPriceGroup", mdSQLAddParam(lstParam, 0), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstCreatedUser", mdSQLAddParam(lstParam, glUsrName), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "cstDateCreated", "GETDATE()", szSet, True)
         End If
         mdSqlTSql.mdSQLTransInsert(szSQL, TableName, szFields, szValues)
@@ -305,7 +305,8 @@ Public Class ctrlCustInfo
     Public Function Save(ByRef nCustid As Long) As Boolean
         If Not CheckInput() Then Return False
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(BuildSaveSQL(0), True)
+        Dim lstParam As New List(Of Object)
+        Dim oRet As Object = mdSQLTransEndRetParamByConn(mdGetSQLConnectString(True), BuildSaveSQL(0, lstParam), lstParam.ToArray)
         mdUtil.mdWait(False)
         Return AfterSave(oRet, nCustid)
     End Function
@@ -318,12 +319,11 @@ Public Class ctrlCustInfo
         If Not CheckInput() Then Return False
         mdUtil.mdWait(True)
         Try
-            Dim oRet As Object
-            Using cn As New clsSQLConn(mdGetCloudSvrSQLConnectString())
-                oRet = cn.ExecuteScalar(BuildSaveSQL(0))
-            End Using
+            Dim lstParam As New List(Of Object)
+            Dim oRet As Object = mdSQLScalarParamByConn(mdGetCloudSvrSQLConnectString(), BuildSaveSQL(0, lstParam), lstParam.ToArray)
             If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 AndAlso bSaveLocal Then
-                Dim oLocal As Object = mdSqlComm.mdSQLTransEndRet(BuildSaveSQL(CInt(oRet)), True)
+                Dim lstLocal As New List(Of Object)
+                Dim oLocal As Object = mdSQLTransEndRetParamByConn(mdGetSQLConnectString(True), BuildSaveSQL(CInt(oRet), lstLocal), lstLocal.ToArray)
                 If Not (TypeOf oLocal Is Integer) Then oRet = oLocal
             End If
             Return AfterSave(oRet, nCustid)

@@ -74,12 +74,10 @@ Public Class ctrlItemScan
         Dim dv As DataView = TryCast(dgLV.DataSource, DataView)
         If dv Is Nothing Then Return False
 
-        Dim szType As String = If(_nFormType = enumFormType.Expenses, " AND stoitmType=" & CInt(enumStoItmType.StoItmExp),
-                                                                      " AND stoitmType<>" & CInt(enumStoItmType.StoItmExp))
-        Dim szKey As String = mdDBUtil.mdSQLMkStr(szCode)
+        Dim szType As String = If(_nFormType = enumFormType.Expenses, " AND stoitmType=@exp", " AND stoitmType<>@exp")
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData("SELECT TOP 1 * FROM VStoItmAcc WHERE bchid=" & gnBchid & " AND stoitmActive=1" & szType &
-                                " AND (stoitmCode=N'" & szKey & "' OR stoitmBarCode=N'" & szKey & "' OR stoitmPLU=N'" & szKey & "') ORDER BY stoitmid", dt, False, Nothing)
+        mdSQLFillParam("SELECT TOP 1 * FROM VStoItmAcc WHERE bchid=@bchid AND stoitmActive=1" & szType &
+                       " AND (stoitmCode=@key OR stoitmBarCode=@key OR stoitmPLU=@key) ORDER BY stoitmid", dt, "@bchid", gnBchid, "@exp", CInt(enumStoItmType.StoItmExp), "@key", szCode)
         If dt.Rows.Count = 0 Then Return False
 
         Dim src As DataRow = dt.Rows(0)

@@ -13,7 +13,7 @@ Partial Public Class dlgAdvSetting
         _nBchid = gnBchid
         If gnBchid = 9999 Then
             Dim ds As New DataSet
-            mdSQLFillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where  bchid=" & gnBchid & " and bchinfoActive=1 order by bchinfoid ; ", ds, False, Nothing)
+            mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo where  bchid=@bchid and bchinfoActive=1 order by bchinfoid ; ", ds, "@bchid", gnBchid)
             sluBch.Properties.DataSource = ds.Tables(0)
             sluBch.Properties.ValueMember = "bchinfoid"
             sluBch.Properties.DisplayMember = "bchinfoCode"

@@ -15,8 +15,8 @@ Public Class dlgC2B_IBAdjustment
         mdTools.mdChgCulture(Me, GetType(dlgC2B_IBAdjustment))
 
         Dim ds As New DataSet
-        mdSqlComm.mdSQLFillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo " &
-                          "where  bchid=" & mdConst.gnBchid & " AND bchinfoid<>9999 AND bchinfoActive=1 order by bchinfoid ; ", ds, False, Nothing)
+        mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo " &
+                          "where  bchid=@bchid AND bchinfoid<>9999 AND bchinfoActive=1 order by bchinfoid ; ", ds, "@bchid", mdConst.gnBchid)
         sluBch.Properties.DataSource = ds.Tables(0)
         sluBch.Properties.ValueMember = "bchinfoid"
         sluBch.Properties.DisplayMember = "bchinfoCode"

@@ -15,8 +15,8 @@ Public Class dlgC2B_IbGenBonus
         mdTools.mdChgCulture(Me, GetType(dlgC2B_IbGenBonus))
 
         Dim ds As New DataSet
-        mdSqlComm.mdSQLFillData(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo " &
-                          "where  bchid=" & mdConst.gnBchid & " AND bchinfoid<>9999 AND bchinfoActive=1 order by bchinfoid ; ", ds, False, Nothing)
+        mdSQLFillParam(" Select bchinfoid,bchinfoName,bchinfoCode from TBchInfo " &
+                          "where  bchid=@bchid AND bchinfoid<>9999 AND bchinfoActive=1 order by bchinfoid ; ", ds, "@bchid", mdConst.gnBchid)
         sluBch.Properties.DataSource = ds.Tables(0)
         sluBch.Properties.ValueMember = "bchinfoid"
         sluBch.Properties.DisplayMember = "bchinfoCode"
@@ -38,11 +38,11 @@ Public Class dlgC2B_IbGenBonus
     ''' The investors live where clsCustPoint_C2B keeps the IB accounts: locally at HQ, on the
     ''' cloud otherwise.
     ''' </summary>
-    Private Sub FillIbData(ByVal szSQL As String, ByVal dt As DataTable)
+    Private Sub FillIbData(ByVal szSQL As String, ByVal dt As DataTable, ByVal ParamArray aParam() As Object)
         If gnBchid = 9999 OrElse gnBchid = 0 Then
-            mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing)
+            mdSQLFillParam(szSQL, dt, aParam)
         Else
-            mdSQLFillDataByCloud(szSQL, dt, Nothing)
+            mdSQLFillParamByConn(mdGetCloudSvrSQLConnectString(), szSQL, dt, aParam)
         End If
     End Sub
 
@@ -61,16 +61,17 @@ Public Class dlgC2B_IbGenBonus
 
         mdUtil.mdWait(True)
         Dim dtSales As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT ISNULL(SUM(trnhdrRoundAmt),0) FROM TTrnHdr WHERE trnhdrVoidDate IS NULL AND bchid=" & nBchid &
-                                " AND trnhdrType IN (" & CInt(enumTrnType.CashReceipt) & "," & CInt(enumTrnType.InvoiceCash) & ")" &
-                                " AND trnhdrCreateDate " & clsCommon.SQLGetDayShiftedTime(dpFrom.Value.Date, dpTo.Value.Date, False, True), dtSales, False, Nothing)
+        mdSQLFillParam(" SELECT ISNULL(SUM(trnhdrRoundAmt),0) FROM TTrnHdr WHERE trnhdrVoidDate IS NULL AND bchid=@bchid" &
+                       " AND trnhdrType IN (@cash,@invcash)" &
+                       " AND trnhdrCreateDate BETWEEN @from AND @to", dtSales, "@bchid", nBchid, "@cash", CInt(enumTrnType.CashReceipt), "@invcash", CInt(enumTrnType.InvoiceCash),
+                       "@from", clsCommon.GetDayShiftedTime(dpFrom.Value.Date, True), "@to", clsCommon.GetDayShiftedTime(dpTo.Value.Date, False))
         Dim decSales As Decimal = If(dtSales.Rows.Count > 0, CDec(mdUtil.mdVal(dtSales.Rows(0)(0))), 0D)
         Dim decBonus As Decimal = Math.Round(decSales * decPercent / 100, 2)
         txtSales.Text = decSales.ToString("#,##0.00")
         txtBonus.Text = decBonus.ToString("#,##0.00")
 
         Dim dtIb As New DataTable
-        FillIbData(" SELECT cstid, cstName, ibinfoShare FROM VIbInfo WHERE bchid=" & nBchid & " ORDER BY cstName ", dtIb)
+        FillIbData(" SELECT cstid, cstName, ibinfoShare FROM VIbInfo WHERE bchid=@bchid ORDER BY cstName ", dtIb, "@bchid", nBchid)
         mdUtil.mdWait(False)
 
         Dim decShareTotal As Decimal = 0

@@ -16,7 +16,7 @@ Public Class dlgCatInfo
         ckActive.Checked = True
         If _nId <> 0 Then
             Dim dt As New DataTable
-            mdSqlComm.mdSQLFillData(" SELECT * FROM TStoItmCat WHERE stoitmCatid=" & _nId & " AND bchid=" & gnBchid, dt, False, Nothing)
+            mdSQLFillParam(" SELECT * FROM TStoItmCat WHERE stoitmCatid=@id AND bchid=@bchid", dt, "@id", _nId, "@bchid", gnBchid)
             If dt.Rows.Count > 0 Then
                 Dim dr As DataRow = dt.Rows(0)
                 _nKtnId = CInt(mdUtil.mdVal(dr("ktnid")))
@@ -52,33 +52,34 @@ Public Class dlgCatInfo
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatName", txtName.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatDesp", If(txtDesp.Text.Trim = "", txtName.Text.Trim, txtDesp.Text.Trim), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatActive", If(ckActive.Checked, 1, 0), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatBackColor", btColor.BackColor.ToArgb, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatForeColor", btColor.ForeColor.ToArgb, szSet, False)
+        Dim aParam As New List(Of Object)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatName", mdSQLAddParam(aParam, txtName.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatDesp", mdSQLAddParam(aParam, If(txtDesp.Text.Trim = "", txtName.Text.Trim, txtDesp.Text.Trim)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatActive", mdSQLAddParam(aParam, If(ckActive.Checked, 1, 0)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatBackColor", mdSQLAddParam(aParam, btColor.BackColor.ToArgb), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatForeColor", mdSQLAddParam(aParam, btColor.ForeColor.ToArgb), szSet, True)
 
         Dim szSQL As String = ""
         szSQL &= " declare @stoitmCatid int " & vbCrLf
         szSQL &= " declare @Count int " & vbCrLf
-        szSQL &= " select @Count=(Select count(*) From TStoItmCat Where stoitmCatName=N'" & mdDBUtil.mdSQLMkStr(txtName.Text.Trim) & "' and ktnid=" & _nKtnId & " and stoitmCatid<>" & _nId & " and bchid=" & gnBchid & ") " & vbCrLf
-        szSQL &= " if @Count>0 BEGIN select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString("Global", "NameAlreadyExist", "Name already exist.")) & "' RETURN END " & vbCrLf
+        szSQL &= " select @Count=(Select count(*) From TStoItmCat Where stoitmCatName=" & mdSQLAddParam(aParam, txtName.Text.Trim) & " and ktnid=" & mdSQLAddParam(aParam, _nKtnId) & " and stoitmCatid<>" & mdSQLAddParam(aParam, _nId) & " and bchid=" & mdSQLAddParam(aParam, gnBchid) & ") " & vbCrLf
+        szSQL &= " if @Count>0 BEGIN select " & mdSQLAddParam(aParam, mdTools.mdGetLangString("Global", "NameAlreadyExist", "Name already exist.")) & " RETURN END " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
         If _nId = 0 Then
             szSQL &= " select @stoitmCatid=(ISNULL((Select max(stoitmCatid) From TStoItmCat),0))+1 " & vbCrLf
             mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatid", "@stoitmCatid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stoitmCatIndex", "@stoitmCatid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", _nKtnId, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", mdSQLAddParam(aParam, _nKtnId), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
             mdSqlTSql.mdSQLTransInsert(szSQL, "TStoItmCat", szFields, szValues)
         Else
-            szSQL &= " select @stoitmCatid=" & _nId & vbCrLf
-            mdSqlTSql.mdSQLTransSet(szSQL, "TStoItmCat", szSet, "stoitmCatid=@stoitmCatid and bchid=" & gnBchid)
+            szSQL &= " select @stoitmCatid=" & mdSQLAddParam(aParam, _nId) & vbCrLf
+            mdSqlTSql.mdSQLTransSet(szSQL, "TStoItmCat", szSet, "stoitmCatid=@stoitmCatid and bchid=" & mdSQLAddParam(aParam, gnBchid))
         End If
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select @stoitmCatid " & vbCrLf
 
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then
             _nId = CInt(oRet)
             clsCommon.DoSyncNow()

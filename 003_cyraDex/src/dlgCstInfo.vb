@@ -49,11 +49,11 @@ Public Class dlgCstInfo
 
     Private Sub DispDetail()
         Dim dt As New DataTable
-        Dim szSQL As String = " SELECT * FROM " & TableName & " WHERE cstid=" & _nId & " AND bchid=" & gnBchid
+        Dim szSQL As String = " SELECT * FROM " & TableName & " WHERE cstid=@cstid AND bchid=@bchid"
         If UseCloud Then
-            mdSQLFillDataByCloud(szSQL, dt)
+            mdSQLFillParamByConn(mdGetCloudSvrSQLConnectString(), szSQL, dt, "@cstid", _nId, "@bchid", gnBchid)
         Else
-            mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing)
+            mdSQLFillParam(szSQL, dt, "@cstid", _nId, "@bchid", gnBchid)
         End If
         If dt.Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = dt.Rows(0)
@@ -110,61 +110,62 @@ Public Class dlgCstInfo
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstName", txtName.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstDispName", txtDispName.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstIC", txtIC.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstTel", txtTel.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstSMS", txtSMS.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstCardNum", txtCardNum.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr1", txtAddr1.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr2", txtAddr2.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr3", txtAddr3.Text.Trim, szSet, False)
+        Dim aParam As New List(Of Object)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstName", mdSQLAddParam(aParam, txtName.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstDispName", mdSQLAddParam(aParam, txtDispName.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstIC", mdSQLAddParam(aParam, txtIC.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstTel", mdSQLAddParam(aParam, txtTel.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstSMS", mdSQLAddParam(aParam, txtSMS.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstCardNum", mdSQLAddParam(aParam, txtCardNum.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr1", mdSQLAddParam(aParam, txtAddr1.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr2", mdSQLAddParam(aParam, txtAddr2.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr3", mdSQLAddParam(aParam, txtAddr3.Text.Trim), szSet, True)
         If dpBirthday.Checked Then
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstBirthday", dpBirthday.Value.Date, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstBirthday", mdSQLAddParam(aParam, dpBirthday.Value.Date), szSet, True)
         Else
             mdDBUtil.mdDBInstString(szFields, szValues, "cstBirthday", "null", szSet, True)
         End If
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstActive", If(ckActive.Checked, 1, 0), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstType", CInt(_nCstType), szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstActive", mdSQLAddParam(aParam, If(ckActive.Checked, 1, 0)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstType", mdSQLAddParam(aParam, CInt(_nCstType)), szSet, True)
         If _nViewType <> enumTCstViewType.StoDpst Then
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstCmpRegNo", If(_nCstType = enumTCstType.Company, txtRegNo.Text.Trim, ""), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstEmail", txtEmail.Text.Trim, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstMemo", txtMemo.Text.Trim, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstMale", cbGender.SelectedIndex, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstCmpRegNo", mdSQLAddParam(aParam, If(_nCstType = enumTCstType.Company, txtRegNo.Text.Trim, "")), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstEmail", mdSQLAddParam(aParam, txtEmail.Text.Trim), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstMemo", mdSQLAddParam(aParam, txtMemo.Text.Trim), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstMale", mdSQLAddParam(aParam, cbGender.SelectedIndex), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "cstLastModifiedDate", "GETDATE()", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstLastModifiedUser", glUsrName, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "cstLastModifiedUser", mdSQLAddParam(aParam, glUsrName), szSet, True)
         End If
 
         Dim szSQL As String = ""
         szSQL &= " declare @cstid int " & vbCrLf
         szSQL &= " declare @Count int " & vbCrLf
         If txtCardNum.Text.Trim <> "" Then
-            szSQL &= " select @Count=(Select count(*) From " & TableName & " Where cstCardNum=N'" & mdDBUtil.mdSQLMkStr(txtCardNum.Text.Trim) & "' AND cstid<>" & _nId & " AND bchid=" & gnBchid & ") " & vbCrLf
-            szSQL &= " if @Count>0 BEGIN select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString("Global", "CardNumAlreadyExist", "Card number already exist.")) & "' RETURN END " & vbCrLf
+            szSQL &= " select @Count=(Select count(*) From " & TableName & " Where cstCardNum=" & mdSQLAddParam(aParam, txtCardNum.Text.Trim) & " AND cstid<>" & mdSQLAddParam(aParam, _nId) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ") " & vbCrLf
+            szSQL &= " if @Count>0 BEGIN select " & mdSQLAddParam(aParam, mdTools.mdGetLangString("Global", "CardNumAlreadyExist", "Card number already exist.")) & " RETURN END " & vbCrLf
         End If
         szSQL &= " begin transaction " & vbCrLf
         If _nId = 0 Then
-            szSQL &= " select @cstid=(ISNULL((Select max(cstid) From " & TableName & " where bchid=" & gnBchid & "),0))+1 " & vbCrLf
+            szSQL &= " select @cstid=(ISNULL((Select max(cstid) From " & TableName & " where bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0))+1 " & vbCrLf
             mdDBUtil.mdDBInstString(szFields, szValues, "cstid", "@cstid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
             If _nViewType <> enumTCstViewType.StoDpst Then
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr4", "", szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr5", "", szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr6", "", szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr7", "", szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstCitizen", "", szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstRace", "", szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstGSTNo", "", szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstDebtorCode", "", szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstRfidSerial", "", szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstPriceGroup", 0, szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstCreatedUser", glUsrName, szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr4", mdSQLAddParam(aParam, ""), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr5", mdSQLAddParam(aParam, ""), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr6", mdSQLAddParam(aParam, ""), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstAddr7", mdSQLAddParam(aParam, ""), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstCitizen", mdSQLAddParam(aParam, ""), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstRace", mdSQLAddParam(aParam, ""), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstGSTNo", mdSQLAddParam(aParam, ""), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstDebtorCode", mdSQLAddParam(aParam, ""), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstRfidSerial", mdSQLAddParam(aParam, ""), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstPriceGroup", mdSQLAddParam(aParam, 0), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstCreatedUser", mdSQLAddParam(aParam, glUsrName), szSet, True)
                 mdDBUtil.mdDBInstString(szFields, szValues, "cstDateCreated", "GETDATE()", szSet, True)
             End If
             mdSqlTSql.mdSQLTransInsert(szSQL, TableName, szFields, szValues)
         Else
-            szSQL &= " select @cstid=" & _nId & vbCrLf
-            mdSqlTSql.mdSQLTransSet(szSQL, TableName, szSet, "cstid=@cstid AND bchid=" & gnBchid)
+            szSQL &= " select @cstid=" & mdSQLAddParam(aParam, _nId) & vbCrLf
+            mdSqlTSql.mdSQLTransSet(szSQL, TableName, szSet, "cstid=@cstid AND bchid=" & mdSQLAddParam(aParam, gnBchid))
         End If
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select @cstid " & vbCrLf
@@ -173,9 +174,9 @@ Public Class dlgCstInfo
         Dim oRet As Object = Nothing
         If UseCloud Then
             Dim dt As New DataTable
-            If mdSQLFillDataByCloud(szSQL, dt) AndAlso dt.Rows.Count > 0 Then oRet = dt.Rows(0)(0)
+            If mdSQLFillParamByConn(mdGetCloudSvrSQLConnectString(), szSQL, dt, aParam.ToArray) AndAlso dt.Rows.Count > 0 Then oRet = dt.Rows(0)(0)
         Else
-            oRet = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+            oRet = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         End If
         mdUtil.mdWait(False)
 

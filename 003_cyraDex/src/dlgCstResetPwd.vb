@@ -44,15 +44,16 @@ Public Class dlgCstResetPwd
         End If
 
         Dim szSQL As String = ""
-        szSQL &= " UPDATE TCst SET cstPassword=N'" & mdDBUtil.mdSQLMkStr(clsKeyCode.GetPasswordEncrypt(txtPw.Text.Trim)) & "', cstLastModifiedDate=GETDATE(), cstLastModifiedUser=N'" & mdDBUtil.mdSQLMkStr(glUsrName) & "' WHERE cstid=" & _nCstid & " AND bchid=" & gnBchid & "; " & vbCrLf
+        szSQL &= " UPDATE TCst SET cstPassword=@pw, cstLastModifiedDate=GETDATE(), cstLastModifiedUser=@user WHERE cstid=@cstid AND bchid=@bchid; " & vbCrLf
         szSQL &= " SELECT @@ROWCOUNT " & vbCrLf
+        Dim aParam() As Object = {"@pw", clsKeyCode.GetPasswordEncrypt(txtPw.Text.Trim), "@user", glUsrName, "@cstid", _nCstid, "@bchid", gnBchid}
 
         Dim oRet As Object = Nothing
         If UseCloud() Then
             Dim dt As New DataTable
-            If mdSQLFillDataByCloud(szSQL, dt) AndAlso dt.Rows.Count > 0 Then oRet = dt.Rows(0)(0)
+            If mdSQLFillParamByConn(mdGetCloudSvrSQLConnectString(), szSQL, dt, aParam) AndAlso dt.Rows.Count > 0 Then oRet = dt.Rows(0)(0)
         Else
-            oRet = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+            oRet = mdSQLTransEndRetParam(szSQL, aParam)
         End If
 
         If mdUtil.mdVal(oRet) > 0 Then

@@ -52,17 +52,17 @@ Public Class dlgCustPoint_GivePoint
     ''' The member tables are read where clsCustPoint keeps them (the cloud for member sync and for
     ''' branches other than HQ).
     ''' </summary>
-    Private Shared Sub FillPointData(ByVal szSQL As String, ByVal dt As DataTable)
+    Private Shared Sub FillPointData(ByVal szSQL As String, ByVal dt As DataTable, ByVal ParamArray aParam() As Object)
         If mdConst.mdUseSyncMember() OrElse (gnBchid = 0 AndAlso gszSyncMchtCode <> "") OrElse (gnBchid <> 0 AndAlso gnBchid <> 9999) Then
-            mdSQLFillDataByCloud(szSQL, dt, Nothing)
+            mdSQLFillParamByConn(mdGetCloudSvrSQLConnectString(), szSQL, dt, aParam)
         Else
-            mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing)
+            mdSQLFillParam(szSQL, dt, aParam)
         End If
     End Sub
 
     Private Shared Function GivePoint(ByVal dtFrom As Date, ByVal dtTo As Date, ByRef szMsg As String) As Boolean
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT comMoney FROM TCommon WHERE comid=" & CInt(enumTCommon.DailyAmountGiveForAutoGenCustPoint) & " AND bchid=" & gnBchid, dt, False, Nothing)
+        mdSQLFillParam(" SELECT comMoney FROM TCommon WHERE comid=@comid AND bchid=@bchid", dt, "@comid", CInt(enumTCommon.DailyAmountGiveForAutoGenCustPoint), "@bchid", gnBchid)
         Dim decAmtPerPoint As Decimal = 0
         If dt.Rows.Count > 0 Then decAmtPerPoint = CDec(mdUtil.mdVal(dt.Rows(0)(0)))
         If decAmtPerPoint <= 0 Then
@@ -77,14 +77,16 @@ Public Class dlgCustPoint_GivePoint
             Dim szRemarks As String = _szRemarkPrefix & Format(dtDay, "yyyyMMdd")
 
             Dim dtSales As New DataTable
-            mdSqlComm.mdSQLFillData(" SELECT cstid, SUM(trnhdrRoundAmt) as Amt FROM TTrnHdr " &
-                                    " WHERE cstid>1 AND trnhdrVoidDate IS NULL AND bchid=" & gnBchid &
-                                    " AND trnhdrType IN (" & CInt(enumTrnType.CashReceipt) & "," & CInt(enumTrnType.InvoiceCash) & ")" &
-                                    " AND trnhdrCreateDate " & clsCommon.SQLGetDayShiftedTime(dtDay, dtDay, False, True) &
-                                    " GROUP BY cstid ", dtSales, False, Nothing)
+            mdSQLFillParam(" SELECT cstid, SUM(trnhdrRoundAmt) as Amt FROM TTrnHdr " &
+                           " WHERE cstid>1 AND trnhdrVoidDate IS NULL AND bchid=@bchid" &
+                           " AND trnhdrType IN (@cash,@invcash)" &
+                           " AND trnhdrCreateDate BETWEEN @from AND @to" &
+                           " GROUP BY cstid ", dtSales, "@bchid", gnBchid, "@cash", CInt(enumTrnType.CashReceipt), "@invcash", CInt(enumTrnType.InvoiceCash),
+                           "@from", clsCommon.GetDayShiftedTime(dtDay, True), "@to", clsCommon.GetDayShiftedTime(dtDay, False))
 
             Dim dtDone As New DataTable
-            FillPointData(" SELECT DISTINCT cstid FROM TCstPoint WHERE cstpointType=" & CInt(enumCustPointTransType.SalesAdj) & " AND cstpointRemarks=N'" & mdDBUtil.mdSQLMkStr(szRemarks) & "' AND bchid=" & gnBchid, dtDone)
+            FillPointData(" SELECT DISTINCT cstid FROM TCstPoint WHERE cstpointType=@type AND cstpointRemarks=@remarks AND bchid=@bchid", dtDone,
+                          "@type", CInt(enumCustPointTransType.SalesAdj), "@remarks", szRemarks, "@bchid", gnBchid)
 
             For Each dr As DataRow In dtSales.Rows
                 Dim nCstid As Integer = CInt(dr("cstid"))

@@ -35,12 +35,10 @@ Public Class dlgDepositSel
     Private Sub DispDetail()
         Dim szSQL As String = ""
         szSQL &= " SELECT cstpymCreateDate, cstpymDocStr, ISNULL(cstpymDeposit,0) as cstpymDeposit, ISNULL(cstpymPay,0) as cstpymPay "
-        szSQL &= " FROM TCstPym WHERE cstid=" & _nCstid & " AND cstpymDocStr is not null ORDER BY cstpymCreateDate "
+        szSQL &= " FROM TCstPym WHERE cstid=@cstid AND cstpymDocStr is not null ORDER BY cstpymCreateDate "
         _dtList = New DataTable
         Try
-            Using oConn As New clsSQLConn(GetConnString())
-                oConn.FillData(szSQL, _dtList, Nothing)
-            End Using
+            mdSQLFillParamByConn(GetConnString(), szSQL, _dtList, "@cstid", _nCstid)
         Catch ex As Exception
             clsCommon.LogException("dlgDepositSel.DispDetail.Error : ", ex, "")
         End Try

@@ -15,7 +15,7 @@ Public Class dlgDiscountInfo
         ' HQ (branch 9999) keeps one copy of each row for every active branch of its group.
         If gnBchid = 9999 Then
             _dtGrpEdit = New DataTable
-            mdSqlComm.mdSQLFillData(" Select bchinfoid as bchid from TBchInfo where bchid=" & gnBchid & " and bchinfoActive=1 ; ", _dtGrpEdit, False, Nothing)
+            mdSQLFillParam(" Select bchinfoid as bchid from TBchInfo where bchid=@bchid and bchinfoActive=1 ; ", _dtGrpEdit, "@bchid", gnBchid)
         End If
 
         InitList()
@@ -62,7 +62,7 @@ Public Class dlgDiscountInfo
 
     Private Sub DispDetail()
         _dtList.Clear()
-        mdSqlComm.mdSQLFillData(" SELECT dscntrefid, dscntrefName, dscntrefType, dscntrefPercent, dscntrefVal FROM TDscntRef WHERE bchid=" & gnBchid & " ORDER BY dscntrefid ", _dtList, False, Nothing)
+        mdSQLFillParam(" SELECT dscntrefid, dscntrefName, dscntrefType, dscntrefPercent, dscntrefVal FROM TDscntRef WHERE bchid=@bchid ORDER BY dscntrefid ", _dtList, "@bchid", gnBchid)
         ' Rows read from the table count as unchanged; Save writes only what is edited after.
         _dtList.AcceptChanges()
         clsLV.LVAutoColumn(dgLV)
@@ -131,6 +131,7 @@ Public Class dlgDiscountInfo
         End If
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @id int " & vbCrLf
         szSQL &= " declare @Count int " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
@@ -139,32 +140,32 @@ Public Class dlgDiscountInfo
             If dr.RowState = DataRowState.Deleted Then
                 Dim nId As Integer = dr("dscntrefid", DataRowVersion.Original)
                 For Each nBchid As Integer In lstBch
-                    mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntPermission", "dscntrefid=" & nId & " and bchid=" & nBchid)
-                    mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntRef", "dscntrefid=" & nId & " and bchid=" & nBchid)
-                    If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TDscntRef", nBchid)
+                    mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntPermission", "dscntrefid=" & mdSQLAddParam(aParam, nId) & " and bchid=" & mdSQLAddParam(aParam, nBchid))
+                    mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntRef", "dscntrefid=" & mdSQLAddParam(aParam, nId) & " and bchid=" & mdSQLAddParam(aParam, nBchid))
+                    If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TDscntRef", mdSQLAddParam(aParam, nBchid))
                 Next
             ElseIf dr.RowState = DataRowState.Modified OrElse dr.RowState = DataRowState.Added Then
                 Dim szFields As String = ""
                 Dim szValues As String = ""
                 Dim szSet As String = ""
-                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefName", If(dr("dscntrefName") Is DBNull.Value, "", CStr(dr("dscntrefName")).Trim), szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefType", If(dr("dscntrefType") Is DBNull.Value, 0, CInt(dr("dscntrefType"))), szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefPercent", If(dr("dscntrefPercent") Is DBNull.Value, True, CBool(dr("dscntrefPercent"))), szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefVal", If(dr("dscntrefVal") Is DBNull.Value, 0, CDbl(dr("dscntrefVal"))), szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefName", mdSQLAddParam(aParam, If(dr("dscntrefName") Is DBNull.Value, "", CStr(dr("dscntrefName")).Trim)), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefType", mdSQLAddParam(aParam, If(dr("dscntrefType") Is DBNull.Value, 0, CInt(dr("dscntrefType")))), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefPercent", mdSQLAddParam(aParam, If(dr("dscntrefPercent") Is DBNull.Value, True, CBool(dr("dscntrefPercent")))), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefVal", mdSQLAddParam(aParam, If(dr("dscntrefVal") Is DBNull.Value, 0, CDbl(dr("dscntrefVal")))), szSet, True)
                 If dr.RowState = DataRowState.Added Then
                     szSQL &= " select @id=(ISNULL((Select max(dscntrefid) From TDscntRef),0))+1 " & vbCrLf
                     mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefid", "@id", szSet, True)
                     For Each nBchid As Integer In lstBch
                         Dim szF As String = szFields
                         Dim szV As String = szValues
-                        mdDBUtil.mdDBInstString(szF, szV, "bchid", nBchid, "|", False)
+                        mdDBUtil.mdDBInstString(szF, szV, "bchid", mdSQLAddParam(aParam, nBchid), "|", True)
                         mdSqlTSql.mdSQLTransInsert(szSQL, "TDscntRef", szF, szV)
-                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TDscntRef", nBchid)
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TDscntRef", mdSQLAddParam(aParam, nBchid))
                     Next
                 Else
                     For Each nBchid As Integer In lstBch
-                        mdSqlTSql.mdSQLTransSet(szSQL, "TDscntRef", szSet, "dscntrefid=" & dr("dscntrefid") & " and bchid=" & nBchid)
-                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TDscntRef", nBchid)
+                        mdSqlTSql.mdSQLTransSet(szSQL, "TDscntRef", szSet, "dscntrefid=" & mdSQLAddParam(aParam, dr("dscntrefid")) & " and bchid=" & mdSQLAddParam(aParam, nBchid))
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TDscntRef", mdSQLAddParam(aParam, nBchid))
                     Next
                 End If
             End If
@@ -174,7 +175,7 @@ Public Class dlgDiscountInfo
         szSQL &= " select 1 " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
 
         ' 1 means saved; a text is the reason the batch stopped.

@@ -43,9 +43,9 @@ Public Class dlgDiscountOption
         ' Users with no row yet show 0, which allows no discount.
         szSQL &= " SELECT a.usrid, a.usrName, ISNULL(b.dscntoptionMaxMoney,0) as dscntoptionMaxMoney, ISNULL(b.dscntoptionMaxPercent,0) as dscntoptionMaxPercent "
         szSQL &= " FROM TUser as a LEFT JOIN TDscntOption as b ON a.usrid=b.usrid AND a.bchid=b.bchid "
-        szSQL &= " WHERE a.bchid=" & gnBchid & " AND a.usrActive=1 AND a.usrName<>N'Admin' ORDER BY a.usrName "
+        szSQL &= " WHERE a.bchid=@bchid AND a.usrActive=1 AND a.usrName<>N'Admin' ORDER BY a.usrName "
         _dtList.Clear()
-        mdSqlComm.mdSQLFillData(szSQL, _dtList, False, Nothing)
+        mdSQLFillParam(szSQL, _dtList, "@bchid", gnBchid)
         clsLV.LVAutoColumn(dgLV)
     End Sub
 
@@ -78,23 +78,24 @@ Public Class dlgDiscountOption
         Next
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " begin transaction " & vbCrLf
-        mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntOption", "bchid=" & gnBchid)
+        mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntOption", "bchid=" & mdSQLAddParam(aParam, gnBchid))
         For Each dr As DataRow In _dtList.Rows
             Dim szFields As String = ""
             Dim szValues As String = ""
             Dim szSet As String = ""
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "usrid", dr("usrid"), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "dscntoptionMaxMoney", CDec(mdUtil.mdVal(dr("dscntoptionMaxMoney"))), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "dscntoptionMaxPercent", CDbl(mdUtil.mdVal(dr("dscntoptionMaxPercent"))), szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "usrid", mdSQLAddParam(aParam, dr("usrid")), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "dscntoptionMaxMoney", mdSQLAddParam(aParam, CDec(mdUtil.mdVal(dr("dscntoptionMaxMoney")))), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "dscntoptionMaxPercent", mdSQLAddParam(aParam, CDbl(mdUtil.mdVal(dr("dscntoptionMaxPercent")))), szSet, True)
             mdSqlTSql.mdSQLTransInsert(szSQL, "TDscntOption", szFields, szValues)
         Next
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select 1 " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
 
         If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then

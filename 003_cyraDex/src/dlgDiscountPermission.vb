@@ -16,9 +16,9 @@ Public Class dlgDiscountPermission
         mdTools.mdChgCulture(Me, GetType(dlgDiscountPermission))
 
         Dim ds As New DataSet
-        mdSqlComm.mdSQLFillData(" SELECT usrid, usrName FROM TUser WHERE bchid=" & gnBchid & " AND usrActive=1 AND usrName<>N'Admin' ORDER BY usrName; " & vbCrLf &
-                                " SELECT dscntrefid, dscntrefName FROM TDscntRef WHERE bchid=" & gnBchid & " ORDER BY dscntrefid; " & vbCrLf &
-                                " SELECT usrid, dscntrefid, dscntpermissionAllow FROM TDscntPermission WHERE bchid=" & gnBchid & "; ", ds, False, Nothing)
+        mdSQLFillParam(" SELECT usrid, usrName FROM TUser WHERE bchid=@bchid AND usrActive=1 AND usrName<>N'Admin' ORDER BY usrName; " & vbCrLf &
+                       " SELECT dscntrefid, dscntrefName FROM TDscntRef WHERE bchid=@bchid ORDER BY dscntrefid; " & vbCrLf &
+                       " SELECT usrid, dscntrefid, dscntpermissionAllow FROM TDscntPermission WHERE bchid=@bchid; ", ds, "@bchid", gnBchid)
         _dtUser = ds.Tables(0)
         _dtRef = ds.Tables(1)
         _dtPerm = ds.Tables(2)
@@ -91,8 +91,9 @@ Public Class dlgDiscountPermission
 
     Private Function Save() As Boolean
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " begin transaction " & vbCrLf
-        mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntPermission", "bchid=" & gnBchid)
+        mdSqlTSql.mdSQLTransDelete(szSQL, "TDscntPermission", "bchid=" & mdSQLAddParam(aParam, gnBchid))
         For Each drUser As DataRow In _dtUser.Rows
             For Each drRef As DataRow In _dtRef.Rows
                 Dim aryPerm() As DataRow = _dtPerm.Select("usrid=" & drUser("usrid") & " and dscntrefid=" & drRef("dscntrefid"))
@@ -100,10 +101,10 @@ Public Class dlgDiscountPermission
                 Dim szFields As String = ""
                 Dim szValues As String = ""
                 Dim szSet As String = ""
-                mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "usrid", drUser("usrid"), szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefid", drRef("dscntrefid"), szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "dscntpermissionAllow", If(bAllow, 1, 0), szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "usrid", mdSQLAddParam(aParam, drUser("usrid")), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntrefid", mdSQLAddParam(aParam, drRef("dscntrefid")), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "dscntpermissionAllow", mdSQLAddParam(aParam, If(bAllow, 1, 0)), szSet, True)
                 mdSqlTSql.mdSQLTransInsert(szSQL, "TDscntPermission", szFields, szValues)
             Next
         Next
@@ -111,7 +112,7 @@ Public Class dlgDiscountPermission
         szSQL &= " select 1 " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
 
         If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then
