@@ -71,6 +71,14 @@ Public Module mdSqlParam
         End Try
     End Function
 
+    ''' <summary>Runs one statement of a transaction that the caller holds on cn; errors are thrown.</summary>
+    Public Function mdSQLExecParamTrans(ByVal cn As SqlConnection, ByVal tr As SqlTransaction, ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Integer
+        Using cmd As SqlCommand = NewCommand(cn, szSQL, aParam)
+            cmd.Transaction = tr
+            Return cmd.ExecuteNonQuery()
+        End Using
+    End Function
+
     ''' <summary>Runs a statement and returns the first column of the first row (Nothing when none).</summary>
     Public Function mdSQLScalarParam(ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Object
         Return mdSQLScalarParamByConn(mdGetSQLConnectString(False), szSQL, aParam)
@@ -78,8 +86,18 @@ Public Module mdSqlParam
 
     ''' <summary>As mdSQLScalarParam, on the database that szConn names.</summary>
     Public Function mdSQLScalarParamByConn(ByVal szConn As String, ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Object
+        Return Scalar(szConn, szSQL, 30, aParam)
+    End Function
+
+    ''' <summary>As mdSQLScalarParam, for a long batch: it waits as long as the batch takes.</summary>
+    Public Function mdSQLScalarParamNoTimeOut(ByVal szSQL As String, ByVal ParamArray aParam() As Object) As Object
+        Return Scalar(mdGetSQLConnectString(False), szSQL, 0, aParam)
+    End Function
+
+    Private Function Scalar(ByVal szConn As String, ByVal szSQL As String, ByVal nTimeOut As Integer, ByVal aParam() As Object) As Object
         Using cn As New SqlConnection(szConn)
             Using cmd As SqlCommand = NewCommand(cn, szSQL, aParam)
+                cmd.CommandTimeout = nTimeOut
                 cn.Open()
                 Return cmd.ExecuteScalar()
             End Using
