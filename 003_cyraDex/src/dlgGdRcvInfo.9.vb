@@ -47,6 +47,7 @@ Partial Public Class dlgGdRcvInfo
                                    If(_Type = mdConst.enumRcvhdrLineType.RcvhdrLineExpenses, mdConst.enumDocID.DocIDExpenses, mdConst.enumDocID.DocIDGoodRecv))
 
         mdWait(True)
+        Dim aParam As New List(Of Object)
         lsSql += " declare @gdRcvdtlid int " + vbCrLf
         lsSql += " declare @gdRcvhdrid int " + vbCrLf
         lsSql += " declare @Count int " + vbCrLf
@@ -72,50 +73,50 @@ Partial Public Class dlgGdRcvInfo
         lsSql += " EXEC sp_getapplock @Resource='mutexSQLGdRcv', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " + vbCrLf
 
         ' Ids and the running number come from TDocPrefix as in Void.
-        lsSql += " SELECT @gdRcvhdrid=docHdrLastId, @gdRcvdtlid=docDtlLastId FROM TDocPrefix WHERE docid=" & mdConst.enumDocID.DocIDGoodRecv & " AND bchid=" & mdConst.gnBchid & " " & vbCrLf
-        lsSql += " IF @gdRcvhdrid=0 BEGIN SET @gdRcvhdrid=(ISNULL((select MAX(gdRcvhdrid) from TGdRcvHdr where bchid=" & mdConst.gnBchid & "),0)) END " + vbCrLf
+        lsSql += " SELECT @gdRcvhdrid=docHdrLastId, @gdRcvdtlid=docDtlLastId FROM TDocPrefix WHERE docid=" & mdSQLAddParam(aParam, mdConst.enumDocID.DocIDGoodRecv) & " AND bchid=" & mdSQLAddParam(aParam, mdConst.gnBchid) & " " & vbCrLf
+        lsSql += " IF @gdRcvhdrid=0 BEGIN SET @gdRcvhdrid=(ISNULL((select MAX(gdRcvhdrid) from TGdRcvHdr where bchid=" & mdSQLAddParam(aParam, mdConst.gnBchid) & "),0)) END " + vbCrLf
         lsSql += " SET @gdRcvhdrid=@gdRcvhdrid+1 " + vbCrLf
-        lsSql += " IF @gdRcvdtlid=0 BEGIN SET @gdRcvdtlid=(ISNULL((select MAX(gdRcvdtlid) from TGdRcvDtl where bchid=" & mdConst.gnBchid & "),0)) END" + vbCrLf
+        lsSql += " IF @gdRcvdtlid=0 BEGIN SET @gdRcvdtlid=(ISNULL((select MAX(gdRcvdtlid) from TGdRcvDtl where bchid=" & mdSQLAddParam(aParam, mdConst.gnBchid) & "),0)) END" + vbCrLf
         lsSql += " SET @gdRcvdtlid=@gdRcvdtlid+1 " + vbCrLf
-        lsSql += " SELECT @docPrefix=docPrefix, @gdRcvhdrRefid=ISNULL(docRunningNo,0) FROM TDocPrefix WHERE docid=" & nDocID & " AND bchid=" & mdConst.gnBchid & " " & vbCrLf
-        lsSql += " IF @gdRcvhdrRefid=0 BEGIN SET @gdRcvhdrRefid=(ISNULL((select MAX(gdRcvhdrRefid) from TGdRcvHdr where  bchid=" & mdConst.gnBchid & " and gdRcvhdrLineType=" & _Type & "),0)) END " + vbCrLf
+        lsSql += " SELECT @docPrefix=docPrefix, @gdRcvhdrRefid=ISNULL(docRunningNo,0) FROM TDocPrefix WHERE docid=" & mdSQLAddParam(aParam, nDocID) & " AND bchid=" & mdSQLAddParam(aParam, mdConst.gnBchid) & " " & vbCrLf
+        lsSql += " IF @gdRcvhdrRefid=0 BEGIN SET @gdRcvhdrRefid=(ISNULL((select MAX(gdRcvhdrRefid) from TGdRcvHdr where  bchid=" & mdSQLAddParam(aParam, mdConst.gnBchid) & " and gdRcvhdrLineType=" & mdSQLAddParam(aParam, _Type) & "),0)) END " + vbCrLf
         lsSql += " SET @gdRcvhdrRefid=@gdRcvhdrRefid+1; " + vbCrLf
-        lsSql += " select @sprid=" & sluSpr.EditValue & "; " & vbCrLf
+        lsSql += " select @sprid=" & mdSQLAddParam(aParam, sluSpr.EditValue) & "; " & vbCrLf
 
-        clsDBExec.SQLGetDocName(lsSql, "@docUserNameid", mdConst.glUsrName, False)
+        clsDBExec.SQLGetDocName(lsSql, "@docUserNameid", mdSQLAddParam(aParam, mdConst.glUsrName), True)
 
         For lnRow As Integer = 0 To lcdtList.Rows.Count - 1
             Dim dr As DataRow = lcdtList.Rows(lnRow)
             If dr("gdRcvdtlUomRate") Is DBNull.Value Then dr("gdRcvdtlUomRate") = 1
-            lsSql += " select @stoitmid=" & dr.Item("stoitmid") & vbCrLf
+            lsSql += " select @stoitmid=" & mdSQLAddParam(aParam, dr.Item("stoitmid")) & vbCrLf
             lsSql += " SET @StoTransid=" & clsCommon.GetStoTransLastID(False, 1, "") & " " + vbCrLf
-            clsDBExec.SQLGetDocName(lsSql, "@gdRcvdtlItemNameDocid", dr.Item("gdRcvdtlItemName"), False)
-            clsDBExec.SQLGetDocName(lsSql, "@gdRcvdtlUnitNameDocid", If(dr.Item("UnitName") Is DBNull.Value, "", dr.Item("UnitName")), False)
+            clsDBExec.SQLGetDocName(lsSql, "@gdRcvdtlItemNameDocid", mdSQLAddParam(aParam, dr.Item("gdRcvdtlItemName")), True)
+            clsDBExec.SQLGetDocName(lsSql, "@gdRcvdtlUnitNameDocid", mdSQLAddParam(aParam, If(dr.Item("UnitName") Is DBNull.Value, "", dr.Item("UnitName"))), True)
 
             lsFields = ""
             lsValues = ""
             lsSetValues = ""
             mdDBInstString(lsFields, lsValues, "stoitmid", "@stoitmid", lsSetValues, True)
             If _Type = mdConst.enumRcvhdrLineType.RcvhdrLineExpenses Then
-                mdDBInstString(lsFields, lsValues, "StoTransid", 0, lsSetValues, False)
+                mdDBInstString(lsFields, lsValues, "StoTransid", mdSQLAddParam(aParam, 0), lsSetValues, True)
             Else
                 mdDBInstString(lsFields, lsValues, "StoTransid", "@StoTransid", lsSetValues, True)
             End If
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlIndex", lnRow + 1, lsSetValues, False)
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlQty", dr.Item("gdRcvdtlQty"), lsSetValues, False)
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlUnitAmt", dr.Item("gdRcvdtlUnitAmt"), lsSetValues, False)
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlLineAmt", dr.Item("gdRcvdtlLineAmt"), lsSetValues, False)
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTCode", dr.Item("gdRcvdtlGSTCode"), lsSetValues, False)
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTPercent", dr.Item("gdRcvdtlGSTPercent"), lsSetValues, False)
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlOrgLineAmt", dr.Item("gdRcvdtlOrgLineAmt"), lsSetValues, False)
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTLineAmt", dr.Item("gdRcvdtlGSTLineAmt"), lsSetValues, False)
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTAmt", dr.Item("gdRcvdtlGSTAmt"), lsSetValues, False)
-            mdDBInstString(lsFields, lsValues, "gdRcvdtlUomRate", dr.Item("gdRcvdtlUomRate"), lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlIndex", mdSQLAddParam(aParam, lnRow + 1), lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlQty", mdSQLAddParam(aParam, dr.Item("gdRcvdtlQty")), lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlUnitAmt", mdSQLAddParam(aParam, dr.Item("gdRcvdtlUnitAmt")), lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlLineAmt", mdSQLAddParam(aParam, dr.Item("gdRcvdtlLineAmt")), lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTCode", mdSQLAddParam(aParam, dr.Item("gdRcvdtlGSTCode")), lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTPercent", mdSQLAddParam(aParam, dr.Item("gdRcvdtlGSTPercent")), lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlOrgLineAmt", mdSQLAddParam(aParam, dr.Item("gdRcvdtlOrgLineAmt")), lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTLineAmt", mdSQLAddParam(aParam, dr.Item("gdRcvdtlGSTLineAmt")), lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlGSTAmt", mdSQLAddParam(aParam, dr.Item("gdRcvdtlGSTAmt")), lsSetValues, True)
+            mdDBInstString(lsFields, lsValues, "gdRcvdtlUomRate", mdSQLAddParam(aParam, dr.Item("gdRcvdtlUomRate")), lsSetValues, True)
             mdDBInstString(lsFields, lsValues, "gdRcvdtlUnitNameDocid", "@gdRcvdtlUnitNameDocid", lsSetValues, True)
             mdDBInstString(lsFields, lsValues, "gdRcvdtlItemNameDocid", "@gdRcvdtlItemNameDocid", lsSetValues, True)
             mdDBInstString(lsFields, lsValues, "gdRcvhdrid", "@gdRcvhdrid", lsSetValues, True)
             mdDBInstString(lsFields, lsValues, "gdRcvdtlid", "@gdRcvdtlid", lsSetValues, True)
-            mdDBInstString(lsFields, lsValues, "bchid", mdConst.gnBchid, lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "bchid", mdSQLAddParam(aParam, mdConst.gnBchid), lsSetValues, True)
             mdSQLTransInsert(lsSql, "TGdRcvDtl", lsFields, lsValues)
 
             ' A receipt puts stock in (qty 3 at UOM rate 12 adds 36), a return takes it out;
@@ -139,30 +140,30 @@ Partial Public Class dlgGdRcvInfo
         lsFields = ""
         lsValues = ""
         lsSetValues = ""
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrDocDate", dpInvDate.Value, lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrMemo", txtMemo.Text.Trim, lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrAmt", mdVal(txtTotalAmt.Text), lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrRefNo", txtRefNo.Text, lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrInvNo", txtInvNo.Text, lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrGSTAmt", mdVal(lcdtList.Compute("SUM(gdRcvdtlGSTAmt)", "")), lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrRounding", mdVal(txtRounding.Text), lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrRoundAmt", mdVal(txtTotalAmt.Text), lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrGSTInclusive", ckLineAmtInclusive.Checked, lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrGSTCostInclusive", ckCostInclusive.Checked, lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrDiscountAmt", 0, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrDocDate", mdSQLAddParam(aParam, dpInvDate.Value), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrMemo", mdSQLAddParam(aParam, txtMemo.Text.Trim), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrAmt", mdSQLAddParam(aParam, mdVal(txtTotalAmt.Text)), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrRefNo", mdSQLAddParam(aParam, txtRefNo.Text), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrInvNo", mdSQLAddParam(aParam, txtInvNo.Text), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrGSTAmt", mdSQLAddParam(aParam, mdVal(lcdtList.Compute("SUM(gdRcvdtlGSTAmt)", ""))), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrRounding", mdSQLAddParam(aParam, mdVal(txtRounding.Text)), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrRoundAmt", mdSQLAddParam(aParam, mdVal(txtTotalAmt.Text)), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrGSTInclusive", mdSQLAddParam(aParam, ckLineAmtInclusive.Checked), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrGSTCostInclusive", mdSQLAddParam(aParam, ckCostInclusive.Checked), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrDiscountAmt", mdSQLAddParam(aParam, 0), lsSetValues, True)
         mdDBInstString(lsFields, lsValues, "Sprid", "@sprid", lsSetValues, True)
         mdDBInstString(lsFields, lsValues, "gdRcvhdrModifyDate", "GetDate()", lsSetValues, True)
         mdDBInstString(lsFields, lsValues, "gdRcvhdrModifyUserDocid", "@docUserNameid", lsSetValues, True)
-        mdDBInstString(lsFields, lsValues, "bchid", mdConst.gnBchid, lsSetValues, False)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrQty", mdVal(lcdtList.Compute("SUM(gdRcvdtlQty)", "")), lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "bchid", mdSQLAddParam(aParam, mdConst.gnBchid), lsSetValues, True)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrQty", mdSQLAddParam(aParam, mdVal(lcdtList.Compute("SUM(gdRcvdtlQty)", ""))), lsSetValues, True)
         If _Type = mdConst.enumRcvhdrLineType.RcvhdrLineExpenses OrElse cbReturnType.SelectedIndex = -1 Then
-            mdDBInstString(lsFields, lsValues, "gdRcvhdrRetunType", 0, lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvhdrRetunType", mdSQLAddParam(aParam, 0), lsSetValues, True)
         Else
-            mdDBInstString(lsFields, lsValues, "gdRcvhdrRetunType", cbReturnType.SelectedIndex, lsSetValues, False)
+            mdDBInstString(lsFields, lsValues, "gdRcvhdrRetunType", mdSQLAddParam(aParam, cbReturnType.SelectedIndex), lsSetValues, True)
         End If
         mdDBInstString(lsFields, lsValues, "gdRcvhdrRcpStr", "@docPrefix + RIGHT('000000' + CAST(@gdRcvhdrRefid AS varchar(6)), 6)", lsSetValues, True)
         mdDBInstString(lsFields, lsValues, "gdRcvhdrCreatedUserDocid", "@docUserNameid", lsSetValues, True)
-        mdDBInstString(lsFields, lsValues, "gdRcvhdrLineType", _Type, lsSetValues, False)
+        mdDBInstString(lsFields, lsValues, "gdRcvhdrLineType", mdSQLAddParam(aParam, _Type), lsSetValues, True)
         mdDBInstString(lsFields, lsValues, "gdRcvhdrRefid", "@gdRcvhdrRefid", lsSetValues, True)
         mdDBInstString(lsFields, lsValues, "gdRcvhdrid", "@gdRcvhdrid", lsSetValues, True)
         mdDBInstString(lsFields, lsValues, "gdRcvhdrDateCreated", "GetDate()", lsSetValues, True)
@@ -170,19 +171,16 @@ Partial Public Class dlgGdRcvInfo
 
         ' A document made from a delivery transfer is noted on the transfer as its receipt.
         If _RefDocNo <> "" Then
-            lsSql += " UPDATE TDOTrnHdr SET dotrnhdrRefInvNo=@docPrefix + RIGHT('000000' + CAST(@gdRcvhdrRefid AS varchar(6)), 6) WHERE bchid=" & mdConst.gnBchid & " AND dotrnhdrRefDocNo=N'" & mdSQLMkStr(_RefDocNo) & "'; " + vbCrLf
+            lsSql += " UPDATE TDOTrnHdr SET dotrnhdrRefInvNo=@docPrefix + RIGHT('000000' + CAST(@gdRcvhdrRefid AS varchar(6)), 6) WHERE bchid=" & mdSQLAddParam(aParam, mdConst.gnBchid) & " AND dotrnhdrRefDocNo=" & mdSQLAddParam(aParam, _RefDocNo) & "; " + vbCrLf
         End If
 
-        lsSql += " update TDocPrefix set docRunningNo=@gdRcvhdrRefid where docid=" & nDocID & " and bchid=" & mdConst.gnBchid & "; " + vbCrLf
-        lsSql += " update TDocPrefix set docHdrLastId=@gdRcvhdrid, docDtlLastId=@gdRcvdtlid where docid=" & mdConst.enumDocID.DocIDGoodRecv & " and bchid=" & mdConst.gnBchid & "; " + vbCrLf
+        lsSql += " update TDocPrefix set docRunningNo=@gdRcvhdrRefid where docid=" & mdSQLAddParam(aParam, nDocID) & " and bchid=" & mdSQLAddParam(aParam, mdConst.gnBchid) & "; " + vbCrLf
+        lsSql += " update TDocPrefix set docHdrLastId=@gdRcvhdrid, docDtlLastId=@gdRcvdtlid where docid=" & mdSQLAddParam(aParam, mdConst.enumDocID.DocIDGoodRecv) & " and bchid=" & mdSQLAddParam(aParam, mdConst.gnBchid) & "; " + vbCrLf
         lsSql += " EXEC sp_releaseapplock @Resource='mutexSQLGdRcv', @LockOwner='Transaction' " + vbCrLf
         lsSql += " COMMIT TRANSACTION " + vbCrLf
         lsSql += " Select @gdRcvhdrid " + vbCrLf
         Try
-            Using lcdb As New clsSQLConn(mdGetSQLConnectString(False))
-                lcdb._nCmdTimeOut = 0
-                lrsval = lcdb.ExecuteScalar(lsSql)
-            End Using
+            lrsval = mdSQLScalarParamNoTimeOut(lsSql, aParam.ToArray)
             If TypeOf lrsval Is Integer AndAlso CInt(lrsval) > 0 Then
                 _gdRcvHdrid = CInt(lrsval)
                 _bchid = mdConst.gnBchid
@@ -210,8 +208,9 @@ Partial Public Class dlgGdRcvInfo
         If dt.Rows.Count = 0 Then Exit Sub
 
         Dim dtStock As New DataTable
-        Dim szIds As String = String.Join(",", dt.Rows.Cast(Of DataRow)().Select(Function(r) CStr(CInt(r("stoitmid")))).Distinct())
-        mdSQLFillData("SELECT stoitmid, stoitmCode, ktnid FROM VStoItmAcc WHERE bchid=" & gnBchid & " AND stoitmid IN (" & szIds & ")", dtStock, False, Nothing)
+        Dim aParam As New List(Of Object) From {"@bchid", gnBchid}
+        Dim szIds As String = String.Join(",", dt.Rows.Cast(Of DataRow)().Select(Function(r) mdSQLAddParam(aParam, CInt(r("stoitmid")))).Distinct())
+        mdSQLFillParam("SELECT stoitmid, stoitmCode, ktnid FROM VStoItmAcc WHERE bchid=@bchid AND stoitmid IN (" & szIds & ")", dtStock, aParam.ToArray)
 
         For Each src As DataRow In dt.Select("", "grbuffdtlIndex")
             Dim dr As DataRow = lcdtList.NewRow

@@ -61,6 +61,7 @@ Public Class dlgImportCustomer
             Dim szFields As String = ""
             Dim szValues As String = ""
             Dim szSet As String = ""
+            Dim aParam As New List(Of Object)
             For Each szCol As String In _aszCol
                 If Not _dtList.Columns.Contains(szCol) Then Continue For
                 Dim szVal As String = mdUtil.mdStr(dr(szCol)).Trim
@@ -69,12 +70,12 @@ Public Class dlgImportCustomer
                 If szCol = "cstBirthday" Then
                     Dim dtBirth As Date
                     If Date.TryParse(szVal, dtBirth) Then
-                        mdDBUtil.mdDBInstString(szFields, szValues, szCol, dtBirth.Date, szSet, False)
+                        mdDBUtil.mdDBInstString(szFields, szValues, szCol, mdSQLAddParam(aParam, dtBirth.Date), szSet, True)
                     ElseIf _ImportType = enumImportType.Import Then
                         mdDBUtil.mdDBInstString(szFields, szValues, szCol, "null", szSet, True)
                     End If
                 Else
-                    mdDBUtil.mdDBInstString(szFields, szValues, szCol, szVal, szSet, False)
+                    mdDBUtil.mdDBInstString(szFields, szValues, szCol, mdSQLAddParam(aParam, szVal), szSet, True)
                 End If
             Next
             Dim szCard As String = If(_dtList.Columns.Contains("cstCardNum"), mdUtil.mdStr(dr("cstCardNum")).Trim, "")
@@ -88,15 +89,15 @@ Public Class dlgImportCustomer
                     Continue For
                 End If
                 If _dtList.Columns.Contains("cstid") AndAlso mdUtil.mdVal(dr("cstid")) > 0 Then
-                    szSQL &= " SET @cstid=" & CInt(mdUtil.mdVal(dr("cstid"))) & vbCrLf
+                    szSQL &= " SET @cstid=" & mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("cstid")))) & vbCrLf
                 ElseIf szCard <> "" Then
-                    szSQL &= " SET @cstid=(SELECT TOP 1 cstid FROM TCst WHERE cstCardNum=N'" & mdDBUtil.mdSQLMkStr(szCard) & "' AND bchid=" & gnBchid & ") " & vbCrLf
+                    szSQL &= " SET @cstid=(SELECT TOP 1 cstid FROM TCst WHERE cstCardNum=" & mdSQLAddParam(aParam, szCard) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ") " & vbCrLf
                 Else
                     nSkip += 1
                     Continue For
                 End If
                 szSQL &= " IF @cstid IS NULL BEGIN SELECT 0 RETURN END " & vbCrLf
-                szSQL &= " UPDATE TCst SET " & szSet & ", cstLastModifiedDate=GETDATE(), cstLastModifiedUser=N'" & mdDBUtil.mdSQLMkStr(glUsrName) & "' WHERE cstid=@cstid AND bchid=" & gnBchid & vbCrLf
+                szSQL &= " UPDATE TCst SET " & szSet & ", cstLastModifiedDate=GETDATE(), cstLastModifiedUser=" & mdSQLAddParam(aParam, glUsrName) & " WHERE cstid=@cstid AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
                 szSQL &= " SELECT @@ROWCOUNT " & vbCrLf
             Else
                 Dim szName As String = mdUtil.mdStr(dr("cstName")).Trim
@@ -104,34 +105,34 @@ Public Class dlgImportCustomer
                     nSkip += 1
                     Continue For
                 End If
-                If Not _dtList.Columns.Contains("cstDispName") Then mdDBUtil.mdDBInstString(szFields, szValues, "cstDispName", szName, szSet, False)
+                If Not _dtList.Columns.Contains("cstDispName") Then mdDBUtil.mdDBInstString(szFields, szValues, "cstDispName", mdSQLAddParam(aParam, szName), szSet, True)
                 For Each szCol As String In _aszCol
-                    If Not _dtList.Columns.Contains(szCol) AndAlso szCol <> "cstDispName" AndAlso szCol <> "cstBirthday" Then mdDBUtil.mdDBInstString(szFields, szValues, szCol, "", szSet, False)
+                    If Not _dtList.Columns.Contains(szCol) AndAlso szCol <> "cstDispName" AndAlso szCol <> "cstBirthday" Then mdDBUtil.mdDBInstString(szFields, szValues, szCol, mdSQLAddParam(aParam, ""), szSet, True)
                 Next
                 For Each szCol As String In New String() {"cstAddr4", "cstAddr5", "cstAddr6", "cstAddr7", "cstCitizen", "cstRace", "cstGSTNo", "cstDebtorCode", "cstRfidSerial", "cstCmpRegNo"}
-                    mdDBUtil.mdDBInstString(szFields, szValues, szCol, "", szSet, False)
+                    mdDBUtil.mdDBInstString(szFields, szValues, szCol, mdSQLAddParam(aParam, ""), szSet, True)
                 Next
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstActive", 1, szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstType", CInt(enumTCstType.Personal), szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstMale", 0, szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstPriceGroup", 0, szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "cstCreatedUser", glUsrName, szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstActive", mdSQLAddParam(aParam, 1), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstType", mdSQLAddParam(aParam, CInt(enumTCstType.Personal)), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstMale", mdSQLAddParam(aParam, 0), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstPriceGroup", mdSQLAddParam(aParam, 0), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "cstCreatedUser", mdSQLAddParam(aParam, glUsrName), szSet, True)
                 mdDBUtil.mdDBInstString(szFields, szValues, "cstDateCreated", "GETDATE()", szSet, True)
                 mdDBUtil.mdDBInstString(szFields, szValues, "cstLastModifiedDate", "GETDATE()", szSet, True)
                 mdDBUtil.mdDBInstString(szFields, szValues, "cstid", "@cstid", szSet, True)
-                mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
                 If szCard <> "" Then
-                    szSQL &= " select @Count=(Select count(*) From TCst Where cstCardNum=N'" & mdDBUtil.mdSQLMkStr(szCard) & "' AND bchid=" & gnBchid & ") " & vbCrLf
+                    szSQL &= " select @Count=(Select count(*) From TCst Where cstCardNum=" & mdSQLAddParam(aParam, szCard) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ") " & vbCrLf
                     szSQL &= " if @Count>0 BEGIN select 0 RETURN END " & vbCrLf
                 End If
                 szSQL &= " begin transaction " & vbCrLf
-                szSQL &= " select @cstid=(ISNULL((Select max(cstid) From TCst where bchid=" & gnBchid & "),0))+1 " & vbCrLf
+                szSQL &= " select @cstid=(ISNULL((Select max(cstid) From TCst where bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0))+1 " & vbCrLf
                 mdSqlTSql.mdSQLTransInsert(szSQL, "TCst", szFields, szValues)
                 szSQL &= " COMMIT TRANSACTION " & vbCrLf
                 szSQL &= " select @cstid " & vbCrLf
             End If
 
-            Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+            Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
             If mdUtil.mdVal(oRet) > 0 Then
                 nDone += 1
             Else

@@ -26,13 +26,13 @@ Partial Public Class dlgImportMenu
 
     ''' <summary>
     ''' Inserts one row per import branch, each with its own bchid added to copies of the field
-    ''' lists.
+    ''' lists; aParam holds the batch's values.
     ''' </summary>
-    Private Sub InsertForBranches(ByRef szSQL As String, ByVal szTable As String, ByVal szFields As String, ByVal szValues As String)
+    Private Sub InsertForBranches(ByRef szSQL As String, ByVal szTable As String, ByVal szFields As String, ByVal szValues As String, ByVal aParam As List(Of Object))
         For Each nBchid As Integer In GetImportBchList()
             Dim szBchFields As String = szFields
             Dim szBchValues As String = szValues
-            mdDBUtil.mdDBInstString(szBchFields, szBchValues, "bchid", nBchid, "|", False)
+            mdDBUtil.mdDBInstString(szBchFields, szBchValues, "bchid", mdSQLAddParam(aParam, nBchid), "|", True)
             mdSqlTSql.mdSQLTransInsert(szSQL, szTable, szBchFields, szBchValues)
         Next
     End Sub
@@ -41,8 +41,8 @@ Partial Public Class dlgImportMenu
     ''' Runs a batch that ends by selecting an id: the id, or 0 after showing what the batch
     ''' returned instead.
     ''' </summary>
-    Private Function RunForId(ByVal szSQL As String) As Integer
-        Dim varRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+    Private Function RunForId(ByVal szSQL As String, ByVal aParam As List(Of Object)) As Integer
+        Dim varRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         If TypeOf varRet Is Integer Then Return CInt(varRet)
         AddMsg_CallBack(CStr(varRet))
         Return 0
@@ -53,9 +53,10 @@ Partial Public Class dlgImportMenu
     ''' </summary>
     Public Function GetKtnID(ByVal szKtnName As String) As Integer
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" Select ktnid from TKitchen where ktnName=N'" & mdDBUtil.mdSQLMkStr(szKtnName) & "' and bchid=" & GetImportBchList()(0), dt, False, Nothing)
+        mdSQLFillParam(" Select ktnid from TKitchen where ktnName=@name and bchid=@bchid", dt, "@name", szKtnName, "@bchid", GetImportBchList()(0))
         If dt.Rows.Count > 0 Then Return CInt(dt.Rows(0)(0))
 
+        Dim aParam As New List(Of Object)
         Dim szColumns As String = ""
         Dim szValues As String = ""
         Dim szSQL As String = ""
@@ -66,16 +67,16 @@ Partial Public Class dlgImportMenu
         szSQL &= " begin transaction " & vbCrLf
         mdDBUtil.mdDBInstString(szColumns, szValues, "ktnid", "@id", "|", True)
         mdDBUtil.mdDBInstString(szColumns, szValues, "ktnIndex", "@ktnIndex", "|", True)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnName", szKtnName, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnActive", 1, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnOpen", 1, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnMobile", 0, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnPntStyle", 0, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnSyncFlag", 0, "|", False)
-        InsertForBranches(szSQL, "TKitchen", szColumns, szValues)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnName", mdSQLAddParam(aParam, szKtnName), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnActive", mdSQLAddParam(aParam, 1), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnOpen", mdSQLAddParam(aParam, 1), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnMobile", mdSQLAddParam(aParam, 0), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnPntStyle", mdSQLAddParam(aParam, 0), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnSyncFlag", mdSQLAddParam(aParam, 0), "|", True)
+        InsertForBranches(szSQL, "TKitchen", szColumns, szValues, aParam)
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select @id " & vbCrLf
-        Return RunForId(szSQL)
+        Return RunForId(szSQL, aParam)
     End Function
 
     ''' <summary>
@@ -85,9 +86,10 @@ Partial Public Class dlgImportMenu
                                    ByVal szAddr1 As String, ByVal szAddr2 As String, ByVal szAddr3 As String, ByVal szAddr4 As String, ByVal szAddr5 As String,
                                    ByVal szTel As String, ByVal szFax As String, ByVal szEmail As String) As Integer
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" Select cstsprid from TCstSpr where cstsprIsCst=0 and (cstsprDisp=N'" & mdDBUtil.mdSQLMkStr(szName) & "' or cstsprName=N'" & mdDBUtil.mdSQLMkStr(szName) & "') and bchid=" & GetImportBchList()(0), dt, False, Nothing)
+        mdSQLFillParam(" Select cstsprid from TCstSpr where cstsprIsCst=0 and (cstsprDisp=@name or cstsprName=@name) and bchid=@bchid", dt, "@name", szName, "@bchid", GetImportBchList()(0))
         If dt.Rows.Count > 0 Then Return CInt(dt.Rows(0)(0))
 
+        Dim aParam As New List(Of Object)
         Dim szColumns As String = ""
         Dim szValues As String = ""
         Dim szSQL As String = ""
@@ -95,26 +97,26 @@ Partial Public Class dlgImportMenu
         szSQL &= " select @id=(ISNULL((Select max(cstsprid) From TCstSpr),0))+1 " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
         mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprid", "@id", "|", True)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprDisp", szName, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprName", szName, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprCmpRegNo", szCmpRegNo, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprGSTNo", szGSTNo, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr1", szAddr1, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr2", szAddr2, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr3", szAddr3, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr4", szAddr4, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr5", szAddr5, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprTel", szTel, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprFax", szFax, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprEmail", szEmail, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprDebtorCode", "", "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprIsCst", 0, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprActive", 1, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "gstaccid", 0, "|", False)
-        InsertForBranches(szSQL, "TCstSpr", szColumns, szValues)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprDisp", mdSQLAddParam(aParam, szName), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprName", mdSQLAddParam(aParam, szName), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprCmpRegNo", mdSQLAddParam(aParam, szCmpRegNo), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprGSTNo", mdSQLAddParam(aParam, szGSTNo), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr1", mdSQLAddParam(aParam, szAddr1), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr2", mdSQLAddParam(aParam, szAddr2), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr3", mdSQLAddParam(aParam, szAddr3), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr4", mdSQLAddParam(aParam, szAddr4), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprInvAddr5", mdSQLAddParam(aParam, szAddr5), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprTel", mdSQLAddParam(aParam, szTel), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprFax", mdSQLAddParam(aParam, szFax), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprEmail", mdSQLAddParam(aParam, szEmail), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprDebtorCode", mdSQLAddParam(aParam, ""), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprIsCst", mdSQLAddParam(aParam, 0), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "cstsprActive", mdSQLAddParam(aParam, 1), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "gstaccid", mdSQLAddParam(aParam, 0), "|", True)
+        InsertForBranches(szSQL, "TCstSpr", szColumns, szValues, aParam)
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select @id " & vbCrLf
-        Return RunForId(szSQL)
+        Return RunForId(szSQL, aParam)
     End Function
 
     ''' <summary>
@@ -123,7 +125,7 @@ Partial Public Class dlgImportMenu
     ''' </summary>
     Public Function GetPropID(ByVal szPropName As String) As Integer
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" Select mnpropid from TMnProp where mnpropName=N'" & mdDBUtil.mdSQLMkStr(szPropName.Trim) & "' and bchid=" & GetImportBchList()(0), dt, False, Nothing)
+        mdSQLFillParam(" Select mnpropid from TMnProp where mnpropName=@name and bchid=@bchid", dt, "@name", szPropName.Trim, "@bchid", GetImportBchList()(0))
         If dt.Rows.Count > 0 Then Return CInt(dt.Rows(0)(0))
         AddMsg_CallBack("Property not found : " & szPropName)
         Return 0
@@ -135,9 +137,10 @@ Partial Public Class dlgImportMenu
     ''' </summary>
     Private Function GetMnPriceID(ByVal szPriceName As String, ByVal nKtnid As Integer) As Integer
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" Select mnPriceid from TMnPrice where mnPriceName=N'" & mdDBUtil.mdSQLMkStr(szPriceName) & "' and ktnid=" & nKtnid & " and bchid=" & GetImportBchList()(0), dt, False, Nothing)
+        mdSQLFillParam(" Select mnPriceid from TMnPrice where mnPriceName=@name and ktnid=@ktnid and bchid=@bchid", dt, "@name", szPriceName, "@ktnid", nKtnid, "@bchid", GetImportBchList()(0))
         If dt.Rows.Count > 0 Then Return CInt(dt.Rows(0)(0))
 
+        Dim aParam As New List(Of Object)
         Dim szColumns As String = ""
         Dim szValues As String = ""
         Dim szSQL As String = ""
@@ -148,15 +151,15 @@ Partial Public Class dlgImportMenu
         szSQL &= " begin transaction " & vbCrLf
         mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceid", "@id", "|", True)
         mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceIndex", "@idx", "|", True)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnid", nKtnid, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceName", szPriceName, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceDespRcp", szPriceName, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceDespKtn", szPriceName, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceSyncFlag", 0, "|", False)
-        InsertForBranches(szSQL, "TMnPrice", szColumns, szValues)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnid", mdSQLAddParam(aParam, nKtnid), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceName", mdSQLAddParam(aParam, szPriceName), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceDespRcp", mdSQLAddParam(aParam, szPriceName), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceDespKtn", mdSQLAddParam(aParam, szPriceName), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mnPriceSyncFlag", mdSQLAddParam(aParam, 0), "|", True)
+        InsertForBranches(szSQL, "TMnPrice", szColumns, szValues, aParam)
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select @id " & vbCrLf
-        Return RunForId(szSQL)
+        Return RunForId(szSQL, aParam)
     End Function
 
     ''' <summary>
@@ -165,12 +168,13 @@ Partial Public Class dlgImportMenu
     ''' </summary>
     Private Function GetMnCatID(ByVal szCat As String, ByVal nParentid As Integer, ByVal nKtnid As Integer, ByVal szColor As String) As Integer
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" Select mncatid from TMnCat where mncatName=N'" & mdDBUtil.mdSQLMkStr(szCat) & "' and ktnid=" & nKtnid &
-                                " and ISNULL(mncatParentid,0)=" & nParentid & " and bchid=" & GetImportBchList()(0), dt, False, Nothing)
+        mdSQLFillParam(" Select mncatid from TMnCat where mncatName=@name and ktnid=@ktnid" &
+                       " and ISNULL(mncatParentid,0)=@parentid and bchid=@bchid", dt, "@name", szCat, "@ktnid", nKtnid, "@parentid", nParentid, "@bchid", GetImportBchList()(0))
         If dt.Rows.Count > 0 Then Return CInt(dt.Rows(0)(0))
 
         Dim nColor As Integer = CInt(mdUtil.mdVal(szColor))
         If szColor = "" OrElse nColor < 0 OrElse nColor > gaBackColor.Length - 1 Then nColor = 0
+        Dim aParam As New List(Of Object)
         Dim szColumns As String = ""
         Dim szValues As String = ""
         Dim szSQL As String = ""
@@ -181,17 +185,17 @@ Partial Public Class dlgImportMenu
         szSQL &= " begin transaction " & vbCrLf
         mdDBUtil.mdDBInstString(szColumns, szValues, "mncatid", "@id", "|", True)
         mdDBUtil.mdDBInstString(szColumns, szValues, "mncatIndex", "@idx", "|", True)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnid", nKtnid, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatName", szCat, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatParentid", nParentid, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatBackColor", gaBackColor(nColor), "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatForeColor", gaForeColor(nColor), "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatHierachyActive", 1, "|", False)
-        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatSyncFlag", 0, "|", False)
-        InsertForBranches(szSQL, "TMnCat", szColumns, szValues)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "ktnid", mdSQLAddParam(aParam, nKtnid), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatName", mdSQLAddParam(aParam, szCat), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatParentid", mdSQLAddParam(aParam, nParentid), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatBackColor", mdSQLAddParam(aParam, gaBackColor(nColor)), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatForeColor", mdSQLAddParam(aParam, gaForeColor(nColor)), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatHierachyActive", mdSQLAddParam(aParam, 1), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatSyncFlag", mdSQLAddParam(aParam, 0), "|", True)
+        InsertForBranches(szSQL, "TMnCat", szColumns, szValues, aParam)
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select @id " & vbCrLf
-        Return RunForId(szSQL)
+        Return RunForId(szSQL, aParam)
     End Function
 
     ''' <summary>
@@ -336,11 +340,12 @@ Partial Public Class dlgImportMenu
 
             Dim szName As String = rowItem.GetValFromCol("Name").Trim
             Dim szSQL As String = ""
+            Dim aParam As New List(Of Object)
             szSQL &= " declare @mnitmid int " & vbCrLf
             szSQL &= " declare @maxidOrder int " & vbCrLf
             szSQL &= " declare @mapItmPriceIndex int " & vbCrLf
             If Not _bCanDupName Then
-                szSQL &= " if EXISTS(Select * From TMnItem Where ktnid=" & nKtnid & " AND mnitmName=N'" & mdDBUtil.mdSQLMkStr(szName) & "') BEGIN select N'" & mdDBUtil.mdSQLMkStr("Item Already Exist : " & szName) & "' RETURN END " & vbCrLf
+                szSQL &= " if EXISTS(Select * From TMnItem Where ktnid=" & mdSQLAddParam(aParam, nKtnid) & " AND mnitmName=" & mdSQLAddParam(aParam, szName) & ") BEGIN select " & mdSQLAddParam(aParam, "Item Already Exist : " & szName) & " RETURN END " & vbCrLf
             End If
             szSQL &= " select @mnitmid=(ISNULL((Select max(mnitmid) From TMnItem),0))+1 " & vbCrLf
             szSQL &= " select @maxidOrder=(ISNULL((Select max(mnitmSortOrder) From TMnItem),0))+1 " & vbCrLf
@@ -362,41 +367,41 @@ Partial Public Class dlgImportMenu
             Dim szClass As String = rowItem.GetValFromCol("Classification Code").Trim
 
             mdDBUtil.mdDBInstString(szFields, szValues, "mnitmid", "@mnitmid", "|", True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", nKtnid, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmName", szName, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmRcpName", szRcpName, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmKtnName", szKtnName, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmPLU", rowItem.GetValFromCol("PLU").Trim, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmActive", If(szActive = "", 1, CInt(mdUtil.mdVal(szActive))), "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmHide", 0, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmKtnRcpSplit", 0, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "gstaccid", 1, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmSvcChg", If(szSvcChg = "", 1, CInt(mdUtil.mdVal(szSvcChg))), "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmGovTax", 1, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmCommission", mdUtil.mdVal(rowItem.GetValFromCol("Commission")), "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmTypeCommissionPercent", If(rowItem.GetValFromCol("Commission Type").Trim = "%", 1, 0), "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmPointPrice", mdUtil.mdVal(rowItem.GetValFromCol("Point")), "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmTypePointPricePercent", If(rowItem.GetValFromCol("Point Type").Trim = "%", 1, 0), "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmDuration", 0, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmStyle", 0, "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmBackColor", If(nColor = 0, 0, gaBackColor(nColor)), "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmForeColor", If(nColor = 0, 0, gaForeColor(nColor)), "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "sstaccid", If(szSST = "", 3, GetSSTAccID(CDec(mdUtil.mdVal(szSST)))), "|", False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmClassificationCode", If(szClass = "", "022", szClass), "|", False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", mdSQLAddParam(aParam, nKtnid), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmName", mdSQLAddParam(aParam, szName), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmRcpName", mdSQLAddParam(aParam, szRcpName), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmKtnName", mdSQLAddParam(aParam, szKtnName), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmPLU", mdSQLAddParam(aParam, rowItem.GetValFromCol("PLU").Trim), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmActive", mdSQLAddParam(aParam, If(szActive = "", 1, CInt(mdUtil.mdVal(szActive)))), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmHide", mdSQLAddParam(aParam, 0), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmKtnRcpSplit", mdSQLAddParam(aParam, 0), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "gstaccid", mdSQLAddParam(aParam, 1), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmSvcChg", mdSQLAddParam(aParam, If(szSvcChg = "", 1, CInt(mdUtil.mdVal(szSvcChg)))), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmGovTax", mdSQLAddParam(aParam, 1), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmCommission", mdSQLAddParam(aParam, mdUtil.mdVal(rowItem.GetValFromCol("Commission"))), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmTypeCommissionPercent", mdSQLAddParam(aParam, If(rowItem.GetValFromCol("Commission Type").Trim = "%", 1, 0)), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmPointPrice", mdSQLAddParam(aParam, mdUtil.mdVal(rowItem.GetValFromCol("Point"))), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmTypePointPricePercent", mdSQLAddParam(aParam, If(rowItem.GetValFromCol("Point Type").Trim = "%", 1, 0)), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmDuration", mdSQLAddParam(aParam, 0), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmStyle", mdSQLAddParam(aParam, 0), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmBackColor", mdSQLAddParam(aParam, If(nColor = 0, 0, gaBackColor(nColor))), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmForeColor", mdSQLAddParam(aParam, If(nColor = 0, 0, gaForeColor(nColor))), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "sstaccid", mdSQLAddParam(aParam, If(szSST = "", 3, GetSSTAccID(CDec(mdUtil.mdVal(szSST))))), "|", True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmClassificationCode", mdSQLAddParam(aParam, If(szClass = "", "022", szClass)), "|", True)
             mdDBUtil.mdDBInstString(szFields, szValues, "mnitmSortOrder", "@maxidOrder", "|", True)
             mdDBUtil.mdDBInstString(szFields, szValues, "mnitmSortKtn", "@maxidOrder", "|", True)
             mdDBUtil.mdDBInstString(szFields, szValues, "mnitmSortRcp", "@maxidOrder", "|", True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmSyncFlag", 0, "|", False)
-            InsertForBranches(szSQL, "TMnItem", szFields, szValues)
+            mdDBUtil.mdDBInstString(szFields, szValues, "mnitmSyncFlag", mdSQLAddParam(aParam, 0), "|", True)
+            InsertForBranches(szSQL, "TMnItem", szFields, szValues, aParam)
 
             For Each nMapCat As Integer In lstCat
                 szFields = ""
                 szValues = ""
                 mdDBUtil.mdDBInstString(szFields, szValues, "mnitmid", "@mnitmid", "|", True)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mncatid", nMapCat, "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", nKtnid, "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmCatSyncFlag", 0, "|", False)
-                InsertForBranches(szSQL, "TMapItmCat", szFields, szValues)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mncatid", mdSQLAddParam(aParam, nMapCat), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", mdSQLAddParam(aParam, nKtnid), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmCatSyncFlag", mdSQLAddParam(aParam, 0), "|", True)
+                InsertForBranches(szSQL, "TMapItmCat", szFields, szValues, aParam)
             Next
 
             Dim nPrice As Integer = rowItem.GetPricePropCount("price")
@@ -411,22 +416,22 @@ Partial Public Class dlgImportMenu
                 szFields = ""
                 szValues = ""
                 mdDBUtil.mdDBInstString(szFields, szValues, "mnitmid", "@mnitmid", "|", True)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mnPriceid", nPriceid, "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPricePrice", mdUtil.mdVal(szPrice), "|", False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mnPriceid", mdSQLAddParam(aParam, nPriceid), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPricePrice", mdSQLAddParam(aParam, mdUtil.mdVal(szPrice)), "|", True)
                 ' With no column marked "!!" the first price is the default.
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceDefault", If(bDefault OrElse (n = 0 AndAlso Not HasDefaultPrice(rowItem)), 1, 0), "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceCatName", "-", "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", nKtnid, "|", False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceDefault", mdSQLAddParam(aParam, If(bDefault OrElse (n = 0 AndAlso Not HasDefaultPrice(rowItem)), 1, 0)), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceCatName", mdSQLAddParam(aParam, "-"), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", mdSQLAddParam(aParam, nKtnid), "|", True)
                 mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceIndex", "@mapItmPriceIndex", "|", True)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceType", mdConst.enumMnItmPriceType.MultiplePrice, "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceRate", 1, "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceBase", "", "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceUnit", "", "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceSyncFlag", 0, "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceCommission", 0, "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceTypeCommissionPercent", 0, "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPricePointRedeem", 0, "|", False)
-                InsertForBranches(szSQL, "TMapItmPrice", szFields, szValues)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceType", mdSQLAddParam(aParam, mdConst.enumMnItmPriceType.MultiplePrice), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceRate", mdSQLAddParam(aParam, 1), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceBase", mdSQLAddParam(aParam, ""), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceUnit", mdSQLAddParam(aParam, ""), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceSyncFlag", mdSQLAddParam(aParam, 0), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceCommission", mdSQLAddParam(aParam, 0), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPriceTypeCommissionPercent", mdSQLAddParam(aParam, 0), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapItmPricePointRedeem", mdSQLAddParam(aParam, 0), "|", True)
+                InsertForBranches(szSQL, "TMapItmPrice", szFields, szValues, aParam)
             Next
 
             Dim nProp As Integer = rowItem.GetPricePropCount("prop")
@@ -440,17 +445,17 @@ Partial Public Class dlgImportMenu
                 szFields = ""
                 szValues = ""
                 mdDBUtil.mdDBInstString(szFields, szValues, "mnitmid", "@mnitmid", "|", True)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mnpropid", nPropid, "|", False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "mapitmpropSyncFlag", 0, "|", False)
-                InsertForBranches(szSQL, "TMapItmProp", szFields, szValues)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mnpropid", mdSQLAddParam(aParam, nPropid), "|", True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mapitmpropSyncFlag", mdSQLAddParam(aParam, 0), "|", True)
+                InsertForBranches(szSQL, "TMapItmProp", szFields, szValues, aParam)
             Next
 
-            szSQL &= " Update TCommon set comDateTime=GetDate() where comid=" & 6 & " and bchid=" & gnBchid & vbCrLf
+            szSQL &= " Update TCommon set comDateTime=GetDate() where comid=6 and bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
             szSQL &= " COMMIT TRANSACTION " & vbCrLf
             szSQL &= " Select @mnitmid " & vbCrLf
             If ii Mod 20 = 0 Then AddMsg_CallBack("save row " & ii)
             Try
-                Dim objRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+                Dim objRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
                 If Not TypeOf objRet Is Integer Then AddMsg_CallBack(CStr(objRet))
             Catch ex As Exception
                 AddMsg_CallBack(ex.Message)
@@ -476,34 +481,35 @@ Partial Public Class dlgImportMenu
         End If
         Dim szRate As String = rowItem.GetValFromCol("UOM Rate").Trim
 
+        Dim aParam As New List(Of Object)
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSQL As String = ""
         szSQL &= " declare @stoitmid int " & vbCrLf
         szSQL &= " declare @id int " & vbCrLf
-        szSQL &= " set @stoitmid=(Select TOP 1 stoitmid From TStoItmAcc Where stoitmCode=N'" & mdDBUtil.mdSQLMkStr(szCode) & "') " & vbCrLf
-        szSQL &= " if @stoitmid is null BEGIN select N'" & mdDBUtil.mdSQLMkStr("Item Not Found : " & szCode) & "' RETURN END " & vbCrLf
+        szSQL &= " set @stoitmid=(Select TOP 1 stoitmid From TStoItmAcc Where stoitmCode=" & mdSQLAddParam(aParam, szCode) & ") " & vbCrLf
+        szSQL &= " if @stoitmid is null BEGIN select " & mdSQLAddParam(aParam, "Item Not Found : " & szCode) & " RETURN END " & vbCrLf
         szSQL &= " select @id=(ISNULL((Select max(stoitmuomid) From TStoItmUom),0))+1 " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
         mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomid", "@id", "|", True)
         mdDBUtil.mdDBInstString(szFields, szValues, "stoitmid", "@stoitmid", "|", True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomUnit", szUnit, "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomRate", If(szRate = "", 1, mdUtil.mdVal(szRate)), "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomBarCode", rowItem.GetValFromCol("Barcode").Trim, "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomCostPrice", mdUtil.mdVal(rowItem.GetValFromCol("Cost")), "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomMvAvg", mdUtil.mdVal(rowItem.GetValFromCol("Cost")), "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice", mdUtil.mdVal(rowItem.GetValFromCol("Price")), "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice1", mdUtil.mdVal(rowItem.GetValFromCol("Price1")), "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice2", mdUtil.mdVal(rowItem.GetValFromCol("Price2")), "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice3", mdUtil.mdVal(rowItem.GetValFromCol("Price3")), "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice4", mdUtil.mdVal(rowItem.GetValFromCol("Price4")), "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomActive", 1, "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPchDefault", 0, "|", False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomSpyDefault", 0, "|", False)
-        InsertForBranches(szSQL, "TStoItmUom", szFields, szValues)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomUnit", mdSQLAddParam(aParam, szUnit), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomRate", mdSQLAddParam(aParam, If(szRate = "", 1, mdUtil.mdVal(szRate))), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomBarCode", mdSQLAddParam(aParam, rowItem.GetValFromCol("Barcode").Trim), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomCostPrice", mdSQLAddParam(aParam, mdUtil.mdVal(rowItem.GetValFromCol("Cost"))), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomMvAvg", mdSQLAddParam(aParam, mdUtil.mdVal(rowItem.GetValFromCol("Cost"))), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice", mdSQLAddParam(aParam, mdUtil.mdVal(rowItem.GetValFromCol("Price"))), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice1", mdSQLAddParam(aParam, mdUtil.mdVal(rowItem.GetValFromCol("Price1"))), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice2", mdSQLAddParam(aParam, mdUtil.mdVal(rowItem.GetValFromCol("Price2"))), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice3", mdSQLAddParam(aParam, mdUtil.mdVal(rowItem.GetValFromCol("Price3"))), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPrice4", mdSQLAddParam(aParam, mdUtil.mdVal(rowItem.GetValFromCol("Price4"))), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomActive", mdSQLAddParam(aParam, 1), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomPchDefault", mdSQLAddParam(aParam, 0), "|", True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmuomSpyDefault", mdSQLAddParam(aParam, 0), "|", True)
+        InsertForBranches(szSQL, "TStoItmUom", szFields, szValues, aParam)
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select @id " & vbCrLf
-        RunForId(szSQL)
+        RunForId(szSQL, aParam)
     End Sub
 
 #End Region
@@ -563,10 +569,10 @@ Partial Public Class dlgImportMenu
     Private Sub DoExportMnItem()
         Dim nBchid As Integer = GetExportBchid()
         Dim dtItem As New DataTable
-        mdSqlComm.mdSQLFillData(String.Format(szSQL_ExportMenuItem, nBchid, ""), dtItem, False, Nothing)
+        mdSQLFillParam(String.Format(szSQL_ExportMenuItem, "@bchid", ""), dtItem, "@bchid", nBchid)
         Dim ds As New DataSet
-        mdSqlComm.mdSQLFillData(" SELECT p.mnitmid, c.mnPriceName, p.mapItmPricePrice, p.mapItmPriceDefault FROM TMapItmPrice AS p JOIN TMnPrice AS c ON c.mnPriceid=p.mnPriceid AND c.bchid=p.bchid WHERE p.bchid=" & nBchid & " ORDER BY c.mnPriceIndex; " &
-                                " SELECT m.mnitmid, p.mnpropName FROM TMapItmProp AS m JOIN TMnProp AS p ON p.mnpropid=m.mnpropid AND p.bchid=m.bchid WHERE m.bchid=" & nBchid & " ORDER BY p.mnpropIndex; ", ds, False, Nothing)
+        mdSQLFillParam(" SELECT p.mnitmid, c.mnPriceName, p.mapItmPricePrice, p.mapItmPriceDefault FROM TMapItmPrice AS p JOIN TMnPrice AS c ON c.mnPriceid=p.mnPriceid AND c.bchid=p.bchid WHERE p.bchid=@bchid ORDER BY c.mnPriceIndex; " &
+                       " SELECT m.mnitmid, p.mnpropName FROM TMapItmProp AS m JOIN TMnProp AS p ON p.mnpropid=m.mnpropid AND p.bchid=m.bchid WHERE m.bchid=@bchid ORDER BY p.mnpropIndex; ", ds, "@bchid", nBchid)
         Dim dtPrice As DataTable = ds.Tables(0)
         Dim dtProp As DataTable = ds.Tables(1)
         Dim lstPrice As List(Of String) = dtPrice.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("mnPriceName"))).Distinct().ToList()
@@ -635,7 +641,7 @@ Partial Public Class dlgImportMenu
     ''' </summary>
     Private Sub DoExportStoItem()
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(String.Format(szSQL_ExportStockItem, GetExportBchid(), ""), dt, False, Nothing)
+        mdSQLFillParam(String.Format(szSQL_ExportStockItem, "@bchid", ""), dt, "@bchid", GetExportBchid())
         Dim aType() As String = {"Stock", "Service", "Expenses", "BOM", "Assembly"}
         Dim lstCol As List(Of DataColumn) = dt.Columns.Cast(Of DataColumn)().Where(Function(c) c.ColumnName <> "stoitmType" AndAlso c.ColumnName <> "stoitmCatBackColor").ToList()
         Dim lstHeader As List(Of String) = lstCol.Select(Function(c) c.ColumnName.Replace("+", " ")).ToList()

@@ -20,7 +20,7 @@ Public Class dlgMatrixGen
         End If
 
         Dim dtItem As New DataTable
-        mdSqlComm.mdSQLFillData(" Select stoitmid,stoitmCode,stoitmName,stoitmCatName from VStoItmAcc where stoitmActive=1 and bchid=" & gnBchid & " order by stoitmName; ", dtItem, False, Nothing)
+        mdSQLFillParam(" Select stoitmid,stoitmCode,stoitmName,stoitmCatName from VStoItmAcc where stoitmActive=1 and bchid=@bchid order by stoitmName; ", dtItem, "@bchid", gnBchid)
         sluStoitm.Properties.DataSource = dtItem
         sluStoitm.Properties.ValueMember = "stoitmid"
         sluStoitm.Properties.DisplayMember = "stoitmName"
@@ -55,7 +55,7 @@ Public Class dlgMatrixGen
         If lstY.Count = 0 Then lstY.Add("")
 
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" Select stoitmCode, stoitmName from TStoItmAcc where stoitmid=" & CInt(sluStoitm.EditValue) & " and bchid=" & gnBchid, dt, False, Nothing)
+        mdSQLFillParam(" Select stoitmCode, stoitmName from TStoItmAcc where stoitmid=@id and bchid=@bchid", dt, "@id", CInt(sluStoitm.EditValue), "@bchid", gnBchid)
         If dt.Rows.Count = 0 Then Exit Sub
         Dim szCode As String = mdUtil.mdStr(dt.Rows(0)("stoitmCode")).Trim
         Dim szName As String = mdUtil.mdStr(dt.Rows(0)("stoitmName")).Trim
@@ -86,7 +86,7 @@ Public Class dlgMatrixGen
     ''' </summary>
     Private Function Save() As Boolean
         Dim dtBase As New DataTable
-        mdSqlComm.mdSQLFillData(" Select * from TStoItmAcc where stoitmid=" & CInt(sluStoitm.EditValue) & " and bchid=" & gnBchid, dtBase, False, Nothing)
+        mdSQLFillParam(" Select * from TStoItmAcc where stoitmid=@id and bchid=@bchid", dtBase, "@id", CInt(sluStoitm.EditValue), "@bchid", gnBchid)
         If dtBase.Rows.Count = 0 Then Return False
         Dim drBase As DataRow = dtBase.Rows(0)
         Dim lstSkip As New List(Of String)(New String() {"stoitmid", "bchid", "stoitmname", "stoitmrcpname", "stoitmcode", "stoitmbarcode", "stoitmplu", "stoitmrowver", "stoitmcreatedate", "stoitmsyncflag"})
@@ -113,17 +113,18 @@ Public Class dlgMatrixGen
             Dim szCol As String = ""
             Dim szVal As String = ""
             Dim szSet As String = ""
+            Dim aParam As New List(Of Object)
             mdDBUtil.mdDBInstString(szCol, szVal, "stoitmid", "@stoitmid", szSet, True)
-            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmName", CStr(_dtList.Rows(x)("Name")), szSet, False)
-            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmRcpName", CStr(_dtList.Rows(x)("Name")), szSet, False)
-            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmCode", CStr(_dtList.Rows(x)("stoitmCode")), szSet, False)
-            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmBarCode", "", szSet, False)
-            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmPLU", "", szSet, False)
-            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmSyncFlag", 0, szSet, False)
+            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmName", mdSQLAddParam(aParam, CStr(_dtList.Rows(x)("Name"))), szSet, True)
+            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmRcpName", mdSQLAddParam(aParam, CStr(_dtList.Rows(x)("Name"))), szSet, True)
+            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmCode", mdSQLAddParam(aParam, CStr(_dtList.Rows(x)("stoitmCode"))), szSet, True)
+            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmBarCode", mdSQLAddParam(aParam, ""), szSet, True)
+            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmPLU", mdSQLAddParam(aParam, ""), szSet, True)
+            mdDBUtil.mdDBInstString(szCol, szVal, "stoitmSyncFlag", mdSQLAddParam(aParam, 0), szSet, True)
             mdDBUtil.mdDBInstString(szCol, szVal, "stoitmCreateDate", "GETDATE()", szSet, True)
             For Each col As DataColumn In dtBase.Columns
                 If lstSkip.Contains(col.ColumnName.ToLower) OrElse col.DataType Is GetType(Byte()) Then Continue For
-                mdDBUtil.mdDBInstString(szCol, szVal, col.ColumnName, drBase(col), szSet, False)
+                mdDBUtil.mdDBInstString(szCol, szVal, col.ColumnName, mdSQLAddParam(aParam, drBase(col)), szSet, True)
             Next
 
             Dim szSQL As String = ""
@@ -131,22 +132,22 @@ Public Class dlgMatrixGen
             szSQL &= " declare @Count int " & vbCrLf
             szSQL &= " begin transaction " & vbCrLf
             szSQL &= " EXEC sp_getapplock @Resource = 'mutexStockItem',@LockMode = 'Exclusive',@LockOwner = 'Transaction',@LockTimeout = 10000 " & vbCrLf
-            szSQL &= " select @Count=(Select count(*) From TStoItmAcc Where stoitmName=N'" & mdDBUtil.mdSQLMkStr(_dtList.Rows(x)("Name")) & "' AND stoitmCode=N'" & mdDBUtil.mdSQLMkStr(_dtList.Rows(x)("stoitmCode")) & "' AND bchid=" & gnBchid & ") " & vbCrLf
+            szSQL &= " select @Count=(Select count(*) From TStoItmAcc Where stoitmName=" & mdSQLAddParam(aParam, _dtList.Rows(x)("Name")) & " AND stoitmCode=" & mdSQLAddParam(aParam, _dtList.Rows(x)("stoitmCode")) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ") " & vbCrLf
             szSQL &= " if @Count>0 BEGIN ROLLBACK TRANSACTION select 0 RETURN END " & vbCrLf
-            szSQL &= " select @stoitmid=(ISNULL((Select max(stoitmid) From TStoItmAcc where bchid=" & gnBchid & " AND stoitmid<CAST(0x7FFFFBFF as int)),0))+1 " & vbCrLf
+            szSQL &= " select @stoitmid=(ISNULL((Select max(stoitmid) From TStoItmAcc where bchid=" & mdSQLAddParam(aParam, gnBchid) & " AND stoitmid<CAST(0x7FFFFBFF as int)),0))+1 " & vbCrLf
             For Each nBchid As Integer In lstBch
                 Dim szColBch As String = szCol
                 Dim szValBch As String = szVal
-                mdDBUtil.mdDBInstString(szColBch, szValBch, "bchid", nBchid, "|", False)
+                mdDBUtil.mdDBInstString(szColBch, szValBch, "bchid", mdSQLAddParam(aParam, nBchid), "|", True)
                 mdSqlTSql.mdSQLTransInsert(szSQL, "TStoItmAcc", szColBch, szValBch)
-                szSQL &= " DELETE FROM TStoItmMvg where stoitmid=@stoitmid AND bchid=" & nBchid & vbCrLf
-                szSQL &= " Insert Into TStoItmMvg(stoitmid,stoitmMvAvg,stoitmCostPrice,bchid) Values (@stoitmid," & mdUtil.mdVal(drBase("stoitmMvAvg")).ToString(Globalization.CultureInfo.InvariantCulture) & "," & mdUtil.mdVal(drBase("stoitmCostPrice")).ToString(Globalization.CultureInfo.InvariantCulture) & "," & nBchid & ") ; " & vbCrLf
-                If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TStoItmAcc", nBchid)
+                szSQL &= " DELETE FROM TStoItmMvg where stoitmid=@stoitmid AND bchid=" & mdSQLAddParam(aParam, nBchid) & vbCrLf
+                szSQL &= " Insert Into TStoItmMvg(stoitmid,stoitmMvAvg,stoitmCostPrice,bchid) Values (@stoitmid," & mdSQLAddParam(aParam, mdUtil.mdVal(drBase("stoitmMvAvg"))) & "," & mdSQLAddParam(aParam, mdUtil.mdVal(drBase("stoitmCostPrice"))) & "," & mdSQLAddParam(aParam, nBchid) & ") ; " & vbCrLf
+                If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TStoItmAcc", mdSQLAddParam(aParam, nBchid))
             Next
             szSQL &= " COMMIT TRANSACTION " & vbCrLf
             szSQL &= " Select @stoitmid " & vbCrLf
 
-            Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+            Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
             If Not (TypeOf oRet Is Integer) OrElse CInt(oRet) < 0 Then
                 mdUtil.mdWait(False)
                 pbProgress.Visible = False

@@ -20,7 +20,7 @@ Public Class dlgMnMapImage
         lbItemName.Text = _szItemName
 
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT mnstoimgTN FROM TMnStoImg WHERE mnitmid=" & _mnitmid & " AND stoitmid=" & _stoitmid & " AND bchid=" & gnBchid, dt, False, Nothing)
+        mdSQLFillParam(" SELECT mnstoimgTN FROM TMnStoImg WHERE mnitmid=@mnitmid AND stoitmid=@stoitmid AND bchid=@bchid", dt, "@mnitmid", _mnitmid, "@stoitmid", _stoitmid, "@bchid", gnBchid)
         If dt.Rows.Count > 0 AndAlso TypeOf dt.Rows(0)(0) Is Byte() Then
             _byteImg = CType(dt.Rows(0)(0), Byte())
             picImage.Image = clsCommon.ConvertByteArrayToImage(_byteImg)

@@ -92,6 +92,7 @@ Public Class dlgMnPriceGroup
         Dim lstBch As New List(Of Integer)
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @id int " & vbCrLf
         szSQL &= " declare @Count int " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
@@ -99,20 +100,20 @@ Public Class dlgMnPriceGroup
         For Each dr As DataRow In _dtList.Rows
             If dr.RowState = DataRowState.Deleted Then
                 Dim nId As Integer = dr("mnpricegrpid", DataRowVersion.Original)
-                szSQL &= " select @Count=(Select count(*) From TMnItem Where mnpricegrpid=" & nId & ") " & vbCrLf
-                szSQL &= " if @Count>0 BEGIN ROLLBACK TRANSACTION select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString(Me.Name, "AlreadyInUse", "Price group in use. Cannot delete.")) & "' RETURN END " & vbCrLf
-                mdSqlTSql.mdSQLTransDelete(szSQL, "TMnPriceGrp", "mnpricegrpid=" & nId)
+                szSQL &= " select @Count=(Select count(*) From TMnItem Where mnpricegrpid=" & mdSQLAddParam(aParam, nId) & ") " & vbCrLf
+                szSQL &= " if @Count>0 BEGIN ROLLBACK TRANSACTION select " & mdSQLAddParam(aParam, mdTools.mdGetLangString(Me.Name, "AlreadyInUse", "Price group in use. Cannot delete.")) & " RETURN END " & vbCrLf
+                mdSqlTSql.mdSQLTransDelete(szSQL, "TMnPriceGrp", "mnpricegrpid=" & mdSQLAddParam(aParam, nId))
             ElseIf dr.RowState = DataRowState.Modified OrElse dr.RowState = DataRowState.Added Then
                 Dim szFields As String = ""
                 Dim szValues As String = ""
                 Dim szSet As String = ""
-                mdDBUtil.mdDBInstString(szFields, szValues, "mnpricegrpName", If(dr("mnpricegrpName") Is DBNull.Value, "", CStr(dr("mnpricegrpName")).Trim), szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "mnpricegrpName", mdSQLAddParam(aParam, If(dr("mnpricegrpName") Is DBNull.Value, "", CStr(dr("mnpricegrpName")).Trim)), szSet, True)
                 If dr.RowState = DataRowState.Added Then
                     szSQL &= " select @id=(ISNULL((Select max(mnpricegrpid) From TMnPriceGrp),0))+1 " & vbCrLf
                     mdDBUtil.mdDBInstString(szFields, szValues, "mnpricegrpid", "@id", szSet, True)
                     mdSqlTSql.mdSQLTransInsert(szSQL, "TMnPriceGrp", szFields, szValues)
                 Else
-                    mdSqlTSql.mdSQLTransSet(szSQL, "TMnPriceGrp", szSet, "mnpricegrpid=" & dr("mnpricegrpid"))
+                    mdSqlTSql.mdSQLTransSet(szSQL, "TMnPriceGrp", szSet, "mnpricegrpid=" & mdSQLAddParam(aParam, dr("mnpricegrpid")))
                 End If
             End If
         Next
@@ -121,7 +122,7 @@ Public Class dlgMnPriceGroup
         szSQL &= " select 1 " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
 
         ' 1 means saved; a text is the reason the batch stopped.

@@ -38,11 +38,12 @@ Public Class dlgRptStockPhyWorksheet
     ''' </summary>
     Private Function PrintData() As Boolean
         If cbKtn.SelectedValue Is Nothing Then Return False
-        Dim szWhere As String = " sia.stoitmActive=1 AND sia.stoitmType IN (0,3,4) AND sia.bchid=" & gnBchid & " AND sia.ktnid=" & CInt(cbKtn.SelectedValue)
-        If cbCat.SelectedValue IsNot Nothing AndAlso IsNumeric(cbCat.SelectedValue) Then szWhere &= " AND sia.stoitmCatid=" & CInt(cbCat.SelectedValue)
+        Dim szWhere As String = " sia.stoitmActive=1 AND sia.stoitmType IN (0,3,4) AND sia.bchid=@bchid AND sia.ktnid=@ktnid"
+        Dim lstParam As New List(Of Object) From {"@bchid", gnBchid, "@ktnid", CInt(cbKtn.SelectedValue)}
+        If cbCat.SelectedValue IsNot Nothing AndAlso IsNumeric(cbCat.SelectedValue) Then szWhere &= " AND sia.stoitmCatid=@catid" : lstParam.AddRange({"@catid", CInt(cbCat.SelectedValue)})
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT sia.stoitmCode, sia.stoitmName, sia.unitName, ISNULL((SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=sia.stoitmid AND bchid=sia.bchid),0) AS QtyStock " &
-                                " FROM VStoItmAcc sia WHERE " & szWhere & " ORDER BY sia.stoitmIndex, sia.stoitmName ", dt, False, Nothing)
+        mdSQLFillParam(" SELECT sia.stoitmCode, sia.stoitmName, sia.unitName, ISNULL((SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=sia.stoitmid AND bchid=sia.bchid),0) AS QtyStock " &
+                       " FROM VStoItmAcc sia WHERE " & szWhere & " ORDER BY sia.stoitmIndex, sia.stoitmName ", dt, lstParam.ToArray)
         Dim lstLine As New List(Of String)
         lstLine.Add("PHYSICAL STOCK WORKSHEET")
         lstLine.Add(cbKtn.Text & If(cbCat.Text <> "", " / " & cbCat.Text, ""))

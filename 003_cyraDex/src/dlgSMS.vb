@@ -49,31 +49,22 @@ Public Class dlgSMS
         End Using
         Dim lstBlock As List(Of String) = dtBlock.AsEnumerable().Select(Function(r) mdUtil.mdStr(r(0)).Trim).ToList()
 
-        Dim szSQL As String = ""
-        szSQL &= " begin transaction " & vbCrLf
-        For Each cst As clsSMSCst In _lstCst
-            If lstBlock.Contains(cst.szSMS.Trim.Replace(" ", "").Replace("-", "")) Then Continue For
-            Dim szFields As String = ""
-            Dim szValues As String = ""
-            Dim szSet As String = ""
-            mdDBUtil.mdDBInstString(szFields, szValues, "SMSCreateDate", "GetDate()", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "cstid", cst.id, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "SMSType", 0, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "SMSPhoneNumber", cst.szSMS, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "SMSCstName", cst.szName, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "SMSMsg", txtMsg.Text.Trim.Replace("{NAME}", cst.szName), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "SMSKey", mdConst.gszSMSKeyCode, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdConst.gnBchid, szSet, False)
-            mdSqlTSql.mdSQLTransInsert(szSQL, "TSMSSend", szFields, szValues)
-        Next
-        szSQL &= " COMMIT TRANSACTION " & vbCrLf
-        szSQL &= " select 1 " & vbCrLf
+        ' One insert per customer, with its values as parameters, in one transaction.
+        Dim szSQL As String = " INSERT TSMSSend(SMSCreateDate,cstid,SMSType,SMSPhoneNumber,SMSCstName,SMSMsg,SMSKey,bchid) Values(GetDate(),@cstid,0,@phone,@name,@msg,@key,@bchid) "
 
         mdUtil.mdWait(True)
         Try
             Dim szConnstring As String = String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("SMSSQLServer", "db.example,56990"), "brasaLixMain", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud))
-            Using sqlConn As New clsSQLConn(szConnstring)
-                sqlConn.ExecString(szSQL)
+            Using cn As New SqlConnection(szConnstring)
+                cn.Open()
+                Using tr As SqlTransaction = cn.BeginTransaction()
+                    For Each cst As clsSMSCst In _lstCst
+                        If lstBlock.Contains(cst.szSMS.Trim.Replace(" ", "").Replace("-", "")) Then Continue For
+                        mdSQLExecParamTrans(cn, tr, szSQL, "@cstid", cst.id, "@phone", cst.szSMS, "@name", cst.szName, "@msg", txtMsg.Text.Trim.Replace("{NAME}", cst.szName),
+                                            "@key", mdConst.gszSMSKeyCode, "@bchid", mdConst.gnBchid)
+                    Next
+                    tr.Commit()
+                End Using
             End Using
             clsCommon.TriggerSendSMS()
         Catch ex As Exception

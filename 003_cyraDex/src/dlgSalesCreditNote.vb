@@ -68,8 +68,9 @@ Public Class dlgSalesCreditNote
     Private Sub btFind_Click(sender As Object, e As EventArgs) Handles btFind.Click
         If txtInvNo.Text.Trim = "" Then Exit Sub
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT trnhdrid FROM TTrnHdr WHERE trnhdrRcpStr=N'" & mdDBUtil.mdSQLMkStr(txtInvNo.Text.Trim) & "' AND bchid=" & gnBchid &
-                                " AND trnhdrVoidDate IS NULL AND trnhdrType IN (" & CInt(PosTrnType.TaxCash) & "," & CInt(enumTrnType.trnSalesInvoice) & "," & CInt(enumTrnType.SalesFranchInvoice) & ") ", dt, False, Nothing)
+        mdSQLFillParam(" SELECT trnhdrid FROM TTrnHdr WHERE trnhdrRcpStr=@invno AND bchid=@bchid" &
+                       " AND trnhdrVoidDate IS NULL AND trnhdrType IN (@taxcash,@invoice,@franchinvoice) ", dt, "@invno", txtInvNo.Text.Trim, "@bchid", gnBchid,
+                       "@taxcash", CInt(PosTrnType.TaxCash), "@invoice", CInt(enumTrnType.trnSalesInvoice), "@franchinvoice", CInt(enumTrnType.SalesFranchInvoice))
         If dt.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "InvoiceNotFound", "Invoice not found."), MsgBoxStyle.Exclamation)
             Exit Sub
@@ -85,14 +86,14 @@ Public Class dlgSalesCreditNote
     Private Sub DispDetail()
         Dim ds As New DataSet
         Dim szSQL As String = ""
-        szSQL &= " SELECT * FROM VTrnHdr WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; " & vbCrLf
+        szSQL &= " SELECT * FROM VTrnHdr WHERE trnhdrid=@trnhdrid AND bchid=@bchid; " & vbCrLf
         szSQL &= " SELECT a.trndtlid, a.stoitmid, a.ktnid, a.trndtlQty, a.trndtlPrice, a.trndtlCost, a.trndtlLineAmt, a.trndtlGSTAmt, " &
                  " (SELECT ISNULL(SUM(b.trndtlQty),0) FROM TTrnDtl as b WHERE b.trndtlCNRefid=a.trndtlid AND b.bchid=a.bchid) as trndtlCNQty " &
-                 " FROM TTrnDtl as a WHERE a.trnhdrid=" & _trnhdrid & " AND a.bchid=" & gnBchid & " ORDER BY a.trndtlIndex; " & vbCrLf
-        szSQL &= " SELECT trndtlid, stoitmCode, trndtlDesp1, trndtlUOM FROM VTrnFullMapStoItm WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; " & vbCrLf
-        szSQL &= " SELECT trnhdrid, trnhdrRcpStr FROM TTrnHdr WHERE bchid=" & gnBchid & " AND trnhdrType=" & CInt(PosTrnType.TaxCashReplace) &
-                 " AND trnhdrid IN (SELECT c.trnhdrid FROM TTrnDtl as c WHERE c.bchid=" & gnBchid & " AND c.trndtlCNRefid IN (SELECT d.trndtlid FROM TTrnDtl as d WHERE d.trnhdrid=" & _trnhdrid & " AND d.bchid=" & gnBchid & ")) ORDER BY trnhdrid; " & vbCrLf
-        mdSqlComm.mdSQLFillData(szSQL, ds, False, Nothing)
+                 " FROM TTrnDtl as a WHERE a.trnhdrid=@trnhdrid AND a.bchid=@bchid ORDER BY a.trndtlIndex; " & vbCrLf
+        szSQL &= " SELECT trndtlid, stoitmCode, trndtlDesp1, trndtlUOM FROM VTrnFullMapStoItm WHERE trnhdrid=@trnhdrid AND bchid=@bchid; " & vbCrLf
+        szSQL &= " SELECT trnhdrid, trnhdrRcpStr FROM TTrnHdr WHERE bchid=@bchid AND trnhdrType=@cntype" &
+                 " AND trnhdrid IN (SELECT c.trnhdrid FROM TTrnDtl as c WHERE c.bchid=@bchid AND c.trndtlCNRefid IN (SELECT d.trndtlid FROM TTrnDtl as d WHERE d.trnhdrid=@trnhdrid AND d.bchid=@bchid)) ORDER BY trnhdrid; " & vbCrLf
+        mdSQLFillParam(szSQL, ds, "@trnhdrid", _trnhdrid, "@bchid", gnBchid, "@cntype", CInt(PosTrnType.TaxCashReplace))
         If ds.Tables.Count < 4 OrElse ds.Tables(0).Rows.Count = 0 Then Exit Sub
 
         Dim dr As DataRow = ds.Tables(0).Rows(0)
@@ -205,6 +206,7 @@ Public Class dlgSalesCreditNote
         Dim decTotal As Decimal = decNet + decTax
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @trnhdrid int " & vbCrLf
         szSQL &= " declare @trndtlid int " & vbCrLf
         szSQL &= " declare @refid int " & vbCrLf
@@ -217,44 +219,44 @@ Public Class dlgSalesCreditNote
         For Each dr As DataRow In _dtList.Rows
             Dim decRet As Decimal = CDec(mdUtil.mdVal(dr("ReturnQty")))
             If decRet <= 0 Then Continue For
-            szSQL &= " IF ((SELECT trndtlQty FROM TTrnDtl WHERE trndtlid=" & CInt(dr("trndtlid")) & " AND bchid=" & gnBchid & ")+(SELECT ISNULL(SUM(trndtlQty),0) FROM TTrnDtl WHERE trndtlCNRefid=" & CInt(dr("trndtlid")) & " AND bchid=" & gnBchid & ")<" & decRet & ") " &
-                     " BEGIN ROLLBACK TRANSACTION SELECT N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString(Me.Name, "ReturnQtyOverBalance", "Return qty cannot be more than balance qty.")) & "' RETURN END " & vbCrLf
+            szSQL &= " IF ((SELECT trndtlQty FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")+(SELECT ISNULL(SUM(trndtlQty),0) FROM TTrnDtl WHERE trndtlCNRefid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")<" & mdSQLAddParam(aParam, decRet) & ") " &
+                     " BEGIN ROLLBACK TRANSACTION SELECT " & mdSQLAddParam(aParam, mdTools.mdGetLangString(Me.Name, "ReturnQtyOverBalance", "Return qty cannot be more than balance qty.")) & " RETURN END " & vbCrLf
         Next
-        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " SET @docPrefix=ISNULL(@docPrefix,'') " & vbCrLf
         szSQL &= " SET @refid=ISNULL(@refid,0)+1 " & vbCrLf
-        szSQL &= " SET @trnhdrid=ISNULL((SELECT MAX(trnhdrid) FROM TTrnHdr WHERE bchid=" & gnBchid & "),0)+1 " & vbCrLf
-        szSQL &= " SET @trndtlid=ISNULL((SELECT MAX(trndtlid) FROM TTrnDtl WHERE bchid=" & gnBchid & "),0) " & vbCrLf
-        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", glUsrName, False)
+        szSQL &= " SET @trnhdrid=ISNULL((SELECT MAX(trnhdrid) FROM TTrnHdr WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0)+1 " & vbCrLf
+        szSQL &= " SET @trndtlid=ISNULL((SELECT MAX(trndtlid) FROM TTrnDtl WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0) " & vbCrLf
+        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", mdSQLAddParam(aParam, glUsrName), True)
 
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrid", "@trnhdrid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstid", _nCstid, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrType", CInt(PosTrnType.TaxCashReplace), szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstid", mdSQLAddParam(aParam, _nCstid), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrType", mdSQLAddParam(aParam, CInt(PosTrnType.TaxCashReplace)), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRcpPrfx", "@docPrefix", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRcpid", "@refid", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRcpStr", "@docPrefix + RIGHT('000000' + CAST(@refid AS varchar(6)), 6)", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRefNo", _szInvNo, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRemarks", txtRemarks.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateDate", dpDocDate.Value.Date, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrDateTrans", dpDocDate.Value.Date, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRefNo", mdSQLAddParam(aParam, _szInvNo), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRemarks", mdSQLAddParam(aParam, txtRemarks.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateDate", mdSQLAddParam(aParam, dpDocDate.Value.Date), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrDateTrans", mdSQLAddParam(aParam, dpDocDate.Value.Date), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateDateTime", "GETDATE()", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateUserDocid", "@docUserNameid", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrBillUserDocid", "@docUserNameid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrGrossAmt", -decNet, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTaxFee", -decTax, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTotalAmt", -decTotal, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRoundAmt", -decTotal, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRounding", 0, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCost", -decCost, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrProfit", -(decNet - decCost), szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrGrossAmt", mdSQLAddParam(aParam, -decNet), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTaxFee", mdSQLAddParam(aParam, -decTax), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTotalAmt", mdSQLAddParam(aParam, -decTotal), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRoundAmt", mdSQLAddParam(aParam, -decTotal), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRounding", mdSQLAddParam(aParam, 0), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCost", mdSQLAddParam(aParam, -decCost), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrProfit", mdSQLAddParam(aParam, -(decNet - decCost)), szSet, True)
         For Each szZero As String In New String() {"trnhdrFranchiseId", "trnhdrTaxPercent", "trnhdrServiceFee", "trnhdrServicePercent", "trnhdrPax", "trnhdrHide", "trnhdrPymType", "trnhdrPymRecvAmt",
                                                    "trnhdrPymChgAmt", "trnhdrMinusAmtBeforeTax", "trnhdrMinusAmtAfterTax", "trnhdrPointPrice", "trnhdrCstSchType", "trnhdrTaxType", "trnhdrMachineNameid",
                                                    "trnhdrDevNameDocid", "trnhdrOrderNoDocid", "trnhdrPymNoDocid", "trnhdrVoidUserDocid", "trnhdrDpstRefid", "trnknkoffid"}
-            mdDBUtil.mdDBInstString(szFields, szValues, szZero, 0, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, szZero, mdSQLAddParam(aParam, 0), szSet, True)
         Next
         mdSqlTSql.mdSQLTransInsert(szSQL, "TTrnHdr", szFields, szValues)
 
@@ -269,38 +271,38 @@ Public Class dlgSalesCreditNote
             Dim decLineNet As Decimal = ReturnAmt(dr, "UnitNet")
             Dim decLineTax As Decimal = ReturnAmt(dr, "UnitTax")
             szSQL &= " SET @trndtlid=@trndtlid+1 " & vbCrLf
-            szSQL &= " SET @stoitmid=" & CInt(mdUtil.mdVal(dr("stoitmid"))) & vbCrLf
+            szSQL &= " SET @stoitmid=" & mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("stoitmid")))) & vbCrLf
 
             szFields = ""
             szValues = ""
             szSet = ""
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlid", "@trndtlid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrid", "@trnhdrid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stoitmid", "@stoitmid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", CInt(mdUtil.mdVal(dr("ktnid"))), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlIndex", nIndex, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineType", CInt(enumTrnDtlLineType.LineItemRefund), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCNRefid", CInt(dr("trndtlid")), szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("ktnid")))), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlIndex", mdSQLAddParam(aParam, nIndex), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineType", mdSQLAddParam(aParam, CInt(enumTrnDtlLineType.LineItemRefund)), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCNRefid", mdSQLAddParam(aParam, CInt(dr("trndtlid"))), szSet, True)
             ' The names are those of the invoice line.
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlDesp1id", "(SELECT trndtlDesp1id FROM TTrnDtl WHERE trndtlid=" & CInt(dr("trndtlid")) & " AND bchid=" & gnBchid & ")", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpNameid", "(SELECT trndtlRcpNameid FROM TTrnDtl WHERE trndtlid=" & CInt(dr("trndtlid")) & " AND bchid=" & gnBchid & ")", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMDocid", "(SELECT trndtlUOMDocid FROM TTrnDtl WHERE trndtlid=" & CInt(dr("trndtlid")) & " AND bchid=" & gnBchid & ")", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMRate", 1, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlQty", -decRet, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlPrice", decPrice, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineAmt", -decLineNet, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpLineAmt", -decLineAmt, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTAmt", -decLineTax, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTLineAmt", -(decLineNet + decLineTax), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTCode", "(SELECT trndtlGSTCode FROM TTrnDtl WHERE trndtlid=" & CInt(dr("trndtlid")) & " AND bchid=" & gnBchid & ")", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTPercent", "(SELECT trndtlGSTPercent FROM TTrnDtl WHERE trndtlid=" & CInt(dr("trndtlid")) & " AND bchid=" & gnBchid & ")", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCost", -decRet * decUnitCost, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlDesp1id", "(SELECT trndtlDesp1id FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpNameid", "(SELECT trndtlRcpNameid FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMDocid", "(SELECT trndtlUOMDocid FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMRate", mdSQLAddParam(aParam, 1), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlQty", mdSQLAddParam(aParam, -decRet), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlPrice", mdSQLAddParam(aParam, decPrice), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineAmt", mdSQLAddParam(aParam, -decLineNet), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpLineAmt", mdSQLAddParam(aParam, -decLineAmt), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTAmt", mdSQLAddParam(aParam, -decLineTax), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTLineAmt", mdSQLAddParam(aParam, -(decLineNet + decLineTax)), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTCode", "(SELECT trndtlGSTCode FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTPercent", "(SELECT trndtlGSTPercent FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCost", mdSQLAddParam(aParam, -decRet * decUnitCost), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderTime", "GETDATE()", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderByUserDocid", "@docUserNameid", szSet, True)
             For Each szZero As String In New String() {"mnitmid", "catitmid", "odrdtlid", "odrhdrid", "trndtlSvcAmt", "trndtlSvcPercent", "trndtlPropAddAmt", "trndtlPropMinusAmt", "trndtlPropMinusPercent",
                                                        "trndtlCommission", "trndtlPointPrice", "trndtlIsGovTax", "trndtlIsSvcChg", "trndtlTakeAway"}
-                mdDBUtil.mdDBInstString(szFields, szValues, szZero, 0, szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, szZero, mdSQLAddParam(aParam, 0), szSet, True)
             Next
             mdSqlTSql.mdSQLTransInsert(szSQL, "TTrnDtl", szFields, szValues)
 
@@ -310,12 +312,12 @@ Public Class dlgSalesCreditNote
             End If
         Next
 
-        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " SELECT @trnhdrid " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then
             clsCommon.DoSyncNow()
@@ -338,12 +340,12 @@ Public Class dlgSalesCreditNote
 
         Dim szSQL As String = ""
         szSQL &= " begin transaction " & vbCrLf
-        mdSqlTSql.mdSQLTransDelete(szSQL, "TStoTrans", "trnhdrid=" & nCNid & " AND bchid=" & gnBchid)
-        mdSqlTSql.mdSQLTransDelete(szSQL, "TTrnDtl", "trnhdrid=" & nCNid & " AND bchid=" & gnBchid)
-        mdSqlTSql.mdSQLTransDelete(szSQL, "TTrnHdr", "trnhdrid=" & nCNid & " AND bchid=" & gnBchid & " AND trnhdrType=" & CInt(PosTrnType.TaxCashReplace))
+        mdSqlTSql.mdSQLTransDelete(szSQL, "TStoTrans", "trnhdrid=@cnid AND bchid=@bchid")
+        mdSqlTSql.mdSQLTransDelete(szSQL, "TTrnDtl", "trnhdrid=@cnid AND bchid=@bchid")
+        mdSqlTSql.mdSQLTransDelete(szSQL, "TTrnHdr", "trnhdrid=@cnid AND bchid=@bchid AND trnhdrType=@cntype")
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " SELECT 1 " & vbCrLf
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, "@cnid", nCNid, "@bchid", gnBchid, "@cntype", CInt(PosTrnType.TaxCashReplace))
         If TypeOf oRet Is Integer AndAlso CInt(oRet) = 1 Then
             _bChanged = True
             clsCommon.DoSyncNow()

@@ -37,7 +37,7 @@ Public Class dlgSalesInvoice
         lbFranchise.Visible = (_nViewType = ViewType.Franchise)
         cbFranchise.Visible = (_nViewType = ViewType.Franchise)
         If _nViewType = ViewType.Franchise Then
-            mdSqlComm.mdSQLFillData(" SELECT bchinfoid, bchinfoName FROM TBchInfo WHERE bchinfoIsBranch=0 AND bchid=" & gnBchid & " ORDER BY bchinfoName ", _dtFranchise, False, Nothing)
+            mdSQLFillParam(" SELECT bchinfoid, bchinfoName FROM TBchInfo WHERE bchinfoIsBranch=0 AND bchid=@bchid ORDER BY bchinfoName ", _dtFranchise, "@bchid", gnBchid)
             cbFranchise.DataSource = _dtFranchise
             cbFranchise.DisplayMember = "bchinfoName"
             cbFranchise.ValueMember = "bchinfoid"
@@ -101,10 +101,10 @@ Public Class dlgSalesInvoice
 
     Private Sub DispDetail()
         Dim ds As New DataSet
-        mdSqlComm.mdSQLFillData(" SELECT * FROM VTrnHdr WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; " & vbCrLf &
-                                " SELECT cstid, trnhdrFranchiseId FROM TTrnHdr WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; " & vbCrLf &
-                                " SELECT trndtlid, stoitmid, stoitmCode, trndtlDesp1, trndtlUOM, trndtlQty, trndtlPrice, trndtlRcpLineAmt, trndtlCost, trndtlGSTCode, trndtlGSTPercent, trndtlGSTAmt FROM VTrnFullMapStoItm WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & " ORDER BY trndtlIndex; " & vbCrLf &
-                                " SELECT trndtlid, ktnid FROM TTrnDtl WHERE trnhdrid=" & _trnhdrid & " AND bchid=" & gnBchid & "; ", ds, False, Nothing)
+        mdSQLFillParam(" SELECT * FROM VTrnHdr WHERE trnhdrid=@trnhdrid AND bchid=@bchid; " & vbCrLf &
+                       " SELECT cstid, trnhdrFranchiseId FROM TTrnHdr WHERE trnhdrid=@trnhdrid AND bchid=@bchid; " & vbCrLf &
+                       " SELECT trndtlid, stoitmid, stoitmCode, trndtlDesp1, trndtlUOM, trndtlQty, trndtlPrice, trndtlRcpLineAmt, trndtlCost, trndtlGSTCode, trndtlGSTPercent, trndtlGSTAmt FROM VTrnFullMapStoItm WHERE trnhdrid=@trnhdrid AND bchid=@bchid ORDER BY trndtlIndex; " & vbCrLf &
+                       " SELECT trndtlid, ktnid FROM TTrnDtl WHERE trnhdrid=@trnhdrid AND bchid=@bchid; ", ds, "@trnhdrid", _trnhdrid, "@bchid", gnBchid)
         If ds.Tables.Count < 4 OrElse ds.Tables(0).Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = ds.Tables(0).Rows(0)
         txtDocNo.Text = mdUtil.mdStr(dr("trnhdrRcpStr"))
@@ -300,6 +300,7 @@ Public Class dlgSalesInvoice
         Dim nDocid As Integer = CInt(enumDocPrefix.InvoiceIssue)
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @trnhdrid int " & vbCrLf
         szSQL &= " declare @trndtlid int " & vbCrLf
         szSQL &= " declare @refid int " & vbCrLf
@@ -310,42 +311,42 @@ Public Class dlgSalesInvoice
         DeclareStoTransVar(szSQL)
         szSQL &= " begin transaction " & vbCrLf
         szSQL &= " EXEC sp_getapplock @Resource='mutexSQLTrnHdr', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
-        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " SET @docPrefix=ISNULL(@docPrefix,'') " & vbCrLf
         szSQL &= " SET @refid=ISNULL(@refid,0)+1 " & vbCrLf
-        szSQL &= " SET @trnhdrid=ISNULL((SELECT MAX(trnhdrid) FROM TTrnHdr WHERE bchid=" & gnBchid & "),0)+1 " & vbCrLf
-        szSQL &= " SET @trndtlid=ISNULL((SELECT MAX(trndtlid) FROM TTrnDtl WHERE bchid=" & gnBchid & "),0) " & vbCrLf
-        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", glUsrName, False)
+        szSQL &= " SET @trnhdrid=ISNULL((SELECT MAX(trnhdrid) FROM TTrnHdr WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0)+1 " & vbCrLf
+        szSQL &= " SET @trndtlid=ISNULL((SELECT MAX(trndtlid) FROM TTrnDtl WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0) " & vbCrLf
+        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", mdSQLAddParam(aParam, glUsrName), True)
 
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrid", "@trnhdrid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstid", _nCstid, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrFranchiseId", nFranchiseId, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrType", nTrnType, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstid", mdSQLAddParam(aParam, _nCstid), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrFranchiseId", mdSQLAddParam(aParam, nFranchiseId), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrType", mdSQLAddParam(aParam, nTrnType), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRcpPrfx", "@docPrefix", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRcpid", "@refid", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRcpStr", "@docPrefix + RIGHT('000000' + CAST(@refid AS varchar(6)), 6)", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRefNo", txtRefNo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRemarks", txtRemarks.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateDate", dpDocDate.Value.Date, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrDateTrans", dpDocDate.Value.Date, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRefNo", mdSQLAddParam(aParam, txtRefNo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRemarks", mdSQLAddParam(aParam, txtRemarks.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateDate", mdSQLAddParam(aParam, dpDocDate.Value.Date), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrDateTrans", mdSQLAddParam(aParam, dpDocDate.Value.Date), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateDateTime", "GETDATE()", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCreateUserDocid", "@docUserNameid", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrBillUserDocid", "@docUserNameid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrGrossAmt", decNet, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTaxFee", decTax, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTotalAmt", decTotal, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRoundAmt", decTotal, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRounding", 0, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCost", decCost, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrProfit", decNet - decCost, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrGrossAmt", mdSQLAddParam(aParam, decNet), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTaxFee", mdSQLAddParam(aParam, decTax), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrTotalAmt", mdSQLAddParam(aParam, decTotal), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRoundAmt", mdSQLAddParam(aParam, decTotal), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrRounding", mdSQLAddParam(aParam, 0), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrCost", mdSQLAddParam(aParam, decCost), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrProfit", mdSQLAddParam(aParam, decNet - decCost), szSet, True)
         For Each szZero As String In New String() {"trnhdrTaxPercent", "trnhdrServiceFee", "trnhdrServicePercent", "trnhdrPax", "trnhdrHide", "trnhdrPymType", "trnhdrPymRecvAmt", "trnhdrPymChgAmt",
                                                    "trnhdrMinusAmtBeforeTax", "trnhdrMinusAmtAfterTax", "trnhdrPointPrice", "trnhdrCstSchType", "trnhdrTaxType", "trnhdrMachineNameid", "trnhdrDevNameDocid",
                                                    "trnhdrOrderNoDocid", "trnhdrPymNoDocid", "trnhdrVoidUserDocid", "trnhdrDpstRefid", "trnknkoffid"}
-            mdDBUtil.mdDBInstString(szFields, szValues, szZero, 0, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, szZero, mdSQLAddParam(aParam, 0), szSet, True)
         Next
         mdSqlTSql.mdSQLTransInsert(szSQL, "TTrnHdr", szFields, szValues)
 
@@ -358,39 +359,39 @@ Public Class dlgSalesInvoice
             Dim decLineTax As Decimal = CDec(mdUtil.mdVal(dr("trndtlGSTAmt")))
             Dim decLineNet As Decimal = LineNet(decAmt, decLineTax)
             szSQL &= " SET @trndtlid=@trndtlid+1 " & vbCrLf
-            szSQL &= " SET @stoitmid=" & CInt(mdUtil.mdVal(dr("stoitmid"))) & vbCrLf
-            clsDBExec.SQLGetDocName(szSQL, "@docItemNameid", mdUtil.mdStr(dr("trndtlDesp1")), False)
-            clsDBExec.SQLGetDocName(szSQL, "@docUnitNameid", mdUtil.mdStr(dr("trndtlUOM")), False)
+            szSQL &= " SET @stoitmid=" & mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("stoitmid")))) & vbCrLf
+            clsDBExec.SQLGetDocName(szSQL, "@docItemNameid", mdSQLAddParam(aParam, mdUtil.mdStr(dr("trndtlDesp1"))), True)
+            clsDBExec.SQLGetDocName(szSQL, "@docUnitNameid", mdSQLAddParam(aParam, mdUtil.mdStr(dr("trndtlUOM"))), True)
 
             szFields = ""
             szValues = ""
             szSet = ""
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlid", "@trndtlid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trnhdrid", "@trnhdrid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stoitmid", "@stoitmid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", CInt(mdUtil.mdVal(dr("ktnid"))), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlIndex", nIndex, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineType", CInt(enumTrnDtlLineType.LineSto), szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "ktnid", mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("ktnid")))), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlIndex", mdSQLAddParam(aParam, nIndex), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineType", mdSQLAddParam(aParam, CInt(enumTrnDtlLineType.LineSto)), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlDesp1id", "@docItemNameid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpNameid", "@docItemNameid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMDocid", "@docUnitNameid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMRate", 1, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlQty", decQty, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlPrice", CDec(mdUtil.mdVal(dr("trndtlPrice"))), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineAmt", decLineNet, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpLineAmt", decAmt, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTCode", mdUtil.mdStr(dr("trndtlGSTCode")), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTPercent", CDec(mdUtil.mdVal(dr("trndtlGSTPercent"))), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTAmt", decLineTax, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTLineAmt", decLineNet + decLineTax, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTInclusive", gbUseGST AndAlso Not gbUseSST AndAlso gbTaxInclusive, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCost", decQty * decUnitCost, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMRate", mdSQLAddParam(aParam, 1), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlQty", mdSQLAddParam(aParam, decQty), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlPrice", mdSQLAddParam(aParam, CDec(mdUtil.mdVal(dr("trndtlPrice")))), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineAmt", mdSQLAddParam(aParam, decLineNet), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpLineAmt", mdSQLAddParam(aParam, decAmt), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTCode", mdSQLAddParam(aParam, mdUtil.mdStr(dr("trndtlGSTCode"))), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTPercent", mdSQLAddParam(aParam, CDec(mdUtil.mdVal(dr("trndtlGSTPercent")))), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTAmt", mdSQLAddParam(aParam, decLineTax), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTLineAmt", mdSQLAddParam(aParam, decLineNet + decLineTax), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlGSTInclusive", mdSQLAddParam(aParam, gbUseGST AndAlso Not gbUseSST AndAlso gbTaxInclusive), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCost", mdSQLAddParam(aParam, decQty * decUnitCost), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderTime", "GETDATE()", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderByUserDocid", "@docUserNameid", szSet, True)
             For Each szZero As String In New String() {"mnitmid", "catitmid", "odrdtlid", "odrhdrid", "trndtlSvcAmt", "trndtlSvcPercent", "trndtlPropAddAmt", "trndtlPropMinusAmt", "trndtlPropMinusPercent",
                                                        "trndtlCommission", "trndtlPointPrice", "trndtlIsGovTax", "trndtlIsSvcChg", "trndtlTakeAway", "trndtlCNRefid"}
-                mdDBUtil.mdDBInstString(szFields, szValues, szZero, 0, szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, szZero, mdSQLAddParam(aParam, 0), szSet, True)
             Next
             mdSqlTSql.mdSQLTransInsert(szSQL, "TTrnDtl", szFields, szValues)
 
@@ -400,12 +401,12 @@ Public Class dlgSalesInvoice
             End If
         Next
 
-        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " SELECT @trnhdrid " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then
             _trnhdrid = CInt(oRet)
@@ -428,20 +429,21 @@ Public Class dlgSalesInvoice
         If MsgBox(mdTools.mdGetLangString("Global", "AreYouSureToVoidThisDocument", "Are you sure to void this document?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @trnhdrid int " & vbCrLf
         szSQL &= " declare @trndtlid int " & vbCrLf
         szSQL &= " declare @docUserNameid int " & vbCrLf
         DeclareStoTransVar(szSQL)
-        szSQL &= " SET @trnhdrid=" & _trnhdrid & vbCrLf
+        szSQL &= " SET @trnhdrid=" & mdSQLAddParam(aParam, _trnhdrid) & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
-        szSQL &= " IF (SELECT COUNT(*) FROM TTrnHdr WHERE trnhdrid=@trnhdrid AND bchid=" & gnBchid & " AND trnhdrVoidDate IS NOT NULL)>0 BEGIN ROLLBACK TRANSACTION SELECT N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString("Global", "DocumentAlreadyVoid", "Document already void.")) & "' RETURN END " & vbCrLf
-        szSQL &= " IF (SELECT COUNT(*) FROM TTrnPym WHERE trnhdrid=@trnhdrid AND bchid=" & gnBchid & ")>0 BEGIN ROLLBACK TRANSACTION SELECT N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString(Me.Name, "InvoiceHasPayment", "Invoice has payment. Cannot void.")) & "' RETURN END " & vbCrLf
-        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", glUsrName, False)
-        mdSqlTSql.mdSQLTransSet(szSQL, "TTrnHdr", "trnhdrVoidDate=GETDATE(), trnhdrVoidUserDocid=@docUserNameid", "trnhdrid=@trnhdrid AND bchid=" & gnBchid)
+        szSQL &= " IF (SELECT COUNT(*) FROM TTrnHdr WHERE trnhdrid=@trnhdrid AND bchid=" & mdSQLAddParam(aParam, gnBchid) & " AND trnhdrVoidDate IS NOT NULL)>0 BEGIN ROLLBACK TRANSACTION SELECT " & mdSQLAddParam(aParam, mdTools.mdGetLangString("Global", "DocumentAlreadyVoid", "Document already void.")) & " RETURN END " & vbCrLf
+        szSQL &= " IF (SELECT COUNT(*) FROM TTrnPym WHERE trnhdrid=@trnhdrid AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")>0 BEGIN ROLLBACK TRANSACTION SELECT " & mdSQLAddParam(aParam, mdTools.mdGetLangString(Me.Name, "InvoiceHasPayment", "Invoice has payment. Cannot void.")) & " RETURN END " & vbCrLf
+        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", mdSQLAddParam(aParam, glUsrName), True)
+        mdSqlTSql.mdSQLTransSet(szSQL, "TTrnHdr", "trnhdrVoidDate=GETDATE(), trnhdrVoidUserDocid=@docUserNameid", "trnhdrid=@trnhdrid AND bchid=" & mdSQLAddParam(aParam, gnBchid))
         For Each dr As DataRow In _dtList.Rows
             If CInt(mdUtil.mdVal(dr("stoitmid"))) <= 0 Then Continue For
-            szSQL &= " SET @trndtlid=" & CInt(dr("trndtlid")) & vbCrLf
-            szSQL &= " SET @stoitmid=" & CInt(dr("stoitmid")) & vbCrLf
+            szSQL &= " SET @trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & vbCrLf
+            szSQL &= " SET @stoitmid=" & mdSQLAddParam(aParam, CInt(dr("stoitmid"))) & vbCrLf
             szSQL &= " SET @StoTransid=" & clsCommon.GetStoTransLastID(False, 1, "") & " " & vbCrLf
             clsStoTrans.InsertStoTrans(szSQL, False, True, gCalCostType, enumStoTransType.TransVoidInvSto, "GETDATE()", CDec(mdUtil.mdVal(dr("trndtlQty"))), CDec(mdUtil.mdVal(dr("UnitCost"))), 1D, CInt(mdUtil.mdVal(dr("ktnid"))), 0, "@trnhdrid", "@trndtlid", "@stoitmid", 0, 0, 0, 0, 0, 0, 0, "@docUserNameid", gnBchid)
         Next
@@ -449,7 +451,7 @@ Public Class dlgSalesInvoice
         szSQL &= " SELECT @trnhdrid " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then
             clsCommon.DoSyncNow()

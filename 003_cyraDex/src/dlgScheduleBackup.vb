@@ -11,7 +11,7 @@ Public Class dlgScheduleBackup
         mdTools.mdChgCulture(Me, GetType(dlgScheduleBackup))
 
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT comInt32, comDateTime FROM TCommon WHERE comid=" & CInt(enumTCommon.ScheduleBackup) & " AND bchid=" & gnBchid, dt, False, Nothing)
+        mdSQLFillParam(" SELECT comInt32, comDateTime FROM TCommon WHERE comid=@comid AND bchid=@bchid", dt, "@comid", CInt(enumTCommon.ScheduleBackup), "@bchid", gnBchid)
         ' No row or no value yet is the setting screen's default of 15 minutes.
         nuInterval.Value = 15
         txtLastBackup.Text = ""
@@ -25,14 +25,14 @@ Public Class dlgScheduleBackup
         Dim nComid As Integer = CInt(enumTCommon.ScheduleBackup)
         Dim nInterval As Integer = CInt(nuInterval.Value)
         Dim szSQL As String = ""
-        szSQL &= " IF EXISTS(SELECT * FROM TCommon WHERE comid=" & nComid & " AND bchid=" & gnBchid & ") BEGIN " & vbCrLf
-        szSQL &= "   UPDATE TCommon SET comInt32=" & nInterval & " WHERE comid=" & nComid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " IF EXISTS(SELECT * FROM TCommon WHERE comid=@comid AND bchid=@bchid) BEGIN " & vbCrLf
+        szSQL &= "   UPDATE TCommon SET comInt32=@interval WHERE comid=@comid AND bchid=@bchid" & vbCrLf
         szSQL &= " END ELSE BEGIN " & vbCrLf
-        szSQL &= "   INSERT INTO TCommon(comid, bchid, comInt32) VALUES(" & nComid & ", " & gnBchid & ", " & nInterval & ") " & vbCrLf
+        szSQL &= "   INSERT INTO TCommon(comid, bchid, comInt32) VALUES(@comid, @bchid, @interval) " & vbCrLf
         szSQL &= " END " & vbCrLf
         szSQL &= " SELECT 1 " & vbCrLf
 
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, "@comid", nComid, "@bchid", gnBchid, "@interval", nInterval)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) = 1 Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()

@@ -16,7 +16,7 @@ Public Class dlgSmsBlockList
         dgLV.MultiSelect = True
         dgLV.AllowUserToResizeRows = False
 
-        mdSqlComm.mdSQLFillData(" SELECT smsblockNumber FROM TSmsBlock WHERE bchid=" & gnBchid & " ORDER BY smsblockNumber ", _dtList, False, Nothing)
+        mdSQLFillParam(" SELECT smsblockNumber FROM TSmsBlock WHERE bchid=@bchid ORDER BY smsblockNumber ", _dtList, "@bchid", gnBchid)
         ' An empty table still needs its column for the grid and for new numbers.
         If Not _dtList.Columns.Contains("smsblockNumber") Then _dtList.Columns.Add("smsblockNumber", Type.GetType("System.String"))
         _dtList.AcceptChanges()
@@ -54,23 +54,24 @@ Public Class dlgSmsBlockList
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " begin transaction " & vbCrLf
         For Each dr As DataRow In _dtList.Rows
             If dr.RowState = DataRowState.Deleted Then
-                mdSqlTSql.mdSQLTransDelete(szSQL, "TSmsBlock", "smsblockNumber=N'" & mdDBUtil.mdSQLMkStr(dr("smsblockNumber", DataRowVersion.Original)) & "' and bchid=" & gnBchid)
+                mdSqlTSql.mdSQLTransDelete(szSQL, "TSmsBlock", "smsblockNumber=" & mdSQLAddParam(aParam, mdUtil.mdStr(dr("smsblockNumber", DataRowVersion.Original))) & " and bchid=" & mdSQLAddParam(aParam, gnBchid))
             ElseIf dr.RowState = DataRowState.Added Then
                 Dim szFields As String = ""
                 Dim szValues As String = ""
                 Dim szSet As String = ""
-                mdDBUtil.mdDBInstString(szFields, szValues, "smsblockNumber", CStr(dr("smsblockNumber")), szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "smsblockNumber", mdSQLAddParam(aParam, CStr(dr("smsblockNumber"))), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
                 mdSqlTSql.mdSQLTransInsert(szSQL, "TSmsBlock", szFields, szValues)
             End If
         Next
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select 1 " & vbCrLf
 
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         If Not (TypeOf oRet Is Integer AndAlso CInt(oRet) > 0) Then
             MsgBox(mdTools.mdGetLangString("Global", "SaveFail", "Save Fail."), MsgBoxStyle.Exclamation)
             Exit Sub

@@ -32,7 +32,7 @@ Public Class dlgSprInfo
 
     Private Sub DispDetail()
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT * FROM TCstSpr WHERE cstsprid=" & _id & " AND bchid=" & gnBchid, dt, False, Nothing)
+        mdSQLFillParam(" SELECT * FROM TCstSpr WHERE cstsprid=@id AND bchid=@bchid", dt, "@id", _id, "@bchid", gnBchid)
         If dt.Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = dt.Rows(0)
         txtName.Text = mdUtil.mdStr(dr("cstsprName"))
@@ -87,27 +87,28 @@ Public Class dlgSprInfo
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprName", txtName.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprDisp", txtDisp.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprCmpRegNo", txtRegNo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprGSTNo", txtGSTNo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprDebtorCode", txtDebtorCode.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprTel", txtTel.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprFax", txtFax.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprEmail", txtEmail.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr1", txtAddr1.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr2", txtAddr2.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr3", txtAddr3.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr4", txtAddr4.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr5", txtAddr5.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprActive", If(ckActive.Checked, 1, 0), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprIsCst", If(_bCst, 1, 0), szSet, False)
+        Dim aParam As New List(Of Object)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprName", mdSQLAddParam(aParam, txtName.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprDisp", mdSQLAddParam(aParam, txtDisp.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprCmpRegNo", mdSQLAddParam(aParam, txtRegNo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprGSTNo", mdSQLAddParam(aParam, txtGSTNo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprDebtorCode", mdSQLAddParam(aParam, txtDebtorCode.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprTel", mdSQLAddParam(aParam, txtTel.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprFax", mdSQLAddParam(aParam, txtFax.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprEmail", mdSQLAddParam(aParam, txtEmail.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr1", mdSQLAddParam(aParam, txtAddr1.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr2", mdSQLAddParam(aParam, txtAddr2.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr3", mdSQLAddParam(aParam, txtAddr3.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr4", mdSQLAddParam(aParam, txtAddr4.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprInvAddr5", mdSQLAddParam(aParam, txtAddr5.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprActive", mdSQLAddParam(aParam, If(ckActive.Checked, 1, 0)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstsprIsCst", mdSQLAddParam(aParam, If(_bCst, 1, 0)), szSet, True)
 
         Dim szSQL As String = ""
         szSQL &= " declare @cstsprid int " & vbCrLf
         szSQL &= " declare @Count int " & vbCrLf
-        szSQL &= " select @Count=(Select count(*) From TCstSpr Where cstsprName=N'" & mdDBUtil.mdSQLMkStr(txtName.Text.Trim) & "' AND cstsprid<>" & _id & " AND bchid=" & gnBchid & ") " & vbCrLf
-        szSQL &= " if @Count>0 BEGIN select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString("Global", "NameAlreadyExist", "Name already exist.")) & "' RETURN END " & vbCrLf
+        szSQL &= " select @Count=(Select count(*) From TCstSpr Where cstsprName=" & mdSQLAddParam(aParam, txtName.Text.Trim) & " AND cstsprid<>" & mdSQLAddParam(aParam, _id) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ") " & vbCrLf
+        szSQL &= " if @Count>0 BEGIN select " & mdSQLAddParam(aParam, mdTools.mdGetLangString("Global", "NameAlreadyExist", "Name already exist.")) & " RETURN END " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
         If _id = 0 Then
             szSQL &= " select @cstsprid=(ISNULL((Select max(cstsprid) From TCstSpr),0))+1 " & vbCrLf
@@ -115,22 +116,22 @@ Public Class dlgSprInfo
             For Each nBchid As Integer In lstBch
                 Dim szF As String = szFields
                 Dim szV As String = szValues
-                mdDBUtil.mdDBInstString(szF, szV, "bchid", nBchid, "|", False)
+                mdDBUtil.mdDBInstString(szF, szV, "bchid", mdSQLAddParam(aParam, nBchid), "|", True)
                 mdSqlTSql.mdSQLTransInsert(szSQL, "TCstSpr", szF, szV)
-                If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TCstSpr", nBchid)
+                If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TCstSpr", mdSQLAddParam(aParam, nBchid))
             Next
         Else
-            szSQL &= " select @cstsprid=" & _id & vbCrLf
+            szSQL &= " select @cstsprid=" & mdSQLAddParam(aParam, _id) & vbCrLf
             For Each nBchid As Integer In lstBch
-                mdSqlTSql.mdSQLTransSet(szSQL, "TCstSpr", szSet, "cstsprid=@cstsprid and bchid=" & nBchid)
-                If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TCstSpr", nBchid)
+                mdSqlTSql.mdSQLTransSet(szSQL, "TCstSpr", szSet, "cstsprid=@cstsprid and bchid=" & mdSQLAddParam(aParam, nBchid))
+                If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TCstSpr", mdSQLAddParam(aParam, nBchid))
             Next
         End If
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select @cstsprid " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
 
         If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then

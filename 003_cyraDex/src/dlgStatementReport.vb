@@ -31,19 +31,20 @@ Public Class dlgStatementReport
     ''' before the From date only make up the balance brought forward.
     ''' </summary>
     Private Function ReportDataSet() As DataSet
-        Dim szTypes As String = CInt(enumTrnType.trnSalesInvoice) & "," & CInt(enumTrnType.InvoiceCash) & "," & CInt(enumTrnType.SalesFranchInvoice) & "," & CInt(enumTrnType.InvoiceCashRtn)
         Dim szSQL As String = ""
         szSQL &= " SELECT trnhdrCreateDate as DocDate, trnhdrRcpStr as DocNo, trnhdrType as DocType, trnhdrRefNo as RefNo, " &
                  " CASE WHEN trnhdrRoundAmt>0 THEN trnhdrRoundAmt ELSE 0 END as Debit, CASE WHEN trnhdrRoundAmt<0 THEN -trnhdrRoundAmt ELSE 0 END as Credit " &
-                 " FROM TTrnHdr WHERE cstid=" & _nCstid & " AND bchid=" & gnBchid & " AND trnhdrVoidDate IS NULL AND trnhdrType IN (" & szTypes & ") " &
-                 " AND trnhdrCreateDate<" & mdDBUtil.mdSQLDateTime(dpTo.Value.Date.AddDays(1), False) & " ; " & vbCrLf
+                 " FROM TTrnHdr WHERE cstid=@cstid AND bchid=@bchid AND trnhdrVoidDate IS NULL AND trnhdrType IN (@t0,@t1,@t2,@t3) " &
+                 " AND trnhdrCreateDate<@to ; " & vbCrLf
         szSQL &= " SELECT trnknkoffDocDate as DocDate, trnknkoffDocNo as DocNo, -1 as DocType, trnknkoffRemarks as RefNo, CAST(0 as money) as Debit, trnknkoffTotalAmt as Credit " &
-                 " FROM TTrnKnkOff WHERE cstid=" & _nCstid & " AND bchid=" & gnBchid & " AND trnknkoffType=" & CInt(enumKnockOffType.Payment) &
-                 " AND trnknkoffDocDate<" & mdDBUtil.mdSQLDateTime(dpTo.Value.Date.AddDays(1), False) & " ; " & vbCrLf
-        szSQL &= " SELECT *, GETDATE() as Now, N'" & mdDBUtil.mdSQLMkStr(glUsrName) & "' as UserLogon FROM TCompany ; " & vbCrLf
-        szSQL &= " SELECT * FROM TCst WHERE cstid=" & _nCstid & " AND bchid=" & gnBchid & " ; " & vbCrLf
+                 " FROM TTrnKnkOff WHERE cstid=@cstid AND bchid=@bchid AND trnknkoffType=@payment" &
+                 " AND trnknkoffDocDate<@to ; " & vbCrLf
+        szSQL &= " SELECT *, GETDATE() as Now, @user as UserLogon FROM TCompany ; " & vbCrLf
+        szSQL &= " SELECT * FROM TCst WHERE cstid=@cstid AND bchid=@bchid ; " & vbCrLf
         Dim dsData As New DataSet
-        mdSqlComm.mdSQLFillData(szSQL, dsData, False, Nothing)
+        mdSQLFillParam(szSQL, dsData, "@cstid", _nCstid, "@bchid", gnBchid, "@t0", CInt(enumTrnType.trnSalesInvoice), "@t1", CInt(enumTrnType.InvoiceCash),
+                       "@t2", CInt(enumTrnType.SalesFranchInvoice), "@t3", CInt(enumTrnType.InvoiceCashRtn), "@to", dpTo.Value.Date.AddDays(1),
+                       "@payment", CInt(enumKnockOffType.Payment), "@user", glUsrName)
 
         Dim dtAll As DataTable = dsData.Tables(0).Clone
         dtAll.Merge(dsData.Tables(0))

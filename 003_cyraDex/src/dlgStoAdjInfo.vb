@@ -64,10 +64,10 @@ Public Class dlgStoAdjInfo
 
     Private Sub DispDetail()
         Dim ds As New DataSet
-        mdSqlComm.mdSQLFillData(" SELECT * FROM TStoAdtHdr WHERE stoadthdrid=" & _nId & " AND bchid=" & _nRefBchid & "; " & vbCrLf &
-                                " SELECT a.stoitmid, b.ktnid, b.stoitmCode, a.stoadtdtlItemName, a.stoadtdtlQty, a.stoadtdtlUnitAmt, a.stoadtdtlLineAmt, a.stoadtdtlMemo " &
-                                " FROM TStoAdtDtl as a LEFT JOIN TStoItmAcc as b ON a.stoitmid=b.stoitmid AND a.bchid=b.bchid " &
-                                " WHERE a.stoadthdrid=" & _nId & " AND a.bchid=" & _nRefBchid & " ORDER BY a.stoadtdtlIndex; ", ds, False, Nothing)
+        mdSQLFillParam(" SELECT * FROM TStoAdtHdr WHERE stoadthdrid=@id AND bchid=@bchid; " & vbCrLf &
+                       " SELECT a.stoitmid, b.ktnid, b.stoitmCode, a.stoadtdtlItemName, a.stoadtdtlQty, a.stoadtdtlUnitAmt, a.stoadtdtlLineAmt, a.stoadtdtlMemo " &
+                       " FROM TStoAdtDtl as a LEFT JOIN TStoItmAcc as b ON a.stoitmid=b.stoitmid AND a.bchid=b.bchid " &
+                       " WHERE a.stoadthdrid=@id AND a.bchid=@bchid ORDER BY a.stoadtdtlIndex; ", ds, "@id", _nId, "@bchid", _nRefBchid)
         If ds.Tables.Count < 2 OrElse ds.Tables(0).Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = ds.Tables(0).Rows(0)
         txtDocNo.Text = mdUtil.mdStr(dr("stoadthdrRefDocNo"))
@@ -163,6 +163,7 @@ Public Class dlgStoAdjInfo
         Dim nDocid As Integer = CInt(enumDocPrefix.StockAdjustment)
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @stoadthdrid int " & vbCrLf
         szSQL &= " declare @refid int " & vbCrLf
         szSQL &= " declare @docPrefix nvarchar(10) " & vbCrLf
@@ -180,22 +181,22 @@ Public Class dlgStoAdjInfo
         szSQL &= " DECLARE @StoQty float " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
         szSQL &= " EXEC sp_getapplock @Resource='mutexSQLStoAdt', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
-        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " SET @docPrefix=ISNULL(@docPrefix,'') " & vbCrLf
         szSQL &= " SET @refid=ISNULL(@refid,0)+1 " & vbCrLf
-        szSQL &= " SET @stoadthdrid=ISNULL((SELECT MAX(stoadthdrid) FROM TStoAdtHdr WHERE bchid=" & gnBchid & "),0)+1 " & vbCrLf
-        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", glUsrName, False)
+        szSQL &= " SET @stoadthdrid=ISNULL((SELECT MAX(stoadthdrid) FROM TStoAdtHdr WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0)+1 " & vbCrLf
+        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", mdSQLAddParam(aParam, glUsrName), True)
 
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
         mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrid", "@stoadthdrid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrRefDocNo", "@docPrefix + RIGHT('000000' + CAST(@refid AS varchar(6)), 6)", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrRefNo", txtRefNo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrDocDate", dpDocDate.Value.Date, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrMemo", txtMemo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrCreatedUser", glUsrName, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrRefNo", mdSQLAddParam(aParam, txtRefNo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrDocDate", mdSQLAddParam(aParam, dpDocDate.Value.Date), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrMemo", mdSQLAddParam(aParam, txtMemo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrCreatedUser", mdSQLAddParam(aParam, glUsrName), szSet, True)
         mdSqlTSql.mdSQLTransInsert(szSQL, "TStoAdtHdr", szFields, szValues)
 
         Dim nIndex As Integer = 0
@@ -203,32 +204,32 @@ Public Class dlgStoAdjInfo
             nIndex += 1
             Dim decQty As Decimal = CDec(mdUtil.mdVal(dr("stoadtdtlQty")))
             Dim decUnit As Decimal = CDec(mdUtil.mdVal(dr("stoadtdtlUnitAmt")))
-            szSQL &= " SET @stoitmid=" & CInt(mdUtil.mdVal(dr("stoitmid"))) & vbCrLf
+            szSQL &= " SET @stoitmid=" & mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("stoitmid")))) & vbCrLf
 
             szFields = ""
             szValues = ""
             szSet = ""
             mdDBUtil.mdDBInstString(szFields, szValues, "stoadthdrid", "@stoadthdrid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stoitmid", "@stoitmid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlIndex", nIndex, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlItemName", mdUtil.mdStr(dr("stoadtdtlItemName")), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlQty", decQty, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlUnitAmt", decUnit, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlLineAmt", Math.Round(decQty * decUnit, 2), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlMemo", mdUtil.mdStr(dr("stoadtdtlMemo")), szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlIndex", mdSQLAddParam(aParam, nIndex), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlItemName", mdSQLAddParam(aParam, mdUtil.mdStr(dr("stoadtdtlItemName"))), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlQty", mdSQLAddParam(aParam, decQty), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlUnitAmt", mdSQLAddParam(aParam, decUnit), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlLineAmt", mdSQLAddParam(aParam, Math.Round(decQty * decUnit, 2)), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoadtdtlMemo", mdSQLAddParam(aParam, mdUtil.mdStr(dr("stoadtdtlMemo"))), szSet, True)
             mdSqlTSql.mdSQLTransInsert(szSQL, "TStoAdtDtl", szFields, szValues)
 
             szSQL &= " SET @StoTransid=" & clsCommon.GetStoTransLastID(False, 1, "") & " " & vbCrLf
             clsStoTrans.InsertStoTrans(szSQL, True, False, gCalCostType, enumStoTransType.StoAdj, dpDocDate.Value.Date, decQty, decUnit, 1D, CInt(mdUtil.mdVal(dr("ktnid"))), 0, 0, 0, "@stoitmid", "@stoadthdrid", 0, 0, 0, 0, 0, 0, "@docUserNameid", gnBchid)
         Next
 
-        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " SELECT @stoadthdrid " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then
             _nId = CInt(oRet)

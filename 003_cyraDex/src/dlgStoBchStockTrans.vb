@@ -26,7 +26,7 @@ Public Class dlgStoBchStockTrans
             lbBch.Text = mdTools.mdGetLangString(Me.Name, "ToBranch", "To Branch")
         End If
 
-        mdSqlComm.mdSQLFillData(" SELECT bchinfoid, bchinfoCode, bchinfoName FROM TBchInfo WHERE bchid=" & gnBchid & " AND bchinfoActive=1 AND bchinfoid<>" & gnBchid & " ORDER BY bchinfoCode ", _dtBch, False, Nothing)
+        mdSQLFillParam(" SELECT bchinfoid, bchinfoCode, bchinfoName FROM TBchInfo WHERE bchid=@bchid AND bchinfoActive=1 AND bchinfoid<>@bchid ORDER BY bchinfoCode ", _dtBch, "@bchid", gnBchid)
         cbBch.DataSource = _dtBch
         cbBch.DisplayMember = "bchinfoCode"
         cbBch.ValueMember = "bchinfoid"
@@ -73,9 +73,8 @@ Public Class dlgStoBchStockTrans
 
     Private Sub DispDetail()
         Dim ds As New DataSet
-        Dim szDoc As String = mdDBUtil.mdSQLMkStr(_stoisshdrRefDocNo)
-        mdSqlComm.mdSQLFillData(" SELECT * FROM TStoIssHdr WHERE stoisshdrRefDocNo=N'" & szDoc & "' AND bchid=" & _nRefBchid & "; " & vbCrLf &
-                                " SELECT stoitmid, stoitmCode, stoissdtlItemName, unitName, stoissdtlQty, stoissdtlUnitAmt, stoissdtlLineAmt FROM VStoIssDtl WHERE stoisshdrRefDocNo=N'" & szDoc & "' AND bchid=" & _nRefBchid & "; ", ds, False, Nothing)
+        mdSQLFillParam(" SELECT * FROM TStoIssHdr WHERE stoisshdrRefDocNo=@doc AND bchid=@bchid; " & vbCrLf &
+                       " SELECT stoitmid, stoitmCode, stoissdtlItemName, unitName, stoissdtlQty, stoissdtlUnitAmt, stoissdtlLineAmt FROM VStoIssDtl WHERE stoisshdrRefDocNo=@doc AND bchid=@bchid; ", ds, "@doc", _stoisshdrRefDocNo, "@bchid", _nRefBchid)
         If ds.Tables.Count < 2 OrElse ds.Tables(0).Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = ds.Tables(0).Rows(0)
         txtDocNo.Text = mdUtil.mdStr(dr("stoisshdrRefDocNo"))
@@ -188,6 +187,7 @@ Public Class dlgStoBchStockTrans
         Next
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @stoisshdrid int " & vbCrLf
         szSQL &= " declare @stoissdtlid int " & vbCrLf
         szSQL &= " declare @refid int " & vbCrLf
@@ -209,33 +209,33 @@ Public Class dlgStoBchStockTrans
         szSQL &= " DECLARE @StoQty float " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
         szSQL &= " EXEC sp_getapplock @Resource='mutexSQLStoIss', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
-        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " SET @docPrefix=ISNULL(@docPrefix,'') " & vbCrLf
         szSQL &= " SET @refid=ISNULL(@refid,0)+1 " & vbCrLf
         szSQL &= " SET @RefDocNo=@docPrefix + RIGHT('000000' + CAST(@refid AS varchar(6)), 6) " & vbCrLf
-        szSQL &= " SET @stoisshdrid=ISNULL((SELECT MAX(stoisshdrid) FROM TStoIssHdr WHERE bchid=" & gnBchid & "),0)+1 " & vbCrLf
-        szSQL &= " SET @stoissdtlid=ISNULL((SELECT MAX(stoissdtlid) FROM TStoIssDtl WHERE bchid=" & gnBchid & "),0) " & vbCrLf
-        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", glUsrName, False)
+        szSQL &= " SET @stoisshdrid=ISNULL((SELECT MAX(stoisshdrid) FROM TStoIssHdr WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0)+1 " & vbCrLf
+        szSQL &= " SET @stoissdtlid=ISNULL((SELECT MAX(stoissdtlid) FROM TStoIssDtl WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0) " & vbCrLf
+        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", mdSQLAddParam(aParam, glUsrName), True)
 
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
         mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrid", "@stoisshdrid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrRefDocNo", "@RefDocNo", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrType", If(_bRcv, 0, 1), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrTypeStr", If(_bRcv, "Receive", "Issue"), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrBchid", CInt(cbBch.SelectedValue), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrBchCode", cbBch.Text, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrDocDate", dpDocDate.Value.Date, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrType", mdSQLAddParam(aParam, If(_bRcv, 0, 1)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrTypeStr", mdSQLAddParam(aParam, If(_bRcv, "Receive", "Issue")), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrBchid", mdSQLAddParam(aParam, CInt(cbBch.SelectedValue)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrBchCode", mdSQLAddParam(aParam, cbBch.Text), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrDocDate", mdSQLAddParam(aParam, dpDocDate.Value.Date), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrDateCreated", "GETDATE()", szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrCreatedUserDocid", "@docUserNameid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrRefNo", txtRefNo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrRefInvNo", txtRefInvNo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrMemo", txtMemo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrAmt", decTotal, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrQty", decQtyTotal, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrRetunType", 0, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrRefNo", mdSQLAddParam(aParam, txtRefNo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrRefInvNo", mdSQLAddParam(aParam, txtRefInvNo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrMemo", mdSQLAddParam(aParam, txtMemo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrAmt", mdSQLAddParam(aParam, decTotal), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrQty", mdSQLAddParam(aParam, decQtyTotal), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrRetunType", mdSQLAddParam(aParam, 0), szSet, True)
         mdSqlTSql.mdSQLTransInsert(szSQL, "TStoIssHdr", szFields, szValues)
 
         Dim nIndex As Integer = 0
@@ -244,10 +244,10 @@ Public Class dlgStoBchStockTrans
             Dim decQty As Decimal = CDec(mdUtil.mdVal(dr("stoissdtlQty")))
             Dim decUnit As Decimal = CDec(mdUtil.mdVal(dr("stoissdtlUnitAmt")))
             szSQL &= " SET @stoissdtlid=@stoissdtlid+1 " & vbCrLf
-            szSQL &= " SET @stoitmid=" & CInt(mdUtil.mdVal(dr("stoitmid"))) & vbCrLf
+            szSQL &= " SET @stoitmid=" & mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("stoitmid")))) & vbCrLf
             szSQL &= " SET @StoTransid=" & clsCommon.GetStoTransLastID(False, 1, "") & " " & vbCrLf
-            clsDBExec.SQLGetDocName(szSQL, "@docItemNameid", mdUtil.mdStr(dr("stoissdtlItemName")), False)
-            clsDBExec.SQLGetDocName(szSQL, "@docUnitNameid", mdUtil.mdStr(dr("unitName")), False)
+            clsDBExec.SQLGetDocName(szSQL, "@docItemNameid", mdSQLAddParam(aParam, mdUtil.mdStr(dr("stoissdtlItemName"))), True)
+            clsDBExec.SQLGetDocName(szSQL, "@docUnitNameid", mdSQLAddParam(aParam, mdUtil.mdStr(dr("unitName"))), True)
 
             szFields = ""
             szValues = ""
@@ -255,28 +255,28 @@ Public Class dlgStoBchStockTrans
             mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlid", "@stoissdtlid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrid", "@stoisshdrid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stoisshdrRefDocNo", "@RefDocNo", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stoitmid", "@stoitmid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlIndex", nIndex, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlIndex", mdSQLAddParam(aParam, nIndex), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlItemNameDocid", "@docItemNameid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlUnitNameDocid", "@docUnitNameid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlQty", nSign * decQty, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlUnitAmt", decUnit, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlLineAmt", nSign * Math.Round(decQty * decUnit, 2), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlUomRate", 1, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlQty", mdSQLAddParam(aParam, nSign * decQty), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlUnitAmt", mdSQLAddParam(aParam, decUnit), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlLineAmt", mdSQLAddParam(aParam, nSign * Math.Round(decQty * decUnit, 2)), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoissdtlUomRate", mdSQLAddParam(aParam, 1), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "StoTransid", "@StoTransid", szSet, True)
             mdSqlTSql.mdSQLTransInsert(szSQL, "TStoIssDtl", szFields, szValues)
 
             clsStoTrans.InsertStoTrans(szSQL, _bRcv, False, gCalCostType, If(_bRcv, enumStoTransType.StoRecv, enumStoTransType.StoIssue), dpDocDate.Value.Date, nSign * decQty, decUnit, 1D, CInt(mdUtil.mdVal(dr("ktnid"))), 0, 0, 0, "@stoitmid", 0, 0, "@stoissdtlid", 0, 0, 0, 0, "@docUserNameid", gnBchid)
         Next
 
-        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " SELECT @stoisshdrid, @RefDocNo " & vbCrLf
 
         mdUtil.mdWait(True)
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing)
+        mdSQLFillParam(szSQL, dt, aParam.ToArray)
         mdUtil.mdWait(False)
         ' The batch ends with the new id and number; a failed batch ends with -1 or its message.
         If dt.Rows.Count > 0 AndAlso dt.Columns.Count > 1 AndAlso TypeOf dt.Rows(0)(0) Is Integer AndAlso CInt(dt.Rows(0)(0)) > 0 Then

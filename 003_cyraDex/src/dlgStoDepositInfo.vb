@@ -32,7 +32,7 @@ Public Class dlgStoDepositInfo
             txtDocNo.Text = mdTools.mdGetLangString("Global", "New", "(New)")
             dpDocDate.Value = Today
             Dim dt As New DataTable
-            mdSqlComm.mdSQLFillData(" SELECT comInt32 FROM TCommon WHERE comid=" & CInt(enumTCommon.StockDepositDefaultDayOfExpired) & " AND bchid=" & gnBchid, dt, False, Nothing)
+            mdSQLFillParam(" SELECT comInt32 FROM TCommon WHERE comid=@comid AND bchid=@bchid", dt, "@comid", CInt(enumTCommon.StockDepositDefaultDayOfExpired), "@bchid", gnBchid)
             Dim nDays As Integer = If(dt.Rows.Count > 0, CInt(mdUtil.mdVal(dt.Rows(0)(0))), 0)
             dpExpired.Value = Today.AddDays(If(nDays > 0, nDays, 30))
         Else
@@ -62,10 +62,10 @@ Public Class dlgStoDepositInfo
 
     Private Sub DispDetail()
         Dim ds As New DataSet
-        mdSqlComm.mdSQLFillData(" SELECT * FROM VStoDpstHdr WHERE stodpsthdrid=" & _stodpsthdrid & " AND bchid=" & _nRefBchid & "; " & vbCrLf &
-                                " SELECT stodpsthdrType, stodpsthdrVoidRefNo FROM TStoDpstHdr WHERE stodpsthdrid=" & _stodpsthdrid & " AND bchid=" & _nRefBchid & "; " & vbCrLf &
-                                " SELECT a.stoitmid, b.stoitmCode, a.stodpstdtlItemName, a.stodpstdtlQty FROM TStoDpstDtl as a LEFT JOIN TStoItmAcc as b ON a.stoitmid=b.stoitmid AND a.bchid=b.bchid " &
-                                " WHERE a.stodpsthdrid=" & _stodpsthdrid & " AND a.bchid=" & _nRefBchid & " ORDER BY a.stodpstdtlIndex; ", ds, False, Nothing)
+        mdSQLFillParam(" SELECT * FROM VStoDpstHdr WHERE stodpsthdrid=@id AND bchid=@bchid; " & vbCrLf &
+                       " SELECT stodpsthdrType, stodpsthdrVoidRefNo FROM TStoDpstHdr WHERE stodpsthdrid=@id AND bchid=@bchid; " & vbCrLf &
+                       " SELECT a.stoitmid, b.stoitmCode, a.stodpstdtlItemName, a.stodpstdtlQty FROM TStoDpstDtl as a LEFT JOIN TStoItmAcc as b ON a.stoitmid=b.stoitmid AND a.bchid=b.bchid " &
+                       " WHERE a.stodpsthdrid=@id AND a.bchid=@bchid ORDER BY a.stodpstdtlIndex; ", ds, "@id", _stodpsthdrid, "@bchid", _nRefBchid)
         If ds.Tables.Count < 3 OrElse ds.Tables(0).Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = ds.Tables(0).Rows(0)
         _nCstid = CInt(mdUtil.mdVal(dr("stodpsthdrCstid")))
@@ -155,24 +155,24 @@ Public Class dlgStoDepositInfo
     End Sub
 
     ''' <summary>
-    ''' One ledger row per line: the deposit in, or the release out.
+    ''' One ledger row per line: the deposit in, or the release out; aParam holds the batch's values.
     ''' </summary>
-    Private Sub AddTrn(ByRef szSQL As String, ByVal dr As DataRow, ByVal nType As enumStoDpstTrnType, ByVal szDocStr As String, ByVal bDocStrRaw As Boolean)
+    Private Sub AddTrn(ByRef szSQL As String, ByVal dr As DataRow, ByVal nType As enumStoDpstTrnType, ByVal szDocStr As String, ByVal bDocStrRaw As Boolean, ByVal aParam As List(Of Object))
         Dim decQty As Decimal = CDec(mdUtil.mdVal(dr("stodpstdtlQty")))
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
         szSQL &= " SET @stodpsttrnid=@stodpsttrnid+1 " & vbCrLf
         mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnid", "@stodpsttrnid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "cstid", _nCstid, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmid", CInt(mdUtil.mdVal(dr("stoitmid"))), szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "cstid", mdSQLAddParam(aParam, _nCstid), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stoitmid", mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("stoitmid")))), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnCreateDate", "GETDATE()", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnCreateuser", glUsrName, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnDocStr", szDocStr, szSet, bDocStrRaw)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnIn", If(nType = enumStoDpstTrnType.StockDeposit, decQty, 0D), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnOut", If(nType = enumStoDpstTrnType.StockRelease, decQty, 0D), szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnType", CInt(nType), szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnCreateuser", mdSQLAddParam(aParam, glUsrName), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnDocStr", If(bDocStrRaw, szDocStr, mdSQLAddParam(aParam, szDocStr)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnIn", mdSQLAddParam(aParam, If(nType = enumStoDpstTrnType.StockDeposit, decQty, 0D)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnOut", mdSQLAddParam(aParam, If(nType = enumStoDpstTrnType.StockRelease, decQty, 0D)), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsttrnType", mdSQLAddParam(aParam, CInt(nType)), szSet, True)
         mdSqlTSql.mdSQLTransInsert(szSQL, "TStoDpstTrn", szFields, szValues)
     End Sub
 
@@ -199,6 +199,7 @@ Public Class dlgStoDepositInfo
         Dim nDocid As Integer = CInt(enumDocPrefix.StockDeposit)
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @stodpsthdrid int " & vbCrLf
         szSQL &= " declare @stodpstdtlid int " & vbCrLf
         szSQL &= " declare @stodpsttrnid int " & vbCrLf
@@ -207,35 +208,35 @@ Public Class dlgStoDepositInfo
         szSQL &= " declare @DocNo nvarchar(30) " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
         szSQL &= " EXEC sp_getapplock @Resource='mutexSQLStoDpst', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
-        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " SET @docPrefix=ISNULL(@docPrefix,'') " & vbCrLf
         szSQL &= " SET @refid=ISNULL(@refid,0)+1 " & vbCrLf
         szSQL &= " SET @DocNo=@docPrefix + RIGHT('000000' + CAST(@refid AS varchar(6)), 6) " & vbCrLf
-        szSQL &= " SET @stodpsthdrid=ISNULL((SELECT MAX(stodpsthdrid) FROM TStoDpstHdr WHERE bchid=" & gnBchid & "),0)+1 " & vbCrLf
-        szSQL &= " SET @stodpstdtlid=ISNULL((SELECT MAX(stodpstdtlid) FROM TStoDpstDtl WHERE bchid=" & gnBchid & "),0) " & vbCrLf
-        szSQL &= " SET @stodpsttrnid=ISNULL((SELECT MAX(stodpsttrnid) FROM TStoDpstTrn WHERE bchid=" & gnBchid & "),0) " & vbCrLf
+        szSQL &= " SET @stodpsthdrid=ISNULL((SELECT MAX(stodpsthdrid) FROM TStoDpstHdr WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0)+1 " & vbCrLf
+        szSQL &= " SET @stodpstdtlid=ISNULL((SELECT MAX(stodpstdtlid) FROM TStoDpstDtl WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0) " & vbCrLf
+        szSQL &= " SET @stodpsttrnid=ISNULL((SELECT MAX(stodpsttrnid) FROM TStoDpstTrn WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0) " & vbCrLf
 
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
         mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrid", "@stodpsthdrid", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrDocNo", "@DocNo", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrType", 0, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrTypeStr", "Deposit", szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrCstid", _nCstid, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrDocDate", dpDocDate.Value.Date.Add(Now.TimeOfDay), szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrType", mdSQLAddParam(aParam, 0), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrTypeStr", mdSQLAddParam(aParam, "Deposit"), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrCstid", mdSQLAddParam(aParam, _nCstid), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrDocDate", mdSQLAddParam(aParam, dpDocDate.Value.Date.Add(Now.TimeOfDay)), szSet, True)
         mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrDateCreated", "GETDATE()", szSet, True)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrDateExpired", dpExpired.Value.Date, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrIsExpired", 0, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrCreatedUser", glUsrName, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrRefNo", txtRefNo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrRcvTblNo", txtTblNo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrRcvCaptain", txtCaptain.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrMemo", txtMemo.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrStockType", cbStockType.SelectedIndex, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrStockTypeStr", cbStockType.Text, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrTotalQty", decQtyTotal, szSet, False)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrDateExpired", mdSQLAddParam(aParam, dpExpired.Value.Date), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrIsExpired", mdSQLAddParam(aParam, 0), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrCreatedUser", mdSQLAddParam(aParam, glUsrName), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrRefNo", mdSQLAddParam(aParam, txtRefNo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrRcvTblNo", mdSQLAddParam(aParam, txtTblNo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrRcvCaptain", mdSQLAddParam(aParam, txtCaptain.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrMemo", mdSQLAddParam(aParam, txtMemo.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrStockType", mdSQLAddParam(aParam, cbStockType.SelectedIndex), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrStockTypeStr", mdSQLAddParam(aParam, cbStockType.Text), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrTotalQty", mdSQLAddParam(aParam, decQtyTotal), szSet, True)
         mdSqlTSql.mdSQLTransInsert(szSQL, "TStoDpstHdr", szFields, szValues)
 
         Dim nIndex As Integer = 0
@@ -247,21 +248,21 @@ Public Class dlgStoDepositInfo
             szSQL &= " SET @stodpstdtlid=@stodpstdtlid+1 " & vbCrLf
             mdDBUtil.mdDBInstString(szFields, szValues, "stodpstdtlid", "@stodpstdtlid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "stodpsthdrid", "@stodpsthdrid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stoitmid", CInt(mdUtil.mdVal(dr("stoitmid"))), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stodpstdtlIndex", nIndex, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stodpstdtlItemName", mdUtil.mdStr(dr("stodpstdtlItemName")), szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "stodpstdtlQty", CDec(mdUtil.mdVal(dr("stodpstdtlQty"))), szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stoitmid", mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("stoitmid")))), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stodpstdtlIndex", mdSQLAddParam(aParam, nIndex), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stodpstdtlItemName", mdSQLAddParam(aParam, mdUtil.mdStr(dr("stodpstdtlItemName"))), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "stodpstdtlQty", mdSQLAddParam(aParam, CDec(mdUtil.mdVal(dr("stodpstdtlQty")))), szSet, True)
             mdSqlTSql.mdSQLTransInsert(szSQL, "TStoDpstDtl", szFields, szValues)
-            AddTrn(szSQL, dr, enumStoDpstTrnType.StockDeposit, "@DocNo", True)
+            AddTrn(szSQL, dr, enumStoDpstTrnType.StockDeposit, "@DocNo", True, aParam)
         Next
 
-        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
+        szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " SELECT @stodpsthdrid " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) > 0 Then
             _stodpsthdrid = CInt(oRet)
@@ -280,19 +281,20 @@ Public Class dlgStoDepositInfo
         If MsgBox(mdTools.mdGetLangString(Me.Name, "ConfirmRelease", "Release this deposit?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @stodpsttrnid int " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
-        szSQL &= " IF (SELECT COUNT(*) FROM TStoDpstHdr WHERE stodpsthdrid=" & _stodpsthdrid & " AND bchid=" & gnBchid & " AND stodpsthdrDateRelease IS NULL)=0 BEGIN ROLLBACK TRANSACTION SELECT N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString(Me.Name, "AlreadyReleased", "Deposit already released.")) & "' RETURN END " & vbCrLf
-        szSQL &= " SET @stodpsttrnid=ISNULL((SELECT MAX(stodpsttrnid) FROM TStoDpstTrn WHERE bchid=" & gnBchid & "),0) " & vbCrLf
-        mdSqlTSql.mdSQLTransSet(szSQL, "TStoDpstHdr", "stodpsthdrDateRelease=GETDATE(), stodpsthdrRlsCaptain=N'" & mdDBUtil.mdSQLMkStr(glUsrName) & "'",
-                                "stodpsthdrid=" & _stodpsthdrid & " AND bchid=" & gnBchid)
+        szSQL &= " IF (SELECT COUNT(*) FROM TStoDpstHdr WHERE stodpsthdrid=" & mdSQLAddParam(aParam, _stodpsthdrid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & " AND stodpsthdrDateRelease IS NULL)=0 BEGIN ROLLBACK TRANSACTION SELECT " & mdSQLAddParam(aParam, mdTools.mdGetLangString(Me.Name, "AlreadyReleased", "Deposit already released.")) & " RETURN END " & vbCrLf
+        szSQL &= " SET @stodpsttrnid=ISNULL((SELECT MAX(stodpsttrnid) FROM TStoDpstTrn WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0) " & vbCrLf
+        mdSqlTSql.mdSQLTransSet(szSQL, "TStoDpstHdr", "stodpsthdrDateRelease=GETDATE(), stodpsthdrRlsCaptain=" & mdSQLAddParam(aParam, glUsrName),
+                                "stodpsthdrid=" & mdSQLAddParam(aParam, _stodpsthdrid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid))
         For Each dr As DataRow In _dtList.Rows
-            AddTrn(szSQL, dr, enumStoDpstTrnType.StockRelease, _szDocNo, False)
+            AddTrn(szSQL, dr, enumStoDpstTrnType.StockRelease, _szDocNo, False, aParam)
         Next
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " SELECT 1 " & vbCrLf
 
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) = 1 Then
             clsCommon.DoSyncNow()
             Me.DialogResult = System.Windows.Forms.DialogResult.OK

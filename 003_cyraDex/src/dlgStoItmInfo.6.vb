@@ -12,16 +12,16 @@ Partial Public Class dlgStoItmInfo
     Private Sub InitVal()
         Dim ds As New DataSet
         Dim szSQL As String =
-            " SELECT ktnid, ktnName FROM TKitchen WHERE bchid=" & _nRefBchid & " ORDER BY ktnIndex, ktnName; " &
-            " SELECT unitID, unitName FROM TUnit WHERE bchid=" & _nRefBchid & " ORDER BY unitIndex, unitName; " &
-            " SELECT cstsprName FROM TCstSpr WHERE bchid=" & _nRefBchid & " AND cstsprIsCst=0 AND cstsprActive=1 ORDER BY cstsprName; " &
-            " SELECT itmgrpName FROM TItmGrp WHERE bchid=" & _nRefBchid & " ORDER BY itmgrpName; " &
-            " SELECT itmtypeName FROM TItmType WHERE bchid=" & _nRefBchid & " ORDER BY itmtypeName; " &
-            " SELECT gstaccid, gstaccCode, gstaccDesp, gstaccPercent, gstaccIsPurchaseCode FROM TGSTAcc WHERE bchid=" & _nRefBchid & " ORDER BY gstaccCode; " &
-            " SELECT sstaccid, sstaccDesp, sstaccPercent FROM TSSTAcc WHERE sstaccActive=1 AND bchid=" & _nRefBchid & "; " &
-            " SELECT * FROM TSyncCommon WHERE comid=" & 19 & "; " &
-            " SELECT * FROM TSyncCommon WHERE comid=" & 20 & "; "
-        mdSqlComm.mdSQLFillData(szSQL, ds, False, Nothing)
+            " SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid ORDER BY ktnIndex, ktnName; " &
+            " SELECT unitID, unitName FROM TUnit WHERE bchid=@bchid ORDER BY unitIndex, unitName; " &
+            " SELECT cstsprName FROM TCstSpr WHERE bchid=@bchid AND cstsprIsCst=0 AND cstsprActive=1 ORDER BY cstsprName; " &
+            " SELECT itmgrpName FROM TItmGrp WHERE bchid=@bchid ORDER BY itmgrpName; " &
+            " SELECT itmtypeName FROM TItmType WHERE bchid=@bchid ORDER BY itmtypeName; " &
+            " SELECT gstaccid, gstaccCode, gstaccDesp, gstaccPercent, gstaccIsPurchaseCode FROM TGSTAcc WHERE bchid=@bchid ORDER BY gstaccCode; " &
+            " SELECT sstaccid, sstaccDesp, sstaccPercent FROM TSSTAcc WHERE sstaccActive=1 AND bchid=@bchid; " &
+            " SELECT * FROM TSyncCommon WHERE comid=19; " &
+            " SELECT * FROM TSyncCommon WHERE comid=20; "
+        mdSQLFillParam(szSQL, ds, "@bchid", _nRefBchid)
 
         ' Binding selects the first department (cbDept_SelectedIndexChanged), so the one asked for
         ' is kept aside.
@@ -123,7 +123,7 @@ Partial Public Class dlgStoItmInfo
     ''' </summary>
     Private Sub LoadCategory()
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT stoitmCatName FROM TStoItmCat WHERE bchid=" & _nRefBchid & " AND ktnid=" & _nKtnId & " ORDER BY stoitmCatIndex, stoitmCatName ", dt, False, Nothing)
+        mdSQLFillParam(" SELECT stoitmCatName FROM TStoItmCat WHERE bchid=@bchid AND ktnid=@ktnid ORDER BY stoitmCatIndex, stoitmCatName ", dt, "@bchid", _nRefBchid, "@ktnid", _nKtnId)
         Dim szCat As String = cbCat.Text
         FillItems(cbCat, dt)
         cbCat.Text = szCat

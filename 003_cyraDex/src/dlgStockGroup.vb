@@ -14,7 +14,7 @@ Public Class dlgStockGroup
         ' HQ (branch 9999) keeps one copy of each row for every active branch of its group.
         If gnBchid = 9999 Then
             _dtGrpEdit = New DataTable
-            mdSqlComm.mdSQLFillData(" Select bchinfoid as bchid from TBchInfo where bchid=" & gnBchid & " and bchinfoActive=1 ; ", _dtGrpEdit, False, Nothing)
+            mdSQLFillParam(" Select bchinfoid as bchid from TBchInfo where bchid=@bchid and bchinfoActive=1 ; ", _dtGrpEdit, "@bchid", gnBchid)
         End If
 
         InitList()
@@ -42,7 +42,7 @@ Public Class dlgStockGroup
 
     Private Sub DispDetail()
         _dtList.Clear()
-        mdSqlComm.mdSQLFillData(" SELECT itmgrpid, itmgrpName, itmgrpDesp FROM TItmGrp WHERE bchid=" & gnBchid & " ORDER BY itmgrpName ", _dtList, False, Nothing)
+        mdSQLFillParam(" SELECT itmgrpid, itmgrpName, itmgrpDesp FROM TItmGrp WHERE bchid=@bchid ORDER BY itmgrpName ", _dtList, "@bchid", gnBchid)
         ' Rows read from the table count as unchanged; Save writes only what is edited after.
         _dtList.AcceptChanges()
         clsLV.LVAutoColumn(dgLV)
@@ -109,6 +109,7 @@ Public Class dlgStockGroup
         End If
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @id int " & vbCrLf
         szSQL &= " declare @Count int " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
@@ -116,32 +117,32 @@ Public Class dlgStockGroup
         For Each dr As DataRow In _dtList.Rows
             If dr.RowState = DataRowState.Deleted Then
                 Dim nId As Integer = dr("itmgrpid", DataRowVersion.Original)
-                szSQL &= " select @Count=(Select count(*) From TStoItmAcc Where itmgrpid=" & nId & ") " & vbCrLf
-                szSQL &= " if @Count>0 BEGIN ROLLBACK TRANSACTION select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString(Me.Name, "AlreadyInUse", "Stock group in use. Cannot delete.")) & "' RETURN END " & vbCrLf
+                szSQL &= " select @Count=(Select count(*) From TStoItmAcc Where itmgrpid=" & mdSQLAddParam(aParam, nId) & ") " & vbCrLf
+                szSQL &= " if @Count>0 BEGIN ROLLBACK TRANSACTION select " & mdSQLAddParam(aParam, mdTools.mdGetLangString(Me.Name, "AlreadyInUse", "Stock group in use. Cannot delete.")) & " RETURN END " & vbCrLf
                 For Each nBchid As Integer In lstBch
-                    mdSqlTSql.mdSQLTransDelete(szSQL, "TItmGrp", "itmgrpid=" & nId & " and bchid=" & nBchid)
-                    If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmGrp", nBchid)
+                    mdSqlTSql.mdSQLTransDelete(szSQL, "TItmGrp", "itmgrpid=" & mdSQLAddParam(aParam, nId) & " and bchid=" & mdSQLAddParam(aParam, nBchid))
+                    If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmGrp", mdSQLAddParam(aParam, nBchid))
                 Next
             ElseIf dr.RowState = DataRowState.Modified OrElse dr.RowState = DataRowState.Added Then
                 Dim szFields As String = ""
                 Dim szValues As String = ""
                 Dim szSet As String = ""
-                mdDBUtil.mdDBInstString(szFields, szValues, "itmgrpName", If(dr("itmgrpName") Is DBNull.Value, "", CStr(dr("itmgrpName")).Trim), szSet, False)
-                mdDBUtil.mdDBInstString(szFields, szValues, "itmgrpDesp", If(dr("itmgrpDesp") Is DBNull.Value, "", CStr(dr("itmgrpDesp")).Trim), szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "itmgrpName", mdSQLAddParam(aParam, If(dr("itmgrpName") Is DBNull.Value, "", CStr(dr("itmgrpName")).Trim)), szSet, True)
+                mdDBUtil.mdDBInstString(szFields, szValues, "itmgrpDesp", mdSQLAddParam(aParam, If(dr("itmgrpDesp") Is DBNull.Value, "", CStr(dr("itmgrpDesp")).Trim)), szSet, True)
                 If dr.RowState = DataRowState.Added Then
                     szSQL &= " select @id=(ISNULL((Select max(itmgrpid) From TItmGrp),0))+1 " & vbCrLf
                     mdDBUtil.mdDBInstString(szFields, szValues, "itmgrpid", "@id", szSet, True)
                     For Each nBchid As Integer In lstBch
                         Dim szF As String = szFields
                         Dim szV As String = szValues
-                        mdDBUtil.mdDBInstString(szF, szV, "bchid", nBchid, "|", False)
+                        mdDBUtil.mdDBInstString(szF, szV, "bchid", mdSQLAddParam(aParam, nBchid), "|", True)
                         mdSqlTSql.mdSQLTransInsert(szSQL, "TItmGrp", szF, szV)
-                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmGrp", nBchid)
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmGrp", mdSQLAddParam(aParam, nBchid))
                     Next
                 Else
                     For Each nBchid As Integer In lstBch
-                        mdSqlTSql.mdSQLTransSet(szSQL, "TItmGrp", szSet, "itmgrpid=" & dr("itmgrpid") & " and bchid=" & nBchid)
-                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmGrp", nBchid)
+                        mdSqlTSql.mdSQLTransSet(szSQL, "TItmGrp", szSet, "itmgrpid=" & mdSQLAddParam(aParam, dr("itmgrpid")) & " and bchid=" & mdSQLAddParam(aParam, nBchid))
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmGrp", mdSQLAddParam(aParam, nBchid))
                     Next
                 End If
             End If
@@ -151,7 +152,7 @@ Public Class dlgStockGroup
         szSQL &= " select 1 " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
 
         ' 1 means saved; a text is the reason the batch stopped.

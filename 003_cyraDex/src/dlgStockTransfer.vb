@@ -22,7 +22,7 @@ Public Class dlgStockTransfer
         txtKtnName.Text = _szKtnName
         txtQtyStock.Text = _decQtyTo.ToString("##0.####")
 
-        mdSqlComm.mdSQLFillData(" SELECT ktnid, ktnName FROM TKitchen WHERE ktnActive=1 AND bchid=" & gnBchid & " ORDER BY ktnIndex ", _dtKtn, False, Nothing)
+        mdSQLFillParam(" SELECT ktnid, ktnName FROM TKitchen WHERE ktnActive=1 AND bchid=@bchid ORDER BY ktnIndex ", _dtKtn, "@bchid", gnBchid)
         cbKtn.DataSource = _dtKtn
         cbKtn.DisplayMember = "ktnName"
         cbKtn.ValueMember = "ktnid"
@@ -37,7 +37,7 @@ Public Class dlgStockTransfer
     Private Sub LoadItem()
         _dtItm = New DataTable
         If cbKtn.SelectedValue IsNot Nothing Then
-            mdSqlComm.mdSQLFillData(" SELECT stoitmid, stoitmName FROM TStoItmAcc WHERE stoitmActive=1 AND ktnid=" & CInt(cbKtn.SelectedValue) & " AND bchid=" & gnBchid & " AND stoitmid<>" & _nstoidRef & " ORDER BY stoitmName ", _dtItm, False, Nothing)
+            mdSQLFillParam(" SELECT stoitmid, stoitmName FROM TStoItmAcc WHERE stoitmActive=1 AND ktnid=@ktnid AND bchid=@bchid AND stoitmid<>@ref ORDER BY stoitmName ", _dtItm, "@ktnid", CInt(cbKtn.SelectedValue), "@bchid", gnBchid, "@ref", _nstoidRef)
         End If
         cbItm.DataSource = _dtItm
         cbItm.DisplayMember = "stoitmName"
@@ -59,7 +59,7 @@ Public Class dlgStockTransfer
         Dim nDstKtn As Integer = CInt(cbKtn.SelectedValue)
 
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT a.ktnid, ISNULL(b.stoitmMvAvg,0) as stoitmMvAvg FROM TStoItmAcc as a LEFT JOIN TStoItmMvg as b ON a.stoitmid=b.stoitmid AND a.bchid=b.bchid WHERE a.stoitmid=" & _nstoidRef & " AND a.bchid=" & gnBchid, dt, False, Nothing)
+        mdSQLFillParam(" SELECT a.ktnid, ISNULL(b.stoitmMvAvg,0) as stoitmMvAvg FROM TStoItmAcc as a LEFT JOIN TStoItmMvg as b ON a.stoitmid=b.stoitmid AND a.bchid=b.bchid WHERE a.stoitmid=@ref AND a.bchid=@bchid", dt, "@ref", _nstoidRef, "@bchid", gnBchid)
         If dt.Rows.Count = 0 Then Exit Sub
         Dim nSrcKtn As Integer = CInt(mdUtil.mdVal(dt.Rows(0)("ktnid")))
         Dim decCost As Decimal = CDec(mdUtil.mdVal(dt.Rows(0)("stoitmMvAvg")))
@@ -78,13 +78,13 @@ Public Class dlgStockTransfer
         szSQL &= " DECLARE @tmpQty float " & vbCrLf
         szSQL &= " DECLARE @StoQty float " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
-        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", glUsrName, False)
+        clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", "@user", True)
 
-        szSQL &= " SET @stoitmid=" & _nstoidRef & vbCrLf
+        szSQL &= " SET @stoitmid=@ref" & vbCrLf
         szSQL &= " SET @StoTransid=" & clsCommon.GetStoTransLastID(False, 1, "") & " " & vbCrLf
         clsStoTrans.InsertStoTrans(szSQL, False, False, gCalCostType, enumStoTransType.StoTransSrc, "GETDATE()", -decQty, decCost, 1D, nSrcKtn, 0, 0, 0, "@stoitmid", 0, 0, 0, 0, 0, 0, 0, "@docUserNameid", gnBchid)
 
-        szSQL &= " SET @stoitmid=" & nDstid & vbCrLf
+        szSQL &= " SET @stoitmid=@dst" & vbCrLf
         szSQL &= " SET @StoTransid=" & clsCommon.GetStoTransLastID(False, 1, "") & " " & vbCrLf
         clsStoTrans.InsertStoTrans(szSQL, True, False, gCalCostType, enumStoTransType.StoTransDst, "GETDATE()", decQty, decCost, 1D, nDstKtn, 0, 0, 0, "@stoitmid", 0, 0, 0, 0, 0, 0, 0, "@docUserNameid", gnBchid)
 
@@ -92,7 +92,7 @@ Public Class dlgStockTransfer
         szSQL &= " SELECT 1 " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, "@user", glUsrName, "@ref", _nstoidRef, "@dst", nDstid)
         mdUtil.mdWait(False)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) = 1 Then
             clsCommon.DoSyncNow()

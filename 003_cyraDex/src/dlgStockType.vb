@@ -14,7 +14,7 @@ Public Class dlgStockType
         ' HQ (branch 9999) keeps one copy of each row for every active branch of its group.
         If gnBchid = 9999 Then
             _dtGrpEdit = New DataTable
-            mdSqlComm.mdSQLFillData(" Select bchinfoid as bchid from TBchInfo where bchid=" & gnBchid & " and bchinfoActive=1 ; ", _dtGrpEdit, False, Nothing)
+            mdSQLFillParam(" Select bchinfoid as bchid from TBchInfo where bchid=@bchid and bchinfoActive=1 ; ", _dtGrpEdit, "@bchid", gnBchid)
         End If
 
         InitList()
@@ -40,7 +40,7 @@ Public Class dlgStockType
 
     Private Sub DispDetail()
         _dtList.Clear()
-        mdSqlComm.mdSQLFillData(" SELECT itmtypeid, itmtypeName FROM TItmType WHERE bchid=" & gnBchid & " ORDER BY itmtypeName ", _dtList, False, Nothing)
+        mdSQLFillParam(" SELECT itmtypeid, itmtypeName FROM TItmType WHERE bchid=@bchid ORDER BY itmtypeName ", _dtList, "@bchid", gnBchid)
         ' Rows read from the table count as unchanged; Save writes only what is edited after.
         _dtList.AcceptChanges()
         clsLV.LVAutoColumn(dgLV)
@@ -106,6 +106,7 @@ Public Class dlgStockType
         End If
 
         Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         szSQL &= " declare @id int " & vbCrLf
         szSQL &= " declare @Count int " & vbCrLf
         szSQL &= " begin transaction " & vbCrLf
@@ -113,31 +114,31 @@ Public Class dlgStockType
         For Each dr As DataRow In _dtList.Rows
             If dr.RowState = DataRowState.Deleted Then
                 Dim nId As Integer = dr("itmtypeid", DataRowVersion.Original)
-                szSQL &= " select @Count=(Select count(*) From TStoItmAcc Where itmtypeid=" & nId & ") " & vbCrLf
-                szSQL &= " if @Count>0 BEGIN ROLLBACK TRANSACTION select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString(Me.Name, "AlreadyInUse", "Stock type in use. Cannot delete.")) & "' RETURN END " & vbCrLf
+                szSQL &= " select @Count=(Select count(*) From TStoItmAcc Where itmtypeid=" & mdSQLAddParam(aParam, nId) & ") " & vbCrLf
+                szSQL &= " if @Count>0 BEGIN ROLLBACK TRANSACTION select " & mdSQLAddParam(aParam, mdTools.mdGetLangString(Me.Name, "AlreadyInUse", "Stock type in use. Cannot delete.")) & " RETURN END " & vbCrLf
                 For Each nBchid As Integer In lstBch
-                    mdSqlTSql.mdSQLTransDelete(szSQL, "TItmType", "itmtypeid=" & nId & " and bchid=" & nBchid)
-                    If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmType", nBchid)
+                    mdSqlTSql.mdSQLTransDelete(szSQL, "TItmType", "itmtypeid=" & mdSQLAddParam(aParam, nId) & " and bchid=" & mdSQLAddParam(aParam, nBchid))
+                    If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmType", mdSQLAddParam(aParam, nBchid))
                 Next
             ElseIf dr.RowState = DataRowState.Modified OrElse dr.RowState = DataRowState.Added Then
                 Dim szFields As String = ""
                 Dim szValues As String = ""
                 Dim szSet As String = ""
-                mdDBUtil.mdDBInstString(szFields, szValues, "itmtypeName", If(dr("itmtypeName") Is DBNull.Value, "", CStr(dr("itmtypeName")).Trim), szSet, False)
+                mdDBUtil.mdDBInstString(szFields, szValues, "itmtypeName", mdSQLAddParam(aParam, If(dr("itmtypeName") Is DBNull.Value, "", CStr(dr("itmtypeName")).Trim)), szSet, True)
                 If dr.RowState = DataRowState.Added Then
                     szSQL &= " select @id=(ISNULL((Select max(itmtypeid) From TItmType),0))+1 " & vbCrLf
                     mdDBUtil.mdDBInstString(szFields, szValues, "itmtypeid", "@id", szSet, True)
                     For Each nBchid As Integer In lstBch
                         Dim szF As String = szFields
                         Dim szV As String = szValues
-                        mdDBUtil.mdDBInstString(szF, szV, "bchid", nBchid, "|", False)
+                        mdDBUtil.mdDBInstString(szF, szV, "bchid", mdSQLAddParam(aParam, nBchid), "|", True)
                         mdSqlTSql.mdSQLTransInsert(szSQL, "TItmType", szF, szV)
-                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmType", nBchid)
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmType", mdSQLAddParam(aParam, nBchid))
                     Next
                 Else
                     For Each nBchid As Integer In lstBch
-                        mdSqlTSql.mdSQLTransSet(szSQL, "TItmType", szSet, "itmtypeid=" & dr("itmtypeid") & " and bchid=" & nBchid)
-                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmType", nBchid)
+                        mdSqlTSql.mdSQLTransSet(szSQL, "TItmType", szSet, "itmtypeid=" & mdSQLAddParam(aParam, dr("itmtypeid")) & " and bchid=" & mdSQLAddParam(aParam, nBchid))
+                        If gnBchid = 9999 Then mdDBUtil.mdDBUpdateChangeTable(szSQL, "TItmType", mdSQLAddParam(aParam, nBchid))
                     Next
                 End If
             End If
@@ -147,7 +148,7 @@ Public Class dlgStockType
         szSQL &= " select 1 " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         mdUtil.mdWait(False)
 
         ' 1 means saved; a text is the reason the batch stopped.

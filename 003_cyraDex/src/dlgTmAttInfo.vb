@@ -13,7 +13,7 @@ Public Class dlgTmAttInfo
         mdTools.mdChgCulture(Me, GetType(dlgTmAttInfo))
 
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT usrName FROM TUser WHERE bchid=" & gnBchid & " AND usrActive=1 ORDER BY usrName ", dt, False, Nothing)
+        mdSQLFillParam(" SELECT usrName FROM TUser WHERE bchid=@bchid AND usrActive=1 ORDER BY usrName ", dt, "@bchid", gnBchid)
         cbUser.Items.Clear()
         For Each dr As DataRow In dt.Rows
             cbUser.Items.Add(CStr(dr("usrName")))

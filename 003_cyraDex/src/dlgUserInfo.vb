@@ -27,8 +27,8 @@ Public Class dlgUserInfo
 
     Private Sub DispDetail()
         Dim ds As New DataSet
-        mdSqlComm.mdSQLFillData(" SELECT * FROM TUser WHERE usrid=" & _nId & " AND bchid=" & gnBchid & "; " & vbCrLf &
-                                " SELECT * FROM TUsrFingerPnt WHERE usrid=" & _nId & " AND bchid=" & gnBchid & "; ", ds, False, Nothing)
+        mdSQLFillParam(" SELECT * FROM TUser WHERE usrid=@usrid AND bchid=@bchid; " & vbCrLf &
+                       " SELECT * FROM TUsrFingerPnt WHERE usrid=@usrid AND bchid=@bchid; ", ds, "@usrid", _nId, "@bchid", gnBchid)
         If ds.Tables.Count = 0 OrElse ds.Tables(0).Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = ds.Tables(0).Rows(0)
         txtName.Text = mdUtil.mdStr(dr("usrName"))
@@ -115,43 +115,44 @@ Public Class dlgUserInfo
         Dim szFields As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
-        mdDBUtil.mdDBInstString(szFields, szValues, "usrName", txtName.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "usrLoginName", txtName.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "usrFullName", txtFullName.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "usrPrinterName", txtPrinter.Text.Trim, szSet, False)
-        mdDBUtil.mdDBInstString(szFields, szValues, "usrActive", If(ckActive.Checked, 1, 0), szSet, False)
-        If bNewPw Then mdDBUtil.mdDBInstString(szFields, szValues, "usrPassword", szPwEnc, szSet, False)
+        Dim aParam As New List(Of Object)
+        mdDBUtil.mdDBInstString(szFields, szValues, "usrName", mdSQLAddParam(aParam, txtName.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "usrLoginName", mdSQLAddParam(aParam, txtName.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "usrFullName", mdSQLAddParam(aParam, txtFullName.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "usrPrinterName", mdSQLAddParam(aParam, txtPrinter.Text.Trim), szSet, True)
+        mdDBUtil.mdDBInstString(szFields, szValues, "usrActive", mdSQLAddParam(aParam, If(ckActive.Checked, 1, 0)), szSet, True)
+        If bNewPw Then mdDBUtil.mdDBInstString(szFields, szValues, "usrPassword", mdSQLAddParam(aParam, szPwEnc), szSet, True)
 
         Dim szSQL As String = ""
         szSQL &= " declare @usrid int " & vbCrLf
         szSQL &= " declare @Count int " & vbCrLf
-        szSQL &= " select @Count=(Select count(*) From TUser Where usrName=N'" & mdDBUtil.mdSQLMkStr(txtName.Text.Trim) & "' AND usrid<>" & _nId & " AND bchid=" & gnBchid & ") " & vbCrLf
-        szSQL &= " if @Count>0 BEGIN select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString("Global", "NameAlreadyExist", "Name already exist.")) & "' RETURN END " & vbCrLf
+        szSQL &= " select @Count=(Select count(*) From TUser Where usrName=" & mdSQLAddParam(aParam, txtName.Text.Trim) & " AND usrid<>" & mdSQLAddParam(aParam, _nId) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ") " & vbCrLf
+        szSQL &= " if @Count>0 BEGIN select " & mdSQLAddParam(aParam, mdTools.mdGetLangString("Global", "NameAlreadyExist", "Name already exist.")) & " RETURN END " & vbCrLf
         If bNewPw Then
-            szSQL &= " select @Count=(Select count(*) From VUser Where usrid<>" & _nId & " AND usrPassword=N'" & mdDBUtil.mdSQLMkStr(szPwEnc) & "' AND bchid=" & gnBchid & ") " & vbCrLf
-            szSQL &= " if @Count>0 BEGIN select N'" & mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString("Global", "PasswordAlreadyExist", "Password already exist.")) & "' RETURN END " & vbCrLf
+            szSQL &= " select @Count=(Select count(*) From VUser Where usrid<>" & mdSQLAddParam(aParam, _nId) & " AND usrPassword=" & mdSQLAddParam(aParam, szPwEnc) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ") " & vbCrLf
+            szSQL &= " if @Count>0 BEGIN select " & mdSQLAddParam(aParam, mdTools.mdGetLangString("Global", "PasswordAlreadyExist", "Password already exist.")) & " RETURN END " & vbCrLf
         End If
         szSQL &= " begin transaction " & vbCrLf
         If _nId = 0 Then
             szSQL &= " select @usrid=(ISNULL((Select max(usrid) From TUser),0))+1 " & vbCrLf
             mdDBUtil.mdDBInstString(szFields, szValues, "usrid", "@usrid", szSet, True)
-            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", gnBchid, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "usrLevel", 0, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "usrLevel2", 0, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "usrRptLevel", 0, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "usrRptLevel2", 0, szSet, False)
-            mdDBUtil.mdDBInstString(szFields, szValues, "usrCommLevel", 0, szSet, False)
+            mdDBUtil.mdDBInstString(szFields, szValues, "bchid", mdSQLAddParam(aParam, gnBchid), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "usrLevel", mdSQLAddParam(aParam, 0), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "usrLevel2", mdSQLAddParam(aParam, 0), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "usrRptLevel", mdSQLAddParam(aParam, 0), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "usrRptLevel2", mdSQLAddParam(aParam, 0), szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "usrCommLevel", mdSQLAddParam(aParam, 0), szSet, True)
             mdSqlTSql.mdSQLTransInsert(szSQL, "TUser", szFields, szValues)
         Else
-            szSQL &= " select @usrid=" & _nId & vbCrLf
-            mdSqlTSql.mdSQLTransSet(szSQL, "TUser", szSet, "usrid=@usrid AND bchid=" & gnBchid)
-            If bNewPw Then mdSqlTSql.mdSQLTransSet(szSQL, "TUsrFingerPnt", "usrPassword=NULL", "usrid=@usrid AND bchid=" & gnBchid)
+            szSQL &= " select @usrid=" & mdSQLAddParam(aParam, _nId) & vbCrLf
+            mdSqlTSql.mdSQLTransSet(szSQL, "TUser", szSet, "usrid=@usrid AND bchid=" & mdSQLAddParam(aParam, gnBchid))
+            If bNewPw Then mdSqlTSql.mdSQLTransSet(szSQL, "TUsrFingerPnt", "usrPassword=NULL", "usrid=@usrid AND bchid=" & mdSQLAddParam(aParam, gnBchid))
         End If
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " select @usrid " & vbCrLf
 
         mdUtil.mdWait(True)
-        Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
+        Dim oRet As Object = mdSQLTransEndRetParam(szSQL, aParam.ToArray)
         If Not (TypeOf oRet Is Integer AndAlso CInt(oRet) > 0) Then
             mdUtil.mdWait(False)
             If TypeOf oRet Is String Then

@@ -1,3 +1,4 @@
+Imports System.Data.SqlClient
 Imports DevExpress.XtraEditors.Controls
 
 Partial Public Class frmStockPriceAdj
@@ -10,11 +11,11 @@ Partial Public Class frmStockPriceAdj
     ''' </summary>
     Private Sub InitVal()
         Dim ds As New DataSet
-        mdSqlComm.mdSQLFillData(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=" & gnBchid & " ORDER BY ktnName; " &
-                                " SELECT itmgrpid, itmgrpName FROM TItmGrp WHERE bchid=" & gnBchid & " ORDER BY itmgrpName; " &
-                                " SELECT itmtypeid, itmtypeName FROM TItmType WHERE bchid=" & gnBchid & " ORDER BY itmtypeName; " &
-                                " SELECT bchinfoid AS bchid, bchinfoGroupEditName FROM TBchInfo WHERE bchid=" & gnBchid & " ORDER BY bchinfoid; " &
-                                " SELECT stocommlvlid, stocommlvlName FROM TStoCommLvl ORDER BY stocommlvlName; ", ds, False, Nothing)
+        mdSQLFillParam(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid ORDER BY ktnName; " &
+                       " SELECT itmgrpid, itmgrpName FROM TItmGrp WHERE bchid=@bchid ORDER BY itmgrpName; " &
+                       " SELECT itmtypeid, itmtypeName FROM TItmType WHERE bchid=@bchid ORDER BY itmtypeName; " &
+                       " SELECT bchinfoid AS bchid, bchinfoGroupEditName FROM TBchInfo WHERE bchid=@bchid ORDER BY bchinfoid; " &
+                       " SELECT stocommlvlid, stocommlvlName FROM TStoCommLvl ORDER BY stocommlvlName; ", ds, "@bchid", gnBchid)
 
         _htDept.Clear()
         cbKtn.Properties.Items.Clear()
@@ -70,10 +71,10 @@ Partial Public Class frmStockPriceAdj
     ''' </summary>
     Private Sub cbKtn_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbKtn.SelectedIndexChanged, cbKtn.Click
         Dim dt As New DataTable
-        Dim szSQL As String = " SELECT stoitmCatid, stoitmCatName FROM TStoItmCat WHERE bchid=" & gnBchid
-        If cbKtn.SelectedIndex > 0 AndAlso _htDept.ContainsKey(cbKtn.Text) Then szSQL &= " AND ktnid=" & CInt(_htDept(cbKtn.Text))
+        Dim szSQL As String = " SELECT stoitmCatid, stoitmCatName FROM TStoItmCat WHERE bchid=@bchid"
+        If cbKtn.SelectedIndex > 0 AndAlso _htDept.ContainsKey(cbKtn.Text) Then szSQL &= " AND ktnid=@ktnid"
         szSQL &= " ORDER BY stoitmCatName "
-        mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing)
+        mdSQLFillParam(szSQL, dt, "@bchid", gnBchid, "@ktnid", If(_htDept.ContainsKey(cbKtn.Text), CInt(_htDept(cbKtn.Text)), 0))
         Dim dr As DataRow = dt.NewRow
         dr("stoitmCatid") = -1
         dr("stoitmCatName") = "ALL"
@@ -110,22 +111,24 @@ Partial Public Class frmStockPriceAdj
     Private Sub DispDetail()
         Try
             mdUtil.mdWait(True)
-            Dim szWhere As String = " a.bchid=" & GetBchList()(0)
+            Dim aParam As New List(Of Object)
+            Dim szWhere As String = " a.bchid=" & mdSQLAddParam(aParam, GetBchList()(0))
             If txtSch.Text.Trim <> "" Then
-                Dim szSch As String = mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim)
-                szWhere &= " AND (a.stoitmCode LIKE N'%" & szSch & "%' OR a.stoitmName LIKE N'%" & szSch & "%')"
+                Dim szSch As String = "%" & mdSqlTSql.mdSQLMakeSearchString(txtSch.Text.Trim).Replace("''", "'") & "%"
+                szWhere &= " AND (a.stoitmCode LIKE " & mdSQLAddParam(aParam, szSch) & " OR a.stoitmName LIKE " & mdSQLAddParam(aParam, szSch) & ")"
             End If
-            If cbKtn.SelectedIndex > 0 AndAlso _htDept.ContainsKey(cbKtn.Text) Then szWhere &= " AND a.ktnid=" & CInt(_htDept(cbKtn.Text))
-            If sluCat.EditValue IsNot Nothing AndAlso CInt(mdUtil.mdVal(sluCat.EditValue)) <> -1 Then szWhere &= " AND a.stoitmCatid=" & CInt(mdUtil.mdVal(sluCat.EditValue))
+            If cbKtn.SelectedIndex > 0 AndAlso _htDept.ContainsKey(cbKtn.Text) Then szWhere &= " AND a.ktnid=" & mdSQLAddParam(aParam, CInt(_htDept(cbKtn.Text)))
+            If sluCat.EditValue IsNot Nothing AndAlso CInt(mdUtil.mdVal(sluCat.EditValue)) <> -1 Then szWhere &= " AND a.stoitmCatid=" & mdSQLAddParam(aParam, CInt(mdUtil.mdVal(sluCat.EditValue)))
             Dim szGrp As String = CheckedIds(cbGrp.EditValue)
-            If szGrp <> "" Then szWhere &= " AND a.itmgrpid IN (" & szGrp & ")"
+            If szGrp <> "" Then szWhere &= " AND a.itmgrpid IN (" & String.Join(",", szGrp.Split(","c).Select(Function(sz) mdSQLAddParam(aParam, CInt(sz)))) & ")"
             Dim szType As String = CheckedIds(cbType.EditValue)
-            If szType <> "" Then szWhere &= " AND a.itmtypeid IN (" & szType & ")"
-            If cbStockType.SelectedIndex > 0 Then szWhere &= " AND a.stoitmType=" & (cbStockType.SelectedIndex - 1)
-            If txtFromPrice.Text.Trim <> "" Then szWhere &= " AND a.stoitmPrice>=" & mdUtil.mdVal(txtFromPrice.Text)
-            If txtToPrice.Text.Trim <> "" Then szWhere &= " AND a.stoitmPrice<=" & mdUtil.mdVal(txtToPrice.Text)
+            If szType <> "" Then szWhere &= " AND a.itmtypeid IN (" & String.Join(",", szType.Split(","c).Select(Function(sz) mdSQLAddParam(aParam, CInt(sz)))) & ")"
+            If cbStockType.SelectedIndex > 0 Then szWhere &= " AND a.stoitmType=" & mdSQLAddParam(aParam, cbStockType.SelectedIndex - 1)
+            If txtFromPrice.Text.Trim <> "" Then szWhere &= " AND a.stoitmPrice>=" & mdSQLAddParam(aParam, mdUtil.mdVal(txtFromPrice.Text))
+            If txtToPrice.Text.Trim <> "" Then szWhere &= " AND a.stoitmPrice<=" & mdSQLAddParam(aParam, mdUtil.mdVal(txtToPrice.Text))
             If ckDate.Checked Then
-                szWhere &= " AND a.stoitmCreateDate BETWEEN " & mdDBUtil.mdSQLDateTime(dpFrom.DateTime.Date, False) & " AND " & mdDBUtil.mdSQLDateTime(dpTo.DateTime.Date.AddDays(1).AddSeconds(-1), False)
+                ' Whole days, as the dates were written before (without their time).
+                szWhere &= " AND a.stoitmCreateDate BETWEEN " & mdSQLAddParam(aParam, dpFrom.DateTime.Date) & " AND " & mdSQLAddParam(aParam, dpTo.DateTime.Date.AddDays(1).AddSeconds(-1).Date)
             End If
 
             Dim szSQL As String =
@@ -137,7 +140,7 @@ Partial Public Class frmStockPriceAdj
                 " FROM VStoItmAcc AS a LEFT JOIN TStoCommLvl AS c ON c.stocommlvlid=a.stocommlvlid " &
                 " WHERE " & szWhere & " ORDER BY a.ktnName, a.stoitmCatName, a.stoitmCode "
             Dim dt As New DataTable
-            mdSqlComm.mdSQLFillData(szSQL, dt, False, Nothing)
+            mdSQLFillParam(szSQL, dt, aParam.ToArray)
 
             _dtList.Clear()
             _dtList.Merge(dt, False, MissingSchemaAction.Ignore)
@@ -230,18 +233,21 @@ Partial Public Class frmStockPriceAdj
     End Sub
 
     ''' <summary>
-    ''' The update of one ticked item, for every branch it is written to.
+    ''' The update of one ticked item, for every branch it is written to, in the transaction tr.
     ''' </summary>
-    Private Sub AddUpdateSQL(ByRef szSQL As String, ByVal dr As DataRow, ByVal szBchList As String)
+    Private Sub AddUpdateSQL(ByVal cn As SqlConnection, ByVal tr As SqlTransaction, ByVal dr As DataRow, ByVal lstBch As List(Of Integer))
+        Dim szSQL As String = ""
+        Dim aParam As New List(Of Object)
         Dim szKeys As String = ""
         Dim szValues As String = ""
         Dim szSet As String = ""
         For Each szCol As String In New String() {"stoitmPrice", "stoitmPrice1", "stoitmPrice2", "stoitmPrice3", "stoitmPrice4", "stoitmMinPrice", "stoitmCommission", "stoitmPointPrice"}
-            mdDBUtil.mdDBInstString(szKeys, szValues, szCol, CDec(mdUtil.mdVal(dr(szCol))), szSet, False)
+            mdDBUtil.mdDBInstString(szKeys, szValues, szCol, mdSQLAddParam(aParam, CDec(mdUtil.mdVal(dr(szCol)))), szSet, True)
         Next
-        mdDBUtil.mdDBInstString(szKeys, szValues, "stoitmTypeCommissionPercent", CInt(mdUtil.mdVal(dr("stoitmTypeCommissionPercent"))), szSet, False)
-        mdDBUtil.mdDBInstString(szKeys, szValues, "stoitmTypePointPricePercent", CInt(mdUtil.mdVal(dr("stoitmTypePointPricePercent"))), szSet, False)
-        mdSqlTSql.mdSQLTransSet(szSQL, "TStoItmAcc", szSet, "stoitmid=" & CInt(dr("stoitmid")) & " AND bchid IN (" & szBchList & ")")
+        mdDBUtil.mdDBInstString(szKeys, szValues, "stoitmTypeCommissionPercent", mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("stoitmTypeCommissionPercent")))), szSet, True)
+        mdDBUtil.mdDBInstString(szKeys, szValues, "stoitmTypePointPricePercent", mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("stoitmTypePointPricePercent")))), szSet, True)
+        mdSqlTSql.mdSQLTransSet(szSQL, "TStoItmAcc", szSet, "stoitmid=" & mdSQLAddParam(aParam, CInt(dr("stoitmid"))) & " AND bchid IN (" & String.Join(",", lstBch.Select(Function(n) mdSQLAddParam(aParam, n))) & ")")
+        mdSQLExecParamTrans(cn, tr, szSQL, aParam.ToArray)
     End Sub
 
     ''' <summary>
@@ -252,23 +258,21 @@ Partial Public Class frmStockPriceAdj
         Dim aRows() As DataRow = _dtList.Select("IsUpdate=1")
         If aRows.Length = 0 Then Return False
         If nBatch <= 0 Then nBatch = aRows.Length
-        Dim szBchList As String = String.Join(",", GetBchList())
+        Dim lstBch As List(Of Integer) = GetBchList()
         Try
             mdUtil.mdWait(True)
-            For nStart As Integer = 0 To aRows.Length - 1 Step nBatch
-                Dim szSQL As String = " BEGIN TRANSACTION " & vbNewLine
-                For i As Integer = nStart To Math.Min(nStart + nBatch, aRows.Length) - 1
-                    AddUpdateSQL(szSQL, aRows(i), szBchList)
+            Using cn As New SqlConnection(mdGetSQLConnectString(False))
+                cn.Open()
+                For nStart As Integer = 0 To aRows.Length - 1 Step nBatch
+                    Using tr As SqlTransaction = cn.BeginTransaction()
+                        For i As Integer = nStart To Math.Min(nStart + nBatch, aRows.Length) - 1
+                            AddUpdateSQL(cn, tr, aRows(i), lstBch)
+                        Next
+                        mdSQLExecParamTrans(cn, tr, " Update TCommon set comDateTime=GetDate() where comid=6 and bchid=@bchid ", "@bchid", gnBchid)
+                        tr.Commit()
+                    End Using
                 Next
-                szSQL &= " Update TCommon set comDateTime=GetDate() where comid=" & 6 & " and bchid=" & gnBchid & vbNewLine
-                szSQL &= " COMMIT TRANSACTION " & vbNewLine
-                szSQL &= " Select 1 " & vbNewLine
-                Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
-                If Not TypeOf oRet Is Integer Then
-                    MsgBox(oRet, MsgBoxStyle.Exclamation)
-                    Return False
-                End If
-            Next
+            End Using
             For Each dr As DataRow In aRows
                 dr("IsUpdate") = False
             Next

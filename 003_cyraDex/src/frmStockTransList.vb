@@ -474,7 +474,7 @@ Public Class frmStockTransList
         lstLine.Add("Printed " & Now.ToString("dd/MM/yyyy HH:mm") & " " & glUsrName)
 
         Dim dt As New DataTable
-        mdSqlComm.mdSQLFillData(" SELECT TOP 1 piDevName FROM TPntInfo WHERE piType=" & CInt(PntDrw) & " AND piPCName=N'" & mdDBUtil.mdSQLMkStr(Environment.MachineName) & "' ", dt, False, Nothing)
+        mdSQLFillParam(" SELECT TOP 1 piDevName FROM TPntInfo WHERE piType=@type AND piPCName=@pc ", dt, "@type", CInt(PntDrw), "@pc", Environment.MachineName)
         clsPrintShare.PrintLines(Me, lstLine, If(dt.Rows.Count > 0, mdUtil.mdStr(dt.Rows(0)(0)), ""), False)
         Return True
     End Function
