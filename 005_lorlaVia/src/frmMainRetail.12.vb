@@ -67,16 +67,16 @@ Partial Public Class frmMainRetail
         Dim ds As New DataSet
         Dim szSQL As String
         szSQL = " Select * from VPmtSchdDtl  where pmtschdhdrActive=1 and pmtschdhdrDateFrom<Getdate() ;"
-        szSQL &= " Select comInt32  from TCommon where comid=" & 104 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select comInt32  from TCommon where comid=" & 105 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select comInt32  from TCommon where comid=" & 109 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select comString  from TSyncCommon where comid=" & 3 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select comInt32  from TCommon where comid=" & 110 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select gstaccid,gstaccCode,gstaccPercent from TGSTAcc where gstaccIsPurchaseCode=0 and bchid=" & gnBchid & " order by gstaccCode; "
-        szSQL &= " Select comInt32  from TCommon where comid=" & 114 & " and bchid=" & gnBchid & "; "
+        szSQL &= " Select comInt32  from TCommon where comid=104 and bchid=@bchid; "
+        szSQL &= " Select comInt32  from TCommon where comid=105 and bchid=@bchid; "
+        szSQL &= " Select comInt32  from TCommon where comid=109 and bchid=@bchid; "
+        szSQL &= " Select comString  from TSyncCommon where comid=3 and bchid=@bchid; "
+        szSQL &= " Select comInt32  from TCommon where comid=110 and bchid=@bchid; "
+        szSQL &= " Select gstaccid,gstaccCode,gstaccPercent from TGSTAcc where gstaccIsPurchaseCode=0 and bchid=@bchid order by gstaccCode; "
+        szSQL &= " Select comInt32  from TCommon where comid=114 and bchid=@bchid; "
         szSQL &= " Select COUNT(*) from TDscntRef ; "
-        szSQL &= " Select sstaccid,sstaccCode,sstaccPercent from TSSTAcc where sstaccActive=1 and bchid=" & gnBchid & " order by sstaccPercent ; "
-        mdSQLFillData(szSQL, ds, False, Nothing)
+        szSQL &= " Select sstaccid,sstaccCode,sstaccPercent from TSSTAcc where sstaccActive=1 and bchid=@bchid order by sstaccPercent ; "
+        mdSQLFillParam(szSQL, ds, "@bchid", gnBchid)
 
         _dtPmt.Merge(ds.Tables(0), False, MissingSchemaAction.Add)
         _nUIShowTotalItem = CInt(mdUtil.mdVal(ds.Tables(1).Rows(0)(0)))

@@ -102,14 +102,14 @@ Partial Public Class frmOrder_Main_1
         Dim ds As New DataSet
         Dim szSQL As String
         szSQL = " Select * from VPmtSchdDtl  where pmtschdhdrActive=1 and pmtschdhdrDateFrom<Getdate() ;"
-        szSQL &= " Select comInt32  from TCommon where comid=" & 104 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select comInt32  from TCommon where comid=" & 105 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select comInt32  from TCommon where comid=" & 109 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select comString  from TSyncCommon where comid=" & 3 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select comInt32  from TCommon where comid=" & 110 & " and bchid=" & gnBchid & "; "
-        szSQL &= " Select comInt32  from TCommon where comid=" & 114 & " and bchid=" & gnBchid & "; "
+        szSQL &= " Select comInt32  from TCommon where comid=104 and bchid=@bchid; "
+        szSQL &= " Select comInt32  from TCommon where comid=105 and bchid=@bchid; "
+        szSQL &= " Select comInt32  from TCommon where comid=109 and bchid=@bchid; "
+        szSQL &= " Select comString  from TSyncCommon where comid=3 and bchid=@bchid; "
+        szSQL &= " Select comInt32  from TCommon where comid=110 and bchid=@bchid; "
+        szSQL &= " Select comInt32  from TCommon where comid=114 and bchid=@bchid; "
         szSQL &= " Select COUNT(*) from TDscntRef ; "
-        mdSQLFillData(szSQL, ds, False, Nothing)
+        mdSQLFillParam(szSQL, ds, "@bchid", gnBchid)
         If ds.Tables.Count < 8 Then Exit Sub
 
         _dtPmt.Clear()
@@ -211,11 +211,11 @@ Partial Public Class frmOrder_Main_1
         Dim dtMnItm As New DataTable
         Dim dtSubCat As DataTable = Nothing
         If bt._bStoItm Then
-            mdSqlComm.mdSQLFillData(" Select * from VStoItmAccOrder where stoitmActive=1 and stoitmCanSell=1 and ktnOpen=1 and stoitmHide=0 and stoitmCatid=" & bt._nID & " Order by stoitmIndex ", dtMnItm, False, Nothing)
+            mdSQLFillParam(" Select * from VStoItmAccOrder where stoitmActive=1 and stoitmCanSell=1 and ktnOpen=1 and stoitmHide=0 and stoitmCatid=@id Order by stoitmIndex ", dtMnItm, "@id", bt._nID)
         Else
             Dim ds As New DataSet
-            mdSqlComm.mdSQLFillData(" Select * from VMapCatItmOrder where mncatid=" & bt._nID & " and mnitmActive<>0 and mnitmHide=0 Order by mnitmSortOrder" _
-                & " Select * from VMnCatOrder where mncatParentid=" & bt._nID & " and mncatActive<>0 Order by mncatIndex", ds, False, Nothing)
+            mdSQLFillParam(" Select * from VMapCatItmOrder where mncatid=@id and mnitmActive<>0 and mnitmHide=0 Order by mnitmSortOrder" _
+                & " Select * from VMnCatOrder where mncatParentid=@id and mncatActive<>0 Order by mncatIndex", ds, "@id", bt._nID)
             If ds.Tables.Count > 1 Then
                 dtMnItm = ds.Tables(0)
                 dtSubCat = ds.Tables(1)
