@@ -69,6 +69,23 @@ Public Class BackOfficeCustomerTests
         Assert.Equal("alice@shop.example", Grid(f).Select("cstid=2")(0)("cstEmail"))
     End Sub
 
+    ' A customer added from the customer list keeps a quote in the name and card number as typed.
+    <Fact>
+    Public Sub CustomerWithAQuoteInTheNameIsStoredAsTyped()
+        Dim f = Mdi(Of frmCustList)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of TextBox)(w, "txtName").Text = "O'BRIEN"
+                           Ctl(Of TextBox)(w, "txtCardNum").Text = "C-O'1"
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btAdd")
+        End Using
+        Assert.Equal("O'BRIEN", V("SELECT cstName FROM TCst WHERE cstCardNum=N'C-O''1'"))
+        Assert.Equal("O'BRIEN", Grid(f).Rows(0)("cstName"))
+    End Sub
+
     ' A customer's password is reset when typed twice the same.
     <Fact>
     Public Sub CustomerPasswordIsReset()
