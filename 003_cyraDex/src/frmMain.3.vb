@@ -639,6 +639,11 @@ Partial Public Class frmMain
         If (frmDlg.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel) Then Exit Sub
     End Sub
 
+    Private Sub PatchDocumentPrefixToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PatchDocumentPrefixToolStripMenuItem.Click
+        Dim frmDlg As New dlgPatchDocPrefix
+        frmDlg.ShowDialog(Me)
+    End Sub
+
     Private Sub SalesClosingReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalesClosingReportToolStripMenuItem.Click
         If clsPkgCtrl.ChkPkg(Me, mdConst.enumSubPkg.RptCashingCashier, True) = False Then Exit Sub
 

@@ -9,6 +9,7 @@ Partial Class frmMain
     Friend WithEvents MnMainStockDepositBalanceReport As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MnMainStockDepositTransactionReport As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PatchTransactionGSTCodeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PatchDocumentPrefixToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SalesClosingReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MnMainDiscountSetting As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DiscountSetupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -213,6 +213,7 @@ Partial Class frmMain
         Me.DeleteLogToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReindexDatabaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PatchTransactionGSTCodeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PatchDocumentPrefixToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RecalculateMovingAverageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MnMainLastClosingCash = New System.Windows.Forms.ToolStripMenuItem()
         Me.SendLogFileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -1430,7 +1431,7 @@ Partial Class frmMain
         '
         'MnMainTools
         '
-        Me.MnMainTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MnMainToolsBackup, Me.ScheduleBackupToolStripMenuItem, Me.MnMainLanguage, Me.MnMainToolsManageDB, Me.UpdateVersionToolStripMenuItem, Me.ProgramControlToolStripMenuItem, Me.ReportMaintainanceToolStripMenuItem, Me.DatabaseMaintananceToolStripMenuItem, Me.DeleteLogToolStripMenuItem, Me.ReindexDatabaseToolStripMenuItem, Me.PatchTransactionGSTCodeToolStripMenuItem, Me.RecalculateMovingAverageToolStripMenuItem, Me.MnMainLastClosingCash, Me.SendLogFileToolStripMenuItem, Me.ExportMenuStockItemToolStripMenuItem})
+        Me.MnMainTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MnMainToolsBackup, Me.ScheduleBackupToolStripMenuItem, Me.MnMainLanguage, Me.MnMainToolsManageDB, Me.UpdateVersionToolStripMenuItem, Me.ProgramControlToolStripMenuItem, Me.ReportMaintainanceToolStripMenuItem, Me.DatabaseMaintananceToolStripMenuItem, Me.DeleteLogToolStripMenuItem, Me.ReindexDatabaseToolStripMenuItem, Me.PatchTransactionGSTCodeToolStripMenuItem, Me.PatchDocumentPrefixToolStripMenuItem, Me.RecalculateMovingAverageToolStripMenuItem, Me.MnMainLastClosingCash, Me.SendLogFileToolStripMenuItem, Me.ExportMenuStockItemToolStripMenuItem})
         Me.MnMainTools.Name = "MnMainTools"
         Me.MnMainTools.Size = New System.Drawing.Size(47, 20)
         Me.MnMainTools.Text = "Tools"
@@ -1514,6 +1515,12 @@ Partial Class frmMain
         Me.PatchTransactionGSTCodeToolStripMenuItem.Name = "PatchTransactionGSTCodeToolStripMenuItem"
         Me.PatchTransactionGSTCodeToolStripMenuItem.Size = New System.Drawing.Size(225, 22)
         Me.PatchTransactionGSTCodeToolStripMenuItem.Text = "Patch Transaction GST Code"
+        '
+        'PatchDocumentPrefixToolStripMenuItem
+        '
+        Me.PatchDocumentPrefixToolStripMenuItem.Name = "PatchDocumentPrefixToolStripMenuItem"
+        Me.PatchDocumentPrefixToolStripMenuItem.Size = New System.Drawing.Size(225, 22)
+        Me.PatchDocumentPrefixToolStripMenuItem.Text = "Patch Document Prefix"
         '
         'RecalculateMovingAverageToolStripMenuItem
         '

@@ -206,6 +206,20 @@ Public Class BackOfficeToolsTests
         Assert.Single(IO.Directory.GetFiles(szDir, "mPos_*.rbak").Except(aszBefore))
     End Sub
 
+    ' Patch Document Prefix gives the branch stock issues and the issue prefix the new prefix typed.
+    <Fact>
+    Public Sub PatchDocumentPrefixRenamesTheIssues()
+        Exec("UPDATE TDocPrefix SET docPrefix=N'BI' WHERE docid=12 AND bchid=0 " &
+             "INSERT INTO TStoIssHdr(stoisshdrid,bchid,stoisshdrRefDocNo) VALUES(71,0,'BI000071')")
+        Dim lstMsg = Dialog(Of dlgPatchDocPrefix)("PatchDocumentPrefixToolStripMenuItem", Sub(d)
+                                                                                              Assert.Equal("BI", Ctl(Of DevExpress.XtraEditors.TextEdit)(d, "txtOldIssue").Text)
+                                                                                              Ctl(Of DevExpress.XtraEditors.TextEdit)(d, "txtNewIssue").Text = "TRF"
+                                                                                              Click(d, "OK_Button")
+                                                                                          End Sub)
+        Assert.Equal("TRF000071", V("SELECT stoisshdrRefDocNo FROM TStoIssHdr WHERE stoisshdrid=71"))
+        Assert.Equal("TRF", V("SELECT docPrefix FROM TDocPrefix WHERE docid=12 AND bchid=0"))
+    End Sub
+
     ' Branch Check Data writes this branch's rows of the tables to sync (TSyncCtrl) to the HQ database
     ' and deletes there those gone here; Sync Member Only does so for the customer tables alone.
     <Theory>
