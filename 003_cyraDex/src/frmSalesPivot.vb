@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 ''' Multidimensional Sales Analysis: the sales amount of a period (VTrnDtl, voided sales left out)
 ''' summed by two chosen dimensions, one down the rows (department, category, item or cashier) and
 ''' one across the columns (day, month or year), with a total per row. Export writes the table to a
-''' CSV file.
+''' file in the format picked in the export options (dlvDevExPivotExport).
 ''' </summary>
 Public Class frmSalesPivot
 
@@ -72,12 +72,26 @@ Public Class frmSalesPivot
 
     Private Sub btExport_Click(sender As Object, e As EventArgs) Handles btExport.Click
         If _dtList.Rows.Count = 0 Then Exit Sub
+        Dim dlgOpt As New dlvDevExPivotExport
+        If dlgOpt.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        Dim szFmt As String = dlgOpt.cbExport.Text
         Dim lSave As New SaveFileDialog
-        lSave.DefaultExt = "*.csv"
-        lSave.Filter = "CSV File|*.csv"
-        If lSave.ShowDialog(Me) <> System.Windows.Forms.DialogResult.Cancel Then
-            gcList.ExportToCsv(lSave.FileName)
-        End If
+        Select Case szFmt
+            Case "CSV" : lSave.DefaultExt = "*.csv" : lSave.Filter = "CSV File|*.csv"
+            Case "PDF" : lSave.DefaultExt = "*.PDF" : lSave.Filter = "PDF File|*.PDF"
+            Case "Text" : lSave.DefaultExt = "*.TXT" : lSave.Filter = "TXT File|*.TXT"
+            Case "XLS" : lSave.DefaultExt = "*.XLS" : lSave.Filter = "XLS File|*.XLS"
+            Case "XLSX" : lSave.DefaultExt = "*.XLSX" : lSave.Filter = "XLSX File|*.XLSX"
+            Case Else : Exit Sub
+        End Select
+        If lSave.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
+        Select Case szFmt
+            Case "CSV" : gcList.ExportToCsv(lSave.FileName)
+            Case "PDF" : gcList.ExportToPdf(lSave.FileName)
+            Case "Text" : gcList.ExportToText(lSave.FileName)
+            Case "XLS" : gcList.ExportToXls(lSave.FileName)
+            Case "XLSX" : gcList.ExportToXlsx(lSave.FileName)
+        End Select
     End Sub
 
 End Class

@@ -374,6 +374,25 @@ Public Class BackOfficeSalesTests
         Assert.Contains(szValue, SearchList(szForm, szSet).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
     End Sub
 
+    ' Multidimensional Sales exports the table in the format picked in its export options.
+    <Fact>
+    Public Sub MultidimensionalSalesExportsInTheFormatPicked()
+        Dim f = Mdi(Of frmSalesPivot)()
+        Click(f, "btSch")
+        Dim szTxt = TempFile(".txt")
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           If IsFileDialog(w) Then Return AnswerFile(w, szTxt)
+                           If Not TypeOf w Is dlvDevExPivotExport Then Return DialogResult.Cancel
+                           Ctl(Of Object)(w, "cbExport").Text = "Text"
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btExport")
+        End Using
+        Assert.Matches("(?m)^KITCHEN\t", File.ReadAllText(szTxt))
+    End Sub
+
     ' A customer invoice (SST on) takes each item's tax line by line and totals it; its stock leaves.
     <Fact>
     Public Sub SalesInvoiceSavesLinesTaxAndStock()
