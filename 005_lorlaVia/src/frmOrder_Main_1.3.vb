@@ -121,6 +121,8 @@ Partial Public Class frmOrder_Main_1
             Dim dtOdrDtl = _dtOdrDtl
             If mnitmid > 0 Then
                 If _dtMnCmb IsNot Nothing Then dtOdrDtl = _dtMnCmbOdrDtl
+                ' A set meal (an item with set rows in TMnCmb) is ordered with its choices (frmOrder_Combo).
+                If szCmbGp = "" AndAlso Not bFromEOrder AndAlso mdUtil.mdVal(mdSQLScalarParam("SELECT COUNT(*) FROM TMnCmb WHERE mncmbParentid=@id", "@id", mnitmid)) > 0 Then Return MnCmbSel(mnitmid, catid)
                 Dim nLastIntRow As Integer = -1
                 Dim decMaxPrice As Decimal = 0
 

@@ -304,6 +304,45 @@ Partial Public Class frmOrder_Main_1
         End If
     End Sub
 
+    ''' <summary>
+    ''' A set meal: its choices are picked in frmOrder_Combo, then the set goes on the order as its
+    ''' parent line and a line for each choice (its free units at no price), all of one set group.
+    ''' </summary>
+    Private Function MnCmbSel(ByVal mnitmid As Integer, ByVal catid As Integer) As DataRow
+        Dim f As New frmOrder_Combo
+        f._nMnItmID = mnitmid
+        f._bTakeAway = CStr(_dtOdrHdr.Rows(0)("TableNo")).StartsWith("TA")
+        If f.ShowDialog(Me) <> DialogResult.OK Then Return Nothing
+        Dim nGp As Integer = 1
+        For Each dr As DataRow In _dtOdrDtl.Rows
+            If dr.RowState <> DataRowState.Deleted Then nGp = Math.Max(nGp, CInt(mdUtil.mdVal(dr("odrdtlCmbGp"))) + 1)
+        Next
+        Dim drSet As DataRow = MnItmSel(mnitmid, 0, catid, "", False, 1D, 0D, "", "", CStr(nGp), CStr(CInt(enumTrnDtlLineType.LineCmbParent)))
+        If drSet Is Nothing Then Return Nothing
+        drSet("odrdtlCmbParent") = True
+        For Each cItm As clsBtCmbGrp In f._lstCmbGrp.SelectMany(Function(g) g._cBtItm).Where(Function(x) x._decQty > 0)
+            Dim dr As DataRow = _dtOdrDtl.NewRow
+            dr.ItemArray = drSet.ItemArray
+            dr("mnitmid") = cItm._nID
+            dr("ktnid") = CInt(mdUtil.mdVal(mdSQLScalarParam("SELECT ktnid FROM TMnItem WHERE mnitmid=@id", "@id", cItm._nID)))
+            dr("odrdtlDesp1") = cItm._szDesp1
+            dr("odrdtlDesp2") = cItm._szDesp2
+            dr("odrdtlDesp3") = cItm._szDesp3
+            dr("odrdtlDisp") = GenDisp(cItm._szDesp1, cItm._szDesp2, cItm._szDesp3)
+            dr("odrdtlQty") = cItm._decQty
+            dr("odrdtlPrice") = (cItm._decQty - cItm._decFreeItem) * cItm._decPrice / cItm._decQty
+            dr("odrdtlPropAddAmt") = cItm._decPropAmt
+            dr("odrdtlTakeAway") = cItm._bTakeAway
+            dr("TakeAway") = If(cItm._bTakeAway, "P", "")
+            dr("odrdtlKtnEnd") = cItm._bNoSend
+            dr("odrdtlLineType") = enumTrnDtlLineType.LineCmbChild
+            dr("odrdtlCmbParent") = False
+            _dtOdrDtl.Rows.Add(dr)
+        Next
+        LVRefresh()
+        Return drSet
+    End Function
+
     Private Function GenDisp(ByVal sz1 As String, ByVal sz2 As String, ByVal sz3 As String) As String
         Return clsMain.GenDisp(sz1, sz2, sz3)
     End Function

@@ -292,6 +292,35 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub SetMealOrderedWithTheDrinkPickedForIt()
+        ' a lunch set (15.00) whose set rows offer one drink
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES" &
+             "(3,0,1,1,N'LUNCH SET',1,0,0,0,3,0,0,0)")
+        Exec("UPDATE TMnItem SET mnitmForeColor=0, mnitmBackColor=0 WHERE mnitmid=2")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,3)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,3,1,1,15.00,0,0,0,1)")
+        Exec("INSERT INTO TMnCmb(mncmbid,bchid,mncmbParentid,mncmbChildid,mncmbChildGrp,mncmbChildIndex,mncmbName,mncmbDesp,mncmbMinSel,mncmbMaxSel,mncmbFreeQty,mncmbMaxPerItem,mncmbTN,mncmbFS,mncmbType,mncmbSyncFlag) VALUES" &
+             "(1,0,3,2,N'1',1,N'DRINK',N'',1,1,0,0,N'',N'',0,0)")
+        Dim f = OpenScreen()
+        OpenTable(f, "12")
+        Tap(f, "FOOD")
+        Tap(f, "LUNCH SET", OnWindow(Of frmOrder_Combo)(Sub(d)
+                                                            Descendants(d).OfType(Of ctrlCmbItem).First(Function(c) c.lbDesp1.Text = "ICED TEA").btQtyAdd.PerformClick()
+                                                            d.btOK.PerformClick()
+                                                        End Sub))
+        ' 15.00 and the drink at 3.00
+        Assert.Equal(18D, f._decRoundAmount)
+        Run(Sub() f.btSendToKtn.PerformClick())
+        Dim dt = Lines("12")
+        Assert.Equal(2, dt.Rows.Count)
+        Dim drSet = dt.Select("odrdtlDesp1='LUNCH SET'").Single(), drDrink = dt.Select("odrdtlDesp1='ICED TEA'").Single()
+        Assert.Equal(CInt(enumTrnDtlLineType.LineCmbParent), CInt(drSet("odrdtlLineType")))
+        Assert.True(CBool(drSet("odrdtlCmbParent")))
+        Assert.Equal(CInt(enumTrnDtlLineType.LineCmbChild), CInt(drDrink("odrdtlLineType")))
+        Assert.Equal(CInt(drSet("odrdtlCmbGp")), CInt(drDrink("odrdtlCmbGp")))
+    End Sub
+
+    <Fact>
     Public Sub TableBillPaidInCashIsSavedWithChangeStockAndReceipt()
         Dim f = OpenScreen()
         OpenTable(f, "7")
