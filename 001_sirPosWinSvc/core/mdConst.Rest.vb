@@ -909,8 +909,8 @@ Partial Public Module mdConst
 
     Public Enum enumEOrder_Setting As Long
         ScanAndOrderSentToKtn = 1L
-        ScanAndOrderPrintRcpWhenFullPayment = 2L
-        SentToKtnWhenTableExists = 8L
+        ScanAndOrderPrintRcpWhenFullPayment = &H20L
+        SentToKtnWhenTableExists = &H10L
     End Enum
     Public Enum enumEOrder_SchdType
         Non = 0

@@ -273,9 +273,20 @@ Partial Public Class frmOrder_Main_1
         End If
     End Sub
 
-    ''' <summary>The e-orders waiting: the table map's e-order list, whose pick is opened as its table.</summary>
+    ''' <summary>
+    ''' The e-orders waiting: those placed at the e-order service (scan and order) are taken into their
+    ''' tables' orders first (clsEOrder), then the table map's e-order list, whose pick is opened as its table.
+    ''' </summary>
     Public Sub DoEOrderList()
         If Not LeaveOrder() Then Exit Sub
+        Try
+            Dim dsList As DataSet = clsApiSvc.GetOrderList(0, 0, 0, enumEOrder_TranHdrSchType.Non, enumEOrder_SchdType.ScanAndOrder)
+            For Each dr As DataRow In dsList.Tables("ListOfTrnHdr").Rows
+                Call New clsEOrder().DoSendOrder(clsApiSvc.GetOrderList(CLng(dr("lf")), 0, 0, enumEOrder_TranHdrSchType.Non), glEorderSetting, "")
+            Next
+        Catch ex As Exception
+            clsCommon.LogException("frmOrder_Main_1.DoEOrderList.Error : ", ex, "")
+        End Try
         Dim dlg As New frmOrder_TableCreate
         dlg._bCreate = False
         dlg._TableSelType = frmOrder_TableCreate.enumTableSelType.TypeOpenTble

@@ -878,6 +878,30 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub EOrderPlacedAtTableT2IsTakenIntoItsOrder()
+        Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T2')")
+        Using oSvc As New ServicesFixture
+            oSvc.Start(_oSql)
+            Try
+                ' a customer at table T2 orders two iced teas on the e-order page (scan and order)
+                clsApiSvc.GetJsonResponse(mdGetEOrderURL() & "/api/Order/PlaceOrder", Newtonsoft.Json.Linq.JObject.Parse(
+                    "{'av':'5000','f':40000,'kp':'EO-T2','ListOfTrnHdr':[{'mw':1,'lz':'T2','oj':0,'lh':0,'ot':2,'m':0,'ez':'ALI','ly':'','y':'0123','en':'','dy':'','oa':'W7','rs':0,'rq':6,'lg':6}]," &
+                    "'ListOfTrnDtl':[{'lu':2,'lv':0,'ss':0,'sr':0,'lm':'','kz':'','ll':'ICED TEA','lo':2,'lq':0,'lr':0,'ls':0,'lp':3,'lt':6,'oe':0,'oh':0,'ow':'','od':0,'og':0}]}"))
+                Dim f = OpenScreen()
+                Run(Sub() f.btMore.PerformClick())
+                Popup("btEOderList", Table("#T2"))
+                Assert.Equal("#T2", f.lbTableNo.Text)
+                Dim dr As DataRow = Lines("#T2").Rows.Cast(Of DataRow).Single()
+                Assert.Equal("ICED TEA 2", dr("odrdtlDesp1") & " " & CDbl(dr("odrdtlQty")))
+                Assert.Equal("ALI", V("SELECT odrhdrEodrName FROM TOdrHdr WHERE odrhdrOrderNo=N'#T2'"))
+            Finally
+                Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0")
+                gszEOderMchtCode = ""
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MemberPointsPayTheBillOnceTheMemberApprovesOnThePhone()
         ' the company's members redeem points through the member app's pay service (a point pays 0.01)
         Exec("UPDATE TCompany SET cmpMchtId=N'arena' UPDATE TSyncCommon SET comMoney=0.01 WHERE comid=6")
