@@ -60,10 +60,14 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' The tables of the table plan: number, group, place and size (TTblPos).
+    ''' The table plan in design mode (frmOrder_TableCreate): tables put on the plan, numbered, dragged,
+    ''' templates kept, and the plan saved to TTblPos on Exit.
     ''' </summary>
     Private Sub CreateTableToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CreateTableToolStripMenuItem.Click
-        ShowSetupList(dlgSetupList.enumDialogType.TypeTable, "Create Table")
+        Dim frm As New frmOrder_TableCreate
+        frm._bCreate = True
+        clsShare.MaximizedWindow(frm)
+        frm.ShowDialog(Me)
     End Sub
 
     Private Sub TimeScheduleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TimeScheduleToolStripMenuItem.Click

@@ -118,7 +118,7 @@ Public Class BackOfficeMenuTests
         Dim items As New Dictionary(Of String, Type) From {
             {"MnMainAdministrationCompanyInformation", GetType(dlgCompInfo)}, {"MnMainUserAccounts", GetType(frmUserList)},
             {"MnMainUnitSetup", GetType(dlgSetupList)}, {"MnMainKitchenSetup", GetType(dlgSetupList)}, {"PaymentTypeListToolStripMenuItem", GetType(dlgPymTypeList)},
-            {"MnMainAdvanceSetting", GetType(dlgAdvSetting)}, {"DebtorToolStripMenuItem", GetType(frmDebtorList)}, {"CreateTableToolStripMenuItem", GetType(dlgSetupList)},
+            {"MnMainAdvanceSetting", GetType(dlgAdvSetting)}, {"DebtorToolStripMenuItem", GetType(frmDebtorList)}, {"CreateTableToolStripMenuItem", GetType(frmOrder_TableCreate)},
             {"TimeScheduleToolStripMenuItem", GetType(frmTmtSchd)}, {"SalesPersonToolStripMenuItem", GetType(dlgSalesPerson)}, {"MnMainSalesReport", GetType(frmSalesReport)},
             {"mnMainMultidimensionalSales", GetType(frmSalesPivot)}, {"mnMainEODReport", GetType(dlgRptChrBackSel)}, {"MnMainOrderTransaction", GetType(frmOrderTransList)},
             {"MnMainMenuItems", GetType(frmMnItmComList)}, {"MnMainMenuCategories", GetType(dlgSetupList)}, {"MnMainItemProperties", GetType(dlgMapList)},
@@ -303,25 +303,33 @@ Public Class BackOfficeMenuTests
     End Sub
 
     <Fact>
-    Public Sub CreateTableAddsATableOfTheGroup()
-        Query("DELETE FROM TTblGrp WHERE tblgrpid=5; INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(5,0,1,N'Hall'); SELECT 1")
+    Public Sub CreateTableLaysATableOfTheGroupOutOnThePlan()
+        Query("DELETE FROM TTblGrp WHERE tblgrpid=5; INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(5,0,1,N'Hall'); DELETE FROM TTblPos; SELECT 1")
         Dim f As frmMain = Login("8888")
         Click(f.CreateTableToolStripMenuItem, Function(dlg)
-                                                  If TypeOf dlg Is dlgSetupList Then
-                                                      CType(dlg, dlgSetupList).btAdd.PerformClick()
-                                                      CType(dlg, dlgSetupList).OK_Button.PerformClick()
+                                                  If TypeOf dlg Is frmOrder_TableCreate Then
+                                                      ' the plan's right-click menu at (300, 200): a round table put there, then its number and size
+                                                      Dim d As frmOrder_TableCreate = CType(dlg, frmOrder_TableCreate)
+                                                      For Each item As ToolStripMenuItem In {d.NewRoundTableToolStripMenuItem, d.TableNumberToolStripMenuItem}
+                                                          Cursor.Position = New Point(d.Left + 300, 200)
+                                                          d.cmMain.Show(d, New Point(300, 200))
+                                                          item.PerformClick()
+                                                          d.cmMain.Close()
+                                                      Next
+                                                      d.btExit.PerformClick()
                                                   ElseIf TypeOf dlg Is dlgOrder_CreateTableNumber Then
                                                       Dim dn As dlgOrder_CreateTableNumber = CType(dlg, dlgOrder_CreateTableNumber)
                                                       dn.txtTableNum.Text = "T7"
                                                       dn.txtLenX.Text = "60"
                                                       dn.txtLenY.Text = "40"
+                                                      dn.cbTblGrp.SelectedValue = 5
                                                       dn.OK_Button.PerformClick()
                                                   Else
                                                       Return False
                                                   End If
                                                   Return True
                                               End Function)
-        Assert.Equal("T7 5 60 40", CStr(Scalar("SELECT tblposNum + ' ' + CAST(tblgrpid AS nvarchar(9)) + ' ' + tblposidW + ' ' + tblposidH FROM TTblPos WHERE bchid=0")))
+        Assert.Equal("T7 5 60 40 3", CStr(Scalar("SELECT tblposNum + ' ' + CAST(tblgrpid AS nvarchar(9)) + ' ' + tblposidW + ' ' + tblposidH + ' ' + CAST(tblposidType AS nvarchar(9)) FROM TTblPos WHERE bchid=0")))
     End Sub
 
     ''' <summary>Runs a click inside an open screen, act dealing with the modal windows it opens.</summary>

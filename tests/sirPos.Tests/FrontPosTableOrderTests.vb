@@ -107,7 +107,7 @@ Public Class FrontPosTableOrderTests
     Private Shared Function Table(ByVal szTable As String, Optional ByVal bOnce As Boolean = False) As Func(Of Form, DialogResult?)
         Dim bDone As Boolean = False
         Return Function(d)
-                   Dim dTbl = TryCast(d, frmOrder_TableCreate)
+                   Dim dTbl = TryCast(d, cyraDex.frmOrder_TableCreate)
                    If dTbl Is Nothing OrElse (bOnce AndAlso bDone) Then Return Nothing
                    bDone = True
                    dTbl._szTableNum = szTable
@@ -455,7 +455,7 @@ Public Class FrontPosTableOrderTests
         Dim n11 As Integer = CInt(V("SELECT odrhdrid FROM TOdrHdr WHERE odrhdrOrderNo=N'11' AND ISNULL(odrhdrFinish,0)=0"))
         Dim lstBefore = Printouts()
         Run(Sub() f.btBill.PerformClick())
-        Popup("btMultiTableBill", OnWindow(Of frmOrder_TableCreate)(Sub(d) d._lstSelhdrid = New List(Of Integer)({n11})))
+        Popup("btMultiTableBill", OnWindow(Of cyraDex.frmOrder_TableCreate)(Sub(d) d._lstSelhdrid = New List(Of Integer)({n11})))
         Assert.Contains("ICED TEA", Printed(lstBefore, "ICED TEA"))
         Run(Sub() f.btCash.PerformClick(), Pay("20"))
         Dim dtHdr = Sales("11")
