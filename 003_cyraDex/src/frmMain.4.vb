@@ -520,6 +520,11 @@ Partial Public Class frmMain
         mdUtil.mdWait(False)
     End Sub
 
+    Private Sub PriceListToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PriceListToolStripMenuItem.Click
+        If mdTools.mdActiveExistForm("Pricing List") = True Then Exit Sub
+        mdUtil.mdMdiShow(New frmPriceList)
+    End Sub
+
     Private Sub ScheduleBackupToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ScheduleBackupToolStripMenuItem.Click
         Dim dlg As New dlgScheduleBackup
         dlg.ShowDialog(Me)

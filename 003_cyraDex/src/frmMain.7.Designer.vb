@@ -14,6 +14,7 @@ Partial Class frmMain
     Friend WithEvents EditItemsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ItemNameToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ItemPriceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PriceListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ScheduleBackupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MnMainMember As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MnMainMemberPoint As System.Windows.Forms.ToolStripMenuItem

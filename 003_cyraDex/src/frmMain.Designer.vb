@@ -73,6 +73,7 @@ Partial Class frmMain
         Me.EditItemsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ItemNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ItemPriceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PriceListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
         Me.MnMainMenuCategories = New System.Windows.Forms.ToolStripMenuItem()
         Me.MnMainItemProperties = New System.Windows.Forms.ToolStripMenuItem()
@@ -656,7 +657,7 @@ Partial Class frmMain
         '
         'EditItemsToolStripMenuItem
         '
-        Me.EditItemsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemNameToolStripMenuItem, Me.ItemPriceToolStripMenuItem})
+        Me.EditItemsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemNameToolStripMenuItem, Me.ItemPriceToolStripMenuItem, Me.PriceListToolStripMenuItem})
         Me.EditItemsToolStripMenuItem.Name = "EditItemsToolStripMenuItem"
         Me.EditItemsToolStripMenuItem.Size = New System.Drawing.Size(185, 22)
         Me.EditItemsToolStripMenuItem.Text = "Edit Items"
@@ -672,6 +673,12 @@ Partial Class frmMain
         Me.ItemPriceToolStripMenuItem.Name = "ItemPriceToolStripMenuItem"
         Me.ItemPriceToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
         Me.ItemPriceToolStripMenuItem.Text = "Item Price"
+        '
+        'PriceListToolStripMenuItem
+        '
+        Me.PriceListToolStripMenuItem.Name = "PriceListToolStripMenuItem"
+        Me.PriceListToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
+        Me.PriceListToolStripMenuItem.Text = "Price List"
         '
         'ToolStripSeparator4
         '

@@ -220,6 +220,17 @@ Public Class BackOfficeToolsTests
         Assert.Equal("TRF", V("SELECT docPrefix FROM TDocPrefix WHERE docid=12 AND bchid=0"))
     End Sub
 
+    ' Edit Items > Price List keeps the price typed in a row of a menu item's price at once.
+    <Fact>
+    Public Sub PriceListKeepsThePriceTyped()
+        Exec("INSERT INTO TMnPrice(mnPriceid,bchid,ktnid,mnPriceName,mnPriceIndex) VALUES(7,0,1,N'BIG',1) " &
+             "INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,1,1,1,6,0,0,7)")
+        Dim f = Menu(Of frmPriceList)("PriceListToolStripMenuItem")
+        Dim dg = Ctl(Of DataGridView)(f, "dgLV")
+        TypeCell(dg, dg.Rows.Cast(Of DataGridViewRow).First(Function(r) mdUtil.mdStr(r.Cells("mnPriceName").Value) = "BIG").Index, "mapItmPricePrice", "7.5")
+        Assert.Equal(7.5D, CDec(V("SELECT mapItmPricePrice FROM TMapItmPrice WHERE mnitmid=1 AND mnPriceid=7")))
+    End Sub
+
     ' Branch Check Data writes this branch's rows of the tables to sync (TSyncCtrl) to the HQ database
     ' and deletes there those gone here; Sync Member Only does so for the customer tables alone.
     <Theory>
