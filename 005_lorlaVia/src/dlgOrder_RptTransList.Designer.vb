@@ -26,6 +26,8 @@ Partial Class dlgOrder_RptTransList
         Me.dgHdr = New System.Windows.Forms.DataGridView()
         Me.dgDtl = New System.Windows.Forms.DataGridView()
         Me.btReprint = New System.Windows.Forms.Button()
+        Me.btVoid = New System.Windows.Forms.Button()
+        Me.btPymEdit = New System.Windows.Forms.Button()
         Me.btExit = New System.Windows.Forms.Button()
         CType(Me.dgHdr, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dgDtl, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -107,6 +109,32 @@ Partial Class dlgOrder_RptTransList
         Me.btReprint.UseVisualStyleBackColor = False
         Me.btReprint.Name = "btReprint"
         '
+        'btVoid
+        '
+        Me.btVoid.BackColor = System.Drawing.Color.SlateBlue
+        Me.btVoid.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btVoid.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Bold)
+        Me.btVoid.ForeColor = System.Drawing.Color.White
+        Me.btVoid.Location = New System.Drawing.Point(232, 528)
+        Me.btVoid.Size = New System.Drawing.Size(105, 55)
+        Me.btVoid.TabIndex = 5
+        Me.btVoid.Text = "Void"
+        Me.btVoid.UseVisualStyleBackColor = False
+        Me.btVoid.Name = "btVoid"
+        '
+        'btPymEdit
+        '
+        Me.btPymEdit.BackColor = System.Drawing.Color.SlateBlue
+        Me.btPymEdit.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btPymEdit.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Bold)
+        Me.btPymEdit.ForeColor = System.Drawing.Color.White
+        Me.btPymEdit.Location = New System.Drawing.Point(348, 528)
+        Me.btPymEdit.Size = New System.Drawing.Size(105, 55)
+        Me.btPymEdit.TabIndex = 6
+        Me.btPymEdit.Text = "Payment"
+        Me.btPymEdit.UseVisualStyleBackColor = False
+        Me.btPymEdit.Name = "btPymEdit"
+        '
         'btExit
         '
         Me.btExit.BackColor = System.Drawing.Color.Red
@@ -133,6 +161,8 @@ Partial Class dlgOrder_RptTransList
         Me.Controls.Add(Me.dgHdr)
         Me.Controls.Add(Me.dgDtl)
         Me.Controls.Add(Me.btReprint)
+        Me.Controls.Add(Me.btVoid)
+        Me.Controls.Add(Me.btPymEdit)
         Me.Controls.Add(Me.btExit)
         Me.DoubleBuffered = True
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -155,5 +185,7 @@ Partial Class dlgOrder_RptTransList
     Friend WithEvents dgHdr As System.Windows.Forms.DataGridView
     Friend WithEvents dgDtl As System.Windows.Forms.DataGridView
     Friend WithEvents btReprint As System.Windows.Forms.Button
+    Friend WithEvents btVoid As System.Windows.Forms.Button
+    Friend WithEvents btPymEdit As System.Windows.Forms.Button
     Friend WithEvents btExit As System.Windows.Forms.Button
 End Class

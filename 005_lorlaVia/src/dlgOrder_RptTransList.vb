@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The transactions of a day (today first) with their lines and the day's total; a selected
-''' receipt can be printed again. Void receipts are listed with their void date and left out of
-''' the total.
+''' receipt can be printed again, voided (dlgVoidInfo) or its payment type changed (dlgOrder_PymEdit).
+''' Void receipts are listed with their void date and left out of the total.
 ''' </summary>
 Public Class dlgOrder_RptTransList
     Private _dtHdr As New DataTable
@@ -13,6 +13,7 @@ Public Class dlgOrder_RptTransList
         mdTools.mdChgCulture(Me, GetType(dlgOrder_RptTransList))
         mdUtil.mdEventLogging(Me, True)
         dtpDate.Value = mdConst.mdGetTime().Date
+        btPymEdit.Enabled = (glUsrLevel2 And enumUsrLevel2.LevelCanChangeTransactionPaymentType) <> 0
         _bInit = True
         LoadList()
     End Sub
@@ -83,6 +84,34 @@ Public Class dlgOrder_RptTransList
         If dgHdr.SelectedRows.Count = 0 Then Exit Sub
         Dim lst As New List(Of Integer)({CInt(dgHdr.SelectedRows(0).Cells("trnhdrid").Value)})
         clsPrintShare.RcpPrint(Me, lst, enumReceiptPaperType.UseDefault, 0, True, enumSendPostchatType.PostchatAndPrint)
+    End Sub
+
+    ''' <summary>
+    ''' Voids the selected receipt with the reason picked in dlgVoidInfo: the receipt keeps its void
+    ''' date, reason and user, and its stock comes back as the receipt's void movements.
+    ''' </summary>
+    Private Sub btVoid_Click(sender As Object, e As EventArgs) Handles btVoid.Click
+        If dgHdr.SelectedRows.Count = 0 OrElse dgHdr.SelectedRows(0).Cells("trnhdrVoidDate").Value IsNot DBNull.Value Then Exit Sub
+        Dim dlg As New dlgVoidInfo
+        dlg._nTrnHdrId = CInt(dgHdr.SelectedRows(0).Cells("trnhdrid").Value)
+        If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        mdSQLScalarParam(" BEGIN TRANSACTION UPDATE TTrnHdr SET trnhdrVoidDate=GETDATE(), trnhdrVoidReasonStr=@reason, trnhdrVoidUserName=@user WHERE trnhdrid=@id " &
+                         " INSERT INTO TStoTrans(StoTransid, bchid, ktnid, mnitmid, stoitmid, trndtlid, trnhdrid, StoTransCost, StoTransCreateDate, StoTransQty, StoTransType, StoTransUserDocid, stotransSyncFlag) " &
+                         " SELECT (SELECT ISNULL(MAX(StoTransid),0) FROM TStoTrans) + ROW_NUMBER() OVER (ORDER BY StoTransid), bchid, ktnid, mnitmid, stoitmid, trndtlid, trnhdrid, StoTransCost, GETDATE(), -StoTransQty, " &
+                         " CASE StoTransType WHEN @mn THEN @voidmn ELSE @voidsto END, StoTransUserDocid, 0 FROM TStoTrans WHERE trnhdrid=@id AND StoTransType IN (@mn, @sto) " &
+                         " COMMIT TRANSACTION SELECT 1", "@reason", dlg._strRet, "@user", glUsrName, "@id", dlg._nTrnHdrId,
+                         "@mn", CInt(enumStoTransType.TransInvMn), "@sto", CInt(enumStoTransType.TransInvSto),
+                         "@voidmn", CInt(enumStoTransType.TransVoidInvMn), "@voidsto", CInt(enumStoTransType.TransVoidInvSto))
+        LoadList()
+    End Sub
+
+    ''' <summary>Changes the payment type of the selected receipt (its first payment) in dlgOrder_PymEdit.</summary>
+    Private Sub btPymEdit_Click(sender As Object, e As EventArgs) Handles btPymEdit.Click
+        If dgHdr.SelectedRows.Count = 0 Then Exit Sub
+        Dim dlg As New dlgOrder_PymEdit
+        dlg._nHdrId = CInt(dgHdr.SelectedRows(0).Cells("trnhdrid").Value)
+        dlg._nPymId = CInt(mdUtil.mdVal(mdSQLScalarParam("SELECT MIN(trnpymid) FROM TTrnPym WHERE trnhdrid=@id", "@id", dlg._nHdrId)))
+        If dlg.ShowDialog(Me) = DialogResult.OK Then LoadList()
     End Sub
 
     Private Sub btExit_Click(sender As Object, e As EventArgs) Handles btExit.Click

@@ -275,6 +275,85 @@ Public Class FrontPosCashierTests
     End Sub
 
     <Fact>
+    Public Sub ReceiptVoidedFromTheTransactionListGivesItsStockBack()
+        Exec("DELETE FROM TStoTrans; DELETE FROM TStoItmAcc WHERE stoitmid=1; INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,stoitmActive,stoitmCanSell,stoitmCanPrint,stoitmHide,stoitmCode,stoitmBarCode,stoitmPLU,stoitmName,stoitmPrice,stoitmType,stoitmCatid,stoitmSvcChg,stoitmGovTax) " &
+             "VALUES(1,0,1,1,1,0,0,N'W01',N'',N'77',N'WATER',2.00,1,0,0,0)")
+        Dim f = OpenScreen()
+        Popup(f.btFinance, "btCashOpen", Amount("100"))
+        ' a bottle of water (PLU 77) paid in cash
+        Using m As New ModalAnswerer
+            f.btTableSel.PerformClick()
+            f.btPLU.PerformClick()
+            For Each c As String In {"7", "7", "enter"}
+                f.CtlPadNum1.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(x.Controls.Cast(Of Control))).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick()
+            Next
+            m.Answer = Function(d)
+                           Dim dPay = TryCast(d, dlgOrder_CashRecv)
+                           If dPay Is Nothing Then Return If(ModalAnswerer.IsMessageBox(d), DialogResult.Yes, DialogResult.Cancel)
+                           dPay.txtPaymentAmt.Text = "2"
+                           dPay.btOK.PerformClick()
+                           Return DialogResult.OK
+                       End Function
+            f.btCash.PerformClick()
+        End Using
+        Assert.Equal(-1.0, CDbl(Q("SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=1").Rows(0)(0)))
+
+        Dim szTotal As String = ""
+        Popup(f.btRpt, "btRptTrans", Function(d)
+                                          Dim dList = TryCast(d, dlgOrder_RptTransList)
+                                          If dList IsNot Nothing Then
+                                              Using m As New ModalAnswerer
+                                                  m.Answer = Function(w)
+                                                                 Dim dVoid = TryCast(w, dlgVoidInfo)
+                                                                 If dVoid Is Nothing Then Return DialogResult.Cancel
+                                                                 dVoid.dgLV.Rows(CInt(enumVoidReason.WrongItem)).Selected = True
+                                                                 dVoid.btOK.PerformClick()
+                                                                 Return DialogResult.OK
+                                                             End Function
+                                                  dList.Controls.OfType(Of Button).First(Function(b) b.Name = "btVoid").PerformClick()
+                                              End Using
+                                              szTotal = dList.lbTotal.Text
+                                              Return DialogResult.Cancel
+                                          End If
+                                          Return Nothing
+                                      End Function)
+        Assert.Equal("0.00", szTotal)
+        Dim dr As DataRow = Q("SELECT * FROM TTrnHdr").Rows(0)
+        Assert.NotEqual(DBNull.Value, dr("trnhdrVoidDate"))
+        Assert.Equal("Wrong Item Admin", dr("trnhdrVoidReasonStr") & " " & dr("trnhdrVoidUserName"))
+        Assert.Equal(0.0, CDbl(Q("SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=1").Rows(0)(0)))
+        Assert.Equal(1, CInt(Q("SELECT COUNT(*) FROM TStoTrans WHERE StoTransType=" & CInt(enumStoTransType.TransVoidInvSto) & " AND trnhdrid=" & CInt(dr("trnhdrid"))).Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ReceiptPaymentChangedFromTheTransactionList()
+        Exec("DELETE FROM TPymType WHERE pymtypeid=2; INSERT INTO TPymType(pymtypeid,bchid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeOpenDrw,pymtypeIsSystemCtrl,pymtypeAllowMultipym,pymtypeShowCardName) VALUES(2,0,N'VISA',2,1,0,0,1,1)")
+        Dim f = OpenScreen()
+        Popup(f.btFinance, "btCashOpen", Amount("100"))
+        SellSoup(f)
+        Popup(f.btRpt, "btRptTrans", Function(d)
+                                          Dim dList = TryCast(d, dlgOrder_RptTransList)
+                                          If dList IsNot Nothing Then
+                                              Using m As New ModalAnswerer
+                                                  m.Answer = Function(w)
+                                                                 Dim dPym = TryCast(w, dlgOrder_PymEdit)
+                                                                 If dPym Is Nothing Then Return DialogResult.Cancel
+                                                                 dPym.cbNewPymType.EditValue = 2
+                                                                 dPym.txtPymRefNo.Text = "4111"
+                                                                 dPym.btOK.PerformClick()
+                                                                 Return DialogResult.OK
+                                                             End Function
+                                                  dList.Controls.OfType(Of Button).First(Function(b) b.Name = "btPymEdit").PerformClick()
+                                              End Using
+                                              Return DialogResult.Cancel
+                                          End If
+                                          Return Nothing
+                                      End Function)
+        Assert.Equal("2 4111", String.Join(" ", Q("SELECT pymtypeid, trnpymNo FROM TTrnPym").Rows(0).ItemArray))
+        Assert.Equal(2, CInt(Q("SELECT trnhdrPymType FROM TTrnHdr").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub DayReportTakesEveryShiftOfTheDay()
         Dim f = OpenScreen()
         For i As Integer = 1 To 2
