@@ -290,6 +290,9 @@ Public Class dlgDpstInfo
             mdDBUtil.mdDBInstString(strFields, strValues, "bchid", "@bchid", strWhere, True)
             mdDBUtil.mdDBInstString(strFields, strValues, "trnpymCreateDate", "GETDATE()", "|", True)
             mdSqlTSql.mdSQLTransInsert(strTSql, "TTrnPym", strFields, strValues)
+            ' The deposit is linked to its refund and marked void, as dlgAxisDeposit's refund does,
+            ' so it leaves the open deposits.
+            mdSqlTSql.mdSQLTransSet(strTSql, "TTrnHdr", "trnhdrVoidUserDocid=@docUserNameid, trnhdrVoidDate=GetDate(), trnhdrDpstRefid=@trnhdrid", "trnhdrid=" & _trnhdrid)
             clsDBExec.SQLLastIdTransaction(strTSql, False)
 
             ' The lock is released explicitly before the commit. The commit would also free it,

@@ -259,6 +259,14 @@ Public Class frmAxisDpstList
 
         ' Only the first selected row is opened.
         Dim trnhdrid = CInt(gvList.GetDataRow(gvList.GetSelectedRows(0))!trnhdrid)
+        ' A deposit taken without items (the DepositNoItem module) is shown, and refunded, in dlgDpstInfo.
+        If (gModuleType And enumModuleType.DepositSelectItem) = 0 AndAlso (gModuleType And enumModuleType.DepositNoItem) <> 0 Then
+            Dim dlgInfo As New dlgDpstInfo
+            dlgInfo._trnhdrid = trnhdrid
+            dlgInfo.ShowDialog(Me)
+            DispDetail(0)
+            Exit Sub
+        End If
 
         Dim dlg As New dlgAxisDeposit
         dlg._nTrnhdrid = trnhdrid

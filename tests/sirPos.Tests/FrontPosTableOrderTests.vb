@@ -825,6 +825,37 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub DepositWithoutItemsRefundedFromTheDepositList()
+        WithModule(enumModuleType.DepositNoItem, AddressOf DepositRefund)
+    End Sub
+
+    Private Shared Sub DepositRefund()
+        ' ALI left 50.00 for his party (a deposit receipt without items)
+        Dim s As String = " declare @d1 int, @d2 int, @d3 int " & vbCrLf
+        clsDBExec.SQLGetDocName(s, "@d1", "PARTY", False)
+        clsDBExec.SQLGetDocName(s, "@d2", "SAT NIGHT", False)
+        clsDBExec.SQLGetDocName(s, "@d3", "P9", False)
+        Exec(s & " INSERT INTO TTrnHdr(trnhdrid,bchid,cstid,trnhdrType,trnhdrRcpid,trnhdrRcpStr,trnhdrCreateDate,trnhdrDateTrans,trnhdrGrossAmt,trnhdrTotalAmt,trnhdrRoundAmt) " &
+             "VALUES(901,0,2,2,901,N'D901',GETDATE(),CAST(GETDATE() AS date),50,50,50) " &
+             "INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,trndtlIndex,trndtlDesp1id,trndtlDesp2id,trndtlDesp3id,trndtlQty,trndtlPrice,trndtlLineAmt) VALUES(901,901,0,1,@d1,@d2,@d3,1,50,50)")
+        Dim f = OpenScreen()
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btDpstItemList", OnWindow(Of frmAxisDpstList)(Sub(l)
+                                                                  l.btSch.PerformClick()
+                                                                  l.gvList.SelectRow(0)
+                                                                  Run(Sub() l.btView.PerformClick(), OnWindow(Of dlgDpstInfo)(Sub(d)
+                                                                                                                                  Assert.Equal("PARTY 50.00", d.txtDesp.Text & " " & d.txtAmt.Text)
+                                                                                                                                  d.btVoid.PerformClick()
+                                                                                                                              End Sub))
+                                                                  Assert.Equal(0, l.gvList.DataRowCount)
+                                                              End Sub))
+        Dim drRefund As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineDpstRefund)).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(-50D, CDec(drRefund("trnhdrRoundAmt")))
+        Assert.Equal(-50D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & CInt(drRefund("trnhdrid")))))
+        Assert.Equal(CInt(drRefund("trnhdrid")), CInt(V("SELECT trnhdrDpstRefid FROM TTrnHdr WHERE trnhdrid=901")))
+    End Sub
+
+    <Fact>
     Public Sub LostCardReplacedForTheMemberOnTheOrder()
         ' the card reader, with the new card on it; the card was another customer's
         Dim szReader As String = Path.GetTempFileName()
