@@ -925,6 +925,8 @@ Public Class FrontPosTableOrderTests
                 Dim dr As DataRow = Lines("#T2").Rows.Cast(Of DataRow).Single()
                 Assert.Equal("ICED TEA 2", dr("odrdtlDesp1") & " " & CDbl(dr("odrdtlQty")))
                 Assert.Equal("ALI", V("SELECT odrhdrEodrName FROM TOdrHdr WHERE odrhdrOrderNo=N'#T2'"))
+                Run(Sub() f.btCash.PerformClick(), Pay("6"))
+                Assert.Equal(1, Sales("#T2").Rows.Count)
             Finally
                 Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0")
                 gszEOderMchtCode = ""
