@@ -73,6 +73,7 @@ Partial Class frmMain
         Me.EditItemsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ItemNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ItemPriceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PriceListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
         Me.MnMainMenuCategories = New System.Windows.Forms.ToolStripMenuItem()
         Me.MnMainItemProperties = New System.Windows.Forms.ToolStripMenuItem()
@@ -213,6 +214,7 @@ Partial Class frmMain
         Me.DeleteLogToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReindexDatabaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PatchTransactionGSTCodeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PatchDocumentPrefixToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RecalculateMovingAverageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MnMainLastClosingCash = New System.Windows.Forms.ToolStripMenuItem()
         Me.SendLogFileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -655,7 +657,7 @@ Partial Class frmMain
         '
         'EditItemsToolStripMenuItem
         '
-        Me.EditItemsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemNameToolStripMenuItem, Me.ItemPriceToolStripMenuItem})
+        Me.EditItemsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemNameToolStripMenuItem, Me.ItemPriceToolStripMenuItem, Me.PriceListToolStripMenuItem})
         Me.EditItemsToolStripMenuItem.Name = "EditItemsToolStripMenuItem"
         Me.EditItemsToolStripMenuItem.Size = New System.Drawing.Size(185, 22)
         Me.EditItemsToolStripMenuItem.Text = "Edit Items"
@@ -671,6 +673,12 @@ Partial Class frmMain
         Me.ItemPriceToolStripMenuItem.Name = "ItemPriceToolStripMenuItem"
         Me.ItemPriceToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
         Me.ItemPriceToolStripMenuItem.Text = "Item Price"
+        '
+        'PriceListToolStripMenuItem
+        '
+        Me.PriceListToolStripMenuItem.Name = "PriceListToolStripMenuItem"
+        Me.PriceListToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
+        Me.PriceListToolStripMenuItem.Text = "Price List"
         '
         'ToolStripSeparator4
         '
@@ -1430,7 +1438,7 @@ Partial Class frmMain
         '
         'MnMainTools
         '
-        Me.MnMainTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MnMainToolsBackup, Me.ScheduleBackupToolStripMenuItem, Me.MnMainLanguage, Me.MnMainToolsManageDB, Me.UpdateVersionToolStripMenuItem, Me.ProgramControlToolStripMenuItem, Me.ReportMaintainanceToolStripMenuItem, Me.DatabaseMaintananceToolStripMenuItem, Me.DeleteLogToolStripMenuItem, Me.ReindexDatabaseToolStripMenuItem, Me.PatchTransactionGSTCodeToolStripMenuItem, Me.RecalculateMovingAverageToolStripMenuItem, Me.MnMainLastClosingCash, Me.SendLogFileToolStripMenuItem, Me.ExportMenuStockItemToolStripMenuItem})
+        Me.MnMainTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MnMainToolsBackup, Me.ScheduleBackupToolStripMenuItem, Me.MnMainLanguage, Me.MnMainToolsManageDB, Me.UpdateVersionToolStripMenuItem, Me.ProgramControlToolStripMenuItem, Me.ReportMaintainanceToolStripMenuItem, Me.DatabaseMaintananceToolStripMenuItem, Me.DeleteLogToolStripMenuItem, Me.ReindexDatabaseToolStripMenuItem, Me.PatchTransactionGSTCodeToolStripMenuItem, Me.PatchDocumentPrefixToolStripMenuItem, Me.RecalculateMovingAverageToolStripMenuItem, Me.MnMainLastClosingCash, Me.SendLogFileToolStripMenuItem, Me.ExportMenuStockItemToolStripMenuItem})
         Me.MnMainTools.Name = "MnMainTools"
         Me.MnMainTools.Size = New System.Drawing.Size(47, 20)
         Me.MnMainTools.Text = "Tools"
@@ -1514,6 +1522,12 @@ Partial Class frmMain
         Me.PatchTransactionGSTCodeToolStripMenuItem.Name = "PatchTransactionGSTCodeToolStripMenuItem"
         Me.PatchTransactionGSTCodeToolStripMenuItem.Size = New System.Drawing.Size(225, 22)
         Me.PatchTransactionGSTCodeToolStripMenuItem.Text = "Patch Transaction GST Code"
+        '
+        'PatchDocumentPrefixToolStripMenuItem
+        '
+        Me.PatchDocumentPrefixToolStripMenuItem.Name = "PatchDocumentPrefixToolStripMenuItem"
+        Me.PatchDocumentPrefixToolStripMenuItem.Size = New System.Drawing.Size(225, 22)
+        Me.PatchDocumentPrefixToolStripMenuItem.Text = "Patch Document Prefix"
         '
         'RecalculateMovingAverageToolStripMenuItem
         '

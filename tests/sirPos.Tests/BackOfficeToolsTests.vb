@@ -206,6 +206,31 @@ Public Class BackOfficeToolsTests
         Assert.Single(IO.Directory.GetFiles(szDir, "mPos_*.rbak").Except(aszBefore))
     End Sub
 
+    ' Patch Document Prefix gives the branch stock issues and the issue prefix the new prefix typed.
+    <Fact>
+    Public Sub PatchDocumentPrefixRenamesTheIssues()
+        Exec("UPDATE TDocPrefix SET docPrefix=N'BI' WHERE docid=12 AND bchid=0 " &
+             "INSERT INTO TStoIssHdr(stoisshdrid,bchid,stoisshdrRefDocNo) VALUES(71,0,'BI000071')")
+        Dim lstMsg = Dialog(Of dlgPatchDocPrefix)("PatchDocumentPrefixToolStripMenuItem", Sub(d)
+                                                                                              Assert.Equal("BI", Ctl(Of DevExpress.XtraEditors.TextEdit)(d, "txtOldIssue").Text)
+                                                                                              Ctl(Of DevExpress.XtraEditors.TextEdit)(d, "txtNewIssue").Text = "TRF"
+                                                                                              Click(d, "OK_Button")
+                                                                                          End Sub)
+        Assert.Equal("TRF000071", V("SELECT stoisshdrRefDocNo FROM TStoIssHdr WHERE stoisshdrid=71"))
+        Assert.Equal("TRF", V("SELECT docPrefix FROM TDocPrefix WHERE docid=12 AND bchid=0"))
+    End Sub
+
+    ' Edit Items > Price List keeps the price typed in a row of a menu item's price at once.
+    <Fact>
+    Public Sub PriceListKeepsThePriceTyped()
+        Exec("INSERT INTO TMnPrice(mnPriceid,bchid,ktnid,mnPriceName,mnPriceIndex) VALUES(7,0,1,N'BIG',1) " &
+             "INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,1,1,1,6,0,0,7)")
+        Dim f = Menu(Of frmPriceList)("PriceListToolStripMenuItem")
+        Dim dg = Ctl(Of DataGridView)(f, "dgLV")
+        TypeCell(dg, dg.Rows.Cast(Of DataGridViewRow).First(Function(r) mdUtil.mdStr(r.Cells("mnPriceName").Value) = "BIG").Index, "mapItmPricePrice", "7.5")
+        Assert.Equal(7.5D, CDec(V("SELECT mapItmPricePrice FROM TMapItmPrice WHERE mnitmid=1 AND mnPriceid=7")))
+    End Sub
+
     ' Branch Check Data writes this branch's rows of the tables to sync (TSyncCtrl) to the HQ database
     ' and deletes there those gone here; Sync Member Only does so for the customer tables alone.
     <Theory>

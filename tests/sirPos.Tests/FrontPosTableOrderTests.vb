@@ -107,7 +107,7 @@ Public Class FrontPosTableOrderTests
     Private Shared Function Table(ByVal szTable As String, Optional ByVal bOnce As Boolean = False) As Func(Of Form, DialogResult?)
         Dim bDone As Boolean = False
         Return Function(d)
-                   Dim dTbl = TryCast(d, frmOrder_TableCreate)
+                   Dim dTbl = TryCast(d, cyraDex.frmOrder_TableCreate)
                    If dTbl Is Nothing OrElse (bOnce AndAlso bDone) Then Return Nothing
                    bDone = True
                    dTbl._szTableNum = szTable
@@ -292,6 +292,35 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub SetMealOrderedWithTheDrinkPickedForIt()
+        ' a lunch set (15.00) whose set rows offer one drink
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES" &
+             "(3,0,1,1,N'LUNCH SET',1,0,0,0,3,0,0,0)")
+        Exec("UPDATE TMnItem SET mnitmForeColor=0, mnitmBackColor=0 WHERE mnitmid=2")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,3)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,3,1,1,15.00,0,0,0,1)")
+        Exec("INSERT INTO TMnCmb(mncmbid,bchid,mncmbParentid,mncmbChildid,mncmbChildGrp,mncmbChildIndex,mncmbName,mncmbDesp,mncmbMinSel,mncmbMaxSel,mncmbFreeQty,mncmbMaxPerItem,mncmbTN,mncmbFS,mncmbType,mncmbSyncFlag) VALUES" &
+             "(1,0,3,2,N'1',1,N'DRINK',N'',1,1,0,0,N'',N'',0,0)")
+        Dim f = OpenScreen()
+        OpenTable(f, "12")
+        Tap(f, "FOOD")
+        Tap(f, "LUNCH SET", OnWindow(Of frmOrder_Combo)(Sub(d)
+                                                            Descendants(d).OfType(Of ctrlCmbItem).First(Function(c) c.lbDesp1.Text = "ICED TEA").btQtyAdd.PerformClick()
+                                                            d.btOK.PerformClick()
+                                                        End Sub))
+        ' 15.00 and the drink at 3.00
+        Assert.Equal(18D, f._decRoundAmount)
+        Run(Sub() f.btSendToKtn.PerformClick())
+        Dim dt = Lines("12")
+        Assert.Equal(2, dt.Rows.Count)
+        Dim drSet = dt.Select("odrdtlDesp1='LUNCH SET'").Single(), drDrink = dt.Select("odrdtlDesp1='ICED TEA'").Single()
+        Assert.Equal(CInt(enumTrnDtlLineType.LineCmbParent), CInt(drSet("odrdtlLineType")))
+        Assert.True(CBool(drSet("odrdtlCmbParent")))
+        Assert.Equal(CInt(enumTrnDtlLineType.LineCmbChild), CInt(drDrink("odrdtlLineType")))
+        Assert.Equal(CInt(drSet("odrdtlCmbGp")), CInt(drDrink("odrdtlCmbGp")))
+    End Sub
+
+    <Fact>
     Public Sub TableBillPaidInCashIsSavedWithChangeStockAndReceipt()
         Dim f = OpenScreen()
         OpenTable(f, "7")
@@ -426,7 +455,7 @@ Public Class FrontPosTableOrderTests
         Dim n11 As Integer = CInt(V("SELECT odrhdrid FROM TOdrHdr WHERE odrhdrOrderNo=N'11' AND ISNULL(odrhdrFinish,0)=0"))
         Dim lstBefore = Printouts()
         Run(Sub() f.btBill.PerformClick())
-        Popup("btMultiTableBill", OnWindow(Of frmOrder_TableCreate)(Sub(d) d._lstSelhdrid = New List(Of Integer)({n11})))
+        Popup("btMultiTableBill", OnWindow(Of cyraDex.frmOrder_TableCreate)(Sub(d) d._lstSelhdrid = New List(Of Integer)({n11})))
         Assert.Contains("ICED TEA", Printed(lstBefore, "ICED TEA"))
         Run(Sub() f.btCash.PerformClick(), Pay("20"))
         Dim dtHdr = Sales("11")
@@ -796,6 +825,37 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub DepositWithoutItemsRefundedFromTheDepositList()
+        WithModule(enumModuleType.DepositNoItem, AddressOf DepositRefund)
+    End Sub
+
+    Private Shared Sub DepositRefund()
+        ' ALI left 50.00 for his party (a deposit receipt without items)
+        Dim s As String = " declare @d1 int, @d2 int, @d3 int " & vbCrLf
+        clsDBExec.SQLGetDocName(s, "@d1", "PARTY", False)
+        clsDBExec.SQLGetDocName(s, "@d2", "SAT NIGHT", False)
+        clsDBExec.SQLGetDocName(s, "@d3", "P9", False)
+        Exec(s & " INSERT INTO TTrnHdr(trnhdrid,bchid,cstid,trnhdrType,trnhdrRcpid,trnhdrRcpStr,trnhdrCreateDate,trnhdrDateTrans,trnhdrGrossAmt,trnhdrTotalAmt,trnhdrRoundAmt) " &
+             "VALUES(901,0,2,2,901,N'D901',GETDATE(),CAST(GETDATE() AS date),50,50,50) " &
+             "INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,trndtlIndex,trndtlDesp1id,trndtlDesp2id,trndtlDesp3id,trndtlQty,trndtlPrice,trndtlLineAmt) VALUES(901,901,0,1,@d1,@d2,@d3,1,50,50)")
+        Dim f = OpenScreen()
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btDpstItemList", OnWindow(Of frmAxisDpstList)(Sub(l)
+                                                                  l.btSch.PerformClick()
+                                                                  l.gvList.SelectRow(0)
+                                                                  Run(Sub() l.btView.PerformClick(), OnWindow(Of dlgDpstInfo)(Sub(d)
+                                                                                                                                  Assert.Equal("PARTY 50.00", d.txtDesp.Text & " " & d.txtAmt.Text)
+                                                                                                                                  d.btVoid.PerformClick()
+                                                                                                                              End Sub))
+                                                                  Assert.Equal(0, l.gvList.DataRowCount)
+                                                              End Sub))
+        Dim drRefund As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineDpstRefund)).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(-50D, CDec(drRefund("trnhdrRoundAmt")))
+        Assert.Equal(-50D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & CInt(drRefund("trnhdrid")))))
+        Assert.Equal(CInt(drRefund("trnhdrid")), CInt(V("SELECT trnhdrDpstRefid FROM TTrnHdr WHERE trnhdrid=901")))
+    End Sub
+
+    <Fact>
     Public Sub LostCardReplacedForTheMemberOnTheOrder()
         ' the card reader, with the new card on it; the card was another customer's
         Dim szReader As String = Path.GetTempFileName()
@@ -846,6 +906,32 @@ Public Class FrontPosTableOrderTests
             Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0")
             gszEOderMchtCode = ""
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub EOrderPlacedAtTableT2IsTakenIntoItsOrder()
+        Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T2')")
+        Using oSvc As New ServicesFixture
+            oSvc.Start(_oSql)
+            Try
+                ' a customer at table T2 orders two iced teas on the e-order page (scan and order)
+                clsApiSvc.GetJsonResponse(mdGetEOrderURL() & "/api/Order/PlaceOrder", Newtonsoft.Json.Linq.JObject.Parse(
+                    "{'av':'5000','f':40000,'kp':'EO-T2','ListOfTrnHdr':[{'mw':1,'lz':'T2','oj':0,'lh':0,'ot':2,'m':0,'ez':'ALI','ly':'','y':'0123','en':'','dy':'','oa':'W7','rs':0,'rq':6,'lg':6}]," &
+                    "'ListOfTrnDtl':[{'lu':2,'lv':0,'ss':0,'sr':0,'lm':'','kz':'','ll':'ICED TEA','lo':2,'lq':0,'lr':0,'ls':0,'lp':3,'lt':6,'oe':0,'oh':0,'ow':'','od':0,'og':0}]}"))
+                Dim f = OpenScreen()
+                Run(Sub() f.btMore.PerformClick())
+                Popup("btEOderList", Table("#T2"))
+                Assert.Equal("#T2", f.lbTableNo.Text)
+                Dim dr As DataRow = Lines("#T2").Rows.Cast(Of DataRow).Single()
+                Assert.Equal("ICED TEA 2", dr("odrdtlDesp1") & " " & CDbl(dr("odrdtlQty")))
+                Assert.Equal("ALI", V("SELECT odrhdrEodrName FROM TOdrHdr WHERE odrhdrOrderNo=N'#T2'"))
+                Run(Sub() f.btCash.PerformClick(), Pay("6"))
+                Assert.Equal(1, Sales("#T2").Rows.Count)
+            Finally
+                Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0")
+                gszEOderMchtCode = ""
+            End Try
+        End Using
     End Sub
 
     <Fact>
