@@ -383,6 +383,7 @@ Partial Public Class frmOrder_Main_1
         SetOrderButtons(Not lbHdrClosed.Visible)
         LVRefresh()
         If dgOrder.Rows.Count > 0 Then dgOrder.FirstDisplayedScrollingRowIndex = dgOrder.Rows.Count - 1
+        If pnlPLU.Visible Then txtPLU.Focus() Else If gbOrderDefault_NonPLUBarcode = 2 Then txtBarcode.Focus()
     End Sub
 #End Region
 

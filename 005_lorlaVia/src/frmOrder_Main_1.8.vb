@@ -59,7 +59,7 @@ Partial Public Class frmOrder_Main_1
         pnlBtnCatMn.SetBounds(nLeft, 0, pnlOdrList.ClientSize.Width - nLeft - 2, tblpnlCmd.Top - 3)
         pnlTileCatMn.Bounds = pnlBtnCatMn.Bounds
         pnlPLU.Bounds = pnlBtnCatMn.Bounds
-        pnlPLU.Visible = False
+        pnlPLU.Visible = (gbOrderDefault_NonPLUBarcode = 1)
         pnlPLU.BringToFront()
         txtPLU.SetBounds(10, 10, Math.Min(300, pnlPLU.Width - 20), txtPLU.Height)
         lbPLUError.Text = ""

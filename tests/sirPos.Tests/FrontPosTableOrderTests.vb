@@ -321,6 +321,22 @@ Public Class FrontPosTableOrderTests
         Assert.Matches("Change +4\.25", szRcp)
     End Sub
 
+    <Theory>
+    <InlineData(1, "txtPLU")>
+    <InlineData(2, "txtBarcode")>
+    Public Sub DefaultPluOrBarcodeSwitchGivesTheBoxThatTakesTheCodes(ByVal nMode As Integer, ByVal szBox As String)
+        ' -defaultplu (1) or -defaultbarcode (2), as mdMain sets it.
+        gbOrderDefault_NonPLUBarcode = nMode
+        Try
+            Dim f = OpenScreen()
+            Assert.Equal(nMode = 1, f.pnlPLU.Visible)
+            OpenTable(f, "6")
+            Assert.Equal(szBox, f.ActiveControl.Name)
+        Finally
+            gbOrderDefault_NonPLUBarcode = 0
+        End Try
+    End Sub
+
     <Fact>
     Public Sub MemberOnTheOrderPaysByCard()
         Dim f = OpenScreen()
