@@ -691,6 +691,23 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub SentLineGivenQuantityTwoIsSavedWithItsNewAmount()
+        Dim f = OpenScreen()
+        OpenTable(f, "47")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btSendToKtn.PerformClick())
+        OpenTable(f, "47")
+        SelectLine(f, "ICED TEA")
+        Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
+                                                                      d.txtQty.Text = "2"
+                                                                      d.btOK.PerformClick()
+                                                                  End Sub))
+        Assert.Equal(6D, f._decRoundAmount)
+        Assert.Equal(6D, CDec(Lines("47").Rows(0)("odrdtlLineAmt")))
+    End Sub
+
+    <Fact>
     Public Sub TableServiceChargePercentKeyedInAndReset()
         Dim f = OpenScreen()
         OpenTable(f, "44")
