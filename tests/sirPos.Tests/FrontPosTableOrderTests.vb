@@ -536,6 +536,26 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub PresetDiscountTakesItsPercentOffTheBill()
+        ' A preset discount of 10 % on the bill, which the administrator may give.
+        Exec("INSERT INTO TDscntRef(dscntRefid,bchid,dscntrefName,dscntrefPercent,dscntrefType,dscntrefVal) VALUES(1,0,N'STAFF',1,0,10); " &
+             "INSERT INTO TDscntPermission(bchid,usrid,dscntrefid,dscntpermissionAllow) VALUES(0,1,1,1)")
+        Try
+            Dim f = OpenScreen()
+            OpenTable(f, "48")
+            Tap(f, "FOOD")
+            Tap(f, "ICED TEA")
+            Run(Sub() f.btAddDiscount.PerformClick())
+            Popup("btDiscountButton", OnWindow(Of dlgOrder_DiscountSelect)(Sub(d) d.btDiscount1.PerformClick()))
+            ' 10 % of 3.00 off, a discount the service charge counts too: 3.00 - 0.30 - 0.03
+            Assert.Equal(-0.3D, CDec(f._dtOdrDtl.Select("odrdtlDesp1='DISCOUNT STAFF 10%'")(0)("odrdtlLineAmt")))
+            Assert.Equal(2.67D, f._decRoundAmount)
+        Finally
+            Exec("DELETE FROM TDscntRef; DELETE FROM TDscntPermission")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub HeldOrderStaysOnTheTableUntilPaid()
         Dim f = OpenScreen()
         OpenTable(f, "18")
