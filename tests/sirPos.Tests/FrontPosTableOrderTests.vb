@@ -556,6 +556,27 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub OrderListShowsTheTablesSentLinesAndReprintsTheirKitchenSlip()
+        Dim f = OpenScreen()
+        OpenTable(f, "49")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btSendToKtn.PerformClick())
+        Dim szLine As String = ""
+        Dim lstBefore = Printouts()
+        Run(Sub() f.btRpt.PerformClick())
+        Popup("btRptOrderList", OnWindow(Of dlgRptOrderList)(Sub(d)
+                                                                  d.dgLVTblHdr.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("odrhdrOrderNo").Value) = "49").Selected = True
+                                                                  Dim r0 As DataGridViewRow = d.dgLVTblDtl.Rows(0)
+                                                                  r0.Selected = True
+                                                                  szLine = r0.Cells("odrdtlDesp1").Value & " " & r0.Cells("Creator").Value
+                                                                  d.btPrintKtn.PerformClick()
+                                                              End Sub))
+        Assert.Equal("ICED TEA Admin", szLine)
+        Assert.Contains("ICED TEA", Printed(lstBefore, "REPRINT"))
+    End Sub
+
+    <Fact>
     Public Sub HeldOrderStaysOnTheTableUntilPaid()
         Dim f = OpenScreen()
         OpenTable(f, "18")
