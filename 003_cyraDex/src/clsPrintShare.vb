@@ -177,7 +177,7 @@ Public Class clsPrintShare
                 " SELECT TOP 1 * FROM TBchInfo WHERE bchinfoid=@bchid OR bchid=@bchid ORDER BY CASE WHEN bchinfoid=@bchid THEN 0 ELSE 1 END; " &
                 " SELECT * FROM VTrnHdr WHERE trnhdrid=@trnhdrid AND bchid=@bchid; " &
                 " SELECT Desp1, trndtlQty, trndtlPrice, trndtlRcpLineAmt, trndtlLineAmt FROM VTrnDtl WHERE trnhdrid=@trnhdrid AND bchid=@bchid ORDER BY trndtlIndex; " &
-                " SELECT pymtypeName, trnpymAmt FROM VTrnPym WHERE trnhdrid=@trnhdrid AND bchid=@bchid AND trnknkoffid IS NULL; " &
+                " SELECT pymtypeName, trnpymNo, trnpymAmt FROM VTrnPym WHERE trnhdrid=@trnhdrid AND bchid=@bchid AND trnknkoffid IS NULL; " &
                 " SELECT comString FROM TCommon WHERE comid=@endcomid AND bchid=@bchid; "
             Using cmd As New SqlCommand(szSQL, cn)
                 cmd.Parameters.AddWithValue("@trnhdrid", nTrnhdrid)
@@ -222,7 +222,7 @@ Public Class clsPrintShare
         If Amt(hdr("trnhdrRounding")) <> 0 Then lst.Add(Cols("Rounding", Num(hdr("trnhdrRounding"), "#,##0.00")))
         lst.Add(Cols("TOTAL", Num(hdr("trnhdrRoundAmt"), "#,##0.00")))
         For Each pym As DataRow In ds.Tables(4).Rows
-            lst.Add(Cols(Txt(pym("pymtypeName")), Num(pym("trnpymAmt"), "#,##0.00")))
+            lst.Add(Cols((Txt(pym("pymtypeName")) & " " & Txt(pym("trnpymNo"))).Trim, Num(pym("trnpymAmt"), "#,##0.00")))
         Next
         If Amt(hdr("trnhdrPymChgAmt")) <> 0 Then lst.Add(Cols("Change", Num(hdr("trnhdrPymChgAmt"), "#,##0.00")))
         lst.Add(New String("-"c, WIDTH))

@@ -350,6 +350,7 @@ Public Class FrontPosTableOrderTests
                                                                                       d.OK_Button.PerformClick()
                                                                                   End Sub))
         Assert.Equal("ALI", f.lbCst.Text)
+        Dim lstBefore = Printouts()
         Run(Sub() f.btCash.PerformClick(), Pay("3.00", "VISA"))
         Dim dtHdr = Sales("8")
         Assert.Equal(1, dtHdr.Rows.Count)
@@ -358,6 +359,10 @@ Public Class FrontPosTableOrderTests
         Dim dtPym = Q("SELECT * FROM TTrnPym WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))
         Assert.Equal(2, CInt(dtPym.Rows(0)("pymtypeid")))
         Assert.Equal(3D, CDec(dtPym.Rows(0)("trnpymAmt")))
+        ' the card number keyed in is kept with the payment and the sale, and printed
+        Assert.Equal("4111", CStr(dtPym.Rows(0)("trnpymNo")))
+        Assert.Equal("4111", CStr(V("SELECT CardNum FROM VTrnHdr WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
+        Assert.Matches("VISA 4111 +3\.00", Printed(lstBefore, "ICED TEA"))
     End Sub
 
     <Fact>
