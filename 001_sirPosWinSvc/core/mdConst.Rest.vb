@@ -621,7 +621,7 @@ Partial Public Module mdConst
         RM20 = 14
         RM50 = 15
         Deposit = 16
-        MemberCard = 17
+        MemberCard = 20 ' the member's debit card, as dlgRcvCashDebit pays
     End Enum
     Public Enum enumBillType
         Invoice = 1

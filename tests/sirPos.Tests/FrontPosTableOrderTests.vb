@@ -901,6 +901,33 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub MemberPaysWithTheDebitCardFromItsBalance()
+        ' the member's debit card on the reader
+        Dim szReader As String = Path.GetTempFileName()
+        File.WriteAllText(szReader, "04D5E6F7")
+        _oSql.SetMachineSetting("DebitMifare", szReader)
+        Exec("UPDATE TCst SET cstRfidSerial=N'04D5E6F7' WHERE cstid=2")
+        Try
+            WithModule(enumModuleType.TopUpCard, Sub()
+                                                     Dim decBefore, decAfter As Decimal
+                                                     Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decBefore))
+                                                     Dim f = OpenScreen()
+                                                     OpenTable(f, "50")
+                                                     Tap(f, "FOOD")
+                                                     Tap(f, "ICED TEA")
+                                                     Run(Sub() f.btCstList.PerformClick(), Customer("ALI"))
+                                                     Run(Sub() Descendants(f).OfType(Of Button).First(Function(b) b.Name = "btPaidDebitCard").PerformClick(), Function(d) If(TypeOf d Is cyraDex.dlgRcvCashDebit, DialogResult.None, CType(Nothing, DialogResult?)))
+                                                     Assert.Equal(20, CInt(Sales("50").Rows(0)("trnhdrPymType")))
+                                                     Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decAfter))
+                                                     Assert.Equal(decBefore - 3D, decAfter)
+                                                 End Sub)
+        Finally
+            _oSql.SetMachineSetting("DebitMifare", "")
+            File.Delete(szReader)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EOrderTakenFromTheEOrderListAndPaid()
         ' the branch takes e-orders; two came in for one pick-up and wait under its number
         Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T')")
