@@ -318,7 +318,7 @@ Partial Public Class dlgPopupMain
         DoDebitCard(dlgRcvCashDebit.enumFormType.CheckBalance)
     End Sub
 
-    ''' <summary>The prepaid (top-up) card: replace a card (the card tagged becomes the order's customer's), top it up or show its balance.</summary>
+    ''' <summary>The prepaid (top-up) card: replace a card (the card tagged becomes the order's customer's), top up the card's member by the amount keyed in or show its balance.</summary>
     Private Sub DoDebitCard(ByVal nType As dlgRcvCashDebit.enumFormType)
         Dim f As Form = BeginJob()
         Dim dlg As New dlgRcvCashDebit
@@ -331,6 +331,7 @@ Partial Public Class dlgPopupMain
         If dlg.ShowDialog(f) = DialogResult.OK AndAlso nType = dlgRcvCashDebit.enumFormType.CheckBalance Then
             dlgMsgBox.ShowMsg(f, clsMain.GetCustomerName(dlg._nCstid) & " : " & dlg._decBalanceAmt.ToString(gszCurrencyFormat), MsgBoxStyle.OkOnly)
         End If
+        If dlg.DialogResult = DialogResult.OK AndAlso nType = dlgRcvCashDebit.enumFormType.TopUp Then frmOrder_Main_1.DoTopUp(f, dlg._nCstid, False)
     End Sub
 
     ''' <summary>SMS top-up of the order's customer's deposit balance.</summary>

@@ -690,7 +690,7 @@ Partial Public Class frmOrder_Main_1
     ''' <summary>
     ''' Queues an SMS (TSMSSend, sent by the service) to szPhone, unless the number is blocked.
     ''' </summary>
-    Private Sub DoSendSMS(ByVal fParent As Form, ByVal szPhone As String, ByVal szName As String, ByVal szMsg As String)
+    Private Shared Sub DoSendSMS(ByVal fParent As Form, ByVal szPhone As String, ByVal szName As String, ByVal szMsg As String)
         Try
             If mdUtil.mdVal(mdSQLScalarParam("SELECT COUNT(*) FROM TSmsBlock WHERE smsblockNumber=@tel", "@tel", szPhone)) > 0 Then Exit Sub
             mdSQLScalarParam("INSERT INTO TSMSSend (bchid, cstid, SMSCreateDate, SMSCstName, SMSKey, SMSMsg, SMSPhoneNumber, SMSType) VALUES (@bchid, 0, GETDATE(), @name, @key, @msg, @tel, 0)",

@@ -745,11 +745,27 @@ Partial Public Class frmOrder_Main_1
         If Not IsOrderOpen() Then Exit Sub
         If CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))) <= 1 Then DoCust()
         Dim nCstid As Integer = CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid")))
-        If nCstid <= 1 Then Exit Sub
-        Dim dlg As New dlgRcvCashDebit
-        dlg._formType = dlgRcvCashDebit.enumFormType.TopUp
-        dlg._nCstid = nCstid
-        dlg.ShowDialog(Me)
+        DoTopUp(Me, nCstid, True)
+    End Sub
+
+    ''' <summary>
+    ''' Tops up member nCstid's deposit (prepaid) balance by the amount keyed in: a top-up entry
+    ''' (clsTopic.InsertNewDepositCstPym) numbered by the Top Up document prefix; with bSms the
+    ''' member is sent the amount and the new balance by SMS.
+    ''' </summary>
+    Public Shared Sub DoTopUp(ByVal fParent As Form, ByVal nCstid As Integer, ByVal bSms As Boolean)
+        Dim dlg As New dlgOrder_Number With {._szItmName = "Top Up"}
+        If nCstid <= 1 OrElse dlg.ShowDialog(fParent) <> DialogResult.OK OrElse dlg._decNum <= 0 Then Exit Sub
+        Dim szRcpStr As String = CStr(mdSQLScalarParam("UPDATE TDocPrefix SET docRunningNo=ISNULL(docRunningNo,0)+1 WHERE docid=@doc AND bchid=@bchid " &
+                                                       "SELECT docPrefix+RIGHT('000000'+CAST(docRunningNo AS nvarchar(10)),6) FROM TDocPrefix WHERE docid=@doc AND bchid=@bchid",
+                                                       "@doc", CInt(enumDocPrefix.TopUpIssue), "@bchid", gnBchid))
+        If Not clsTopic.InsertNewDepositCstPym(0, nCstid, dlg._decNum, dlg._decNum, szRcpStr) OrElse Not bSms Then Exit Sub
+        Dim dt As New DataTable
+        Dim decBal As Decimal
+        mdSQLFillParam("SELECT cstName, cstSMS FROM TCst WHERE cstid=@cstid", dt, "@cstid", nCstid)
+        If dt.Rows.Count > 0 AndAlso dt.Rows(0)("cstSMS") & "" <> "" AndAlso clsTopic.CheckBalanceAmount(nCstid, decBal) Then
+            DoSendSMS(fParent, dt.Rows(0)("cstSMS") & "", dt.Rows(0)("cstName") & "", "Top Up " & dlg._decNum.ToString(gszCurrencyFormat) & ", Balance " & decBal.ToString(gszCurrencyFormat))
+        End If
     End Sub
 
     ''' <summary>Sells a coupon: it is issued (TVchTrn, valid for its days) and ordered at its price.</summary>

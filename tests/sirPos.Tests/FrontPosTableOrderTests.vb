@@ -928,6 +928,41 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub MemberToppedUpByCardAndBySms()
+        ' the member's card on the reader, and the phone the member's SMS go to
+        Dim szReader As String = Path.GetTempFileName()
+        File.WriteAllText(szReader, "04D5E6F8")
+        _oSql.SetMachineSetting("DebitMifare", szReader)
+        Exec("UPDATE TCst SET cstRfidSerial=N'04D5E6F8', cstSMS=N'0161234567' WHERE cstid=2; DELETE FROM TSMSSend")
+        Dim amount = Function(sz As String) OnWindow(Of dlgOrder_Number)(Sub(d)
+                                                                             d.txtPrice.Text = sz
+                                                                             d.btOK.PerformClick()
+                                                                         End Sub)
+        Try
+            WithModule(enumModuleType.TopUpCard Or enumModuleType.TopUpSms,
+                       Sub()
+                           Dim decBefore, decAfter As Decimal
+                           Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decBefore))
+                           Dim f = OpenScreen()
+                           OpenTable(f, "51")
+                           Run(Sub() f.btMore.PerformClick())
+                           Popup("btTopUpCard", Function(d) If(TypeOf d Is cyraDex.dlgRcvCashDebit, DialogResult.None, CType(Nothing, DialogResult?)), amount("10"))
+                           Run(Sub() f.btCstList.PerformClick(), Customer("ALI"))
+                           Run(Sub() f.btMore.PerformClick())
+                           Popup("btTopUpSms", amount("5"))
+                           Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decAfter))
+                           Assert.Equal(decBefore + 15D, decAfter)
+                           ' each top-up numbered by the Top Up document prefix (none set here)
+                           Assert.Equal({"000001", "000002"}, Q("SELECT cstpymDocStr FROM TCstPym WHERE cstpymType=2 ORDER BY cstpymid").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+                           Assert.Contains("Top Up", CStr(V("SELECT SMSMsg FROM TSMSSend WHERE cstid=0 AND SMSPhoneNumber=N'0161234567'")))
+                       End Sub)
+        Finally
+            _oSql.SetMachineSetting("DebitMifare", "")
+            File.Delete(szReader)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EOrderTakenFromTheEOrderListAndPaid()
         ' the branch takes e-orders; two came in for one pick-up and wait under its number
         Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T')")
