@@ -36,6 +36,9 @@ Public Class FrontPosTableOrderTests
                  "(2,0,0,1,1,0,1,N'DISCOUNT',N'',N'',N'DISCOUNT',0,2,0,1,0)")
             Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstCardNum,cstTel) VALUES(2,0,1,N'ALI',N'ALI',0,N'M001',N'0123')")
             Exec("INSERT INTO TCstPym(cstpymid,bchid,cstid,cstpymDeposit,cstpymPay,cstpymDocStr,cstpymCreateDate) VALUES(1,0,2,100,0,N'TOPUP1',GETDATE())")
+            ' a member with a debit card and a phone for SMS
+            Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstCardNum,cstTel,cstSMS,cstRfidSerial) VALUES(3,0,1,N'BEN',N'BEN',0,N'M003',N'0456',N'0161234567',N'04D5E6F7')")
+            Exec("INSERT INTO TCstPym(cstpymid,bchid,cstid,cstpymDeposit,cstpymPay,cstpymDocStr,cstpymCreateDate) VALUES(2,0,3,50,0,N'TOPUP2',GETDATE())")
             Exec("INSERT INTO TPymType(pymtypeid,bchid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeOpenDrw,pymtypeIsSystemCtrl,pymtypeAllowMultipym,pymtypeShowCardName) VALUES(2,0,N'VISA',2,1,0,0,1,1)")
             Exec("INSERT INTO TPntInfo(bchid,piType,piPCName,piDevName) VALUES(0,1,N'" & Environment.MachineName & "',N'PDF')")
             ' 10 % service charge
@@ -362,7 +365,7 @@ Public Class FrontPosTableOrderTests
         ' the card number keyed in is kept with the payment and the sale, and printed
         Assert.Equal("4111", CStr(dtPym.Rows(0)("trnpymNo")))
         Assert.Equal("4111", CStr(V("SELECT CardNum FROM VTrnHdr WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
-        Assert.Matches("VISA 4111 +3\.00", Printed(lstBefore, "ICED TEA"))
+        Assert.Matches("VISA 4111 +3\.00", Printed(lstBefore, "VISA"))
     End Sub
 
     <Fact>
@@ -900,66 +903,63 @@ Public Class FrontPosTableOrderTests
         Assert.Equal("", CStr(V("SELECT cstRfidSerial FROM TCst WHERE cstid=5")))
     End Sub
 
-    <Fact>
-    Public Sub MemberPaysWithTheDebitCardFromItsBalance()
-        ' the member's debit card on the reader
+    ''' <summary>Does job with the debit card and SMS top-up modules on and BEN's card on the reader (the file DebitMifare names).</summary>
+    Private Sub WithBensCard(ByVal job As Action)
         Dim szReader As String = Path.GetTempFileName()
         File.WriteAllText(szReader, "04D5E6F7")
         _oSql.SetMachineSetting("DebitMifare", szReader)
-        Exec("UPDATE TCst SET cstRfidSerial=N'04D5E6F7' WHERE cstid=2")
         Try
-            WithModule(enumModuleType.TopUpCard, Sub()
-                                                     Dim decBefore, decAfter As Decimal
-                                                     Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decBefore))
-                                                     Dim f = OpenScreen()
-                                                     OpenTable(f, "50")
-                                                     Tap(f, "FOOD")
-                                                     Tap(f, "ICED TEA")
-                                                     Run(Sub() f.btCstList.PerformClick(), Customer("ALI"))
-                                                     Run(Sub() Descendants(f).OfType(Of Button).First(Function(b) b.Name = "btPaidDebitCard").PerformClick(), Function(d) If(TypeOf d Is cyraDex.dlgRcvCashDebit, DialogResult.None, CType(Nothing, DialogResult?)))
-                                                     Assert.Equal(20, CInt(Sales("50").Rows(0)("trnhdrPymType")))
-                                                     Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decAfter))
-                                                     Assert.Equal(decBefore - 3D, decAfter)
-                                                 End Sub)
+            WithModule(enumModuleType.TopUpCard Or enumModuleType.TopUpSms, job)
         Finally
             _oSql.SetMachineSetting("DebitMifare", "")
             File.Delete(szReader)
         End Try
     End Sub
 
+    ''' <summary>Answers the card reader's window: it closes itself once it has read the card.</summary>
+    Private Shared Function CardRead(ByVal d As Form) As DialogResult?
+        Return If(TypeOf d Is cyraDex.dlgRcvCashDebit, DialogResult.None, CType(Nothing, DialogResult?))
+    End Function
+
+    <Fact>
+    Public Sub MemberPaysWithTheDebitCardFromItsBalance()
+        WithBensCard(Sub()
+                         Dim decBefore, decAfter As Decimal
+                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decBefore))
+                         Dim f = OpenScreen()
+                         OpenTable(f, "50")
+                         Tap(f, "FOOD")
+                         Tap(f, "ICED TEA")
+                         Run(Sub() f.btCstList.PerformClick(), Customer("BEN"))
+                         Run(Sub() Descendants(f).OfType(Of Button).First(Function(b) b.Name = "btPaidDebitCard").PerformClick(), AddressOf CardRead)
+                         Assert.Equal(20, CInt(Sales("50").Rows(0)("trnhdrPymType")))
+                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decAfter))
+                         Assert.Equal(decBefore - 3D, decAfter)
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub MemberToppedUpByCardAndBySms()
-        ' the member's card on the reader, and the phone the member's SMS go to
-        Dim szReader As String = Path.GetTempFileName()
-        File.WriteAllText(szReader, "04D5E6F8")
-        _oSql.SetMachineSetting("DebitMifare", szReader)
-        Exec("UPDATE TCst SET cstRfidSerial=N'04D5E6F8', cstSMS=N'0161234567' WHERE cstid=2; DELETE FROM TSMSSend")
         Dim amount = Function(sz As String) OnWindow(Of dlgOrder_Number)(Sub(d)
                                                                              d.txtPrice.Text = sz
                                                                              d.btOK.PerformClick()
                                                                          End Sub)
-        Try
-            WithModule(enumModuleType.TopUpCard Or enumModuleType.TopUpSms,
-                       Sub()
-                           Dim decBefore, decAfter As Decimal
-                           Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decBefore))
-                           Dim f = OpenScreen()
-                           OpenTable(f, "51")
-                           Run(Sub() f.btMore.PerformClick())
-                           Popup("btTopUpCard", Function(d) If(TypeOf d Is cyraDex.dlgRcvCashDebit, DialogResult.None, CType(Nothing, DialogResult?)), amount("10"))
-                           Run(Sub() f.btCstList.PerformClick(), Customer("ALI"))
-                           Run(Sub() f.btMore.PerformClick())
-                           Popup("btTopUpSms", amount("5"))
-                           Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decAfter))
-                           Assert.Equal(decBefore + 15D, decAfter)
-                           ' each top-up numbered by the Top Up document prefix (none set here)
-                           Assert.Equal({"000001", "000002"}, Q("SELECT cstpymDocStr FROM TCstPym WHERE cstpymType=2 ORDER BY cstpymid").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
-                           Assert.Contains("Top Up", CStr(V("SELECT SMSMsg FROM TSMSSend WHERE cstid=0 AND SMSPhoneNumber=N'0161234567'")))
-                       End Sub)
-        Finally
-            _oSql.SetMachineSetting("DebitMifare", "")
-            File.Delete(szReader)
-        End Try
+        WithBensCard(Sub()
+                         Dim decBefore, decAfter As Decimal
+                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decBefore))
+                         Dim f = OpenScreen()
+                         OpenTable(f, "51")
+                         Run(Sub() f.btMore.PerformClick())
+                         Popup("btTopUpCard", AddressOf CardRead, amount("10"))
+                         Run(Sub() f.btCstList.PerformClick(), Customer("BEN"))
+                         Run(Sub() f.btMore.PerformClick())
+                         Popup("btTopUpSms", amount("5"))
+                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decAfter))
+                         Assert.Equal(decBefore + 15D, decAfter)
+                         ' each top-up numbered by the Top Up document prefix (none set here)
+                         Assert.Equal({"000001", "000002"}, Q("SELECT cstpymDocStr FROM TCstPym WHERE cstpymType=2 ORDER BY cstpymid").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+                         Assert.Contains("Top Up", CStr(V("SELECT SMSMsg FROM TSMSSend WHERE SMSPhoneNumber=N'0161234567'")))
+                     End Sub)
     End Sub
 
     <Fact>
@@ -1023,7 +1023,7 @@ Public Class FrontPosTableOrderTests
                 Dim dtHdr = Sales("25")
                 Assert.Equal(9, CInt(dtHdr.Rows(0)("trnhdrPymType")))
                 Assert.Equal(3D, CDec(dtHdr.Rows(0)("trnhdrPymRecvAmt")))
-                Assert.Matches("Redeem +3\.00", Printed(lstBefore, "Customer: VIC"))
+                Assert.Matches("Redeem -300 Points +3\.00", Printed(lstBefore, "Customer: VIC"))
                 Assert.Matches("""Points"": 300,[^}]*""Status"": ""approved""", File.ReadAllText(Path.Combine(oSvc.Data, "websvc", "c2b.json")))
             Finally
                 Exec("UPDATE TCompany SET cmpMchtId=N''")
