@@ -422,6 +422,7 @@ Partial Public Class frmOrder_Main_1
         SetOrderButtons(Not lbHdrClosed.Visible)
         LVRefresh()
         If dgOrder.Rows.Count > 0 Then dgOrder.FirstDisplayedScrollingRowIndex = dgOrder.Rows.Count - 1
+        If pnlPLU.Visible Then txtPLU.Focus() Else If gbOrderDefault_NonPLUBarcode = 2 Then txtBarcode.Focus()
     End Sub
 #End Region
 
@@ -728,7 +729,7 @@ Partial Public Class frmOrder_Main_1
     ''' <summary>
     ''' Queues an SMS (TSMSSend, sent by the service) to szPhone, unless the number is blocked.
     ''' </summary>
-    Private Sub DoSendSMS(ByVal fParent As Form, ByVal szPhone As String, ByVal szName As String, ByVal szMsg As String)
+    Private Shared Sub DoSendSMS(ByVal fParent As Form, ByVal szPhone As String, ByVal szName As String, ByVal szMsg As String)
         Try
             If mdUtil.mdVal(mdSQLScalarParam("SELECT COUNT(*) FROM TSmsBlock WHERE smsblockNumber=@tel", "@tel", szPhone)) > 0 Then Exit Sub
             mdSQLScalarParam("INSERT INTO TSMSSend (bchid, cstid, SMSCreateDate, SMSCstName, SMSKey, SMSMsg, SMSPhoneNumber, SMSType) VALUES (@bchid, 0, GETDATE(), @name, @key, @msg, @tel, 0)",

@@ -36,6 +36,9 @@ Public Class FrontPosTableOrderTests
                  "(2,0,0,1,1,0,1,N'DISCOUNT',N'',N'',N'DISCOUNT',0,2,0,1,0)")
             Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstCardNum,cstTel) VALUES(2,0,1,N'ALI',N'ALI',0,N'M001',N'0123')")
             Exec("INSERT INTO TCstPym(cstpymid,bchid,cstid,cstpymDeposit,cstpymPay,cstpymDocStr,cstpymCreateDate) VALUES(1,0,2,100,0,N'TOPUP1',GETDATE())")
+            ' a member with a debit card and a phone for SMS
+            Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstCardNum,cstTel,cstSMS,cstRfidSerial) VALUES(3,0,1,N'BEN',N'BEN',0,N'M003',N'0456',N'0161234567',N'04D5E6F7')")
+            Exec("INSERT INTO TCstPym(cstpymid,bchid,cstid,cstpymDeposit,cstpymPay,cstpymDocStr,cstpymCreateDate) VALUES(2,0,3,50,0,N'TOPUP2',GETDATE())")
             Exec("INSERT INTO TPymType(pymtypeid,bchid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeOpenDrw,pymtypeIsSystemCtrl,pymtypeAllowMultipym,pymtypeShowCardName) VALUES(2,0,N'VISA',2,1,0,0,1,1)")
             Exec("INSERT INTO TPntInfo(bchid,piType,piPCName,piDevName) VALUES(0,1,N'" & Environment.MachineName & "',N'PDF')")
             ' 10 % service charge
@@ -350,6 +353,22 @@ Public Class FrontPosTableOrderTests
         Assert.Matches("Change +4\.25", szRcp)
     End Sub
 
+    <Theory>
+    <InlineData(1, "txtPLU")>
+    <InlineData(2, "txtBarcode")>
+    Public Sub DefaultPluOrBarcodeSwitchGivesTheBoxThatTakesTheCodes(ByVal nMode As Integer, ByVal szBox As String)
+        ' -defaultplu (1) or -defaultbarcode (2), as mdMain sets it.
+        gbOrderDefault_NonPLUBarcode = nMode
+        Try
+            Dim f = OpenScreen()
+            Assert.Equal(nMode = 1, f.pnlPLU.Visible)
+            OpenTable(f, "6")
+            Assert.Equal(szBox, f.ActiveControl.Name)
+        Finally
+            gbOrderDefault_NonPLUBarcode = 0
+        End Try
+    End Sub
+
     <Fact>
     Public Sub MemberOnTheOrderPaysByCard()
         Dim f = OpenScreen()
@@ -363,6 +382,7 @@ Public Class FrontPosTableOrderTests
                                                                                       d.OK_Button.PerformClick()
                                                                                   End Sub))
         Assert.Equal("ALI", f.lbCst.Text)
+        Dim lstBefore = Printouts()
         Run(Sub() f.btCash.PerformClick(), Pay("3.00", "VISA"))
         Dim dtHdr = Sales("8")
         Assert.Equal(1, dtHdr.Rows.Count)
@@ -371,6 +391,10 @@ Public Class FrontPosTableOrderTests
         Dim dtPym = Q("SELECT * FROM TTrnPym WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))
         Assert.Equal(2, CInt(dtPym.Rows(0)("pymtypeid")))
         Assert.Equal(3D, CDec(dtPym.Rows(0)("trnpymAmt")))
+        ' the card number keyed in is kept with the payment and the sale, and printed
+        Assert.Equal("4111", CStr(dtPym.Rows(0)("trnpymNo")))
+        Assert.Equal("4111", CStr(V("SELECT CardNum FROM VTrnHdr WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
+        Assert.Matches("VISA 4111 +3\.00", Printed(lstBefore, "VISA"))
     End Sub
 
     <Fact>
@@ -549,6 +573,47 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub PresetDiscountTakesItsPercentOffTheBill()
+        ' A preset discount of 10 % on the bill, which the administrator may give.
+        Exec("INSERT INTO TDscntRef(dscntRefid,bchid,dscntrefName,dscntrefPercent,dscntrefType,dscntrefVal) VALUES(1,0,N'STAFF',1,0,10); " &
+             "INSERT INTO TDscntPermission(bchid,usrid,dscntrefid,dscntpermissionAllow) VALUES(0,1,1,1)")
+        Try
+            Dim f = OpenScreen()
+            OpenTable(f, "48")
+            Tap(f, "FOOD")
+            Tap(f, "ICED TEA")
+            Run(Sub() f.btAddDiscount.PerformClick())
+            Popup("btDiscountButton", OnWindow(Of dlgOrder_DiscountSelect)(Sub(d) d.btDiscount1.PerformClick()))
+            ' 10 % of 3.00 off, a discount the service charge counts too: 3.00 - 0.30 - 0.03
+            Assert.Equal(-0.3D, CDec(f._dtOdrDtl.Select("odrdtlDesp1='DISCOUNT STAFF 10%'")(0)("odrdtlLineAmt")))
+            Assert.Equal(2.67D, f._decRoundAmount)
+        Finally
+            Exec("DELETE FROM TDscntRef; DELETE FROM TDscntPermission")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OrderListShowsTheTablesSentLinesAndReprintsTheirKitchenSlip()
+        Dim f = OpenScreen()
+        OpenTable(f, "49")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btSendToKtn.PerformClick())
+        Dim szLine As String = ""
+        Dim lstBefore = Printouts()
+        Run(Sub() f.btRpt.PerformClick())
+        Popup("btRptOrderList", OnWindow(Of dlgRptOrderList)(Sub(d)
+                                                                  d.dgLVTblHdr.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("odrhdrOrderNo").Value) = "49").Selected = True
+                                                                  Dim r0 As DataGridViewRow = d.dgLVTblDtl.Rows(0)
+                                                                  r0.Selected = True
+                                                                  szLine = r0.Cells("odrdtlDesp1").Value & " " & r0.Cells("Creator").Value
+                                                                  d.btPrintKtn.PerformClick()
+                                                              End Sub))
+        Assert.Equal("ICED TEA Admin", szLine)
+        Assert.Contains("ICED TEA", Printed(lstBefore, "REPRINT"))
+    End Sub
+
+    <Fact>
     Public Sub HeldOrderStaysOnTheTableUntilPaid()
         Dim f = OpenScreen()
         OpenTable(f, "18")
@@ -701,6 +766,23 @@ Public Class FrontPosTableOrderTests
         Dim r = Lines("43").Select("odrdtlDesp1='FRIED RICE'")(0)
         Assert.Equal(0.5D, CDec(r("odrdtlPropAddAmt")))
         Assert.StartsWith("LESS SPICY", CStr(V("SELECT docName FROM TDocName WHERE docnameid=" & CInt(r("odrdtlDesp2id")))))
+    End Sub
+
+    <Fact>
+    Public Sub SentLineGivenQuantityTwoIsSavedWithItsNewAmount()
+        Dim f = OpenScreen()
+        OpenTable(f, "47")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btSendToKtn.PerformClick())
+        OpenTable(f, "47")
+        SelectLine(f, "ICED TEA")
+        Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
+                                                                      d.txtQty.Text = "2"
+                                                                      d.btOK.PerformClick()
+                                                                  End Sub))
+        Assert.Equal(6D, f._decRoundAmount)
+        Assert.Equal(6D, CDec(Lines("47").Rows(0)("odrdtlLineAmt")))
     End Sub
 
     <Fact>
@@ -881,6 +963,65 @@ Public Class FrontPosTableOrderTests
         Assert.Equal("", CStr(V("SELECT cstRfidSerial FROM TCst WHERE cstid=5")))
     End Sub
 
+    ''' <summary>Does job with the debit card and SMS top-up modules on and BEN's card on the reader (the file DebitMifare names).</summary>
+    Private Sub WithBensCard(ByVal job As Action)
+        Dim szReader As String = Path.GetTempFileName()
+        File.WriteAllText(szReader, "04D5E6F7")
+        _oSql.SetMachineSetting("DebitMifare", szReader)
+        Try
+            WithModule(enumModuleType.TopUpCard Or enumModuleType.TopUpSms, job)
+        Finally
+            _oSql.SetMachineSetting("DebitMifare", "")
+            File.Delete(szReader)
+        End Try
+    End Sub
+
+    ''' <summary>Answers the card reader's window: it closes itself once it has read the card.</summary>
+    Private Shared Function CardRead(ByVal d As Form) As DialogResult?
+        Return If(TypeOf d Is cyraDex.dlgRcvCashDebit, DialogResult.None, CType(Nothing, DialogResult?))
+    End Function
+
+    <Fact>
+    Public Sub MemberPaysWithTheDebitCardFromItsBalance()
+        WithBensCard(Sub()
+                         Dim decBefore, decAfter As Decimal
+                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decBefore))
+                         Dim f = OpenScreen()
+                         OpenTable(f, "50")
+                         Tap(f, "FOOD")
+                         Tap(f, "ICED TEA")
+                         Run(Sub() f.btCstList.PerformClick(), Customer("BEN"))
+                         Run(Sub() Descendants(f).OfType(Of Button).First(Function(b) b.Name = "btPaidDebitCard").PerformClick(), AddressOf CardRead)
+                         Assert.Equal(20, CInt(Sales("50").Rows(0)("trnhdrPymType")))
+                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decAfter))
+                         Assert.Equal(decBefore - 3D, decAfter)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MemberToppedUpByCardAndBySms()
+        Dim amount = Function(sz As String) OnWindow(Of dlgOrder_Number)(Sub(d)
+                                                                             d.txtPrice.Text = sz
+                                                                             d.btOK.PerformClick()
+                                                                         End Sub)
+        WithBensCard(Sub()
+                         Dim decBefore, decAfter As Decimal
+                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decBefore))
+                         Dim f = OpenScreen()
+                         OpenTable(f, "51")
+                         Run(Sub() f.btMore.PerformClick())
+                         Popup("btTopUpCard", AddressOf CardRead, amount("10"))
+                         Run(Sub() f.btCstList.PerformClick(), Customer("BEN"))
+                         Run(Sub() f.btMore.PerformClick())
+                         Popup("btTopUpSms", amount("5"))
+                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decAfter))
+                         Assert.Equal(decBefore + 15D, decAfter)
+                         ' each top-up numbered by the Top Up document prefix (none set here)
+                         Assert.Equal({"000001", "000002"}, Q("SELECT cstpymDocStr FROM TCstPym WHERE cstpymType=2 ORDER BY cstpymid").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+                         Assert.Contains("Top Up", CStr(V("SELECT SMSMsg FROM TSMSSend WHERE SMSPhoneNumber=N'0161234567'")))
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub EOrderTakenFromTheEOrderListAndPaid()
         ' the branch takes e-orders; two came in for one pick-up and wait under its number
@@ -968,7 +1109,7 @@ Public Class FrontPosTableOrderTests
                 Dim dtHdr = Sales("25")
                 Assert.Equal(9, CInt(dtHdr.Rows(0)("trnhdrPymType")))
                 Assert.Equal(3D, CDec(dtHdr.Rows(0)("trnhdrPymRecvAmt")))
-                Assert.Matches("Redeem +3\.00", Printed(lstBefore, "Customer: VIC"))
+                Assert.Matches("Redeem -300 Points +3\.00", Printed(lstBefore, "Customer: VIC"))
                 Assert.Matches("""Points"": 300,[^}]*""Status"": ""approved""", File.ReadAllText(Path.Combine(oSvc.Data, "websvc", "c2b.json")))
             Finally
                 Exec("UPDATE TCompany SET cmpMchtId=N''")
