@@ -15,6 +15,11 @@ Public Class clsAxis
     ''' type, the cash total and the items sold.
     ''' </summary>
     Public Sub PrintEODReport(ByVal fParent As Form, ByVal nBatch As Integer, ByVal nBchid As Integer, ByVal bEOD As Boolean)
+        clsPrintShare.PrintLines(fParent, GetEODReport(nBatch, nBchid, bEOD), "", False)
+    End Sub
+
+    ''' <summary>The lines of the report that PrintEODReport prints.</summary>
+    Public Function GetEODReport(ByVal nBatch As Integer, ByVal nBchid As Integer, ByVal bEOD As Boolean) As List(Of String)
         ' A cashier report is for the machine whose batch it is; an end-of-day report starts with
         ' the batch after the previous end of day.
         Dim szMachine As String = clsCommon.GetCashierMachineName("")
@@ -53,8 +58,8 @@ Public Class clsAxis
             lst.Add(Cols(CStr(dr("Item")) & " x" & CDec(dr("Qty")).ToString("0.##"), Amt(dr("Amount"))))
         Next
         AddFooter(lst)
-        clsPrintShare.PrintLines(fParent, lst, "", False)
-    End Sub
+        Return lst
+    End Function
 
     ''' <summary>
     ''' Prints the sales of branch nBchid from the business day of dtFrom to that of dtTo: the

@@ -39,8 +39,14 @@ Public Class clsEmailSmtp
             Dim [to] As New MailAddress(username)
             Dim message As New MailMessage(from, [to])
             message.Subject = "Daily report " & dtFrom.ToString("yyyy-MM-dd") & " - " & dtTo.ToString("yyyy-MM-dd")
-            ' The cash closings of the period, one a line.
-            message.Body = String.Join(vbCrLf, GetChrTrn(dtFrom, dtTo).Rows.Cast(Of DataRow).Select(Function(dr) dr("MachineName") & " batch " & dr("chrtrnBatch") & " closed " & Format(dr("chrtrnCreateTime"), gszDateTimeLongFormat)))
+            ' The cash closings of the period, one a line, each with its closing report attached.
+            Dim dtChr As DataTable = GetChrTrn(dtFrom, dtTo)
+            For Each dr As DataRow In dtChr.Rows
+                Dim szFile As String = clsCommon.GetTmpFolder() & "Closing_" & CStr(dr("chrtrnBatch")) & ".txt"
+                System.IO.File.WriteAllLines(szFile, New clsAxis().GetEODReport(CInt(dr("chrtrnBatch")), gnBchid, False))
+                lstFile.Add(szFile)
+            Next
+            message.Body = String.Join(vbCrLf, dtChr.Rows.Cast(Of DataRow).Select(Function(dr) dr("MachineName") & " batch " & dr("chrtrnBatch") & " closed " & Format(dr("chrtrnCreateTime"), gszDateTimeLongFormat)))
 
             Call clsCommon.LogException("Send 3-" & username, Nothing, "")
 

@@ -13,8 +13,10 @@ Public Class FrontPosCashierTests
     Implements IDisposable
 
     Private Shared s_bCreated As Boolean
+    Private ReadOnly _oSql As SqlServerFixture
 
     Public Sub New(ByVal oSql As SqlServerFixture)
+        _oSql = oSql
         oSql.SetMachineSetting("Server", "127.0.0.1," & oSql.Port)
         If Not s_bCreated Then
             oSql.CreateDatabase("chrtest")
@@ -189,6 +191,32 @@ Public Class FrontPosCashierTests
         Assert.Equal(CInt(Q("SELECT MAX(trnhdrid) FROM TTrnHdr").Rows(0)(0)), CInt(dr(1)))
         Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT[\s\S]*SOUP x1")
         Assert.Matches("CASH \(1\)\s+12\.30", szRpt)
+    End Sub
+
+    <Fact>
+    Public Sub EndOfDayMailsTheClosingReportAndPrintsEveryPaymentType()
+        Using oSvc As New ServicesFixture
+            oSvc.Start(_oSql)
+            oSvc.SetMailAccount(0, "shop@example.com")
+            Try
+                Dim f = OpenScreen()
+                Popup(f.btFinance, "btCashOpen", Amount("100"))
+                SellSoup(f)
+                ' the sale paid by member card (17), as that payment saves it
+                Exec("UPDATE TTrnPym SET pymtypeid=17; UPDATE TTrnHdr SET trnhdrPymType=17")
+                Dim dtFrom As Date = Now.AddSeconds(-1)
+                Popup(f.btFinance, "btCashEOD", Amount("100"))
+
+                Assert.Matches("MEMBER CARD \(1\)\s+12\.30", Printed(dtFrom, "END OF DAY REPORT"))
+                Dim szMail As String = File.ReadAllText(Directory.GetFiles(Path.Combine(oSvc.Data, "websvc", "mail"), "*.eml").Single())
+                Dim m = Text.RegularExpressions.Regex.Match(szMail, "filename=""?Closing_1\.txt""?\r?\n\r?\n([A-Za-z0-9+/=\r\n]+)")
+                Dim szRpt As String = Text.Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups(1).Value))
+                Assert.Contains("CLOSING REPORT", szRpt)
+                Assert.Matches("SOUP x1\s+12\.30", szRpt)
+            Finally
+                Exec("DELETE FROM TCommon WHERE comid IN (58,59,60)")
+            End Try
+        End Using
     End Sub
 
     <Fact>
