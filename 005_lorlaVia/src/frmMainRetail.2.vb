@@ -171,6 +171,7 @@ Partial Public Class frmMainRetail
         ' Unless RunExit was called first, closing is cancelled. The form is hidden and the login
         ' screen is shown instead, so this form stays alive for reuse.
         If _bExit = False Then
+            tmLogout.Stop()
             DirectCast(fMain, frmOrder_Login).DoVisible()
             Me.Visible = False
             e.Cancel = True

@@ -249,6 +249,7 @@ Partial Public Class frmMainRetailTouch
         ' Unless an exit was requested, closing only hides this form and brings back the login
         ' screen.
         If _bExit = False Then
+            tmLogout.Stop()
             CType(fMain, frmOrder_Login).DoVisible()
             Visible = False
             e.Cancel = True

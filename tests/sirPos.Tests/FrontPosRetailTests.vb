@@ -662,6 +662,34 @@ Public Class FrontPosRetailTests
         End Try
     End Sub
 
+    ' Idle logout after 6 s (the machine's AutoLogout): a user logs out by hand after 4 s; the next
+    ' user's idle time counts from the new login.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub IdleLogoutCountsFromTheNextLogin(ByVal bTouch As Boolean)
+        Dim open = Function() If(bTouch, CType(OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen), Form), OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode))
+        Dim idle = Sub(nSec As Integer)
+                       Dim dtEnd As Date = Now.AddSeconds(nSec)
+                       Do While Now < dtEnd
+                           Application.DoEvents()
+                           Threading.Thread.Sleep(20)
+                       Loop
+                   End Sub
+        _oSql.SetMachineSetting("AutoLogout", "6")
+        Try
+            Dim f As Form = open()
+            idle(4)
+            CType(f.Controls.Find("btExit", True)(0), Button).PerformClick()
+            Assert.False(f.Visible)
+            Assert.Same(f, open())
+            idle(3)
+            Assert.True(f.Visible)
+        Finally
+            _oSql.SetMachineSetting("AutoLogout", "0")
+        End Try
+    End Sub
+
     ''' <summary>Answers the customer list: JOHN.</summary>
     Private Shared Function John(ByVal d As Form) As DialogResult?
         Dim c = TryCast(d, cyraDex.dlgCstListSel)
