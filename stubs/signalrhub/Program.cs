@@ -2,6 +2,7 @@
 // joins. It speaks the SignalR 2 protocol over HTTP (negotiate, connect/reconnect, start, poll, ping,
 // abort) with the server-sent events and long polling transports, and keeps each connection open
 // (with keep-alives) until its client aborts it. Usage: signalrhub --port 8084 [--hub OrderHub]
+// [--disconnect 30] (the seconds a client goes on reconnecting after the hub is gone)
 using System.Collections.Concurrent;
 using System.Net;
 using System.Text;
@@ -11,7 +12,8 @@ namespace SignalRHubStandIn;
 
 static class Program
 {
-    const double KeepAliveSeconds = 20, DisconnectSeconds = 30, PollSeconds = 30;
+    const double KeepAliveSeconds = 20, PollSeconds = 30;
+    static double DisconnectSeconds = 30;
     static readonly ConcurrentDictionary<string, CancellationTokenSource> Connections = new();
     static string Hub = "OrderHub";
     static long MessageId;
@@ -23,6 +25,7 @@ static class Program
         {
             if (args[i] == "--port") port = int.Parse(args[++i]);
             else if (args[i] == "--hub") Hub = args[++i];
+            else if (args[i] == "--disconnect") DisconnectSeconds = double.Parse(args[++i]);
         }
         var listener = new HttpListener();
         listener.Prefixes.Add($"http://127.0.0.1:{port}/");

@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Reflection
 
 ' The rules of the service's DoStart: which work each branch, machine and program mode turns on, read
@@ -86,6 +87,45 @@ Public Class ServiceTests
         Assert.False(CBool(GetField("_bInit")))
         Assert.False(CBool(GetField("_bNeedSignal")) OrElse CBool(GetField("_bNeedBackup")) OrElse CBool(GetField("_bNeedSync")))
         Assert.False(CType(GetField("tmSync"), Timers.Timer).Enabled)
+    End Sub
+
+    ' The service's link to the order hub (the hub stand-in on a port of its own, telling its clients
+    ' to give up reconnecting after 3 s): the hub is down when the service starts, then up; then away
+    ' for longer than those 3 s and back. The service joins it both times.
+    <Fact>
+    Public Sub OrderHubIsJoinedOnceUpAndAgainAfterBeingAway()
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim nPort As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        _oSql.SetMachineSetting("SignalRURL", $"http://127.0.0.1:{nPort}/")
+        Dim szHub As String = Path.Combine(GetType(ServiceTests).Assembly.GetCustomAttributes(GetType(AssemblyMetadataAttribute), False).
+            Cast(Of AssemblyMetadataAttribute).First(Function(a) a.Key = "RepoRoot").Value, "stubs", "signalrhub")
+        Process.Start("dotnet", $"build ""{szHub}"" -nologo -v q").WaitForExit()
+        Dim hub = Function() Process.Start(New ProcessStartInfo("dotnet", $"""{szHub}/bin/Debug/net10.0/signalrhub.dll"" --port {nPort} --disconnect 3") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        ' True once the service connects to hub p (within 20 s).
+        Dim joined = Function(p As Process) As Boolean
+                         Dim tJoin = Task.Run(Function()
+                                                  Do
+                                                      Dim sz As String = p.StandardOutput.ReadLine()
+                                                      If sz Is Nothing OrElse sz.StartsWith("connect ") Then Return sz IsNot Nothing
+                                                  Loop
+                                              End Function)
+                         Return tJoin.Wait(20000) AndAlso tJoin.Result
+                     End Function
+        Exec("UPDATE TCompany SET bchid=1, cmpid=0, cmpMchtId=N''")
+        CallPrivate("DoStart")
+        For Each nAway As Integer In {2000, 8000}
+            Threading.Thread.Sleep(nAway)
+            Dim p As Process = hub()
+            Try
+                Assert.True(joined(p))
+                Threading.Thread.Sleep(2000)
+            Finally
+                p.Kill()
+                p.WaitForExit()
+            End Try
+        Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
