@@ -147,6 +147,9 @@ Public Class clsSQLBackupRestore
         Else
             ' If Wait till the background operation is done.
             doneEvent.WaitOne()
+            ' RunWorkerCompleted is posted to this thread, which may end (the -runrestore mode)
+            ' before it runs: the service is started here.
+            clsCommon.SirPosSvcStatus(mdConst.ServiceStatus.Running)
         End If
 
     End Sub
@@ -439,9 +442,9 @@ SkipError:
             clsCommon.LogException((If(_bBackup, "Backup", "Restore")) & ".Error : " & _szError) ' Write log error info
         End If
 
-        ' This pairs with the stop in Restore. The service is started again whether the restore
-        ' succeeded or failed.
-        If _bBackup = False Then
+        ' This pairs with the stop in Restore (a hidden restore starts it there). The service is
+        ' started again whether the restore succeeded or failed.
+        If _bBackup = False AndAlso _bVisible = True Then
             ' start service 
             clsCommon.SirPosSvcStatus(mdConst.ServiceStatus.Running)
         End If

@@ -114,10 +114,12 @@ Public Class FrontPosStartTests
         Assert.Equal({szForm}, lstShown)
     End Sub
 
-    ''' <summary>sirPos.exe run with args (the test's settings and display), its exit code.</summary>
-    Private Shared Function RunPos(ByVal szArgs As String) As Integer
+    ''' <summary>sirPos.exe run with args (the test's settings and display; szTmp: its temporary folder), its exit code.</summary>
+    Private Shared Function RunPos(ByVal szArgs As String, Optional ByVal szTmp As String = Nothing) As Integer
         Dim szExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sirPos.exe")
-        Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & szExe & """ " & szArgs) With {.UseShellExecute = False})
+        Dim psi As New ProcessStartInfo("mono", """" & szExe & """ " & szArgs) With {.UseShellExecute = False}
+        If szTmp IsNot Nothing Then psi.EnvironmentVariables("TMPDIR") = szTmp
+        Using p As Process = Process.Start(psi)
             Assert.True(p.WaitForExit(120000))
             Return p.ExitCode
         End Using
@@ -135,8 +137,17 @@ Public Class FrontPosStartTests
 
         Exec("DELETE FROM TItmType")
         _oSql.SetMachineSetting("BypassRestore", "1")
-        ' -runrestore -folder "backup file|database" as StartupRestore starts it.
-        Assert.Equal(0, RunPos("-runrestore -folder """ & szBak & "|starttest"""))
+        ' The service running (its lock file in the test's folder): the restore stops it and starts it again.
+        Dim szLock As String = Path.Combine(szDir, "sirPosSvc.exe.lock")
+        Dim nOld As Integer = StartSvc(szLock), nNew As Integer = 0
+        Try
+            ' -runrestore -folder "backup file|database" as StartupRestore starts it.
+            Assert.Equal(0, RunPos("-runrestore -folder """ & szBak & "|starttest""", szDir))
+            nNew = SvcPid(szLock, nOld)
+        Finally
+            KillSvc(nOld, nNew)
+        End Try
+        Assert.True(nNew > 0, "the service was not started again")
         _oSql.SetMachineSetting("BypassRestore", "0")
         ' The restore put a new database in place: this process's pooled connections were to the old one.
         Data.SqlClient.SqlConnection.ClearAllPools()
@@ -219,24 +230,13 @@ Public Class FrontPosStartTests
         Dim szTmp As String = Path.Combine(Path.GetTempPath(), "sirPosTests-svc-" & Process.GetCurrentProcess().Id)
         Directory.CreateDirectory(szTmp)
         Dim szLock As String = Path.Combine(szTmp, "sirPosSvc.exe.lock")
-        Dim szDir As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim lockPid = Function(nNot As Integer) As Integer
-                          Dim dtEnd As Date = Now.AddSeconds(30), n As Integer = 0
-                          Do Until (n > 0 AndAlso n <> nNot) OrElse Now > dtEnd
-                              Threading.Thread.Sleep(200)
-                              If File.Exists(szLock) Then Integer.TryParse(File.ReadAllText(szLock).Trim, n)
-                          Loop
-                          Return n
-                      End Function
-        ' The service running, as the machine starts it.
-        Process.Start("mono-service", "-l:""" & szLock & """ -d:""" & szDir & """ """ & Path.Combine(szDir, "sirPosSvc.exe") & """").WaitForExit()
-        Dim nOld As Integer = lockPid(0)
+        Dim nOld As Integer = StartSvc(szLock)
         Dim nNew As Integer = 0
         Try
             Assert.True(nOld > 0, "no service")
             ' The mode ends at its message ("Service restart completed"), which nobody answers here.
             Using p As Process = StartPos("-restartsvc", szTmp)
-                nNew = lockPid(nOld)
+                nNew = SvcPid(szLock, nOld)
                 p.Kill()
                 p.WaitForExit()
             End Using
@@ -244,11 +244,32 @@ Public Class FrontPosStartTests
             Assert.True(nNew > 0 AndAlso nNew <> nOld, "the service was not started again")
             Assert.False(Process.GetProcessById(nNew).HasExited)
         Finally
-            For Each n As Integer In {nOld, nNew}
-                If n > 0 AndAlso Process.GetProcesses().Any(Function(x) x.Id = n) Then Process.GetProcessById(n).Kill()
-            Next
+            KillSvc(nOld, nNew)
             Directory.Delete(szTmp, True)
         End Try
+    End Sub
+
+    ''' <summary>Starts the service as the machine starts it, its lock file (its pid) szLock; its pid.</summary>
+    Private Shared Function StartSvc(ByVal szLock As String) As Integer
+        Dim szDir As String = AppDomain.CurrentDomain.BaseDirectory
+        Process.Start("mono-service", "-l:""" & szLock & """ -d:""" & szDir & """ """ & Path.Combine(szDir, "sirPosSvc.exe") & """").WaitForExit()
+        Return SvcPid(szLock, 0)
+    End Function
+
+    ''' <summary>The pid in the service's lock file szLock once it is one other than nNot (0 after 30 s).</summary>
+    Private Shared Function SvcPid(ByVal szLock As String, ByVal nNot As Integer) As Integer
+        Dim dtEnd As Date = Now.AddSeconds(30), n As Integer = 0
+        Do Until (n > 0 AndAlso n <> nNot) OrElse Now > dtEnd
+            Threading.Thread.Sleep(200)
+            If File.Exists(szLock) Then Integer.TryParse(File.ReadAllText(szLock).Trim, n)
+        Loop
+        Return n
+    End Function
+
+    Private Shared Sub KillSvc(ByVal ParamArray aPid() As Integer)
+        For Each n As Integer In aPid
+            If n > 0 AndAlso Process.GetProcesses().Any(Function(x) x.Id = n) Then Process.GetProcessById(n).Kill()
+        Next
     End Sub
 
     <Fact>
