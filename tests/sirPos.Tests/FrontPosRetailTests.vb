@@ -511,6 +511,25 @@ Public Class FrontPosRetailTests
         Assert.Equal(CDec(dblPaidAfter), CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid<>" & nDpst)))
     End Sub
 
+    ' Eyewear: a new deposit, a sale, another new deposit (Other menu): each receipt has an id of its own.
+    <Fact>
+    Public Sub DepositsAndSalesTakeIdsOfTheirOwn()
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_Eyewear, enumModuleType.DepositSelectItem)
+        Dim deposit = Sub()
+                          Using Answering("1.00", other:=Function(d) If(Other(d, "btNewDeposit"), NewDeposit(d)))
+                              f.btOther.PerformClick()
+                          End Using
+                      End Sub
+        deposit()
+        Scan(f, "B002")
+        Using Answering("10")
+            f.btCash.PerformClick()
+        End Using
+        deposit()
+        Assert.Equal({2, 1, 2}, Q("SELECT trnhdrType FROM TTrnHdr ORDER BY trnhdrid").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
+        Assert.Equal(3, CInt(V("SELECT COUNT(DISTINCT trnhdrid) FROM TTrnHdr")))
+    End Sub
+
     ''' <summary>Answers the deposit dialog of a new deposit: customer JOHN, APPLE from the item list, 1.00 deposited.</summary>
     Private Shared Function NewDeposit(ByVal d As Form) As DialogResult?
         Dim c = TryCast(d, dlgAxisDeposit)
