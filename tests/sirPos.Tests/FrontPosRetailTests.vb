@@ -511,6 +511,25 @@ Public Class FrontPosRetailTests
         Assert.Equal(CDec(dblPaidAfter), CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid<>" & nDpst)))
     End Sub
 
+    ' Eyewear: a new deposit, a sale, another new deposit (Other menu): each receipt has an id of its own.
+    <Fact>
+    Public Sub DepositsAndSalesTakeIdsOfTheirOwn()
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_Eyewear, enumModuleType.DepositSelectItem)
+        Dim deposit = Sub()
+                          Using Answering("1.00", other:=Function(d) If(Other(d, "btNewDeposit"), NewDeposit(d)))
+                              f.btOther.PerformClick()
+                          End Using
+                      End Sub
+        deposit()
+        Scan(f, "B002")
+        Using Answering("10")
+            f.btCash.PerformClick()
+        End Using
+        deposit()
+        Assert.Equal({2, 1, 2}, Q("SELECT trnhdrType FROM TTrnHdr ORDER BY trnhdrid").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
+        Assert.Equal(3, CInt(V("SELECT COUNT(DISTINCT trnhdrid) FROM TTrnHdr")))
+    End Sub
+
     ''' <summary>Answers the deposit dialog of a new deposit: customer JOHN, APPLE from the item list, 1.00 deposited.</summary>
     Private Shared Function NewDeposit(ByVal d As Form) As DialogResult?
         Dim c = TryCast(d, dlgAxisDeposit)
@@ -659,6 +678,34 @@ Public Class FrontPosRetailTests
             Assert.NotEqual("", Printed(dtFrom, "VTrnKnkO"))
         Finally
             fPreview.Close()
+        End Try
+    End Sub
+
+    ' Idle logout after 6 s (the machine's AutoLogout): a user logs out by hand after 4 s; the next
+    ' user's idle time counts from the new login.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub IdleLogoutCountsFromTheNextLogin(ByVal bTouch As Boolean)
+        Dim open = Function() If(bTouch, CType(OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen), Form), OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode))
+        Dim idle = Sub(nSec As Integer)
+                       Dim dtEnd As Date = Now.AddSeconds(nSec)
+                       Do While Now < dtEnd
+                           Application.DoEvents()
+                           Threading.Thread.Sleep(20)
+                       Loop
+                   End Sub
+        _oSql.SetMachineSetting("AutoLogout", "6")
+        Try
+            Dim f As Form = open()
+            idle(4)
+            CType(f.Controls.Find("btExit", True)(0), Button).PerformClick()
+            Assert.False(f.Visible)
+            Assert.Same(f, open())
+            idle(3)
+            Assert.True(f.Visible)
+        Finally
+            _oSql.SetMachineSetting("AutoLogout", "0")
         End Try
     End Sub
 
