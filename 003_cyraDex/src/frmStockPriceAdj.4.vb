@@ -233,6 +233,34 @@ Partial Public Class frmStockPriceAdj
     End Sub
 
     ''' <summary>
+    ''' A double click on an item's commission or loyalty point opens its edit dialog; the value
+    ''' given becomes the item's, ticked for update.
+    ''' </summary>
+    Private Sub gvList_RowClick(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowClickEventArgs) Handles gvList.RowClick
+        If e.Clicks <> 2 OrElse gvList.FocusedColumn Is Nothing Then Exit Sub
+        Dim dr As DataRow = gvList.GetDataRow(e.RowHandle)
+        If gvList.FocusedColumn.FieldName = "stoitmCommission" Then
+            Dim dlg As New dlgEditCommission
+            If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+            dr("stoitmCommission") = mdUtil.mdVal(dlg.txtCommission.Text)
+            dr("stoitmTypeCommissionPercent") = If(dlg.cbTypeCommissionPercent.SelectedIndex = 0, 1, 0)
+            dr("stoitmTypeCommissionPercentStr") = TypeStr(dr("stoitmTypeCommissionPercent"))
+        ElseIf gvList.FocusedColumn.FieldName = "stoitmPointPrice" Then
+            Dim dlg As New dlgLoyaltyPointEdit
+            dlg._nType = If(mdUtil.mdVal(dr("stoitmTypePointPricePercent")) = 1, 0, 1)
+            dlg._decValue = mdUtil.mdVal(dr("stoitmPointPrice"))
+            If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+            dr("stoitmPointPrice") = dlg._decValue
+            dr("stoitmTypePointPricePercent") = If(dlg._nType = 0, 1, 0)
+            dr("stoitmTypePointPricePercentStr") = TypeStr(dr("stoitmTypePointPricePercent"))
+        Else
+            Exit Sub
+        End If
+        dr("IsUpdate") = True
+        gvList.RefreshData()
+    End Sub
+
+    ''' <summary>
     ''' The update of one ticked item, for every branch it is written to, in the transaction tr.
     ''' </summary>
     Private Sub AddUpdateSQL(ByVal cn As SqlConnection, ByVal tr As SqlTransaction, ByVal dr As DataRow, ByVal lstBch As List(Of Integer))

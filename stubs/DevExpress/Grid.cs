@@ -669,6 +669,9 @@ namespace DevExpress.XtraGrid.Views.Grid
             }
         }
 
+        /// <summary>The column of the focused cell (the cell last clicked).</summary>
+        public GridColumn FocusedColumn => Columns.FirstOrDefault(c => c.Dgv != null && c.Dgv == _grid?.Dgv.CurrentCell?.OwningColumn);
+
         public int[] GetSelectedRows()
         {
             var d = _grid?.Dgv;

@@ -607,6 +607,46 @@ Public Class BackOfficeStockTests
         Assert.Equal(6.6D, CDec(V("SELECT stoitmPrice FROM TStoItmAcc WHERE stoitmid=" & id)))
     End Sub
 
+    ' Double-clicks the found item's cell of Stock Price Adjust, answers its edit dialog and updates.
+    Private Shared Sub EditFoundItemCell(ByVal szItem As String, ByVal szCol As String)
+        Dim fAdj = Menu(Of frmStockPriceAdj)(Main.StockPriceAdjustMenuItem)
+        fAdj.txtSch.Text = szItem
+        fAdj.btSch.PerformClick()
+        Dim g = fAdj.gcList.Controls.OfType(Of DataGridView).First()
+        g.CurrentCell = g.Rows(0).Cells(szCol)
+        DoubleClickCell(g, 0, szCol)
+        fAdj.btUpdate.PerformClick()
+        fAdj.Close()
+    End Sub
+
+    <Fact>
+    Public Sub StockPriceAdjustmentSetsAnItemsCommissionInItsDialog()
+        Dim id = NewStockItem("KETTLE", "KITCHENWARE", 1, 20D)
+        Using u As New User
+            u.On(Of dlgEditCommission)(Function(d)
+                                           d.txtCommission.Text = "2.5"
+                                           d.cbTypeCommissionPercent.SelectedIndex = 0
+                                           Return Press(d.OK_Button)
+                                       End Function)
+            EditFoundItemCell("KETTLE", "stoitmCommission")
+        End Using
+        Assert.Equal("2.5 1", String.Join(" ", Q("SELECT CAST(stoitmCommission AS float), stoitmTypeCommissionPercent FROM TStoItmAcc WHERE stoitmid=" & id).Rows(0).ItemArray))
+    End Sub
+
+    <Fact>
+    Public Sub StockPriceAdjustmentSetsAnItemsLoyaltyPointInItsDialog()
+        Dim id = NewStockItem("TEAPOT", "KITCHENWARE", 1, 20D)
+        Using u As New User
+            u.On(Of dlgLoyaltyPointEdit)(Function(d)
+                                             d.txtPrice.Text = "3"
+                                             d.cbType.SelectedIndex = 0
+                                             Return Press(d.OK_Button)
+                                         End Function)
+            EditFoundItemCell("TEAPOT", "stoitmPointPrice")
+        End Using
+        Assert.Equal("3 1", String.Join(" ", Q("SELECT CAST(stoitmPointPrice AS float), stoitmTypePointPricePercent FROM TStoItmAcc WHERE stoitmid=" & id).Rows(0).ItemArray))
+    End Sub
+
     <Fact>
     Public Sub StockItemsSortedToTheTopKeepTheirPlace()
         Dim id = NewStockItem("ZUCCHINI", "VEG", 1, 1D)
