@@ -182,6 +182,24 @@ Public Class clsCommon
         Return Environment.OSVersion.Platform = PlatformID.Unix OrElse Environment.OSVersion.Platform = PlatformID.MacOSX
     End Function
 
+    ''' <summary>
+    ''' The running processes of a program by its name, as Process.GetProcessesByName gives them. Mono
+    ''' lists another program run through mono as mono (mono-sgen): such a process counts when its
+    ''' command line runs szName.exe.
+    ''' </summary>
+    Public Shared Function GetProcessesByName(ByVal szName As String) As Process()
+        Dim lst As List(Of Process) = Process.GetProcessesByName(szName).ToList()
+        If IsUnix() Then
+            For Each p As Process In Process.GetProcesses()
+                Try
+                    If p.ProcessName.StartsWith("mono") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(ChrW(0)).Any(Function(s) Path.GetFileName(s).Equals(szName & ".exe", StringComparison.OrdinalIgnoreCase)) Then lst.Add(p)
+                Catch
+                End Try
+            Next
+        End If
+        Return lst.ToArray()
+    End Function
+
     ''' <summary>Starts one of the program's own executables (through mono on Linux).</summary>
     Private Shared Function StartProgram(ByVal szExe As String, ByVal szArgs As String) As Process
         Dim szPath As String = Path.Combine(Application.StartupPath, szExe)

@@ -262,7 +262,7 @@ Public Class SharedMemory
         If ProcessId = 0 Then Return False
         Try
             Dim p As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessById(ProcessId)
-            If p.ProcessName.ToLower() = "sirposback" Then
+            If clsCommon.GetProcessesByName("sirPosBack").Any(Function(x) x.Id = p.Id) Then
                 Return True
             Else
                 Return False

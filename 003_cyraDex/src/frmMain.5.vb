@@ -296,7 +296,7 @@ Partial Public Class frmMain
         End If
         For Each szName As String In {"sirPos", "sirPosSvc"}
             Try
-                For Each p As Process In Process.GetProcessesByName(szName)
+                For Each p As Process In clsCommon.GetProcessesByName(szName)
                     p.Kill()
                     p.WaitForExit()
                 Next

@@ -386,7 +386,7 @@ Module mdMain
     Private Function CheckProcess() As Boolean
         Try
             Dim szCurrentProcessName As String = Process.GetCurrentProcess.ProcessName
-            Dim szProcesses() As Process = Process.GetProcessesByName(szCurrentProcessName)
+            Dim szProcesses() As Process = clsCommon.GetProcessesByName(szCurrentProcessName)
 
             If szProcesses.Length > 1 Then
                 If mdRegistry.mdRegGetLocalMachineString("RunMultipleProcess", "0") = "0" Then

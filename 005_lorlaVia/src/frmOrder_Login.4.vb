@@ -443,7 +443,7 @@ Partial Public Class frmOrder_Login
                 Try
                     ' Helper processes are killed and awaited one by one so they have exited
                     ' before the updater starts.
-                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("sirPosBack")
+                    Dim P() As System.Diagnostics.Process = clsCommon.GetProcessesByName("sirPosBack")
                     For Each p_item As System.Diagnostics.Process In P
                         p_item.Kill()
                         p_item.WaitForExit()
@@ -452,7 +452,7 @@ Partial Public Class frmOrder_Login
                     LogException("Force Close sirPosBack : ", ex, "")
                 End Try
                 Try
-                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("sirPosSvc")
+                    Dim P() As System.Diagnostics.Process = clsCommon.GetProcessesByName("sirPosSvc")
                     For Each p_item As System.Diagnostics.Process In P
                         p_item.Kill()
                         p_item.WaitForExit()
@@ -461,7 +461,7 @@ Partial Public Class frmOrder_Login
                     LogException("Force Close sirPosSvc : ", ex, "")
                 End Try
                 Try
-                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("lorlaViaWinSvc")
+                    Dim P() As System.Diagnostics.Process = clsCommon.GetProcessesByName("lorlaViaWinSvc")
                     For Each p_item As System.Diagnostics.Process In P
                         p_item.Kill()
                         p_item.WaitForExit()
@@ -474,7 +474,7 @@ Partial Public Class frmOrder_Login
                     ' This ends every process named lorlaVia, which includes the current one when
                     ' it runs under that name, so it must stay the last step after the updater has
                     ' been started.
-                    Dim P() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("sirPos")
+                    Dim P() As System.Diagnostics.Process = clsCommon.GetProcessesByName("sirPos")
                     For Each p_item As System.Diagnostics.Process In P
                         p_item.Kill()
                         p_item.WaitForExit()

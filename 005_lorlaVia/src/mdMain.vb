@@ -28,12 +28,12 @@ Module mdMain
             ' every other first argument exits.
             If ((parsArgs(1).Trim.ToLower <> "-runbackup") AndAlso (parsArgs(1).Trim.ToLower <> "-runrestore") _
                  AndAlso (parsArgs(1).Trim.ToLower <> "-restartsvc") AndAlso (Not parsArgs(1).Trim.ToLower.StartsWith("-userid")) _
-                 AndAlso (System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1)) Then
+                 AndAlso (clsCommon.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1)) Then
                 Exit Sub
             End If
         Else
             'Allow run runbackup (during restore)
-            If (System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1) Then
+            If (clsCommon.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1) Then
                 Exit Sub
             End If
         End If

@@ -174,6 +174,22 @@ Public Class FrontPosStartTests
     End Function
 
     <Fact>
+    Public Sub ASecondCopyEndsAtOnceWhileTheFirstRuns()
+        ' The first copy waits at the time clock's choice of in or out.
+        Using p As Process = StartPos("-dbname:starttest -timeatt")
+            Try
+                Threading.Thread.Sleep(5000)
+                Assert.False(p.HasExited)
+                Using p2 As Process = StartPos("-dbname:starttest -timeatt")
+                    Assert.True(p2.WaitForExit(10000), "the second copy runs")
+                End Using
+            Finally
+                p.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RestoreModeRelaunchesTheProgramIntoItsRestore()
         _oSql.SetMachineSetting("BypassRestore", "1")
         ' -restore starts the program again as -runrestore and waits for it: its restore asks for
