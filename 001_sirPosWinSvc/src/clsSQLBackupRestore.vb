@@ -619,7 +619,7 @@ SkipError:
         Dim PInfoZipJob As New ProcessStartInfo
 
         PInfoZipJob.UseShellExecute = True
-        PInfoZipJob.WorkingDirectory = Path.GetDirectoryName(Process.GetCurrentProcess.MainModule.FileName)
+        PInfoZipJob.WorkingDirectory = Application.StartupPath
         PInfoZipJob.FileName = Path.Combine(Application.StartupPath, "sirPosBack.exe")
         PInfoZipJob.Arguments = " -runbackup "
 
@@ -689,7 +689,7 @@ SkipError:
         Dim PInfoZipJob As New ProcessStartInfo
 
         PInfoZipJob.UseShellExecute = True
-        PInfoZipJob.WorkingDirectory = Path.GetDirectoryName(Process.GetCurrentProcess.MainModule.FileName)
+        PInfoZipJob.WorkingDirectory = Application.StartupPath
         PInfoZipJob.FileName = Application.ExecutablePath
         PInfoZipJob.Arguments = "  -runrestore  "
 

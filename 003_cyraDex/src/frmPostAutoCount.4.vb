@@ -43,7 +43,7 @@ Partial Public Class frmPostAutoCount
 
             ' PKZIPC.exe must sit next to the running executable; it is checked before any query
             ' runs.
-            szZipApp = Path.GetDirectoryName(Diagnostics.Process.GetCurrentProcess.MainModule.FileName) & "\PKZIPC.exe"  'PkZip
+            szZipApp = Application.StartupPath & "\PKZIPC.exe"  'PkZip
 
             If Not File.Exists(szZipApp) Then
                 MsgBox(mdTools.mdGetLangString("Global", "PKZIPCexeNotFound") & szZipApp & "'", vbCritical)
@@ -222,7 +222,7 @@ Partial Public Class frmPostAutoCount
             Try
                 ' Waiting for exit makes sure zipping has finished before the work folder is
                 ' deleted below.
-                Diagnostics.Process.Start(New ProcessStartInfo With {.UseShellExecute = False, .WorkingDirectory = Path.GetDirectoryName(Diagnostics.Process.GetCurrentProcess.MainModule.FileName), .FileName = szZipApp, .Arguments = " -add """ & _szSQLSavePath & """ " & szWinRAR, .WindowStyle = ProcessWindowStyle.Hidden, .CreateNoWindow = True}).WaitForExit()
+                Diagnostics.Process.Start(New ProcessStartInfo With {.UseShellExecute = False, .WorkingDirectory = Application.StartupPath, .FileName = szZipApp, .Arguments = " -add """ & _szSQLSavePath & """ " & szWinRAR, .WindowStyle = ProcessWindowStyle.Hidden, .CreateNoWindow = True}).WaitForExit()
             Catch ex As Exception
                 mdExceptionHandler.mdLogException(ex, True, True, " Error Zip Xml File: ")
                 GoTo Finish

@@ -162,7 +162,7 @@ Partial Public Class frmPostAutoCount
         Dim bStatus As Boolean = False
         Dim szAppPath As String = ""
 
-        szAppPath = System.IO.Path.GetDirectoryName(System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName) & "\" & "PKZIPC.exe"
+        szAppPath = Application.StartupPath & "\" & "PKZIPC.exe"
 
         If Not File.Exists(szAppPath) Then
             MsgBox(mdGetLangString("Global", "PKZIPCexeNotFound", "") & szAppPath & "'", MsgBoxStyle.Critical)
@@ -183,7 +183,7 @@ Partial Public Class frmPostAutoCount
 
             Try
                 StartInfo.UseShellExecute = False
-                StartInfo.WorkingDirectory = System.IO.Path.GetDirectoryName(System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName)
+                StartInfo.WorkingDirectory = Application.StartupPath
                 StartInfo.FileName = szAppPath
                 StartInfo.Arguments = " -add " & szSavePath & " " & szCommandLine
                 StartInfo.WindowStyle = ProcessWindowStyle.Hidden
@@ -207,9 +207,9 @@ Partial Public Class frmPostAutoCount
                 StartInfo.UseShellExecute = False
                 ' No output folder is passed, so the archive is extracted into the working
                 ' directory.
-                StartInfo.WorkingDirectory = szSavePath
+                StartInfo.WorkingDirectory = Path.GetFullPath(szSavePath)
                 StartInfo.FileName = szAppPath
-                StartInfo.Arguments = " -extract " & Chr(34) & szCommandLine & ""
+                StartInfo.Arguments = " -extract " & Chr(34) & szCommandLine & Chr(34)
                 StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                 StartInfo.CreateNoWindow = True
 

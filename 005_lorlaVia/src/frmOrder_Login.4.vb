@@ -619,8 +619,8 @@ Partial Public Class frmOrder_Login
         Try
             Dim psi As New ProcessStartInfo
             psi.UseShellExecute = True
-            psi.WorkingDirectory = System.IO.Path.GetDirectoryName(System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName)
-            psi.FileName = System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName
+            psi.WorkingDirectory = Application.StartupPath
+            psi.FileName = Application.ExecutablePath
             psi.Arguments = "  -restartsvc"
             psi.WindowStyle = ProcessWindowStyle.Normal
             ' Elevation is requested on all systems except XP. Declining the prompt makes

@@ -273,6 +273,11 @@ Public MustInherit Class BackOfficeJobTests
         Return AllControls(f).OfType(Of Label).Any(Function(l) l.Text.StartsWith("File name"))
     End Function
 
+    ' Mono's runtime keeps the arguments that Environment.GetCommandLineArgs (and so Application.StartupPath) gives.
+    <Runtime.InteropServices.DllImport("__Internal")>
+    Protected Shared Function mono_runtime_set_main_args(ByVal argc As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPArray, ArraySubType:=Runtime.InteropServices.UnmanagedType.LPStr)> ByVal argv As String()) As Integer
+    End Function
+
     Protected Shared Function TempFile(ByVal szExt As String) As String
         Return Path.Combine(Path.GetTempPath(), "saletest-" & Guid.NewGuid().ToString("N") & szExt)
     End Function
@@ -769,6 +774,29 @@ Public Class BackOfficeSalesTests
             Environment.CurrentDirectory = szDir
         End Try
     End Sub
+
+    ' SQL Account's Debtor/Creditor Import: the zip chosen is unpacked by PKZIPC beside the program and its debtors added.
+    <Fact>
+    Public Sub SqlAccountImportAddsTheDebtorsOfTheZip()
+        Dim szDir = TempFile("")
+        Directory.CreateDirectory(szDir)
+        File.WriteAllText(Path.Combine(szDir, "AR_Customer.300-B001.xml"), "<DATAPACKET><ROWDATA><ROW CODE=""300-B001"" COMPANYNAME=""BOB""><ROWsdsBranch PHONE1=""0111""/></ROW></ROWDATA></DATAPACKET>")
+        Dim szZip = TempFile(".zip")
+        IO.Compression.ZipFile.CreateFromDirectory(szDir, szZip)
+        Dim lstOld As String() = Environment.GetCommandLineArgs()
+        mono_runtime_set_main_args(1, {Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sirPosBack.exe")})
+        Try
+            Dim f = Mdi(Of frmPostAutoCount)(Sub(x) x._nFormType = frmPostAutoCount.enumFormType.SQLAccount)
+            Using m As New ModalAnswerer
+                m.Answer = Function(w) If(IsFileDialog(w), AnswerFile(w, szZip), DialogResult.OK)
+                Click(f, "btImport")
+            End Using
+        Finally
+            mono_runtime_set_main_args(lstOld.Length, lstOld)
+        End Try
+        Assert.Equal("0111", V("SELECT cstTel FROM TCst WHERE cstDebtorCode=N'300-B001'"))
+    End Sub
+
     ' A promotion (10% off all items) is set up with its detail line; the promotion list shows it.
     <Fact>
     Public Sub PromotionIsSetUpWithItsLines()

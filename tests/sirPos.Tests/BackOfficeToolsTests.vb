@@ -175,11 +175,6 @@ Public Class BackOfficeToolsTests
         Assert.Equal("0129998888", V("SELECT cstTel FROM TCst WHERE cstid=2"))
     End Sub
 
-    ' Mono's runtime keeps the arguments that Environment.GetCommandLineArgs (and so Application.StartupPath) gives.
-    <Runtime.InteropServices.DllImport("__Internal")>
-    Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPArray, ArraySubType:=Runtime.InteropServices.UnmanagedType.LPStr)> ByVal argv As String()) As Integer
-    End Function
-
     ' Patch Transaction GST Code backs the database up, then gives the sales lines of the code chosen
     ' the new code.
     <Fact>
