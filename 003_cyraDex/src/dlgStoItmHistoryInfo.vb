@@ -115,11 +115,10 @@ Public Class dlgStoItmHistoryInfo
     Private Sub InitListSalesItem()
 
         ' The grid creates its columns from the table only while AutoGenerateColumns is still
-        ' True. So the DataSource is bound first, the table columns are added next, and only then
-        ' is generation switched off. The Columns("...") lookups below depend on those generated
-        ' columns and would return Nothing if the order changed.
+        ' True. So the table columns are added first, the DataSource is bound next (Mono's grid
+        ' adds no column for one added after binding), and only then is generation switched off.
+        ' The Columns("...") lookups below depend on those generated columns.
         Dim dv As New DataView(_dtList)
-        dgLV.DataSource = dv
 
         _dtList.Columns.Add("trnhdrCreateDate", Type.GetType("System.DateTime"))
         _dtList.Columns.Add("trnhdrRcpStr", Type.GetType("System.String"))
@@ -130,6 +129,7 @@ Public Class dlgStoItmHistoryInfo
             _dtList.Columns.Add("trndtlPrice", Type.GetType("System.Decimal"))
         End If
 
+        dgLV.DataSource = dv
         dgLV.AutoGenerateColumns = False
         dgLV.Columns("trnhdrCreateDate").HeaderText = mdTools.mdGetLangString(Me.Name, "ReceiptDate", "")
         dgLV.Columns("trnhdrCreateDate").DefaultCellStyle.Format = "dd/MM/yyyy"
@@ -162,7 +162,6 @@ Public Class dlgStoItmHistoryInfo
     Private Sub InitListSalesInvoiceItem()
 
         Dim dv As New DataView(_dtList)
-        dgLV.DataSource = dv
 
         _dtList.Columns.Add("Tick", Type.GetType("System.Boolean"))
         _dtList.Columns.Add("trnhdrCreateDate", Type.GetType("System.DateTime"))
@@ -184,6 +183,7 @@ Public Class dlgStoItmHistoryInfo
 
         _dtList.Columns.Add("trndtlClassificationCode", Type.GetType("System.String"))
 
+        dgLV.DataSource = dv
         dgLV.AutoGenerateColumns = False
         dgLV.Columns("trndtlUOMRate").Visible = False
         dgLV.Columns("ktnid").Visible = False
@@ -251,7 +251,6 @@ Public Class dlgStoItmHistoryInfo
     Private Sub InitListPurchaseItem()
 
         Dim dv As New DataView(_dtList)
-        dgLV.DataSource = dv
 
         _dtList.Columns.Add("gdRcvhdrDocDate", Type.GetType("System.DateTime"))
         _dtList.Columns.Add("gdRcvhdrRcpStr", Type.GetType("System.String"))
@@ -261,6 +260,7 @@ Public Class dlgStoItmHistoryInfo
         _dtList.Columns.Add("unitName", Type.GetType("System.String"))
         _dtList.Columns.Add("gdRcvdtlUnitAmt", Type.GetType("System.Decimal"))
 
+        dgLV.DataSource = dv
         dgLV.AutoGenerateColumns = False
 
         dgLV.Columns("gdRcvhdrDocDate").HeaderText = mdTools.mdGetLangString(Me.Name, "DocDate", "")

@@ -56,16 +56,16 @@ Public Class dlgUsrAccessTemplateSel
     Private Sub InitListItem()
         Dim dv As New DataView(_dtList)
 
-        dgLV.DataSource = dv
-
-        ' These columns are added after binding, while AutoGenerateColumns is still on, so the
-        ' grid creates a matching column for each. The lookups by name below depend on that, and
-        ' turning auto-generation off first would leave them missing.
+        ' These columns are bound while AutoGenerateColumns is still on, so the grid creates a
+        ' matching column for each (Mono's grid adds none for a column added after binding). The
+        ' lookups by name below depend on that, and turning auto-generation off first would leave
+        ' them missing.
         _dtList.Columns.Add("RefLocalid", GetType(System.Int32))
         _dtList.Columns.Add("RefLocalName", GetType(System.String))
         _dtList.Columns.Add("RefLocalValUInt641", GetType(System.Int64))
         _dtList.Columns.Add("RefLocalValUInt642", GetType(System.Int64))
         _dtList.Columns.Add("bchid", GetType(System.Int32))
+        dgLV.DataSource = dv
 
         dgLV.AutoGenerateColumns = False
         dgLV.Columns("RefLocalid").Visible = False

@@ -373,6 +373,28 @@ Public Class BackOfficeMenuTests
     End Sub
 
     <Fact>
+    Public Sub UserLevelPermissionSetsTheUserFromATemplate()
+        AddUser(13, "Ali", "5566")
+        Query("DELETE FROM TRefLocal; INSERT INTO TRefLocal(bchid,RefLocalName,RefLocalType,RefLocalValUInt641,RefLocalValUInt642,RefLocalValUInt643,RefLocalValUInt644) VALUES(0,N'Cashier',1,0,-1,0,0); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Click(f.UserLevelPermissionToolStripMenuItem, Function(dlg)
+                                                          If TypeOf dlg Is dlgUserRptLevel Then
+                                                              Dim d = CType(dlg, dlgUserRptLevel)
+                                                              d.dgLVHdr.CurrentCell = d.dgLVHdr.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("usrName").Value) = "Ali").Cells("usrName")
+                                                              d.btSetFromTemplate.PerformClick()
+                                                              d.OK_Button.PerformClick()
+                                                          ElseIf TypeOf dlg Is dlgUsrAccessTemplateSel Then
+                                                              CType(dlg, dlgUsrAccessTemplateSel).dgLV.Rows(0).Selected = True
+                                                              CType(dlg, dlgUsrAccessTemplateSel).OK_Button.PerformClick()
+                                                          Else
+                                                              Return False
+                                                          End If
+                                                          Return True
+                                                      End Function)
+        Assert.Equal(-1L, CLng(Query("SELECT usrRptLevel FROM TUser WHERE usrid=13").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub ChangePasswordChangesTheUsersLogin()
         AddUser(12, "Mei", "1122")
         Dim f As frmMain = Login("1122")

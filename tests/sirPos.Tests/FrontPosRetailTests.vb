@@ -426,6 +426,26 @@ Public Class FrontPosRetailTests
     End Sub
 
     <Fact>
+    Public Sub ItemHistoryListsTheCustomersEarlierSaleOfTheItem()
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+        Scan(f, "A001")
+        Using Answering("10")
+            f.btCash.PerformClick()
+        End Using
+        Scan(f, "A001")
+        f.dgOrder.Rows(0).Selected = True
+        Dim lstRcp As New List(Of String)
+        Using Answering("", other:=Function(d)
+                                       Dim h = TryCast(d, cyraDex.dlgStoItmHistoryInfo)
+                                       If h IsNot Nothing Then lstRcp.AddRange(h.dgLV.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("trnhdrRcpStr").Value)))
+                                       Return Nothing
+                                   End Function)
+            f.btStoItmInfo.PerformClick()
+        End Using
+        Assert.Equal({CStr(V("SELECT trnhdrRcpStr FROM TTrnHdr"))}, lstRcp)
+    End Sub
+
+    <Fact>
     Public Sub PoleDisplayShowsTheItemThenTheChange()
         Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
         lorlaVia.mdMain._gcVFD = New cyraDex.clsVFD
