@@ -489,13 +489,23 @@ namespace DevExpress.XtraGrid.Views.Grid
 
         // ---- binding and columns ----
         private bool _syncing;
+        private IBindingList _bound;
+        private bool _autoColumns;
 
         internal void Bind()
         {
             if (_grid == null) return;
             var list = _grid.List;
+            // A list whose columns change (a table filled after it was bound) is bound again, with its
+            // columns made afresh when they were made from the list.
+            if (_bound != null) _bound.ListChanged -= OnSchemaChanged;
+            _bound = list as IBindingList;
+            if (_bound != null) _bound.ListChanged += OnSchemaChanged;
             if (Columns.Count == 0 && list is ITypedList typed)
+            {
+                _autoColumns = true;
                 foreach (PropertyDescriptor p in typed.GetItemProperties(null)) { var c = Columns.AddField(p.Name); c.Visible = true; }
+            }
             _syncing = true;
             try
             {
@@ -508,6 +518,13 @@ namespace DevExpress.XtraGrid.Views.Grid
             _selected.Clear();
             foreach (var c in Columns.Where(c => c.SortOrder != ColumnSortOrder.None)) ApplySort(c);
             _grid.Footer.Invalidate();
+        }
+
+        private void OnSchemaChanged(object sender, ListChangedEventArgs e)
+        {
+            if (e.ListChangedType is not (ListChangedType.PropertyDescriptorAdded or ListChangedType.PropertyDescriptorDeleted or ListChangedType.PropertyDescriptorChanged)) return;
+            if (_autoColumns) Columns.Clear();
+            Bind();
         }
 
         internal void LayoutChanged()

@@ -69,6 +69,16 @@ Public Class BackOfficeCustomerTests
         Assert.Equal("alice@shop.example", Grid(f).Select("cstid=2")(0)("cstEmail"))
     End Sub
 
+    ' The customer list, bound before its first search, shows the customers found in its cells.
+    <Fact>
+    Public Sub CustomerListShowsTheCustomersFound()
+        Dim f = Mdi(Of frmCustList)()
+        Ctl(Of Object)(f, "txtSch").Text = "ALI"
+        Click(f, "btSch")
+        Dim dg = Ctl(Of Control)(f, "gcList").Controls.OfType(Of DataGridView).Single()
+        Assert.Equal("ALICE", dg.Rows(0).Cells("cstName").FormattedValue)
+    End Sub
+
     ' A customer's password is reset when typed twice the same.
     <Fact>
     Public Sub CustomerPasswordIsReset()
