@@ -67,6 +67,8 @@ Public Class frmSalesPivot
         Next
         _dtList = dtPivot
         gcList.DataSource = _dtList
+        ' Each search has its own columns: the grid's are made again from the table.
+        gvList.PopulateColumns()
         mdUtil.mdWait(False)
     End Sub
 

@@ -379,6 +379,24 @@ Public Class BackOfficeSalesTests
         Assert.Contains(szValue, SearchList(szForm, szSet).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
     End Sub
 
+    ' Multidimensional Sales searched again by other rows and columns shows and exports those.
+    <Fact>
+    Public Sub SalesPivotSearchedAgainExportsItsNewColumns()
+        Dim f = Mdi(Of frmSalesPivot)()
+        Click(f, "btSch")
+        Ctl(Of ComboBox)(f, "cbRow").SelectedIndex = 2
+        Ctl(Of ComboBox)(f, "cbCol").SelectedIndex = 1
+        Click(f, "btSch")
+        Dim szCsv = TempFile(".csv")
+        Using m As New ModalAnswerer
+            m.Answer = Function(w) If(IsFileDialog(w), AnswerFile(w, szCsv), DialogResult.Cancel)
+            Click(f, "btExport")
+        End Using
+        Dim aszLine = File.ReadAllLines(szCsv)
+        Assert.Equal("Item," & Today.ToString("yyyy-MM") & ",Total", aszLine(0))
+        Assert.StartsWith("PEN,", aszLine(1))
+    End Sub
+
     ' A customer invoice (SST on) takes each item's tax line by line and totals it; its stock leaves.
     <Fact>
     Public Sub SalesInvoiceSavesLinesTaxAndStock()
