@@ -27,8 +27,13 @@ Public Class clsPntMon
 
     Private Sub _tmCheck_Tick(sender As Object, e As EventArgs) Handles _tmCheck.Tick
         If _szPrinter = "" Then Exit Sub
-        Dim ps As New PrinterSettings With {.PrinterName = _szPrinter}
-        Dim bOK As Boolean = ps.IsValid
+        Dim bOK As Boolean = False
+        Try
+            Dim ps As New PrinterSettings With {.PrinterName = _szPrinter}
+            bOK = ps.IsValid
+        Catch
+            ' Mono refuses the name of a printer that it does not have: not available.
+        End Try
         If bOK = _bPrinterOK Then Exit Sub
         _bPrinterOK = bOK
         If Not bOK Then

@@ -97,6 +97,22 @@ Public Class FrontPosStartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LoginReportsAReceiptPrinterThatIsNotInstalled()
+        Dim nModules As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=53"))
+        ' The printer monitor of the package that has it, watching a printer this machine lacks.
+        Exec("INSERT INTO TPntInfo(bchid,piDevName,piPCName,piType,piCCType) VALUES(0,N'NOSUCHPRINTER',N'" & Environment.MachineName & "',1,0); UPDATE TCommon SET comInt32=" & CInt(enumModuleType.PkgOfflinePro) & " WHERE comid=53")
+        Try
+            Using m As New ModalAnswerer
+                ShowLogin(enumStartUpType.POS_Retail, m)
+                Pump(Function() m.Seen.Count > 0)
+                Assert.Contains(m.Seen, Function(s) s.StartsWith("dlgMsgBox") AndAlso s.Contains("""NOSUCHPRINTER"" is not available"))
+            End Using
+        Finally
+            Exec("DELETE FROM TPntInfo WHERE piDevName=N'NOSUCHPRINTER'; UPDATE TCommon SET comInt32=" & nModules & " WHERE comid=53")
+        End Try
+    End Sub
+
     <Theory>
     <InlineData(enumStartUpType.POS_Retail, "frmOrder_Main_1")>
     <InlineData(enumStartUpType.POS_RetailBarcode, "frmMainRetail")>
