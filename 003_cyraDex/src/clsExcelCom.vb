@@ -439,7 +439,7 @@ Public Class clsExcelCom
                 End If
                 xlsR.ColumnWidth = subToExcelWidth(dgLV.Columns(ique).Width)
 
-                f = dgLV.Columns(ique).InheritedStyle.Font
+                f = If(dgLV.Columns(ique).InheritedStyle.Font, dgLV.Font)
                 xlsR.Font.Name = f.Name
                 xlsR.Font.Size = f.SizeInPoints
                 ' Data alignment follows the header cell's alignment, not the data cells'. An

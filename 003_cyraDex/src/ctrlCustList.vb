@@ -1026,6 +1026,7 @@ errExit:
     End Sub
 
     Private Sub dgwrExportToExcel_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles dgwrExportToExcel.RunWorkerCompleted
+        If e.Error IsNot Nothing Then mdLogException(e.Error, True, False, "Export To Excel")
     End Sub
 
     Private Sub cmsdgLVExportToExcel_Click(sender As Object, e As EventArgs) Handles cmsdgLVExportToExcel.Click

@@ -79,6 +79,28 @@ Public Class BackOfficeCustomerTests
         Assert.Equal("ALICE", dg.Rows(0).Cells("cstName").FormattedValue)
     End Sub
 
+    ' Customer Info's list goes out to Excel (the workbook shown, as the Excel stand-in shows it).
+    <Fact>
+    Public Sub CustomerListIsExportedToExcel()
+        Dim f = Mdi(Of frmCustInfo)()
+        Dim ctlList As Object = Ctl(Of Object)(f, "ctlCustList")
+        Click(ctlList, "btCustSel")
+        Dim dtFrom As Date = Now.AddSeconds(-1)
+        Dim oWorker As ComponentModel.BackgroundWorker = Ctl(Of Object)(ctlList, "dgwrExportToExcel")
+        Using m As New ModalAnswerer
+            Ctl(Of ToolStripMenuItem)(ctlList, "cmsdgLVExportToExcel").PerformClick()
+            Do While oWorker.IsBusy
+                Application.DoEvents()
+            Loop
+            Assert.Empty(m.Seen)
+        End Using
+        Dim szBook = New DirectoryInfo(Path.GetTempPath()).GetFiles("Book*.xlsx").Where(Function(x) x.LastWriteTime >= dtFrom).OrderBy(Function(x) x.LastWriteTime).Last().FullName
+        Dim ws As Microsoft.Office.Interop.Excel.Worksheet = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(szBook).Sheets(1)
+        Assert.Equal("Customer List", CStr(ws.Cells(1, 1).Value))
+        ' The rows from row 6 on.
+        Assert.Contains("ALICE", Enumerable.Range(6, 10).SelectMany(Function(r) Enumerable.Range(1, 10).Select(Function(c) CStr(ws.Cells(r, c).Value))))
+    End Sub
+
     ' A customer's password is reset when typed twice the same.
     <Fact>
     Public Sub CustomerPasswordIsReset()
