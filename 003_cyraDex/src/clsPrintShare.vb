@@ -298,6 +298,15 @@ Public Class clsPrintShare
                 If bPreview Then
                     Using dlg As New PrintPreviewDialog
                         dlg.Document = doc
+                        ' Mono's preview does nothing behind its Print button (the first of its tool bar):
+                        ' the document is printed here, on the printer instead of the preview.
+                        For Each tb As ToolBar In dlg.Controls.OfType(Of ToolBar)()
+                            AddHandler tb.ButtonClick, Sub(s, e)
+                                                           If e.Button IsNot tb.Buttons(0) Then Exit Sub
+                                                           doc.PrintController = New StandardPrintController
+                                                           doc.Print()
+                                                       End Sub
+                        Next
                         dlg.ShowDialog(fParent)
                     End Using
                 Else

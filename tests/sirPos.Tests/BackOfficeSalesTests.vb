@@ -518,10 +518,9 @@ Public Class BackOfficeSalesTests
         Dim dtFrom As Date = Now
         Using m As New ModalAnswerer
             m.Answer = Function(w)
-                           ' The preview's Print: on the printer, no longer to the preview.
-                           Dim doc As Printing.PrintDocument = CType(w, PrintPreviewDialog).Document
-                           doc.PrintController = New Printing.StandardPrintController
-                           doc.Print()
+                           ' The preview's Print button (the first of Mono's tool bar), clicked.
+                           Dim tb As ToolBar = w.Controls.OfType(Of ToolBar).Single()
+                           GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
                            Return DialogResult.OK
                        End Function
             Click(f, "btPrintRcp")
