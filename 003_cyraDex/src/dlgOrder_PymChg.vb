@@ -240,6 +240,8 @@ Public Class dlgOrder_PymChg
                                 Format(dtsTranInfo.Tables(0).Rows(0).Item("trnhdrCreateDate"), "yyyy-MM-dd HH:mm:ss"),
                                 Format(dtsTranInfo.Tables(0).Rows(0).Item("trnhdrRoundAmt"), "#,##0.00;-#,##0.00"))
 
-        Process.Start("https://shop.example/einvoice/v1/" & clsCommon.EncodingBase64(szQRCode))
+        Dim szUrl As String = "https://shop.example/einvoice/v1/" & clsCommon.EncodingBase64(szQRCode)
+        ' Mono hands a URL to no program: on Linux the desktop's URL handler (xdg-open) opens it.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", szUrl) Else Process.Start(szUrl)
     End Sub
 End Class

@@ -446,6 +446,36 @@ Public Class FrontPosRetailTests
     End Sub
 
     <Fact>
+    Public Sub EInvoiceFormOfTheChangeDialogOpensInTheBrowser()
+        ' The desktop's browser is the plain stand-in, which notes the URL that it is to open.
+        Dim szLog As String = Path.Combine(gszCommonAppDataPath, "browser.log")
+        Environment.SetEnvironmentVariable("BROWSER", Path.Combine(_oSql._szRoot, "stubs", "browser", "browser"))
+        Environment.SetEnvironmentVariable("BROWSER_LOG", szLog)
+        Exec("UPDATE TPymType SET pymtypeEinvSubmit=1 WHERE pymtypeid=1")
+        Try
+            Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode, enumModuleType.eInvoiceSubmission)
+            Scan(f, "A001")
+            Using Answering("10", other:=Function(d)
+                                             Dim c = TryCast(d, cyraDex.dlgOrder_PymChg)
+                                             If c Is Nothing Then Return Nothing
+                                             Return Press(c, Sub()
+                                                                 c.btEinvForm.PerformClick()
+                                                                 c.btClose.PerformClick()
+                                                             End Sub)
+                                         End Function)
+                f.btCash.PerformClick()
+            End Using
+        Finally
+            Exec("UPDATE TPymType SET pymtypeEinvSubmit=0 WHERE pymtypeid=1")
+        End Try
+        For i As Integer = 1 To 100
+            If File.Exists(szLog) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.StartsWith("https://shop.example/einvoice/v1/", File.ReadAllText(szLog))
+    End Sub
+
+    <Fact>
     Public Sub PoleDisplayShowsTheItemThenTheChange()
         Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
         lorlaVia.mdMain._gcVFD = New cyraDex.clsVFD

@@ -11,7 +11,7 @@ Public Class SqlServerFixture
     Implements IDisposable
 
     Public ReadOnly Port As Integer
-    Private ReadOnly _szRoot As String
+    Public ReadOnly _szRoot As String
     Private ReadOnly _szTmp As String = Path.Combine(Path.GetTempPath(), "sirPosTests-" & Process.GetCurrentProcess().Id)
     Private ReadOnly _oServer As Process
 
