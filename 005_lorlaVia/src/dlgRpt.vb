@@ -119,11 +119,14 @@ Public Class dlgRpt
         Dim g As Graphics = e.Graphics
         Dim x As Single = e.MarginBounds.Left, y As Single = e.MarginBounds.Top
         Dim w As Single = Math.Min(e.MarginBounds.Width, 280)
-        Dim fmtRight As New StringFormat With {.Alignment = StringAlignment.Far}
+        ' Not clipped to their rectangles: Mono's printing draws nothing of a text in a rectangle below
+        ' the top of the page otherwise.
+        Dim fmtLeft As New StringFormat With {.FormatFlags = StringFormatFlags.NoClip}
+        Dim fmtRight As New StringFormat With {.Alignment = StringAlignment.Far, .FormatFlags = StringFormatFlags.NoClip}
         Using fTitle As New Font(If(gszFontName = "", "Arial", gszFontName), 12, FontStyle.Bold), fText As New Font(If(gszFontName = "", "Arial", gszFontName), 9)
             g.DrawString("SALES REPORT", fTitle, Brushes.Black, x, y) : y += fTitle.GetHeight(g) + 2
             g.DrawString(gszBchName, fText, Brushes.Black, x, y) : y += fText.GetHeight(g)
-            g.DrawString(lbTitle.Text, fText, Brushes.Black, New RectangleF(x, y, w, fText.GetHeight(g) * 2)) : y += fText.GetHeight(g) * 2 + 4
+            g.DrawString(lbTitle.Text, fText, Brushes.Black, New RectangleF(x, y, w, fText.GetHeight(g) * 2), fmtLeft) : y += fText.GetHeight(g) * 2 + 4
             For Each dr As DataRow In _dtRpt.Rows
                 g.DrawString(CStr(dr("Payment") & "") & " (" & CStr(dr("Bills")) & ")", fText, Brushes.Black, x, y)
                 g.DrawString(CDec(mdUtil.mdVal(dr("Amount"))).ToString("#,##0.00"), fText, Brushes.Black, New RectangleF(x, y, w, fText.GetHeight(g)), fmtRight)

@@ -275,6 +275,42 @@ Public Class FrontPosCashierTests
     End Sub
 
     <Fact>
+    Public Sub DateRangeReportPrintsItsPeriodAmountsAndTotal()
+        Dim f = OpenScreen()
+        Popup(f.btFinance, "btCashOpen", Amount("100"))
+        SellSoup(f)
+        Dim dtFrom As Date = Now.AddSeconds(-1)
+        Popup(f.btRpt, "btRptReport", Function(d)
+                                           If TypeOf d Is dlgRptChoose Then
+                                               CType(d, dlgRptChoose).btRptDate.PerformClick()
+                                               Return DialogResult.OK
+                                           End If
+                                           If TypeOf d Is dlgRptDateSel Then
+                                               CType(d, dlgRptDateSel).btOK.PerformClick()
+                                               Return DialogResult.OK
+                                           End If
+                                           If TypeOf d Is dlgRpt Then
+                                               ' Printed once today's sales show (in the windows it opens), then closed.
+                                               Dim fRpt As dlgRpt = CType(d, dlgRpt)
+                                               Dim tm As New Timer With {.Interval = 100}
+                                               AddHandler tm.Tick, Sub()
+                                                                       If fRpt.lbTitle.Text = "" Then Exit Sub
+                                                                       tm.Stop()
+                                                                       fRpt.btPrint.PerformClick()
+                                                                       fRpt.Close()
+                                                                   End Sub
+                                               tm.Start()
+                                               Return DialogResult.None
+                                           End If
+                                           Return Nothing
+                                       End Function)
+        Dim szRpt As String = Printed(dtFrom, "SALES REPORT")
+        Assert.Contains(Today.ToString(gszShortDateFormat) & " - " & Today.ToString(gszShortDateFormat), szRpt)
+        Assert.Matches("CASH \(1\)\s+12\.30", szRpt)
+        Assert.Matches("TOTAL\s+12\.30", szRpt)
+    End Sub
+
+    <Fact>
     Public Sub DayReportTakesEveryShiftOfTheDay()
         Dim f = OpenScreen()
         For i As Integer = 1 To 2
