@@ -104,6 +104,8 @@ Public Class dlgPCKtnSelTbl
         Dim newStyle As DataGridViewCellStyle = New DataGridViewCellStyle(dgLV.DefaultCellStyle)
         newStyle.Font = newFont
         dgLV.DefaultCellStyle.ApplyStyle(newStyle)
+        ' Mono sizes no row to this font and draws nothing of a text taller than its row.
+        dgLV.RowTemplate.Height = newFont.Height * 3 \ 2
     End Sub
     Private Sub InitListItem()
         Dim ldv As DataView

@@ -296,10 +296,17 @@ Public Class FrontPosStartTests
         Assert.Equal(2, f.dgLV.Rows.Count)
         ' The cook picks table 9 from the open tables.
         Dim lstTables As New List(Of String)
+        Dim nInk As Integer = 0
         Using m As New ModalAnswerer
             m.Answer = Function(d)
                            Dim dSel = TryCast(d, dlgPCKtnSelTbl)
                            If dSel Is Nothing Then Return DialogResult.Cancel
+                           ' The rows as drawn: the dark pixels of their text inside the first row.
+                           Using bmp As New Drawing.Bitmap(dSel.dgLV.Width, dSel.dgLV.Height)
+                               dSel.dgLV.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, bmp.Width, bmp.Height))
+                               Dim rc As Drawing.Rectangle = dSel.dgLV.GetRowDisplayRectangle(0, True)
+                               nInk = (From px In Enumerable.Range(rc.Left + 2, rc.Width - 4) From py In Enumerable.Range(rc.Top + 2, rc.Height - 4) Where bmp.GetPixel(px, py).GetBrightness() < 0.3).Count()
+                           End Using
                            For Each row As DataGridViewRow In dSel.dgLV.Rows
                                lstTables.Add(CStr(row.Cells("Table").Value) & " " & CStr(row.Cells("Qty").Value))
                                row.Selected = (CStr(row.Cells("Table").Value) = "9")
@@ -310,6 +317,7 @@ Public Class FrontPosStartTests
             f.btTable.PerformClick()
         End Using
         Assert.Equal({"9 1 / 1 / 0", "10 1 / 1 / 0"}, lstTables)
+        Assert.True(nInk > 20, "the table list's rows are drawn blank " & nInk)
         Assert.Equal(1, f.dgLV.Rows.Count)
         Assert.Contains("NOODLE", CStr(f.dgLV.Rows(0).Cells("Item").Value))
         f.dgLV.Rows(0).Selected = True
