@@ -185,20 +185,27 @@ Public Class clsCommon
     ''' <summary>
     ''' The running processes of a program by its name, as Process.GetProcessesByName gives them. Mono
     ''' lists another program run through mono as mono (mono-sgen): such a process counts when its
-    ''' command line runs szName.exe.
+    ''' command line runs szName.exe of this program's folder (a relative name taken from the process's
+    ''' working folder).
     ''' </summary>
     Public Shared Function GetProcessesByName(ByVal szName As String) As Process()
         Dim lst As List(Of Process) = Process.GetProcessesByName(szName).ToList()
         If IsUnix() Then
             For Each p As Process In Process.GetProcesses()
                 Try
-                    If p.ProcessName.StartsWith("mono") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(ChrW(0)).Any(Function(s) Path.GetFileName(s).Equals(szName & ".exe", StringComparison.OrdinalIgnoreCase)) Then lst.Add(p)
+                    If Not p.ProcessName.StartsWith("mono") Then Continue For
+                    Dim buf(4095) As Byte
+                    Dim szCwd As String = Encoding.UTF8.GetString(buf, 0, readlink("/proc/" & p.Id & "/cwd", buf, New IntPtr(buf.Length)).ToInt32())
+                    If File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(ChrW(0)).Any(Function(s) Path.GetFileName(s).Equals(szName & ".exe", StringComparison.OrdinalIgnoreCase) AndAlso
+                                                                                           Path.GetDirectoryName(Path.GetFullPath(Path.Combine(szCwd, s))) = Path.GetFullPath(Application.StartupPath)) Then lst.Add(p)
                 Catch
                 End Try
             Next
         End If
         Return lst.ToArray()
     End Function
+
+    Private Declare Function readlink Lib "libc" (ByVal szPath As String, ByVal buf As Byte(), ByVal nSize As IntPtr) As IntPtr
 
     ''' <summary>Starts one of the program's own executables (through mono on Linux).</summary>
     Private Shared Function StartProgram(ByVal szExe As String, ByVal szArgs As String) As Process
