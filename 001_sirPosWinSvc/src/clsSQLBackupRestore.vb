@@ -622,7 +622,7 @@ SkipError:
         Dim PInfoZipJob As New ProcessStartInfo
 
         PInfoZipJob.UseShellExecute = True
-        PInfoZipJob.WorkingDirectory = Path.GetDirectoryName(Process.GetCurrentProcess.MainModule.FileName)
+        PInfoZipJob.WorkingDirectory = Application.StartupPath
         PInfoZipJob.FileName = Path.Combine(Application.StartupPath, "sirPosBack.exe")
         PInfoZipJob.Arguments = " -runbackup "
 
@@ -692,7 +692,7 @@ SkipError:
         Dim PInfoZipJob As New ProcessStartInfo
 
         PInfoZipJob.UseShellExecute = True
-        PInfoZipJob.WorkingDirectory = Path.GetDirectoryName(Process.GetCurrentProcess.MainModule.FileName)
+        PInfoZipJob.WorkingDirectory = Application.StartupPath
         PInfoZipJob.FileName = Application.ExecutablePath
         PInfoZipJob.Arguments = "  -runrestore  "
 

@@ -273,6 +273,11 @@ Public MustInherit Class BackOfficeJobTests
         Return AllControls(f).OfType(Of Label).Any(Function(l) l.Text.StartsWith("File name"))
     End Function
 
+    ' Mono's runtime keeps the arguments that Environment.GetCommandLineArgs (and so Application.StartupPath) gives.
+    <Runtime.InteropServices.DllImport("__Internal")>
+    Protected Shared Function mono_runtime_set_main_args(ByVal argc As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPArray, ArraySubType:=Runtime.InteropServices.UnmanagedType.LPStr)> ByVal argv As String()) As Integer
+    End Function
+
     Protected Shared Function TempFile(ByVal szExt As String) As String
         Return Path.Combine(Path.GetTempPath(), "saletest-" & Guid.NewGuid().ToString("N") & szExt)
     End Function
@@ -393,6 +398,24 @@ Public Class BackOfficeSalesTests
             Click(f, "btExport")
         End Using
         Assert.Matches("(?m)^KITCHEN\t", File.ReadAllText(szTxt))
+    End Sub
+
+    ' Multidimensional Sales searched again by other rows and columns shows and exports those.
+    <Fact>
+    Public Sub SalesPivotSearchedAgainExportsItsNewColumns()
+        Dim f = Mdi(Of frmSalesPivot)()
+        Click(f, "btSch")
+        Ctl(Of ComboBox)(f, "cbRow").SelectedIndex = 2
+        Ctl(Of ComboBox)(f, "cbCol").SelectedIndex = 1
+        Click(f, "btSch")
+        Dim szCsv = TempFile(".csv")
+        Using m As New ModalAnswerer
+            m.Answer = Function(w) If(IsFileDialog(w), AnswerFile(w, szCsv), DialogResult.Cancel)
+            Click(f, "btExport")
+        End Using
+        Dim aszLine = File.ReadAllLines(szCsv)
+        Assert.Equal("Item," & Today.ToString("yyyy-MM") & ",Total", aszLine(0))
+        Assert.StartsWith("PEN,", aszLine(1))
     End Sub
 
     ' A customer invoice (SST on) takes each item's tax line by line and totals it; its stock leaves.
@@ -516,10 +539,9 @@ Public Class BackOfficeSalesTests
         Dim dtFrom As Date = Now
         Using m As New ModalAnswerer
             m.Answer = Function(w)
-                           ' The preview's Print: on the printer, no longer to the preview.
-                           Dim doc As Printing.PrintDocument = CType(w, PrintPreviewDialog).Document
-                           doc.PrintController = New Printing.StandardPrintController
-                           doc.Print()
+                           ' The preview's Print button (the first of Mono's tool bar), clicked.
+                           Dim tb As ToolBar = w.Controls.OfType(Of ToolBar).Single()
+                           GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
                            Return DialogResult.OK
                        End Function
             Click(f, "btPrintRcp")
@@ -790,6 +812,29 @@ Public Class BackOfficeSalesTests
             Environment.CurrentDirectory = szDir
         End Try
     End Sub
+
+    ' SQL Account's Debtor/Creditor Import: the zip chosen is unpacked by PKZIPC beside the program and its debtors added.
+    <Fact>
+    Public Sub SqlAccountImportAddsTheDebtorsOfTheZip()
+        Dim szDir = TempFile("")
+        Directory.CreateDirectory(szDir)
+        File.WriteAllText(Path.Combine(szDir, "AR_Customer.300-B001.xml"), "<DATAPACKET><ROWDATA><ROW CODE=""300-B001"" COMPANYNAME=""BOB""><ROWsdsBranch PHONE1=""0111""/></ROW></ROWDATA></DATAPACKET>")
+        Dim szZip = TempFile(".zip")
+        IO.Compression.ZipFile.CreateFromDirectory(szDir, szZip)
+        Dim lstOld As String() = Environment.GetCommandLineArgs()
+        mono_runtime_set_main_args(1, {Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sirPosBack.exe")})
+        Try
+            Dim f = Mdi(Of frmPostAutoCount)(Sub(x) x._nFormType = frmPostAutoCount.enumFormType.SQLAccount)
+            Using m As New ModalAnswerer
+                m.Answer = Function(w) If(IsFileDialog(w), AnswerFile(w, szZip), DialogResult.OK)
+                Click(f, "btImport")
+            End Using
+        Finally
+            mono_runtime_set_main_args(lstOld.Length, lstOld)
+        End Try
+        Assert.Equal("0111", V("SELECT cstTel FROM TCst WHERE cstDebtorCode=N'300-B001'"))
+    End Sub
+
     ' A promotion (10% off all items) is set up with its detail line; the promotion list shows it.
     <Fact>
     Public Sub PromotionIsSetUpWithItsLines()

@@ -97,6 +97,22 @@ Public Class FrontPosStartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LoginReportsAReceiptPrinterThatIsNotInstalled()
+        Dim nModules As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=53"))
+        ' The printer monitor of the package that has it, watching a printer this machine lacks.
+        Exec("INSERT INTO TPntInfo(bchid,piDevName,piPCName,piType,piCCType) VALUES(0,N'NOSUCHPRINTER',N'" & Environment.MachineName & "',1,0); UPDATE TCommon SET comInt32=" & CInt(enumModuleType.PkgOfflinePro) & " WHERE comid=53")
+        Try
+            Using m As New ModalAnswerer
+                ShowLogin(enumStartUpType.POS_Retail, m)
+                Pump(Function() m.Seen.Count > 0)
+                Assert.Contains(m.Seen, Function(s) s.StartsWith("dlgMsgBox") AndAlso s.Contains("""NOSUCHPRINTER"" is not available"))
+            End Using
+        Finally
+            Exec("DELETE FROM TPntInfo WHERE piDevName=N'NOSUCHPRINTER'; UPDATE TCommon SET comInt32=" & nModules & " WHERE comid=53")
+        End Try
+    End Sub
+
     <Theory>
     <InlineData(enumStartUpType.POS_Retail, "frmOrder_Main_1")>
     <InlineData(enumStartUpType.POS_RetailBarcode, "frmMainRetail")>
@@ -183,6 +199,22 @@ Public Class FrontPosStartTests
                                                 End Try
                                             End Function).ToList()
     End Function
+
+    <Fact>
+    Public Sub ASecondCopyEndsAtOnceWhileTheFirstRuns()
+        ' The first copy waits at the time clock's choice of in or out.
+        Using p As Process = StartPos("-dbname:starttest -timeatt")
+            Try
+                Threading.Thread.Sleep(5000)
+                Assert.False(p.HasExited)
+                Using p2 As Process = StartPos("-dbname:starttest -timeatt")
+                    Assert.True(p2.WaitForExit(10000), "the second copy runs")
+                End Using
+            Finally
+                p.Kill()
+            End Try
+        End Using
+    End Sub
 
     <Fact>
     Public Sub RestoreModeRelaunchesTheProgramIntoItsRestore()
@@ -285,10 +317,17 @@ Public Class FrontPosStartTests
         Assert.Equal(2, f.dgLV.Rows.Count)
         ' The cook picks table 9 from the open tables.
         Dim lstTables As New List(Of String)
+        Dim nInk As Integer = 0
         Using m As New ModalAnswerer
             m.Answer = Function(d)
                            Dim dSel = TryCast(d, dlgPCKtnSelTbl)
                            If dSel Is Nothing Then Return DialogResult.Cancel
+                           ' The rows as drawn: the dark pixels of their text inside the first row.
+                           Using bmp As New Drawing.Bitmap(dSel.dgLV.Width, dSel.dgLV.Height)
+                               dSel.dgLV.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, bmp.Width, bmp.Height))
+                               Dim rc As Drawing.Rectangle = dSel.dgLV.GetRowDisplayRectangle(0, True)
+                               nInk = (From px In Enumerable.Range(rc.Left + 2, rc.Width - 4) From py In Enumerable.Range(rc.Top + 2, rc.Height - 4) Where bmp.GetPixel(px, py).GetBrightness() < 0.3).Count()
+                           End Using
                            For Each row As DataGridViewRow In dSel.dgLV.Rows
                                lstTables.Add(CStr(row.Cells("Table").Value) & " " & CStr(row.Cells("Qty").Value))
                                row.Selected = (CStr(row.Cells("Table").Value) = "9")
@@ -299,6 +338,7 @@ Public Class FrontPosStartTests
             f.btTable.PerformClick()
         End Using
         Assert.Equal({"9 1 / 1 / 0", "10 1 / 1 / 0"}, lstTables)
+        Assert.True(nInk > 20, "the table list's rows are drawn blank " & nInk)
         Assert.Equal(1, f.dgLV.Rows.Count)
         Assert.Contains("NOODLE", CStr(f.dgLV.Rows(0).Cells("Item").Value))
         f.dgLV.Rows(0).Selected = True
