@@ -876,7 +876,7 @@ errExit:
     End Sub
 
     Private Sub dgLV_SelectionChanged(sender As Object, e As System.EventArgs) Handles dgLV.SelectionChanged
-        If _bDataLoading = True Then Exit Sub
+        If _bDataLoading = True OrElse Me.Parent Is Nothing Then Exit Sub
 
         Call SelChange()
     End Sub

@@ -49,6 +49,27 @@ Public Class BackOfficeCustomerTests
         Assert.Equal(0, Q("SELECT * FROM TCst WHERE cstActive=1 AND cstid=" & nId).Rows.Count)
     End Sub
 
+    ' A customer with a top-up is not deleted (the in-use check answers); the window closes without an error.
+    <Fact>
+    Public Sub CustomerInUseIsKeptAndTheWindowCloses()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(46,0,0,N'UMAR',N'UMAR',1,0) " &
+             "INSERT INTO TCstPym(cstpymid,bchid,cstid,cstpymDeposit,cstpymCreateDate,cstpymType) VALUES(4600,0,46,50,GETDATE(),1)")
+        Dim f = Mdi(Of frmCustInfo)()
+        Click(Ctl(Of Object)(f, "ctlCustList"), "btCustSel")
+        Dim dg = Ctl(Of DataGridView)(Ctl(Of Object)(f, "ctlCustList"), "dgLV")
+        dg.CurrentCell = dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("ID").Value) = 46).Cells("ID")
+        Dim lstErr As New List(Of Exception)
+        Dim h As Threading.ThreadExceptionEventHandler = Sub(o, e) lstErr.Add(e.Exception)
+        AddHandler Application.ThreadException, h
+        Using m As New ModalAnswerer
+            Click(f, "btDel")
+            Click(f, "btCancelClose")
+        End Using
+        RemoveHandler Application.ThreadException, h
+        Assert.Equal(1, Q("SELECT * FROM TCst WHERE cstid=46").Rows.Count)
+        Assert.Empty(lstErr)
+    End Sub
+
     ' The customer list searches and opens a customer to edit.
     <Fact>
     Public Sub CustomerListSearchesAndEdits()
