@@ -305,7 +305,7 @@ Public Class clsCommon
     ''' <summary>
     ''' Loads the branch and its start-up settings: gnBchid, gszBchName, gszSyncMchtCode and
     ''' gProgramMode from TCompany (cmpid 1 is demo), gStartUpType (comid 43), gModuleType (53),
-    ''' gszEOderMchtCode (62), gbUseGST (85), gbTaxInclusive (100) and gbHasMultiGroupEdit.
+    ''' gszEOderMchtCode and gszSMSKeyCode (62), gbUseGST (85), gbTaxInclusive (100) and gbHasMultiGroupEdit.
     ''' </summary>
     Public Shared Sub GetModuleStartupType()
         Try
@@ -323,7 +323,10 @@ Public Class clsCommon
                 Select Case CInt(dr("comid"))
                     Case 43 : gStartUpType = CType(n, enumStartUpType)
                     Case 53 : gModuleType = CType(n, enumModuleType)
-                    Case 62 : gszEOderMchtCode = If(IsDBNull(dr("comString")), "", CStr(dr("comString")).Trim)
+                    Case 62
+                        gszEOderMchtCode = If(IsDBNull(dr("comString")), "", CStr(dr("comString")).Trim)
+                        ' The SMS hub charges the merchant: its code is the shop's SMS key.
+                        gszSMSKeyCode = gszEOderMchtCode
                     Case 85 : gbUseGST = (n <> 0)
                     Case 100 : gbTaxInclusive = (n <> 0)
                 End Select

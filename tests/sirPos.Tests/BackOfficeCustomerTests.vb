@@ -70,6 +70,29 @@ Public Class BackOfficeCustomerTests
         Assert.Empty(lstErr)
     End Sub
 
+    ' With the merchant code typed in Advance Setting (Loyalty), the next start offers the customer list's To SMS.
+    <Fact>
+    Public Sub ToSmsIsOfferedWithTheMerchantCode()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           If Not TypeOf w Is dlgAdvSetting Then Return DialogResult.OK
+                           Ctl(Of TextBox)(w, "txtLoyaltyMerchantCode").Text = "MC-SMS"
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            MenuClick("MnMainAdvanceSetting")
+        End Using
+        clsPkgCtrl.SetModuleStartupType()
+        Dim ctlList As Object = Ctl(Of Object)(Mdi(Of frmCustInfo)(), "ctlCustList")
+        Dim cms As ContextMenuStrip = Ctl(Of ContextMenuStrip)(ctlList, "cmsdgLV")
+        cms.Show(Ctl(Of DataGridView)(ctlList, "dgLV"), New Point(5, 5))
+        Dim bEnabled As Boolean = Ctl(Of ToolStripMenuItem)(ctlList, "cmsdgLVToSMS").Enabled
+        cms.Close()
+        Exec("UPDATE TCommon SET comString=N'' WHERE comid=62")
+        clsPkgCtrl.SetModuleStartupType()
+        Assert.True(bEnabled)
+    End Sub
+
     ' The customer list searches and opens a customer to edit.
     <Fact>
     Public Sub CustomerListSearchesAndEdits()
