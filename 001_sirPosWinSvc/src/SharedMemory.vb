@@ -211,7 +211,7 @@ Public Class SharedMemory
 
                 tmpRunningTask = ""
                 For i As Integer = 0 To 2
-                    If tmpRunningTask <> "" Then
+                    If i > 0 Then
                         tmpRunningTask += "|"
                     End If
                     If i = TaskId Then

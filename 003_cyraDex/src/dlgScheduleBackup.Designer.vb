@@ -74,7 +74,7 @@ Partial Class dlgScheduleBackup
         Me.lbInterval.Name = "lbInterval"
         Me.lbInterval.Size = New System.Drawing.Size(100, 13)
         Me.lbInterval.TabIndex = 2
-        Me.lbInterval.Text = "Interval (min)"
+        Me.lbInterval.Text = "Interval (Hours)"
         '
         'nuInterval
         '

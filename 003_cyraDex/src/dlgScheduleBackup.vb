@@ -1,7 +1,7 @@
 ''' <summary>
-''' Schedule backup: how often, in minutes, the service backs up the database of this server
+''' Schedule backup: how often, in hours, the service backs up the database of this server
 ''' (TCommon ScheduleBackup, comInt32; 0 stops it), and when the last backup ran (its
-''' comDateTime, set by the backup). The service reads the interval on each pass.
+''' comDateTime, set by the backup). The service's pass (-schedulebackup) reads the interval.
 ''' </summary>
 Public Class dlgScheduleBackup
 
@@ -12,7 +12,7 @@ Public Class dlgScheduleBackup
 
         Dim dt As New DataTable
         mdSqlComm.mdSQLFillData(" SELECT comInt32, comDateTime FROM TCommon WHERE comid=" & CInt(enumTCommon.ScheduleBackup) & " AND bchid=" & gnBchid, dt, False, Nothing)
-        ' No row or no value yet is the setting screen's default of 15 minutes.
+        ' No row or no value yet is the setting screen's default of 15 hours.
         nuInterval.Value = 15
         txtLastBackup.Text = ""
         If dt.Rows.Count > 0 Then

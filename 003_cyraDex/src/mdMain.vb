@@ -252,6 +252,12 @@ Module mdMain
                     End If
 
                     clsCommon.GetModuleStartupType()
+                    ' Schedule Backup: a backup is due once its hours (TCommon 194 comInt32; 0 = none) have
+                    ' passed since the last one (its comDateTime, which the backup sets).
+                    If CInt(mdSQLScalarParam("SELECT COUNT(*) FROM TCommon WHERE comid=@comid AND bchid=@bchid AND comInt32>0 AND (comDateTime IS NULL OR DATEADD(hour,comInt32,comDateTime)<=GETDATE())",
+                                             "@comid", CInt(enumTCommon.ScheduleBackup), "@bchid", gnBchid)) > 0 Then
+                        clsSQLBackupRestore.DoBackup("", mdRegistry.mdRegGetLocalMachineString("AutoBackupFolder", clsCommon.GetTmpFolder()), "")
+                    End If
                     dlgSendLogFile.SendLogToFTP()
                     Exit Sub
                 ElseIf (szArgs(k).ToLower.Trim.StartsWith("-uploaddbtocloud:")) Then

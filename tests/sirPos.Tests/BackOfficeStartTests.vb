@@ -143,6 +143,24 @@ Public Class BackOfficeStartTests
         Assert.Single(IO.Directory.GetFiles(szDir, "mPos_*.rbak"))
     End Sub
 
+    ' The service's pass (-schedulebackup) backs up once Schedule Backup's hours have passed since the last backup.
+    <Fact>
+    Public Sub ScheduleBackupModeBacksUpWhenItsHoursHavePassed()
+        UseModeDatabase()
+        Dim szDir As String = IO.Path.Combine(mdRegistry.mdRegGetLocalMachineString("WorkFolder", ""), "schd") & "/"
+        _oSql.SetMachineSetting("AutoBackupFolder", szDir)
+        Using cn As New SqlConnection(mdGetSQLConnectString())
+            cn.Open()
+            Using cmd As New SqlCommand("UPDATE TCommon SET comInt32=2, comDateTime=DATEADD(hour,-3,GETDATE()) WHERE comid=194", cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Using p As Process = RunMode("-dbname:bomode -schedulebackup")
+            Assert.True(p.WaitForExit(60000))
+        End Using
+        Assert.Single(IO.Directory.GetFiles(szDir, "mPos_*.rbak"))
+    End Sub
+
     <Fact>
     Public Sub RestartSvcModeStartsTheService()
         UseModeDatabase()
