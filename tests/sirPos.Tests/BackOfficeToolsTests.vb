@@ -206,12 +206,13 @@ Public Class BackOfficeToolsTests
         Assert.Single(IO.Directory.GetFiles(szDir, "mPos_*.rbak").Except(aszBefore))
     End Sub
 
-    ' Branch Check Data writes this branch's rows of the tables to sync (TSyncCtrl) to the HQ database
-    ' and deletes there those gone here; Sync Member Only does so for the customer tables alone.
+    ' Branch Check Data writes this branch's rows of the tables the database lists to sync (TSyncCtrl)
+    ' to the HQ database and deletes there those gone here; with the customers centralized (their
+    ' tables' syncType 1), Sync Member Only brings HQ's customers here and leaves the sales alone.
     <Theory>
-    <InlineData("BranchCheckDataToolStripMenuItem", "TStoItmAcc", "TCst")>
-    <InlineData("SyncMemberOnlyToolStripMenuItem", "TCst", "TStoItmAcc")>
-    Public Sub SyncWritesTheBranchRowsToHq(ByVal szItem As String, ByVal szSynced As String, ByVal szLeft As String)
+    <InlineData("BranchCheckDataToolStripMenuItem", 0)>
+    <InlineData("SyncMemberOnlyToolStripMenuItem", 1)>
+    Public Sub SyncWritesTheBranchRowsToHqAndBringsHqMembers(ByVal szItem As String, ByVal nCstSyncType As Integer)
         If CInt(V("SELECT COUNT(*) FROM master.dbo.sysdatabases WHERE name='toolhq'")) = 0 Then
             _oSql.CreateDatabase("toolhq")
             gszDBName = "tooltest"
@@ -219,11 +220,11 @@ Public Class BackOfficeToolsTests
         _oSql.SetMachineSetting("CloudServer", "127.0.0.1," & _oSql.Port)
         _oSql.SetMachineSetting("CloudDatabase", "toolhq")
         _oSql.SetMachineSetting("CloudSaPassword", "sa")
-        Exec("DELETE FROM TSyncCtrl INSERT INTO TSyncCtrl(syncTblName,syncUniqueCol,syncType,bchid) VALUES(N'TCst',N'cstid',1,0), (N'TStoItmAcc',N'stoitmid',0,0)")
-        ' HQ still holds a row of this branch that is gone here.
-        Exec("DELETE FROM toolhq..TCst DELETE FROM toolhq..TStoItmAcc " &
-             "INSERT INTO toolhq..TCst(cstid,bchid,cstName) VALUES(99,0,N'GONE') INSERT INTO toolhq..TStoItmAcc(stoitmid,bchid,stoitmName) VALUES(99,0,N'GONE')")
-        Dim szCol As String = If(szSynced = "TCst", "cstName", "stoitmName")
+        ' As Program Control sets it for centralized customers.
+        Exec("UPDATE TSyncCtrl SET syncType=" & nCstSyncType & " WHERE syncTblName IN ('TCst','TCstmg')")
+        ' HQ still holds a receipt of this branch that is gone here, and a customer of another branch.
+        Exec("DELETE FROM toolhq..TTrnHdr DELETE FROM toolhq..TCst " &
+             "INSERT INTO toolhq..TTrnHdr(trnhdrid,bchid,trnhdrRcpStr) VALUES(99,0,N'GONE') INSERT INTO toolhq..TCst(cstid,bchid,cstName) VALUES(98,3,N'HQ MEMBER')")
         Dim lstMsg = Dialog(Of dlgDBDataSync)(szItem, Sub(d)
                                                           Dim bt = Ctl(Of Button)(d, "btSync")
                                                           ' The check runs when the dialog opens; Sync then writes.
@@ -237,10 +238,14 @@ Public Class BackOfficeToolsTests
                                                           Next
                                                       End Sub)
         Assert.Empty(lstMsg)
-        Dim names = Function(szDB As String) String.Join(",", Q($"SELECT {szCol} FROM {szDB}{szSynced} WHERE bchid=0 ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
-        Assert.Equal(names(""), names("toolhq.."))
-        ' The other table is left as it was.
-        Assert.Equal(1, CInt(V($"SELECT COUNT(*) FROM toolhq..{szLeft}")))
+        Dim rcps = Function(szDB As String) String.Join(",", Q($"SELECT trnhdrRcpStr FROM {szDB}TTrnHdr WHERE bchid=0 ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+        If nCstSyncType = 0 Then
+            Assert.Equal(rcps(""), rcps("toolhq.."))
+            Assert.Equal(V("SELECT COUNT(*) FROM TTrnPym"), V("SELECT COUNT(*) FROM toolhq..TTrnPym WHERE bchid=0"))
+        Else
+            Assert.Equal("GONE", rcps("toolhq.."))
+            Assert.Equal("HQ MEMBER", V("SELECT cstName FROM TCst WHERE cstid=98 AND bchid=3"))
+        End If
     End Sub
 
     ' Stock Commission Level saves the level added and then the change made to it.
