@@ -89,24 +89,25 @@ sealed partial class Session
     // ---------- FROM ----------
     string FromClause(FromClause f, Scope sc)
     {
-        var items = new List<string>();
-        foreach (var t in f.TableReferences)
-        {
-            var flat = new List<(string Kw, string Sql, BooleanExpression On)>();
-            Flatten(t, null, null, flat, sc);
-            var sb = new StringBuilder();
-            foreach (var (kw, sql, on) in flat)
-            {
-                if (kw != null) sb.Append(' ').Append(kw).Append(' ');
-                sb.Append(sql);
-                if (on != null) sb.Append(" ON ").Append(Bool(on, sc));
-            }
-            items.Add(sb.ToString());
-        }
-        return string.Join(", ", items);
+        return string.Join(", ", f.TableReferences.Select(t => JoinSql(t, sc)));
     }
 
-    // A LEFT JOIN (B LEFT JOIN C ON x) ON y is written A LEFT JOIN B ON y LEFT JOIN C ON x.
+    string JoinSql(TableReference t, Scope sc)
+    {
+        var flat = new List<(string Kw, string Sql, BooleanExpression On)>();
+        Flatten(t, null, null, flat, sc);
+        var sb = new StringBuilder();
+        foreach (var (kw, sql, on) in flat)
+        {
+            if (kw != null) sb.Append(' ').Append(kw).Append(' ');
+            sb.Append(sql);
+            if (on != null) sb.Append(" ON ").Append(Bool(on, sc));
+        }
+        return sb.ToString();
+    }
+
+    // A join on the right of a join keeps its parentheses: A LEFT JOIN B JOIN C ON x ON y (the ON y
+    // may name C) is written A LEFT JOIN (B JOIN C ON x) ON y.
     void Flatten(TableReference t, string kw, BooleanExpression on, List<(string, string, BooleanExpression)> flat, Scope sc)
     {
         while (t is JoinParenthesisTableReference p) t = p.Join;
@@ -118,7 +119,10 @@ sealed partial class Session
                 QualifiedJoinType.Inner => "JOIN", QualifiedJoinType.LeftOuter => "LEFT JOIN",
                 QualifiedJoinType.RightOuter => "RIGHT JOIN", _ => "FULL JOIN"
             };
-            Flatten(q.SecondTableReference, k, q.SearchCondition, flat, sc);
+            var second = q.SecondTableReference;
+            while (second is JoinParenthesisTableReference sp) second = sp.Join;
+            if (second is QualifiedJoin or UnqualifiedJoin) flat.Add((k, "(" + JoinSql(second, sc) + ")", q.SearchCondition));
+            else Flatten(second, k, q.SearchCondition, flat, sc);
             return;
         }
         if (t is UnqualifiedJoin u)

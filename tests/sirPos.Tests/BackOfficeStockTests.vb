@@ -602,6 +602,26 @@ Public Class BackOfficeStockTests
         Assert.Equal(1, V("SELECT stoitmIndex FROM TStoItmAcc WHERE stoitmid=" & id))
     End Sub
 
+    ' A restaurant's Export Menu And Stock Item writes its menu items to the menu sheet.
+    <Fact>
+    Public Sub ExportOfARestaurantHoldsItsMenuItems()
+        NewMenuItem("NASI LEMAK", "6", 0, "", "")
+        gStartUpType = enumStartUpType.POS_Retail
+        Dim szFile As String = IO.Path.Combine(s_szFiles, "menu.xlsx")
+        Using u As New User With {.File = szFile}
+            u.On(Of dlgImportMenu)(AddressOf RunImportMenu)
+            Main.ExportMenuStockItemToolStripMenuItem.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim ws As Microsoft.Office.Interop.Excel.Worksheet = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(szFile).Sheets(1)
+        Dim lstName As New List(Of String)
+        ' The Name column (B is Kitchen); "##" in B ends the rows.
+        Do Until CStr(ws.Cells(lstName.Count + 2, 2).Value) = "##"
+            lstName.Add(CStr(ws.Cells(lstName.Count + 2, 14).Value))
+        Loop
+        Assert.Contains("NASI LEMAK", lstName)
+    End Sub
+
     ' The stock list goes out to Excel; the user keeps one item's row with a new price, adds a row for
     ' a new item with its opening stock, and imports the sheet back.
     <Fact>
