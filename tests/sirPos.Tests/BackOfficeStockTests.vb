@@ -311,6 +311,24 @@ Public Class BackOfficeStockTests
         Assert.Equal(6D, CDec(V("SELECT trnhdrCost FROM TTrnHdr WHERE trnhdrRcpStr=N'R-INK'")))
     End Sub
 
+    ' Purchase In/Out's Print Report previews the lines found, with their items' prices.
+    <Fact>
+    Public Sub PurchaseReportPreviewsTheLinesFound()
+        Dim nSpr = NewSupplier("PAPER MILL")
+        NewStockItem("A4 PAPER", "PAPER", 0, 10D)
+        Dim fList = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Receive(fList, fList.btAddRecv, nSpr, "A4 PAPER", "3", "9")
+        fList.btSch.PerformClick()
+        Using u As New User
+            fList.btReportPrint.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim fPreview = Application.OpenForms.Cast(Of Form).First(Function(w) w.GetType().Name = "ReportPreviewForm")
+        s_lstWindows.Add(fPreview)
+        Dim dt = AllControls(fPreview).OfType(Of DataGridView).Select(Function(g) CType(g.DataSource, DataTable)).First(Function(t) t.TableName = "VGdRcvFull")
+        Assert.Equal(20D, CDec(dt.Select("gdRcvdtlItemName='A4 PAPER'").Single()("stoitmPrice")))
+    End Sub
+
     <Fact>
     Public Sub ReturnTakesStockOutAndVoidingAReceiptPutsItBack()
         Dim nSpr = NewSupplier("MILL")
