@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Stock adjustment document (TStoAdtHdr/TStoAdtDtl). _nId 0 writes a new adjustment of this
 ''' branch: each line's quantity (plus or minus) is booked to stock at its unit cost (TStoTrans,
-''' StoAdj) and the number is the StockAdjustment prefix and running number; on OK _nId holds the
+''' StoAdj), the older Stock Adjustment List's header (TStoAdj) is written under the same id, and
+''' the number is the StockAdjustment prefix and running number; on OK _nId holds the
 ''' new id. A saved adjustment (of branch _nRefBchid) is shown read-only; with _bNewCopy its lines
 ''' start a new adjustment instead.
 ''' </summary>
@@ -183,7 +184,9 @@ Public Class dlgStoAdjInfo
         szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
         szSQL &= " SET @docPrefix=ISNULL(@docPrefix,'') " & vbCrLf
         szSQL &= " SET @refid=ISNULL(@refid,0)+1 " & vbCrLf
-        szSQL &= " SET @stoadthdrid=ISNULL((SELECT MAX(stoadthdrid) FROM TStoAdtHdr WHERE bchid=" & gnBchid & "),0)+1 " & vbCrLf
+        ' One number for both headers: the older Stock Adjustment List (TStoAdj) and its void read
+        ' the movements by it, so it is past the older adjustments' numbers too.
+        szSQL &= " SET @stoadthdrid=(SELECT MAX(n) FROM (SELECT ISNULL(MAX(stoadthdrid),0) AS n FROM TStoAdtHdr WHERE bchid=" & gnBchid & " UNION ALL SELECT ISNULL(MAX(stoadjid),0) FROM TStoAdj WHERE bchid=" & gnBchid & ") AS t)+1 " & vbCrLf
         clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", glUsrName, False)
 
         Dim szFields As String = ""
@@ -223,6 +226,9 @@ Public Class dlgStoAdjInfo
             clsStoTrans.InsertStoTrans(szSQL, True, False, gCalCostType, enumStoTransType.StoAdj, dpDocDate.Value.Date, decQty, decUnit, 1D, CInt(mdUtil.mdVal(dr("ktnid"))), 0, 0, 0, "@stoitmid", "@stoadthdrid", 0, 0, 0, 0, 0, 0, "@docUserNameid", gnBchid)
         Next
 
+        szSQL &= " INSERT INTO TStoAdj(stoadjid, bchid, stoadjAmtDiff, stoadjCreateDate, stoadjMemo) SELECT h.stoadthdrid, h.bchid, " &
+                 "(SELECT SUM(d.stoadtdtlLineAmt) FROM TStoAdtDtl d WHERE d.stoadthdrid=h.stoadthdrid AND d.bchid=h.bchid), GETDATE(), h.stoadthdrMemo " &
+                 "FROM TStoAdtHdr h WHERE h.stoadthdrid=@stoadthdrid AND h.bchid=" & gnBchid & vbCrLf
         szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & nDocid & " AND bchid=" & gnBchid & vbCrLf
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " SELECT @stoadthdrid " & vbCrLf

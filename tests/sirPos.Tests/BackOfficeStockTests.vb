@@ -382,6 +382,35 @@ Public Class BackOfficeStockTests
         Assert.Equal(1, fDtl.gvList.DataRowCount)
     End Sub
 
+    ' The older Stock Adjustment List: voiding an adjustment made before puts back its own movement,
+    ' not that of the Stock Adjustment screen's adjustment made after it.
+    <Fact>
+    Public Sub OlderAdjustmentListVoidsTheAdjustmentPickedAlone()
+        Dim id = NewStockItem("PEPPER", "DRY", 4, 1D)
+        ' An adjustment of +2 made before, under the next adjustment number.
+        V("DECLARE @n int = (SELECT MAX(n) FROM (SELECT ISNULL(MAX(stoadthdrid),0) AS n FROM TStoAdtHdr UNION ALL SELECT ISNULL(MAX(stoadjid),0) FROM TStoAdj) AS t)+1 " &
+          "INSERT INTO TStoAdj(stoadjid,bchid,stoadjAmtDiff,stoadjCreateDate,stoadjMemo) VALUES(@n,0,2,GETDATE(),N'OLD') " &
+          $"INSERT INTO TStoTrans(StoTransid,bchid,stoitmid,stoadjid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate) SELECT MAX(StoTransid)+1,0,{id},@n,2,1,{CInt(enumStoTransType.StoAdj)},GETDATE() FROM TStoTrans SELECT 1")
+        Dim fList = Menu(Of frmStoAdjustList)(Main.MnMainStockControlStockAdjustment)
+        Using u As New User
+            u.On(Of dlgItmListSel)(ItemFound("PEPPER"))
+            u.On(Of dlgStoAdjInfo)(Function(d) Later(d, Sub()
+                                                            d.btAddItem.PerformClick()
+                                                            TypeCell(d.dgLV, 0, "stoadtdtlQty", "5")
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub))
+            fList.btAddRecv.PerformClick()
+        End Using
+        Assert.Equal(11D, Qty(id))
+        Dim fOld = Menu(Of frmStoAdjList)(Main.MnMainStockControlStockAdjustmentList)
+        fOld.dgLV.ClearSelection()
+        fOld.dgLV.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("stoadjMemo").Value) = "OLD").Selected = True
+        Using u As New User
+            fOld.btVoid.PerformClick()
+        End Using
+        Assert.Equal(9D, Qty(id))
+    End Sub
+
     <Fact>
     Public Sub BranchIssueTakesStockOutUnderTheIssueNumber()
         V("IF NOT EXISTS(SELECT * FROM TBchInfo WHERE bchinfoid=2) INSERT TBchInfo(bchinfoid,bchid,bchinfoName,bchinfoCode,bchinfoActive) VALUES(2,0,N'Town',N'TWN',1) " &
