@@ -320,7 +320,18 @@ Partial Public Class frmMain
             frmDlg._formType = dlgRcvCashDebit.enumFormType.TopUp
         End If
         frmDlg.Text = CType(sender, ToolStripMenuItem).Text
-        frmDlg.ShowDialog(Me)
+        If frmDlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+        If frmDlg._formType = dlgRcvCashDebit.enumFormType.NewCard Then
+            ' The card read is the new customer's, keyed in next (a card is one customer's).
+            Dim dlgCst As New dlgCstInfo
+            If dlgCst.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+            mdSQLScalarParam(" UPDATE TCst SET cstRfidSerial='' WHERE cstRfidSerial=@serial " &
+                             " UPDATE TCst SET cstRfidSerial=@serial WHERE cstid=@cstid AND bchid=@bchid SELECT 1 ", "@serial", frmDlg._szSerial, "@cstid", dlgCst._nId, "@bchid", gnBchid)
+        ElseIf frmDlg._nCstid > 0 Then
+            ' The card's customer is topped up with the amount asked (TCstPym, as a top-up is kept).
+            Dim decAmt As Decimal = CDec(mdVal(InputBox(mdTools.mdGetLangString("Global", "Amount", "Amount"), frmDlg.Text)))
+            If decAmt > 0 Then clsTopic.InsertNewDepositCstPym(0, frmDlg._nCstid, decAmt, decAmt, "")
+        End If
     End Sub
 
     Private Sub mnMainCustomerList_Click(sender As Object, e As EventArgs) Handles mnMainCustomerList.Click

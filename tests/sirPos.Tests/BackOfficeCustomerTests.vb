@@ -93,6 +93,40 @@ Public Class BackOfficeCustomerTests
         Assert.True(bEnabled)
     End Sub
 
+    ' Member > New Customer: the debit card tagged is the customer keyed in next; Top Up Amount then
+    ' tops the card's customer up with the amount asked.
+    <Fact>
+    Public Sub NewCardCustomerIsToppedUp()
+        Dim szReader As String = TempFile(".card")
+        IO.File.WriteAllText(szReader, "CARD-77")
+        _oSql.SetMachineSetting("DebitMifare", szReader)
+        Try
+            For Each szItem In {"mnMainNewCustomer", "mnMainTopupAmount"}
+                Using m As New ModalAnswerer
+                    m.Answer = Function(w)
+                                   ' The card dialog closes by itself once it reads the card.
+                                   If TypeOf w Is dlgRcvCashDebit Then Return DialogResult.None
+                                   If TypeOf w Is dlgCstInfo Then
+                                       Ctl(Of TextBox)(w, "txtName").Text = "VERA"
+                                       Click(w, "OK_Button")
+                                       Return w.DialogResult
+                                   End If
+                                   AllControls(w).OfType(Of TextBox).First().Text = "30"
+                                   Return DialogResult.OK
+                               End Function
+                    MenuClick(szItem)
+                End Using
+            Next
+        Finally
+            _oSql.SetMachineSetting("DebitMifare", "")
+        End Try
+        Dim nId As Integer = CInt(V("SELECT cstid FROM TCst WHERE cstRfidSerial=N'CARD-77'"))
+        Assert.Equal("VERA", V("SELECT cstName FROM TCst WHERE cstid=" & nId))
+        Dim decBal As Decimal
+        Assert.True(clsTopic.CheckBalanceAmount("CARD-77", nId, decBal))
+        Assert.Equal(30D, decBal)
+    End Sub
+
     ' The customer list searches and opens a customer to edit.
     <Fact>
     Public Sub CustomerListSearchesAndEdits()
