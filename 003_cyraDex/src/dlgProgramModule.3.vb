@@ -384,6 +384,9 @@ Partial Public Class dlgProgramModule
                 Exit Function
             End If
         End Using
+        ' The pool keeps the refused login of the database that was missing for some seconds: the
+        ' program's next connection to it (the start's settings, the login) is to find it there.
+        System.Data.SqlClient.SqlConnection.ClearAllPools()
 
         GenerateNewDB = True
     End Function

@@ -46,9 +46,6 @@ Public Class BackOfficeStartTests
                                dlg.cbPackage.SelectedIndex = 5
                                dlg.ckSST.Checked = True
                                dlg.OK_Button.PerformClick()
-                               ' The pool keeps the failed login of the missing database for the
-                               ' seconds that a user's choices take; the test takes none.
-                               SqlConnection.ClearAllPools()
                                Return dlg.DialogResult
                            ElseIf TypeOf f Is dlgLogin Then
                                Dim dlg As dlgLogin = CType(f, dlgLogin)

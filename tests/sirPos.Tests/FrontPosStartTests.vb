@@ -404,8 +404,6 @@ Public Class FrontPosStartTests
                        End Function
             RunMain("-dbname:newdbtest -newdb")
         End Using
-        ' The login refused before the database was there is not kept in the pool.
-        Data.SqlClient.SqlConnection.ClearAllPools()
         Using db As New clsSQLConn(mdGetMasterSQLConnectString())
             Assert.Equal(1, CInt(db.ExecuteScalar("SELECT COUNT(*) FROM master.dbo.sysdatabases WHERE name='newdbtest'")))
         End Using
