@@ -328,9 +328,14 @@ Partial Public Class frmMain
             mdSQLScalarParam(" UPDATE TCst SET cstRfidSerial='' WHERE cstRfidSerial=@serial " &
                              " UPDATE TCst SET cstRfidSerial=@serial WHERE cstid=@cstid AND bchid=@bchid SELECT 1 ", "@serial", frmDlg._szSerial, "@cstid", dlgCst._nId, "@bchid", gnBchid)
         ElseIf frmDlg._nCstid > 0 Then
-            ' The card's customer is topped up with the amount asked (TCstPym, as a top-up is kept).
+            ' The card's customer is topped up with the amount asked, as the front POS's top-up keeps
+            ' it: a TCstPym entry numbered by the Top Up document prefix.
             Dim decAmt As Decimal = CDec(mdVal(InputBox(mdTools.mdGetLangString("Global", "Amount", "Amount"), frmDlg.Text)))
-            If decAmt > 0 Then clsTopic.InsertNewDepositCstPym(0, frmDlg._nCstid, decAmt, decAmt, "")
+            If decAmt <= 0 Then Exit Sub
+            Dim szRcpStr As String = CStr(mdSQLScalarParam("UPDATE TDocPrefix SET docRunningNo=ISNULL(docRunningNo,0)+1 WHERE docid=@doc AND bchid=@bchid " &
+                                                           "SELECT docPrefix+RIGHT('000000'+CAST(docRunningNo AS nvarchar(10)),6) FROM TDocPrefix WHERE docid=@doc AND bchid=@bchid",
+                                                           "@doc", CInt(enumDocPrefix.TopUpIssue), "@bchid", gnBchid))
+            clsTopic.InsertNewDepositCstPym(0, frmDlg._nCstid, decAmt, decAmt, szRcpStr)
         End If
     End Sub
 

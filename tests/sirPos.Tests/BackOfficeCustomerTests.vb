@@ -125,6 +125,8 @@ Public Class BackOfficeCustomerTests
         Dim decBal As Decimal
         Assert.True(clsTopic.CheckBalanceAmount("CARD-77", nId, decBal))
         Assert.Equal(30D, decBal)
+        ' Numbered as the front POS's top-ups are (the Top Up document prefix, none here).
+        Assert.Equal("000001", V("SELECT cstpymDocStr FROM TCstPym WHERE cstid=" & nId))
     End Sub
 
     ' The customer list searches and opens a customer to edit.
