@@ -49,6 +49,86 @@ Public Class BackOfficeCustomerTests
         Assert.Equal(0, Q("SELECT * FROM TCst WHERE cstActive=1 AND cstid=" & nId).Rows.Count)
     End Sub
 
+    ' A customer with a top-up is not deleted (the in-use check answers); the window closes without an error.
+    <Fact>
+    Public Sub CustomerInUseIsKeptAndTheWindowCloses()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(46,0,0,N'UMAR',N'UMAR',1,0) " &
+             "INSERT INTO TCstPym(cstpymid,bchid,cstid,cstpymDeposit,cstpymCreateDate,cstpymType) VALUES(4600,0,46,50,GETDATE(),1)")
+        Dim f = Mdi(Of frmCustInfo)()
+        Click(Ctl(Of Object)(f, "ctlCustList"), "btCustSel")
+        Dim dg = Ctl(Of DataGridView)(Ctl(Of Object)(f, "ctlCustList"), "dgLV")
+        dg.CurrentCell = dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("ID").Value) = 46).Cells("ID")
+        Dim lstErr As New List(Of Exception)
+        Dim h As Threading.ThreadExceptionEventHandler = Sub(o, e) lstErr.Add(e.Exception)
+        AddHandler Application.ThreadException, h
+        Using m As New ModalAnswerer
+            Click(f, "btDel")
+            Click(f, "btCancelClose")
+        End Using
+        RemoveHandler Application.ThreadException, h
+        Assert.Equal(1, Q("SELECT * FROM TCst WHERE cstid=46").Rows.Count)
+        Assert.Empty(lstErr)
+    End Sub
+
+    ' With the merchant code typed in Advance Setting (Loyalty), the next start offers the customer list's To SMS.
+    <Fact>
+    Public Sub ToSmsIsOfferedWithTheMerchantCode()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           If Not TypeOf w Is dlgAdvSetting Then Return DialogResult.OK
+                           Ctl(Of TextBox)(w, "txtLoyaltyMerchantCode").Text = "MC-SMS"
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            MenuClick("MnMainAdvanceSetting")
+        End Using
+        clsPkgCtrl.SetModuleStartupType()
+        Dim ctlList As Object = Ctl(Of Object)(Mdi(Of frmCustInfo)(), "ctlCustList")
+        Dim cms As ContextMenuStrip = Ctl(Of ContextMenuStrip)(ctlList, "cmsdgLV")
+        cms.Show(Ctl(Of DataGridView)(ctlList, "dgLV"), New Point(5, 5))
+        Dim bEnabled As Boolean = Ctl(Of ToolStripMenuItem)(ctlList, "cmsdgLVToSMS").Enabled
+        cms.Close()
+        Exec("UPDATE TCommon SET comString=N'' WHERE comid=62")
+        clsPkgCtrl.SetModuleStartupType()
+        Assert.True(bEnabled)
+    End Sub
+
+    ' Member > New Customer: the debit card tagged is the customer keyed in next; Top Up Amount then
+    ' tops the card's customer up with the amount asked.
+    <Fact>
+    Public Sub NewCardCustomerIsToppedUp()
+        Dim szReader As String = TempFile(".card")
+        IO.File.WriteAllText(szReader, "CARD-77")
+        _oSql.SetMachineSetting("DebitMifare", szReader)
+        Try
+            For Each szItem In {"mnMainNewCustomer", "mnMainTopupAmount"}
+                Using m As New ModalAnswerer
+                    m.Answer = Function(w)
+                                   ' The card dialog closes by itself once it reads the card.
+                                   If TypeOf w Is dlgRcvCashDebit Then Return DialogResult.None
+                                   If TypeOf w Is dlgCstInfo Then
+                                       Ctl(Of TextBox)(w, "txtName").Text = "VERA"
+                                       Click(w, "OK_Button")
+                                       Return w.DialogResult
+                                   End If
+                                   AllControls(w).OfType(Of TextBox).First().Text = "30"
+                                   Return DialogResult.OK
+                               End Function
+                    MenuClick(szItem)
+                End Using
+            Next
+        Finally
+            _oSql.SetMachineSetting("DebitMifare", "")
+        End Try
+        Dim nId As Integer = CInt(V("SELECT cstid FROM TCst WHERE cstRfidSerial=N'CARD-77'"))
+        Assert.Equal("VERA", V("SELECT cstName FROM TCst WHERE cstid=" & nId))
+        Dim decBal As Decimal
+        Assert.True(clsTopic.CheckBalanceAmount("CARD-77", nId, decBal))
+        Assert.Equal(30D, decBal)
+        ' Numbered as the front POS's top-ups are (the Top Up document prefix, none here).
+        Assert.Equal("000001", V("SELECT cstpymDocStr FROM TCstPym WHERE cstid=" & nId))
+    End Sub
+
     ' The customer list searches and opens a customer to edit.
     <Fact>
     Public Sub CustomerListSearchesAndEdits()

@@ -410,7 +410,13 @@ Public Class BackOfficeSalesTests
         Click(f, "btSch")
         Dim szCsv = TempFile(".csv")
         Using m As New ModalAnswerer
-            m.Answer = Function(w) If(IsFileDialog(w), AnswerFile(w, szCsv), DialogResult.Cancel)
+            m.Answer = Function(w)
+                           If IsFileDialog(w) Then Return AnswerFile(w, szCsv)
+                           If Not TypeOf w Is dlvDevExPivotExport Then Return DialogResult.Cancel
+                           Ctl(Of Object)(w, "cbExport").Text = "CSV"
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
             Click(f, "btExport")
         End Using
         Dim aszLine = File.ReadAllLines(szCsv)

@@ -311,6 +311,24 @@ Public Class BackOfficeStockTests
         Assert.Equal(6D, CDec(V("SELECT trnhdrCost FROM TTrnHdr WHERE trnhdrRcpStr=N'R-INK'")))
     End Sub
 
+    ' Purchase In/Out's Print Report previews the lines found, with their items' prices.
+    <Fact>
+    Public Sub PurchaseReportPreviewsTheLinesFound()
+        Dim nSpr = NewSupplier("PAPER MILL")
+        NewStockItem("A4 PAPER", "PAPER", 0, 10D)
+        Dim fList = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Receive(fList, fList.btAddRecv, nSpr, "A4 PAPER", "3", "9")
+        fList.btSch.PerformClick()
+        Using u As New User
+            fList.btReportPrint.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim fPreview = Application.OpenForms.Cast(Of Form).First(Function(w) w.GetType().Name = "ReportPreviewForm")
+        s_lstWindows.Add(fPreview)
+        Dim dt = AllControls(fPreview).OfType(Of DataGridView).Select(Function(g) CType(g.DataSource, DataTable)).First(Function(t) t.TableName = "VGdRcvFull")
+        Assert.Equal(20D, CDec(dt.Select("gdRcvdtlItemName='A4 PAPER'").Single()("stoitmPrice")))
+    End Sub
+
     <Fact>
     Public Sub ReturnTakesStockOutAndVoidingAReceiptPutsItBack()
         Dim nSpr = NewSupplier("MILL")
@@ -362,6 +380,35 @@ Public Class BackOfficeStockTests
         Dim fDtl = Menu(Of frmStoAdjustDetailList)(Main.MnMainStockControlStockAdjustmentByDetails)
         fDtl.btSch.PerformClick()
         Assert.Equal(1, fDtl.gvList.DataRowCount)
+    End Sub
+
+    ' The older Stock Adjustment List: voiding an adjustment made before puts back its own movement,
+    ' not that of the Stock Adjustment screen's adjustment made after it.
+    <Fact>
+    Public Sub OlderAdjustmentListVoidsTheAdjustmentPickedAlone()
+        Dim id = NewStockItem("PEPPER", "DRY", 4, 1D)
+        ' An adjustment of +2 made before, under the next adjustment number.
+        V("DECLARE @n int = (SELECT MAX(n) FROM (SELECT ISNULL(MAX(stoadthdrid),0) AS n FROM TStoAdtHdr UNION ALL SELECT ISNULL(MAX(stoadjid),0) FROM TStoAdj) AS t)+1 " &
+          "INSERT INTO TStoAdj(stoadjid,bchid,stoadjAmtDiff,stoadjCreateDate,stoadjMemo) VALUES(@n,0,2,GETDATE(),N'OLD') " &
+          $"INSERT INTO TStoTrans(StoTransid,bchid,stoitmid,stoadjid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate) SELECT MAX(StoTransid)+1,0,{id},@n,2,1,{CInt(enumStoTransType.StoAdj)},GETDATE() FROM TStoTrans SELECT 1")
+        Dim fList = Menu(Of frmStoAdjustList)(Main.MnMainStockControlStockAdjustment)
+        Using u As New User
+            u.On(Of dlgItmListSel)(ItemFound("PEPPER"))
+            u.On(Of dlgStoAdjInfo)(Function(d) Later(d, Sub()
+                                                            d.btAddItem.PerformClick()
+                                                            TypeCell(d.dgLV, 0, "stoadtdtlQty", "5")
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub))
+            fList.btAddRecv.PerformClick()
+        End Using
+        Assert.Equal(11D, Qty(id))
+        Dim fOld = Menu(Of frmStoAdjList)(Main.MnMainStockControlStockAdjustmentList)
+        fOld.dgLV.ClearSelection()
+        fOld.dgLV.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("stoadjMemo").Value) = "OLD").Selected = True
+        Using u As New User
+            fOld.btVoid.PerformClick()
+        End Using
+        Assert.Equal(9D, Qty(id))
     End Sub
 
     <Fact>
@@ -658,6 +705,26 @@ Public Class BackOfficeStockTests
             Assert.Single(u.Msgs)
         End Using
         Assert.Equal(1, V("SELECT stoitmIndex FROM TStoItmAcc WHERE stoitmid=" & id))
+    End Sub
+
+    ' A restaurant's Export Menu And Stock Item writes its menu items to the menu sheet.
+    <Fact>
+    Public Sub ExportOfARestaurantHoldsItsMenuItems()
+        NewMenuItem("NASI LEMAK", "6", 0, "", "")
+        gStartUpType = enumStartUpType.POS_Retail
+        Dim szFile As String = IO.Path.Combine(s_szFiles, "menu.xlsx")
+        Using u As New User With {.File = szFile}
+            u.On(Of dlgImportMenu)(AddressOf RunImportMenu)
+            Main.ExportMenuStockItemToolStripMenuItem.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim ws As Microsoft.Office.Interop.Excel.Worksheet = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(szFile).Sheets(1)
+        Dim lstName As New List(Of String)
+        ' The Name column (B is Kitchen); "##" in B ends the rows.
+        Do Until CStr(ws.Cells(lstName.Count + 2, 2).Value) = "##"
+            lstName.Add(CStr(ws.Cells(lstName.Count + 2, 14).Value))
+        Loop
+        Assert.Contains("NASI LEMAK", lstName)
     End Sub
 
     ' The stock list goes out to Excel; the user keeps one item's row with a new price, adds a row for
