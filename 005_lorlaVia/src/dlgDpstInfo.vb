@@ -292,7 +292,7 @@ Public Class dlgDpstInfo
             mdSqlTSql.mdSQLTransInsert(strTSql, "TTrnPym", strFields, strValues)
             ' The deposit is linked to its refund and marked void, as dlgAxisDeposit's refund does,
             ' so it leaves the open deposits.
-            mdSqlTSql.mdSQLTransSet(strTSql, "TTrnHdr", "trnhdrVoidUserDocid=@docUserNameid, trnhdrVoidDate=GetDate(), trnhdrDpstRefid=@trnhdrid", "trnhdrid=" & _trnhdrid)
+            mdSqlTSql.mdSQLTransSet(strTSql, "TTrnHdr", "trnhdrVoidUserDocid=@docUserNameid, trnhdrVoidDate=GetDate(), trnhdrDpstRefid=@trnhdrid", "trnhdrid=@dpstid")
             clsDBExec.SQLLastIdTransaction(strTSql, False)
 
             ' The lock is released explicitly before the commit. The commit would also free it,
@@ -304,7 +304,7 @@ Public Class dlgDpstInfo
             ' The last result set holds 1 and the new header id.
             strTSql = strTSql & " Select 1,@trnhdrid " & vbCrLf
 
-            mdSqlComm.mdSQLFillData(strTSql, dsTrnAdd, False, Nothing)
+            mdSQLFillParam(strTSql, dsTrnAdd, "@dpstid", _trnhdrid)
 
         Catch ex As Exception
             Dim st As New System.Diagnostics.StackTrace(ex, True)

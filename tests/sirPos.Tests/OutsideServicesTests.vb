@@ -97,7 +97,7 @@ Public Class OutsideServicesTests
     Public Sub DailyReportMailCarriesTheCashClosings()
         _oSvc.SetMailAccount(gnBchid, "shop@example.com")
         Exec("INSERT INTO TDocName(docnameid,bchid,docName) VALUES(901,0,N'COUNTER-1') " &
-             "INSERT INTO TChrTrn(bchid,chrtrnType,chrtrnBatch,chrtrnMachineNameid,chrtrnUserName,chrtrnCreateTime) VALUES(0,2,41,901,N'Admin',GETDATE()), (0,2,42,901,N'Admin',DATEADD(DAY,-5,GETDATE()))")
+             "INSERT INTO TChrTrn(bchid,chrtrnType,chrtrnBatch,chrtrnMachineNameid,chrtrnUserName,chrtrnAmount,chrtrnCreateTime) VALUES(0,2,41,901,N'Admin',-50,GETDATE()), (0,2,42,901,N'Admin',-50,DATEADD(DAY,-5,GETDATE()))")
 
         ' As the cashier's end of day sends it.
         Dim cEmailRpt As New lorlaVia.clsEmailRpt()
