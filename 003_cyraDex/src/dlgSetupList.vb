@@ -148,6 +148,27 @@ Public Class dlgSetupList
         clsLV.LVAutoColumn(dgLV)
     End Sub
 
+    ''' <summary>
+    ''' Mono's combo cell shows its id, and its commit of a pick fails (the name picked is parsed as
+    ''' the id): a department (table group) column shows the name of its id, and takes the id picked.
+    ''' </summary>
+    Private Sub dgLV_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dgLV.CellFormatting
+        Dim cb As DataGridViewComboBoxColumn = TryCast(dgLV.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If cb Is Nothing OrElse Not TypeOf e.Value Is Integer Then Exit Sub
+        For Each dr As DataRow In CType(cb.DataSource, DataTable).Select(cb.ValueMember & "=" & CInt(e.Value))
+            e.Value = dr(cb.DisplayMember)
+            e.FormattingApplied = True
+        Next
+    End Sub
+
+    Private Sub dgLV_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles dgLV.DataError
+        Dim cbo As ComboBox = TryCast(dgLV.EditingControl, ComboBox)
+        If cbo Is Nothing OrElse cbo.SelectedValue Is Nothing Then Exit Sub
+        Dim oValue As Object = cbo.SelectedValue
+        dgLV.CancelEdit()
+        dgLV.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = oValue
+    End Sub
+
     Private Sub btAdd_Click(sender As Object, e As EventArgs) Handles btAdd.Click
         Dim dr As DataRow = _dtList.NewRow
         dr(_szId) = 0

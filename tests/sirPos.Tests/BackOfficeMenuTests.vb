@@ -261,6 +261,25 @@ Public Class BackOfficeMenuTests
         Assert.Equal("1 NOODLES P|0 LUNCH SETS P", String.Join("|", fSort.lcdtList.Select("mncatName IN ('NOODLES','LUNCH SETS')", "mncatIndex").Select(Function(r) r("ktnid") & " " & r("mncatHierachyName").ToString() & " " & r("Active"))))
     End Sub
 
+    ' A menu category shows its department by name, and the department picked in its list is saved.
+    <Fact>
+    Public Sub MenuCategoryShowsItsDepartmentByNameAndTakesTheOnePicked()
+        Query("DELETE FROM TMnCat WHERE mncatid=991; INSERT INTO TMnCat(mncatid,bchid,ktnid,mncatName,mncatIndex,mncatActive,mncatParentid) VALUES(991,0,1,N'SOUP',9,1,0); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Dim szShown As String = ""
+        Fill(Of dlgSetupList)(f.MnMainMenuCategories, Sub(d)
+                                                         Dim row As DataGridViewRow = d.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("mncatName").Value) = "SOUP")
+                                                         szShown = CStr(row.Cells("ktnid").FormattedValue)
+                                                         d.dgLV.CurrentCell = row.Cells("ktnid")
+                                                         d.dgLV.BeginEdit(True)
+                                                         Dim cbo As ComboBox = CType(d.dgLV.EditingControl, ComboBox)
+                                                         cbo.SelectedIndex = cbo.FindStringExact("Set Item")
+                                                         d.OK_Button.PerformClick()
+                                                     End Sub)
+        Assert.Equal("KITCHEN", szShown)
+        Assert.Equal(0, CInt(Scalar("SELECT ktnid FROM TMnCat WHERE mncatid=991")))
+    End Sub
+
     ' A price type made from Item Price Properties belongs to the department picked for it.
     <Fact>
     Public Sub ItemPricePropertyBelongsToTheDepartmentPicked()
