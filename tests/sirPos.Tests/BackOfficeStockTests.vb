@@ -600,6 +600,13 @@ Public Class BackOfficeStockTests
         Assert.Equal(0.25D, CDec(V("SELECT mapMnItmStoItmQty FROM TMapMnItmStoItm WHERE mnitmid=" & nMn & " AND stoitmid=" & nSto)))
     End Sub
 
+    ' A menu item keeps its classification code as given ("022" where the e-invoice codes are not used).
+    <Fact>
+    Public Sub MenuItemKeepsItsClassificationCode()
+        Dim nMn = NewMenuItem("MILO", "3", 0, "", "")
+        Assert.Equal("022", V("SELECT mnitmClassificationCode FROM TMnItem WHERE mnitmid=" & nMn))
+    End Sub
+
     ' A saved menu item opens for editing with its name and price.
     <Fact>
     Public Sub MenuItemOpensForEditingWithItsPrice()
