@@ -117,17 +117,18 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' The property and price lists of the menu items, with New to add one; no item is mapped here.
-    ''' Price types belong to a department: the price list is of the department picked first.
+    ''' Both lists are a department's (the price types belong to it; the property list loads for a
+    ''' department or an item): the department is picked first.
     ''' </summary>
     Private Sub MnMainItemProperties_Click(sender As Object, e As EventArgs) Handles MnMainItemProperties.Click, MnMainItemPriceProperties.Click
         Dim frmDlg As New dlgMapList
+        Dim dlgKtn As New dlgKtnSel
+        If dlgKtn.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        frmDlg._nKtnId = dlgKtn._nId
         If sender Is MnMainItemProperties Then
             frmDlg._DialogType = dlgMapList.enumDialogType.TypeItmProp
         Else
-            Dim dlgKtn As New dlgKtnSel
-            If dlgKtn.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             frmDlg._DialogType = dlgMapList.enumDialogType.TypeItmPrice
-            frmDlg._nKtnId = dlgKtn._nId
         End If
         frmDlg._lstMapID = New List(Of Integer)
         frmDlg.ShowDialog(Me)

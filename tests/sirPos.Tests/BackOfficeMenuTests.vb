@@ -121,7 +121,7 @@ Public Class BackOfficeMenuTests
             {"MnMainAdvanceSetting", GetType(dlgAdvSetting)}, {"DebtorToolStripMenuItem", GetType(frmDebtorList)}, {"CreateTableToolStripMenuItem", GetType(frmOrder_TableCreate)},
             {"TimeScheduleToolStripMenuItem", GetType(frmTmtSchd)}, {"SalesPersonToolStripMenuItem", GetType(dlgSalesPerson)}, {"MnMainSalesReport", GetType(frmSalesReport)},
             {"mnMainMultidimensionalSales", GetType(frmSalesPivot)}, {"mnMainEODReport", GetType(dlgRptChrBackSel)}, {"MnMainOrderTransaction", GetType(frmOrderTransList)},
-            {"MnMainMenuItems", GetType(frmMnItmComList)}, {"MnMainMenuCategories", GetType(dlgSetupList)}, {"MnMainItemProperties", GetType(dlgMapList)},
+            {"MnMainMenuItems", GetType(frmMnItmComList)}, {"MnMainMenuCategories", GetType(dlgSetupList)}, {"MnMainItemProperties", GetType(dlgKtnSel)},
             {"MnMainItemPriceProperties", GetType(dlgKtnSel)}, {"OrderListToolStripMenuItem", GetType(frmSortOrder)}, {"KitchenListToolStripMenuItem", GetType(frmSortOrder)},
             {"ReceiptListToolStripMenuItem", GetType(frmSortOrder)}, {"CategoryToolStripMenuItem", GetType(frmSortOrder)}, {"MnMainKtnCategory", GetType(dlgMnKtnDtlCat)},
             {"MnMainKtnCatSorting", GetType(dlgSetupList)}, {"ExportItemToolStripMenuItem", GetType(dlgImportMenu)}, {"MnMainStockControlStockItems", GetType(frmMnItmComList)},
@@ -299,6 +299,25 @@ Public Class BackOfficeMenuTests
                                                Return True
                                            End Function)
         Assert.Equal(1, CInt(Scalar("SELECT ktnid FROM TMnPrice WHERE mnPriceName=N'TAKEAWAY' AND bchid=0")))
+    End Sub
+
+    ' Item Properties lists the item properties there are.
+    <Fact>
+    Public Sub ItemPropertiesListsTheProperties()
+        Query("DELETE FROM TMnProp WHERE mnpropid=951; INSERT INTO TMnProp(mnpropid,bchid,mnpropName,mnpropPrice,mnpropType,mnpropIndex) VALUES(951,0,N'EXTRA CHEESE',1.5,0,1); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Dim lstShown As New List(Of String)
+        Click(f.MnMainItemProperties, Function(dlg)
+                                          If TypeOf dlg Is dlgKtnSel Then
+                                              CType(dlg, dlgKtnSel).OK_Button.PerformClick()
+                                          ElseIf TypeOf dlg Is dlgMapList Then
+                                              lstShown.AddRange(CType(dlg, dlgMapList).lcdtList.AsEnumerable().Select(Function(r) CStr(r("mnpropName"))))
+                                          Else
+                                              Return False
+                                          End If
+                                          Return True
+                                      End Function)
+        Assert.Contains("EXTRA CHEESE", lstShown)
     End Sub
 
     ' Sorting > Order List, Sort by Name (A to Z): the list takes the names' order.
