@@ -164,7 +164,8 @@ Partial Public Class dlgImportMenu
 
     ''' <summary>
     ''' The id of the menu category with this name under nParentid (0: a top category) in the
-    ''' department, created with the colour of index szColor (gaBackColor) when missing.
+    ''' department, created with the colour of index szColor (gaBackColor) when missing, active and
+    ''' with its name as its hierarchy name, as Menu Categories makes a category.
     ''' </summary>
     Private Function GetMnCatID(ByVal szCat As String, ByVal nParentid As Integer, ByVal nKtnid As Integer, ByVal szColor As String) As Integer
         Dim dt As New DataTable
@@ -190,6 +191,8 @@ Partial Public Class dlgImportMenu
         mdDBUtil.mdDBInstString(szColumns, szValues, "mncatParentid", mdSQLAddParam(aParam, nParentid), "|", True)
         mdDBUtil.mdDBInstString(szColumns, szValues, "mncatBackColor", mdSQLAddParam(aParam, gaBackColor(nColor)), "|", True)
         mdDBUtil.mdDBInstString(szColumns, szValues, "mncatForeColor", mdSQLAddParam(aParam, gaForeColor(nColor)), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatActive", mdSQLAddParam(aParam, 1), "|", True)
+        mdDBUtil.mdDBInstString(szColumns, szValues, "mncatHierachyName", mdSQLAddParam(aParam, szCat), "|", True)
         mdDBUtil.mdDBInstString(szColumns, szValues, "mncatHierachyActive", mdSQLAddParam(aParam, 1), "|", True)
         mdDBUtil.mdDBInstString(szColumns, szValues, "mncatSyncFlag", mdSQLAddParam(aParam, 0), "|", True)
         InsertForBranches(szSQL, "TMnCat", szColumns, szValues, aParam)

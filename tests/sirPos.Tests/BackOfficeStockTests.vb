@@ -734,6 +734,31 @@ Public Class BackOfficeStockTests
         Assert.Contains("NASI LEMAK", lstName)
     End Sub
 
+    ' A restaurant's menu sheet imported makes its category as Menu Categories does: active, and listed
+    ' by name in Sorting > Category.
+    <Fact>
+    Public Sub MenuImportMakesItsCategoryActiveAndNamed()
+        gStartUpType = enumStartUpType.POS_Retail
+        Dim szFile As String = IO.Path.Combine(s_szFiles, "menu-in.xlsx")
+        Dim ws As Microsoft.Office.Interop.Excel.Worksheet = New Microsoft.Office.Interop.Excel.Application().Workbooks.Add().Sheets(1)
+        Dim aCell(,) As String = {{"##FNB##", "Kitchen", "Category", "PLU", "Name", "Receipt Name", "##", "##", "##"}, {"", "KITCHEN", "BREAD", "B1", "ROTI BAKAR", "ROTI BAKAR", "", "", ""}, {"", "##", "", "", "", "", "", "", ""}}
+        For r As Integer = 0 To 2
+            For c As Integer = 0 To 8
+                If aCell(r, c) <> "" Then ws.Cells(r + 1, c + 1).Value = aCell(r, c)
+            Next
+        Next
+        IO.File.Delete(szFile)
+        ws.SaveAs(szFile)
+        Using u As New User With {.File = szFile}
+            u.On(Of dlgImportMenu)(AddressOf RunImportMenu)
+            Main.MnMainStockControlImportMenu.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Dim fSort = Menu(Of frmSortOrder)(Main.CategoryToolStripMenuItem)
+        Assert.Equal("BREAD P", String.Join("|", fSort.lcdtList.Select("mncatName='BREAD'").Select(Function(r) r("mncatHierachyName").ToString() & " " & r("Active").ToString())))
+        Assert.Equal(True, V("SELECT mncatActive FROM TMnCat WHERE mncatName=N'BREAD'"))
+    End Sub
+
     ' The stock list goes out to Excel; the user keeps one item's row with a new price, adds a row for
     ' a new item with its opening stock, and imports the sheet back.
     <Fact>
