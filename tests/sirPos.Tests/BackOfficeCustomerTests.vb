@@ -191,9 +191,6 @@ Public Class BackOfficeCustomerTests
             Loop
             Assert.Empty(m.Seen)
         End Using
-        ' Left with no customer picked: Mono's grid changes its selection while it is disposed, which
-        ' the list's handler (on a window already gone) does not survive, and the windows after it stay open.
-        Ctl(Of DataGridView)(ctlList, "dgLV").ClearSelection()
         Dim szBook = New DirectoryInfo(Path.GetTempPath()).GetFiles("Book*.xlsx").Where(Function(x) x.LastWriteTime >= dtFrom).OrderBy(Function(x) x.LastWriteTime).Last().FullName
         Dim ws As Microsoft.Office.Interop.Excel.Worksheet = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(szBook).Sheets(1)
         Assert.Equal("Customer List", CStr(ws.Cells(1, 1).Value))
