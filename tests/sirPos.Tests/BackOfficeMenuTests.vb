@@ -121,7 +121,7 @@ Public Class BackOfficeMenuTests
             {"MnMainAdvanceSetting", GetType(dlgAdvSetting)}, {"DebtorToolStripMenuItem", GetType(frmDebtorList)}, {"CreateTableToolStripMenuItem", GetType(frmOrder_TableCreate)},
             {"TimeScheduleToolStripMenuItem", GetType(frmTmtSchd)}, {"SalesPersonToolStripMenuItem", GetType(dlgSalesPerson)}, {"MnMainSalesReport", GetType(frmSalesReport)},
             {"mnMainMultidimensionalSales", GetType(frmSalesPivot)}, {"mnMainEODReport", GetType(dlgRptChrBackSel)}, {"MnMainOrderTransaction", GetType(frmOrderTransList)},
-            {"MnMainMenuItems", GetType(frmMnItmComList)}, {"MnMainMenuCategories", GetType(dlgSetupList)}, {"MnMainItemProperties", GetType(dlgMapList)},
+            {"MnMainMenuItems", GetType(frmMnItmComList)}, {"MnMainMenuCategories", GetType(dlgSetupList)}, {"MnMainItemProperties", GetType(dlgKtnSel)},
             {"MnMainItemPriceProperties", GetType(dlgKtnSel)}, {"OrderListToolStripMenuItem", GetType(frmSortOrder)}, {"KitchenListToolStripMenuItem", GetType(frmSortOrder)},
             {"ReceiptListToolStripMenuItem", GetType(frmSortOrder)}, {"CategoryToolStripMenuItem", GetType(frmSortOrder)}, {"MnMainKtnCategory", GetType(dlgMnKtnDtlCat)},
             {"MnMainKtnCatSorting", GetType(dlgSetupList)}, {"ExportItemToolStripMenuItem", GetType(dlgImportMenu)}, {"MnMainStockControlStockItems", GetType(frmMnItmComList)},
@@ -261,6 +261,25 @@ Public Class BackOfficeMenuTests
         Assert.Equal("1 NOODLES P|0 LUNCH SETS P", String.Join("|", fSort.lcdtList.Select("mncatName IN ('NOODLES','LUNCH SETS')", "mncatIndex").Select(Function(r) r("ktnid") & " " & r("mncatHierachyName").ToString() & " " & r("Active"))))
     End Sub
 
+    ' A menu category shows its department by name, and the department picked in its list is saved.
+    <Fact>
+    Public Sub MenuCategoryShowsItsDepartmentByNameAndTakesTheOnePicked()
+        Query("DELETE FROM TMnCat WHERE mncatid=991; INSERT INTO TMnCat(mncatid,bchid,ktnid,mncatName,mncatIndex,mncatActive,mncatParentid) VALUES(991,0,1,N'SOUP',9,1,0); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Dim szShown As String = ""
+        Fill(Of dlgSetupList)(f.MnMainMenuCategories, Sub(d)
+                                                         Dim row As DataGridViewRow = d.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("mncatName").Value) = "SOUP")
+                                                         szShown = CStr(row.Cells("ktnid").FormattedValue)
+                                                         d.dgLV.CurrentCell = row.Cells("ktnid")
+                                                         d.dgLV.BeginEdit(True)
+                                                         Dim cbo As ComboBox = CType(d.dgLV.EditingControl, ComboBox)
+                                                         cbo.SelectedIndex = cbo.FindStringExact("Set Item")
+                                                         d.OK_Button.PerformClick()
+                                                     End Sub)
+        Assert.Equal("KITCHEN", szShown)
+        Assert.Equal(0, CInt(Scalar("SELECT ktnid FROM TMnCat WHERE mncatid=991")))
+    End Sub
+
     ' A price type made from Item Price Properties belongs to the department picked for it.
     <Fact>
     Public Sub ItemPricePropertyBelongsToTheDepartmentPicked()
@@ -280,6 +299,25 @@ Public Class BackOfficeMenuTests
                                                Return True
                                            End Function)
         Assert.Equal(1, CInt(Scalar("SELECT ktnid FROM TMnPrice WHERE mnPriceName=N'TAKEAWAY' AND bchid=0")))
+    End Sub
+
+    ' Item Properties lists the item properties there are.
+    <Fact>
+    Public Sub ItemPropertiesListsTheProperties()
+        Query("DELETE FROM TMnProp WHERE mnpropid=951; INSERT INTO TMnProp(mnpropid,bchid,mnpropName,mnpropPrice,mnpropType,mnpropIndex) VALUES(951,0,N'EXTRA CHEESE',1.5,0,1); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Dim lstShown As New List(Of String)
+        Click(f.MnMainItemProperties, Function(dlg)
+                                          If TypeOf dlg Is dlgKtnSel Then
+                                              CType(dlg, dlgKtnSel).OK_Button.PerformClick()
+                                          ElseIf TypeOf dlg Is dlgMapList Then
+                                              lstShown.AddRange(CType(dlg, dlgMapList).lcdtList.AsEnumerable().Select(Function(r) CStr(r("mnpropName"))))
+                                          Else
+                                              Return False
+                                          End If
+                                          Return True
+                                      End Function)
+        Assert.Contains("EXTRA CHEESE", lstShown)
     End Sub
 
     ' Sorting > Order List, Sort by Name (A to Z): the list takes the names' order.
