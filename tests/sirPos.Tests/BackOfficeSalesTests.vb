@@ -835,6 +835,51 @@ Public Class BackOfficeSalesTests
         Assert.Equal("0111", V("SELECT cstTel FROM TCst WHERE cstDebtorCode=N'300-B001'"))
     End Sub
 
+    ' Account > SQL Account export: a file per customer and per invoice, from the program's templates,
+    ' zipped by PKZIPC into the file chosen.
+    <Fact>
+    Public Sub SqlAccountExportZipsTheCustomerAndHerInvoice()
+        ' ALICE as Customer Info saves her: a debtor code and address lines.
+        Exec("UPDATE TCst SET cstDebtorCode=N'300-A001',cstAddr1=N'1 JALAN',cstAddr2=N'',cstAddr3=N'',cstAddr4=N'',cstAddr5=N'',cstAddr6=N'',cstAddr7=N'' WHERE cstid=2")
+        PosInvoice("IV-SQL1", 2, 3)
+        Dim szZip = TempFile(".zip")
+        Dim lstOld As String() = Environment.GetCommandLineArgs()
+        mono_runtime_set_main_args(1, {Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sirPosBack.exe")})
+        ' The back office of an edition whose Account menu has the export (Offline Pro).
+        Dim nModule As enumModuleType = gModuleType
+        gModuleType = gModuleType Or enumModuleType.PkgOfflinePro
+        Dim fm As New frmMain
+        Try
+            fm.ExportToSQLAccountToolStripMenuItem.PerformClick()
+            Dim f = fMain.MdiChildren.OfType(Of frmPostAutoCount).Single()
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               Dim dg = Ctl(Of DataGridView)(w, "dgLV")
+                               For Each kv In {"bchinfoDebtorCode|300-C001", "bchinfoInvoiceAccNo|500-000", "bchinfoPurchaseAccNo|600-000", "bchinfoRndAdjCode|530-000"}
+                                   TypeCell(dg, 0, kv.Split("|"c)(0), kv.Split("|"c)(1))
+                               Next
+                               Click(w, "OK_Button")
+                               Return w.DialogResult
+                           End Function
+                Click(f, "btSetting")
+            End Using
+            Using m As New ModalAnswerer
+                m.Answer = Function(w) If(IsFileDialog(w), AnswerFile(w, szZip), DialogResult.OK)
+                Click(f, "btGenerate")
+            End Using
+        Finally
+            mono_runtime_set_main_args(lstOld.Length, lstOld)
+            gModuleType = nModule
+            fm.Dispose()
+        End Try
+        Using zip = IO.Compression.ZipFile.OpenRead(szZip)
+            Dim Text = Function(n As String) New StreamReader(zip.GetEntry(n).Open()).ReadToEnd()
+            Assert.Contains("COMPANYNAME=""ALICE""", Text("AR_Customer.300-A001.xml"))
+            Assert.Contains("DOCAMT=""16.5""", Text("AR_IV.IV-SQL1.300-A001.xml"))
+            Assert.Contains("ACCOUNT=""500-000""", Text("AR_IV.IV-SQL1.300-A001.xml"))
+        End Using
+    End Sub
+
     ' A promotion (10% off all items) is set up with its detail line; the promotion list shows it.
     <Fact>
     Public Sub PromotionIsSetUpWithItsLines()
