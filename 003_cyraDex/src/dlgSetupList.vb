@@ -2,8 +2,8 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' The setup lists of this branch, edited in one grid: units (TUnit), departments (TKitchen), menu
-''' categories (TMnCat), stock categories (TStoItmCat), the order of the kitchen item categories
-''' (TMnKtnDtlCat) and the tables of the table plan (TTblPos). Add and Delete change the grid; OK
+''' categories (TMnCat), stock categories (TStoItmCat) and the order of the kitchen item categories
+''' (TMnKtnDtlCat). Add and Delete change the grid; OK
 ''' writes the changes in one transaction. A row still used elsewhere is not deleted.
 ''' </summary>
 Public Class dlgSetupList
@@ -15,7 +15,6 @@ Public Class dlgSetupList
         TypeMnCat
         TypeStoItmCat
         TypeKtnDtlCatSort
-        TypeTable
     End Enum
 
     Public _DialogType As enumDialogType
@@ -26,7 +25,7 @@ Public Class dlgSetupList
     Private _szOrder As String = ""
     ''' <summary>
     ''' The grid's columns after the hidden id: table column, header and kind (S text, I number,
-    ''' B tick, K department, G table group, R read-only text). The first is the name.
+    ''' B tick, K department, R read-only text). The first is the name.
     ''' </summary>
     Private _aCol As String()()
     ''' <summary>The columns a new row gets besides the grid's, with their values.</summary>
@@ -77,12 +76,6 @@ Public Class dlgSetupList
                 btAdd.Visible = False
                 btDel.Visible = False
                 _szBch = ""
-            Case enumDialogType.TypeTable
-                _szTable = "TTblPos" : _szId = "tblposid" : _szOrder = "tblgrpid, tblposNum"
-                _aCol = {({"tblposNum", "Table", "S"}), ({"tblgrpid", "Table Group", "G"}), ({"tblposidX", "X", "S"}), ({"tblposidY", "Y", "S"}),
-                         ({"tblposidW", "Width", "S"}), ({"tblposidH", "Height", "S"}), ({"tblposAngle", "Angle", "S"})}
-                _htDefault.Add("tblposidType", 0)
-                _htDefault.Add("tblposSyncFlag", 0)
         End Select
 
         InitList()
@@ -101,8 +94,7 @@ Public Class dlgSetupList
         dgLV.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(249, 244, 232)
 
         Dim ds As New DataSet
-        mdSQLFillParam(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid ORDER BY ktnIndex, ktnName; " &
-                       " SELECT tblgrpid, tblgrpName FROM TTblGrp WHERE bchid=@bchid ORDER BY tblgrpName; ", ds, "@bchid", gnBchid)
+        mdSQLFillParam(" SELECT ktnid, ktnName FROM TKitchen WHERE bchid=@bchid ORDER BY ktnIndex, ktnName; ", ds, "@bchid", gnBchid)
         ' Department 0 holds the set items' menu categories.
         If _DialogType = enumDialogType.TypeMnCat Then ds.Tables(0).Rows.Add(0, mdTools.mdGetLangString(Me.Name, "SetItem", "Set Item"))
 
@@ -116,12 +108,12 @@ Public Class dlgSetupList
                 Case "B"
                     _dtList.Columns.Add(aCol(0), GetType(Boolean))
                     col = New DataGridViewCheckBoxColumn
-                Case "K", "G"
+                Case "K"
                     _dtList.Columns.Add(aCol(0), GetType(Integer))
                     Dim cb As New DataGridViewComboBoxColumn
-                    cb.DataSource = ds.Tables(If(aCol(2) = "K", 0, 1))
-                    cb.ValueMember = If(aCol(2) = "K", "ktnid", "tblgrpid")
-                    cb.DisplayMember = If(aCol(2) = "K", "ktnName", "tblgrpName")
+                    cb.DataSource = ds.Tables(0)
+                    cb.ValueMember = "ktnid"
+                    cb.DisplayMember = "ktnName"
                     col = cb
                 Case Else
                     _dtList.Columns.Add(aCol(0), GetType(String))
@@ -150,7 +142,7 @@ Public Class dlgSetupList
 
     ''' <summary>
     ''' Mono's combo cell shows its id, and its commit of a pick fails (the name picked is parsed as
-    ''' the id): a department (table group) column shows the name of its id, and takes the id picked.
+    ''' the id): a department column shows the name of its id, and takes the id picked.
     ''' </summary>
     Private Sub dgLV_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dgLV.CellFormatting
         Dim cb As DataGridViewComboBoxColumn = TryCast(dgLV.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
@@ -179,7 +171,7 @@ Public Class dlgSetupList
                     dr(aCol(0)) = If(_dtList.Rows.Count = 0, 1, CInt(mdUtil.mdVal(_dtList.Compute("MAX(" & aCol(0) & ")", ""))) + 1)
                 Case "B"
                     dr(aCol(0)) = True
-                Case "K", "G"
+                Case "K"
                     Dim dt As DataTable = CType(CType(dgLV.Columns(aCol(0)), DataGridViewComboBoxColumn).DataSource, DataTable)
                     If dt.Rows.Count > 0 Then dr(aCol(0)) = dt.Rows(0)(0)
                 Case Else
@@ -187,27 +179,9 @@ Public Class dlgSetupList
             End Select
         Next
 
-        If _DialogType = enumDialogType.TypeTable Then
-            ' A table gets its number, group and size from the table number dialog; it starts at
-            ' the top left of the plan.
-            Dim dlg As New dlgOrder_CreateTableNumber
-            dlg._szTableNum = (_dtList.Select("", "", DataViewRowState.CurrentRows).Length + 1).ToString
-            dlg._nTableGrpId = mdUtil.mdVal(dr("tblgrpid"))
-            dlg._nLenX = 80
-            dlg._nLenY = 80
-            If dlg.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
-            dr("tblposNum") = dlg._szTableNum
-            dr("tblgrpid") = dlg._nTableGrpId
-            dr("tblposidX") = "0"
-            dr("tblposidY") = "0"
-            dr("tblposidW") = dlg._nLenX.ToString
-            dr("tblposidH") = dlg._nLenY.ToString
-            dr("tblposAngle") = dlg._nAngle.ToString
-        End If
-
         _dtList.Rows.Add(dr)
         dgLV.CurrentCell = dgLV.Rows(dgLV.Rows.Count - 1).Cells(_aCol(0)(0))
-        If _DialogType <> enumDialogType.TypeTable Then dgLV.BeginEdit(True)
+        dgLV.BeginEdit(True)
     End Sub
 
     Private Sub btDel_Click(sender As Object, e As EventArgs) Handles btDel.Click
