@@ -381,22 +381,28 @@ Public Class BackOfficeSalesTests
         Assert.Contains(szValue, SearchList(szForm, szSet).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
     End Sub
 
-    ' Multidimensional Sales exports the table in the format picked in its export options.
-    <Fact>
-    Public Sub MultidimensionalSalesExportsInTheFormatPicked()
-        Dim f = Mdi(Of frmSalesPivot)()
-        Click(f, "btSch")
-        Dim szTxt = TempFile(".txt")
+    ''' <summary>Multidimensional Sales' Export with szFormat picked in its export options; the file written.</summary>
+    Private Shared Function ExportPivot(ByVal f As frmSalesPivot, ByVal szFormat As String, ByVal szExt As String) As String
+        Dim szFile = TempFile(szExt)
         Using m As New ModalAnswerer
             m.Answer = Function(w)
-                           If IsFileDialog(w) Then Return AnswerFile(w, szTxt)
+                           If IsFileDialog(w) Then Return AnswerFile(w, szFile)
                            If Not TypeOf w Is dlvDevExPivotExport Then Return DialogResult.Cancel
-                           Ctl(Of Object)(w, "cbExport").Text = "Text"
+                           Ctl(Of Object)(w, "cbExport").Text = szFormat
                            Click(w, "OK_Button")
                            Return w.DialogResult
                        End Function
             Click(f, "btExport")
         End Using
+        Return szFile
+    End Function
+
+    ' Multidimensional Sales exports the table in the format picked in its export options.
+    <Fact>
+    Public Sub MultidimensionalSalesExportsInTheFormatPicked()
+        Dim f = Mdi(Of frmSalesPivot)()
+        Click(f, "btSch")
+        Dim szTxt = ExportPivot(f, "Text", ".txt")
         Assert.Matches("(?m)^KITCHEN\t", File.ReadAllText(szTxt))
     End Sub
 
@@ -408,17 +414,7 @@ Public Class BackOfficeSalesTests
         Ctl(Of ComboBox)(f, "cbRow").SelectedIndex = 2
         Ctl(Of ComboBox)(f, "cbCol").SelectedIndex = 1
         Click(f, "btSch")
-        Dim szCsv = TempFile(".csv")
-        Using m As New ModalAnswerer
-            m.Answer = Function(w)
-                           If IsFileDialog(w) Then Return AnswerFile(w, szCsv)
-                           If Not TypeOf w Is dlvDevExPivotExport Then Return DialogResult.Cancel
-                           Ctl(Of Object)(w, "cbExport").Text = "CSV"
-                           Click(w, "OK_Button")
-                           Return w.DialogResult
-                       End Function
-            Click(f, "btExport")
-        End Using
+        Dim szCsv = ExportPivot(f, "CSV", ".csv")
         Dim aszLine = File.ReadAllLines(szCsv)
         Assert.Equal("Item," & Today.ToString("yyyy-MM") & ",Total", aszLine(0))
         Assert.StartsWith("PEN,", aszLine(1))

@@ -107,6 +107,17 @@ Public Class FrontPosCashierTests
                End Function
     End Function
 
+    ''' <summary>Answers the cash payment dialog with szAmount paid (a question Yes, any other window Cancel).</summary>
+    Private Shared Function PaidInCash(ByVal szAmount As String) As Func(Of Form, DialogResult)
+        Return Function(d)
+                   Dim dPay = TryCast(d, dlgOrder_CashRecv)
+                   If dPay Is Nothing Then Return If(ModalAnswerer.IsMessageBox(d), DialogResult.Yes, DialogResult.Cancel)
+                   dPay.txtPaymentAmt.Text = szAmount
+                   dPay.btOK.PerformClick()
+                   Return DialogResult.OK
+               End Function
+    End Function
+
     ''' <summary>A take-away order of one open item (SOUP 12.30) paid with 20 in cash.</summary>
     Private Shared Sub SellSoup(ByVal f As frmOrder_Main_1)
         Using m As New ModalAnswerer
@@ -122,13 +133,7 @@ Public Class FrontPosCashierTests
                                           Return DialogResult.OK
                                       End Function)
         Using m As New ModalAnswerer
-            m.Answer = Function(d)
-                           Dim dPay = TryCast(d, dlgOrder_CashRecv)
-                           If dPay Is Nothing Then Return If(ModalAnswerer.IsMessageBox(d), DialogResult.Yes, DialogResult.Cancel)
-                           dPay.txtPaymentAmt.Text = "20"
-                           dPay.btOK.PerformClick()
-                           Return DialogResult.OK
-                       End Function
+            m.Answer = PaidInCash("20")
             f.btCash.PerformClick()
         End Using
         Assert.Equal("12.30", CDec(Q("SELECT trnhdrRoundAmt FROM TTrnHdr WHERE trnhdrid=(SELECT MAX(trnhdrid) FROM TTrnHdr)").Rows(0)(0)).ToString("0.00"))
@@ -340,13 +345,7 @@ Public Class FrontPosCashierTests
             For Each c As String In {"7", "7", "enter"}
                 f.CtlPadNum1.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(x.Controls.Cast(Of Control))).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick()
             Next
-            m.Answer = Function(d)
-                           Dim dPay = TryCast(d, dlgOrder_CashRecv)
-                           If dPay Is Nothing Then Return If(ModalAnswerer.IsMessageBox(d), DialogResult.Yes, DialogResult.Cancel)
-                           dPay.txtPaymentAmt.Text = "2"
-                           dPay.btOK.PerformClick()
-                           Return DialogResult.OK
-                       End Function
+            m.Answer = PaidInCash("2")
             f.btCash.PerformClick()
         End Using
         Assert.Equal(-1.0, CDbl(Q("SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=1").Rows(0)(0)))
