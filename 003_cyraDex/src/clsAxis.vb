@@ -32,8 +32,8 @@ Public Class clsAxis
         End If
 
         ' {4} and {5} limit the script to the transactions of the batches (the script works out
-        ' @trhhdridStart and @trhhdridEnd from them).
-        Dim szRange As String = " bchid=" & nBchid & " AND trnhdrid>@trhhdridStart AND trnhdrid<=@trhhdridEnd "
+        ' @trhhdridStart and @trhhdridEnd from them); {4}, which the sales read, leaves out voided receipts.
+        Dim szRange As String = " bchid=" & nBchid & " AND trnhdrid>@trhhdridStart AND trnhdrid<=@trhhdridEnd AND trnhdrVoidDate IS NULL "
         Dim szRangeTh As String = " th.bchid=" & nBchid & " AND th.trnhdrid>@trhhdridStart AND th.trnhdrid<=@trhhdridEnd "
         Dim ds As DataSet = clsPrintPOS.GetReportData(1, nBatch, Environment.MachineName, "NULL", "NULL", szRange, szRangeTh,
                                                       "", szMachine, "", "", nBatchFrom, If(bEOD, 1, 0))

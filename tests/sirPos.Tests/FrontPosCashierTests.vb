@@ -139,6 +139,30 @@ Public Class FrontPosCashierTests
         Assert.Equal("12.30", CDec(Q("SELECT trnhdrRoundAmt FROM TTrnHdr WHERE trnhdrid=(SELECT MAX(trnhdrid) FROM TTrnHdr)").Rows(0)(0)).ToString("0.00"))
     End Sub
 
+    ''' <summary>Voids the receipt picked in the day's transaction list (reason Wrong Item); the list's total after it.</summary>
+    Private Shared Function VoidFromTheList(ByVal f As frmOrder_Main_1) As String
+        Dim szTotal As String = ""
+        Popup(f.btRpt, "btRptTrans", Function(d)
+                                          Dim dList = TryCast(d, dlgOrder_RptTransList)
+                                          If dList IsNot Nothing Then
+                                              Using m As New ModalAnswerer
+                                                  m.Answer = Function(w)
+                                                                 Dim dVoid = TryCast(w, dlgVoidInfo)
+                                                                 If dVoid Is Nothing Then Return DialogResult.Cancel
+                                                                 dVoid.dgLV.Rows(CInt(enumVoidReason.WrongItem)).Selected = True
+                                                                 dVoid.btOK.PerformClick()
+                                                                 Return DialogResult.OK
+                                                             End Function
+                                                  dList.Controls.OfType(Of Button).First(Function(b) b.Name = "btVoid").PerformClick()
+                                              End Using
+                                              szTotal = dList.lbTotal.Text
+                                              Return DialogResult.Cancel
+                                          End If
+                                          Return Nothing
+                                      End Function)
+        Return szTotal
+    End Function
+
     ''' <summary>The text of a printout since dtFrom that matches szPattern ("" when none comes in 30 s).</summary>
     Private Shared Function Printed(ByVal dtFrom As Date, ByVal szPattern As String) As String
         Dim lstDir As String() = {"/tmp/sirpos-pdf", Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")}
@@ -196,6 +220,21 @@ Public Class FrontPosCashierTests
         Assert.Equal(CInt(Q("SELECT MAX(trnhdrid) FROM TTrnHdr").Rows(0)(0)), CInt(dr(1)))
         Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT[\s\S]*SOUP x1")
         Assert.Matches("CASH \(1\)\s+12\.30", szRpt)
+    End Sub
+
+    <Fact>
+    Public Sub EndOfDaySalesByPaymentLeavesOutTheVoidedReceipt()
+        Dim f = OpenScreen()
+        Popup(f.btFinance, "btCashOpen", Amount("100"))
+        SellSoup(f)
+        SellSoup(f)
+        Assert.Equal("12.30", VoidFromTheList(f))
+        Dim dtFrom As Date = Now.AddSeconds(-1)
+        Popup(f.btFinance, "btCashEOD", Amount("112.30"))
+
+        Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT[\s\S]*SOUP x1")
+        Assert.Matches("CASH \(1\)\s+12\.30", szRpt)
+        Assert.Matches("Cash Total\s+12\.30", szRpt)
     End Sub
 
     <Fact>
@@ -350,26 +389,7 @@ Public Class FrontPosCashierTests
         End Using
         Assert.Equal(-1.0, CDbl(Q("SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=1").Rows(0)(0)))
 
-        Dim szTotal As String = ""
-        Popup(f.btRpt, "btRptTrans", Function(d)
-                                          Dim dList = TryCast(d, dlgOrder_RptTransList)
-                                          If dList IsNot Nothing Then
-                                              Using m As New ModalAnswerer
-                                                  m.Answer = Function(w)
-                                                                 Dim dVoid = TryCast(w, dlgVoidInfo)
-                                                                 If dVoid Is Nothing Then Return DialogResult.Cancel
-                                                                 dVoid.dgLV.Rows(CInt(enumVoidReason.WrongItem)).Selected = True
-                                                                 dVoid.btOK.PerformClick()
-                                                                 Return DialogResult.OK
-                                                             End Function
-                                                  dList.Controls.OfType(Of Button).First(Function(b) b.Name = "btVoid").PerformClick()
-                                              End Using
-                                              szTotal = dList.lbTotal.Text
-                                              Return DialogResult.Cancel
-                                          End If
-                                          Return Nothing
-                                      End Function)
-        Assert.Equal("0.00", szTotal)
+        Assert.Equal("0.00", VoidFromTheList(f))
         Dim dr As DataRow = Q("SELECT * FROM TTrnHdr").Rows(0)
         Assert.NotEqual(DBNull.Value, dr("trnhdrVoidDate"))
         Assert.Equal("Wrong Item Admin", dr("trnhdrVoidReasonStr") & " " & dr("trnhdrVoidUserName"))
