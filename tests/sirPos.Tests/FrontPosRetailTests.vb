@@ -531,6 +531,7 @@ Public Class FrontPosRetailTests
             f.btDepositInvoice.PerformClick()
         End Using
         Dim nDpst As Integer = CInt(V("SELECT trnhdrid FROM TTrnHdr"))
+        Dim szCaption As String = ""
         ' The deposit opened from the list: refunded in cash, topped up to 1.50 (its 1.00 given back
         ' on a refund receipt, 1.50 taken on the new deposit) or converted to a sale paid by it.
         Using Answering("1.50", szName:="CHANGED", other:=Function(d)
@@ -545,6 +546,7 @@ Public Class FrontPosRetailTests
                                                            Dim c = TryCast(d, dlgAxisDeposit)
                                                            If c IsNot Nothing Then
                                                                Return Press(c, Sub()
+                                                                                   szCaption = c.btVoid.Text
                                                                                    CType(c.Controls.Find(szButton, True)(0), Button).PerformClick()
                                                                                    If c.Visible Then
                                                                                        c.txtDepositAmt.Text = "1.50"
@@ -556,6 +558,8 @@ Public Class FrontPosRetailTests
                                                        End Function)
             f.btDepositList.PerformClick()
         End Using
+        ' The view's Convert Sales button keeps its caption where no text is set (TSyncCommon comid 5).
+        Assert.Equal("Convert Sales", szCaption)
         Dim drOld As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrid=" & nDpst).Rows(0)
         Assert.NotEqual(0, CInt(mdUtil.mdVal(drOld("trnhdrDpstRefid"))))
         Assert.Equal(CDec(dblPaidAfter), CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid<>" & nDpst)))

@@ -188,6 +188,7 @@ UPDATE [{0}]..TCommon SET comInt32=8, comInt64=10 WHERE comid=19;
 UPDATE [{0}]..TCommon SET comInt32=6 WHERE comid=213;
 UPDATE [{0}]..TCommon SET comInt64=11 WHERE comid=187;
 SET @i=0 WHILE @i<32 BEGIN INSERT [{0}]..TSyncCommon(comid,bchid,comInt32,comInt64,comMoney,comString) VALUES(@i,0,0,0,0,N'') SET @i=@i+1 END;
+UPDATE [{0}]..TSyncCommon SET comString=NULL WHERE comid=5;
 INSERT [{0}]..TSyncCtrl(syncTblName,syncUniqueCol,syncType,bchid) VALUES(N'TKitchen',N'ktnid',0,0),(N'TMapItmCat',N'mapitmcatid',0,0),(N'TMapItmPrice',N'mapItmPriceid',0,0),(N'TMapItmProp',N'mapitmpropid',0,0),(N'TMapMnItmStoItm',N'mapmnitmstoitmid',0,0),(N'TMnCat',N'mncatid',0,0),(N'TMnCmb',N'mncmbid',0,0),(N'TMnItem',N'mnitmid',0,0),(N'TMnPrice',N'mnPriceid',0,0),(N'TMnProp',N'mnpropid',0,0),(N'TPntInfo',N'pidbid',0,0),(N'TPymType',N'pymtypeid',0,0),(N'TStoItmAcc',N'stoitmid',0,0),(N'TStoItmCat',N'stoitmCatid',0,0),(N'TTblPos',N'tblposid',0,0),(N'TUnit',N'unitID',0,0),(N'TUser',N'usrid',0,0),(N'TDocName',N'docnameid',0,0),(N'TChrTrn',N'chrtrndbid',0,0),(N'TLog',N'Logid',0,0),(N'TStoTrans',N'StoTransid',0,0),(N'TTrnDtl',N'trndtlid',0,0),(N'TTrnHdr',N'trnhdrid',0,0),(N'TTrnPym',N'trnpymid',0,0),(N'TCst',N'cstid',0,0),(N'TCstmg',N'cstid',0,0),(N'TCstPoint',N'cstpointid',0,0),(N'TCstPym',N'cstpymid',0,0);
 SET @i=0 WHILE @i<16 BEGIN INSERT [{0}]..TComLoc(comid,bchid,comInt32) VALUES(@i,0,0) SET @i=@i+1 END;
 UPDATE [{0}]..TComLoc SET comInt32=1468 WHERE comid=1;
