@@ -487,19 +487,19 @@ Public Class clsCommon
         Return Date.Now.Ticks
     End Function
 
+    ''' <summary>The text of the apps' resource ClassificationCodes (a line a code: code|description), which each app hands in.</summary>
+    Public Shared szClassificationCodes As String = ""
+
     ''' <summary>The e-invoice item classification codes (Code, Description).</summary>
     Public Shared Function ItemClassificationCode() As DataTable
         Dim dt As New DataTable
         dt.Columns.Add("Code", GetType(String))
         dt.Columns.Add("Description", GetType(String))
         Try
-            Dim szFile As String = Path.Combine(GetWorkFolder(), "ClassificationCodes.txt")
-            If File.Exists(szFile) Then
-                For Each szLine As String In File.ReadAllLines(szFile)
-                    Dim a() As String = szLine.Split(New Char() {ControlChars.Tab, "|"c}, 2)
-                    If a.Length = 2 Then dt.Rows.Add(a(0).Trim, a(1).Trim)
-                Next
-            End If
+            For Each szLine As String In szClassificationCodes.Split(ControlChars.Lf)
+                Dim a() As String = szLine.Split(New Char() {ControlChars.Tab, "|"c}, 2)
+                If a.Length = 2 Then dt.Rows.Add(a(0).Trim, a(1).Trim)
+            Next
         Catch ex As Exception
             LogException("ItemClassificationCode", ex, "")
         End Try

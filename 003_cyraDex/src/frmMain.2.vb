@@ -198,6 +198,7 @@ Partial Public Class frmMain
             ' A null value is stored as 0. A missing row leaves the current value unchanged.
             If dsTmp.Tables(15).Rows.Count > 0 Then gnCustPointType = CInt(If(dsTmp.Tables(15).Rows(0)(0) Is DBNull.Value, 0, dsTmp.Tables(15).Rows(0)(0)))
             If dsTmp.Tables(16).Rows.Count > 0 Then gnCouponCreateMethod = CInt(If(dsTmp.Tables(16).Rows(0)(0) Is DBNull.Value, 0, dsTmp.Tables(16).Rows(0)(0)))
+            clsCommon.szClassificationCodes = My.Resources.ClassificationCodes
             gdtItemClassificationCode = clsCommon.ItemClassificationCode()
 
             ' Only branch id 9999 creates the EorderInfo, using the sync merchant code.

@@ -349,6 +349,7 @@ Partial Public Class frmOrder_Login
         ' comid 214 is read without a branch filter. ISNULL turns NULL into an empty string, and a
         ' missing row also passes "".
         gFiuuQRInfo = New FiuuQRInfo(If(dsTemp.Tables(83).Rows.Count <> 0, dsTemp.Tables(83).Rows(0)(0), ""))
+        clsCommon.szClassificationCodes = My.Resources.ClassificationCodes
         gdtItemClassificationCode = clsCommon.ItemClassificationCode
 
     End Sub

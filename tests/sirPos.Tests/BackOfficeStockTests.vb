@@ -607,6 +607,24 @@ Public Class BackOfficeStockTests
         Assert.Equal("022", V("SELECT mnitmClassificationCode FROM TMnItem WHERE mnitmid=" & nMn))
     End Sub
 
+    ' With the e-invoice module a new menu item's classification picker lists the e-invoice codes, 022 (Others) picked.
+    <Fact>
+    Public Sub MenuItemClassificationPickerListsTheEInvoiceCodes()
+        gModuleType = gModuleType Or enumModuleType.eInvoiceSubmission
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
+        Dim szSeen As String = ""
+        Using u As New User
+            u.On(Of dlgMnItmSetType)(Function(d) Press(d.btNormal))
+            u.On(Of dlgMnItmInfo)(Function(d) Later(d, Sub()
+                                                           szSeen = d.cbClassificationCode.Items.Count & " " & d.cbClassificationCode.Text
+                                                           d.Cancel_Button.PerformClick()
+                                                       End Sub))
+            fList.btAdd.PerformClick()
+        End Using
+        fList.Close()
+        Assert.Equal("45 Others", szSeen)
+    End Sub
+
     ' A saved menu item opens for editing with its name and price.
     <Fact>
     Public Sub MenuItemOpensForEditingWithItsPrice()
