@@ -490,21 +490,21 @@ namespace DevExpress.XtraGrid.Views.Grid
         // ---- binding and columns ----
         private bool _syncing;
         private IBindingList _bound;
-        private bool _autoColumns;
+        private readonly List<GridColumn> _autoColumns = new List<GridColumn>();
 
         internal void Bind()
         {
             if (_grid == null) return;
             var list = _grid.List;
-            // A list whose columns change (a table filled after it was bound) is bound again, with its
-            // columns made afresh when they were made from the list.
+            // A list whose columns change (a table filled after it was bound) is bound again, with the
+            // columns made from the list made afresh and those the program added kept.
             if (_bound != null) _bound.ListChanged -= OnSchemaChanged;
             _bound = list as IBindingList;
             if (_bound != null) _bound.ListChanged += OnSchemaChanged;
             if (Columns.Count == 0 && list is ITypedList typed)
             {
-                _autoColumns = true;
-                foreach (PropertyDescriptor p in typed.GetItemProperties(null)) { var c = Columns.AddField(p.Name); c.Visible = true; }
+                _autoColumns.Clear();
+                foreach (PropertyDescriptor p in typed.GetItemProperties(null)) { var c = Columns.AddField(p.Name); c.Visible = true; _autoColumns.Add(c); }
             }
             _syncing = true;
             try
@@ -523,7 +523,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         private void OnSchemaChanged(object sender, ListChangedEventArgs e)
         {
             if (e.ListChangedType is not (ListChangedType.PropertyDescriptorAdded or ListChangedType.PropertyDescriptorDeleted or ListChangedType.PropertyDescriptorChanged)) return;
-            if (_autoColumns) Columns.Clear();
+            foreach (var c in _autoColumns.Where(c => Columns.IndexOf(c) >= 0).ToList()) Columns.Remove(c);
             Bind();
         }
 

@@ -245,6 +245,19 @@ Public Class BackOfficeStockTests
         Assert.Equal(0, V("SELECT COUNT(*) FROM TCstSpr WHERE cstsprid=" & id))
     End Sub
 
+    ' The supplier list, bound to its table before the table is filled, keeps the captions it gives its
+    ' columns and shows no id.
+    <Fact>
+    Public Sub SupplierListKeepsItsCaptions()
+        NewSupplier("BETA")
+        Dim fList = Menu(Of frmSprList)(Main.MnMainStockControlSupplier)
+        Dim dg = fList.gcList.Controls.OfType(Of DataGridView).Single()
+        Dim lstHead = dg.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToList()
+        Assert.Contains(mdTools.mdGetLangString("clsSQLColumn", "Tel"), lstHead)
+        Assert.DoesNotContain("cstsprid", lstHead)
+        fList.Close()
+    End Sub
+
     ' A new receipt (or return) of the Purchase In/Out list: the supplier, one item found by name, its
     ' quantity and unit cost.
     Private Shared Sub Receive(ByVal fList As frmStoPurchaseInOutTransaction, ByVal btNew As Button, ByVal nSpr As Integer, ByVal szItem As String, ByVal szQty As String, ByVal szCost As String)
