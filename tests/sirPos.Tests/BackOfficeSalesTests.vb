@@ -381,6 +381,18 @@ Public Class BackOfficeSalesTests
         Assert.Contains(szValue, SearchList(szForm, szSet).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
     End Sub
 
+    ' A list searched heads its columns with their captions, not with the search's field names.
+    <Theory>
+    <InlineData("frmSalesReport")>
+    <InlineData("frmOrderTransList")>
+    <InlineData("frmCustPoint_TransHistory")>
+    Public Sub ListHeadsItsColumnsWithCaptions(ByVal szForm As String)
+        SearchList(szForm, "")
+        Dim dg = Ctl(Of Control)(fMain.MdiChildren.Last(Function(w) w.Name = szForm), "gcList").Controls.OfType(Of DataGridView).Single()
+        Assert.NotEmpty(dg.Columns)
+        Assert.All(dg.Columns.Cast(Of DataGridViewColumn), Sub(c) Assert.NotEqual(c.DataPropertyName, c.HeaderText, StringComparer.OrdinalIgnoreCase))
+    End Sub
+
     ''' <summary>Multidimensional Sales' Export with szFormat picked in its export options; the file written.</summary>
     Private Shared Function ExportPivot(ByVal f As frmSalesPivot, ByVal szFormat As String, ByVal szExt As String) As String
         Dim szFile = TempFile(szExt)
