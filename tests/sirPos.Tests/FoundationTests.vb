@@ -87,6 +87,8 @@ Public Class FoundationTests
 
     ' Every literal (file, key) pair that the code passes to mdGetLangString has its text in the file's
     ' string table; the file is a literal, a form's Name as its designer sets it, or a class's constant.
+    ' So has every column name of a search that a form asks for (a grid column made for each column the
+    ' search brings) where the code names that column itself.
     <Fact>
     Public Sub EveryLanguageStringTheCodeAsksForHasItsText()
         Dim szRoot As String = GetType(FoundationTests).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyMetadataAttribute), False).
@@ -109,6 +111,26 @@ Public Class FoundationTests
                     If(szArg.StartsWith("_"), Regex.Match(t, "Const " & szArg & " As String = ""(\w+)""").Groups(1).Value, dicName(szClass(t))))
                 ' A missing table or key gives back the default.
                 If mdTools.mdGetLangString(szFile, m.Groups(2).Value, vbNullChar) = vbNullChar Then lstMissing.Add(szFile & "." & m.Groups(2).Value)
+            Next
+            ' A key that is a column name of the search (dt.Columns(i).ColumnName): each name that the
+            ' asking method's SQL gives an outer column (AS name, in the method or in the SQL text it
+            ' formats), unless the form or clsSQLColumn heads that column already.
+            For Each m As Match In Regex.Matches(t, "(?m)(?<!^[ \t]*'.*)mdGetLangString\(\s*(?:Me\.)?Name,\s*\w+\.Columns\(\w+\)\.ColumnName")
+                Dim nStart As Integer = Regex.Match(t.Substring(0, m.Index), "(?m)^[ \t]*(?:(?:Private|Public|Friend|Protected|Shared)\s+)*(?:Sub|Function)\s", RegexOptions.RightToLeft).Index
+                Dim szBody As String = Regex.Replace(t.Substring(nStart, New Regex("End (?:Sub|Function)").Match(t, m.Index).Index - nStart), "(?m)^[ \t]*'.*$", "")
+                Dim lstSql As New List(Of String) From {szBody}
+                For Each d As Match In Regex.Matches(t, "(?ms)^\s*(?:Dim|Private|Public)\s+(\w+)\s+As String = (""(?:[^""]|"""")*""|<a><!\[CDATA\[.*?\]\]>)")
+                    If Regex.IsMatch(szBody, "\b" & d.Groups(1).Value & "\b") Then lstSql.Add(d.Groups(2).Value)
+                Next
+                Dim szHeaded As String = String.Concat(dicText.Values.Where(Function(u) szClass(u) = szClass(t) OrElse szClass(u) = "clsSQLColumn"))
+                For Each szSql As String In lstSql
+                    For Each a As Match In Regex.Matches(szSql, "(?<!(?i:from|join)\s+\w+\s+|@\w+\s+)\b(?:AS|as)\s+\[?(\w+)")
+                        Dim szPre As String = szSql.Substring(0, a.Index), szKey As String = a.Groups(1).Value
+                        If szPre.Count(Function(c) c = "("c) <> szPre.Count(Function(c) c = ")"c) OrElse Regex.IsMatch(szHeaded, "(?:AddField\(|FieldName = |htCol\.Add\()""" & szKey & """") Then Continue For
+                        nCalls += 1
+                        If mdTools.mdGetLangString(dicName(szClass(t)), szKey, vbNullChar) = vbNullChar Then lstMissing.Add(dicName(szClass(t)) & "." & szKey)
+                    Next
+                Next
             Next
         Next
         Assert.Empty(lstMissing.Distinct())
