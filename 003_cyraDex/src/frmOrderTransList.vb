@@ -15,11 +15,11 @@ Public Class frmOrderTransList
         dpTo.Value = Today
         clsDevEx.GridViewAddColumn(gvList, "odrhdrOrderNo", mdTools.mdGetLangString(Me.Name, "Table", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
         clsDevEx.GridViewAddColumn(gvList, "odrhdrTblGrp", mdTools.mdGetLangString(Me.Name, "TableGroup", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
-        clsDevEx.GridViewAddColumn(gvList, "odrdtlCreateTime", mdTools.mdGetLangString(Me.Name, "OrderTime", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "odrdtlCreateTime", mdTools.mdGetLangString(Me.Name, "OrderTime", ""), True, False, "dd/MM/yyyy hh:mm tt", DevExpress.Data.SummaryItemType.None, True)
         clsDevEx.GridViewAddColumn(gvList, "odrdtlDesp1", mdTools.mdGetLangString(Me.Name, "ItemName", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
-        clsDevEx.GridViewAddColumn(gvList, "odrdtlQty", mdTools.mdGetLangString(Me.Name, "Qty", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
-        clsDevEx.GridViewAddColumn(gvList, "odrdtlQtyPaid", mdTools.mdGetLangString(Me.Name, "QtyPaid", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
-        clsDevEx.GridViewAddColumn(gvList, "odrdtlLineAmt", mdTools.mdGetLangString(Me.Name, "Amount", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "odrdtlQty", mdTools.mdGetLangString(Me.Name, "Qty", ""), True, False, "#,##0.##", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "odrdtlQtyPaid", mdTools.mdGetLangString(Me.Name, "QtyPaid", ""), True, False, "#,##0.##", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "odrdtlLineAmt", mdTools.mdGetLangString(Me.Name, "Amount", ""), True, False, "#,##0.00;-#,##0.00", DevExpress.Data.SummaryItemType.None, True)
         clsDevEx.GridViewAddColumn(gvList, "odrhdrFinish", mdTools.mdGetLangString(Me.Name, "Finished", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
         gcList.DataSource = _dtList
         btExport.Visible = ((glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0)

@@ -15,13 +15,13 @@ Public Class frmSalesReport
         dpFrom.Value = Today
         dpTo.Value = Today
         clsDevEx.GridViewAddColumn(gvList, "trnhdrRcpStr", mdTools.mdGetLangString(Me.Name, "ReceiptNo", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
-        clsDevEx.GridViewAddColumn(gvList, "trnhdrDateTrans", mdTools.mdGetLangString(Me.Name, "ReceiptDate", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "trnhdrDateTrans", mdTools.mdGetLangString(Me.Name, "ReceiptDate", ""), True, False, "dd/MM/yyyy hh:mm tt", DevExpress.Data.SummaryItemType.None, True)
         clsDevEx.GridViewAddColumn(gvList, "trndtlRcpName", mdTools.mdGetLangString(Me.Name, "ItemName", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
         clsDevEx.GridViewAddColumn(gvList, "CatName", mdTools.mdGetLangString(Me.Name, "Category", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
         clsDevEx.GridViewAddColumn(gvList, "ktnName", mdTools.mdGetLangString(Me.Name, "Department", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
-        clsDevEx.GridViewAddColumn(gvList, "trndtlQty", mdTools.mdGetLangString(Me.Name, "Qty", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
-        clsDevEx.GridViewAddColumn(gvList, "trndtlPrice", mdTools.mdGetLangString(Me.Name, "Price", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
-        clsDevEx.GridViewAddColumn(gvList, "trndtlLineAmt", mdTools.mdGetLangString(Me.Name, "Amount", ""), True, False, "", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "trndtlQty", mdTools.mdGetLangString(Me.Name, "Qty", ""), True, False, "#,##0.##", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "trndtlPrice", mdTools.mdGetLangString(Me.Name, "Price", ""), True, False, "#,##0.00;-#,##0.00", DevExpress.Data.SummaryItemType.None, True)
+        clsDevEx.GridViewAddColumn(gvList, "trndtlLineAmt", mdTools.mdGetLangString(Me.Name, "Amount", ""), True, False, "#,##0.00;-#,##0.00", DevExpress.Data.SummaryItemType.None, True)
         gcList.DataSource = _dtList
         btExport.Visible = ((glUsrRptLevel And enumUsrRptLevel.RptLevelCanExportReport) <> 0)
     End Sub
