@@ -391,6 +391,19 @@ Public Class FrontPosRetailTests
     End Sub
 
     <Fact>
+    Public Sub SaleKeepsEachItemsEInvoiceClassificationCode()
+        ' BREAD has code 003; APPLE has none, which the e-invoice takes as 022 (others).
+        Exec("UPDATE TStoItmAcc SET stoitmClassificationCode=N'003' WHERE stoitmid=2")
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+        Scan(f, "B002")
+        Scan(f, "A001")
+        Using Answering("10")
+            f.btCash.PerformClick()
+        End Using
+        Assert.Equal("003 022", String.Join(" ", Q("SELECT trndtlClassificationCode FROM TTrnDtl ORDER BY trndtlIndex").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "")))
+    End Sub
+
+    <Fact>
     Public Sub OpenItemIsSoldByItsNameWithoutStock()
         Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
         Using Answering("", other:=Function(d)
