@@ -690,23 +690,26 @@ Partial Public Module mdConst
         TransactionDate = 1
     End Enum
 
-    ''' <summary>TStoTrans.StoTransType (1/2 sale, 9/10 its void).</summary>
+    ''' <summary>
+    ''' TStoTrans.StoTransType: a stock item's sale 1 and its void 2, a menu item's sale 9 and its
+    ''' void 10, their refunds 14 and 15, an adjustment 3.
+    ''' </summary>
     Public Enum enumStoTransType
-        TransInvMn = 1
-        TransInvSto = 2
-        RecvItem = 3
+        TransInvMn = 9
+        TransInvSto = 1
+        RecvItem = 5
         ReturnItem = 4
-        StoAdj = 5
+        StoAdj = 3
         StoAdjVoid = 6
         StoTransSrc = 7
         StoTransDst = 8
-        TransVoidInvMn = 9
-        TransVoidInvSto = 10
-        ReturnItemRefundMn = 11
-        ReturnItemRefundSto = 12
+        TransVoidInvMn = 10
+        TransVoidInvSto = 2
+        ReturnItemRefundMn = 15
+        ReturnItemRefundSto = 14
         StoIssue = 13
-        StoIssueVoid = 14
-        StoRecv = 15
+        StoIssueVoid = 12
+        StoRecv = 11
         StoRecvVoid = 16
         StoAssembly = 17
     End Enum

@@ -357,22 +357,30 @@ Public Class BackOfficeStockTests
         Assert.Equal(dt.Rows(1)(0), dt.Rows(0)(1))
     End Sub
 
-    <Fact>
-    Public Sub StockAdjustmentBooksItsQuantitiesAndTakesTheAdjustmentNumber()
-        V("UPDATE TDocPrefix SET docPrefix=N'SA' WHERE docid=" & enumDocPrefix.StockAdjustment & " SELECT 1")
-        Dim id = NewStockItem("SALT", "DRY", 8, 1D)
+    ' A new adjustment of the Stock Adjustment screen: one item found by name, its quantity, the
+    ' reference and memo; gives the screen's list.
+    Private Shared Function Adjust(ByVal szItem As String, ByVal szQty As String, ByVal szRef As String, ByVal szMemo As String) As frmStoAdjustList
         Dim fList = Menu(Of frmStoAdjustList)(Main.MnMainStockControlStockAdjustment)
         Using u As New User
-            u.On(Of dlgItmListSel)(ItemFound("SALT"))
+            u.On(Of dlgItmListSel)(ItemFound(szItem))
             u.On(Of dlgStoAdjInfo)(Function(d) Later(d, Sub()
-                                                            d.txtRefNo.Text = "COUNT"
+                                                            d.txtRefNo.Text = szRef
+                                                            d.txtMemo.Text = szMemo
                                                             d.btAddItem.PerformClick()
-                                                            TypeCell(d.dgLV, 0, "stoadtdtlQty", "-3")
+                                                            TypeCell(d.dgLV, 0, "stoadtdtlQty", szQty)
                                                             d.OK_Button.PerformClick()
                                                         End Sub))
             fList.btAddRecv.PerformClick()
             Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
         End Using
+        Return fList
+    End Function
+
+    <Fact>
+    Public Sub StockAdjustmentBooksItsQuantitiesAndTakesTheAdjustmentNumber()
+        V("UPDATE TDocPrefix SET docPrefix=N'SA' WHERE docid=" & enumDocPrefix.StockAdjustment & " SELECT 1")
+        Dim id = NewStockItem("SALT", "DRY", 8, 1D)
+        Dim fList = Adjust("SALT", "-3", "COUNT", "")
         Assert.Equal(5D, Qty(id))
         Assert.Equal(1D, MvAvg(id))
         Assert.Equal("SA000001", V("SELECT stoadthdrRefDocNo FROM TStoAdtHdr WHERE stoadthdrRefNo=N'COUNT'"))
@@ -391,16 +399,7 @@ Public Class BackOfficeStockTests
         V("DECLARE @n int = (SELECT MAX(n) FROM (SELECT ISNULL(MAX(stoadthdrid),0) AS n FROM TStoAdtHdr UNION ALL SELECT ISNULL(MAX(stoadjid),0) FROM TStoAdj) AS t)+1 " &
           "INSERT INTO TStoAdj(stoadjid,bchid,stoadjAmtDiff,stoadjCreateDate,stoadjMemo) VALUES(@n,0,2,GETDATE(),N'OLD') " &
           $"INSERT INTO TStoTrans(StoTransid,bchid,stoitmid,stoadjid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate) SELECT MAX(StoTransid)+1,0,{id},@n,2,1,{CInt(enumStoTransType.StoAdj)},GETDATE() FROM TStoTrans SELECT 1")
-        Dim fList = Menu(Of frmStoAdjustList)(Main.MnMainStockControlStockAdjustment)
-        Using u As New User
-            u.On(Of dlgItmListSel)(ItemFound("PEPPER"))
-            u.On(Of dlgStoAdjInfo)(Function(d) Later(d, Sub()
-                                                            d.btAddItem.PerformClick()
-                                                            TypeCell(d.dgLV, 0, "stoadtdtlQty", "5")
-                                                            d.OK_Button.PerformClick()
-                                                        End Sub))
-            fList.btAddRecv.PerformClick()
-        End Using
+        Adjust("PEPPER", "5", "", "")
         Assert.Equal(11D, Qty(id))
         Dim fOld = Menu(Of frmStoAdjList)(Main.MnMainStockControlStockAdjustmentList)
         fOld.dgLV.ClearSelection()
@@ -409,6 +408,18 @@ Public Class BackOfficeStockTests
             fOld.btVoid.PerformClick()
         End Using
         Assert.Equal(9D, Qty(id))
+    End Sub
+
+    ' The Stock Adjustment List shows the lines of the adjustment picked, as the Stock Adjustment
+    ' screen saved them.
+    <Fact>
+    Public Sub AdjustmentListShowsTheLinesOfTheAdjustmentPicked()
+        Dim id = NewStockItem("CUMIN", "DRY", 6, 1D)
+        Adjust("CUMIN", "-2", "", "SPILT")
+        Dim fOld = Menu(Of frmStoAdjList)(Main.MnMainStockControlStockAdjustmentList)
+        fOld.dgLV.ClearSelection()
+        fOld.dgLV.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("stoadjMemo").Value) = "SPILT").Selected = True
+        Assert.Equal(-2D, CDec(fOld._dtDtl.Select("stoitmid=" & id).Single()("StoTransQty")))
     End Sub
 
     <Fact>
