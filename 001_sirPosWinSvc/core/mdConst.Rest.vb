@@ -634,9 +634,9 @@ Partial Public Module mdConst
     End Enum
     ''' <summary>TTrnKnkOff.trnknkoffType.</summary>
     Public Enum enumKnockOffType
-        Payment = 1
-        CNKnockOff = 2
-        Refund = 3
+        Payment = 0
+        CNKnockOff = 1
+        Refund = 2
     End Enum
     Public Enum enumInvTypeCost
         SalesInvoice = 0

@@ -275,7 +275,7 @@ Public Class dlgKnockoffInv
         Dim ds As DataSet
         ds = New DataSet
 
-        mdSqlComm.mdSQLFillData(" SELECT ISNULL(MAX(trnknkoffRefid),0)+1 from TTrnKnkOff where trnknkoffType=" & mdConst.enumBillType.Invoice & " AND bchid=" & mdConst.gnBchid & vbCrLf _
+        mdSqlComm.mdSQLFillData(" SELECT ISNULL(MAX(trnknkoffRefid),0)+1 from TTrnKnkOff where trnknkoffType=" & mdConst.enumKnockOffType.Payment & " AND bchid=" & mdConst.gnBchid & vbCrLf _
                                 & " SELECT docPrefix from TDocPrefix where docid=" & mdConst.enumDocType.KnockOffPayment & " and bchid=" & mdConst.gnBchid & vbCrLf _
                                 & " SELECT pymtypeid, pymtypeName from TPymType where pymtypeActive=1 AND pymtypeInternalUse=0 and bchid=" & mdConst.gnBchid & " ORDER BY pymtypeIndex " & vbCrLf _
                                 , ds, _bUseLocalConnOnly, Nothing)

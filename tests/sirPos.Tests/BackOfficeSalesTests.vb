@@ -841,9 +841,43 @@ Public Class BackOfficeSalesTests
     ' zipped by PKZIPC into the file chosen.
     <Fact>
     Public Sub SqlAccountExportZipsTheCustomerAndHerInvoice()
-        ' ALICE as Customer Info saves her: a debtor code and address lines.
-        Exec("UPDATE TCst SET cstDebtorCode=N'300-A001',cstAddr1=N'1 JALAN',cstAddr2=N'',cstAddr3=N'',cstAddr4=N'',cstAddr5=N'',cstAddr6=N'',cstAddr7=N'' WHERE cstid=2")
         PosInvoice("IV-SQL1", 2, 3)
+        Using zip = IO.Compression.ZipFile.OpenRead(SqlAccountExport())
+            Dim Text = Function(n As String) New StreamReader(zip.GetEntry(n).Open()).ReadToEnd()
+            Assert.Contains("COMPANYNAME=""ALICE""", Text("AR_Customer.300-A001.xml"))
+            Assert.Contains("DOCAMT=""16.5""", Text("AR_IV.IV-SQL1.300-A001.xml"))
+            Assert.Contains("ACCOUNT=""500-000""", Text("AR_IV.IV-SQL1.300-A001.xml"))
+        End Using
+    End Sub
+
+    ' A payment knocked off in the knock-off dialog goes to SQL Account as an AR payment.
+    <Fact>
+    Public Sub SqlAccountExportHoldsTheKnockOffPayment()
+        PosInvoice("IV-SQL2", 2, 2)
+        Dim f = Mdi(Of frmKnockOffList)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "ALICE"))
+                               Click(w, "btCustomer")
+                           End Using
+                           Ctl(Of TextBox)(w, "txtPayAmt").Text = "11"
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.No)
+                               Click(w, "OK_Button")
+                           End Using
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btAdd")
+        End Using
+        Dim szDocNo = CStr(V("SELECT trnknkoffDocNo FROM TTrnKnkOff WHERE cstid=2 AND trnknkoffTotalAmt=11"))
+        Using zip = IO.Compression.ZipFile.OpenRead(SqlAccountExport())
+            Assert.NotNull(zip.GetEntry("AR_PM." & szDocNo & "01.300-A001.xml"))
+        End Using
+    End Sub
+
+    ' Account > Export To SQL Account of ALICE (her debtor code and address lines as Customer Info
+    ' saves them) with the branch's accounts set; gives the zip it makes.
+    Private Function SqlAccountExport() As String
+        Exec("UPDATE TCst SET cstDebtorCode=N'300-A001',cstAddr1=N'1 JALAN',cstAddr2=N'',cstAddr3=N'',cstAddr4=N'',cstAddr5=N'',cstAddr6=N'',cstAddr7=N'' WHERE cstid=2")
         Dim szZip = TempFile(".zip")
         Dim lstOld As String() = Environment.GetCommandLineArgs()
         mono_runtime_set_main_args(1, {Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sirPosBack.exe")})
@@ -874,13 +908,8 @@ Public Class BackOfficeSalesTests
             gModuleType = nModule
             fm.Dispose()
         End Try
-        Using zip = IO.Compression.ZipFile.OpenRead(szZip)
-            Dim Text = Function(n As String) New StreamReader(zip.GetEntry(n).Open()).ReadToEnd()
-            Assert.Contains("COMPANYNAME=""ALICE""", Text("AR_Customer.300-A001.xml"))
-            Assert.Contains("DOCAMT=""16.5""", Text("AR_IV.IV-SQL1.300-A001.xml"))
-            Assert.Contains("ACCOUNT=""500-000""", Text("AR_IV.IV-SQL1.300-A001.xml"))
-        End Using
-    End Sub
+        Return szZip
+    End Function
 
     ' A promotion (10% off all items) is set up with its detail line; the promotion list shows it.
     <Fact>
