@@ -668,9 +668,10 @@ Public Class BackOfficeSalesTests
     Public Sub DebtorListShowsWhatIsOwed()
         Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(5,0,0,N'DAVE',N'DAVE',1,0),(6,0,0,N'EVE',N'EVE',1,0)")
         Dim nInv = PosInvoice("DB-1", 5, 2)
-        Exec("INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymType,trnknkoffid) VALUES(0,1," & nInv & ",4,1,91)")
+        ' Payments of knock-offs 901 and 902, numbers the dialog's knock-offs of the other tests don't reach.
+        Exec("INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymType,trnknkoffid) VALUES(0,1," & nInv & ",4,1,901)")
         Dim nPaid = PosInvoice("DB-2", 6, 2)
-        Exec("INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymType,trnknkoffid) VALUES(0,1," & nPaid & ",11,1,92)")
+        Exec("INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymType,trnknkoffid) VALUES(0,1," & nPaid & ",11,1,902)")
         Dim f = Mdi(Of frmDebtorList)()
         Dim dg = Ctl(Of DataGridView)(f, "dgLV")
         Dim rowDave = dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("cstName").Value) = "DAVE")
