@@ -14,7 +14,10 @@ Public Class dlgPostAccSetting
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         ' The dialog closes only on a successful save. On failure it stays open with the user's
-        ' edits.
+        ' edits. The grids' current rows are ended first, as .NET's grid ends them when it loses the
+        ' focus (Mono's keeps the row in edit, unchanged, and Save would skip it).
+        BindingContext(dgLV.DataSource).EndCurrentEdit()
+        BindingContext(dgLvPm.DataSource).EndCurrentEdit()
         If Save() Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()

@@ -887,6 +887,29 @@ Public Class BackOfficeSalesTests
         End Using
     End Sub
 
+    ' Account > Export To SQL Account, Setting: accounts typed into its grids (a cell clicked, the value
+    ' typed, OK clicked straight after, which takes the focus from the grid) are kept.
+    <Fact>
+    Public Sub SqlAccountSettingKeepsTheAccountsTyped()
+        Dim f = Mdi(Of frmPostAutoCount)(Sub(x) x._nFormType = frmPostAutoCount.enumFormType.SQLAccount)
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           For Each kv In {"dgLV|bchinfoRndAdjCode|531-000", "dgLvPm|pymtypeAccCode|320-000"}
+                               Dim a = kv.Split("|"c), dg = Ctl(Of DataGridView)(w, a(0))
+                               dg.CurrentCell = dg.Rows(0).Cells(a(1))
+                               dg.BeginEdit(True)
+                               dg.EditingControl.Text = a(2)
+                               Ctl(Of Button)(w, "OK_Button").Focus()
+                           Next
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btSetting")
+        End Using
+        Assert.Equal("531-000", V("SELECT bchinfoRndAdjCode FROM TBchInfo WHERE bchinfoid=0"))
+        Assert.Equal(1, V("SELECT COUNT(*) FROM TPymType WHERE pymtypeAccCode=N'320-000'"))
+    End Sub
+
     ' Account > Export To SQL Account of ALICE (her debtor code and address lines as Customer Info
     ' saves them) with the branch's accounts set; gives the zip it makes.
     Private Function SqlAccountExport() As String
