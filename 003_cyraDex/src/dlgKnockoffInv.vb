@@ -819,6 +819,10 @@ DROP TABLE #temptable;
         Dim _PayAmt As Decimal
 
         If bIsHdr Then
+            ' Mono's grid keeps an open cell edit's first value when the rows change under it and writes
+            ' it back when the grid is left, changed or not (.NET's reloads it and writes back only a
+            ' change): the edit is closed, so that the rows spread here stay.
+            dgLV.CancelEdit()
 
             ' These locals hide the form field _decPayAmt, so the field is not touched here.
             Dim _decPayAmt As Decimal

@@ -544,6 +544,32 @@ Public Class BackOfficeSalesTests
         Click(fCst, "btSch")
         Assert.Equal(7D, CDec(Grid(fCst).Select("cstid=3")(0)("trnhdrBalanceAmt")))
     End Sub
+    ' A pay amount typed and then tabbed past into the invoices, on the way to Save, is the payment.
+    <Fact>
+    Public Sub KnockOffPaysTheAmountTabbedPast()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(7,0,0,N'FRED',N'FRED',1,0)")
+        PosInvoice("KO-3", 7, 2)
+        Dim f = Mdi(Of frmKnockOffList)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "FRED"))
+                               Click(w, "btCustomer")
+                           End Using
+                           Dim txt = Ctl(Of TextBox)(w, "txtPayAmt")
+                           txt.Select()
+                           txt.Text = "5"
+                           ' Tab into the invoices; the click on Save and Print then takes the focus.
+                           w.SelectNextControl(txt, True, True, True, True)
+                           Ctl(Of Button)(w, "OK_Button").Select()
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.No)
+                               Click(w, "OK_Button")
+                           End Using
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btAdd")
+        End Using
+        Assert.Equal(5D, CDec(V("SELECT trnknkoffTotalAmt FROM TTrnKnkOff WHERE cstid=7")))
+    End Sub
     ' The sales list reprints a receipt: its preview prints on the receipt printer.
     <Fact>
     Public Sub TransactionReportReprintsAReceipt()
