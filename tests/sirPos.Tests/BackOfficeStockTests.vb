@@ -431,8 +431,12 @@ Public Class BackOfficeStockTests
         Adjust("CUMIN", "-2", "", "SPILT")
         Dim fOld = Menu(Of frmStoAdjList)(Main.MnMainStockControlStockAdjustmentList)
         fOld.dgLV.ClearSelection()
-        fOld.dgLV.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("stoadjMemo").Value) = "SPILT").Selected = True
-        Assert.Equal(-2D, CDec(fOld._dtDtl.Select("stoitmid=" & id).Single()("StoTransQty")))
+        Dim row = fOld.dgLV.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("stoadjMemo").Value) = "SPILT")
+        row.Selected = True
+        Assert.Equal("KITCHEN|Admin", row.Cells("ktnName").Value & "|" & row.Cells("Creator").Value)
+        Dim dr = fOld._dtDtl.Select("stoitmid=" & id).Single()
+        Assert.Equal(-2D, CDec(dr("StoTransQty")))
+        Assert.Equal("DRY", dr("stoitmCatName"))
     End Sub
 
     <Fact>
