@@ -80,6 +80,7 @@ Public Class frmCouponInfoList
     End Sub
 
     Private Sub btSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSave.Click
+        gvList.UpdateCurrentRow()
         Dim lstCmd As New List(Of SqlCommand)
         For Each dr As DataRow In _dtList.Rows
             Dim cmd As SqlCommand

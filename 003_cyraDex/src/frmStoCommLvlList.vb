@@ -83,6 +83,7 @@ Public Class frmStoCommLvlList
     End Sub
 
     Private Sub btSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSave.Click
+        gvList.UpdateCurrentRow()
         Dim lstCmd As New List(Of SqlCommand)
         For Each dr As DataRow In _dtList.Rows
             Dim cmd As SqlCommand

@@ -664,6 +664,15 @@ namespace DevExpress.XtraGrid.Views.Grid
         }
         public void SetRowCellValue(int rowHandle, GridColumn column, object value) => SetRowCellValue(rowHandle, column.FieldName, value);
 
+        /// <summary>Ends the focused row's edit: what was typed into it goes into the data source (a DataRow shows the change in its RowState).</summary>
+        public bool UpdateCurrentRow()
+        {
+            var d = _grid?.Dgv;
+            if (d?.DataSource == null || !d.EndEdit()) return false;
+            d.BindingContext[d.DataSource, d.DataMember].EndCurrentEdit();
+            return true;
+        }
+
         public int FocusedRowHandle
         {
             get

@@ -419,7 +419,8 @@ Public Class BackOfficeCustomerTests
         Assert.Contains(szValue, SearchList(szForm, szSet).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
     End Sub
 
-    ' A coupon is added to the coupon list and saved.
+    ' A coupon is added to the coupon list and saved; a price typed over the row current then is
+    ' saved too.
     <Fact>
     Public Sub CouponIsAddedToTheList()
         Dim f = Mdi(Of frmCouponInfoList)()
@@ -432,6 +433,10 @@ Public Class BackOfficeCustomerTests
         Click(f, "btSave")
         Assert.Equal(20D, CDec(V("SELECT vchinfoValue FROM TVchInfo WHERE vchinfoName=N'V20'")))
         Assert.Contains("V20", Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r("vchinfoName").ToString()))
+        Dim dg = Ctl(Of DataGridView)(Ctl(Of Object)(f, "gcList"), "Dgv")
+        TypeCell(dg, dg.CurrentRow.Index, "vchinfoPrice", "17")
+        Click(f, "btSave")
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TVchInfo WHERE vchinfoPrice=17")))
     End Sub
 
     ' A table's QR code is made through the e-order API, listed, and deleted (with a password).
