@@ -1,6 +1,7 @@
 Public Class dlgBranchNameEdit
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        BindingContext(dgLV.DataSource).EndCurrentEdit()
         If Save() = True Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()

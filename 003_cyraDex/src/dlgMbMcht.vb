@@ -59,6 +59,7 @@ Public Class dlgMbMcht
             Select Case _DialogType
                 Case enumDialogType.TypeRdmItem
                     dgLV.EndEdit()
+                    BindingContext(dgLV.DataSource).EndCurrentEdit()
                     szRet = NewSvc().MMMchtRdmInfoSet(mdTools.mdGetVersion(), clsCommon.GetMchtCode(), _dsRdm.GetXml())
                 Case enumDialogType.TypeSendMsg
                     If txtMsg.Text.Trim = "" Then

@@ -59,6 +59,7 @@ Public Class dlgMnPriceGroup
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         dgLV.EndEdit()
+        BindingContext(_dtList).EndCurrentEdit()
         If Not Save() Then Exit Sub
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()

@@ -66,6 +66,7 @@ Public Class dlgStockType
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         dgLV.EndEdit()
+        BindingContext(_dtList).EndCurrentEdit()
         If Not Save() Then Exit Sub
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()

@@ -611,8 +611,6 @@ Public Class BackOfficeMenuTests
                                                                            Dim row As DataGridViewRow = d.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("bchinfoid").Value) = 0)
                                                                            row.Cells("bchinfoCode").Value = "BSR"
                                                                            row.Cells("bchinfoName").Value = "Bangsar"
-                                                                           ' Leaving the row, as the click on OK does, ends its edit.
-                                                                           CType(row.DataBoundItem, DataRowView).EndEdit()
                                                                            d.OK_Button.PerformClick()
                                                                        End Sub)
         f.TableGroupToolStripMenuItem.PerformClick()

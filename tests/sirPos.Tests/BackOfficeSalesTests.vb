@@ -215,14 +215,15 @@ Public MustInherit Class BackOfficeJobTests
         Return Grid(f)
     End Function
 
-    ''' <summary>Types a value into a grid cell as a user would (edit, type, leave).</summary>
+    ''' <summary>
+    ''' Types a value into a grid cell as a user would (edit, type, leave the cell); the row stays in
+    ''' edit, as Mono's grid keeps it, until the program ends it.
+    ''' </summary>
     Protected Shared Sub TypeCell(ByVal dg As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
         dg.CurrentCell = dg.Rows(nRow).Cells(szCol)
         dg.BeginEdit(True)
         dg.EditingControl.Text = szValue
         dg.EndEdit()
-        ' Leaving the grid commits the row (.NET's grid does so when it loses the focus).
-        If dg.DataSource IsNot Nothing Then dg.BindingContext(dg.DataSource, dg.DataMember).EndCurrentEdit()
         Application.DoEvents()
     End Sub
 
@@ -1006,24 +1007,26 @@ Public Class BackOfficeSalesTests
         Assert.Contains("PROMO10", SearchList("frmPmtSchd", "").Rows.Cast(Of DataRow).Select(Function(r) r("pmtschdhdrName").ToString()))
     End Sub
 
-    ' A discount is set up, allowed to a cashier, and the cashier's limits are set.
+    ' A discount is set up (and, the list opened again, a value typed over it, the row current then, is
+    ' kept), allowed to a cashier, and the cashier's limits are set.
     <Fact>
     Public Sub DiscountIsSetUpAndGrantedToACashier()
         Exec("INSERT INTO TUser(usrid,bchid,usrName,usrLoginName,usrFullName,usrActive,usrLevel,usrLevel2,usrRptLevel,usrRptLevel2) VALUES(2,0,N'CASHIER',N'CASHIER',N'CASHIER',1,0,0,0,0)")
-        Using m As New ModalAnswerer
-            m.Answer = Function(w)
-                           Click(w, "btAdd")
-                           TypeCell(Ctl(Of DataGridView)(w, "dgLV"), 0, "dscntrefName", "STAFF")
-                           TypeCell(Ctl(Of DataGridView)(w, "dgLV"), 0, "dscntrefVal", "10")
-                           Click(w, "OK_Button")
-                           Return w.DialogResult
-                       End Function
-            Using dlg As New dlgDiscountInfo
-                dlg.ShowDialog(fMain)
+        For Each szVal In {"10", "12"}
+            Using m As New ModalAnswerer
+                m.Answer = Function(w)
+                               If szVal = "10" Then Click(w, "btAdd") : TypeCell(Ctl(Of DataGridView)(w, "dgLV"), 0, "dscntrefName", "STAFF")
+                               TypeCell(Ctl(Of DataGridView)(w, "dgLV"), 0, "dscntrefVal", szVal)
+                               Click(w, "OK_Button")
+                               Return w.DialogResult
+                           End Function
+                Using dlg As New dlgDiscountInfo
+                    dlg.ShowDialog(fMain)
+                End Using
             End Using
-        End Using
+            Assert.Equal(CDbl(szVal), CDbl(V("SELECT dscntrefVal FROM TDscntRef WHERE dscntrefName=N'STAFF'")))
+        Next
         Dim nRef As Integer = CInt(V("SELECT dscntrefid FROM TDscntRef WHERE dscntrefName=N'STAFF'"))
-        Assert.Equal(10.0, CDbl(V("SELECT dscntrefVal FROM TDscntRef WHERE dscntrefid=" & nRef)))
 
         Using m As New ModalAnswerer
             m.Answer = Function(w)

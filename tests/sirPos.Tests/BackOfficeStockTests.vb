@@ -853,6 +853,8 @@ Public Class BackOfficeStockTests
         Assert.Equal(2D, MvAvg(idNew))
     End Sub
 
+    ' A group and a type are added in their lists; opened again, each keeps the name typed over the
+    ' row current then (OK clicked straight after).
     <Fact>
     Public Sub StockGroupsAndTypesAreAddedInTheirLists()
         Using u As New User
@@ -872,6 +874,20 @@ Public Class BackOfficeStockTests
         End Using
         Assert.Equal(1, V("SELECT COUNT(*) FROM TItmGrp WHERE itmgrpName=N'IMPORTED' AND bchid=0"))
         Assert.Equal(1, V("SELECT COUNT(*) FROM TItmType WHERE itmtypeName=N'FROZEN' AND bchid=0"))
+        Using u As New User
+            u.On(Of dlgStockGroup)(Function(d) Later(d, Sub()
+                                                            TypeCell(d.dgLV, d.dgLV.CurrentRow.Index, "itmgrpName", "LOCAL")
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub))
+            u.On(Of dlgStockType)(Function(d) Later(d, Sub()
+                                                           TypeCell(d.dgLV, d.dgLV.CurrentRow.Index, "itmtypeName", "CHILLED")
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            Main.MnMainStockControlStockGroup.PerformClick()
+            Main.MnMainStockControlStockType.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(2, V("SELECT (SELECT COUNT(*) FROM TItmGrp WHERE itmgrpName=N'LOCAL' AND bchid=0) + (SELECT COUNT(*) FROM TItmType WHERE itmtypeName=N'CHILLED' AND bchid=0)"))
     End Sub
 
     ' A department category typed for a menu item is made (dlgMnKtnDtlCatInfo) and mapped, and

@@ -96,7 +96,8 @@ Public Class BackOfficeToolsTests
         Assert.Contains(szValue, Grid(f).Rows.Cast(Of DataRow).Select(Function(r) r(szCol).ToString()))
     End Sub
 
-    ' Item Price Group adds the group typed in.
+    ' Item Price Group adds the group typed in; opened again, it keeps the name typed over the row
+    ' current then (OK clicked straight after).
     <Fact>
     Public Sub ItemPriceGroupAddsAGroup()
         Dim lstMsg = Dialog(Of dlgMnPriceGroup)("ItemPriceGroupToolStripMenuItem", Sub(d)
@@ -106,6 +107,13 @@ Public Class BackOfficeToolsTests
                                                                                End Sub)
         Assert.Empty(lstMsg)
         Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TMnPriceGrp WHERE mnpricegrpName=N'MEMBER'")))
+        lstMsg = Dialog(Of dlgMnPriceGroup)("ItemPriceGroupToolStripMenuItem", Sub(d)
+                                                                               Dim dg = Ctl(Of DataGridView)(d, "dgLV")
+                                                                               TypeCell(dg, dg.CurrentRow.Index, "mnpricegrpName", "WALK-IN")
+                                                                               Click(d, "OK_Button")
+                                                                           End Sub)
+        Assert.Empty(lstMsg)
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TMnPriceGrp WHERE mnpricegrpName=N'WALK-IN'")))
     End Sub
 
     ' Kitchen Category Sorting keeps the index typed for a category.
