@@ -29,7 +29,7 @@ namespace DevExpress.XtraGrid
 
         public GridControl()
         {
-            Dgv = new DataGridView
+            Dgv = new NewItemRowGrid
             {
                 Dock = DockStyle.Fill, AutoGenerateColumns = false, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
                 AllowUserToOrderColumns = true, SelectionMode = DataGridViewSelectionMode.FullRowSelect, MultiSelect = false,
@@ -89,6 +89,28 @@ namespace DevExpress.XtraGrid
         {
             base.OnHandleCreated(e);
             (MainView as GridView)?.SyncColumns();
+        }
+
+        /// <summary>
+        /// The grid, whose new row is the new item row: a row is added to the table when the user starts typing in
+        /// it. (Mono's grid adds a row as soon as its new row is entered, twice over, and again for each cell ended
+        /// in it: blank rows, with the value typed in the one left pending.)
+        /// </summary>
+        private sealed class NewItemRowGrid : DataGridView
+        {
+            protected override void OnUserAddedRow(DataGridViewRowEventArgs e) { if (!(DataSource is DataView)) base.OnUserAddedRow(e); }
+
+            protected override void OnCellBeginEdit(DataGridViewCellCancelEventArgs e)
+            {
+                if (!(DataSource is DataView v) || e.RowIndex != NewRowIndex) { base.OnCellBeginEdit(e); return; }
+                e.Cancel = true;
+                DataRow r = v.Table.NewRow();
+                v.Table.Rows.Add(r);
+                int i = 0;
+                while (v[i].Row != r) i++;
+                CurrentCell = Rows[i].Cells[e.ColumnIndex];
+                BeginEdit(true);
+            }
         }
     }
 

@@ -593,7 +593,12 @@ Public Class BackOfficeMenuTests
     Public Sub SalesPersonAndSalesTargetAreSaved()
         Dim f As frmMain = Login("8888")
         Fill(Of dlgSalesPerson)(f.SalesPersonToolStripMenuItem, Sub(d)
-                                                                   CType(d.gcList.DataSource, DataTable).Rows.Add(DBNull.Value, "Ahmad")
+                                                                   ' Typed into the grid's new row.
+                                                                   Dim dg = d.gcList.Controls.OfType(Of DataGridView).Single()
+                                                                   dg.CurrentCell = dg.Rows(dg.NewRowIndex).Cells("refvalValue")
+                                                                   dg.BeginEdit(True)
+                                                                   dg.EditingControl.Text = "Ahmad"
+                                                                   dg.EndEdit()
                                                                    d.OK_Button.PerformClick()
                                                                End Sub)
         Fill(Of dlgSalesTarget)(f.SalesTargetToolStripMenuItem, Sub(d)
