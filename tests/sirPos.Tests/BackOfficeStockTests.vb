@@ -535,7 +535,8 @@ Public Class BackOfficeStockTests
         Dim fList = Menu(Of frmMnItmComList)(Main.MnMainStockControlStockItems)
         Using u As New User
             u.On(Of dlgStoItmUom)(Function(d) Later(d, Sub()
-                                                           NewGridRow(d.dgLV, "stoitmuomUnit", "CTN", "stoitmuomRate", 24D)
+                                                           TypeCell(d.dgLV, d.dgLV.NewRowIndex, "stoitmuomUnit", "CTN")
+                                                           TypeCell(d.dgLV, d.dgLV.CurrentRow.Index, "stoitmuomRate", "24")
                                                            d.OK_Button.PerformClick()
                                                        End Sub))
             u.On(Of dlgStoItmInfo)(Function(d) Later(d, Sub()
@@ -1246,17 +1247,6 @@ Public Class BackOfficeStockTests
             Assert.Empty(u.Msgs)
         End Using
         Assert.Equal({"BL-0025-050 0025 050 4", "BL-0050-000 0050 000 0"}, dt.AsEnumerable().Select(Function(r) $"{r("stoitmCode")} {r("stoitmCodeX")} {r("stoitmCodeY")} {r("BL")}"))
-    End Sub
-
-    ' A row typed into a grid's new row (Mono's grid adds rows of its own when its new row is
-    ' entered from code, so the row goes to the grid's table as the grid would put it there).
-    Private Shared Sub NewGridRow(ByVal g As DataGridView, ParamArray ByVal aNameValue() As Object)
-        Dim dt As DataTable = CType(g.DataSource, DataView).Table
-        Dim dr As DataRow = dt.NewRow()
-        For i As Integer = 0 To aNameValue.Length - 1 Step 2
-            dr(CStr(aNameValue(i))) = aNameValue(i + 1)
-        Next
-        dt.Rows.Add(dr)
     End Sub
 
     ' Double-clicks a grid cell, as a user does.
