@@ -509,6 +509,28 @@ Public Class BackOfficeSalesTests
         Assert.Equal(1.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE trnhdrid=" & CInt(cn("trnhdrid")))))
     End Sub
 
+    ''' <summary>
+    ''' Invoice > Knock Off List > Add: the customer picked, the payment filled in by fill, Save and
+    ''' Print pressed (print the payment? No); gives the list.
+    ''' </summary>
+    Private Shared Function KnockOff(ByVal szCust As String, ByVal fill As Action(Of Form)) As frmKnockOffList
+        Dim f = Mdi(Of frmKnockOffList)()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", szCust))
+                               Click(w, "btCustomer")
+                           End Using
+                           fill(w)
+                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.No)
+                               Click(w, "OK_Button")
+                           End Using
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btAdd")
+        End Using
+        Return f
+    End Function
+
     ' A knock-off spreads the payment over the customer's open invoices, oldest first, and leaves the
     ' balance the balance report shows.
     <Fact>
@@ -517,21 +539,7 @@ Public Class BackOfficeSalesTests
         Dim nOld = PosInvoice("KO-1", 3, 2)
         Dim nNew = PosInvoice("KO-2", 3, 2)
         Exec("UPDATE TTrnHdr SET trnhdrCreateDate=DATEADD(day,-1,GETDATE()) WHERE trnhdrid=" & nOld)
-        Dim f = Mdi(Of frmKnockOffList)()
-        Using m As New ModalAnswerer
-            m.Answer = Function(w)
-                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "BOB"))
-                               Click(w, "btCustomer")
-                           End Using
-                           Ctl(Of TextBox)(w, "txtPayAmt").Text = "15"
-                           ' Print the payment? No.
-                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.No)
-                               Click(w, "OK_Button")
-                           End Using
-                           Return w.DialogResult
-                       End Function
-            Click(f, "btAdd")
-        End Using
+        Dim f = KnockOff("BOB", Sub(w) Ctl(Of TextBox)(w, "txtPayAmt").Text = "15")
         Assert.Equal(15D, CDec(V("SELECT trnknkoffTotalAmt FROM TTrnKnkOff WHERE cstid=3")))
         Assert.Equal(11D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & nOld)))
         Assert.Equal(4D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & nNew)))
@@ -550,25 +558,14 @@ Public Class BackOfficeSalesTests
     Public Sub KnockOffPaysTheAmountTabbedPast()
         Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(7,0,0,N'FRED',N'FRED',1,0)")
         PosInvoice("KO-3", 7, 2)
-        Dim f = Mdi(Of frmKnockOffList)()
-        Using m As New ModalAnswerer
-            m.Answer = Function(w)
-                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "FRED"))
-                               Click(w, "btCustomer")
-                           End Using
-                           Dim txt = Ctl(Of TextBox)(w, "txtPayAmt")
-                           txt.Select()
-                           txt.Text = "5"
-                           ' Tab into the invoices; the click on Save and Print then takes the focus.
-                           w.SelectNextControl(txt, True, True, True, True)
-                           Ctl(Of Button)(w, "OK_Button").Select()
-                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.No)
-                               Click(w, "OK_Button")
-                           End Using
-                           Return w.DialogResult
-                       End Function
-            Click(f, "btAdd")
-        End Using
+        KnockOff("FRED", Sub(w)
+                             Dim txt = Ctl(Of TextBox)(w, "txtPayAmt")
+                             txt.Select()
+                             txt.Text = "5"
+                             ' Tab into the invoices; the click on Save and Print then takes the focus.
+                             w.SelectNextControl(txt, True, True, True, True)
+                             Ctl(Of Button)(w, "OK_Button").Select()
+                         End Sub)
         Assert.Equal(5D, CDec(V("SELECT trnknkoffTotalAmt FROM TTrnKnkOff WHERE cstid=7")))
     End Sub
     ' The sales list reprints a receipt: its preview prints on the receipt printer.
@@ -894,20 +891,7 @@ Public Class BackOfficeSalesTests
     <Fact>
     Public Sub SqlAccountExportHoldsTheKnockOffPayment()
         PosInvoice("IV-SQL2", 2, 2)
-        Dim f = Mdi(Of frmKnockOffList)()
-        Using m As New ModalAnswerer
-            m.Answer = Function(w)
-                           Using WhenShown(Function(d) TypeOf d Is dlgCstListSel, Function(d) Pick(d, "cstName", "ALICE"))
-                               Click(w, "btCustomer")
-                           End Using
-                           Ctl(Of TextBox)(w, "txtPayAmt").Text = "11"
-                           Using WhenShown(AddressOf ModalAnswerer.IsMessageBox, Function(d) DialogResult.No)
-                               Click(w, "OK_Button")
-                           End Using
-                           Return w.DialogResult
-                       End Function
-            Click(f, "btAdd")
-        End Using
+        KnockOff("ALICE", Sub(w) Ctl(Of TextBox)(w, "txtPayAmt").Text = "11")
         Dim szDocNo = CStr(V("SELECT trnknkoffDocNo FROM TTrnKnkOff WHERE cstid=2 AND trnknkoffTotalAmt=11"))
         Using zip = IO.Compression.ZipFile.OpenRead(SqlAccountExport())
             Assert.NotNull(zip.GetEntry("AR_PM." & szDocNo & "01.300-A001.xml"))
