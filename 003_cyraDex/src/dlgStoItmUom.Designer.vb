@@ -25,7 +25,7 @@ Partial Class dlgStoItmUom
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.OK_Button = New System.Windows.Forms.Button()
         Me.Cancel_Button = New System.Windows.Forms.Button()
-        Me.dgLV = New UnitGrid()
+        Me.dgLV = New NewRowGrid()
         Me.PanelControl1 = New DevExpress.XtraEditors.PanelControl()
         Me.lbTitle = New System.Windows.Forms.Label()
         Me.txtItemName = New System.Windows.Forms.TextBox()

@@ -386,33 +386,4 @@ Public Class dlgStoItmUom
             End If
         End If
     End Sub
-
-    ''' <summary>
-    ''' The units grid: a unit is added to _dtList when the user starts typing in the new row. (Mono's
-    ''' grid adds a row as soon as its new row is entered, twice over, and again for each cell ended in
-    ''' it: blank rows, which Save refused.)
-    ''' </summary>
-    Private Class UnitGrid
-        Inherits DataGridView
-
-        Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
-        End Sub
-
-        Protected Overrides Sub OnCellBeginEdit(e As DataGridViewCellCancelEventArgs)
-            If e.RowIndex <> NewRowIndex Then
-                MyBase.OnCellBeginEdit(e)
-                Return
-            End If
-            e.Cancel = True
-            Dim dv As DataView = DataSource
-            Dim dr As DataRow = dv.Table.NewRow()
-            dv.Table.Rows.Add(dr)
-            Dim i As Integer = 0
-            While dv(i).Row IsNot dr
-                i += 1
-            End While
-            CurrentCell = Rows(i).Cells(e.ColumnIndex)
-            BeginEdit(True)
-        End Sub
-    End Class
 End Class
