@@ -28,7 +28,7 @@ Partial Class dlgSalesTarget
         Me.sluBch = New DevExpress.XtraEditors.SearchLookUpEdit()
         Me.sluBchView = New DevExpress.XtraGrid.Views.Grid.GridView()
         Me.lbBch = New DevExpress.XtraEditors.LabelControl()
-        Me.dgLV = New System.Windows.Forms.DataGridView()
+        Me.dgLV = New NewRowGrid()
         Me.TableLayoutPanel1.SuspendLayout()
         CType(Me.sluBch.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.sluBchView, System.ComponentModel.ISupportInitialize).BeginInit()

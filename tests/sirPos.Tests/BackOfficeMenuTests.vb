@@ -602,11 +602,19 @@ Public Class BackOfficeMenuTests
                                                                    d.OK_Button.PerformClick()
                                                                End Sub)
         Fill(Of dlgSalesTarget)(f.SalesTargetToolStripMenuItem, Sub(d)
-                                                                   CType(d.dgLV.DataSource, DataView).Table.Rows.Add(5000D, 1D, 2D, 0)
+                                                                   ' Typed into the grid's new row, the rate beside the amount.
+                                                                   Dim type = Sub(nRow As Integer, szCol As String, szValue As String)
+                                                                                  d.dgLV.CurrentCell = d.dgLV.Rows(nRow).Cells(szCol)
+                                                                                  d.dgLV.BeginEdit(True)
+                                                                                  d.dgLV.EditingControl.Text = szValue
+                                                                                  d.dgLV.EndEdit()
+                                                                              End Sub
+                                                                   type(d.dgLV.NewRowIndex, "salestrgAmount", "5000")
+                                                                   type(d.dgLV.CurrentRow.Index, "salestrgNormalRate", "1.5")
                                                                    d.OK_Button.PerformClick()
                                                                End Sub)
         Assert.Equal("Ahmad", CStr(Scalar("SELECT refvalValue FROM TRefVal WHERE refvalName=N'SalesPerson' AND bchid=0")))
-        Assert.Equal(5000D, CDec(Scalar("SELECT salestrgAmount FROM TSalesTrg WHERE bchid=0")))
+        Assert.Equal({"5000.00/1.50"}, Query("SELECT salestrgAmount, salestrgNormalRate FROM TSalesTrg WHERE bchid=0").AsEnumerable().Select(Function(r) $"{r(0):0.00}/{r(1):0.00}"))
     End Sub
 
     <Fact>
