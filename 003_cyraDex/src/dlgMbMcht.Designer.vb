@@ -26,7 +26,7 @@ Partial Class dlgMbMcht
         Me.txtPhone = New System.Windows.Forms.TextBox()
         Me.lbMsg = New System.Windows.Forms.Label()
         Me.txtMsg = New System.Windows.Forms.TextBox()
-        Me.dgLV = New System.Windows.Forms.DataGridView()
+        Me.dgLV = New NewRowGrid()
         Me.OK_Button = New System.Windows.Forms.Button()
         Me.Cancel_Button = New System.Windows.Forms.Button()
         CType(Me.dgLV, System.ComponentModel.ISupportInitialize).BeginInit()

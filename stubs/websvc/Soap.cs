@@ -283,7 +283,6 @@ static class Member
         {
             string F(string n) => row.Element(n)?.Value ?? "";
             var name = F("mchtrdminfName").Trim();
-            if (name == "") continue; // a row the grid added and left blank
             if (!int.TryParse(F("mchtrdminfPoint"), out var point) || point < 0) return $"error|{name}: the points are not a number";
             long id = long.TryParse(F("mchtrdminfid"), out var i) && mine.Any(x => (long)x["id"] == i) ? i : 0;
             kept.Add(new JsonObject
