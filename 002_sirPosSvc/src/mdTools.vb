@@ -162,7 +162,7 @@ Module mdTools
                 mdDeleteSelRow = y
                 dgLVRef.CurrentCell = dgLVRef.Rows(y + 1).Cells(x)
             End If
-            dgLVRef.Rows.RemoveAt(y)
+            CType(dgLVRef.DataSource, DataView).Delete(y)
             CType(dgLVRef.DataSource, DataView).Table.AcceptChanges()
 
             mdDeleteSelRow = 1

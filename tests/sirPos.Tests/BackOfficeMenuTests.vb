@@ -557,6 +557,22 @@ Public Class BackOfficeMenuTests
         Assert.Equal({"CASH", "Touch n Go"}, lstShown)
     End Sub
 
+    ' Delete (answered Yes) takes the type out of the database and out of the open list alike.
+    <Fact>
+    Public Sub PaymentTypeListDeleteListsWhatTheDatabaseHolds()
+        Query("INSERT INTO TPymType(pymtypeid,bchid,cmpid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeIsSystemCtrl,pymtypeInternalUse) VALUES(30,0,0,N'VISA',9,1,0,0); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Dim lstShown As New List(Of String)
+        Fill(Of dlgPymTypeList)(f.PaymentTypeListToolStripMenuItem, Sub(d)
+                                                                       d.dgLV.CurrentCell = d.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("pymtypeName").Value) = "VISA").Cells("pymtypeName")
+                                                                       d.btDel.PerformClick()
+                                                                       lstShown.AddRange(d.dgLV.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("pymtypeName").Value)))
+                                                                   End Sub)
+        Dim dtHeld As DataTable = Query("SELECT pymtypeName FROM TPymType WHERE pymtypeInternalUse=0 AND bchid=0 ORDER BY pymtypeIndex")
+        Assert.Equal(dtHeld.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))), lstShown)
+        Assert.DoesNotContain("VISA", lstShown)
+    End Sub
+
     <Fact>
     Public Sub AdvanceSettingSavesTheCurrencySymbol()
         Dim f As frmMain = Login("8888")
