@@ -452,6 +452,40 @@ Public Class BackOfficeMenuTests
         Assert.Equal("T7 5 60 40 3", CStr(Scalar("SELECT tblposNum + ' ' + CAST(tblgrpid AS nvarchar(9)) + ' ' + tblposidW + ' ' + tblposidH + ' ' + CAST(tblposidType AS nvarchar(9)) FROM TTblPos WHERE bchid=0")))
     End Sub
 
+    <Fact>
+    Public Sub CreateTableSavesARectangularTableTurnedByItsAngle()
+        Query("DELETE FROM TTblGrp WHERE tblgrpid=5; INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(5,0,1,N'Hall'); DELETE FROM TTblPos; SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Dim lstErr As New List(Of Exception)
+        Dim h As Threading.ThreadExceptionEventHandler = Sub(o, e) lstErr.Add(e.Exception)
+        AddHandler Application.ThreadException, h
+        Click(f.CreateTableToolStripMenuItem, Function(dlg)
+                                                  If TypeOf dlg Is frmOrder_TableCreate Then
+                                                      ' a rectangular table put at (300, 200) and given an angle of 45, the plan drawn with it turned
+                                                      Dim d As frmOrder_TableCreate = CType(dlg, frmOrder_TableCreate)
+                                                      For Each item As ToolStripMenuItem In {d.NewRectangleTableToolStripMenuItem, d.TableNumberToolStripMenuItem}
+                                                          Cursor.Position = New Point(d.Left + 300, 200)
+                                                          d.cmMain.Show(d, New Point(300, 200))
+                                                          item.PerformClick()
+                                                          d.cmMain.Close()
+                                                      Next
+                                                      d.Refresh()
+                                                      d.btExit.PerformClick()
+                                                  ElseIf TypeOf dlg Is dlgOrder_CreateTableNumber Then
+                                                      Dim dn As dlgOrder_CreateTableNumber = CType(dlg, dlgOrder_CreateTableNumber)
+                                                      dn.txtAngle.Text = "45"
+                                                      dn.cbTblGrp.SelectedValue = 5
+                                                      dn.OK_Button.PerformClick()
+                                                  Else
+                                                      Return False
+                                                  End If
+                                                  Return True
+                                              End Function)
+        RemoveHandler Application.ThreadException, h
+        Assert.Empty(lstErr)
+        Assert.Equal("1 45", CStr(Scalar("SELECT tblposNum + ' ' + tblposAngle FROM TTblPos WHERE bchid=0")))
+    End Sub
+
     ''' <summary>Runs a click inside an open screen, act dealing with the modal windows it opens.</summary>
     Private Sub Press(ByVal bt As Button, ByVal act As Func(Of Form, Boolean))
         Using New Answers(act, New HashSet(Of Form))
