@@ -36,6 +36,7 @@ static class Program
             }
         }
         Directory.CreateDirectory(Data);
+        Services.MakeSmsDb();
         var listener = new HttpListener();
         foreach (var p in http.Split(',', StringSplitOptions.RemoveEmptyEntries))
             listener.Prefixes.Add($"http://127.0.0.1:{p.Trim()}/");

@@ -1,6 +1,8 @@
 // Stands in for the smaller HTTP services: the HQ site's upload page (upload.aspx keeps the file for
 // RestoreDB), Postchat (messages kept per account), the Fiuu DuitNow QR gateway (a QR code per sale, paid
-// when the customer's side posts Pay, which the QR code's text points at) and the SMS hub's credit balance.
+// when the customer's side posts Pay, which the QR code's text points at) and the SMS hub (credit balance, and
+// sending what the programs queue in its database).
+using System.Data.SqlClient;
 using System.Globalization;
 using System.Text;
 using System.Text.Json.Nodes;
@@ -83,12 +85,50 @@ static class Services
         return json == null ? ("text/plain", null) : ("application/json", Encoding.UTF8.GetBytes(json.ToJsonString()));
     }
 
-    // ChkBal?code= gives the credit left; TopUp?code=&amount= adds credit.
+    // ChkBal?code= gives the credit left; TopUp?code=&amount= adds credit; Send?code= sends the shop's
+    // queued messages (TSMSSend rows under that SMS key in the SMS database), each once: kept under "sent".
     public static string Sms(string op, string code, string amount) => Store.Use("sms.json", doc =>
     {
+        if (op == "Send") return SmsSend(Store.List(doc, "sent"), code ?? "").ToString();
         var bal = (doc["balance"] ??= new JsonObject()).AsObject();
         decimal cur = bal[code ?? ""]?.GetValue<decimal>() ?? 0;
         if (op == "TopUp" && decimal.TryParse(amount, NumberStyles.Number, CultureInfo.InvariantCulture, out var add)) bal[code ?? ""] = cur += add;
         return cur.ToString(CultureInfo.InvariantCulture);
     });
+
+    static int SmsSend(JsonArray sent, string code)
+    {
+        var done = sent.Select(m => (long)m["id"]).ToHashSet();
+        using var cn = new SqlConnection(Soap.ConnTo(SmsDb));
+        cn.Open();
+        var cmd = new SqlCommand("SELECT SMSid, SMSPhoneNumber, SMSCstName, SMSMsg FROM TSMSSend WHERE SMSKey=@key ORDER BY SMSid", cn);
+        cmd.Parameters.AddWithValue("@key", code);
+        using var r = cmd.ExecuteReader();
+        int n = 0;
+        while (r.Read())
+        {
+            if (!done.Add(Convert.ToInt64(r[0]))) continue;
+            sent.Add(new JsonObject { ["id"] = Convert.ToInt64(r[0]), ["key"] = code, ["phone"] = r[1] as string, ["name"] = r[2] as string, ["text"] = r[3] as string, ["time"] = DateTime.Now });
+            n++;
+        }
+        return n;
+    }
+
+    // The SMS database, where the programs queue messages (SMSSQLServer names its server): the hub's own,
+    // made on the --sql server at start when missing.
+    public const string SmsDb = "brasaLixMain";
+
+    public static void MakeSmsDb()
+    {
+        try
+        {
+            using var cn = new SqlConnection(new SqlConnectionStringBuilder(Soap.ConnTo("master")) { ConnectTimeout = 3 }.ConnectionString);
+            cn.Open();
+            new SqlCommand($"IF DB_ID('{SmsDb}') IS NULL CREATE DATABASE {SmsDb}", cn).ExecuteNonQuery();
+            cn.ChangeDatabase(SmsDb);
+            new SqlCommand("IF OBJECT_ID('TSMSSend') IS NULL CREATE TABLE TSMSSend(SMSid int IDENTITY(1,1), SMSCreateDate datetime, cstid int, SMSType int, " +
+                           "SMSPhoneNumber nvarchar(50), SMSCstName nvarchar(255), SMSMsg nvarchar(max), SMSKey nvarchar(50), bchid int)", cn).ExecuteNonQuery();
+        }
+        catch (Exception e) { Console.WriteLine($"SMS database {SmsDb} not made: {e.Message}"); }
+    }
 }
