@@ -792,10 +792,12 @@ Public Class clsCommon
         End Try
     End Sub
 
-    ''' <summary>Asks the back office to send the waiting SMS, in the background.</summary>
+    ''' <summary>Asks the SMS hub (registry SMSApiURL) to send the shop's queued SMS (TSMSSend under its SMS key).</summary>
     Public Shared Sub TriggerSendSMS()
         Try
-            StartProgram("sirPosBack.exe", "-sendsms")
+            Using wc As New WebClient
+                wc.DownloadString(String.Format("{0}/api/SmsHub/{1}?code={2}", mdRegistry.mdRegGetLocalMachineString("SMSApiURL", "https://smsapi.example"), "Send", gszSMSKeyCode))
+            End Using
         Catch ex As Exception
             LogException("TriggerSendSMS", ex, "")
         End Try

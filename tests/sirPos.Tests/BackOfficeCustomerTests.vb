@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.IO
 Imports cyraDex
 Imports sirPosSvc
@@ -11,10 +10,12 @@ Public Class BackOfficeCustomerTests
     Implements IClassFixture(Of ServicesFixture)
 
     Private ReadOnly _oSql As SqlServerFixture
+    Private ReadOnly _oSvc As ServicesFixture
 
     Public Sub New(ByVal oSql As SqlServerFixture, ByVal oSvc As ServicesFixture)
         MyBase.New(oSql, "custtest")
         _oSql = oSql
+        _oSvc = oSvc
         oSvc.Start(oSql)
         ' The back office's main window, whose menu opens the member, C2B and Post Chat jobs.
         If Not TypeOf fMain Is frmMain Then
@@ -254,17 +255,6 @@ Public Class BackOfficeCustomerTests
     ' list shows it.
     <Fact>
     Public Sub SmsGoesToPickedCustomersButNotBlockedNumbers()
-        Using cn As New SqlConnection($"Data Source=127.0.0.1,{_oSql.Port};Initial Catalog=master;User ID=sa;Password=sa")
-            cn.Open()
-            Using cmd As New SqlCommand("IF DB_ID('brasaLixMain') IS NULL CREATE DATABASE brasaLixMain", cn)
-                cmd.ExecuteNonQuery()
-            End Using
-            cn.ChangeDatabase("brasaLixMain")
-            Using cmd As New SqlCommand("CREATE TABLE TSMSSend(SMSid int IDENTITY(1,1), SMSCreateDate datetime, cstid int, SMSType int, SMSPhoneNumber nvarchar(50), SMSCstName nvarchar(255), SMSMsg nvarchar(max), SMSKey nvarchar(50), bchid int)", cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-        _oSql.SetMachineSetting("SMSSQLServer", "127.0.0.1," & _oSql.Port)
         Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstSMS,cstActive,cstType) VALUES(20,0,0,N'IVY',N'IVY',N'60121110001',1,0),(21,0,0,N'JACK',N'JACK',N'60121110002',1,0)")
 
         Using m As New ModalAnswerer
@@ -307,6 +297,10 @@ Public Class BackOfficeCustomerTests
         Dim dt = Grid(fList)
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal("Hi IVY", dt.Rows(0)("SMSMsg"))
+        ' The SMS hub was asked to send it, and did (its stand-in keeps what it sent).
+        Dim szSent As String = File.ReadAllText(Path.Combine(_oSvc.Data, "websvc", "sms.json"))
+        Assert.Contains("""text"": ""Hi IVY""", szSent)
+        Assert.DoesNotContain("JACK", szSent)
     End Sub
     ' A member earns a point per daily amount spent, once a day; a redemption takes no more than the
     ' balance; the balance list shows what is left.

@@ -5,7 +5,7 @@ Imports System.Net.Sockets
 Imports System.Security.Cryptography.X509Certificates
 
 ' Starts the stand-ins for the outside services (stubs/websvc: HQ and member web services, e-order API,
-' upload page, SMTP, FTP) on free ports with a data folder of their own, against the SQL Server
+' upload page, SMS hub, SMTP, FTP) on free ports with a data folder of their own, against the SQL Server
 ' stand-in of the "SQL Server" collection, and writes the machine settings that point the code at them,
 ' as the stand-in's README says. The pole display (stubs/devices on a socat pty pair) starts when a
 ' test asks for it. Dispose stops them all.
@@ -42,6 +42,8 @@ Public Class ServicesFixture
         oSql.SetMachineSetting("EOrderURL", szUrl)
         oSql.SetMachineSetting("PostchatURL", szUrl & "/api/message")
         oSql.SetMachineSetting("FiuuQRURL", szUrl & "/fiuu")
+        oSql.SetMachineSetting("SMSApiURL", szUrl & "/sms")
+        oSql.SetMachineSetting("SMSSQLServer", "127.0.0.1," & oSql.Port)
         oSql.SetMachineSetting("LogFtpUrl", $"ftp://user:pw@127.0.0.1:{nFtp}/")
         oSql.SetMachineSetting("QRCodeAESKey", QRCodeAESKey)
 
