@@ -727,13 +727,15 @@ Partial Public Class frmOrder_Main_1
 
 #Region "After payment"
     ''' <summary>
-    ''' Queues an SMS (TSMSSend, sent by the service) to szPhone, unless the number is blocked.
+    ''' Queues an SMS to szPhone in TSMSSend of the SMS database (the SMSSQLServer setting), as the back office's SMS
+    ''' jobs do, unless the number is blocked, and asks the SMS hub to send it.
     ''' </summary>
     Private Shared Sub DoSendSMS(ByVal fParent As Form, ByVal szPhone As String, ByVal szName As String, ByVal szMsg As String)
         Try
             If mdUtil.mdVal(mdSQLScalarParam("SELECT COUNT(*) FROM TSmsBlock WHERE smsblockNumber=@tel", "@tel", szPhone)) > 0 Then Exit Sub
-            mdSQLScalarParam("INSERT INTO TSMSSend (bchid, cstid, SMSCreateDate, SMSCstName, SMSKey, SMSMsg, SMSPhoneNumber, SMSType) VALUES (@bchid, 0, GETDATE(), @name, @key, @msg, @tel, 0)",
-                             "@bchid", gnBchid, "@name", szName, "@key", gszSMSKeyCode, "@msg", szMsg, "@tel", szPhone)
+            Dim szConnstring As String = String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("SMSSQLServer", "db.example,56990"), "brasaLixMain", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud))
+            mdSQLScalarParamByConn(szConnstring, "INSERT INTO TSMSSend (bchid, cstid, SMSCreateDate, SMSCstName, SMSKey, SMSMsg, SMSPhoneNumber, SMSType) VALUES (@bchid, 0, GETDATE(), @name, @key, @msg, @tel, 0)",
+                                   "@bchid", gnBchid, "@name", szName, "@key", gszSMSKeyCode, "@msg", szMsg, "@tel", szPhone)
             clsCommon.TriggerSendSMS()
         Catch ex As Exception
             clsCommon.LogException("frmOrder_Main_1.DoSendSMS.Error : ", ex, "")

@@ -1004,22 +1004,26 @@ Public Class FrontPosTableOrderTests
                                                                              d.txtPrice.Text = sz
                                                                              d.btOK.PerformClick()
                                                                          End Sub)
-        WithBensCard(Sub()
-                         Dim decBefore, decAfter As Decimal
-                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decBefore))
-                         Dim f = OpenScreen()
-                         OpenTable(f, "51")
-                         Run(Sub() f.btMore.PerformClick())
-                         Popup("btTopUpCard", AddressOf CardRead, amount("10"))
-                         Run(Sub() f.btCstList.PerformClick(), Customer("BEN"))
-                         Run(Sub() f.btMore.PerformClick())
-                         Popup("btTopUpSms", amount("5"))
-                         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decAfter))
-                         Assert.Equal(decBefore + 15D, decAfter)
-                         ' each top-up numbered by the Top Up document prefix (none set here)
-                         Assert.Equal({"000001", "000002"}, Q("SELECT cstpymDocStr FROM TCstPym WHERE cstpymType=2 ORDER BY cstpymid").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
-                         Assert.Contains("Top Up", CStr(V("SELECT SMSMsg FROM TSMSSend WHERE SMSPhoneNumber=N'0161234567'")))
-                     End Sub)
+        Using oSvc As New ServicesFixture
+            oSvc.Start(_oSql)
+            WithBensCard(Sub()
+                             Dim decBefore, decAfter As Decimal
+                             Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decBefore))
+                             Dim f = OpenScreen()
+                             OpenTable(f, "51")
+                             Run(Sub() f.btMore.PerformClick())
+                             Popup("btTopUpCard", AddressOf CardRead, amount("10"))
+                             Run(Sub() f.btCstList.PerformClick(), Customer("BEN"))
+                             Run(Sub() f.btMore.PerformClick())
+                             Popup("btTopUpSms", amount("5"))
+                             Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decAfter))
+                             Assert.Equal(decBefore + 15D, decAfter)
+                             ' each top-up numbered by the Top Up document prefix (none set here)
+                             Assert.Equal({"000001", "000002"}, Q("SELECT cstpymDocStr FROM TCstPym WHERE cstpymType=2 ORDER BY cstpymid").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+                             ' the top-up SMS is queued for the SMS hub, which sent it
+                             Assert.Contains("""phone"": ""0161234567""", File.ReadAllText(Path.Combine(oSvc.Data, "websvc", "sms.json")))
+                         End Sub)
+        End Using
     End Sub
 
     <Fact>
