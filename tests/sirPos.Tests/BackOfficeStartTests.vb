@@ -123,6 +123,10 @@ Public Class BackOfficeStartTests
         Using p As Process = RunMode($"-runrestore -folder '{szFile}|bomode'", IO.Path.GetDirectoryName(szFile))
             Assert.True(p.WaitForExit(60000))
         End Using
+        ' The restore starts the service when it ends (its lock file in the TMPDIR given): stopped here, so that it
+        ' outlives neither this class nor the run.
+        Dim szLock As String = IO.Path.Combine(IO.Path.GetDirectoryName(szFile), "sirPosSvc.exe.lock")
+        If IO.File.Exists(szLock) Then Process.GetProcessById(CInt(IO.File.ReadAllText(szLock).Trim)).Kill()
         SqlConnection.ClearAllPools()
         Assert.Equal("BEFORE", CompanyName())
     End Sub
