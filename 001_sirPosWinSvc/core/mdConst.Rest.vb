@@ -1121,6 +1121,11 @@ Partial Public Module mdConst
         Return mdRegistry.mdRegGetLocalMachineString("SaPassword", "")
     End Function
 
+    ''' <summary>The SMS database (brasaLixMain on the SMSSQLServer server), where the SMS jobs queue TSMSSend for the SMS hub.</summary>
+    Public Function mdGetSMSConnectString() As String
+        Return String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("SMSSQLServer", "db.example,56990"), "brasaLixMain", mdGetSQLSaPw(enumSQLConnType.Cloud))
+    End Function
+
     Private Function mdMakeConnectString(ByVal szServer As String, ByVal szDB As String, ByVal szPw As String) As String
         Dim sb As New System.Data.SqlClient.SqlConnectionStringBuilder
         sb.DataSource = szServer

@@ -259,7 +259,7 @@ Public Class dlgPym_SmsPay
 
             ' The SMS row is written to the cloud database, not through the branch connection used
             ' for the other queries.
-            Dim szConnstring As String = String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("SMSSQLServer", "db.example,56990"), "brasaLixMain", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud))
+            Dim szConnstring As String = mdConst.mdGetSMSConnectString()
             Using sqlConn As New clsSQLConn(szConnstring)
                 sqlConn.ExecString(szExQuery)
             End Using

@@ -54,7 +54,7 @@ Public Class dlgSMS
 
         mdUtil.mdWait(True)
         Try
-            Dim szConnstring As String = String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("SMSSQLServer", "db.example,56990"), "brasaLixMain", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud))
+            Dim szConnstring As String = mdConst.mdGetSMSConnectString()
             Using cn As New SqlConnection(szConnstring)
                 cn.Open()
                 Using tr As SqlTransaction = cn.BeginTransaction()

@@ -10,7 +10,7 @@ Public Class frmSmsList
     Private Sub frmSmsList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmSmsList))
-        _szConString = String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("SMSSQLServer", "db.example,56990"), "brasaLixMain", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud))
+        _szConString = mdConst.mdGetSMSConnectString()
         ' The search starts on the current month up to today.
         dpFrom.Value = DateSerial(Today.Year, Today.Month, 1)
         dpTo.Value = Today

@@ -733,7 +733,7 @@ Partial Public Class frmOrder_Main_1
     Private Shared Sub DoSendSMS(ByVal fParent As Form, ByVal szPhone As String, ByVal szName As String, ByVal szMsg As String)
         Try
             If mdUtil.mdVal(mdSQLScalarParam("SELECT COUNT(*) FROM TSmsBlock WHERE smsblockNumber=@tel", "@tel", szPhone)) > 0 Then Exit Sub
-            Dim szConnstring As String = String.Format("Server={0};Database={1};User ID=sa;Password={2}", mdRegistry.mdRegGetLocalMachineString("SMSSQLServer", "db.example,56990"), "brasaLixMain", mdConst.mdGetSQLSaPw(mdConst.enumSQLConnType.Cloud))
+            Dim szConnstring As String = mdConst.mdGetSMSConnectString()
             mdSQLScalarParamByConn(szConnstring, "INSERT INTO TSMSSend (bchid, cstid, SMSCreateDate, SMSCstName, SMSKey, SMSMsg, SMSPhoneNumber, SMSType) VALUES (@bchid, 0, GETDATE(), @name, @key, @msg, @tel, 0)",
                                    "@bchid", gnBchid, "@name", szName, "@key", gszSMSKeyCode, "@msg", szMsg, "@tel", szPhone)
             clsCommon.TriggerSendSMS()
