@@ -428,14 +428,9 @@ Public Class BackOfficeMenuTests
         Dim f As frmMain = Login("8888")
         Click(f.CreateTableToolStripMenuItem, Function(dlg)
                                                   If TypeOf dlg Is frmOrder_TableCreate Then
-                                                      ' the plan's right-click menu at (300, 200): a round table put there, then its number and size
+                                                      ' a round table put at (300, 200), then its number and size
                                                       Dim d As frmOrder_TableCreate = CType(dlg, frmOrder_TableCreate)
-                                                      For Each item As ToolStripMenuItem In {d.NewRoundTableToolStripMenuItem, d.TableNumberToolStripMenuItem}
-                                                          Cursor.Position = New Point(d.Left + 300, 200)
-                                                          d.cmMain.Show(d, New Point(300, 200))
-                                                          item.PerformClick()
-                                                          d.cmMain.Close()
-                                                      Next
+                                                      LayTable(d, d.NewRoundTableToolStripMenuItem)
                                                       d.btExit.PerformClick()
                                                   ElseIf TypeOf dlg Is dlgOrder_CreateTableNumber Then
                                                       Dim dn As dlgOrder_CreateTableNumber = CType(dlg, dlgOrder_CreateTableNumber)
@@ -463,12 +458,7 @@ Public Class BackOfficeMenuTests
                                                   If TypeOf dlg Is frmOrder_TableCreate Then
                                                       ' a rectangular table put at (300, 200) and given an angle of 45, the plan drawn with it turned
                                                       Dim d As frmOrder_TableCreate = CType(dlg, frmOrder_TableCreate)
-                                                      For Each item As ToolStripMenuItem In {d.NewRectangleTableToolStripMenuItem, d.TableNumberToolStripMenuItem}
-                                                          Cursor.Position = New Point(d.Left + 300, 200)
-                                                          d.cmMain.Show(d, New Point(300, 200))
-                                                          item.PerformClick()
-                                                          d.cmMain.Close()
-                                                      Next
+                                                      LayTable(d, d.NewRectangleTableToolStripMenuItem)
                                                       d.Refresh()
                                                       d.btExit.PerformClick()
                                                   ElseIf TypeOf dlg Is dlgOrder_CreateTableNumber Then
@@ -484,6 +474,16 @@ Public Class BackOfficeMenuTests
         RemoveHandler Application.ThreadException, h
         Assert.Empty(lstErr)
         Assert.Equal("1 45", CStr(Scalar("SELECT tblposNum + ' ' + tblposAngle FROM TTblPos WHERE bchid=0")))
+    End Sub
+
+    ''' <summary>Puts a table (the plan's right-click menu item newTable) at (300, 200) of the plan d, then opens its Table Number dialog there.</summary>
+    Private Shared Sub LayTable(ByVal d As frmOrder_TableCreate, ByVal newTable As ToolStripMenuItem)
+        For Each item As ToolStripMenuItem In {newTable, d.TableNumberToolStripMenuItem}
+            Cursor.Position = New Point(d.Left + 300, 200)
+            d.cmMain.Show(d, New Point(300, 200))
+            item.PerformClick()
+            d.cmMain.Close()
+        Next
     End Sub
 
     ''' <summary>Runs a click inside an open screen, act dealing with the modal windows it opens.</summary>
