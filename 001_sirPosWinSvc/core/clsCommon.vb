@@ -570,8 +570,9 @@ Public Class clsCommon
 
     ''' <summary>
     ''' SQL of the stock of each item over a period (the Stock Transaction Enquiry): the quantity
-    ''' and cost carried forward (CF), the period's sales (with their selling amount), receipts and
-    ''' returns, adjustments, transfers, voided sales and refunds, and the balance at its end (BL).
+    ''' and cost carried forward (CF, with a new item's opening quantity), the period's sales (with
+    ''' their selling amount), receipts and returns, adjustments, transfers, voided sales and refunds,
+    ''' and the balance at its end (BL).
     ''' nView 0 leaves out items with no movement in the period, 1 items with no balance, 2 none;
     ''' nKtnid (above 0) keeps one department, szCond adds a condition on the items.
     ''' </summary>
@@ -585,8 +586,9 @@ Public Class clsCommon
         Dim Types = Function(a() As enumStoTransType) szPeriod & " AND t.StoTransType IN (" & String.Join(",", a.Select(Function(x) CInt(x))) & ")"
         Dim sb As New StringBuilder
         sb.Append("SELECT * FROM (SELECT s.stoitmid, s.stoitmCatid, s.ktnid, k.ktnName, c.stoitmCatName, s.stoitmName, ")
-        sb.Append(Sum("t.StoTransQty", "t.StoTransCreateDate<" & szFrom)).Append(" AS CF, ")
-        sb.Append(Sum("t.StoTransQty*t.StoTransCost", "t.StoTransCreateDate<" & szFrom)).Append(" AS CFCost, ")
+        Dim szCF As String = "(t.StoTransCreateDate<" & szFrom & " OR" & Types({enumStoTransType.StoOpening}) & ")"
+        sb.Append(Sum("t.StoTransQty", szCF)).Append(" AS CF, ")
+        sb.Append(Sum("t.StoTransQty*t.StoTransCost", szCF)).Append(" AS CFCost, ")
         Dim aSales() As enumStoTransType = {enumStoTransType.TransInvMn, enumStoTransType.TransInvSto}
         sb.Append(Sum("t.StoTransQty", Types(aSales))).Append(" AS TransInvQty, ")
         sb.Append("ISNULL((SELECT SUM(d.trndtlPrice*-t.StoTransQty) FROM TStoTrans t JOIN TTrnDtl d ON d.trndtlid=t.trndtlid AND d.bchid=t.bchid WHERE t.stoitmid=s.stoitmid AND t.bchid=s.bchid AND ").Append(Types(aSales)).Append("),0) AS TransInvSumPrice, ")
@@ -597,7 +599,7 @@ Public Class clsCommon
         Dim aAdj() As enumStoTransType = {enumStoTransType.StoAdj, enumStoTransType.StoAdjVoid, enumStoTransType.StoAssembly}
         sb.Append(Sum("t.StoTransQty", Types(aAdj))).Append(" AS TransAdjQty, ")
         sb.Append(Sum("t.StoTransQty*t.StoTransCost", Types(aAdj))).Append(" AS TransAdjCost, ")
-        Dim aTrf() As enumStoTransType = {enumStoTransType.StoTransSrc, enumStoTransType.StoTransDst, enumStoTransType.StoIssue, enumStoTransType.StoIssueVoid, enumStoTransType.StoRecv, enumStoTransType.StoRecvVoid}
+        Dim aTrf() As enumStoTransType = {enumStoTransType.StoTransSrc, enumStoTransType.StoTransDst, enumStoTransType.StoIssue, enumStoTransType.StoIssueVoid, enumStoTransType.StoRecv}
         sb.Append(Sum("t.StoTransQty", Types(aTrf))).Append(" AS TransferQty, ")
         sb.Append(Sum("t.StoTransQty*t.StoTransCost", Types(aTrf))).Append(" AS TransferCost, ")
         Dim aVoid() As enumStoTransType = {enumStoTransType.TransVoidInvMn, enumStoTransType.TransVoidInvSto}

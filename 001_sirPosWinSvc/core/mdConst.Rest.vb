@@ -692,7 +692,7 @@ Partial Public Module mdConst
 
     ''' <summary>
     ''' TStoTrans.StoTransType: a stock item's sale 1 and its void 2, a menu item's sale 9 and its
-    ''' void 10, their refunds 14 and 15, an adjustment 3.
+    ''' void 10, their refunds 14 and 15, an adjustment 3, a new item's opening quantity 16.
     ''' </summary>
     Public Enum enumStoTransType
         TransInvMn = 9
@@ -710,7 +710,7 @@ Partial Public Module mdConst
         StoIssue = 13
         StoIssueVoid = 12
         StoRecv = 11
-        StoRecvVoid = 16
+        StoOpening = 16
         StoAssembly = 17
     End Enum
     Public Enum EnumStoTrfType

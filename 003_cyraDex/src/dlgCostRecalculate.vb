@@ -160,7 +160,7 @@ ORDER BY StoTransCreateDate
                             End If
                             decQtyBalance += row("StoTransQty")
 
-                        Case enumStoTransType.StoAdj, enumStoTransType.RecvItem, enumStoTransType.ReturnItem, enumStoTransType.StoIssue, enumStoTransType.StoRecv, enumStoTransType.StoIssueVoid, enumStoTransType.StoRecvVoid, enumStoTransType.StoAssembly
+                        Case enumStoTransType.StoAdj, enumStoTransType.RecvItem, enumStoTransType.ReturnItem, enumStoTransType.StoIssue, enumStoTransType.StoRecv, enumStoTransType.StoIssueVoid, enumStoTransType.StoOpening, enumStoTransType.StoAssembly
                             ' When the balance is already negative, the average restarts at this
                             ' movement's own cost instead of being blended with a negative
                             ' quantity.

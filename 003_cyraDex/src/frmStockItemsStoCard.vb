@@ -95,7 +95,8 @@ Public Class frmStockItemsStoCard
         Dim szSQL As String
         Dim lstPrm As New List(Of Object) From {
             "@dtFrom", dpFrom.Value.Date,
-            "@dtTo", dpTo.Value.Date.AddDays(1)}
+            "@dtTo", dpTo.Value.Date.AddDays(1),
+            "@open", CInt(mdConst.enumStoTransType.StoOpening)}
 
         If nBchid <> -1 Then
             szWhere &= " AND sia.bchid=@bchid"
@@ -107,12 +108,12 @@ Public Class frmStockItemsStoCard
         End If
 
         If _bSummary Then
-            ' Movements before the From date make the opening balance; the range is split into in
-            ' (positive) and out (negative) quantities.
+            ' Movements before the From date and a new item's opening quantity make the opening
+            ' balance; the range's other movements are split into in (positive) and out (negative).
             szSQL = " SELECT sia.bchinfoCode, sia.stoitmCode, sia.stoitmName, sia.stoitmBarCode, " &
-                    "   ISNULL((SELECT SUM(StoTransQty) FROM TStoTrans t WHERE t.stoitmid=sia.stoitmid AND t.bchid=sia.bchid AND t.StoTransCreateDate<@dtFrom),0) as OpeningQty, " &
-                    "   ISNULL((SELECT SUM(StoTransQty) FROM TStoTrans t WHERE t.stoitmid=sia.stoitmid AND t.bchid=sia.bchid AND t.StoTransCreateDate>=@dtFrom AND t.StoTransCreateDate<@dtTo AND t.StoTransQty>0),0) as InQty, " &
-                    "   ISNULL((SELECT -SUM(StoTransQty) FROM TStoTrans t WHERE t.stoitmid=sia.stoitmid AND t.bchid=sia.bchid AND t.StoTransCreateDate>=@dtFrom AND t.StoTransCreateDate<@dtTo AND t.StoTransQty<0),0) as OutQty " &
+                    "   ISNULL((SELECT SUM(StoTransQty) FROM TStoTrans t WHERE t.stoitmid=sia.stoitmid AND t.bchid=sia.bchid AND (t.StoTransCreateDate<@dtFrom OR (t.StoTransType=@open AND t.StoTransCreateDate<@dtTo))),0) as OpeningQty, " &
+                    "   ISNULL((SELECT SUM(StoTransQty) FROM TStoTrans t WHERE t.stoitmid=sia.stoitmid AND t.bchid=sia.bchid AND t.StoTransCreateDate>=@dtFrom AND t.StoTransCreateDate<@dtTo AND t.StoTransQty>0 AND t.StoTransType<>@open),0) as InQty, " &
+                    "   ISNULL((SELECT -SUM(StoTransQty) FROM TStoTrans t WHERE t.stoitmid=sia.stoitmid AND t.bchid=sia.bchid AND t.StoTransCreateDate>=@dtFrom AND t.StoTransCreateDate<@dtTo AND t.StoTransQty<0 AND t.StoTransType<>@open),0) as OutQty " &
                     " INTO #tmpStoCard " &
                     " FROM VStoItmAcc sia WHERE sia.stoitmActive=1 " & szWhere & "; " &
                     " SELECT *, OpeningQty+InQty-OutQty as ClosingQty FROM #tmpStoCard " &

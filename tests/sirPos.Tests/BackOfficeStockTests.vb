@@ -1071,19 +1071,19 @@ Public Class BackOfficeStockTests
         Return ""
     End Function
 
-    ' The stock transaction enquiry lists each item's stock over the period and prints the list; the
-    ' physical stock worksheet prints a department's items for counting.
+    ' The stock transaction enquiry lists each item's stock over the period, a new item's opening
+    ' quantity brought forward, and prints the list; the physical stock worksheet prints a
+    ' department's items for counting.
     <Fact>
     Public Sub StockTransactionListAndWorksheetArePrinted()
         Dim id = NewStockItem("COUNTED JAR", "GLASS", 6, 1D)
         Dim f = Menu(Of frmStockTransList)(Main.MnMainStockControlStockTransactionList)
         f.btSch.PerformClick()
         Dim dr = f.lcdtList.Select("stoitmid=" & id).Single()
-        Assert.Equal(0D, CDec(dr("CF")))
-        Assert.Equal(6D, CDec(dr("BL")))
+        Assert.Equal({6D, 0D, 6D}, {CDec(dr("CF")), CDec(dr("TransferQty")), CDec(dr("BL"))})
         Dim dtFrom As Date = Now
         f.cmLVPrintList.PerformClick()
-        Assert.Matches("COUNTED JAR\s+0\s+6\s+6", Printout(dtFrom, "COUNTED JAR"))
+        Assert.Matches("COUNTED JAR\s+6\s+0\s+6", Printout(dtFrom, "COUNTED JAR"))
 
         dtFrom = Now
         Using u As New User
@@ -1096,6 +1096,21 @@ Public Class BackOfficeStockTests
         End Using
         Dim szSheet As String = Printout(dtFrom, "PHYSICAL STOCK WORKSHEET")
         Assert.Matches("COUNTED JAR\s+UNIT\s+6\s+_+", szSheet)
+    End Sub
+
+    ' Stock Cards names a new item's opening quantity and, in its summary, counts it in the opening balance.
+    <Fact>
+    Public Sub StockCardsShowANewItemsOpeningQuantity()
+        NewStockItem("CARDED JAR", "GLASS", 4, 1D)
+        Dim f = Menu(Of frmStockItemsStoCard)(Main.StockCardsTransactionToolStripMenuItem)
+        f.txtSch.Text = "CARDED JAR"
+        f.btSch.PerformClick()
+        Assert.Equal("StoOpening", f.gvList.GetDataRow(0)("TypeStr"))
+        Dim fSum = Menu(Of frmStockItemsStoCard)(Main.StockCardsSummarryTransactionToolStripMenuItem)
+        fSum.txtSch.Text = "CARDED JAR"
+        fSum.btSch.PerformClick()
+        Dim dr = fSum.gvList.GetDataRow(0)
+        Assert.Equal({4.0, 0.0, 4.0}, {CDbl(dr("OpeningQty")), CDbl(dr("InQty")), CDbl(dr("ClosingQty"))})
     End Sub
 
     ' With a set category (department 0) a new menu item is asked whether it is a set; a set then
