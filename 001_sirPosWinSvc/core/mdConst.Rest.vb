@@ -620,7 +620,7 @@ Partial Public Module mdConst
         ATM = 13
         RM20 = 14
         RM50 = 15
-        Deposit = 16
+        Deposit = 18 ' the deposit a sale is paid from, as the account exports read it
         MemberCard = 20 ' the member's debit card, as dlgRcvCashDebit pays
     End Enum
     Public Enum enumBillType

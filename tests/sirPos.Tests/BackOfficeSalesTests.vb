@@ -898,6 +898,25 @@ Public Class BackOfficeSalesTests
         End Using
     End Sub
 
+    ' A cash sale paid from a deposit, in a shift of its own: SQL Account takes its DEPOSIT payment.
+    <Fact>
+    Public Sub SqlAccountExportHoldsTheDepositPayment()
+        Dim oChr As New clsChrCtrl
+        Assert.True(oChr.SaveOpen(fMain, 0D, "", Nothing, enumChrType.TypeOpen, "", ""))
+        Dim nId = PosSale("DP-1", 1, 2, 1)
+        ' paid from her deposit, as the deposit view's Convert Sales pays it
+        Exec("UPDATE TTrnPym SET pymtypeid=" & CInt(enumPymType.Deposit) & ",trnpymType=" & CInt(enumPymType.Deposit) & " WHERE trnhdrid=" & nId)
+        Assert.True(oChr.SaveOpen(fMain, 0D, "", Nothing, enumChrType.TypeClose, "", ""))
+        Try
+            Using zip = IO.Compression.ZipFile.OpenRead(SqlAccountExport())
+                Assert.Contains(zip.Entries, Function(e) e.Name.StartsWith("AR_PM.") AndAlso New StreamReader(e.Open()).ReadToEnd().Contains("PAYMENTMETHOD=""DEPOSIT"""))
+            End Using
+        Finally
+            ' (the other tests take every payment of the day for cash)
+            Exec("DELETE FROM TTrnPym WHERE trnhdrid=" & nId)
+        End Try
+    End Sub
+
     ' Account > Export To SQL Account, Setting: accounts typed into its grids (a cell clicked, the value
     ' typed, OK clicked straight after, which takes the focus from the grid) are kept.
     <Fact>

@@ -665,6 +665,30 @@ Public Class FrontPosRetailTests
         Assert.Matches("BREAD x1\s+3\.20", szRpt)
     End Sub
 
+    ' A sale paid from a deposit (Other menu: New Deposit, then Deposit List) in the shift: the closing and end of day print its deposit payment.
+    <Fact>
+    Public Sub SalePaidByADepositIsClosedAndEndedForTheDay()
+        Exec("DELETE FROM TChrTrn")
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode, enumModuleType.DepositSelectItem)
+        Dim menu = Sub(szPay As String, answer As Func(Of Form, DialogResult?))
+                       Using Answering(szPay, other:=answer)
+                           f.btOther.PerformClick()
+                       End Using
+                   End Sub
+        menu("", Function(d) If(Other(d, "btFinancial"), If(Financial(d, "btOpen"), CashCount(d, "100"))))
+        menu("1.00", Function(d) If(Other(d, "btNewDeposit"), NewDeposit(d)))
+        menu("", Function(d) If(Other(d, "btDpstList"), PayDeposit(d)))
+        Using Answering("1.50")
+            f.btCash.PerformClick()
+        End Using
+        Dim dtFrom As Date = Now.AddSeconds(-1)
+        menu("", Function(d) If(Other(d, "btFinancial"), If(Financial(d, "btClose"), CashCount(d, "102.50"))))
+        Assert.Matches("DEPOSIT \(1\)\s+1\.00", Printed(dtFrom, "CLOSING REPORT"))
+        dtFrom = Now.AddSeconds(-1)
+        menu("", Function(d) If(Other(d, "btFinancial"), Financial(d, "btEOD")))
+        Assert.Matches("DEPOSIT \(1\)\s+1\.00", Printed(dtFrom, "END OF DAY REPORT"))
+    End Sub
+
     ' Returned from the touch screen's More menu (Return Item).
     <Fact>
     Public Sub ItemReturnedFromItsReceiptIsExchangedAndBackInStock()
