@@ -81,7 +81,7 @@ Partial Public Class frmPostAutoCount
 
         Dim drBch As DataRow = ds.Tables(enumDsAC.BranchInfo).Rows(0)
         Dim szDebtor As String = ColText(drBch, "bchinfoDebtorCode")
-        Dim szSalesAcc As String = ColText(drBch, "bchinfoInvoiceAccNo")
+        Dim szSalesAcc As String = ColText(drBch, "bchinfoAccNo")
         Dim szRndAcc As String = ColText(drBch, "bchinfoRndAdjCode")
         Dim szDepositAcc As String = ColText(drBch, "bchinfoDepositCode")
         Dim szProject As String = ColText(drBch, "bchinfoProjNo")
@@ -317,7 +317,7 @@ Partial Public Class frmPostAutoCount
 
         Dim drBch As DataRow = ds.Tables(enumDsAC.BranchInfo).Rows(0)
         Dim szDebtor As String = ColText(drBch, "bchinfoDebtorCode")
-        Dim szSalesAcc As String = ColText(drBch, "bchinfoInvoiceAccNo")
+        Dim szSalesAcc As String = ColText(drBch, "bchinfoAccNo")
         Dim szRndAcc As String = ColText(drBch, "bchinfoRndAdjCode")
         Dim szProject As String = ColText(drBch, "bchinfoProjNo", "----")
         Dim szBchCode As String = ColText(drBch, "bchinfoCode", nBchid.ToString)

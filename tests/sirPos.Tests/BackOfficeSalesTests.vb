@@ -830,7 +830,7 @@ Public Class BackOfficeSalesTests
                 m.Answer = Function(w)
                                Dim dg = Ctl(Of DataGridView)(w, "dgLV")
                                TypeCell(dg, 0, "bchinfoDebtorCode", "300-C001")
-                               TypeCell(dg, 0, "bchinfoInvoiceAccNo", "500-000")
+                               TypeCell(dg, 0, "bchinfoAccNo", "510-000")
                                Click(w, "OK_Button")
                                Return w.DialogResult
                            End Function
@@ -847,6 +847,7 @@ Public Class BackOfficeSalesTests
                 Click(f, "btExport")
             End Using
             Assert.Contains("310-000", File.ReadAllText(szXml))
+            Assert.Contains("<AccNo>510-000</AccNo>", File.ReadAllText(szXml))
         Finally
             Environment.CurrentDirectory = szDir
         End Try
@@ -895,6 +896,15 @@ Public Class BackOfficeSalesTests
         Dim szDocNo = CStr(V("SELECT trnknkoffDocNo FROM TTrnKnkOff WHERE cstid=2 AND trnknkoffTotalAmt=11"))
         Using zip = IO.Compression.ZipFile.OpenRead(SqlAccountExport())
             Assert.NotNull(zip.GetEntry("AR_PM." & szDocNo & "01.300-A001.xml"))
+        End Using
+    End Sub
+
+    ' The day's cash sales go to SQL Account on the branch's cash sales account.
+    <Fact>
+    Public Sub SqlAccountExportPostsTheCashSalesToTheirAccount()
+        Using zip = IO.Compression.ZipFile.OpenRead(SqlAccountExport())
+            Dim e = zip.Entries.Single(Function(x) x.Name.StartsWith("AR_IV.SO"))
+            Assert.Contains("ACCOUNT=""510-000""", New StreamReader(e.Open()).ReadToEnd())
         End Using
     End Sub
 
@@ -957,7 +967,7 @@ Public Class BackOfficeSalesTests
             Using m As New ModalAnswerer
                 m.Answer = Function(w)
                                Dim dg = Ctl(Of DataGridView)(w, "dgLV")
-                               For Each kv In {"bchinfoDebtorCode|300-C001", "bchinfoInvoiceAccNo|500-000", "bchinfoPurchaseAccNo|600-000", "bchinfoRndAdjCode|530-000"}
+                               For Each kv In {"bchinfoDebtorCode|300-C001", "bchinfoAccNo|510-000", "bchinfoInvoiceAccNo|500-000", "bchinfoPurchaseAccNo|600-000", "bchinfoRndAdjCode|530-000"}
                                    TypeCell(dg, 0, kv.Split("|"c)(0), kv.Split("|"c)(1))
                                Next
                                Click(w, "OK_Button")
