@@ -830,7 +830,7 @@ Public Class BackOfficeSalesTests
                 m.Answer = Function(w)
                                Dim dg = Ctl(Of DataGridView)(w, "dgLV")
                                TypeCell(dg, 0, "bchinfoDebtorCode", "300-C001")
-                               TypeCell(dg, 0, "bchinfoInvoiceAccNo", "500-000")
+                               TypeCell(dg, 0, "bchinfoAccNo", "510-000")
                                Click(w, "OK_Button")
                                Return w.DialogResult
                            End Function
@@ -847,6 +847,7 @@ Public Class BackOfficeSalesTests
                 Click(f, "btExport")
             End Using
             Assert.Contains("310-000", File.ReadAllText(szXml))
+            Assert.Contains("<AccNo>510-000</AccNo>", File.ReadAllText(szXml))
         Finally
             Environment.CurrentDirectory = szDir
         End Try
@@ -898,6 +899,34 @@ Public Class BackOfficeSalesTests
         End Using
     End Sub
 
+    ' The day's cash sales go to SQL Account on the branch's cash sales account.
+    <Fact>
+    Public Sub SqlAccountExportPostsTheCashSalesToTheirAccount()
+        Using zip = IO.Compression.ZipFile.OpenRead(SqlAccountExport())
+            Dim e = zip.Entries.Single(Function(x) x.Name.StartsWith("AR_IV.SO"))
+            Assert.Contains("ACCOUNT=""510-000""", New StreamReader(e.Open()).ReadToEnd())
+        End Using
+    End Sub
+
+    ' A cash sale paid from a deposit, in a shift of its own: SQL Account takes its DEPOSIT payment.
+    <Fact>
+    Public Sub SqlAccountExportHoldsTheDepositPayment()
+        Dim oChr As New clsChrCtrl
+        Assert.True(oChr.SaveOpen(fMain, 0D, "", Nothing, enumChrType.TypeOpen, "", ""))
+        Dim nId = PosSale("DP-1", 1, 2, 1)
+        ' paid from her deposit, as the deposit view's Convert Sales pays it
+        Exec("UPDATE TTrnPym SET pymtypeid=" & CInt(enumPymType.Deposit) & ",trnpymType=" & CInt(enumPymType.Deposit) & " WHERE trnhdrid=" & nId)
+        Assert.True(oChr.SaveOpen(fMain, 0D, "", Nothing, enumChrType.TypeClose, "", ""))
+        Try
+            Using zip = IO.Compression.ZipFile.OpenRead(SqlAccountExport())
+                Assert.Contains(zip.Entries, Function(e) e.Name.StartsWith("AR_PM.") AndAlso New StreamReader(e.Open()).ReadToEnd().Contains("PAYMENTMETHOD=""DEPOSIT"""))
+            End Using
+        Finally
+            ' (the other tests take every payment of the day for cash)
+            Exec("DELETE FROM TTrnPym WHERE trnhdrid=" & nId)
+        End Try
+    End Sub
+
     ' Account > Export To SQL Account, Setting: accounts typed into its grids (a cell clicked, the value
     ' typed, OK clicked straight after, which takes the focus from the grid) are kept.
     <Fact>
@@ -938,7 +967,7 @@ Public Class BackOfficeSalesTests
             Using m As New ModalAnswerer
                 m.Answer = Function(w)
                                Dim dg = Ctl(Of DataGridView)(w, "dgLV")
-                               For Each kv In {"bchinfoDebtorCode|300-C001", "bchinfoInvoiceAccNo|500-000", "bchinfoPurchaseAccNo|600-000", "bchinfoRndAdjCode|530-000"}
+                               For Each kv In {"bchinfoDebtorCode|300-C001", "bchinfoAccNo|510-000", "bchinfoInvoiceAccNo|500-000", "bchinfoPurchaseAccNo|600-000", "bchinfoRndAdjCode|530-000"}
                                    TypeCell(dg, 0, kv.Split("|"c)(0), kv.Split("|"c)(1))
                                Next
                                Click(w, "OK_Button")
