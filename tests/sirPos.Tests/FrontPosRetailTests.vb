@@ -218,17 +218,22 @@ Public Class FrontPosRetailTests
         Assert.Matches("Change\s+4\.30", szRcp)
     End Sub
 
-    <Fact>
-    Public Sub TouchTilesPickedAndPaidByCardAreSaved()
-        Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen)
-        f.ctlBtnAryCat.pnlItm.Controls.OfType(Of Button).First(Function(c) c.Text = "BAKERY").PerformClick()
+    ''' <summary>Taps the touch screen's category szCat and then its item szItem, and lets the item's line come.</summary>
+    Private Shared Sub Tap(ByVal f As frmMainRetailTouch, ByVal szCat As String, ByVal szItem As String)
+        f.ctlBtnAryCat.pnlItm.Controls.OfType(Of Button).First(Function(c) c.Text = szCat).PerformClick()
         Application.DoEvents()
-        f.ctlBtnAryItm.pnlItm.Controls.OfType(Of Button).First(Function(c) c.Text = "BREAD").PerformClick()
+        f.ctlBtnAryItm.pnlItm.Controls.OfType(Of Button).First(Function(c) c.Text = szItem).PerformClick()
         For i As Integer = 1 To 50
             If f._dtOdrDtl.Rows.Count > 0 Then Exit For
             Threading.Thread.Sleep(20)
             Application.DoEvents()
         Next
+    End Sub
+
+    <Fact>
+    Public Sub TouchTilesPickedAndPaidByCardAreSaved()
+        Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen)
+        Tap(f, "BAKERY", "BREAD")
         Assert.Equal(1, f._dtOdrDtl.Rows.Count)
         Using Answering("3.20", bCard:=True)
             f.btCash.PerformClick()
@@ -236,6 +241,32 @@ Public Class FrontPosRetailTests
         Assert.Equal(2, CInt(V("SELECT trnhdrPymType FROM TTrnHdr")))
         Assert.Equal(3.2D, CDec(V("SELECT trnpymAmt FROM TTrnPym WHERE pymtypeid=2")))
         Assert.Equal(-1.0, CDbl(V("SELECT StoTransQty FROM TStoTrans WHERE stoitmid=2")))
+    End Sub
+
+    ' A category typed in the back office's stock item dialog (which writes it without colours) opens
+    ' with the touch screen and sells its item.
+    <Fact>
+    Public Sub TouchScreenSellsAnItemOfACategoryTypedInTheStockItemDialog()
+        Dim d As New cyraDex.dlgStoItmInfo With {._nId = 0, ._nKtnId = 1}
+        Using Answering("", other:=Function(x)
+                                       If x IsNot d Then Return Nothing
+                                       Return Press(d, Sub()
+                                                           d.txtName.Text = "CAKE"
+                                                           d.cbCat.Focus()
+                                                           d.cbCat.Text = "PASTRY"
+                                                           d.txtSellPrice.Focus()
+                                                           d.txtSellPrice.Text = "4"
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub)
+                                   End Function)
+            Assert.Equal(DialogResult.OK, d.ShowDialog())
+        End Using
+        Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen)
+        Tap(f, "PASTRY", "CAKE")
+        Using Answering("4")
+            f.btCash.PerformClick()
+        End Using
+        Assert.Equal(4D, CDec(V("SELECT trnhdrRoundAmt FROM TTrnHdr")))
     End Sub
 
     <Fact>
