@@ -289,7 +289,7 @@ namespace DevExpress.XtraGrid.Columns
         public GridColumn ColumnByName(string name) => _list.FirstOrDefault(c => c.Name == name);
         public int IndexOf(GridColumn c) => _list.IndexOf(c);
 
-        public void Add(GridColumn c) { c.View = _view; _list.Add(c); _view.LayoutChanged(); }
+        public void Add(GridColumn c) { _view.LeaveToOwnColumn(c); c.View = _view; _list.Add(c); _view.LayoutChanged(); }
         public void AddRange(GridColumn[] cols) { foreach (var c in cols) Add(c); }
         /// <summary>Adds a hidden column for a field, as DevExpress does.</summary>
         public GridColumn AddField(string fieldName) { var c = new GridColumn { FieldName = fieldName, Name = "col" + fieldName }; Add(c); return c; }
@@ -513,11 +513,16 @@ namespace DevExpress.XtraGrid.Views.Grid
         private bool _syncing;
         private IBindingList _bound;
         private readonly List<GridColumn> _autoColumns = new List<GridColumn>();
+        // The list's fields when it was assigned, the only ones the library makes columns for.
+        private List<string> _assignedFields = new List<string>();
 
-        internal void Bind()
+        internal void Bind() => Bind(false);
+
+        private void Bind(bool schemaChanged)
         {
             if (_grid == null) return;
             var list = _grid.List;
+            if (!schemaChanged) _assignedFields = (list as ITypedList)?.GetItemProperties(null).Cast<PropertyDescriptor>().Select(p => p.Name).ToList() ?? new List<string>();
             // A list whose columns change (a table filled after it was bound) is bound again, with the
             // columns made from the list made afresh and those the program added kept.
             if (_bound != null) _bound.ListChanged -= OnSchemaChanged;
@@ -546,7 +551,16 @@ namespace DevExpress.XtraGrid.Views.Grid
         {
             if (e.ListChangedType is not (ListChangedType.PropertyDescriptorAdded or ListChangedType.PropertyDescriptorDeleted or ListChangedType.PropertyDescriptorChanged)) return;
             foreach (var c in _autoColumns.Where(c => Columns.IndexOf(c) >= 0).ToList()) Columns.Remove(c);
-            Bind();
+            Bind(true);
+        }
+
+        /// <summary>A column the program adds for a field the list gained after it was assigned takes the place of the one made here for it.</summary>
+        internal void LeaveToOwnColumn(GridColumn own)
+        {
+            var c = _autoColumns.FirstOrDefault(a => a != own && !_assignedFields.Contains(a.FieldName) && string.Equals(a.FieldName, own.FieldName, StringComparison.OrdinalIgnoreCase));
+            if (c == null) return;
+            _autoColumns.Remove(c);
+            Columns.Remove(c);
         }
 
         internal void LayoutChanged()

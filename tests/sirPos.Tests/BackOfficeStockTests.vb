@@ -258,6 +258,16 @@ Public Class BackOfficeStockTests
         fList.Close()
     End Sub
 
+    ' Stock Items With Quantity heads its quantity "Qty Balance" from its opening, before any search.
+    <Fact>
+    Public Sub StockItemsWithQuantityHeadsItsQuantityOnOpening()
+        Dim f = Menu(Of frmStockItemsQtyReport)(Main.StockItemSalesReportToolStripMenuItem)
+        Dim lstHead = f.gcList.Controls.OfType(Of DataGridView).Single().Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToList()
+        Assert.Contains("Qty Balance", lstHead)
+        Assert.DoesNotContain("QtyStock", lstHead)
+        f.Close()
+    End Sub
+
     ' A new receipt (or return) of the Purchase In/Out list: the supplier, one item found by name, its
     ' quantity and unit cost.
     Private Shared Sub Receive(ByVal fList As frmStoPurchaseInOutTransaction, ByVal btNew As Button, ByVal nSpr As Integer, ByVal szItem As String, ByVal szQty As String, ByVal szCost As String)
