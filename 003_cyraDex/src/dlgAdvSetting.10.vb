@@ -96,6 +96,11 @@ Partial Public Class dlgAdvSetting
     End Sub
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        ' The printer grids' current rows are ended first, as .NET's grid ends them when it loses
+        ' the focus (Mono's keeps the row in edit, unchanged, and Save would skip it).
+        For Each dg As DataGridView In {dgRcpPnt, dgDrw, dgPCKtnPnt, dgOdrPnt}
+            BindingContext(dg.DataSource).EndCurrentEdit()
+        Next
         If Not Save(False) Then Exit Sub
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()

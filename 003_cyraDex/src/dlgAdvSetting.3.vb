@@ -1012,6 +1012,11 @@ Partial Public Class dlgAdvSetting
             _dtOdrPnt.Rows(i).AcceptChanges()
         Next
 
+        ' Each grid shows its table, the columns named as the table's (piPCName, piDevName ...).
+        dgRcpPnt.DataSource = _dtRcpPnt
+        dgDrw.DataSource = _dtDrw
+        dgPCKtnPnt.DataSource = _dtPCKtn
+        dgOdrPnt.DataSource = _dtOdrPnt
         ' Columns are sized after the grid tables are filled, so the widths fit the loaded rows.
         clsLV.LVAutoColumn(dgRcpPnt)
         clsLV.LVAutoColumn(dgDrw)

@@ -32,7 +32,9 @@ Partial Public Class dlgAdvSetting
             If dgRcpPnt.Rows(e.RowIndex).Cells("piCCType").Value Is DBNull.Value Then dgRcpPnt.Rows(e.RowIndex).Cells("piCCType").Value = 0
 
             If dgRcpPnt.Rows(e.RowIndex).Cells("piCCType").Value = 0 Then
-                dgRcpPnt.Rows(e.RowIndex).Cells("piCCPort").Value = ""
+                ' Written only when not blank yet: in Mono's grid each write repaints the row, which
+                ' formats this cell again, without end.
+                If Not "".Equals(dgRcpPnt.Rows(e.RowIndex).Cells("piCCPort").Value) Then dgRcpPnt.Rows(e.RowIndex).Cells("piCCPort").Value = ""
                 dgRcpPnt.Rows(e.RowIndex).Cells("piCCPort").ReadOnly = True
             Else
                 dgRcpPnt.Rows(e.RowIndex).Cells("piCCPort").ReadOnly = False

@@ -617,6 +617,41 @@ Public Class BackOfficeMenuTests
         Assert.Equal("S$", CStr(Scalar("SELECT comString FROM TCommon WHERE comid=118 AND bchid=0")))
     End Sub
 
+    ' Printer and Drawer take a receipt printer and a drawer typed into their grids' new rows; opened
+    ' again, the grids show them for an edit and a Delete; TPntInfo keeps what is left.
+    <Fact>
+    Public Sub AdvanceSettingKeepsThePrinterAndDrawer()
+        Dim f As frmMain = Login("8888")
+        Dim type = Sub(dg As DataGridView, nRow As Integer, szCol As String, szValue As String)
+                       dg.CurrentCell = dg.Rows(nRow).Cells(szCol)
+                       dg.BeginEdit(True)
+                       dg.EditingControl.Text = szValue
+                       dg.EndEdit()
+                       Application.DoEvents()
+                   End Sub
+        Dim pnt = Function() String.Join(" ", Query("SELECT piType, piPCName, piDevName FROM TPntInfo WHERE bchid=0 ORDER BY piType").AsEnumerable().Select(Function(r) String.Join("/", r.ItemArray)))
+        Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
+                                                          d.TabMain.SelectedTab = d.tbPrinter
+                                                          type(d.dgRcpPnt, d.dgRcpPnt.NewRowIndex, "piPCName", "TILL1")
+                                                          type(d.dgRcpPnt, d.dgRcpPnt.CurrentRow.Index, "piDevName", "PDF")
+                                                          d.TabMain.SelectedTab = d.tbDrawer
+                                                          type(d.dgDrw, d.dgDrw.NewRowIndex, "piPCName", "TILL1")
+                                                          type(d.dgDrw, d.dgDrw.CurrentRow.Index, "piDevName", "DRAWER")
+                                                          d.OK_Button.PerformClick()
+                                                      End Sub)
+        Dim szAdded As String = pnt()
+        Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
+                                                          d.TabMain.SelectedTab = d.tbPrinter
+                                                          type(d.dgRcpPnt, 0, "piDevName", "PDF2")
+                                                          d.TabMain.SelectedTab = d.tbDrawer
+                                                          d.dgDrw.CurrentCell = d.dgDrw.Rows(0).Cells("piPCName")
+                                                          d.btDrwDel.PerformClick()
+                                                          d.OK_Button.PerformClick()
+                                                      End Sub)
+        Assert.Equal("1/TILL1/PDF 2/TILL1/DRAWER", szAdded)
+        Assert.Equal("1/TILL1/PDF2", pnt())
+    End Sub
+
     <Fact>
     Public Sub ProgramControlSavesTheModules()
         Dim f As frmMain = Login("8888")
