@@ -617,32 +617,34 @@ Public Class BackOfficeMenuTests
         Assert.Equal("S$", CStr(Scalar("SELECT comString FROM TCommon WHERE comid=118 AND bchid=0")))
     End Sub
 
+    ''' <summary>Types the value into the grid's cell as the user would, and lets the grid paint.</summary>
+    Private Shared Sub TypeCell(ByVal dg As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
+        dg.CurrentCell = dg.Rows(nRow).Cells(szCol)
+        dg.BeginEdit(True)
+        dg.EditingControl.Text = szValue
+        dg.EndEdit()
+        Application.DoEvents()
+    End Sub
+
     ' Printer and Drawer take a receipt printer and a drawer typed into their grids' new rows; opened
     ' again, the grids show them for an edit and a Delete; TPntInfo keeps what is left.
     <Fact>
     Public Sub AdvanceSettingKeepsThePrinterAndDrawer()
         Dim f As frmMain = Login("8888")
-        Dim type = Sub(dg As DataGridView, nRow As Integer, szCol As String, szValue As String)
-                       dg.CurrentCell = dg.Rows(nRow).Cells(szCol)
-                       dg.BeginEdit(True)
-                       dg.EditingControl.Text = szValue
-                       dg.EndEdit()
-                       Application.DoEvents()
-                   End Sub
         Dim pnt = Function() String.Join(" ", Query("SELECT piType, piPCName, piDevName FROM TPntInfo WHERE bchid=0 ORDER BY piType").AsEnumerable().Select(Function(r) String.Join("/", r.ItemArray)))
         Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
                                                           d.TabMain.SelectedTab = d.tbPrinter
-                                                          type(d.dgRcpPnt, d.dgRcpPnt.NewRowIndex, "piPCName", "TILL1")
-                                                          type(d.dgRcpPnt, d.dgRcpPnt.CurrentRow.Index, "piDevName", "PDF")
+                                                          TypeCell(d.dgRcpPnt, d.dgRcpPnt.NewRowIndex, "piPCName", "TILL1")
+                                                          TypeCell(d.dgRcpPnt, d.dgRcpPnt.CurrentRow.Index, "piDevName", "PDF")
                                                           d.TabMain.SelectedTab = d.tbDrawer
-                                                          type(d.dgDrw, d.dgDrw.NewRowIndex, "piPCName", "TILL1")
-                                                          type(d.dgDrw, d.dgDrw.CurrentRow.Index, "piDevName", "DRAWER")
+                                                          TypeCell(d.dgDrw, d.dgDrw.NewRowIndex, "piPCName", "TILL1")
+                                                          TypeCell(d.dgDrw, d.dgDrw.CurrentRow.Index, "piDevName", "DRAWER")
                                                           d.OK_Button.PerformClick()
                                                       End Sub)
         Dim szAdded As String = pnt()
         Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
                                                           d.TabMain.SelectedTab = d.tbPrinter
-                                                          type(d.dgRcpPnt, 0, "piDevName", "PDF2")
+                                                          TypeCell(d.dgRcpPnt, 0, "piDevName", "PDF2")
                                                           d.TabMain.SelectedTab = d.tbDrawer
                                                           d.dgDrw.CurrentCell = d.dgDrw.Rows(0).Cells("piPCName")
                                                           d.btDrwDel.PerformClick()
@@ -650,6 +652,31 @@ Public Class BackOfficeMenuTests
                                                       End Sub)
         Assert.Equal("1/TILL1/PDF 2/TILL1/DRAWER", szAdded)
         Assert.Equal("1/TILL1/PDF2", pnt())
+    End Sub
+
+    ' Order List keeps the printer typed for a table group (a restaurant product): opened again, it
+    ' shows it for the group.
+    <Fact>
+    Public Sub AdvanceSettingKeepsTheOrderListPrinter()
+        Query("INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(71,0,1,N'Patio'); UPDATE TCommon SET comInt32=3 WHERE comid=43 AND bchid=0; SELECT 1")
+        Dim szShown As String = Nothing
+        Try
+            Dim f As frmMain = Login("8888")
+            For Each szPrinter As String In {"BAR-PDF", Nothing}
+                Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
+                                                                  Dim row = d.dgOdrPnt.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("tblgrpName").Value) = "Patio")
+                                                                  szShown = mdUtil.mdStr(row.Cells("tblgrpOdrListPrinter").Value)
+                                                                  If szPrinter Is Nothing Then Exit Sub
+                                                                  d.TabMain.SelectedTab = d.tpOrderList
+                                                                  d.ckPrintTableReceipt.Checked = True
+                                                                  TypeCell(d.dgOdrPnt, row.Index, "tblgrpOdrListPrinter", szPrinter)
+                                                                  d.OK_Button.PerformClick()
+                                                              End Sub)
+            Next
+        Finally
+            Query("DELETE FROM TTblGrp WHERE tblgrpid=71; UPDATE TCommon SET comInt32=5 WHERE comid=43 AND bchid=0; SELECT 1")
+        End Try
+        Assert.Equal("BAR-PDF", szShown)
     End Sub
 
     <Fact>
