@@ -627,6 +627,28 @@ Public Class BackOfficeStockTests
         Assert.True(CBool(dr(1)))
         Assert.Equal("Normal", dr(2))
         Assert.Equal(0.25D, CDec(V("SELECT mapMnItmStoItmQty FROM TMapMnItmStoItm WHERE mnitmid=" & nMn & " AND stoitmid=" & nSto)))
+
+        ' sold and voided (two movements of its chicken), then reopened: its stock items show the chicken
+        ' once with its category and unit, and OK keeps the one mapping
+        V("INSERT INTO TStoTrans(StoTransid,bchid,mnitmid,stoitmid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate,trnhdrid,trndtlid) SELECT MAX(StoTransid)+1,0," & nMn & "," & nSto & ",-0.25,6,9,GETDATE(),0,0 FROM TStoTrans " &
+          "INSERT INTO TStoTrans(StoTransid,bchid,mnitmid,stoitmid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate,trnhdrid,trndtlid) SELECT MAX(StoTransid)+1,0," & nMn & "," & nSto & ",0.25,6,10,GETDATE(),0,0 FROM TStoTrans SELECT 1")
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
+        Dim lstSeen As New List(Of String)
+        Using u As New User
+            u.On(Of dlgMapMnItmStoItm)(Function(d) Later(d, Sub()
+                                                                lstSeen.AddRange(d.dgLV.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("stoitmName").Value & " " & r.Cells("stoitmCatName").Value & " " & r.Cells("unitName").Value)))
+                                                                d.OK_Button.PerformClick()
+                                                            End Sub))
+            u.On(Of dlgMnItmInfo)(Function(d) Later(d, Sub()
+                                                           d.btStock.PerformClick()
+                                                           d.OK_Button.PerformClick()
+                                                       End Sub))
+            Pick(fList.dgLV, "mnitmid", nMn)
+            fList.btEdit.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal({"CHICKEN MEAT UNIT"}, lstSeen)
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TMapMnItmStoItm WHERE mnitmid=" & nMn)))
     End Sub
 
     ' A menu item keeps its classification code as given ("022" where the e-invoice codes are not used).
