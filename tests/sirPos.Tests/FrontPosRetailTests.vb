@@ -702,8 +702,8 @@ Public Class FrontPosRetailTests
         Dim drRfn As DataRow = Q("SELECT * FROM TTrnDtl WHERE stoitmid=1 AND trnhdrid=" & CInt(drNew("trnhdrid"))).Rows(0)
         Assert.Equal(-1.0, CDbl(drRfn("trndtlQty")))
         Assert.Equal(CInt(drSale("trnhdrid")), CInt(drRfn("trndtlRfnHdrId")))
-        ' The APPLE sold and returned leaves the stock as it was.
-        Assert.Equal(0.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE stoitmid=1")))
+        ' The APPLE sold and returned leaves the stock as it was: the return is a refund, the sale's quantity reversed.
+        Assert.Equal({"1 -1", "14 1"}, Q("SELECT StoTransType, StoTransQty FROM TStoTrans WHERE stoitmid=1 ORDER BY StoTransid").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1)))
     End Sub
 
     ' An invoice sold to JOHN, then paid off from the screen (touch: Knock Off; barcode: Other, Knock

@@ -32,8 +32,11 @@ Public Class FrontPosTableOrderTests
             Exec("INSERT INTO TMnProp(mnpropid,bchid,ktnid,mnpropName,mnpropPrice,mnpropIndex,mnpropType,mnpropBackColor,mnpropForeColor) VALUES(1,0,1,N'LESS SPICY',0.50,1,1,0,0)")
             Exec("INSERT INTO TMapItmProp(bchid,mnitmid,mnpropid) VALUES(0,1,1)")
             Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,stoitmActive,stoitmCanSell,stoitmCanPrint,stoitmHide,stoitmCode,stoitmBarCode,stoitmPLU,stoitmName,stoitmPrice,stoitmType,stoitmCatid,stoitmSvcChg,stoitmGovTax) VALUES" &
-                 "(1,0,1,1,1,1,0,N'W01',N'9555000000111',N'77',N'MINERAL WATER',2.00,1,0,0,0)," &
+                 "(1,0,1,1,1,1,0,N'W01',N'9555000000111',N'77',N'MINERAL WATER',2.00,1,1,0,0)," &
                  "(2,0,0,1,1,0,1,N'DISCOUNT',N'',N'',N'DISCOUNT',0,2,0,1,0)")
+            ' the water's receipt name, category DRINKS and moving-average cost, as the stock item dialog keeps them
+            Exec("UPDATE TStoItmAcc SET stoitmRcpName=stoitmName INSERT INTO TStoItmCat(stoitmCatid,bchid,ktnid,stoitmCatActive,stoitmCatIndex,stoitmCatName) VALUES(1,0,1,1,1,N'DRINKS') " &
+                 "INSERT INTO TStoItmMvg(bchid,stoitmid,stoitmCostPrice,stoitmMvAvg) VALUES(0,1,0.80,0.80)")
             Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstCardNum,cstTel) VALUES(2,0,1,N'ALI',N'ALI',0,N'M001',N'0123')")
             Exec("INSERT INTO TCstPym(cstpymid,bchid,cstid,cstpymDeposit,cstpymPay,cstpymDocStr,cstpymCreateDate) VALUES(1,0,2,100,0,N'TOPUP1',GETDATE())")
             ' a member with a debit card and a phone for SMS
@@ -334,6 +337,11 @@ Public Class FrontPosTableOrderTests
             Run(Sub() Descendants(f.CtlPadNum1).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick())
         Next
         Assert.Equal(2, f._dtOdrDtl.Rows.Count)
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btPax", OnWindow(Of dlgOrder_Number)(Sub(d)
+                                                         d.txtPrice.Text = "2"
+                                                         d.btOK.PerformClick()
+                                                     End Sub))
         ' 12.50 with 10 % service charge and 2.00 without: 15.75
         Assert.Equal(15.75D, f._decRoundAmount)
         Dim lstBefore = Printouts()
@@ -351,6 +359,19 @@ Public Class FrontPosTableOrderTests
         Dim szRcp As String = Printed(lstBefore, "MINERAL WATER")
         Assert.Matches("Service Charge +1\.25", szRcp)
         Assert.Matches("Change +4\.25", szRcp)
+
+        ' the back office's reports find the sale by its receipt date (today, their default): its lines
+        ' with their names and category, the receipt with its cost, pax and table
+        Dim szRcpStr As String = CStr(dtHdr.Rows(0)("trnhdrRcpStr"))
+        Dim fDtl As New cyraDex.frmSalesReport, fTrn As New cyraDex.frmSalesTransactionReport
+        s_lstAnswered.AddRange({fDtl, fTrn})
+        For Each fRpt As Form In {fDtl, fTrn}
+            fRpt.Show()
+            Run(Sub() Descendants(fRpt).OfType(Of Button).First(Function(b) b.Name = "btSch").PerformClick())
+        Next
+        Assert.Equal({"FRIED RICE ", "MINERAL WATER DRINKS"}, CType(fDtl.gcList.DataSource, DataTable).Select("trnhdrRcpStr='" & szRcpStr & "'").Select(Function(r) r("trndtlRcpName") & " " & r("CatName")))
+        Dim drTrn As DataRow = CType(fTrn.gcList.DataSource, DataTable).Select("trnhdrRcpStr='" & szRcpStr & "'").Single()
+        Assert.Equal("0.80 2 7", CDec(drTrn("trnhdrCost")).ToString("0.00") & " " & drTrn("trnhdrPax") & " " & drTrn("OrderNoDisp"))
     End Sub
 
     <Theory>
@@ -440,6 +461,40 @@ Public Class FrontPosTableOrderTests
         Assert.Equal(3D, CDec(dtHdr.Rows(0)("trnhdrRoundAmt")))
         ' nothing paid yet: the whole amount is outstanding for the knock-off
         Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TTrnPym WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
+    End Sub
+
+    <Fact>
+    Public Sub MenuItemMadeOfStockItemsTakesThemAtCostAndItsVoidBringsThemBack()
+        ' NASI LEMAK (6.00) is made of 0.25 of RICE (moving average 2.00) and an EGG (0.50)
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration) VALUES(4,0,1,1,N'NASI LEMAK',1,0,0,0,4,0)")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,4)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,4,1,1,6.00,0,0,0,1)")
+        Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,stoitmActive,stoitmName,stoitmType,stoitmCatid) VALUES(3,0,1,1,N'RICE',0,0),(4,0,1,1,N'EGG',0,0)")
+        Exec("INSERT INTO TStoItmMvg(bchid,stoitmid,stoitmMvAvg) VALUES(0,3,2.00),(0,4,0.50)")
+        Exec("INSERT INTO TMapMnItmStoItm(bchid,mnitmid,stoitmid,mapMnItmStoItmQty) VALUES(0,4,3,0.25),(0,4,4,1)")
+        Dim f = OpenScreen()
+        OpenTable(f, "27")
+        Tap(f, "FOOD")
+        Tap(f, "NASI LEMAK")
+        SelectLine(f, "NASI LEMAK")
+        Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
+                                                                      d.txtQty.Text = "2"
+                                                                      d.btOK.PerformClick()
+                                                                  End Sub))
+        Run(Sub() f.btCash.PerformClick(), Pay("12"))
+        Dim nTrn As Integer = CInt(Sales("27").Rows(0)("trnhdrid"))
+        ' voided from the day's transactions
+        Run(Sub() f.btRpt.PerformClick())
+        Popup("btRptTrans", OnWindow(Of dlgOrder_RptTransList)(Sub(l)
+                                                                    l.dgHdr.CurrentCell = l.dgHdr.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("trnhdrid").Value) = nTrn).Cells("trnhdrRcpStr")
+                                                                    Run(Sub() l.btVoid.PerformClick(), OnWindow(Of dlgVoidInfo)(Sub(d)
+                                                                                                                                    d.dgLV.Rows(1).Selected = True
+                                                                                                                                    d.btOK.PerformClick()
+                                                                                                                                End Sub))
+                                                                End Sub))
+        Assert.Equal({"9 RICE -0.5 2.00", "9 EGG -2 0.50", "10 RICE 0.5 2.00", "10 EGG 2 0.50"},
+                     Q("SELECT t.StoTransType, s.stoitmName, t.StoTransQty, t.StoTransCost FROM TStoTrans t JOIN TStoItmAcc s ON s.stoitmid=t.stoitmid WHERE t.trnhdrid=" & nTrn & " ORDER BY t.StoTransType, t.stoitmid").Rows.Cast(Of DataRow).
+                         Select(Function(r) r(0) & " " & r(1) & " " & r(2) & " " & CDec(r(3)).ToString("0.00")))
     End Sub
 
     <Fact>
