@@ -662,6 +662,8 @@ Partial Public Class frmOrder_Main_1
         dtTrnHdr.Rows(0)("trnhdrTaxPercent") = gdecTaxFee
         dtTrnHdr.Rows(0)("trnhdrTaxFee") = _decGovTaxAmt / 100 * gdecTaxFee
         dtTrnHdr.Rows(0)("trnhdrRefNo") = CStr(dtOdrHdr.Rows(0)("odrhdrTblRefNo") & "")
+        ' paid later: no payment type yet (not the one the screen's last sale left on the row)
+        dtTrnHdr.Rows(0)("trnhdrPymType") = 0
         dtTrnHdr.Rows(0)("trnhdrPymRecvAmt") = 0
         dtTrnHdr.Rows(0)("trnhdrPymChgAmt") = 0
         dtTrnHdr.Rows(0)("trnhdrTotalAmt") = _decGrossAfterTaxAmount

@@ -440,6 +440,11 @@ Public Class FrontPosTableOrderTests
     <Fact>
     Public Sub InvoiceForTheMemberIsLeftToPayLater()
         Dim f = OpenScreen()
+        ' a card sale before it on the screen
+        OpenTable(f, "19")
+        Tap(f, "FOOD")
+        Tap(f, "ICED TEA")
+        Run(Sub() f.btCash.PerformClick(), Pay("3.00", "VISA"))
         OpenTable(f, "20")
         Tap(f, "FOOD")
         Tap(f, "ICED TEA")
@@ -459,8 +464,9 @@ Public Class FrontPosTableOrderTests
         Assert.Equal(2, CInt(dtHdr.Rows(0)("cstid")))
         Assert.Equal("PO 7", CStr(dtHdr.Rows(0)("trnhdrRemarks")))
         Assert.Equal(3D, CDec(dtHdr.Rows(0)("trnhdrRoundAmt")))
-        ' nothing paid yet: the whole amount is outstanding for the knock-off
+        ' nothing paid yet: the whole amount is outstanding for the knock-off, and no payment type (not the VISA of the sale before)
         Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TTrnPym WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
+        Assert.Equal(0, CInt(dtHdr.Rows(0)("trnhdrPymType")))
     End Sub
 
     <Fact>
