@@ -617,15 +617,6 @@ Public Class BackOfficeMenuTests
         Assert.Equal("S$", CStr(Scalar("SELECT comString FROM TCommon WHERE comid=118 AND bchid=0")))
     End Sub
 
-    ''' <summary>Types the value into the grid's cell as the user would, and lets the grid paint.</summary>
-    Private Shared Sub TypeCell(ByVal dg As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
-        dg.CurrentCell = dg.Rows(nRow).Cells(szCol)
-        dg.BeginEdit(True)
-        dg.EditingControl.Text = szValue
-        dg.EndEdit()
-        Application.DoEvents()
-    End Sub
-
     ' Printer and Drawer take a receipt printer and a drawer typed into their grids' new rows; opened
     ' again, the grids show them for an edit and a Delete; TPntInfo keeps what is left.
     <Fact>
@@ -634,17 +625,17 @@ Public Class BackOfficeMenuTests
         Dim pnt = Function() String.Join(" ", Query("SELECT piType, piPCName, piDevName FROM TPntInfo WHERE bchid=0 ORDER BY piType").AsEnumerable().Select(Function(r) String.Join("/", r.ItemArray)))
         Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
                                                           d.TabMain.SelectedTab = d.tbPrinter
-                                                          TypeCell(d.dgRcpPnt, d.dgRcpPnt.NewRowIndex, "piPCName", "TILL1")
-                                                          TypeCell(d.dgRcpPnt, d.dgRcpPnt.CurrentRow.Index, "piDevName", "PDF")
+                                                          BackOfficeJobTests.TypeCell(d.dgRcpPnt, d.dgRcpPnt.NewRowIndex, "piPCName", "TILL1")
+                                                          BackOfficeJobTests.TypeCell(d.dgRcpPnt, d.dgRcpPnt.CurrentRow.Index, "piDevName", "PDF")
                                                           d.TabMain.SelectedTab = d.tbDrawer
-                                                          TypeCell(d.dgDrw, d.dgDrw.NewRowIndex, "piPCName", "TILL1")
-                                                          TypeCell(d.dgDrw, d.dgDrw.CurrentRow.Index, "piDevName", "DRAWER")
+                                                          BackOfficeJobTests.TypeCell(d.dgDrw, d.dgDrw.NewRowIndex, "piPCName", "TILL1")
+                                                          BackOfficeJobTests.TypeCell(d.dgDrw, d.dgDrw.CurrentRow.Index, "piDevName", "DRAWER")
                                                           d.OK_Button.PerformClick()
                                                       End Sub)
         Dim szAdded As String = pnt()
         Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
                                                           d.TabMain.SelectedTab = d.tbPrinter
-                                                          TypeCell(d.dgRcpPnt, 0, "piDevName", "PDF2")
+                                                          BackOfficeJobTests.TypeCell(d.dgRcpPnt, 0, "piDevName", "PDF2")
                                                           d.TabMain.SelectedTab = d.tbDrawer
                                                           d.dgDrw.CurrentCell = d.dgDrw.Rows(0).Cells("piPCName")
                                                           d.btDrwDel.PerformClick()
@@ -669,7 +660,7 @@ Public Class BackOfficeMenuTests
                                                                   If szPrinter Is Nothing Then Exit Sub
                                                                   d.TabMain.SelectedTab = d.tpOrderList
                                                                   d.ckPrintTableReceipt.Checked = True
-                                                                  TypeCell(d.dgOdrPnt, row.Index, "tblgrpOdrListPrinter", szPrinter)
+                                                                  BackOfficeJobTests.TypeCell(d.dgOdrPnt, row.Index, "tblgrpOdrListPrinter", szPrinter)
                                                                   d.OK_Button.PerformClick()
                                                               End Sub)
             Next

@@ -219,7 +219,7 @@ Public MustInherit Class BackOfficeJobTests
     ''' Types a value into a grid cell as a user would (edit, type, leave the cell); the row stays in
     ''' edit, as Mono's grid keeps it, until the program ends it.
     ''' </summary>
-    Protected Shared Sub TypeCell(ByVal dg As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
+    Friend Shared Sub TypeCell(ByVal dg As DataGridView, ByVal nRow As Integer, ByVal szCol As String, ByVal szValue As String)
         dg.CurrentCell = dg.Rows(nRow).Cells(szCol)
         dg.BeginEdit(True)
         dg.EditingControl.Text = szValue
