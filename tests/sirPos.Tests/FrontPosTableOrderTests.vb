@@ -209,6 +209,14 @@ Public Class FrontPosTableOrderTests
         Assert.Fail("no line " & szItem)
     End Sub
 
+    ''' <summary>Sets the selected line's quantity to szQty through the Qty button's number pad.</summary>
+    Private Shared Sub SetQty(ByVal f As frmOrder_Main_1, ByVal szQty As String)
+        Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
+                                                                      d.txtQty.Text = szQty
+                                                                      d.btOK.PerformClick()
+                                                                  End Sub))
+    End Sub
+
     ''' <summary>Presses the button szButton of the popup that the screen shows.</summary>
     Private Shared Sub Popup(ByVal szButton As String, ByVal ParamArray aAnswer() As Func(Of Form, DialogResult?))
         Dim p As dlgPopupMain = Application.OpenForms.OfType(Of dlgPopupMain).First(Function(x) x.Visible)
@@ -273,10 +281,7 @@ Public Class FrontPosTableOrderTests
                                                             End Sub))
             Tap(f, "ICED TEA")
             SelectLine(f, "ICED TEA")
-            Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
-                                                                          d.txtQty.Text = "2"
-                                                                          d.btOK.PerformClick()
-                                                                      End Sub))
+            SetQty(f, "2")
             ' 12.50 + 0.50 with 10 % service charge, 2 x 3.00: 20.30
             Assert.Equal(20.3D, f._decRoundAmount)
             Dim lstBefore = Printouts()
@@ -483,10 +488,7 @@ Public Class FrontPosTableOrderTests
         Tap(f, "FOOD")
         Tap(f, "NASI LEMAK")
         SelectLine(f, "NASI LEMAK")
-        Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
-                                                                      d.txtQty.Text = "2"
-                                                                      d.btOK.PerformClick()
-                                                                  End Sub))
+        SetQty(f, "2")
         Run(Sub() f.btCash.PerformClick(), Pay("12"))
         Dim nTrn As Integer = CInt(Sales("27").Rows(0)("trnhdrid"))
         ' voided from the day's transactions
@@ -747,10 +749,7 @@ Public Class FrontPosTableOrderTests
         Tap(f, "FOOD")
         Tap(f, "ICED TEA")
         SelectLine(f, "ICED TEA")
-        Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
-                                                                      d.txtQty.Text = "4"
-                                                                      d.btOK.PerformClick()
-                                                                  End Sub))
+        SetQty(f, "4")
         Run(Sub() f.btHoldBill.PerformClick())
         OpenTable(f, "22")
         Run(Sub() f.btMore.PerformClick())
@@ -838,10 +837,7 @@ Public Class FrontPosTableOrderTests
         Run(Sub() f.btSendToKtn.PerformClick())
         OpenTable(f, "47")
         SelectLine(f, "ICED TEA")
-        Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
-                                                                      d.txtQty.Text = "2"
-                                                                      d.btOK.PerformClick()
-                                                                  End Sub))
+        SetQty(f, "2")
         Assert.Equal(6D, f._decRoundAmount)
         Assert.Equal(6D, CDec(Lines("47").Rows(0)("odrdtlLineAmt")))
     End Sub
