@@ -1017,6 +1017,10 @@ Partial Public Class dlgAdvSetting
         dgDrw.DataSource = _dtDrw
         dgPCKtnPnt.DataSource = _dtPCKtn
         dgOdrPnt.DataSource = _dtOdrPnt
+        ' The order list grid holds one row per table group, each written back by Save with its printer:
+        ' it takes no new row (a row without a group) and deletes none (Save reads every row).
+        dgOdrPnt.AllowUserToAddRows = False
+        dgOdrPnt.AllowUserToDeleteRows = False
         ' Columns are sized after the grid tables are filled, so the widths fit the loaded rows.
         clsLV.LVAutoColumn(dgRcpPnt)
         clsLV.LVAutoColumn(dgDrw)

@@ -646,7 +646,8 @@ Public Class BackOfficeMenuTests
     End Sub
 
     ' Order List keeps the printer typed for a table group (a restaurant product): opened again, it
-    ' shows it for the group.
+    ' shows it for the group. A Delete pressed on the group's row takes no group out of the list, nor
+    ' stops the save of the other tabs (the General tab's currency symbol).
     <Fact>
     Public Sub AdvanceSettingKeepsTheOrderListPrinter()
         Query("INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(71,0,1,N'Patio'); UPDATE TCommon SET comInt32=3 WHERE comid=43 AND bchid=0; SELECT 1")
@@ -656,18 +657,21 @@ Public Class BackOfficeMenuTests
             For Each szPrinter As String In {"BAR-PDF", Nothing}
                 Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
                                                                   Dim row = d.dgOdrPnt.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("tblgrpName").Value) = "Patio")
-                                                                  szShown = mdUtil.mdStr(row.Cells("tblgrpOdrListPrinter").Value)
+                                                                  szShown = mdUtil.mdStr(row.Cells("tblgrpOdrListPrinter").Value) & " " & d.txtCurrencySymbol.Text
                                                                   If szPrinter Is Nothing Then Exit Sub
+                                                                  d.txtCurrencySymbol.Text = "RM"
                                                                   d.TabMain.SelectedTab = d.tpOrderList
                                                                   d.ckPrintTableReceipt.Checked = True
                                                                   BackOfficeJobTests.TypeCell(d.dgOdrPnt, row.Index, "tblgrpOdrListPrinter", szPrinter)
+                                                                  row.Selected = True
+                                                                  GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.dgOdrPnt, {New KeyEventArgs(Keys.Delete)})
                                                                   d.OK_Button.PerformClick()
                                                               End Sub)
             Next
         Finally
             Query("DELETE FROM TTblGrp WHERE tblgrpid=71; UPDATE TCommon SET comInt32=5 WHERE comid=43 AND bchid=0; SELECT 1")
         End Try
-        Assert.Equal("BAR-PDF", szShown)
+        Assert.Equal("BAR-PDF RM", szShown)
     End Sub
 
     <Fact>
