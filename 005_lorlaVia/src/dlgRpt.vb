@@ -72,7 +72,7 @@ Public Class dlgRpt
     Private Sub LoadReport()
         Dim szPeriod As String = If(_nType = dlgRptChoose.enumReportChoese.TypeDate, " AND trnhdrCreateDate>=@from AND trnhdrCreateDate<@to", " AND trnhdrid>@idfrom AND trnhdrid<=@idto")
         Dim szSQL As String = "SELECT pymtypeName AS Payment, COUNT(DISTINCT trnhdrid) AS Bills, SUM(trnpymAmt) AS Amount FROM VTrnPym " &
-                              "WHERE bchid=@bchid" & szPeriod & " AND trnhdrVoidDate IS NULL" &
+                              "WHERE bchid=@bchid" & szPeriod & " AND trnhdrVoidDate IS NULL AND trnknkoffid IS NULL" &
                               If(_szMachineName <> "", " AND MachineName=@machine", "") & " GROUP BY pymtypeName ORDER BY pymtypeName;" & vbCrLf &
                               "SELECT COUNT(*), ISNULL(SUM(trnhdrRoundAmt),0) FROM VTrnHdr WHERE bchid=@bchid" & szPeriod & " AND trnhdrVoidDate IS NOT NULL" &
                               If(_szMachineName <> "", " AND MachineName=@machine", "")

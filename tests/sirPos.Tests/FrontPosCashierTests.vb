@@ -182,6 +182,33 @@ Public Class FrontPosCashierTests
         Return ""
     End Function
 
+    ''' <summary>Report > Report > Cashier, the last shift: read is given the report once it shows (in the windows it opens), then it is closed.</summary>
+    Private Shared Sub CashierReport(ByVal f As frmOrder_Main_1, ByVal read As Action(Of dlgRpt))
+        Popup(f.btRpt, "btRptReport", Function(d)
+                                           If TypeOf d Is dlgRptChoose Then
+                                               CType(d, dlgRptChoose).btRptCashier.PerformClick()
+                                               Return DialogResult.OK
+                                           End If
+                                           If TypeOf d Is dlgRptChrSel Then
+                                               CType(d, dlgRptChrSel).btOK.PerformClick()
+                                               Return DialogResult.OK
+                                           End If
+                                           If TypeOf d Is dlgRpt Then
+                                               Dim fRpt As dlgRpt = CType(d, dlgRpt)
+                                               Dim tm As New Timer With {.Interval = 100}
+                                               AddHandler tm.Tick, Sub()
+                                                                       If fRpt.lbTitle.Text = "" Then Exit Sub
+                                                                       tm.Stop()
+                                                                       read(fRpt)
+                                                                       fRpt.Close()
+                                                                   End Sub
+                                               tm.Start()
+                                               Return DialogResult.None
+                                           End If
+                                           Return Nothing
+                                       End Function)
+    End Sub
+
     <Fact>
     Public Sub ShiftOpenedMovedAndClosedPrintsItsClosingReportWithTheSale()
         Dim f = OpenScreen()
@@ -332,30 +359,7 @@ Public Class FrontPosCashierTests
 
         ' The sales report of the cashier's shift.
         Dim szTotal As String = ""
-        Popup(f.btRpt, "btRptReport", Function(d)
-                                           If TypeOf d Is dlgRptChoose Then
-                                               CType(d, dlgRptChoose).btRptCashier.PerformClick()
-                                               Return DialogResult.OK
-                                           End If
-                                           If TypeOf d Is dlgRptChrSel Then
-                                               CType(d, dlgRptChrSel).btOK.PerformClick()
-                                               Return DialogResult.OK
-                                           End If
-                                           If TypeOf d Is dlgRpt Then
-                                               ' The report shows once its kind and shift are chosen (in the windows it opens): read, then closed.
-                                               Dim fRpt As dlgRpt = CType(d, dlgRpt)
-                                               Dim tm As New Timer With {.Interval = 100}
-                                               AddHandler tm.Tick, Sub()
-                                                                       If fRpt.lbTitle.Text = "" Then Exit Sub
-                                                                       tm.Stop()
-                                                                       szTotal = fRpt.lbTotal.Text
-                                                                       fRpt.Close()
-                                                                   End Sub
-                                               tm.Start()
-                                               Return DialogResult.None
-                                           End If
-                                           Return Nothing
-                                       End Function)
+        CashierReport(f, Sub(r) szTotal = r.lbTotal.Text)
         Assert.Equal("12.30", szTotal)
 
         ' The day's transactions, the receipt printed again.
@@ -369,6 +373,27 @@ Public Class FrontPosCashierTests
                                       End Function)
         Dim szRcp As String = Printed(dtFrom, "Receipt\s*:[\s\S]*SOUP")
         Assert.Matches("TOTAL\s+12\.30", szRcp)
+    End Sub
+
+    ' A knock-off taken in the shift (its payment on a sale of the shift) is left out of the shift's
+    ' closing report; the report's screen shows the payments as its Print prints them.
+    <Fact>
+    Public Sub CashierReportScreenShowsWhatItPrintsWithAKnockOffInTheShift()
+        Dim f = OpenScreen()
+        Popup(f.btFinance, "btCashOpen", Amount("100"))
+        SellSoup(f)
+        ' 5.00 in cash of knock-off 1
+        Exec("INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymCreateDate,trnpymType,trnknkoffid) SELECT 0,1,MAX(trnhdrid),5,GETDATE(),1,1 FROM TTrnHdr")
+        Popup(f.btFinance, "btCashClose", Amount("117.30"))
+        Dim dtFrom As Date = Now.AddSeconds(-1)
+        Dim lstScreen As New List(Of String)
+        CashierReport(f, Sub(r)
+                             lstScreen.AddRange(r.dgRpt.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("Payment").Value & " (" & x.Cells("Bills").Value & ") ") & CDec(x.Cells("Amount").Value).ToString("#,##0.00")))
+                             r.btPrint.PerformClick()
+                         End Sub)
+        Dim szRpt As String = Printed(dtFrom, "CLOSING REPORT[\s\S]*Close\s+117\.30[\s\S]*SOUP x1")
+        Dim szPaid As String = Text.RegularExpressions.Regex.Match(szRpt, "SALES BY PAYMENT\s*\n([\s\S]*?)\n\s*Cash Total").Groups(1).Value
+        Assert.Equal(szPaid.Split(ChrW(10)).Select(Function(x) Text.RegularExpressions.Regex.Replace(x.Trim(), "\s+", " ")).Where(Function(x) x <> ""), lstScreen)
     End Sub
 
     <Fact>
