@@ -284,10 +284,12 @@ Public Class dlgSalesCreditNote
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlIndex", mdSQLAddParam(aParam, nIndex), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlLineType", mdSQLAddParam(aParam, CInt(enumTrnDtlLineType.LineItemRefund)), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCNRefid", mdSQLAddParam(aParam, CInt(dr("trndtlid"))), szSet, True)
-            ' The names are those of the invoice line.
+            ' The names and the category are those of the invoice line.
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlDesp1id", "(SELECT trndtlDesp1id FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpNameid", "(SELECT trndtlRcpNameid FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMDocid", "(SELECT trndtlUOMDocid FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "catitmid", "(SELECT catitmid FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCatNameid", "(SELECT trndtlCatNameid FROM TTrnDtl WHERE trndtlid=" & mdSQLAddParam(aParam, CInt(dr("trndtlid"))) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMRate", mdSQLAddParam(aParam, 1), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlQty", mdSQLAddParam(aParam, -decRet), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlPrice", mdSQLAddParam(aParam, decPrice), szSet, True)
@@ -300,7 +302,7 @@ Public Class dlgSalesCreditNote
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCost", mdSQLAddParam(aParam, -decRet * decUnitCost), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderTime", "GETDATE()", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderByUserDocid", "@docUserNameid", szSet, True)
-            For Each szZero As String In New String() {"mnitmid", "catitmid", "odrdtlid", "odrhdrid", "trndtlSvcAmt", "trndtlSvcPercent", "trndtlPropAddAmt", "trndtlPropMinusAmt", "trndtlPropMinusPercent",
+            For Each szZero As String In New String() {"mnitmid", "odrdtlid", "odrhdrid", "trndtlSvcAmt", "trndtlSvcPercent", "trndtlPropAddAmt", "trndtlPropMinusAmt", "trndtlPropMinusPercent",
                                                        "trndtlCommission", "trndtlPointPrice", "trndtlIsGovTax", "trndtlIsSvcChg", "trndtlTakeAway"}
                 mdDBUtil.mdDBInstString(szFields, szValues, szZero, mdSQLAddParam(aParam, 0), szSet, True)
             Next

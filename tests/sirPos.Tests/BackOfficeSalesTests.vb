@@ -509,6 +509,29 @@ Public Class BackOfficeSalesTests
         Assert.Equal(1.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE trnhdrid=" & CInt(cn("trnhdrid")))))
     End Sub
 
+    ' A credit note (Credit Note List > New Credit Note, the invoice found by its number) gives its
+    ' line the category of the invoice line it takes back; Sales Analysis shows it.
+    <Fact>
+    Public Sub NewCreditNoteLineHasTheInvoiceLinesCategory()
+        Dim nInv = PosInvoice("CAT-INV", 2, 2)
+        Dim s As String = " declare @c int " & vbCrLf
+        clsDBExec.SQLGetDocName(s, "@c", "STATIONERY", False)
+        Exec(s & " UPDATE TTrnDtl SET catitmid=5, trndtlCatNameid=@c WHERE trnhdrid=" & nInv)
+        Dim f = Mdi(Of frmSalesTransactionReport)(Sub(x) x._nViewType = frmSalesTransactionReport.enumViewType.CN)
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of TextBox)(w, "txtInvNo").Text = "CAT-INV"
+                           Click(w, "btFind")
+                           TypeCell(Ctl(Of DataGridView)(w, "dgLV"), 0, "ReturnQty", "1")
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btNewCn")
+        End Using
+        Dim row = SearchList("frmSalesItemReport", "").Rows.Cast(Of DataRow).Single(Function(r) mdUtil.mdStr(r("trnhdrRefNo")) = "CAT-INV")
+        Assert.Equal("5 STATIONERY", row("catitmid") & " " & row("CatName"))
+    End Sub
+
     ''' <summary>
     ''' Invoice > Knock Off List > Add: the customer picked, the payment filled in by fill, Save and
     ''' Print pressed (print the payment? No); gives the list.
