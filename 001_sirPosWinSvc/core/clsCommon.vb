@@ -571,7 +571,8 @@ Public Class clsCommon
     ''' <summary>
     ''' SQL of the stock of each item over a period (the Stock Transaction Enquiry): the quantity
     ''' and cost carried forward (CF, with a new item's opening quantity), the period's sales (with
-    ''' the selling amount of the receipts not voided), receipts and returns, adjustments, transfers,
+    ''' the quantity of the receipts not voided and the selling amount of their stock item lines, a
+    ''' menu line's price being the menu item's), receipts and returns, adjustments, transfers,
     ''' voided sales and refunds, and the balance at its end (BL).
     ''' nView 0 leaves out items with no movement in the period, 1 items with no balance, 2 none;
     ''' nKtnid (above 0) keeps one department, szCond adds a condition on the items.
@@ -591,7 +592,8 @@ Public Class clsCommon
         sb.Append(Sum("t.StoTransQty*t.StoTransCost", szCF)).Append(" AS CFCost, ")
         Dim aSales() As enumStoTransType = {enumStoTransType.TransInvMn, enumStoTransType.TransInvSto}
         sb.Append(Sum("t.StoTransQty", Types(aSales))).Append(" AS TransInvQty, ")
-        sb.Append("ISNULL((SELECT SUM(d.trndtlPrice*-t.StoTransQty) FROM TStoTrans t JOIN TTrnDtl d ON d.trndtlid=t.trndtlid AND d.bchid=t.bchid JOIN TTrnHdr h ON h.trnhdrid=t.trnhdrid AND h.bchid=t.bchid WHERE h.trnhdrVoidDate IS NULL AND t.stoitmid=s.stoitmid AND t.bchid=s.bchid AND ").Append(Types(aSales)).Append("),0) AS TransInvSumPrice, ")
+        sb.Append("ISNULL((SELECT SUM(d.trndtlPrice*-t.StoTransQty) FROM TStoTrans t JOIN TTrnDtl d ON d.trndtlid=t.trndtlid AND d.bchid=t.bchid JOIN TTrnHdr h ON h.trnhdrid=t.trnhdrid AND h.bchid=t.bchid WHERE h.trnhdrVoidDate IS NULL AND t.stoitmid=s.stoitmid AND t.bchid=s.bchid AND ").Append(Types({enumStoTransType.TransInvSto})).Append("),0) AS TransInvSumPrice, ")
+        sb.Append("ISNULL((SELECT SUM(t.StoTransQty) FROM TStoTrans t JOIN TTrnHdr h ON h.trnhdrid=t.trnhdrid AND h.bchid=t.bchid WHERE h.trnhdrVoidDate IS NULL AND t.stoitmid=s.stoitmid AND t.bchid=s.bchid AND ").Append(Types(aSales)).Append("),0) AS TransInvKeptQty, ")
         sb.Append(Sum("t.StoTransQty*t.StoTransCost", Types(aSales))).Append(" AS TransInvCost, ")
         Dim aRecv() As enumStoTransType = {enumStoTransType.RecvItem, enumStoTransType.ReturnItem}
         sb.Append(Sum("t.StoTransQty", Types(aRecv))).Append(" AS TransRecvQty, ")

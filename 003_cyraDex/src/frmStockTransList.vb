@@ -444,7 +444,8 @@ Public Class frmStockTransList
     ''' <summary>
     ''' Prints the listed items on this computer's printer for the list (TPntInfo piType PntDrw),
     ''' else its receipt printer: the item list shows each item's stock brought forward, in, out
-    ''' and balance; the selling-price list each item's sales quantity and amount, with the total.
+    ''' and balance; the selling-price list each item's sales quantity and amount on the receipts not
+    ''' voided, with the total.
     ''' </summary>
     Private Function PrintData(ByVal PntDrw As mdConst.enumPntDrw) As Boolean
         Dim lstLine As New List(Of String)
@@ -458,7 +459,7 @@ Public Class frmStockTransList
         For Each dr As DataRow In lcdtList.Rows
             Dim szName As String = mdUtil.mdStr(dr("stoitmName"))
             If bSales Then
-                Dim decQty As Decimal = -CDec(mdUtil.mdVal(dr("TransInvQty")))
+                Dim decQty As Decimal = -CDec(mdUtil.mdVal(dr("TransInvKeptQty")))
                 If decQty = 0 Then Continue For
                 Dim decAmt As Decimal = CDec(mdUtil.mdVal(dr("TransInvSumPrice")))
                 decTotal += decAmt

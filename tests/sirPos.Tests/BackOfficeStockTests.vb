@@ -1130,20 +1130,28 @@ Public Class BackOfficeStockTests
         Assert.Matches("COUNTED JAR\s+UNIT\s+6\s+_+", szSheet)
     End Sub
 
-    ' The enquiry's total selling price is that of the receipts kept: a voided receipt's sale is left out.
+    ' The enquiry's total selling price is that of the receipts kept: a voided receipt's sale is left out,
+    ' and a menu item's line adds its mapped stock item's quantity, not its price. The selling-price
+    ' printout gives the quantity and amount of the same kept receipts.
     <Fact>
     Public Sub StockTransactionSellingPriceLeavesOutAVoidedReceipt()
         Dim id = NewStockItem("SOLD CUP", "GLASS", 10, 1D)
-        ' Two counter receipts of the cup at 7.50, 2 kept and 1 voided (its void movement puts it back).
+        ' Two counter receipts of the cup at 7.50, 2 kept and 1 voided (its void movement puts it back);
+        ' the kept one also sells a 9.00 menu item mapped to half a cup.
         V("DECLARE @h int = (SELECT ISNULL(MAX(trnhdrid),0)+1 FROM TTrnHdr), @d int = (SELECT ISNULL(MAX(trndtlid),0)+1 FROM TTrnDtl), @t int = (SELECT MAX(StoTransid) FROM TStoTrans) " &
           "INSERT INTO TTrnHdr(trnhdrid,bchid,trnhdrType,trnhdrRcpStr,trnhdrVoidDate) VALUES(@h,0,1,N'R-CUP1',NULL),(@h+1,0,1,N'R-CUP2',GETDATE()) " &
-          $"INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,stoitmid,trndtlQty,trndtlPrice) VALUES(@d,@h,0,{id},2,7.5),(@d+1,@h+1,0,{id},1,7.5) " &
+          $"INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,stoitmid,trndtlQty,trndtlPrice) VALUES(@d,@h,0,{id},2,7.5),(@d+1,@h+1,0,{id},1,7.5),(@d+2,@h,0,0,1,9) " &
           "INSERT INTO TStoTrans(StoTransid,bchid,stoitmid,trndtlid,trnhdrid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate) " &
-          $"VALUES(@t+1,0,{id},@d,@h,-2,1,{CInt(enumStoTransType.TransInvSto)},GETDATE()),(@t+2,0,{id},@d+1,@h+1,-1,1,{CInt(enumStoTransType.TransInvSto)},GETDATE()),(@t+3,0,{id},@d+1,@h+1,1,1,{CInt(enumStoTransType.TransVoidInvSto)},GETDATE()) SELECT 1")
+          $"VALUES(@t+1,0,{id},@d,@h,-2,1,{CInt(enumStoTransType.TransInvSto)},GETDATE()),(@t+2,0,{id},@d+1,@h+1,-1,1,{CInt(enumStoTransType.TransInvSto)},GETDATE()),(@t+3,0,{id},@d+1,@h+1,1,1,{CInt(enumStoTransType.TransVoidInvSto)},GETDATE()),(@t+4,0,{id},@d+2,@h,-0.5,1,{CInt(enumStoTransType.TransInvMn)},GETDATE()) SELECT 1")
         Dim f = Menu(Of frmStockTransList)(Main.MnMainStockControlStockTransactionList)
         f.btSch.PerformClick()
         Dim dr = f.lcdtList.Select("stoitmid=" & id).Single()
-        Assert.Equal({-3D, 1D, 15D}, {CDec(dr("TransInvQty")), CDec(dr("TransVoidQty")), CDec(dr("TransInvSumPrice"))})
+        Assert.Equal({-3.5D, 1D, 15D}, {CDec(dr("TransInvQty")), CDec(dr("TransVoidQty")), CDec(dr("TransInvSumPrice"))})
+        Dim dtFrom As Date = Now
+        f.cmLVPrintSales.PerformClick()
+        Dim szPrint As String = Printout(dtFrom, "SOLD CUP")
+        Assert.Matches("SOLD CUP\s+2\.5\s+15\.00\s", szPrint)
+        Assert.Matches("TOTAL\s+15\.00\s", szPrint)
     End Sub
 
     ' Stock Cards names a new item's opening quantity and, in its summary, counts it in the opening balance.
