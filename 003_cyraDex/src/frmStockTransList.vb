@@ -424,6 +424,11 @@ Public Class frmStockTransList
         cmLV.Tag = e.RowIndex
     End Sub
 
+    Private Sub dgLV_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgLV.CellMouseDown
+        ' Mono's DataGridView raises no RowContextMenuStripNeeded: a right-click on a row tells the menu its row.
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 Then cmLV.Tag = e.RowIndex
+    End Sub
+
     Private Sub cmLVHdr_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cmLV.Opening
         If cmLV.Tag Is Nothing Then
             e.Cancel = True

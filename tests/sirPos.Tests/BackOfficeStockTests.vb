@@ -1148,7 +1148,12 @@ Public Class BackOfficeStockTests
         Dim dr = f.lcdtList.Select("stoitmid=" & id).Single()
         Assert.Equal({-3.5D, 1D, 15D}, {CDec(dr("TransInvQty")), CDec(dr("TransVoidQty")), CDec(dr("TransInvSumPrice"))})
         Dim dtFrom As Date = Now
+        ' Right-click on the item's row, then Print selling price.
+        GetType(DataGridView).GetMethod("OnCellMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.dgLV, {New DataGridViewCellMouseEventArgs(1, 0, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))})
+        f.cmLV.Show(f.dgLV, New Point(5, 5))
+        Assert.True(f.cmLV.Visible)
         f.cmLVPrintSales.PerformClick()
+        f.cmLV.Close()
         Dim szPrint As String = Printout(dtFrom, "SOLD CUP")
         Assert.Matches("SOLD CUP\s+2\.5\s+15\.00\s", szPrint)
         Assert.Matches("TOTAL\s+15\.00\s", szPrint)
