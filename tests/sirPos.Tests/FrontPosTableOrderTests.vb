@@ -379,6 +379,34 @@ Public Class FrontPosTableOrderTests
         Assert.Equal("0.80 2 7", CDec(drTrn("trnhdrCost")).ToString("0.00") & " " & drTrn("trnhdrPax") & " " & drTrn("OrderNoDisp"))
     End Sub
 
+    <Fact>
+    Public Sub CaptainNamedByPasswordAtPaymentIsTheSaleBillUser()
+        ' captain by password (TCommon comid 69), which the waiter commission package of the tier lets in
+        Exec("DELETE FROM TUser WHERE usrid=36; INSERT INTO TUser(usrid,bchid,usrName,usrPassword,usrActive,usrLevel,usrLevel2,usrRptLevel,usrRptLevel2) VALUES(36,0,N'CAPTAIN',N'" &
+             cyraDex.clsKeyCode.GetPasswordEncrypt("3636").Replace("'", "''") & "',1,0,0,0,0); UPDATE TCommon SET comInt32=1 WHERE comid=69")
+        Try
+            WithModule(enumModuleType.PkgOfflinePro, Sub()
+                                                         Dim f = OpenScreen()
+                                                         OpenTable(f, "36")
+                                                         Tap(f, "FOOD")
+                                                         Tap(f, "FRIED RICE")
+                                                         Run(Sub() f.btCash.PerformClick(), OnWindow(Of cyraDex.dlgCaptainPw)(Sub(d)
+                                                                                                                                  d.txtPw.Text = "3636"
+                                                                                                                                  d.CtlPadNum1.btDot.PerformClick() ' its enter key
+                                                                                                                              End Sub), Pay("20"))
+                                                     End Sub)
+        Finally
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=69")
+        End Try
+        ' the back office's Sales Transaction Report names the captain as the receipt's bill user
+        Dim fTrn As New cyraDex.frmSalesTransactionReport
+        s_lstAnswered.Add(fTrn)
+        fTrn.Show()
+        Run(Sub() Descendants(fTrn).OfType(Of Button).First(Function(b) b.Name = "btSch").PerformClick())
+        Dim drTrn As DataRow = CType(fTrn.gcList.DataSource, DataTable).Select("trnhdrRcpStr='" & CStr(Sales("36").Rows.Cast(Of DataRow).Single()("trnhdrRcpStr")) & "'").Single()
+        Assert.Equal("CAPTAIN", drTrn("BillUserName"))
+    End Sub
+
     <Theory>
     <InlineData(1, "txtPLU")>
     <InlineData(2, "txtBarcode")>
