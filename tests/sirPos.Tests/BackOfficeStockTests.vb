@@ -1083,6 +1083,22 @@ Public Class BackOfficeStockTests
         Next
     End Sub
 
+    ' Stock Balance costs an item made at 2 and received again at 4 at its moving average, not at the
+    ' cost it was made with.
+    <Fact>
+    Public Sub StockBalanceValuesAnItemAtItsMovingAverage()
+        Dim nSpr = NewSupplier("BALANCE SUPPLIER")
+        NewStockItem("BALANCED", "DRY", 10, 2D)
+        Dim fPur = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Receive(fPur, fPur.btAddRecv, nSpr, "BALANCED", "10", "4")
+        Dim f = Menu(Of frmStockItemsStoBalance)(Main.StockBalanceReportToolStripMenuItem)
+        f.txtSch.Text = "BALANCED"
+        f.btSch.PerformClick()
+        Dim dr = f.gvList.GetDataRow(0)
+        Assert.Equal({20D, 3D, 60D}, {CDec(dr("QtyStock")), CDec(dr("stoitmMvAvg")), CDec(dr("StockValue"))})
+        f.Close()
+    End Sub
+
     ' The text of the first PDF printout (CUPS' PDF printer, as .ci/run sets it up) since dtFrom that
     ' holds szText, or "" after 30 s.
     Private Shared Function Printout(ByVal dtFrom As Date, ByVal szText As String) As String
