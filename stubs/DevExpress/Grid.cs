@@ -140,6 +140,8 @@ namespace DevExpress.XtraGrid
         public SummaryItemType SummaryType { get; set; }
         public string FieldName { get; set; } = "";
         public string DisplayFormat { get; set; } = "";
+        /// <summary>The value the footer last showed.</summary>
+        public object SummaryValue { get; private set; }
 
         /// <summary>The summary over a column of the shown rows, formatted.</summary>
         internal string Text(GridView view, string columnField)
@@ -156,6 +158,7 @@ namespace DevExpress.XtraGrid
                     : nums.Count == 0 ? 0m
                     : SummaryType == SummaryItemType.Min ? nums.Min() : SummaryType == SummaryItemType.Max ? nums.Max() : nums.Average();
             }
+            SummaryValue = result;
             string fmt = string.IsNullOrEmpty(DisplayFormat) ? "{0}" : DisplayFormat.Contains("{") ? DisplayFormat : "{0:" + DisplayFormat + "}";
             try { return string.Format(fmt, result); } catch (FormatException) { return Convert.ToString(result); }
         }
@@ -549,6 +552,7 @@ namespace DevExpress.XtraGrid.Views.Grid
 
         private void OnSchemaChanged(object sender, ListChangedEventArgs e)
         {
+            RefreshFooter(); // the footer sums the rows the list has now
             if (e.ListChangedType is not (ListChangedType.PropertyDescriptorAdded or ListChangedType.PropertyDescriptorDeleted or ListChangedType.PropertyDescriptorChanged)) return;
             foreach (var c in _autoColumns.Where(c => Columns.IndexOf(c) >= 0).ToList()) Columns.Remove(c);
             Bind(true);

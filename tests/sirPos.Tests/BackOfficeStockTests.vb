@@ -1084,7 +1084,7 @@ Public Class BackOfficeStockTests
     End Sub
 
     ' Stock Balance costs an item made at 2 and received again at 4 at its moving average, not at the
-    ' cost it was made with.
+    ' cost it was made with, and totals the value found under the list.
     <Fact>
     Public Sub StockBalanceValuesAnItemAtItsMovingAverage()
         Dim nSpr = NewSupplier("BALANCE SUPPLIER")
@@ -1096,6 +1096,8 @@ Public Class BackOfficeStockTests
         f.btSch.PerformClick()
         Dim dr = f.gvList.GetDataRow(0)
         Assert.Equal({20D, 3D, 60D}, {CDec(dr("QtyStock")), CDec(dr("stoitmMvAvg")), CDec(dr("StockValue"))})
+        Application.DoEvents()
+        Assert.Equal(60D, CDec(f.gvList.Columns("StockValue").SummaryItem.SummaryValue))
         f.Close()
     End Sub
 
