@@ -225,8 +225,9 @@ Public Class dlgSalesCreditNote
         szSQL &= " SELECT @docPrefix=docPrefix, @refid=docRunningNo FROM TDocPrefix WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
         szSQL &= " SET @docPrefix=ISNULL(@docPrefix,'') " & vbCrLf
         szSQL &= " SET @refid=ISNULL(@refid,0)+1 " & vbCrLf
-        szSQL &= " SET @trnhdrid=ISNULL((SELECT MAX(trnhdrid) FROM TTrnHdr WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0)+1 " & vbCrLf
-        szSQL &= " SET @trndtlid=ISNULL((SELECT MAX(trndtlid) FROM TTrnDtl WHERE bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0) " & vbCrLf
+        ' The ids as the front POS takes them (TDocPrefix docid 1 keeps the last ones); each line adds one to @trndtlid.
+        clsDBExec.SQLLastIdTransaction(szSQL, True)
+        szSQL &= " SET @trndtlid=@trndtlid-1 " & vbCrLf
         clsDBExec.SQLGetDocName(szSQL, "@docUserNameid", mdSQLAddParam(aParam, glUsrName), True)
 
         Dim szFields As String = ""
@@ -315,6 +316,7 @@ Public Class dlgSalesCreditNote
         Next
 
         szSQL &= " UPDATE TDocPrefix SET docRunningNo=@refid WHERE docid=" & mdSQLAddParam(aParam, nDocid) & " AND bchid=" & mdSQLAddParam(aParam, gnBchid) & vbCrLf
+        clsDBExec.SQLLastIdTransaction(szSQL, False)
         szSQL &= " COMMIT TRANSACTION " & vbCrLf
         szSQL &= " SELECT @trnhdrid " & vbCrLf
 

@@ -468,6 +468,7 @@ Public Class BackOfficeSalesTests
             Assert.Equal("SST", dtl("trndtlGSTCode"))
             Assert.Equal(1.5D, CDec(dtl("trndtlGSTAmt")))
             Assert.Equal(-3.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE trnhdrid=" & CInt(hdr("trnhdrid")))))
+            LastIdsKept()
             Assert.Equal(1, Grid(f).Rows.Count)
         Finally
             Exec("UPDATE TCommon SET comInt32=0 WHERE comid=53")
@@ -530,6 +531,13 @@ Public Class BackOfficeSalesTests
         End Using
         Dim row = SearchList("frmSalesItemReport", "").Rows.Cast(Of DataRow).Single(Function(r) mdUtil.mdStr(r("trnhdrRefNo")) = "CAT-INV")
         Assert.Equal("5 STATIONERY", row("catitmid") & " " & row("CatName"))
+        LastIdsKept()
+    End Sub
+
+    ' The front POS takes its next receipt ids after those TDocPrefix docid 1 keeps: a document saved here is kept there.
+    Private Shared Sub LastIdsKept()
+        Assert.Equal(V("SELECT CAST(MAX(trnhdrid) AS nvarchar(10))+N'/'+CAST((SELECT MAX(trndtlid) FROM TTrnDtl) AS nvarchar(10)) FROM TTrnHdr"),
+                     V("SELECT CAST(docHdrLastId AS nvarchar(10))+N'/'+CAST(docDtlLastId AS nvarchar(10)) FROM TDocPrefix WHERE docid=1 AND bchid=0"))
     End Sub
 
     ''' <summary>
