@@ -85,13 +85,13 @@ Public Class clsMain
     End Function
 
     ''' <summary>
-    ''' Loads order odrhdrid (header with its bill user's name, customer name, lines with their property and price names, and
+    ''' Loads order odrhdrid (header with its creator's and bill user's names, customer name, lines with their property and price names, and
     ''' their row versions) into the tables,
     ''' replacing what they held. False when the order is not found or the query fails.
     ''' </summary>
     Friend Shared Function LoadOrder(ByVal odrhdrid As Integer, ByVal dtOdrHdr As DataTable, ByVal dtOdrDtl As DataTable, ByVal dtOdrDtlRowVer As DataTable) As Boolean
         Dim ds As New DataSet
-        If Not mdSQLFillParam("SELECT h.*, CAST(h.odrhdrRowVer AS bigint) AS odrhdrRowVer64, h.odrhdrOrderNo AS TableNo, b.docName AS BillUserName FROM TOdrHdr h LEFT JOIN TDocName b ON b.docnameid=h.odrhdrBillUserDocid AND b.bchid=h.bchid WHERE h.odrhdrid=@id;" & vbCrLf &
+        If Not mdSQLFillParam("SELECT h.*, CAST(h.odrhdrRowVer AS bigint) AS odrhdrRowVer64, h.odrhdrOrderNo AS TableNo, b.docName AS BillUserName, c.docName AS CreateUserName FROM TOdrHdr h LEFT JOIN TDocName b ON b.docnameid=h.odrhdrBillUserDocid AND b.bchid=h.bchid LEFT JOIN TDocName c ON c.docnameid=h.odrhdrCreateUserDocid AND c.bchid=h.bchid WHERE h.odrhdrid=@id;" & vbCrLf &
                               "SELECT d.*, CAST(d.odrdtlRowVer AS bigint) AS odrdtlRowVer64 FROM VOdrDtlFullPnt d WHERE d.odrhdrid=@id ORDER BY d.odrdtlIndex, d.odrdtlid;", ds, "@id", odrhdrid) Then Return False
         If ds.Tables(0).Rows.Count = 0 Then Return False
 

@@ -384,6 +384,7 @@ Public Class FrontPosTableOrderTests
         ' captain by password (TCommon comid 69), which the waiter commission package of the tier lets in
         Exec("DELETE FROM TUser WHERE usrid=36; INSERT INTO TUser(usrid,bchid,usrName,usrPassword,usrActive,usrLevel,usrLevel2,usrRptLevel,usrRptLevel2) VALUES(36,0,N'CAPTAIN',N'" &
              cyraDex.clsKeyCode.GetPasswordEncrypt("3636").Replace("'", "''") & "',1,0,0,0,0); UPDATE TCommon SET comInt32=1 WHERE comid=69")
+        Dim szCreator As String = Nothing
         Try
             WithModule(enumModuleType.PkgOfflinePro, Sub()
                                                          Dim f = OpenScreen()
@@ -393,7 +394,12 @@ Public Class FrontPosTableOrderTests
                                                          Run(Sub() f.btCash.PerformClick(), OnWindow(Of cyraDex.dlgCaptainPw)(Sub(d)
                                                                                                                                   d.txtPw.Text = "3636"
                                                                                                                                   d.CtlPadNum1.btDot.PerformClick() ' its enter key
-                                                                                                                              End Sub), Pay("20"))
+                                                                                                                              End Sub),
+                                                             Function(d)
+                                                                 ' the order saved and reloaded for the payment shows its creator
+                                                                 If TypeOf d Is dlgOrder_CashRecv Then szCreator = f.lbHdrCreator.Text
+                                                                 Return Nothing
+                                                             End Function, Pay("20"))
                                                      End Sub)
         Finally
             Exec("UPDATE TCommon SET comInt32=0 WHERE comid=69")
@@ -405,6 +411,7 @@ Public Class FrontPosTableOrderTests
         Run(Sub() Descendants(fTrn).OfType(Of Button).First(Function(b) b.Name = "btSch").PerformClick())
         Dim drTrn As DataRow = CType(fTrn.gcList.DataSource, DataTable).Select("trnhdrRcpStr='" & CStr(Sales("36").Rows.Cast(Of DataRow).Single()("trnhdrRcpStr")) & "'").Single()
         Assert.Equal("CAPTAIN", drTrn("BillUserName"))
+        Assert.Equal("Admin", szCreator)
     End Sub
 
     <Theory>
