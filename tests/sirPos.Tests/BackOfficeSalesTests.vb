@@ -84,7 +84,8 @@ Public MustInherit Class BackOfficeJobTests
              $" INSERT INTO TTrnDtl(trndtlid,trnhdrid,bchid,stoitmid,ktnid,trndtlIndex,trndtlLineType,trndtlDesp1id,trndtlRcpNameid,trndtlQty,trndtlPrice,trndtlLineAmt,trndtlRcpLineAmt,trndtlGSTCode,trndtlGSTPercent,trndtlGSTAmt,trndtlCost)" &
              $" VALUES({nDtl},{nId},0,1,1,1,2,@i,@i,{nQty},5,{decNet},{decNet},N'SST',10,{decTax},{nQty * 2}) "
         If nType = 1 Then s &= $" INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymCreateDate,trnpymType) VALUES(0,1,{nId},{decNet + decTax},GETDATE(),1) "
-        Exec(s)
+        ' the counter keeps the last ids it took, as each of its saves does
+        Exec(s & $" UPDATE TDocPrefix SET docHdrLastId={nId}, docDtlLastId={nDtl} WHERE docid=1 AND bchid=0")
         Return nId
     End Function
 

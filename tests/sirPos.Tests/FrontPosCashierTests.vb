@@ -182,14 +182,16 @@ Public Class FrontPosCashierTests
         Return ""
     End Function
 
-    ''' <summary>Report > Report > Cashier, the last shift: read is given the report once it shows (in the windows it opens), then it is closed.</summary>
-    Private Shared Sub CashierReport(ByVal f As frmOrder_Main_1, ByVal read As Action(Of dlgRpt))
+    ''' <summary>Report > Report > the kind picked (Cashier, EOD), the last of its list (shifts or days, whose count is given
+    ''' to listed): read is given the report once it shows (in the windows it opens), then it is closed.</summary>
+    Private Shared Sub ShowReport(ByVal f As frmOrder_Main_1, ByVal kind As Func(Of dlgRptChoose, Button), ByVal read As Action(Of dlgRpt), Optional ByVal listed As Action(Of Integer) = Nothing)
         Popup(f.btRpt, "btRptReport", Function(d)
                                            If TypeOf d Is dlgRptChoose Then
-                                               CType(d, dlgRptChoose).btRptCashier.PerformClick()
+                                               kind(CType(d, dlgRptChoose)).PerformClick()
                                                Return DialogResult.OK
                                            End If
                                            If TypeOf d Is dlgRptChrSel Then
+                                               listed?.Invoke(CType(d, dlgRptChrSel).dgLV.Rows.Count)
                                                CType(d, dlgRptChrSel).btOK.PerformClick()
                                                Return DialogResult.OK
                                            End If
@@ -359,7 +361,7 @@ Public Class FrontPosCashierTests
 
         ' The sales report of the cashier's shift.
         Dim szTotal As String = ""
-        CashierReport(f, Sub(r) szTotal = r.lbTotal.Text)
+        ShowReport(f, Function(c) c.btRptCashier, Sub(r) szTotal = r.lbTotal.Text)
         Assert.Equal("12.30", szTotal)
 
         ' The day's transactions, the receipt printed again.
@@ -387,7 +389,7 @@ Public Class FrontPosCashierTests
         Popup(f.btFinance, "btCashClose", Amount("117.30"))
         Dim dtFrom As Date = Now.AddSeconds(-1)
         Dim lstScreen As New List(Of String)
-        CashierReport(f, Sub(r)
+        ShowReport(f, Function(c) c.btRptCashier, Sub(r)
                              lstScreen.AddRange(r.dgRpt.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("Payment").Value & " (" & x.Cells("Bills").Value & ") ") & CDec(x.Cells("Amount").Value).ToString("#,##0.00")))
                              r.btPrint.PerformClick()
                          End Sub)
@@ -498,30 +500,7 @@ Public Class FrontPosCashierTests
 
         Dim nDays As Integer = -1
         Dim szTotal As String = ""
-        Popup(f.btRpt, "btRptReport", Function(d)
-                                           If TypeOf d Is dlgRptChoose Then
-                                               CType(d, dlgRptChoose).btRptEOD.PerformClick()
-                                               Return DialogResult.OK
-                                           End If
-                                           If TypeOf d Is dlgRptChrSel Then
-                                               nDays = CType(d, dlgRptChrSel).dgLV.Rows.Count
-                                               CType(d, dlgRptChrSel).btOK.PerformClick()
-                                               Return DialogResult.OK
-                                           End If
-                                           If TypeOf d Is dlgRpt Then
-                                               Dim fRpt As dlgRpt = CType(d, dlgRpt)
-                                               Dim tm As New Timer With {.Interval = 100}
-                                               AddHandler tm.Tick, Sub()
-                                                                       If fRpt.lbTitle.Text = "" Then Exit Sub
-                                                                       tm.Stop()
-                                                                       szTotal = fRpt.lbTotal.Text
-                                                                       fRpt.Close()
-                                                                   End Sub
-                                               tm.Start()
-                                               Return DialogResult.None
-                                           End If
-                                           Return Nothing
-                                       End Function)
+        ShowReport(f, Function(c) c.btRptEOD, Sub(r) szTotal = r.lbTotal.Text, Sub(n) nDays = n)
         Assert.Equal(1, nDays)
         Assert.Equal("24.60", szTotal)
     End Sub
