@@ -182,8 +182,8 @@ Public Class FrontPosCashierTests
         Return ""
     End Function
 
-    ''' <summary>Report > Report > the kind picked (Cashier, EOD), the last of its list (shifts or days, whose count is given
-    ''' to listed): read is given the report once it shows (in the windows it opens), then it is closed.</summary>
+    ''' <summary>Report > Report > the kind picked (Cashier, EOD, Date), the last of its list (shifts or days, whose count is
+    ''' given to listed) or today's dates: read is given the report once it shows (in the windows it opens), then it is closed.</summary>
     Private Shared Sub ShowReport(ByVal f As frmOrder_Main_1, ByVal kind As Func(Of dlgRptChoose, Button), ByVal read As Action(Of dlgRpt), Optional ByVal listed As Action(Of Integer) = Nothing)
         Popup(f.btRpt, "btRptReport", Function(d)
                                            If TypeOf d Is dlgRptChoose Then
@@ -193,6 +193,10 @@ Public Class FrontPosCashierTests
                                            If TypeOf d Is dlgRptChrSel Then
                                                listed?.Invoke(CType(d, dlgRptChrSel).dgLV.Rows.Count)
                                                CType(d, dlgRptChrSel).btOK.PerformClick()
+                                               Return DialogResult.OK
+                                           End If
+                                           If TypeOf d Is dlgRptDateSel Then
+                                               CType(d, dlgRptDateSel).btOK.PerformClick()
                                                Return DialogResult.OK
                                            End If
                                            If TypeOf d Is dlgRpt Then
@@ -458,30 +462,7 @@ Public Class FrontPosCashierTests
         Popup(f.btFinance, "btCashOpen", Amount("100"))
         SellSoup(f)
         Dim dtFrom As Date = Now.AddSeconds(-1)
-        Popup(f.btRpt, "btRptReport", Function(d)
-                                           If TypeOf d Is dlgRptChoose Then
-                                               CType(d, dlgRptChoose).btRptDate.PerformClick()
-                                               Return DialogResult.OK
-                                           End If
-                                           If TypeOf d Is dlgRptDateSel Then
-                                               CType(d, dlgRptDateSel).btOK.PerformClick()
-                                               Return DialogResult.OK
-                                           End If
-                                           If TypeOf d Is dlgRpt Then
-                                               ' Printed once today's sales show (in the windows it opens), then closed.
-                                               Dim fRpt As dlgRpt = CType(d, dlgRpt)
-                                               Dim tm As New Timer With {.Interval = 100}
-                                               AddHandler tm.Tick, Sub()
-                                                                       If fRpt.lbTitle.Text = "" Then Exit Sub
-                                                                       tm.Stop()
-                                                                       fRpt.btPrint.PerformClick()
-                                                                       fRpt.Close()
-                                                                   End Sub
-                                               tm.Start()
-                                               Return DialogResult.None
-                                           End If
-                                           Return Nothing
-                                       End Function)
+        ShowReport(f, Function(c) c.btRptDate, Sub(r) r.btPrint.PerformClick())
         Dim szRpt As String = Printed(dtFrom, "SALES REPORT")
         Assert.Contains(Today.ToString(gszShortDateFormat) & " - " & Today.ToString(gszShortDateFormat), szRpt)
         Assert.Matches("CASH \(1\)\s+12\.30", szRpt)
