@@ -160,7 +160,7 @@ Partial Public Class frmOrder_Main_1
 
     ''' <summary>
     ''' With bEnable False no order is open: the order is cleared and only the table, finance,
-    ''' report and exit buttons work. True opens the ordering buttons for the order shown.
+    ''' report and exit buttons work (and the barcode box where Allow Scan Barcode is set). True opens the ordering buttons for the order shown.
     ''' </summary>
     Public Sub EnableTable(ByVal bEnable As Boolean)
         If Not bEnable Then
@@ -184,6 +184,7 @@ Partial Public Class frmOrder_Main_1
                                                   btInvoice, btDepositPoint, btPaidDebitCard}
             ctl.Enabled = bEnable
         Next
+        If gbAllowScanBarcodeOnNoTableWithProp Then pnlBarcode.Enabled = True
         If bEnable Then PrepareButtons()
     End Sub
 

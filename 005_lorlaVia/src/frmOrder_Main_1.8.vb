@@ -225,11 +225,12 @@ Partial Public Class frmOrder_Main_1
         e.Handled = True
     End Sub
 
-    ''' <summary>Enter: the code keyed in the PLU panel or scanned into the barcode box is ordered.</summary>
+    ''' <summary>Enter: the code keyed in the PLU panel or scanned into the barcode box is ordered (a scan with no order open starts one with no table where Allow Scan Barcode is set).</summary>
     Private Sub btFormReturn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btFormReturn.Click
         If pnlPLU.Visible AndAlso txtPLU.Text.Trim <> "" Then
             DoPLU()
         ElseIf txtBarcode.Text.Trim <> "" Then
+            If Not IsOrderOpen() AndAlso gbAllowScanBarcodeOnNoTableWithProp Then OpenTable(0, "")
             If Not IsOrderOpen() Then
                 lbBarcodeError.Text = mdTools.mdGetLangString("Global", "PleaseSelectTable", "Please select a table.")
             ElseIf MnItmSel(0, 0, 0, txtBarcode.Text.Trim, False, 0D, 0D) Is Nothing Then

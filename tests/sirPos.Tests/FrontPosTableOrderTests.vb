@@ -748,6 +748,29 @@ Public Class FrontPosTableOrderTests
         Assert.Equal(1, Lines("TA42").Rows.Count)
     End Sub
 
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub BarcodeScannedWithNoTableOpensAnOrderWhereAllowScanBarcodeIsTicked(ByVal bAllow As Boolean)
+        ' Advance Setting > General > Allow Scan Barcode (TCommon 160)
+        Exec("UPDATE TCommon SET comInt32=" & If(bAllow, 1, 0) & " WHERE comid=160")
+        Try
+            Dim f = OpenScreen()
+            Assert.Equal(bAllow, f.pnlBarcode.Enabled)
+            f.txtBarcode.Text = "9555000000111"
+            Run(Sub() f.btFormReturn.PerformClick())
+            If bAllow Then
+                Assert.StartsWith("TA", f.lbTableNo.Text)
+                Assert.Equal("MINERAL WATER", CStr(f.dgOrder.Rows.Cast(Of DataGridViewRow).Single().Cells("odrdtlDesp1").Value))
+            Else
+                Assert.Equal("Please select a table.", f.lbBarcodeError.Text)
+                Assert.Equal("", f.lbTableNo.Text)
+            End If
+        Finally
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=160")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub WholeOrderCancelledWithItsReasonFreesTheTable()
         Dim f = OpenScreen()
