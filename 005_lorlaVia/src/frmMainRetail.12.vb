@@ -30,6 +30,11 @@ Partial Public Class frmMainRetail
         lbBalanceTitle.Text = "Balance (" & gszCurrencySymbol & ")"
         lbDepositTitle.Text = "Deposit (" & gszCurrencySymbol & ")"
         panelDeposit.Visible = False
+        ' The item picture takes the Image Display Size (TCommon 193, pixels) from its bottom right corner; the footer grows up to hold it.
+        Dim nFooter As Integer = Math.Max(gnRetailImageExpandSize, PnlFooter.Height)
+        dgOrder.Height -= nFooter - PnlFooter.Height
+        PnlFooter.SetBounds(PnlFooter.Left, PnlFooter.Bottom - nFooter, PnlFooter.Width, nFooter)
+        pbxImage.SetBounds(pbxImage.Right - gnRetailImageExpandSize, nFooter - gnRetailImageExpandSize, gnRetailImageExpandSize, gnRetailImageExpandSize)
 
         Dim row As DataRow = _dtOdrHdr.NewRow
         row("odrhdrid") = 0

@@ -434,6 +434,20 @@ Public Class FrontPosRetailTests
         Assert.Equal("003 022", String.Join(" ", Q("SELECT trndtlClassificationCode FROM TTrnDtl ORDER BY trndtlIndex").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "")))
     End Sub
 
+    ' The scanned item's picture is shown whole at the Image Display Size (TCommon 193), below the lines.
+    <Fact>
+    Public Sub ItemPictureIsShownAtTheImageDisplaySize()
+        Using ms As New MemoryStream, bmp As New Drawing.Bitmap(20, 20)
+            bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
+            Exec("UPDATE TStoItmAcc SET stoitmTN=0x" & BitConverter.ToString(ms.ToArray()).Replace("-", "") & " WHERE stoitmid=1; UPDATE TCommon SET comInt32=160, comDateTime=GETDATE() WHERE comid=193")
+        End Using
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+        Scan(f, "A001")
+        Assert.NotNull(f.pbxImage.Image)
+        Assert.Equal(New Drawing.Size(160, 160), f.pbxImage.Size)
+        Assert.True(f.pbxImage.Top >= 0 AndAlso f.pbxImage.Bottom <= f.PnlFooter.Height AndAlso f.dgOrder.Bottom <= f.PnlFooter.Top)
+    End Sub
+
     <Fact>
     Public Sub OpenItemIsSoldByItsNameWithoutStock()
         Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
