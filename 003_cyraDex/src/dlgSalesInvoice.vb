@@ -308,6 +308,7 @@ Public Class dlgSalesInvoice
         szSQL &= " declare @docUserNameid int " & vbCrLf
         szSQL &= " declare @docItemNameid int " & vbCrLf
         szSQL &= " declare @docUnitNameid int " & vbCrLf
+        szSQL &= " declare @docCatNameid int " & vbCrLf
         DeclareStoTransVar(szSQL)
         szSQL &= " begin transaction " & vbCrLf
         szSQL &= " EXEC sp_getapplock @Resource='mutexSQLTrnHdr', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
@@ -363,6 +364,8 @@ Public Class dlgSalesInvoice
             szSQL &= " SET @stoitmid=" & mdSQLAddParam(aParam, CInt(mdUtil.mdVal(dr("stoitmid")))) & vbCrLf
             clsDBExec.SQLGetDocName(szSQL, "@docItemNameid", mdSQLAddParam(aParam, mdUtil.mdStr(dr("trndtlDesp1"))), True)
             clsDBExec.SQLGetDocName(szSQL, "@docUnitNameid", mdSQLAddParam(aParam, mdUtil.mdStr(dr("trndtlUOM"))), True)
+            ' The category is the stock item's, as the front POS's sale keeps it.
+            clsDBExec.SQLGetDocName(szSQL, "@docCatNameid", "(SELECT stoitmCatName FROM VStoItmAcc WHERE stoitmid=@stoitmid AND bchid=" & mdSQLAddParam(aParam, gnBchid) & ")", True)
 
             szFields = ""
             szValues = ""
@@ -377,6 +380,8 @@ Public Class dlgSalesInvoice
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlDesp1id", "@docItemNameid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlRcpNameid", "@docItemNameid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMDocid", "@docUnitNameid", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "catitmid", "ISNULL((SELECT stoitmCatid FROM TStoItmAcc WHERE stoitmid=@stoitmid AND bchid=" & mdSQLAddParam(aParam, gnBchid) & "),0)", szSet, True)
+            mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCatNameid", "@docCatNameid", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlUOMRate", mdSQLAddParam(aParam, 1), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlQty", mdSQLAddParam(aParam, decQty), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlPrice", mdSQLAddParam(aParam, CDec(mdUtil.mdVal(dr("trndtlPrice")))), szSet, True)
@@ -390,7 +395,7 @@ Public Class dlgSalesInvoice
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlCost", mdSQLAddParam(aParam, decQty * decUnitCost), szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderTime", "GETDATE()", szSet, True)
             mdDBUtil.mdDBInstString(szFields, szValues, "trndtlOrderByUserDocid", "@docUserNameid", szSet, True)
-            For Each szZero As String In New String() {"mnitmid", "catitmid", "odrdtlid", "odrhdrid", "trndtlSvcAmt", "trndtlSvcPercent", "trndtlPropAddAmt", "trndtlPropMinusAmt", "trndtlPropMinusPercent",
+            For Each szZero As String In New String() {"mnitmid", "odrdtlid", "odrhdrid", "trndtlSvcAmt", "trndtlSvcPercent", "trndtlPropAddAmt", "trndtlPropMinusAmt", "trndtlPropMinusPercent",
                                                        "trndtlCommission", "trndtlPointPrice", "trndtlIsGovTax", "trndtlIsSvcChg", "trndtlTakeAway", "trndtlCNRefid"}
                 mdDBUtil.mdDBInstString(szFields, szValues, szZero, mdSQLAddParam(aParam, 0), szSet, True)
             Next

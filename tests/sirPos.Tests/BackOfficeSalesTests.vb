@@ -434,10 +434,12 @@ Public Class BackOfficeSalesTests
         Assert.StartsWith("PEN,", aszLine(1))
     End Sub
 
-    ' A customer invoice (SST on) takes each item's tax line by line and totals it; its stock leaves.
+    ' A customer invoice (SST on) takes each item's tax line by line and totals it, and its category
+    ' (Sales Analysis shows it); its stock leaves.
     <Fact>
-    Public Sub SalesInvoiceSavesLinesTaxAndStock()
+    Public Sub SalesInvoiceSavesLinesTaxCategoryAndStock()
         Exec("UPDATE TCommon SET comInt32=" & CInt(enumModuleType.SST) & " WHERE comid=53")
+        Exec("INSERT INTO TStoItmCat(stoitmCatid,bchid,stoitmCatName) VALUES(6,0,N'WRITING') UPDATE TStoItmAcc SET stoitmCatid=6 WHERE stoitmid=1")
         clsPkgCtrl.SetModuleStartupType()
         clsCommon.GetSSTTax()
         Try
@@ -471,6 +473,8 @@ Public Class BackOfficeSalesTests
             Assert.Equal(-3.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans WHERE trnhdrid=" & CInt(hdr("trnhdrid")))))
             LastIdsKept()
             Assert.Equal(1, Grid(f).Rows.Count)
+            Dim row = SearchList("frmSalesItemReport", "").Rows.Cast(Of DataRow).Single(Function(r) CInt(r("trnhdrid")) = CInt(hdr("trnhdrid")))
+            Assert.Equal("6 WRITING", row("catitmid") & " " & row("CatName"))
         Finally
             Exec("UPDATE TCommon SET comInt32=0 WHERE comid=53")
             clsPkgCtrl.SetModuleStartupType()
