@@ -178,7 +178,10 @@ Public Class clsPrintShare
                 " SELECT * FROM VTrnHdr WHERE trnhdrid=@trnhdrid AND bchid=@bchid; " &
                 " SELECT Desp1, trndtlQty, trndtlPrice, trndtlRcpLineAmt, trndtlLineAmt FROM VTrnDtl WHERE trnhdrid=@trnhdrid AND bchid=@bchid ORDER BY trndtlIndex; " &
                 " SELECT pymtypeName, trnpymNo, trnpymAmt FROM VTrnPym WHERE trnhdrid=@trnhdrid AND bchid=@bchid AND trnknkoffid IS NULL; " &
-                " SELECT comString FROM TCommon WHERE comid=@endcomid AND bchid=@bchid; "
+                " SELECT comString FROM TCommon WHERE comid=@endcomid AND bchid=@bchid; " &
+                " SELECT comid, comInt32, comString FROM TCommon WHERE comid IN (2,3,135) AND bchid=@bchid; " &
+                " SELECT comid, comString FROM TSyncCommon WHERE comid IN (13,14) AND bchid=@bchid; " &
+                " SELECT SUM(cstpointDebit), SUM(cstpointCredit) FROM TCstPoint WHERE trnhdrid=@trnhdrid AND bchid=@bchid; "
             Using cmd As New SqlCommand(szSQL, cn)
                 cmd.Parameters.AddWithValue("@trnhdrid", nTrnhdrid)
                 cmd.Parameters.AddWithValue("@bchid", nBchid)
@@ -213,12 +216,13 @@ Public Class clsPrintShare
         If Txt(hdr("trnhdrVoidUserName")) <> "" Then lst.Add(Center("*** VOID ***"))
         lst.Add(New String("-"c, WIDTH))
         For Each dtl As DataRow In ds.Tables(3).Rows
+            If Amt(dtl("trndtlLineAmt")) = 0 AndAlso ds.Tables(6).Select("comid=135 AND comInt32<>0").Length > 0 Then Continue For
             lst.Add(Txt(dtl("Desp1")))
             lst.Add(Cols("  " & Num(dtl("trndtlQty"), "0.##") & " x " & Num(dtl("trndtlPrice"), "0.00"), Num(dtl("trndtlLineAmt"), "#,##0.00")))
         Next
         lst.Add(New String("-"c, WIDTH))
-        If Amt(hdr("trnhdrServiceFee")) <> 0 Then lst.Add(Cols("Service Charge", Num(hdr("trnhdrServiceFee"), "#,##0.00")))
-        If Amt(hdr("trnhdrTaxFee")) <> 0 Then lst.Add(Cols("Tax", Num(hdr("trnhdrTaxFee"), "#,##0.00")))
+        If Amt(hdr("trnhdrServiceFee")) <> 0 Then lst.Add(Cols(ComText(ds.Tables(6), 3, "Service Chg"), Num(hdr("trnhdrServiceFee"), "#,##0.00")))
+        If Amt(hdr("trnhdrTaxFee")) <> 0 Then lst.Add(Cols(ComText(ds.Tables(6), 2, "Gov Tax"), Num(hdr("trnhdrTaxFee"), "#,##0.00")))
         If Amt(hdr("trnhdrRounding")) <> 0 Then lst.Add(Cols("Rounding", Num(hdr("trnhdrRounding"), "#,##0.00")))
         lst.Add(Cols("TOTAL", Num(hdr("trnhdrRoundAmt"), "#,##0.00")))
         For Each pym As DataRow In ds.Tables(4).Rows
@@ -226,6 +230,10 @@ Public Class clsPrintShare
         Next
         If Amt(hdr("trnhdrPymChgAmt")) <> 0 Then lst.Add(Cols("Change", Num(hdr("trnhdrPymChgAmt"), "#,##0.00")))
         lst.Add(New String("-"c, WIDTH))
+        Dim pnt As DataRow = ds.Tables(8).Rows(0)
+        If Amt(pnt(0)) <> 0 Then lst.Add(Cols(ComText(ds.Tables(7), 13, gszCustPointEarnWording), Num(pnt(0), "#,##0.##")))
+        If Amt(pnt(1)) <> 0 Then lst.Add(Cols(ComText(ds.Tables(7), 14, gszCustPointRedeemWording), Num(pnt(1), "#,##0.##")))
+        lst.AddRange(Txt(hdr("trnhdrRemarks")).Split(New String() {vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries))
         If szRemark <> "" Then lst.Add(szRemark)
         If ds.Tables(5).Rows.Count > 0 Then
             For Each szEnd As String In Txt(ds.Tables(5).Rows(0)(0)).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
@@ -234,6 +242,15 @@ Public Class clsPrintShare
         End If
         lst.Add("Printed by " & szUser & " " & Now.ToString(gszDateTimeShortFormat))
         Return lst
+    End Function
+
+    ''' <summary>
+    ''' The text (comString) of setting nComid among the setting rows dt; szDefault when it is blank.
+    ''' </summary>
+    Private Shared Function ComText(ByVal dt As DataTable, ByVal nComid As Integer, ByVal szDefault As String) As String
+        Dim dr As DataRow() = dt.Select("comid=" & nComid)
+        Dim szText As String = If(dr.Length = 0, "", Txt(dr(0)("comString")))
+        Return If(szText = "", szDefault, szText)
     End Function
 
     Private Shared Function Txt(ByVal obj As Object) As String

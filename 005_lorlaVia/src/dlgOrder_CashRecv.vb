@@ -93,7 +93,7 @@ Public Class dlgOrder_CashRecv
 
         _decSvcFeeOrg = _decSvcFee
         If _decSvcFee > 0 Then
-            ckSvcFee.Text = "Service Charge " & _decSvcFee.ToString("##0.##") & "%"
+            ckSvcFee.Text = If(gszSvcChgDisplayName = "", "Service Chg", gszSvcChgDisplayName) & " " & _decSvcFee.ToString("##0.##") & "%"
             ckSvcFee.Checked = True
         Else
             ckSvcFee.Visible = False

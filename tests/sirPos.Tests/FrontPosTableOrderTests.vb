@@ -362,7 +362,7 @@ Public Class FrontPosTableOrderTests
         Assert.Equal(0, Lines("7").Rows.Count)
         Assert.Equal("", f.lbTableNo.Text)
         Dim szRcp As String = Printed(lstBefore, "MINERAL WATER")
-        Assert.Matches("Service Charge +1\.25", szRcp)
+        Assert.Matches("SVC +1\.25", szRcp)
         Assert.Matches("Change +4\.25", szRcp)
 
         ' the back office's reports find the sale by its receipt date (today, their default): its lines
@@ -377,6 +377,42 @@ Public Class FrontPosTableOrderTests
         Assert.Equal({"FRIED RICE ", "MINERAL WATER DRINKS"}, CType(fDtl.gcList.DataSource, DataTable).Select("trnhdrRcpStr='" & szRcpStr & "'").Select(Function(r) r("trndtlRcpName") & " " & r("CatName")))
         Dim drTrn As DataRow = CType(fTrn.gcList.DataSource, DataTable).Select("trnhdrRcpStr='" & szRcpStr & "'").Single()
         Assert.Equal("0.80 2 7", CDec(drTrn("trnhdrCost")).ToString("0.00") & " " & drTrn("trnhdrPax") & " " & drTrn("OrderNoDisp"))
+    End Sub
+
+    <Fact>
+    Public Sub ReceiptLabelsTaxAndServiceChargeAsSetAndLeavesOutFreeLines()
+        ' a dish with service charge and tax, a free soup; the tax labelled GST (TCommon 2), lines of 0.00
+        ' left out (TCommon 135), the service charge labelled SVC (TCommon 3, the class's)
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES" &
+             "(60,0,1,1,N'SATAY',1,0,1,1,60,0,0,0),(61,0,1,1,N'FREE SOUP',1,0,0,0,61,0,0,0)")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,60),(0,1,1,61)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES" &
+             "(0,1,60,1,1,10.00,0,0,0,1),(0,1,61,1,1,0,0,0,0,1)")
+        Exec("UPDATE TCommon SET comString=N'GST' WHERE comid=2; UPDATE TCommon SET comInt32=1 WHERE comid=135")
+        Dim decTax As Decimal = gdecTaxFee, lstBefore As List(Of String) = Nothing
+        gdecTaxFee = 6D
+        Try
+            ' the member ALI, whose point balance the sale's remark keeps
+            WithModule(enumModuleType.CustomerPoint, Sub()
+                                                         Dim f = OpenScreen()
+                                                         OpenTable(f, "40")
+                                                         Tap(f, "FOOD")
+                                                         Tap(f, "SATAY")
+                                                         Tap(f, "FREE SOUP")
+                                                         Run(Sub() f.btCstList.PerformClick(), Customer("ALI"))
+                                                         lstBefore = Printouts()
+                                                         Run(Sub() f.btCash.PerformClick(), Pay("20"))
+                                                     End Sub)
+        Finally
+            gdecTaxFee = decTax
+            Exec("UPDATE TCommon SET comString=N'' WHERE comid=2; UPDATE TCommon SET comInt32=0 WHERE comid=135")
+        End Try
+        Assert.Equal(2, CInt(V("SELECT COUNT(*) FROM TTrnDtl WHERE trnhdrid=" & CInt(Sales("40").Rows(0)("trnhdrid")))))
+        Dim szRcp As String = Printed(lstBefore, "SATAY")
+        Assert.Matches("SVC +1\.00", szRcp)
+        Assert.Matches("GST +0\.60", szRcp)
+        Assert.DoesNotContain("FREE SOUP", szRcp)
+        Assert.Matches("Point Balance : \d+", szRcp)
     End Sub
 
     <Fact>
