@@ -80,13 +80,20 @@ Public Class clsPrintShare
 
     ''' <summary>
     ''' Prints what open order nOdrhdrid has sent to the kitchens, kitchen by kitchen: each item
-    ''' with its quantity, properties and kitchen ticket. Arguments as PrintOderList.
+    ''' with its quantity, properties and kitchen ticket, as Advance Setting's Kitchen List Setting
+    ''' says: its printer (when the caller passes none), its department ("" for every kitchen), the
+    ''' name printed (item, receipt or kitchen name; the item name where that one is empty) and
+    ''' whether properties are shown. Arguments as PrintOderList.
     ''' </summary>
     Public Shared Sub PrintKitchenList(ByVal fParent As Form, ByVal nOdrhdrid As Integer, ByVal nPaperType As enumReceiptPaperType,
                                        ByVal szPrinterName As String, ByVal szRemark As String)
-        Dim dt As DataTable = GetOrderRows("SELECT ktnName, odrhdrOrderNo, odrhdrTblGrp, odrdtlDesp1, odrdtlDesp2, odrdtlDesp3, odrdtlQty, odrdtlTakeAway, pnthdrOrderNo, pnthdrCreateTime " &
-                                           "FROM VOdrDtlFullPnt WHERE odrhdrid=@id ORDER BY ktnName, pnthdrCreateTime", nOdrhdrid)
-        If dt Is Nothing OrElse dt.Rows.Count = 0 Then Exit Sub
+        Dim dt As New DataTable
+        If Not mdSQLFillParam("SELECT ktnName, odrhdrOrderNo, odrhdrTblGrp, odrdtlDesp2, odrdtlDesp3, odrdtlQty, odrdtlTakeAway, pnthdrOrderNo, pnthdrCreateTime, " &
+                              "ISNULL(NULLIF(CASE @type WHEN 1 THEN ISNULL(mi.mnitmRcpName, si.stoitmRcpName) WHEN 2 THEN ISNULL(mi.mnitmKtnName, si.stoitmKtnName) END, N''), odrdtlDesp1) AS odrdtlDesp1 " &
+                              "FROM VOdrDtlFullPnt v LEFT JOIN TMnItem mi ON mi.mnitmid=v.mnitmid AND mi.bchid=v.bchid LEFT JOIN TStoItmAcc si ON si.stoitmid=v.stoitmid AND si.bchid=v.bchid " &
+                              "WHERE odrhdrid=@id AND (@dept=N'' OR ktnName=@dept) ORDER BY ktnName, pnthdrCreateTime", dt,
+                              "@id", nOdrhdrid, "@type", gnKitchenListNameType, "@dept", gszKitchenListDeptName) OrElse dt.Rows.Count = 0 Then Exit Sub
+        If szPrinterName = "" Then szPrinterName = gszKitchenListPntName
         Dim lst As List(Of String) = OrderHeading("KITCHEN LIST", dt.Rows(0))
         Dim szKtn As String = Nothing
         For Each dr As DataRow In dt.Rows
@@ -98,7 +105,7 @@ Public Class clsPrintShare
             lst.Add(Cols(Num(dr("odrdtlQty"), "0.##") & " " & Txt(dr("odrdtlDesp1")) & If(Txt(dr("odrdtlTakeAway")) = "True", " (T/A)", ""),
                          Txt(dr("pnthdrOrderNo"))))
             For Each szProp As String In {Txt(dr("odrdtlDesp2")), Txt(dr("odrdtlDesp3"))}
-                If szProp <> "" Then lst.Add("   " & szProp)
+                If szProp <> "" AndAlso gbKitchenListShowProp Then lst.Add("   " & szProp)
             Next
         Next
         lst.Add(New String("-"c, WIDTH))

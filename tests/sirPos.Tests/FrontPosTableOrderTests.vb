@@ -240,19 +240,20 @@ Public Class FrontPosTableOrderTests
 #End Region
 
 #Region "Printer"
-    ''' <summary>The printouts of the PDF printer (CUPS + cups-pdf): its CI folder, else the user's.</summary>
-    Private Shared Function Printouts() As List(Of String)
+    ''' <summary>The printouts of the PDF printer (CUPS + cups-pdf): its CI folder, else the user's; those of a second PDF printer szPrinter in its folder there.</summary>
+    Private Shared Function Printouts(Optional ByVal szPrinter As String = "") As List(Of String)
         Dim lst As New List(Of String)
         For Each szDir As String In {"/tmp/sirpos-pdf", Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")}
+            szDir = Path.Combine(szDir, szPrinter)
             If Directory.Exists(szDir) Then lst.AddRange(Directory.GetFiles(szDir, "*.pdf"))
         Next
         Return lst
     End Function
 
-    ''' <summary>The text of the first new printout (not in lstBefore) that holds szText; waits for the printer up to 30 s.</summary>
-    Private Shared Function Printed(ByVal lstBefore As List(Of String), ByVal szText As String) As String
+    ''' <summary>The text of the first new printout (not in lstBefore) that holds szText, of printer szPrinter as Printouts; waits for the printer up to 30 s.</summary>
+    Private Shared Function Printed(ByVal lstBefore As List(Of String), ByVal szText As String, Optional ByVal szPrinter As String = "") As String
         For i As Integer = 1 To 60
-            For Each szFile As String In Printouts().Except(lstBefore)
+            For Each szFile As String In Printouts(szPrinter).Except(lstBefore)
                 Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & szFile & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                     Dim sz As String = p.StandardOutput.ReadToEnd()
                     p.WaitForExit()
@@ -709,6 +710,44 @@ Public Class FrontPosTableOrderTests
                                                               End Sub))
         Assert.Equal("ICED TEA Admin", szLine)
         Assert.Contains("ICED TEA", Printed(lstBefore, "REPRINT"))
+    End Sub
+
+    <Fact>
+    Public Sub KitchenListPrintedOnItsPrinterForItsDepartmentWithoutProperties()
+        ' a bar beside the kitchen, with a drink on the menu; the fried rice's kitchen name
+        Exec("INSERT INTO TKitchen(ktnid,bchid,ktnName,ktnIndex,ktnActive,ktnOpen,ktnMobile,ktnPntStyle,ktnSyncFlag) VALUES(2,0,N'BAR',2,1,1,0,0,0)")
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration) VALUES(5,0,2,1,N'LIME JUICE',1,0,0,0,5,0)")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,2,1,5)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,2,5,1,1,4.00,0,0,0,1)")
+        ' Kitchen List Setting: its own printer, the kitchen alone, kitchen names, no properties (the menu as tiles, the property dialog opening)
+        Exec("UPDATE TMnItem SET mnitmKtnName=N'NASI GORENG' WHERE mnitmid=1 UPDATE TCommon SET comString=N'KITCHEN-PDF' WHERE comid=180 UPDATE TCommon SET comString=N'KITCHEN' WHERE comid=181 " &
+             "UPDATE TCommon SET comInt32=2 WHERE comid=182 UPDATE TCommon SET comInt32=0 WHERE comid=183 UPDATE TCommon SET comInt32=1 WHERE comid=211")
+        _oSql.SetMachineSetting("propdlgdefaultopen", "1")
+        Try
+            Dim f = OpenScreen()
+            OpenTable(f, "52")
+            Tap(f, "FOOD")
+            Tap(f, "FRIED RICE", OnWindow(Of dlgOrder_Prop)(Sub(d)
+                                                                Descendants(d).OfType(Of Button).First(Function(b) b.Text = "LESS SPICY").PerformClick()
+                                                                d.OK_Button.PerformClick()
+                                                            End Sub))
+            Tap(f, "LIME JUICE")
+            Run(Sub() f.btSendToKtn.PerformClick())
+            Dim lstBefore = Printouts("KITCHEN-PDF")
+            Run(Sub() f.btRpt.PerformClick())
+            Popup("btRptOrderList", OnWindow(Of dlgRptOrderList)(Sub(d)
+                                                                      d.dgLVTblHdr.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("odrhdrOrderNo").Value) = "52").Selected = True
+                                                                      d.btPrintKtnList.PerformClick()
+                                                                  End Sub))
+            Dim szList As String = Printed(lstBefore, "KITCHEN LIST", "KITCHEN-PDF")
+            Assert.Contains("[KITCHEN]", szList)
+            Assert.Contains("1 NASI GORENG", szList)
+            Assert.DoesNotContain("LESS SPICY", szList)
+            Assert.DoesNotContain("LIME JUICE", szList)
+        Finally
+            Exec("UPDATE TMnItem SET mnitmKtnName=N'' WHERE mnitmid=1 UPDATE TCommon SET comString=N'' WHERE comid IN (180,181) UPDATE TCommon SET comInt32=0 WHERE comid IN (182,211)")
+            _oSql.SetMachineSetting("propdlgdefaultopen", "2")
+        End Try
     End Sub
 
     <Fact>
