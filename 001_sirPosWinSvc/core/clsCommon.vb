@@ -733,9 +733,9 @@ Public Class clsCommon
         Return If(e.Qty > 1, e.Name & " x" & e.Qty, e.Name)
     End Function
 
-    ''' <summary>The properties for display, joined as the list type asks (Comma: "a, b").</summary>
+    ''' <summary>The properties for display, joined as the list type asks (Comma: "a, b"; NewLine: one a line).</summary>
     Public Shared Function PropCodeToView(ByVal szCode As String, ByVal nType As enumPropListType) As String
-        Return String.Join(", ", PropParse(szCode).Select(Function(x) PropText(x)))
+        Return String.Join(If(nType = enumPropListType.NewLine, vbCrLf, ", "), PropParse(szCode).Select(Function(x) PropText(x)))
     End Function
 
     ''' <summary>The chosen properties by name, each with its price.</summary>

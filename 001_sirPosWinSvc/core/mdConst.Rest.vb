@@ -524,6 +524,7 @@ Partial Public Module mdConst
     End Enum
     Public Enum enumPropListType
         Comma = 0
+        NewLine = 1
     End Enum
     Public Enum enumNegativeTotalAmout
         NotAllow = 0

@@ -176,13 +176,15 @@ Public Class clsPrintShare
                 " SELECT TOP 1 * FROM TCompany; " &
                 " SELECT TOP 1 * FROM TBchInfo WHERE bchinfoid=@bchid OR bchid=@bchid ORDER BY CASE WHEN bchinfoid=@bchid THEN 0 ELSE 1 END; " &
                 " SELECT * FROM VTrnHdr WHERE trnhdrid=@trnhdrid AND bchid=@bchid; " &
-                " SELECT Desp1, trndtlQty, trndtlPrice, trndtlRcpLineAmt, trndtlLineAmt FROM VTrnDtl WHERE trnhdrid=@trnhdrid AND bchid=@bchid ORDER BY trndtlIndex; " &
+                " SELECT Desp1, Desp2, Desp3, trndtlQty, trndtlPrice, trndtlRcpLineAmt, trndtlLineAmt FROM VTrnDtl WHERE trnhdrid=@trnhdrid AND bchid=@bchid ORDER BY trndtlIndex; " &
                 " SELECT pymtypeName, trnpymNo, trnpymAmt FROM VTrnPym WHERE trnhdrid=@trnhdrid AND bchid=@bchid AND trnknkoffid IS NULL; " &
-                " SELECT comString FROM TCommon WHERE comid=@endcomid AND bchid=@bchid; "
+                " SELECT comString FROM TCommon WHERE comid=@endcomid AND bchid=@bchid; " &
+                " SELECT comInt32 FROM TCommon WHERE comid=@propcomid AND bchid=@bchid; "
             Using cmd As New SqlCommand(szSQL, cn)
                 cmd.Parameters.AddWithValue("@trnhdrid", nTrnhdrid)
                 cmd.Parameters.AddWithValue("@bchid", nBchid)
                 cmd.Parameters.AddWithValue("@endcomid", CInt(enumTCommon.ReceiptEndOfReceipt))
+                cmd.Parameters.AddWithValue("@propcomid", CInt(enumTCommon.PropListType))
                 Using da As New SqlDataAdapter(cmd)
                     da.Fill(ds)
                 End Using
@@ -212,8 +214,13 @@ Public Class clsPrintShare
         If Txt(hdr("cstDispName")) <> "" Then lst.Add("Customer: " & Txt(hdr("cstDispName")))
         If Txt(hdr("trnhdrVoidUserName")) <> "" Then lst.Add(Center("*** VOID ***"))
         lst.Add(New String("-"c, WIDTH))
+        Dim nPropListType As enumPropListType = If(ds.Tables(6).Rows.Count > 0, CType(CInt(Amt(ds.Tables(6).Rows(0)(0))), enumPropListType), enumPropListType.Comma)
         For Each dtl As DataRow In ds.Tables(3).Rows
             lst.Add(Txt(dtl("Desp1")))
+            For Each szProp As String In clsCommon.PropCodeToView(Txt(dtl("Desp2")), nPropListType).Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+                lst.Add("  " & szProp)
+            Next
+            If Txt(dtl("Desp3")) <> "" AndAlso Txt(dtl("Desp3")) <> "-" Then lst.Add("  " & Txt(dtl("Desp3")))
             lst.Add(Cols("  " & Num(dtl("trndtlQty"), "0.##") & " x " & Num(dtl("trndtlPrice"), "0.00"), Num(dtl("trndtlLineAmt"), "#,##0.00")))
         Next
         lst.Add(New String("-"c, WIDTH))

@@ -114,7 +114,7 @@ Public Class clsPrintDoc
                                                       Dim sz As String = CDbl(mdUtil.mdVal(dr("odrdtlQty"))).ToString("##0.####") & " x " & CStr(dr("odrdtlDesp1") & "")
                                                       g.DrawString(sz, fItem, Brushes.Black, nLeft, y)
                                                       y += g.MeasureString(sz, fItem).Height
-                                                      Dim szProp As String = clsCommon.PropCodeToView(CStr(dr("odrdtlDesp2") & ""), enumPropListType.Comma)
+                                                      Dim szProp As String = clsCommon.PropCodeToView(CStr(dr("odrdtlDesp2") & ""), gbPropListType).Replace(vbCrLf, vbCrLf & "    ")
                                                       If szProp <> "" Then
                                                           g.DrawString("    " & szProp, fText, Brushes.Black, nLeft, y)
                                                           y += g.MeasureString(szProp, fText).Height
@@ -156,8 +156,8 @@ Public Class clsPrintDoc
 
             For Each dr As DataRow In adr
                 DrawLine(CDbl(dr("odrdtlQty")).ToString("##0.####") & " x " & CStr(dr("odrdtlDesp1")), fItem, StringFormat.GenericDefault)
-                Dim szProp As String = If(dr("odrdtlDesp2") Is DBNull.Value, "", clsCommon.PropCodeToView(CStr(dr("odrdtlDesp2")), enumPropListType.Comma))
-                If szProp <> "" Then DrawLine("    " & szProp, fText, StringFormat.GenericDefault)
+                Dim szProp As String = If(dr("odrdtlDesp2") Is DBNull.Value, "", clsCommon.PropCodeToView(CStr(dr("odrdtlDesp2")), gbPropListType))
+                If szProp <> "" Then DrawLine("    " & szProp.Replace(vbCrLf, vbCrLf & "    "), fText, StringFormat.GenericDefault)
                 Dim szDesp3 As String = If(dr("odrdtlDesp3") Is DBNull.Value, "", CStr(dr("odrdtlDesp3")))
                 If szDesp3 <> "" AndAlso szDesp3 <> "-" Then DrawLine("    " & szDesp3, fText, StringFormat.GenericDefault)
                 If dr("odrdtlTakeAway") IsNot DBNull.Value AndAlso CBool(dr("odrdtlTakeAway")) Then DrawLine("    (Take Away)", fText, StringFormat.GenericDefault)

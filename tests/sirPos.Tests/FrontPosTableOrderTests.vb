@@ -29,8 +29,8 @@ Public Class FrontPosTableOrderTests
             Exec("INSERT INTO TMnPrice(mnPriceid,bchid,ktnid,mnPriceName,mnPriceIndex) VALUES(1,0,1,N'REGULAR',1)")
             Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES" &
                  "(0,1,1,1,1,12.50,0,0,0,1),(0,1,2,1,1,3.00,0,0,0,1)")
-            Exec("INSERT INTO TMnProp(mnpropid,bchid,ktnid,mnpropName,mnpropPrice,mnpropIndex,mnpropType,mnpropBackColor,mnpropForeColor) VALUES(1,0,1,N'LESS SPICY',0.50,1,1,0,0)")
-            Exec("INSERT INTO TMapItmProp(bchid,mnitmid,mnpropid) VALUES(0,1,1)")
+            Exec("INSERT INTO TMnProp(mnpropid,bchid,ktnid,mnpropName,mnpropPrice,mnpropIndex,mnpropType,mnpropBackColor,mnpropForeColor) VALUES(1,0,1,N'LESS SPICY',0.50,1,1,0,0),(2,0,1,N'NO EGG',0,2,1,0,0)")
+            Exec("INSERT INTO TMapItmProp(bchid,mnitmid,mnpropid) VALUES(0,1,1),(0,1,2)")
             Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,stoitmActive,stoitmCanSell,stoitmCanPrint,stoitmHide,stoitmCode,stoitmBarCode,stoitmPLU,stoitmName,stoitmPrice,stoitmType,stoitmCatid,stoitmSvcChg,stoitmGovTax) VALUES" &
                  "(1,0,1,1,1,1,0,N'W01',N'9555000000111',N'77',N'MINERAL WATER',2.00,1,1,0,0)," &
                  "(2,0,0,1,1,0,1,N'DISCOUNT',N'',N'',N'DISCOUNT',0,2,0,1,0)")
@@ -268,8 +268,8 @@ Public Class FrontPosTableOrderTests
 #Region "Jobs"
     <Fact>
     Public Sub TableOrderWithQuantityAndPropertiesIsSentToTheKitchenAndItsTicketPrinted()
-        ' the menu as tiles, the property dialog opening for an item with properties
-        Exec("UPDATE TCommon SET comInt32=1 WHERE comid=211")
+        ' the menu as tiles, the property dialog opening for an item with properties, properties listed one a line
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid IN (211,132)")
         _oSql.SetMachineSetting("propdlgdefaultopen", "1")
         Try
             Dim f = OpenScreen()
@@ -277,6 +277,7 @@ Public Class FrontPosTableOrderTests
             Tap(f, "FOOD")
             Tap(f, "FRIED RICE", OnWindow(Of dlgOrder_Prop)(Sub(d)
                                                                 Descendants(d).OfType(Of Button).First(Function(b) b.Text = "LESS SPICY").PerformClick()
+                                                                Descendants(d).OfType(Of Button).First(Function(b) b.Text = "NO EGG").PerformClick()
                                                                 d.OK_Button.PerformClick()
                                                             End Sub))
             Tap(f, "ICED TEA")
@@ -294,10 +295,14 @@ Public Class FrontPosTableOrderTests
             Assert.Equal(2.0, CDbl(dt.Rows(1)("odrdtlQty")))
             Dim szTicket As String = Printed(lstBefore, "FRIED RICE")
             Assert.Contains("Table : 5", szTicket)
-            Assert.Contains("LESS SPICY", szTicket)
+            Assert.Matches("LESS SPICY *\n +NO EGG", szTicket)
             Assert.Contains("2 x ICED TEA", szTicket)
+            OpenTable(f, "5")
+            lstBefore = Printouts()
+            Run(Sub() f.btCash.PerformClick(), Pay("30"))
+            Assert.Matches("FRIED RICE *\n +LESS SPICY *\n +NO EGG", Printed(lstBefore, "Change"))
         Finally
-            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=211")
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid IN (211,132)")
             _oSql.SetMachineSetting("propdlgdefaultopen", "2")
         End Try
     End Sub
