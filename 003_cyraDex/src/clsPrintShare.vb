@@ -183,10 +183,10 @@ Public Class clsPrintShare
                 " SELECT TOP 1 * FROM TCompany; " &
                 " SELECT TOP 1 * FROM TBchInfo WHERE bchinfoid=@bchid OR bchid=@bchid ORDER BY CASE WHEN bchinfoid=@bchid THEN 0 ELSE 1 END; " &
                 " SELECT * FROM VTrnHdr WHERE trnhdrid=@trnhdrid AND bchid=@bchid; " &
-                " SELECT Desp1, trndtlQty, trndtlPrice, trndtlRcpLineAmt, trndtlLineAmt FROM VTrnDtl WHERE trnhdrid=@trnhdrid AND bchid=@bchid ORDER BY trndtlIndex; " &
+                " SELECT Desp1, Desp2, Desp3, trndtlQty, trndtlPrice, trndtlRcpLineAmt, trndtlLineAmt FROM VTrnDtl WHERE trnhdrid=@trnhdrid AND bchid=@bchid ORDER BY trndtlIndex; " &
                 " SELECT pymtypeName, trnpymNo, trnpymAmt FROM VTrnPym WHERE trnhdrid=@trnhdrid AND bchid=@bchid AND trnknkoffid IS NULL; " &
                 " SELECT comString FROM TCommon WHERE comid=@endcomid AND bchid=@bchid; " &
-                " SELECT comid, comInt32, comString FROM TCommon WHERE comid IN (2,3,135) AND bchid=@bchid; " &
+                " SELECT comid, comInt32, comString FROM TCommon WHERE comid IN (2,3,132,135) AND bchid=@bchid; " &
                 " SELECT comid, comString FROM TSyncCommon WHERE comid IN (13,14) AND bchid=@bchid; " &
                 " SELECT SUM(cstpointDebit), SUM(cstpointCredit) FROM TCstPoint WHERE trnhdrid=@trnhdrid AND bchid=@bchid; "
             Using cmd As New SqlCommand(szSQL, cn)
@@ -222,9 +222,15 @@ Public Class clsPrintShare
         If Txt(hdr("cstDispName")) <> "" Then lst.Add("Customer: " & Txt(hdr("cstDispName")))
         If Txt(hdr("trnhdrVoidUserName")) <> "" Then lst.Add(Center("*** VOID ***"))
         lst.Add(New String("-"c, WIDTH))
+        Dim drPropType As DataRow() = ds.Tables(6).Select("comid=132")
+        Dim nPropListType As enumPropListType = CType(If(drPropType.Length = 0, 0, CInt(Amt(drPropType(0)("comInt32")))), enumPropListType)
         For Each dtl As DataRow In ds.Tables(3).Rows
             If Amt(dtl("trndtlLineAmt")) = 0 AndAlso ds.Tables(6).Select("comid=135 AND comInt32<>0").Length > 0 Then Continue For
             lst.Add(Txt(dtl("Desp1")))
+            For Each szProp As String In clsCommon.PropCodeToView(Txt(dtl("Desp2")), nPropListType).Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+                lst.Add("  " & szProp)
+            Next
+            If Txt(dtl("Desp3")) <> "" AndAlso Txt(dtl("Desp3")) <> "-" Then lst.Add("  " & Txt(dtl("Desp3")))
             lst.Add(Cols("  " & Num(dtl("trndtlQty"), "0.##") & " x " & Num(dtl("trndtlPrice"), "0.00"), Num(dtl("trndtlLineAmt"), "#,##0.00")))
         Next
         lst.Add(New String("-"c, WIDTH))
