@@ -104,7 +104,7 @@ Public Class clsPrintShare
             End If
             lst.Add(Cols(Num(dr("odrdtlQty"), "0.##") & " " & Txt(dr("odrdtlDesp1")) & If(Txt(dr("odrdtlTakeAway")) = "True", " (T/A)", ""),
                          Txt(dr("pnthdrOrderNo"))))
-            For Each szProp As String In {Txt(dr("odrdtlDesp2")), Txt(dr("odrdtlDesp3"))}
+            For Each szProp As String In clsCommon.PropCodeToView(Txt(dr("odrdtlDesp2")), gbPropListType).Split({vbCrLf}, StringSplitOptions.None).Concat({Txt(dr("odrdtlDesp3"))})
                 If szProp <> "" AndAlso gbKitchenListShowProp Then lst.Add("   " & szProp)
             Next
         Next
