@@ -539,8 +539,11 @@ Partial Public Module mdConst
     Public Enum enumCouponCreateMethod
         Non = 0
     End Enum
+    ''' <summary>The name an order or kitchen list prints for a line (Order List Type, Kitchen List Name Type): Non its item name, or the item's receipt or kitchen name.</summary>
     Public Enum enumOrderListType
         Non = 0
+        ReceiptName = 1
+        KitchenName = 2
     End Enum
     Public Enum DepositTopUpPaymentVerify
         Non = 0

@@ -55,15 +55,18 @@ Public Class clsPrintShare
     End Sub
 
     ''' <summary>
-    ''' Prints the order list of open order nOdrhdrid: its table, every item line with quantity
-    ''' and amount, and the total. szPrinterName overrides the receipt printer ("" for the
-    ''' machine's), szRemark adds a closing line ("" for none).
+    ''' Prints the order list of open order nOdrhdrid: its table, every item line (named as the
+    ''' Order List Type setting says) with quantity and amount, and the total. szPrinterName
+    ''' overrides the order-list printer of the table's group ("" for it, or the machine's receipt
+    ''' printer where the group has none), szRemark adds a closing line ("" for none).
     ''' </summary>
     Public Shared Sub PrintOderList(ByVal fParent As Form, ByVal nOdrhdrid As Integer, ByVal nPaperType As enumReceiptPaperType,
                                     ByVal szPrinterName As String, ByVal szRemark As String)
-        Dim dt As DataTable = GetOrderRows("SELECT odrhdrOrderNo, odrhdrTblGrp, odrdtlDesp1, odrdtlQty, odrdtlLineAmt, odrdtlTakeAway, odrdtlCreateTime " &
-                                           "FROM VOdrFull WHERE odrhdrid=@id ORDER BY odrdtlCreateTime", nOdrhdrid)
+        Dim dt As DataTable = GetOrderRows("SELECT odrhdrOrderNo, odrhdrTblGrp, " & OrderLineName("o", gnOrderListNameType) & ", odrdtlQty, odrdtlLineAmt, odrdtlTakeAway, odrdtlCreateTime " &
+                                           "FROM VOdrFull o WHERE o.odrhdrid=@id ORDER BY odrdtlCreateTime", nOdrhdrid)
         If dt Is Nothing OrElse dt.Rows.Count = 0 Then Exit Sub
+        If szPrinterName = "" Then szPrinterName = Txt(mdSQLScalarParam("SELECT TOP 1 g.tblgrpOdrListPrinter FROM TTblPos p JOIN TTblGrpPnt g ON g.tblgrpid=p.tblgrpid AND g.bchid=p.bchid " &
+                                                                        "WHERE p.tblposNum=@no AND p.bchid=@bchid", "@no", Txt(dt.Rows(0)("odrhdrOrderNo")), "@bchid", gnBchid))
         Dim lst As List(Of String) = OrderHeading("ORDER LIST", dt.Rows(0))
         Dim decTotal As Decimal = 0
         For Each dr As DataRow In dt.Rows
@@ -106,6 +109,17 @@ Public Class clsPrintShare
         lst.Add("Printed by " & glUsrName & " " & Now.ToString(gszDateTimeShortFormat))
         PrintLines(fParent, lst, szPrinterName, IsPreview(nPaperType))
     End Sub
+
+    ''' <summary>
+    ''' The SQL of the name of an order line of szFrom (the alias of a view of TOdrDtl rows), as
+    ''' odrdtlDesp1, by nType (enumOrderListType): the receipt or kitchen name of its menu item
+    ''' (TMnItem) or stock item (TStoItmAcc), else its own odrdtlDesp1.
+    ''' </summary>
+    Friend Shared Function OrderLineName(ByVal szFrom As String, ByVal nType As enumOrderListType) As String
+        If nType <> enumOrderListType.ReceiptName AndAlso nType <> enumOrderListType.KitchenName Then Return "odrdtlDesp1"
+        Dim sz As String = If(nType = enumOrderListType.ReceiptName, "RcpName", "KtnName")
+        Return String.Format("COALESCE(NULLIF((SELECT mnitm{1} FROM TMnItem WHERE mnitmid={0}.mnitmid),N''), NULLIF((SELECT stoitm{1} FROM TStoItmAcc WHERE stoitmid={0}.stoitmid),N''), {0}.odrdtlDesp1) AS odrdtlDesp1", szFrom, sz)
+    End Function
 
     Private Shared Function GetOrderRows(ByVal szSQL As String, ByVal nOdrhdrid As Integer) As DataTable
         Dim dt As New DataTable

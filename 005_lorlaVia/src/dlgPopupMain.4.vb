@@ -385,12 +385,12 @@ Partial Public Class dlgPopupMain
         dlg.ShowDialog(f)
     End Sub
 
-    ''' <summary>Prints the order list of the table shown on the screen.</summary>
+    ''' <summary>Prints the order list of the table shown on the screen, its lines saved first.</summary>
     Private Sub btPntOrderList_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btPntOrderList.ClickButtonArea
         Dim f As Form = BeginJob()
         If _fFnbParent Is Nothing Then Exit Sub
         Dim nOdrhdrid As Integer = 0
-        If _fFnbParent._dtOdrHdr.Rows.Count > 0 Then nOdrhdrid = CInt(mdUtil.mdVal(_fFnbParent._dtOdrHdr.Rows(0)("odrhdrid")))
+        If _fFnbParent.SaveOrderFirst() Then nOdrhdrid = CInt(mdUtil.mdVal(_fFnbParent._dtOdrHdr.Rows(0)("odrhdrid")))
         If nOdrhdrid <= 0 Then
             dlgMsgBox.ShowMsg(f, mdTools.mdGetLangString("Global", "PleaseSelectTable", "Please select a table."), MsgBoxStyle.OkOnly)
             Exit Sub

@@ -72,7 +72,7 @@ Partial Public Class frmOrder_Main_1
     End Function
 
     ''' <summary>The order is saved first where it is not yet (its header gets an id). False when there is no order or the save fails.</summary>
-    Private Function SaveOrderFirst() As Boolean
+    Friend Function SaveOrderFirst() As Boolean
         If Not IsOrderOpen() Then Return False
         If CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("odrhdrid"))) > 0 AndAlso Not HasNewLines() Then Return True
         Return Save("Order", Nothing, Nothing, Nothing, True, False, False)

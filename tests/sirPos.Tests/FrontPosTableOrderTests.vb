@@ -769,12 +769,15 @@ Public Class FrontPosTableOrderTests
 
     <Fact>
     Public Sub PaxKeptWithTheOrderAndTheOrderListPrinted()
-        ' the branch prints table order lists
-        Exec("UPDATE TCommon SET comInt32=1 WHERE comid=51")
+        ' the branch prints table order lists, by the items' receipt names; table 22 is laid out in
+        ' group HALL, whose order lists print on HALL-PRN (a CUPS queue as .ci/run adds it)
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid IN (51,142) UPDATE TMnItem SET mnitmRcpName=N'NASI GORENG' WHERE mnitmid=1 UPDATE TMnItem SET mnitmRcpName=N'ICED LEMON TEA' WHERE mnitmid=2 " &
+             "INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(1,0,1,N'HALL') INSERT INTO TTblPos(tblposid,bchid,tblgrpid,tblposNum,tblposidX,tblposidY,tblposidW,tblposidH,tblposidType,tblposAngle) VALUES(1,0,1,N'22',10,10,80,80,1,0) " &
+             "INSERT INTO TTblGrpPnt(bchid,tblgrpid,tblgrpOdrListPrinter) VALUES(0,1,N'HALL-PRN')")
         Try
             PaxAndOrderList()
         Finally
-            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=51")
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid IN (51,142) UPDATE TMnItem SET mnitmRcpName=NULL DELETE FROM TTblGrp DELETE FROM TTblPos DELETE FROM TTblGrpPnt")
         End Try
     End Sub
 
@@ -793,13 +796,32 @@ Public Class FrontPosTableOrderTests
                                                          d.btOK.PerformClick()
                                                      End Sub))
         Assert.Equal(3, CInt(V("SELECT odrhdrPax FROM TOdrHdr WHERE odrhdrOrderNo=N'22' AND ISNULL(odrhdrFinish,0)=0")))
+        ' a line not saved yet is listed too (saved first)
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
         Dim lstBefore = Printouts()
+        Dim nJob As Integer = LastHallJob()
         Run(Sub() f.btRpt.PerformClick())
         Popup("btPntOrderList")
         Dim szList As String = Printed(lstBefore, "ORDER LIST")
         Assert.Contains("Table : 22", szList)
-        Assert.Matches("4 x +12\.00", szList)
+        Assert.Matches("ICED LEMON TEA\s+4 x +12\.00\s+NASI GORENG\s+1 x +12\.50", szList)
+        Assert.Equal(2, Lines("22").Rows.Count)
+        For i As Integer = 1 To 20
+            If LastHallJob() > nJob Then Exit For
+            Threading.Thread.Sleep(250)
+        Next
+        Assert.True(LastHallJob() > nJob, "no new job on HALL-PRN")
     End Sub
+
+    ''' <summary>The id of the last job that CUPS has printed on the queue HALL-PRN (0 for none).</summary>
+    Private Shared Function LastHallJob() As Integer
+        Using p As Process = Process.Start(New ProcessStartInfo("lpstat", "-W completed -o HALL-PRN") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+            Dim sz As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return sz.Split(ChrW(10)).Where(Function(x) x.StartsWith("HALL-PRN-")).Select(Function(x) CInt(x.Substring(9).Split(" "c)(0))).DefaultIfEmpty(0).Max()
+        End Using
+    End Function
 
     <Fact>
     Public Sub LineSplitAndCopiedToAnotherTable()
