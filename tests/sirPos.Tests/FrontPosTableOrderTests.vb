@@ -872,12 +872,15 @@ Public Class FrontPosTableOrderTests
 
     <Fact>
     Public Sub PaxKeptWithTheOrderAndTheOrderListPrinted()
-        ' the branch prints table order lists
-        Exec("UPDATE TCommon SET comInt32=1 WHERE comid=51")
+        ' the branch prints table order lists, by the items' receipt names; table 22 is laid out in
+        ' group HALL, whose order lists print on KITCHEN-PDF (a CUPS queue as .ci/run adds it)
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid IN (51,142) UPDATE TMnItem SET mnitmRcpName=N'NASI GORENG' WHERE mnitmid=1 UPDATE TMnItem SET mnitmRcpName=N'ICED LEMON TEA' WHERE mnitmid=2 " &
+             "INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(1,0,1,N'HALL') INSERT INTO TTblPos(tblposid,bchid,tblgrpid,tblposNum,tblposidX,tblposidY,tblposidW,tblposidH,tblposidType,tblposAngle) VALUES(1,0,1,N'22',10,10,80,80,1,0) " &
+             "INSERT INTO TTblGrpPnt(bchid,tblgrpid,tblgrpOdrListPrinter) VALUES(0,1,N'KITCHEN-PDF')")
         Try
             PaxAndOrderList()
         Finally
-            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=51")
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid IN (51,142) UPDATE TMnItem SET mnitmRcpName=NULL DELETE FROM TTblGrp DELETE FROM TTblPos DELETE FROM TTblGrpPnt")
         End Try
     End Sub
 
@@ -896,12 +899,16 @@ Public Class FrontPosTableOrderTests
                                                          d.btOK.PerformClick()
                                                      End Sub))
         Assert.Equal(3, CInt(V("SELECT odrhdrPax FROM TOdrHdr WHERE odrhdrOrderNo=N'22' AND ISNULL(odrhdrFinish,0)=0")))
-        Dim lstBefore = Printouts()
+        ' a line not saved yet is listed too (saved first)
+        Tap(f, "FOOD")
+        Tap(f, "FRIED RICE")
+        Dim lstBefore = Printouts("KITCHEN-PDF")
         Run(Sub() f.btRpt.PerformClick())
         Popup("btPntOrderList")
-        Dim szList As String = Printed(lstBefore, "ORDER LIST")
+        Dim szList As String = Printed(lstBefore, "ORDER LIST", "KITCHEN-PDF")
         Assert.Contains("Table : 22", szList)
-        Assert.Matches("4 x +12\.00", szList)
+        Assert.Matches("ICED LEMON TEA\s+4 x +12\.00\s+NASI GORENG\s+1 x +12\.50", szList)
+        Assert.Equal(2, Lines("22").Rows.Count)
     End Sub
 
     <Fact>
