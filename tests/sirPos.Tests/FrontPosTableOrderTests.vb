@@ -416,6 +416,36 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub MemberEarnsTheStockItemsPointPriceAndTheReceiptPrintsIt()
+        ' stock items with a point price (the Stock item dialog's): 10 % of the beans' 20.00, 3 a mug (two sold),
+        ' 8 points under the Point Earn Wording (Advance Setting > Customer Point, TSyncCommon 13)
+        Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,stoitmActive,stoitmCanSell,stoitmCanPrint,stoitmHide,stoitmCode,stoitmPLU,stoitmName,stoitmRcpName,stoitmPrice,stoitmType,stoitmCatid,stoitmSvcChg,stoitmGovTax,stoitmPointPrice,stoitmTypePointPricePercent) VALUES" &
+             "(70,0,1,1,1,1,0,N'B70',N'70',N'BEANS',N'BEANS',20.00,1,1,0,0,10,1),(71,0,1,1,1,1,0,N'M71',N'71',N'MUG',N'MUG',8.00,1,1,0,0,3,0)")
+        Exec("UPDATE TSyncCommon SET comString=N'PTS EARNED' WHERE comid=13")
+        Dim lstBefore As List(Of String) = Nothing
+        Try
+            WithModule(enumModuleType.CustomerPoint, Sub()
+                                                         Dim f = OpenScreen()
+                                                         OpenTable(f, "41")
+                                                         f.btPLU.PerformClick()
+                                                         For Each szPLU As String In {"70", "71", "71"}
+                                                             For Each c As String In szPLU.Select(Function(x) CStr(x)).Concat({"enter"})
+                                                                 Run(Sub() Descendants(f.CtlPadNum1).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick())
+                                                             Next
+                                                         Next
+                                                         Run(Sub() f.btCstList.PerformClick(), Customer("ALI"))
+                                                         lstBefore = Printouts()
+                                                         Run(Sub() f.btCash.PerformClick(), Pay("40"))
+                                                     End Sub)
+        Finally
+            Exec("UPDATE TSyncCommon SET comString=N'' WHERE comid=13")
+        End Try
+        Dim nTrnhdrid As Integer = CInt(Sales("41").Rows(0)("trnhdrid"))
+        Assert.Equal(8D, CDec(V("SELECT SUM(cstpointDebit) FROM TCstPoint WHERE cstid=2 AND trnhdrid=" & nTrnhdrid)))
+        Assert.Matches("PTS EARNED +8\r?\n", Printed(lstBefore, "MUG"))
+    End Sub
+
+    <Fact>
     Public Sub CaptainNamedByPasswordAtPaymentIsTheSaleBillUser()
         ' captain by password (TCommon comid 69), which the waiter commission package of the tier lets in
         Exec("DELETE FROM TUser WHERE usrid=36; INSERT INTO TUser(usrid,bchid,usrName,usrPassword,usrActive,usrLevel,usrLevel2,usrRptLevel,usrRptLevel2) VALUES(36,0,N'CAPTAIN',N'" &
