@@ -1,8 +1,9 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' The picture of a menu item (_mnitmid) or a stock item (_stoitmid) shown on the POS buttons
-''' (TMnStoImg, a square thumbnail). Browse picks a picture, Remove clears it; OK saves.
+''' The picture of a menu item (_mnitmid, in TMnStoImg) or a stock item (_stoitmid, its stoitmTN in
+''' TStoItmAcc, which the POS screens read) shown on the POS, a square thumbnail. Browse picks a
+''' picture, Remove clears it; OK saves.
 ''' </summary>
 Public Class dlgMnMapImage
 
@@ -20,7 +21,7 @@ Public Class dlgMnMapImage
         lbItemName.Text = _szItemName
 
         Dim dt As New DataTable
-        mdSQLFillParam(" SELECT mnstoimgTN FROM TMnStoImg WHERE mnitmid=@mnitmid AND stoitmid=@stoitmid AND bchid=@bchid", dt, "@mnitmid", _mnitmid, "@stoitmid", _stoitmid, "@bchid", gnBchid)
+        mdSQLFillParam(If(_stoitmid > 0, " SELECT stoitmTN FROM TStoItmAcc WHERE stoitmid=@stoitmid", " SELECT mnstoimgTN FROM TMnStoImg WHERE mnitmid=@mnitmid AND stoitmid=@stoitmid AND bchid=@bchid"), dt, "@mnitmid", _mnitmid, "@stoitmid", _stoitmid, "@bchid", gnBchid)
         If dt.Rows.Count > 0 AndAlso TypeOf dt.Rows(0)(0) Is Byte() Then
             _byteImg = CType(dt.Rows(0)(0), Byte())
             picImage.Image = clsCommon.ConvertByteArrayToImage(_byteImg)
@@ -50,7 +51,8 @@ Public Class dlgMnMapImage
     End Sub
 
     ''' <summary>
-    ''' The picture is binary, so it goes in as a parameter; the item's row is replaced.
+    ''' The picture is binary, so it goes in as a parameter: a menu item's row is replaced, a stock
+    ''' item's stoitmTN is set in every branch's row (Nothing when removed).
     ''' </summary>
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         If _bChanged Then
@@ -64,7 +66,13 @@ Public Class dlgMnMapImage
                             cmd.Parameters.AddWithValue("@bchid", gnBchid)
                             cmd.ExecuteNonQuery()
                         End Using
-                        If _byteImg IsNot Nothing Then
+                        If _stoitmid > 0 Then
+                            Using cmd As New SqlCommand(" UPDATE TStoItmAcc SET stoitmTN=@img WHERE stoitmid=@stoitmid ", cn, tr)
+                                cmd.Parameters.AddWithValue("@stoitmid", _stoitmid)
+                                cmd.Parameters.Add("@img", SqlDbType.VarBinary, -1).Value = If(_byteImg Is Nothing, DBNull.Value, CObj(_byteImg))
+                                cmd.ExecuteNonQuery()
+                            End Using
+                        ElseIf _byteImg IsNot Nothing Then
                             Using cmd As New SqlCommand(" INSERT INTO TMnStoImg(mnitmid, stoitmid, bchid, mnstoimgTN) VALUES(@mnitmid, @stoitmid, @bchid, @img) ", cn, tr)
                                 cmd.Parameters.AddWithValue("@mnitmid", _mnitmid)
                                 cmd.Parameters.AddWithValue("@stoitmid", _stoitmid)

@@ -409,7 +409,8 @@ Partial Public Class dlgStoItmInfo
         dlg._mnitmid = 0
         dlg._stoitmid = _nId
         dlg._szItemName = txtName.Text
-        dlg.ShowDialog(Me)
+        ' OK writes the picture into the item's row, whose new row version this dialog's save then checks.
+        If dlg.ShowDialog(Me) = DialogResult.OK Then _nRowVer = mdSQLScalarParam("SELECT CAST(stoitmRowVer AS bigint) FROM TStoItmAcc WHERE stoitmid=@id AND bchid=@bchid", "@id", _nId, "@bchid", _nRefBchid)
     End Sub
 
     Private Sub btWebInfo_Click(sender As Object, e As EventArgs) Handles btWebInfo.Click

@@ -590,6 +590,39 @@ Public Class BackOfficeStockTests
         Assert.Equal(2D, MvAvg(id))
     End Sub
 
+    ' A stock item's picture, given with its Image button (Browse, OK), is kept where the POS's item
+    ' buttons read it (stoitmTN of VStoItmAccOrder), the Image button shows it once given, and the
+    ' item is saved after it.
+    <Fact>
+    Public Sub StockItemPictureIsKeptWhereThePosReadsIt()
+        Dim id = NewStockItem("MANGO", "FRUIT", 0, 1)
+        Dim szPng As String = IO.Path.Combine(s_szFiles, "mango.png")
+        Using bmp As New Drawing.Bitmap(20, 20)
+            Drawing.Graphics.FromImage(bmp).Clear(Drawing.Color.Red)
+            bmp.Save(szPng, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainStockControlStockItems)
+        Dim lstShown As New List(Of Boolean)
+        Using u As New User With {.File = szPng}
+            u.On(Of dlgMnMapImage)(Function(d) Later(d, Sub()
+                                                            lstShown.Add(d.picImage.Image IsNot Nothing)
+                                                            If lstShown.Count = 1 Then d.btBrowse.PerformClick()
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub))
+            u.On(Of dlgStoItmInfo)(Function(d) Later(d, Sub()
+                                                            d.btImage.PerformClick()
+                                                            d.btImage.PerformClick()
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub))
+            Pick(fList.dgLV, "stoitmid", id)
+            fList.btEdit.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal({False, True}, lstShown)
+        Dim img As Drawing.Bitmap = clsCommon.ConvertByteArrayToImage(V("SELECT stoitmTN FROM VStoItmAccOrder WHERE stoitmid=" & id))
+        Assert.Equal(Drawing.Color.Red.ToArgb(), img.GetPixel(150, 150).ToArgb())
+    End Sub
+
     ' A menu item as the Menu Items list's Add makes it: a new price of the department ("Normal")
     ' at the price given and, with a stock item, the quantity of it the item uses.
     Private Shared Function NewMenuItem(ByVal szName As String, ByVal szPrice As String, ByVal nSto As Integer, ByVal szStoCat As String, ByVal szStoQty As String, Optional ByVal bMnCat As Boolean = False) As Integer
