@@ -486,6 +486,40 @@ Public Class FrontPosTableOrderTests
         Assert.Equal("Admin", szCreator)
     End Sub
 
+    <Fact>
+    Public Sub CommissionReportGivesTheSalesPersonTheStockItemsCommission()
+        ' stock items with a commission (the Stock item dialog's): 5 % of the pen's 40.00, 1.50 an ink (two sold);
+        ' the sale's bill user SALLY, named by password (captain by password, TCommon comid 69)
+        Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,stoitmActive,stoitmCanSell,stoitmCanPrint,stoitmHide,stoitmCode,stoitmPLU,stoitmName,stoitmRcpName,stoitmPrice,stoitmType,stoitmCatid,stoitmSvcChg,stoitmGovTax,stoitmCommission,stoitmTypeCommissionPercent) VALUES" &
+             "(72,0,1,1,1,1,0,N'P72',N'72',N'PEN',N'PEN',40.00,1,1,0,0,5,1),(73,0,1,1,1,1,0,N'I73',N'73',N'INK',N'INK',6.00,1,1,0,0,1.50,0)")
+        Exec("DELETE FROM TUser WHERE usrid=37; INSERT INTO TUser(usrid,bchid,usrName,usrPassword,usrActive,usrLevel,usrLevel2,usrRptLevel,usrRptLevel2) VALUES(37,0,N'SALLY',N'" &
+             cyraDex.clsKeyCode.GetPasswordEncrypt("3737").Replace("'", "''") & "',1,0,0,0,0); UPDATE TCommon SET comInt32=1 WHERE comid=69")
+        Try
+            WithModule(enumModuleType.PkgOfflinePro, Sub()
+                                                         Dim f = OpenScreen()
+                                                         OpenTable(f, "42")
+                                                         f.btPLU.PerformClick()
+                                                         For Each szPLU As String In {"72", "73", "73"}
+                                                             For Each c As String In szPLU.Select(Function(x) CStr(x)).Concat({"enter"})
+                                                                 Run(Sub() Descendants(f.CtlPadNum1).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick())
+                                                             Next
+                                                         Next
+                                                         Run(Sub() f.btCash.PerformClick(), OnWindow(Of cyraDex.dlgCaptainPw)(Sub(d)
+                                                                                                                                  d.txtPw.Text = "3737"
+                                                                                                                                  d.CtlPadNum1.btDot.PerformClick()
+                                                                                                                              End Sub), Pay("52"))
+                                                     End Sub)
+        Finally
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=69")
+        End Try
+        ' the back office's Commission Report: SALLY sold 52.00 and earned 2.00 + 3.00
+        Dim fComm As New cyraDex.frmRptCommissionReport
+        s_lstAnswered.Add(fComm)
+        fComm.Show()
+        Run(Sub() Descendants(fComm).OfType(Of Button).First(Function(b) b.Name = "btSch").PerformClick())
+        Assert.Equal("SALLY 52.00 5.00", String.Join("; ", CType(fComm.gcList.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0} {1:0.00} {2:0.00}", r("commName"), r("commTtlSales"), r("commTtlCommission")))))
+    End Sub
+
     <Theory>
     <InlineData(1, "txtPLU")>
     <InlineData(2, "txtBarcode")>
