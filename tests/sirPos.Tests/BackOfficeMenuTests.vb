@@ -31,6 +31,9 @@ Public Class BackOfficeMenuTests
         Assert.True(DoLogon(szPassword))
         _fMain = New frmMain
         fMain = _fMain
+        ' sized to the screen's working area as mdMain sizes it
+        _fMain.Height = Screen.PrimaryScreen.WorkingArea.Height
+        _fMain.Width = Screen.PrimaryScreen.WorkingArea.Width
         clsShare.MaximizedWindow(_fMain)
         _fMain.Show()
         Application.DoEvents()
@@ -474,6 +477,23 @@ Public Class BackOfficeMenuTests
         RemoveHandler Application.ThreadException, h
         Assert.Empty(lstErr)
         Assert.Equal("1 45", CStr(Scalar("SELECT tblposNum + ' ' + tblposAngle FROM TTblPos WHERE bchid=0")))
+    End Sub
+
+    <Fact>
+    Public Sub CreateTableShowsItsExitOnTheScreen()
+        Dim f As frmMain = Login("8888")
+        Dim rcExit, rcPlan As Rectangle
+        Click(f.CreateTableToolStripMenuItem, Function(dlg)
+                                                  If Not (TypeOf dlg Is frmOrder_TableCreate) Then Return False
+                                                  Dim d As frmOrder_TableCreate = CType(dlg, frmOrder_TableCreate)
+                                                  ' the button as laid out sticks 1 px past the form's right edge
+                                                  rcExit = New Rectangle(d.btExit.PointToScreen(Point.Empty), d.btExit.Size - New Size(1, 0))
+                                                  rcPlan = d.Bounds
+                                                  d.btExit.PerformClick()
+                                                  Return True
+                                              End Function)
+        Assert.True(rcPlan.Contains(rcExit), $"Exit at {rcExit} outside the plan at {rcPlan}")
+        Assert.True(Screen.PrimaryScreen.Bounds.Contains(rcExit), $"Exit at {rcExit} outside the screen {Screen.PrimaryScreen.Bounds}")
     End Sub
 
     ''' <summary>Puts a table (the plan's right-click menu item newTable) at (300, 200) of the plan d, then opens its Table Number dialog there.</summary>
