@@ -209,6 +209,16 @@ Public Class FrontPosTableOrderTests
         Assert.Fail("no line " & szItem)
     End Sub
 
+    ''' <summary>Keys each PLU code of aPLU, then enter, on the PLU panel's number pad.</summary>
+    Private Shared Sub KeyPLU(ByVal f As frmOrder_Main_1, ByVal ParamArray aPLU() As String)
+        f.btPLU.PerformClick()
+        For Each szPLU As String In aPLU
+            For Each c As String In szPLU.Select(Function(x) CStr(x)).Concat({"enter"})
+                Run(Sub() Descendants(f.CtlPadNum1).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick())
+            Next
+        Next
+    End Sub
+
     ''' <summary>Sets the selected line's quantity to szQty through the Qty button's number pad.</summary>
     Private Shared Sub SetQty(ByVal f As frmOrder_Main_1, ByVal szQty As String)
         Run(Sub() f.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(d)
@@ -343,10 +353,7 @@ Public Class FrontPosTableOrderTests
         OpenTable(f, "7")
         Tap(f, "FOOD")
         Tap(f, "FRIED RICE")
-        f.btPLU.PerformClick()
-        For Each c As String In {"7", "7", "enter"}
-            Run(Sub() Descendants(f.CtlPadNum1).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick())
-        Next
+        KeyPLU(f, "77")
         Assert.Equal(2, f._dtOdrDtl.Rows.Count)
         Run(Sub() f.btMore.PerformClick())
         Popup("btPax", OnWindow(Of dlgOrder_Number)(Sub(d)
@@ -433,12 +440,7 @@ Public Class FrontPosTableOrderTests
             WithModule(enumModuleType.CustomerPoint, Sub()
                                                          Dim f = OpenScreen()
                                                          OpenTable(f, "41")
-                                                         f.btPLU.PerformClick()
-                                                         For Each szPLU As String In {"70", "71", "71"}
-                                                             For Each c As String In szPLU.Select(Function(x) CStr(x)).Concat({"enter"})
-                                                                 Run(Sub() Descendants(f.CtlPadNum1).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick())
-                                                             Next
-                                                         Next
+                                                         KeyPLU(f, "70", "71", "71")
                                                          Run(Sub() f.btCstList.PerformClick(), Customer("ALI"))
                                                          lstBefore = Printouts()
                                                          Run(Sub() f.btCash.PerformClick(), Pay("40"))
@@ -498,12 +500,7 @@ Public Class FrontPosTableOrderTests
             WithModule(enumModuleType.PkgOfflinePro, Sub()
                                                          Dim f = OpenScreen()
                                                          OpenTable(f, "42")
-                                                         f.btPLU.PerformClick()
-                                                         For Each szPLU As String In {"72", "73", "73"}
-                                                             For Each c As String In szPLU.Select(Function(x) CStr(x)).Concat({"enter"})
-                                                                 Run(Sub() Descendants(f.CtlPadNum1).OfType(Of Button).First(Function(b) CStr(b.Tag) = c).PerformClick())
-                                                             Next
-                                                         Next
+                                                         KeyPLU(f, "72", "73", "73")
                                                          Run(Sub() f.btCash.PerformClick(), OnWindow(Of cyraDex.dlgCaptainPw)(Sub(d)
                                                                                                                                   d.txtPw.Text = "3737"
                                                                                                                                   d.CtlPadNum1.btDot.PerformClick()
