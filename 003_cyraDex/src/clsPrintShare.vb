@@ -236,8 +236,9 @@ Public Class clsPrintShare
         lst.Add(New String("-"c, WIDTH))
         Dim drPropType As DataRow() = ds.Tables(6).Select("comid=132")
         Dim nPropListType As enumPropListType = CType(If(drPropType.Length = 0, 0, CInt(Amt(drPropType(0)("comInt32")))), enumPropListType)
+        Dim bHideZero As Boolean = ds.Tables(6).Select("comid=135 AND comInt32<>0").Length > 0
         For Each dtl As DataRow In ds.Tables(3).Rows
-            If Amt(dtl("trndtlLineAmt")) = 0 AndAlso ds.Tables(6).Select("comid=135 AND comInt32<>0").Length > 0 Then Continue For
+            If bHideZero AndAlso Amt(dtl("trndtlLineAmt")) = 0 Then Continue For
             lst.Add(Txt(dtl("Desp1")))
             For Each szProp As String In clsCommon.PropCodeToView(Txt(dtl("Desp2")), nPropListType).Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
                 lst.Add("  " & szProp)
