@@ -161,6 +161,16 @@ Public Class FrontPosTableOrderTests
     ''' <summary>The windows the test answered, disposed at its end before the screen that owned them.</summary>
     Private Shared ReadOnly s_lstAnswered As New List(Of Form)
 
+    ''' <summary>The property dialog answered: each property of aName picked, then OK.</summary>
+    Private Shared Function Props(ByVal ParamArray aName() As String) As Func(Of Form, DialogResult?)
+        Return OnWindow(Of dlgOrder_Prop)(Sub(d)
+                                              For Each szName As String In aName
+                                                  Descendants(d).OfType(Of Button).First(Function(b) b.Text = szName).PerformClick()
+                                              Next
+                                              d.OK_Button.PerformClick()
+                                          End Sub)
+    End Function
+
     ''' <summary>Answers window type T by fnDo (which presses its buttons) with OK.</summary>
     Private Shared Function OnWindow(Of T As Form)(ByVal fnDo As Action(Of T)) As Func(Of Form, DialogResult?)
         Return Function(d)
@@ -286,11 +296,7 @@ Public Class FrontPosTableOrderTests
             Dim f = OpenScreen()
             OpenTable(f, "5")
             Tap(f, "FOOD")
-            Tap(f, "FRIED RICE", OnWindow(Of dlgOrder_Prop)(Sub(d)
-                                                                Descendants(d).OfType(Of Button).First(Function(b) b.Text = "LESS SPICY").PerformClick()
-                                                                Descendants(d).OfType(Of Button).First(Function(b) b.Text = "NO EGG").PerformClick()
-                                                                d.OK_Button.PerformClick()
-                                                            End Sub))
+            Tap(f, "FRIED RICE", Props("LESS SPICY", "NO EGG"))
             Tap(f, "ICED TEA")
             SelectLine(f, "ICED TEA")
             SetQty(f, "2")
@@ -829,10 +835,7 @@ Public Class FrontPosTableOrderTests
             Dim f = OpenScreen()
             OpenTable(f, "52")
             Tap(f, "FOOD")
-            Tap(f, "FRIED RICE", OnWindow(Of dlgOrder_Prop)(Sub(d)
-                                                                Descendants(d).OfType(Of Button).First(Function(b) b.Text = "LESS SPICY").PerformClick()
-                                                                d.OK_Button.PerformClick()
-                                                            End Sub))
+            Tap(f, "FRIED RICE", Props("LESS SPICY"))
             Tap(f, "LIME JUICE")
             Run(Sub() f.btSendToKtn.PerformClick())
             Dim lstBefore = Printouts("KITCHEN-PDF")
@@ -1023,10 +1026,7 @@ Public Class FrontPosTableOrderTests
         Run(Sub() f.btSendToKtn.PerformClick())
         OpenTable(f, "43")
         SelectLine(f, "FRIED RICE")
-        Run(Sub() f.btEdit.PerformClick(), OnWindow(Of dlgOrder_Prop)(Sub(d)
-                                                                            Descendants(d).OfType(Of Button).First(Function(b) b.Text = "LESS SPICY").PerformClick()
-                                                                            d.OK_Button.PerformClick()
-                                                                        End Sub))
+        Run(Sub() f.btEdit.PerformClick(), Props("LESS SPICY"))
         ' (12.50 + 0.50) with 10 % service charge, and 3.00: 17.30
         Assert.Equal(17.3D, f._decRoundAmount)
         Dim r = Lines("43").Select("odrdtlDesp1='FRIED RICE'")(0)
