@@ -200,7 +200,8 @@ Public Class clsPrintShare
                 " SELECT comString FROM TCommon WHERE comid=@endcomid AND bchid=@bchid; " &
                 " SELECT comid, comInt32, comString FROM TCommon WHERE comid IN (2,3,132,135) AND bchid=@bchid; " &
                 " SELECT comid, comString FROM TSyncCommon WHERE comid IN (13,14) AND bchid=@bchid; " &
-                " SELECT SUM(cstpointDebit), SUM(cstpointCredit) FROM TCstPoint WHERE trnhdrid=@trnhdrid AND bchid=@bchid; "
+                " SELECT SUM(cstpointDebit), SUM(cstpointCredit) FROM TCstPoint WHERE trnhdrid=@trnhdrid AND bchid=@bchid; " &
+                " SELECT ISNULL(SUM(trndtlGSTAmt),0) FROM TTrnDtl WHERE trnhdrid=@trnhdrid AND bchid=@bchid AND ISNULL(odrdtlid,0)<>0 AND ISNULL(trndtlGSTInclusive,0)=0; "
             Using cmd As New SqlCommand(szSQL, cn)
                 cmd.Parameters.AddWithValue("@trnhdrid", nTrnhdrid)
                 cmd.Parameters.AddWithValue("@bchid", nBchid)
@@ -248,7 +249,9 @@ Public Class clsPrintShare
         Next
         lst.Add(New String("-"c, WIDTH))
         If Amt(hdr("trnhdrServiceFee")) <> 0 Then lst.Add(Cols(ComText(ds.Tables(6), 3, "Service Chg"), Num(hdr("trnhdrServiceFee"), "#,##0.00")))
-        If Amt(hdr("trnhdrTaxFee")) <> 0 Then lst.Add(Cols(ComText(ds.Tables(6), 2, "Gov Tax"), Num(hdr("trnhdrTaxFee"), "#,##0.00")))
+        ' the government tax: the header's, and the SST of the order's lines that the total adds on top of it
+        Dim decTax As Decimal = Amt(hdr("trnhdrTaxFee")) + Amt(ds.Tables(9).Rows(0)(0))
+        If decTax <> 0 Then lst.Add(Cols(ComText(ds.Tables(6), 2, "Gov Tax"), Num(decTax, "#,##0.00")))
         If Amt(hdr("trnhdrRounding")) <> 0 Then lst.Add(Cols("Rounding", Num(hdr("trnhdrRounding"), "#,##0.00")))
         lst.Add(Cols("TOTAL", Num(hdr("trnhdrRoundAmt"), "#,##0.00")))
         For Each pym As DataRow In ds.Tables(4).Rows

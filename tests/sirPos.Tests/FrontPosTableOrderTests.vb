@@ -71,6 +71,7 @@ Public Class FrontPosTableOrderTests
     Private Shared Function OpenScreen() As frmOrder_Main_1
         Exec("UPDATE TCommon SET comInt32=0 WHERE comid=43")
         cyraDex.clsPkgCtrl.SetModuleStartupType()
+        clsCommon.GetSSTTax()
         Dim fLogin As New frmOrder_Login
         fMain = fLogin
         Using m As New ModalAnswerer
@@ -432,6 +433,37 @@ Public Class FrontPosTableOrderTests
         Assert.Matches("GST +0\.60", szRcp)
         Assert.DoesNotContain("FREE SOUP", szRcp)
         Assert.Matches("Point Balance : \d+", szRcp)
+    End Sub
+
+    <Fact>
+    Public Sub ReceiptTaxLineHoldsTheSSTOfTheLines()
+        ' module SST, a dish with the SST code SST at 6 % and no gov tax: its 0.48 SST is added to the total and
+        ' printed on the tax line (Gov Tax Display SST, TCommon 2); with tax-inclusive prices (TCommon 100) it is in the 8.00
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(62,0,1,1,3,N'LAKSA',1,0,0,0,62,0,0,0)")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,62)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,62,1,1,8.00,0,0,0,1)")
+        Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
+        Dim aRcp(1) As String
+        Try
+            For Each bInclusive As Boolean In {False, True}
+                Exec("UPDATE TCommon SET comInt32=" & If(bInclusive, 1, 0) & " WHERE comid=100")
+                WithModule(enumModuleType.SST, Sub()
+                                                   Dim f = OpenScreen()
+                                                   OpenTable(f, If(bInclusive, "54", "53"))
+                                                   Tap(f, "FOOD")
+                                                   Tap(f, "LAKSA")
+                                                   Dim lstBefore As List(Of String) = Printouts()
+                                                   Run(Sub() f.btCash.PerformClick(), Pay("10"))
+                                                   aRcp(If(bInclusive, 1, 0)) = Printed(lstBefore, "LAKSA")
+                                               End Sub)
+            Next
+        Finally
+            Exec("UPDATE TSSTAcc SET sstaccPercent=0 WHERE sstaccid=3; UPDATE TCommon SET comString=N'' WHERE comid=2; UPDATE TCommon SET comInt32=0 WHERE comid=100")
+        End Try
+        Assert.Matches("SST +0\.48\r?\n", aRcp(0))
+        Assert.Matches("TOTAL +8\.48", aRcp(0))
+        Assert.DoesNotContain("SST", aRcp(1))
+        Assert.Matches("TOTAL +8\.00", aRcp(1))
     End Sub
 
     <Fact>
