@@ -467,6 +467,46 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub SplitBillOfPartOfALinePrintsItsShareOfTheSST()
+        ' two of a dish at 8.00 with 6 % SST (0.96) paid one at a time in the split bill: each receipt 8.00, SST 0.48, TOTAL 8.48
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(63,0,1,1,3,N'CURRY MEE',1,0,0,0,63,0,0,0)")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,63)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,63,1,1,8.00,0,0,0,1)")
+        Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
+        Dim lstRcp As New List(Of String)
+        Try
+            WithModule(enumModuleType.SST, Sub()
+                                               Dim f = OpenScreen()
+                                               OpenTable(f, "55")
+                                               Tap(f, "FOOD")
+                                               Tap(f, "CURRY MEE")
+                                               SelectLine(f, "CURRY MEE")
+                                               SetQty(f, "2")
+                                               Run(Sub() f.btCashOpt.PerformClick())
+                                               Popup("btSplitCash", OnWindow(Of dlgSplitBillList)(Sub(d)
+                                                                                                        For Each szQty As String In {"1", "1"}
+                                                                                                            d.dgLV.Rows(0).Selected = True
+                                                                                                            Run(Sub() d.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(q)
+                                                                                                                                                                            q.txtQty.Text = szQty
+                                                                                                                                                                            q.btOK.PerformClick()
+                                                                                                                                                                        End Sub))
+                                                                                                            Dim lstBefore As List(Of String) = Printouts()
+                                                                                                            Run(Sub() d.btPay.PerformClick(), Pay("10"))
+                                                                                                            lstRcp.Add(Printed(lstBefore, "CURRY MEE"))
+                                                                                                        Next
+                                                                                                    End Sub))
+                                           End Sub)
+        Finally
+            Exec("UPDATE TSSTAcc SET sstaccPercent=0 WHERE sstaccid=3; UPDATE TCommon SET comString=N'' WHERE comid=2")
+        End Try
+        Assert.Equal(2, lstRcp.Count)
+        For Each szRcp As String In lstRcp
+            Assert.Matches("SST +0\.48\r?\n", szRcp)
+            Assert.Matches("TOTAL +8\.48", szRcp)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub MemberEarnsTheStockItemsPointPriceAndTheReceiptPrintsIt()
         ' stock items with a point price (the Stock item dialog's): 10 % of the beans' 20.00, 3 a mug (two sold),
         ' 8 points under the Point Earn Wording (Advance Setting > Customer Point, TSyncCommon 13)
