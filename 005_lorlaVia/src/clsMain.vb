@@ -245,6 +245,10 @@ Public Class clsMain
             Dim dblQtyLine As Double = mdUtil.mdVal(dr("odrdtlQty"))
             Dim decLine As Decimal = Math.Round(decUnit * CDec(dblQtyLine), 2, MidpointRounding.AwayFromZero)
             If mdUtil.mdVal(dr("odrdtlLineAmt")) <> decLine Then dr("odrdtlLineAmt") = decLine
+            ' The totals count only the quantity left unpaid (a split bill pays part of a line), its share
+            ' of the line's amount and SST as the sale (SplitCashNew) takes it; the line keeps its whole amount and SST.
+            Dim decQtyLeft As Decimal = CDec(dblQtyLine - mdUtil.mdVal(dr("odrdtlQtyPaid")))
+            Dim decLeft As Decimal = If(dblQtyLine = 0, 0D, Math.Round(decLine * decQtyLeft / CDec(dblQtyLine), 2, MidpointRounding.AwayFromZero))
 
             If dtOdrDtl.Columns.Contains("odrdtlDiscount") Then
                 Dim szDisc As String = ""
@@ -258,16 +262,16 @@ Public Class clsMain
 
             Dim nLineType As Integer = CInt(mdUtil.mdVal(dr("odrdtlLineType")))
             If nLineType = enumTrnDtlLineType.LineDiscount OrElse nLineType = enumTrnDtlLineType.LineAutoDiscount OrElse nLineType = enumTrnDtlLineType.LineIBPayDiscount Then
-                decDisc += decLine
+                decDisc += decLeft
             ElseIf nLineType = enumTrnDtlLineType.LineExtraCharges Then
-                decChrg += decLine
+                decChrg += decLeft
             ElseIf Not (nLineType = enumTrnDtlLineType.LineCmbChild) Then
                 dblQty += dblQtyLine
             End If
-            decGross += decLine
+            decGross += decLeft
 
-            If CBool(mdUtil.mdVal(dr("odrdtlIsSvcChg"))) Then decSvcBase += decLine
-            If CBool(mdUtil.mdVal(dr("odrdtlIsGovTax"))) Then decTaxBase += decLine
+            If CBool(mdUtil.mdVal(dr("odrdtlIsSvcChg"))) Then decSvcBase += decLeft
+            If CBool(mdUtil.mdVal(dr("odrdtlIsGovTax"))) Then decTaxBase += decLeft
 
             If gbUseSST OrElse gbUseGST Then
                 Dim decPct As Decimal = mdUtil.mdVal(dr("odrdtlSSTPercent"))
@@ -278,7 +282,7 @@ Public Class clsMain
                     bTaxError = True
                 End Try
                 If mdUtil.mdVal(dr("odrdtlSSTAmt")) <> decLineTax Then dr("odrdtlSSTAmt") = decLineTax
-                decSST += decLineTax
+                decSST += If(dblQtyLine = 0, 0D, Math.Round(decLineTax * decQtyLeft / CDec(dblQtyLine), 2, MidpointRounding.AwayFromZero))
             End If
         Next
 

@@ -507,6 +507,45 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub TableAsksWhatTheSplitBillLeftUnpaid()
+        ' two ice teas at 2.50 (10 % service charge, 6 % SST), one paid in the split bill: the table asks 2.90 for the other, its receipt TOTAL 2.90
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(64,0,1,1,3,N'ICE TEA',1,0,1,0,64,0,0,0)")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,64)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,64,1,1,2.50,0,0,0,1)")
+        Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
+        Dim decAsked As Decimal = 0, szRcp As String = ""
+        Try
+            WithModule(enumModuleType.SST, Sub()
+                                               Dim f = OpenScreen()
+                                               OpenTable(f, "56")
+                                               Tap(f, "FOOD")
+                                               Tap(f, "ICE TEA")
+                                               SelectLine(f, "ICE TEA")
+                                               SetQty(f, "2")
+                                               Run(Sub() f.btCashOpt.PerformClick())
+                                               Popup("btSplitCash", OnWindow(Of dlgSplitBillList)(Sub(d)
+                                                                                                        d.dgLV.Rows(0).Selected = True
+                                                                                                        Run(Sub() d.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(q)
+                                                                                                                                                                        q.txtQty.Text = "1"
+                                                                                                                                                                        q.btOK.PerformClick()
+                                                                                                                                                                    End Sub))
+                                                                                                        Run(Sub() d.btPay.PerformClick(), Pay("10"))
+                                                                                                    End Sub))
+                                               Dim lstBefore As List(Of String) = Printouts()
+                                               Run(Sub() f.btCash.PerformClick(), Function(d)
+                                                                                      If TypeOf d Is dlgOrder_CashRecv Then decAsked = CType(d, dlgOrder_CashRecv)._decRoundAmt
+                                                                                      Return Nothing
+                                                                                  End Function, Pay("10"))
+                                               szRcp = Printed(lstBefore, "ICE TEA")
+                                           End Sub)
+        Finally
+            Exec("UPDATE TSSTAcc SET sstaccPercent=0 WHERE sstaccid=3; UPDATE TCommon SET comString=N'' WHERE comid=2")
+        End Try
+        Assert.Equal(2.9D, decAsked)
+        Assert.Matches("TOTAL +2\.90", szRcp)
+    End Sub
+
+    <Fact>
     Public Sub MemberEarnsTheStockItemsPointPriceAndTheReceiptPrintsIt()
         ' stock items with a point price (the Stock item dialog's): 10 % of the beans' 20.00, 3 a mug (two sold),
         ' 8 points under the Point Earn Wording (Advance Setting > Customer Point, TSyncCommon 13)
