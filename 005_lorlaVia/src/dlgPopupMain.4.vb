@@ -266,6 +266,8 @@ Partial Public Class dlgPopupMain
         Dim f As Form = BeginJob()
         Dim dlg As New dlgAxisDeposit
         dlg._nTrnhdrid = 0
+        If _fFnbParent IsNot Nothing Then dlg._dtTrnHdr = _fFnbParent._dtTrnHdr.Copy
+        If _fRtlParent IsNot Nothing Then dlg._dtTrnHdr = _fRtlParent._dtTrnHdr.Copy
         dlg.StartPosition = FormStartPosition.CenterParent
         dlg.ShowDialog(f)
     End Sub

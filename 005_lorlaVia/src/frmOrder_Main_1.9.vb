@@ -742,6 +742,7 @@ Partial Public Class frmOrder_Main_1
     Private Sub btDeposit_ClickButtonArea(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles btDeposit.ClickButtonArea
         Dim dlg As New dlgAxisDeposit
         dlg._nTrnhdrid = 0
+        dlg._dtTrnHdr = _dtTrnHdr.Copy
         dlg.StartPosition = FormStartPosition.CenterParent
         dlg.ShowDialog(Me)
     End Sub

@@ -1273,6 +1273,39 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub DepositTakenFromTheDepositButtonIsSaved()
+        WithModule(enumModuleType.DepositSelectItem, AddressOf TakeDeposit)
+    End Sub
+
+    Private Shared Sub TakeDeposit()
+        ' ALI leaves 1.00 in cash against a bottle of water; the deposit dialog's buttons are pressed
+        ' after its answer (BeginInvoke), so that the windows they open are answered too
+        Dim f = OpenScreen()
+        Run(Sub() f.btDeposit.PerformClick(), Function(x)
+                                                  Dim d = TryCast(x, dlgAxisDeposit)
+                                                  If d Is Nothing Then Return Nothing
+                                                  d.BeginInvoke(Sub()
+                                                                    d.sluCst.EditValue = 2
+                                                                    d.btItmAdd.PerformClick()
+                                                                    d.txtDepositAmt.Text = "1.00"
+                                                                    d.OK_Button.PerformClick()
+                                                                End Sub)
+                                                  Return DialogResult.None
+                                              End Function,
+            OnWindow(Of cyraDex.dlgItmListSel)(Sub(s)
+                                                   s.txtSearch.Text = "MINERAL"
+                                                   s.btSch.PerformClick()
+                                                   s.dgLV.Rows(0).Selected = True
+                                               End Sub),
+            OnWindow(Of dlgOrder_CashRecv)(Sub(p)
+                                               p.txtPaymentAmt.Text = "1.00"
+                                               p.btOK.PerformClick()
+                                           End Sub))
+        Dim drDpst As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineDpstRecv) & " AND cstid=2 AND trnhdrid IN (SELECT trnhdrid FROM TTrnDtl WHERE stoitmid=1)").Rows.Cast(Of DataRow).Single()
+        Assert.Equal(1D, CDec(drDpst("trnhdrRoundAmt")))
+    End Sub
+
+    <Fact>
     Public Sub LostCardReplacedForTheMemberOnTheOrder()
         ' the card reader, with the new card on it; the card was another customer's
         Dim szReader As String = Path.GetTempFileName()
