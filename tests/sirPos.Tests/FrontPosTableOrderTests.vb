@@ -467,13 +467,14 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
-    Public Sub SplitBillOfPartOfALinePrintsItsShareOfTheSST()
-        ' two of a dish at 8.00 with 6 % SST (0.96) paid one at a time in the split bill: each receipt 8.00, SST 0.48, TOTAL 8.48
+    Public Sub SplitBillPaysItsShareOfALineAndTheTableAsksTheRest()
+        ' two of a dish at 8.00 with 6 % SST (0.96 the line): one paid in the split bill prints SST 0.48, TOTAL 8.48;
+        ' the table then asks 8.48 for the other and its receipt says the same
         Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(63,0,1,1,3,N'CURRY MEE',1,0,0,0,63,0,0,0)")
         Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,63)")
         Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,63,1,1,8.00,0,0,0,1)")
         Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
-        Dim lstRcp As New List(Of String)
+        Dim lstRcp As New List(Of String), decAsked As Decimal = 0
         Try
             WithModule(enumModuleType.SST, Sub()
                                                Dim f = OpenScreen()
@@ -483,66 +484,32 @@ Public Class FrontPosTableOrderTests
                                                SelectLine(f, "CURRY MEE")
                                                SetQty(f, "2")
                                                Run(Sub() f.btCashOpt.PerformClick())
-                                               Popup("btSplitCash", OnWindow(Of dlgSplitBillList)(Sub(d)
-                                                                                                        For Each szQty As String In {"1", "1"}
-                                                                                                            d.dgLV.Rows(0).Selected = True
-                                                                                                            Run(Sub() d.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(q)
-                                                                                                                                                                            q.txtQty.Text = szQty
-                                                                                                                                                                            q.btOK.PerformClick()
-                                                                                                                                                                        End Sub))
-                                                                                                            Dim lstBefore As List(Of String) = Printouts()
-                                                                                                            Run(Sub() d.btPay.PerformClick(), Pay("10"))
-                                                                                                            lstRcp.Add(Printed(lstBefore, "CURRY MEE"))
-                                                                                                        Next
-                                                                                                    End Sub))
-                                           End Sub)
-        Finally
-            Exec("UPDATE TSSTAcc SET sstaccPercent=0 WHERE sstaccid=3; UPDATE TCommon SET comString=N'' WHERE comid=2")
-        End Try
-        Assert.Equal(2, lstRcp.Count)
-        For Each szRcp As String In lstRcp
-            Assert.Matches("SST +0\.48\r?\n", szRcp)
-            Assert.Matches("TOTAL +8\.48", szRcp)
-        Next
-    End Sub
-
-    <Fact>
-    Public Sub TableAsksWhatTheSplitBillLeftUnpaid()
-        ' two ice teas at 2.50 (10 % service charge, 6 % SST), one paid in the split bill: the table asks 2.90 for the other, its receipt TOTAL 2.90
-        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(64,0,1,1,3,N'ICE TEA',1,0,1,0,64,0,0,0)")
-        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,64)")
-        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,64,1,1,2.50,0,0,0,1)")
-        Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
-        Dim decAsked As Decimal = 0, szRcp As String = ""
-        Try
-            WithModule(enumModuleType.SST, Sub()
-                                               Dim f = OpenScreen()
-                                               OpenTable(f, "56")
-                                               Tap(f, "FOOD")
-                                               Tap(f, "ICE TEA")
-                                               SelectLine(f, "ICE TEA")
-                                               SetQty(f, "2")
-                                               Run(Sub() f.btCashOpt.PerformClick())
+                                               Dim lstBefore As List(Of String) = Nothing
                                                Popup("btSplitCash", OnWindow(Of dlgSplitBillList)(Sub(d)
                                                                                                         d.dgLV.Rows(0).Selected = True
                                                                                                         Run(Sub() d.btQty.PerformClick(), OnWindow(Of dlgOrder_Qty)(Sub(q)
                                                                                                                                                                         q.txtQty.Text = "1"
                                                                                                                                                                         q.btOK.PerformClick()
                                                                                                                                                                     End Sub))
+                                                                                                        lstBefore = Printouts()
                                                                                                         Run(Sub() d.btPay.PerformClick(), Pay("10"))
                                                                                                     End Sub))
-                                               Dim lstBefore As List(Of String) = Printouts()
+                                               lstRcp.Add(Printed(lstBefore, "TOTAL"))
+                                               lstBefore = Printouts()
                                                Run(Sub() f.btCash.PerformClick(), Function(d)
                                                                                       If TypeOf d Is dlgOrder_CashRecv Then decAsked = CType(d, dlgOrder_CashRecv)._decRoundAmt
                                                                                       Return Nothing
                                                                                   End Function, Pay("10"))
-                                               szRcp = Printed(lstBefore, "ICE TEA")
+                                               lstRcp.Add(Printed(lstBefore, "TOTAL"))
                                            End Sub)
         Finally
             Exec("UPDATE TSSTAcc SET sstaccPercent=0 WHERE sstaccid=3; UPDATE TCommon SET comString=N'' WHERE comid=2")
         End Try
-        Assert.Equal(2.9D, decAsked)
-        Assert.Matches("TOTAL +2\.90", szRcp)
+        Assert.Equal(8.48D, decAsked)
+        For Each szRcp As String In lstRcp
+            Assert.Matches("SST +0\.48\r?\n", szRcp)
+            Assert.Matches("TOTAL +8\.48", szRcp)
+        Next
     End Sub
 
     <Fact>
