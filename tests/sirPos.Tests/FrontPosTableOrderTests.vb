@@ -454,7 +454,7 @@ Public Class FrontPosTableOrderTests
                                                    Tap(f, "LAKSA")
                                                    Dim lstBefore As List(Of String) = Printouts()
                                                    Run(Sub() f.btCash.PerformClick(), Pay("10"))
-                                                   aRcp(If(bInclusive, 1, 0)) = Printed(lstBefore, "LAKSA")
+                                                   aRcp(If(bInclusive, 1, 0)) = Printed(lstBefore, "TOTAL")
                                                End Sub)
             Next
         Finally
