@@ -266,8 +266,7 @@ Partial Public Class dlgPopupMain
         Dim f As Form = BeginJob()
         Dim dlg As New dlgAxisDeposit
         dlg._nTrnhdrid = 0
-        If _fFnbParent IsNot Nothing Then dlg._dtTrnHdr = _fFnbParent._dtTrnHdr.Copy
-        If _fRtlParent IsNot Nothing Then dlg._dtTrnHdr = _fRtlParent._dtTrnHdr.Copy
+        dlg._dtTrnHdr = If(_fFnbParent IsNot Nothing, _fFnbParent._dtTrnHdr, _fRtlParent._dtTrnHdr).Copy
         dlg.StartPosition = FormStartPosition.CenterParent
         dlg.ShowDialog(f)
     End Sub
