@@ -248,7 +248,8 @@ Public Class clsMain
             ' The totals count only the quantity left unpaid (a split bill pays part of a line), its share
             ' of the line's amount and SST as the sale (SplitCashNew) takes it; the line keeps its whole amount and SST.
             Dim decQtyLeft As Decimal = CDec(dblQtyLine - mdUtil.mdVal(dr("odrdtlQtyPaid")))
-            Dim decLeft As Decimal = If(dblQtyLine = 0, 0D, Math.Round(decLine * decQtyLeft / CDec(dblQtyLine), 2, MidpointRounding.AwayFromZero))
+            Dim ShareLeft = Function(decAmt As Decimal) If(dblQtyLine = 0, 0D, Math.Round(decAmt * decQtyLeft / CDec(dblQtyLine), 2, MidpointRounding.AwayFromZero))
+            Dim decLeft As Decimal = ShareLeft(decLine)
 
             If dtOdrDtl.Columns.Contains("odrdtlDiscount") Then
                 Dim szDisc As String = ""
@@ -282,7 +283,7 @@ Public Class clsMain
                     bTaxError = True
                 End Try
                 If mdUtil.mdVal(dr("odrdtlSSTAmt")) <> decLineTax Then dr("odrdtlSSTAmt") = decLineTax
-                decSST += If(dblQtyLine = 0, 0D, Math.Round(decLineTax * decQtyLeft / CDec(dblQtyLine), 2, MidpointRounding.AwayFromZero))
+                decSST += ShareLeft(decLineTax)
             End If
         Next
 
