@@ -84,12 +84,14 @@ Partial Public Class frmOrder_Main_1
     ''' line to another table's order (bCopy: orders a copy of it there instead).
     ''' </summary>
     Public Sub DoTableCtrl(ByVal nType As frmOrder_TableCreate.enumTableSelType, ByVal bCopy As Boolean)
+        ' the line selected now, by its place in the list: a save first (SaveOrderFirst) shows the order again, its lines in the same order
+        Dim nLine As Integer = _dtOdrDtl.Rows.IndexOf(SelectedLine())
         If Not SaveOrderFirst() Then Exit Sub
         Dim nOdrhdrid As Integer = CInt(_dtOdrHdr.Rows(0)("odrhdrid"))
         Dim szTableNo As String = CStr(_dtOdrHdr.Rows(0)("odrhdrOrderNo") & "")
         Dim drLine As DataRow = Nothing
         If nType = frmOrder_TableCreate.enumTableSelType.TypeSplitOrCopyItem Then
-            drLine = SelectedLine()
+            drLine = _dtOdrDtl.Rows.Cast(Of DataRow).ElementAtOrDefault(nLine)
             If drLine Is Nothing Then
                 dlgMsgBox.ShowMsg(Me, mdTools.mdGetLangString("Global", "PleaseSelectItem", "Please select an item."), MsgBoxStyle.OkOnly)
                 Exit Sub
