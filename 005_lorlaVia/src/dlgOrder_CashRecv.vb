@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Takes the payment of a bill. The caller sets the amounts (_decTotalAmt, _decRoundAmt, service
-''' charge and tax figures), _PymTypeid (the payment type chosen first, 1 = cash) and the
-''' customer; after OK it reads what was paid:
+''' charge and tax figures), _PymTypeid (the type chosen first, 1 = cash; the Member Card where
+''' _bUseMemberCard) and the customer; after OK it reads what was paid:
 ''' - one payment type: _PymTypeid, _szPymTypeName, _szCardNum and _decPaymentAmt (the amount
 '''   tendered; cash above the bill gives change);
 ''' - several payment types: _PymTypeid = Mix and one _dtPym row per part (trnpymType,
@@ -89,7 +89,7 @@ Public Class dlgOrder_CashRecv
             AddHandler bt.Click, AddressOf btPymType_Click
             pnlPymType.Controls.Add(bt)
         Next
-        SelectPymType(_PymTypeid)
+        SelectPymType(If(_bUseMemberCard, enumPymType.MemberCard, _PymTypeid))
 
         _decSvcFeeOrg = _decSvcFee
         If _decSvcFee > 0 Then

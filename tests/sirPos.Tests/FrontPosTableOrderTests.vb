@@ -655,10 +655,12 @@ Public Class FrontPosTableOrderTests
                                                                          d.txtSch.Text = "0123"
                                                                          d.btOK.PerformClick()
                                                                      End Sub))
-        Run(Sub() f.DoCash(enumBillType.DepositPoint), Pay("3.00", "Member Card"))
+        ' paid with the dialog as it opens: on the Member Card, not the cash the drawer never got
+        Run(Sub() f.DoCash(enumBillType.DepositPoint), Pay("3.00"))
         Dim dtHdr = Sales("9")
         Assert.Equal(1, dtHdr.Rows.Count)
         Assert.Equal(CInt(enumPymType.MemberCard), CInt(dtHdr.Rows(0)("trnhdrPymType")))
+        Assert.Equal(CInt(enumPymType.MemberCard), CInt(V("SELECT pymtypeid FROM TTrnPym WHERE trnhdrid=" & CInt(dtHdr.Rows(0)("trnhdrid")))))
         Dim decBal As Decimal
         Assert.True(cyraDex.clsTopic.CheckBalanceAmount(2, decBal))
         Assert.Equal(97D, decBal)
