@@ -253,10 +253,13 @@ Public Class clsPrintShare
         Dim decTax As Decimal = Amt(hdr("trnhdrTaxFee")) + Amt(ds.Tables(9).Rows(0)(0))
         If decTax <> 0 Then lst.Add(Cols(ComText(ds.Tables(6), 2, "Gov Tax"), Num(decTax, "#,##0.00")))
         If Amt(hdr("trnhdrRounding")) <> 0 Then lst.Add(Cols("Rounding", Num(hdr("trnhdrRounding"), "#,##0.00")))
-        lst.Add(Cols("TOTAL", Num(hdr("trnhdrRoundAmt"), "#,##0.00")))
+        ' a deposit (as dlgAxisDeposit stores it) totals what was paid (trnhdrRoundAmt) and the balance left (trnhdrTotalAmt)
+        Dim decBalance As Decimal = If(Amt(hdr("trnhdrType")) = enumTrnHdrLineType.HdrLineDpstRecv, Amt(hdr("trnhdrTotalAmt")), 0)
+        lst.Add(Cols("TOTAL", Num(Amt(hdr("trnhdrRoundAmt")) + decBalance, "#,##0.00")))
         For Each pym As DataRow In ds.Tables(4).Rows
             lst.Add(Cols((Txt(pym("pymtypeName")) & " " & Txt(pym("trnpymNo"))).Trim, Num(pym("trnpymAmt"), "#,##0.00")))
         Next
+        If decBalance <> 0 Then lst.Add(Cols("Balance", Num(decBalance, "#,##0.00")))
         If Amt(hdr("trnhdrPymChgAmt")) <> 0 Then lst.Add(Cols("Change", Num(hdr("trnhdrPymChgAmt"), "#,##0.00")))
         lst.Add(New String("-"c, WIDTH))
         Dim pnt As DataRow = ds.Tables(8).Rows(0)

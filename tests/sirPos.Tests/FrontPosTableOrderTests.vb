@@ -1309,6 +1309,15 @@ Public Class FrontPosTableOrderTests
                                            End Sub))
         Dim drDpst As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineDpstRecv) & " AND cstid=2 AND trnhdrid IN (SELECT trnhdrid FROM TTrnDtl WHERE stoitmid=1)").Rows.Cast(Of DataRow).Single()
         Assert.Equal(1D, CDec(drDpst("trnhdrRoundAmt")))
+        ' its receipt, reprinted from the deposit list: the water's 2.00 in all, the 1.00 paid and the 1.00 left
+        Dim lstBefore As List(Of String) = Printouts()
+        Run(Sub() f.btMore.PerformClick())
+        Popup("btDpstItemList", OnWindow(Of frmAxisDpstList)(Sub(l)
+                                                                  l.btSch.PerformClick()
+                                                                  l.gvList.SelectRow(0)
+                                                                  Run(Sub() l.btView.PerformClick(), OnWindow(Of dlgAxisDeposit)(Sub(d) d.btPrint.PerformClick()))
+                                                              End Sub))
+        Assert.Matches("TOTAL +2\.00\s+CASH +1\.00\s+Balance +1\.00", Printed(lstBefore, "DUPLICATE COPY"))
     End Sub
 
     <Fact>
