@@ -48,7 +48,7 @@ Public Class clsChrCtrl
     ''' The business days (end-of-day periods) of branch {0}: one row a day, from its first opening
     ''' batch and time to the end-of-day batch and time (NULL while the day is not ended); {1} is a
     ''' WHERE clause on those columns. A day's rows are those written after the previous end of
-    ''' day (end-of-day rows number their batches apart from the cashiers').
+    ''' day.
     ''' </summary>
     Public Shared ReadOnly szSQL_GetEODList As String =
         " SELECT * FROM ( " &

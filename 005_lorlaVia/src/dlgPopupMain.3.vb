@@ -37,7 +37,7 @@ Partial Public Class dlgPopupMain
 
     ''' <summary>
     ''' Ends the business day of the branch: an open cashier is closed first, open bills are
-    ''' confirmed, then an end-of-day row (TChrTrn type 6) records the next EOD batch and the last
+    ''' confirmed, then an end-of-day row (TChrTrn type 6) records the next batch and the last
     ''' receipt it covers, and the end-of-day report of that batch is printed.
     ''' </summary>
     Public Shared Sub DoEOD(ByVal fParent As Form)
@@ -60,7 +60,7 @@ Partial Public Class dlgPopupMain
             Dim szSQL As String = " declare @docMachineNameid int " & vbCrLf
             clsDBExec.SQLGetDocName(szSQL, "@docMachineNameid", "@pc", True)
             szSQL &= " declare @batch int " & vbCrLf
-            szSQL &= " set @batch=(select ISNULL(MAX(chrtrnBatch),0)+1 from TChrTrn where chrtrnType=6 and bchid=@bchid) " & vbCrLf
+            szSQL &= " set @batch=(select ISNULL(MAX(chrtrnBatch),0)+1 from TChrTrn where bchid=@bchid) " & vbCrLf
             szSQL &= " insert into TChrTrn (bchid, chrtrnBatch, chrtrnOpenBatch, chrtrnType, chrtrnAmount, chrtrnCreateTime, chrtrnUserName, chrtrnLasttrnhdrid, chrtrnMachineNameid, chrtrnMemo) " & vbCrLf
             szSQL &= "   values (@bchid, @batch, @batch, 6, 0, GETDATE(), @user, (select ISNULL(MAX(trnhdrid),0) from TTrnHdr where bchid=@bchid), @docMachineNameid, N'') " & vbCrLf
             szSQL &= " select @batch "

@@ -238,21 +238,24 @@ Public Class FrontPosCashierTests
     End Sub
 
     <Fact>
-    Public Sub EndOfDayClosesTheOpenShiftFirstAndPrintsTheDay()
+    Public Sub EndOfDayClosesTheOpenShiftFirstAndPrintsBothShiftsOfTheDay()
         Dim f = OpenScreen()
         Popup(f.btFinance, "btCashOpen", Amount("100"))
         SellSoup(f)
+        Popup(f.btFinance, "btCashClose", Amount("112.30"))
+        Popup(f.btFinance, "btCashOpen", Amount("50"))
+        SellSoup(f)
         Dim dtFrom As Date = Now.AddSeconds(-1)
-        Dim lstSeen = Popup(f.btFinance, "btCashEOD", Amount("112.30"))
+        Dim lstSeen = Popup(f.btFinance, "btCashEOD", Amount("62.30"))
 
         Assert.Contains(lstSeen, Function(s) s.Contains("still open"))
-        Assert.Equal("1:100.00 2:-112.30 6:0.00", Moves())
-        ' The end of day ends the batch of the shift it closed and keeps the last sale it covers.
-        Dim dr As DataRow = Q("SELECT chrtrnBatch, chrtrnLasttrnhdrid FROM TChrTrn WHERE chrtrnType=6").Rows(0)
-        Assert.Equal(1, CInt(dr(0)))
-        Assert.Equal(CInt(Q("SELECT MAX(trnhdrid) FROM TTrnHdr").Rows(0)(0)), CInt(dr(1)))
-        Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT[\s\S]*SOUP x1")
-        Assert.Matches("CASH \(1\)\s+12\.30", szRpt)
+        Assert.Equal("1:100.00 2:-112.30 1:50.00 2:-62.30 6:0.00", Moves())
+        ' The end of day keeps the last sale it covers and reports both shifts, its batch after theirs.
+        Assert.Equal(Q("SELECT MAX(trnhdrid) FROM TTrnHdr").Rows(0)(0), Q("SELECT chrtrnLasttrnhdrid FROM TChrTrn WHERE chrtrnType=6").Rows(0)(0))
+        Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT[\s\S]*SOUP x2")
+        Assert.Matches("Open\s+100\.00[\s\S]*Close\s+112\.30[\s\S]*Open\s+50\.00[\s\S]*Close\s+62\.30", szRpt)
+        Assert.Matches("Batch\s+: 1 - 3", szRpt)
+        Assert.Matches("CASH \(2\)\s+24\.60", szRpt)
     End Sub
 
     <Fact>
