@@ -50,7 +50,7 @@ Public Class dlgRpt
             Dim f As New dlgRptChrSel
             f._bEOD = (_nType = dlgRptChoose.enumReportChoese.TypeEOD)
             If f.ShowDialog(Me) <> DialogResult.OK Then Return False
-            _nBatch = f._nBatchFrom
+            _nBatch = If(f._bEOD AndAlso f._nBatchTo <> 0, f._nBatchTo, f._nBatchFrom)
             _szMachineName = If(f._bEOD, "", f._szMachineName)
             _dtFrom = f._dateBatchFrom
             _dtTo = If(f._dateBatchTo = Date.MinValue, mdConst.mdGetTime(), f._dateBatchTo)

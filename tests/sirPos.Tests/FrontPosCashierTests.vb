@@ -480,13 +480,24 @@ Public Class FrontPosCashierTests
             SellSoup(f)
             Popup(f.btFinance, "btCashClose", Amount("112.30"))
         Next
+        Dim dtFrom As Date = Now.AddSeconds(-1)
         Popup(f.btFinance, "btCashEOD")
+        ' the end of day's own printout in, then a sale after it, which the day's report leaves out
+        Printed(dtFrom, "END OF DAY REPORT")
+        SellSoup(f)
 
         Dim nDays As Integer = -1
         Dim szTotal As String = ""
-        ShowReport(f, Function(c) c.btRptEOD, Sub(r) szTotal = r.lbTotal.Text, Sub(n) nDays = n)
+        dtFrom = Now
+        ShowReport(f, Function(c) c.btRptEOD, Sub(r)
+                                                 szTotal = r.lbTotal.Text
+                                                 r.btPrint.PerformClick()
+                                             End Sub, Sub(n) nDays = n)
         Assert.Equal(1, nDays)
         Assert.Equal("24.60", szTotal)
+        Dim szRpt As String = Printed(dtFrom, "END OF DAY REPORT[\s\S]*SOUP x")
+        Assert.Matches("Batch\s+: 1 - 3", szRpt)
+        Assert.Matches("CASH \(2\)\s+24\.60", szRpt)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
