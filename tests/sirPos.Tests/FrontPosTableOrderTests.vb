@@ -250,6 +250,14 @@ Public Class FrontPosTableOrderTests
     End Function
 
     ''' <summary>The open order of table szTable: its lines.</summary>
+    ''' <summary>A dish at 8.00 in FOOD with the SST code SST (sstaccid 3), set at 6 %, the tax line labelled SST (Gov Tax Display, TCommon 2).</summary>
+    Private Shared Sub SstDish(ByVal nId As Integer, ByVal szName As String)
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(" & nId & ",0,1,1,3,N'" & szName & "',1,0,0,0," & nId & ",0,0,0)")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1," & nId & ")")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1," & nId & ",1,1,8.00,0,0,0,1)")
+        Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
+    End Sub
+
     Private Shared Function Lines(ByVal szTable As String) As DataTable
         Return Q("SELECT d.* FROM TOdrDtl d JOIN TOdrHdr h ON h.odrhdrid=d.odrhdrid WHERE h.odrhdrOrderNo=N'" & szTable & "' AND ISNULL(h.odrhdrFinish,0)=0 ORDER BY d.odrdtlid")
     End Function
@@ -439,10 +447,7 @@ Public Class FrontPosTableOrderTests
     Public Sub ReceiptTaxLineHoldsTheSSTOfTheLines()
         ' module SST, a dish with the SST code SST at 6 % and no gov tax: its 0.48 SST is added to the total and
         ' printed on the tax line (Gov Tax Display SST, TCommon 2); with tax-inclusive prices (TCommon 100) it is in the 8.00
-        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(62,0,1,1,3,N'LAKSA',1,0,0,0,62,0,0,0)")
-        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,62)")
-        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,62,1,1,8.00,0,0,0,1)")
-        Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
+        SstDish(62, "LAKSA")
         Dim aRcp(1) As String
         Try
             For Each bInclusive As Boolean In {False, True}
@@ -470,10 +475,7 @@ Public Class FrontPosTableOrderTests
     Public Sub SplitBillPaysItsShareOfALineAndTheTableAsksTheRest()
         ' two of a dish at 8.00 with 6 % SST (0.96 the line): one paid in the split bill prints SST 0.48, TOTAL 8.48;
         ' the table then asks 8.48 for the other and its receipt says the same
-        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(63,0,1,1,3,N'CURRY MEE',1,0,0,0,63,0,0,0)")
-        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,63)")
-        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1,63,1,1,8.00,0,0,0,1)")
-        Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
+        SstDish(63, "CURRY MEE")
         Dim lstRcp As New List(Of String), decAsked As Decimal = 0
         Try
             WithModule(enumModuleType.SST, Sub()
