@@ -1220,7 +1220,7 @@ SELECT	sum(trndtlRcpLineAmt) as Amount, SUM(trndtlQty) as Qty, catitmid, Desp1 a
 FROM (
 	SELECT	Desp1, trndtlRcpLineAmt, trndtlQty, catitmid, CASE WHEN (VTrnDtl.stoitmid=0) THEN ISNULL(mncatHierachyName,'Non') ELSE CatName END as mncatHierachyName
 	FROM    VTrnDtl LEFT OUTER JOIN VCatHierachy ON VTrnDtl.catitmid = VCatHierachy.mncatid
-    WHERE   {4}
+    WHERE   trnhdrVoidDate is null and {4}
 ) x
 group by catitmid, mncatHierachyName, Desp1
 order by catitmid, mncatHierachyName, Desp1
