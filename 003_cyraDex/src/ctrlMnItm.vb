@@ -8,7 +8,7 @@ Public Class ctrlMnItm
   Public _FormType As enumFormType
   Public _nRefBachid As Integer = 0
 
-  Private Sub frmMnItmList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+  Private Sub ctrlMnItm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
   End Sub
 

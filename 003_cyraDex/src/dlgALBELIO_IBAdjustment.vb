@@ -23,7 +23,7 @@ Public Class dlgALBELIO_IBAdjustment
         Me.Close()
     End Sub
 
-    Private Sub dlgCstPym_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgALBELIO_IBAdjustment_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         Me.Text = "IB Adjustment"
 

@@ -53,7 +53,7 @@ Public Class dlgAxisDeposit
         End If
     End Sub
 
-    Private Sub dlgBchDOInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgAxisDeposit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         Dim clsDevEx As New clsDevEx
         clsDevEx.DoSearchLookUpEditViewColumnFilterContain(sluCst, sluCstView)

@@ -15,7 +15,7 @@ Public Class dlgBranchNameEdit
     End Sub
 
     Private lcdtList As New DataTable
-    Private Sub dlgPostAccSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgBranchNameEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Text = "Branch Name Edit"
 

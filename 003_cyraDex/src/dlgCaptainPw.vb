@@ -27,11 +27,11 @@ Public Class dlgCaptainPw
         PermissionCanEditCustomerSmsNo
         PermissionCanEditCustomerInfo
     End Enum
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgCaptainPw_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
-    Private Sub dlgUsrPw_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgCaptainPw_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Text = "Captian Password"
         mdTools.mdChgCulture(Me, GetType(dlgCaptainPw))
         mdUtil.mdEventLogging(Me, True)

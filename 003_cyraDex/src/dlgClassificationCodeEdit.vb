@@ -4,7 +4,7 @@ Public Class dlgClassificationCodeEdit
     ''' </summary>
     Public _szCode As String = ""
 
-    Private Sub dlgMnPropAddNew_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgClassificationCodeEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Text = "Classification Code Edit"
         mdUtil.mdEventLogging(Me, True)

@@ -75,7 +75,7 @@ ORDER BY StoTransCreateDate
         Me.Close()
     End Sub
 
-    Private Sub dlgDBUpload_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgCostRecalculate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Cost Recalculate"
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(dlgCostRecalculate))

@@ -12,7 +12,7 @@ Public Class dlgCustPoint_ArenaPointTransfer
         Me.Close()
     End Sub
 
-    Private Sub dlgCstPym_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgCustPoint_ArenaPointTransfer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Customer Point Transfer"
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(dlgCustPoint_ArenaPointTransfer))

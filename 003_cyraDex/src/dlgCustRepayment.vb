@@ -19,7 +19,7 @@ Public Class dlgCustRepayment
         Me.Close()
     End Sub
 
-    Private Sub dlgCompInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub dlgCustRepayment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = "Customer Repayment Info"
         mdUtil.mdEventLogging(Me, True)
         ' On edit, the receipt number, total and customer stay fixed.

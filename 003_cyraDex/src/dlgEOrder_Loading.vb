@@ -19,7 +19,7 @@ Public Class dlgEOrder_Loading
         End If
     End Sub
 
-    Private Sub frmBackupRestore_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgEOrder_Loading_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Text = "eOrder Loading"
         mdUtil.mdEventLogging(Me, True)
         _bIsBusy = True
@@ -31,7 +31,7 @@ Public Class dlgEOrder_Loading
         Close()
     End Sub
 
-    Private Sub frmBackupRestore_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub dlgEOrder_Loading_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Me.BringToFront()
     End Sub
 End Class

@@ -30,7 +30,7 @@ Public Class dlgEOrder_PropEdit
         gpTime.Enabled = ckTime.Checked
     End Sub
 
-    Private Sub dlgMnPriceEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgEOrder_PropEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Text = "eOrder Property Edit"
 

@@ -22,7 +22,7 @@ Public Class dlgEOrder_ScheduleEdit
         Me.Close()
     End Sub
 
-    Private Sub dlgMnPriceEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgEOrder_ScheduleEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Text = "eOrder Schedule Edit"
 

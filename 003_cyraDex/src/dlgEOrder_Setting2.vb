@@ -7,7 +7,7 @@ Public Class dlgEOrder_Setting2
     ''' </summary>
     Const _szDummyPw = "~![}{~%*"
 
-    Private Sub dlgEOrder_Setting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgEOrder_Setting2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Text = "eOrder Setting"
         mdUtil.mdEventLogging(Me, True)

@@ -15,7 +15,7 @@ Public Class dlgEOrder_SpecialDayGenerator
         Me.Close()
     End Sub
 
-    Private Sub dlgMnPriceEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgEOrder_SpecialDayGenerator_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "eOrder Special Day Generator"
         mdUtil.mdEventLogging(Me, True)
 

@@ -4,7 +4,7 @@ Public Class dlgEOrder_TmSsn
     Public _lId As Long
     Public _szName As String = ""
 
-    Private Sub dlgEOrderTmSsn_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgEOrder_TmSsn_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "eOrder Time Session Info"
         mdUtil.mdEventLogging(Me, True)
         If Not DisplayDetail() Then

@@ -1,7 +1,7 @@
 Public Class dlgEditInfo
     Public _idParent As Integer
 
-    Private Sub dlgCatInfo_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgEditInfo_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Edit Info"
         mdEventLogging(Me, True)
         mdChgCulture(Me, GetType(dlgEditInfo))

@@ -11,7 +11,7 @@ Public Class dlgEditPnt
     Public _szKtnName As String = ""
     Public _szTblGrpName As String = ""
 
-    Private Sub dlgCatInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgEditPnt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Edit Printer"
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(dlgEditPnt))

@@ -18,7 +18,7 @@ Public Class dlgGSTAccInfo
     End Sub
 
 
-    Private Sub dlgCompInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgGSTAccInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Text = "GST Acc Info"
         mdUtil.mdEventLogging(Me, True)
 

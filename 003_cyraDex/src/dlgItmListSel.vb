@@ -403,7 +403,7 @@ from VStoItmAcc sia where stoitmActive=1 and {1}
     Private Sub dgLV_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgLV.CellDoubleClick
         OK_Button.PerformClick()
     End Sub
-    Private Sub dlgBarcode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub dlgItmListSel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If Me.ActiveControl.Equals(txtSearch) Then
             If e.KeyCode = Keys.Enter Then
                 e.Handled = True

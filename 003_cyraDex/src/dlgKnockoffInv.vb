@@ -118,7 +118,7 @@ Public Class dlgKnockoffInv
     ''' _nEditType must be set before InitVal, whose LoadKnockOffRefNo reads it. InitListItem must
     ''' create the columns before DispDetail merges rows into them.
     ''' </summary>
-    Private Sub dlgSplitBillList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgKnockoffInv_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Text = "Knock off Invoice"
 
@@ -170,7 +170,7 @@ Public Class dlgKnockoffInv
 
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgKnockoffInv_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

@@ -10,7 +10,7 @@ Public Class dlgLastSyncDate
     End Sub
     Private lcdtList As New DataTable
 
-    Private Sub dlgPostAccSetting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgLastSyncDate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Last Sync Date"
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(dlgLastSyncDate))

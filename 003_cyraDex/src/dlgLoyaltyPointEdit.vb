@@ -6,7 +6,7 @@ Public Class dlgLoyaltyPointEdit
     Public _nType As Integer = 0
     Public _decValue As Decimal = 0D
 
-    Private Sub dlgMnPropAddNew_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgLoyaltyPointEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If (_formType = 0) Then Me.Text = "Loyalty point edit" Else Me.Text = "Commission edit"
         Call mdUtil.mdEventLogging(Me, True)
         Call mdChgCulture(Me, GetType(dlgLoyaltyPointEdit))

@@ -44,7 +44,7 @@ Public Class dlgMapList
     End Sub
 
 
-    Private Sub dlgKitchen_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgMapList_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Map List"
 
         Call mdEventLogging(Me, True)

@@ -32,7 +32,7 @@ Public Class dlgMnItmMapPnt
         Me.Close()
     End Sub
 
-    Private Sub dlgKitchen_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgMnItmMapPnt_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Mapping Printer"
         mdEventLogging(Me, True)
         Call mdChgCulture(Me, GetType(dlgMnItmMapPnt))

@@ -31,7 +31,7 @@ Public Class dlgMsgBox
         Return MyBase.ProcessCmdKey(msg, CType(keyData, Keys))
     End Function
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgMsgBox_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

@@ -5,7 +5,7 @@ Public Class dlgOrder_Calculator
     Public _decChange As Decimal
     Dim FocusTextbox As TextBox = Nothing
 
-    Private Sub dlgOrder_SpTable_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgOrder_Calculator_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Calculator"
 
         mdTools.mdChgCulture(Me, GetType(dlgOrder_Calculator))
@@ -22,7 +22,7 @@ Public Class dlgOrder_Calculator
         txtChange.Text = _decChange.ToString("#,##0.00;-#,##0.00")
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_Calculator_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -43,7 +43,7 @@ Public Class dlgOrder_Calculator
         End If
     End Sub
 
-    Private Sub frmOrder_Login_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub dlgOrder_Calculator_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' The keypad has no target until a box gets focus, since TextBoxControl starts as Nothing.
         txtAdding.Focus()
     End Sub

@@ -25,7 +25,7 @@ Public Class dlgOrder_FiuuQR
     Dim _responsePreCreate As clsFiuuQR.ResponsePreCreate = Nothing
     Dim _nTimeOut As Integer = 0
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_FiuuQR_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
     Private Sub dlgOrder_FiuuQR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

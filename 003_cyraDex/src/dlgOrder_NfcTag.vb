@@ -33,7 +33,7 @@ Public Class dlgOrder_NfcTag
         Close()
     End Sub
 
-    Private Sub dlgRcvCashDebit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgOrder_NfcTag_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Text = "NfcTag"
         mdChgCulture(Me, GetType(dlgOrder_NfcTag))
         mdEventLogging(Me, True)
@@ -70,7 +70,7 @@ Public Class dlgOrder_NfcTag
         End Try
 
     End Sub
-    Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgOrder_NfcTag_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

@@ -51,7 +51,7 @@ Public Class dlgOrder_PymChg
         btClose.Focus()
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgOrder_PymChg_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

@@ -21,17 +21,17 @@ Public Class dlgOrder_RedeemRecv
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
-    Private Sub dlgCashRecv_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgOrder_RedeemRecv_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Redeem Recv"
         mdTools.mdChgCulture(Me, GetType(dlgOrder_RedeemRecv))
         mdEventLogging(Me, True)
         Call InitVal()
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgOrder_RedeemRecv_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
-    Private Sub dlgCashRecv_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub dlgOrder_RedeemRecv_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         txtPointRedeem.Focus()
         txtPointRedeem.SelectAll()
     End Sub

@@ -42,7 +42,7 @@ Public Class dlgOrder_RevPay
     Private Delegate Sub DoStuffDelegate(data As String)
 
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgOrder_RevPay_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -80,7 +80,7 @@ Public Class dlgOrder_RevPay
 
     End Sub
 
-    Private Sub dlgRcvCashDebit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgOrder_RevPay_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "RevPay"
         mdTools.mdChgCulture(Me, GetType(dlgOrder_RevPay))
         mdUtil.mdEventLogging(Me, True)

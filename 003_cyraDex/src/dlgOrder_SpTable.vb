@@ -18,7 +18,7 @@ Public Class dlgOrder_SpTable
         CtlPadNum1.KeyMinus = True
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_SpTable_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         DoPaint(Me, sender, e)
     End Sub
 
@@ -48,7 +48,7 @@ Public Class dlgOrder_SpTable
         Me.Close()
     End Sub
 
-    Private Sub dlgBarcode_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub dlgOrder_SpTable_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         ' KeyPreview lets the form see keys typed while another control has focus, and they are
         ' redirected into the table box. The caret is moved to the end so the next key follows on.
@@ -65,7 +65,7 @@ Public Class dlgOrder_SpTable
         End If
     End Sub
 
-    Private Sub frmOrder_Login_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub dlgOrder_SpTable_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         txtTblNum.Focus()
     End Sub
 

@@ -28,7 +28,7 @@ Public Class dlgPmtSchdInfo
         Me.Close()
     End Sub
 
-    Private Sub dlgPmtSchd_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgPmtSchdInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Promotion Schedule Info"
         ' Settings this load relies on are read from mdConst globals: gModuleType, gStartUpType
         ' and gnBchid.

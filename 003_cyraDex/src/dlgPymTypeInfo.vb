@@ -21,7 +21,7 @@ Public Class dlgPymTypeInfo
         Me.Close()
     End Sub
 
-    Private Sub dlgCompInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgPymTypeInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strSQL As String
 
         Text = "Payment Type Info"

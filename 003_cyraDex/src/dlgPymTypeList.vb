@@ -31,7 +31,7 @@ Public Class dlgPymTypeList
     ''' The order matters: the grid's columns exist only once InitListItem has bound the table, and
     ''' DispDetail fills rows into those predefined columns.
     ''' </summary>
-    Private Sub dlgItmListSel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub dlgPymTypeList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = "Payment Type List"
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(dlgPymTypeList))

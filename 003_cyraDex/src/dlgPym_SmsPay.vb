@@ -34,7 +34,7 @@ Public Class dlgPym_SmsPay
         Me.Close()
     End Sub
 
-    Private Sub dlgCashRecv_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgPym_SmsPay_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "SMS Pay"
 
         Call mdUtil.mdEventLogging(Me, True)
@@ -172,7 +172,7 @@ Public Class dlgPym_SmsPay
 
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgPym_SmsPay_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Call clsForm.DoPaint(Me, sender, e)
     End Sub
 

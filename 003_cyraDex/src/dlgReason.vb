@@ -61,7 +61,7 @@ Public Class dlgReason
         End If
     End Function
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgReason_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -70,7 +70,7 @@ Public Class dlgReason
         Close()
     End Sub
 
-    Private Sub dlgVoidReason_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgReason_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Reason Select"
 
         mdTools.mdChgCulture(Me, GetType(dlgReason))

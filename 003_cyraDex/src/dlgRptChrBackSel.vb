@@ -33,7 +33,7 @@ Public Class dlgRptChrBackSel
         Me.Close()
     End Sub
 
-    Private Sub dlgRptChrSel_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgRptChrBackSel_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Report Cashier Select"
         Call mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(dlgRptChrBackSel))

@@ -19,7 +19,7 @@ Public Class dlgRptGSTReturn
         Me.Close()
     End Sub
 
-    Private Sub dlgDailyClosingReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgRptGSTReturn_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Report GST Return"
         Call mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(dlgRptGSTReturn))

@@ -36,7 +36,7 @@ Public Class dlgRptSSTReturn
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
-    Private Sub dlgDailyClosingReport_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgRptSSTReturn_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Report SST Return"
         Call mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(dlgRptSSTReturn))

@@ -12,7 +12,7 @@ Public Class dlgRptStockPhyWorksheet
         Me.Close()
     End Sub
 
-    Private Sub dlgStoAdjPhyQty_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgRptStockPhyWorksheet_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Report Stock Physical Worksheet"
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(dlgRptStockPhyWorksheet))

@@ -18,7 +18,7 @@ Public Class dlgSSTAccInfo
         Close()
     End Sub
 
-    Private Sub dlgCompInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgSSTAccInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "SST Acc Info"
         mdEventLogging(Me, True)
         ' Head office (9999) loads every branch id here, so Save can write the record to all

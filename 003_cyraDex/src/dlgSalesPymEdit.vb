@@ -18,7 +18,7 @@ Public Class dlgSalesPymEdit
         Me.Close()
     End Sub
 
-    Private Sub dlgCstPym_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub dlgSalesPymEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim dp As DataRow
         Dim MyDs As DataSet
         Dim sSQLCmd As String

@@ -22,7 +22,7 @@ Public Class dlgSalesTarget
     ''' The grid setup must run before DispDetail, because the fill needs the columns that
     ''' InitListItem adds to _dtList.
     ''' </summary>
-    Private Sub dlgKitchenSel_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgSalesTarget_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Sales Target"
         Call mdUtil.mdEventLogging(Me, True)
         ' For 9999 the picker lists the active branches under 9999, excluding 9999 itself. The

@@ -60,7 +60,7 @@ Public Class dlgStoDoTransfer
     ''' Runs after both Cancel and the window close box, since both leave DialogResult as Cancel.
     ''' After a successful Accept the result is OK, so there is no prompt.
     ''' </summary>
-    Private Sub dlgGdRcvInfo_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub dlgStoDoTransfer_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _bInit = False Then Exit Sub
         If Me.DialogResult = Windows.Forms.DialogResult.Cancel Then
             If MsgBox("Are You Sure to Cancel? ", vbQuestion + vbYesNo) = vbNo Then
@@ -69,7 +69,7 @@ Public Class dlgStoDoTransfer
         End If
     End Sub
 
-    Private Sub dlgGdRcvInfo_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgStoDoTransfer_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Text = "Stock DO Transfer Info"
 
         Call mdEventLogging(Me, True)

@@ -2,7 +2,7 @@ Public Class dlgStoGroupInfo
 
     Public _idParent As Integer
 
-    Private Sub dlgCatInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgStoGroupInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Stock Group Info"
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(dlgCatInfo))

@@ -19,7 +19,7 @@ Public Class dlgStoItmBom
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 
-    Private Sub dlgStoAdjInfo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub dlgStoItmBom_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Answering No keeps the dialog open with the edits intact.
         If Me.DialogResult = Windows.Forms.DialogResult.Cancel Then
             If MsgBox(mdGetLangString("Global", "AreYouSureToCancel", ""), MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
@@ -29,7 +29,7 @@ Public Class dlgStoItmBom
     End Sub
 
 
-    Private Sub dlgBchDOInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgStoItmBom_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Text = "Stock Item BOM"
 
         mdEventLogging(Me, True)

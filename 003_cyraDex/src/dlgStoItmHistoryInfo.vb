@@ -31,7 +31,7 @@ Public Class dlgStoItmHistoryInfo
     Dim _dtList As New DataTable
 
 
-    Private Sub dlgStoItmExtraInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgStoItmHistoryInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Text = "Stock Item History"
         mdTools.mdChgCulture(Me, GetType(dlgStoItmHistoryInfo))

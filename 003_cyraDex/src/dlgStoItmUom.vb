@@ -19,7 +19,7 @@ Public Class dlgStoItmUom
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 
-    Private Sub dlgStoAdjInfo_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub dlgStoItmUom_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Closing with the window button also gives Cancel, so every close except a successful OK
         ' asks for confirmation. Answering No keeps the dialog open.
         If Me.DialogResult = DialogResult.Cancel Then
@@ -29,7 +29,7 @@ Public Class dlgStoItmUom
         End If
     End Sub
 
-    Private Sub dlgBchDOInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgStoItmUom_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Stock Item OUM"
 
         mdUtil.mdEventLogging(Me, True)

@@ -152,7 +152,7 @@ Public Class dlgTableSel
     ''' <summary>
     ''' KeyPreview is on, so Enter pressed in any control reaches this handler.
     ''' </summary>
-    Private Sub dlgOdrStoItm_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub dlgTableSel_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Enter Then
             OK_Button.PerformClick()
             e.Handled = True

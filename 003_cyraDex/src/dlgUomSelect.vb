@@ -26,7 +26,7 @@ Public Class dlgUomSelect
     End Sub
 
 
-    Private Sub dlgRptSelect_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgUomSelect_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "UOM Select"
         mdTools.mdChgCulture(Me, GetType(dlgUomSelect))
         mdUtil.mdEventLogging(Me, True)

@@ -34,7 +34,7 @@ Public Class dlgUploadDbToCloud
         Me.Close()
     End Sub
 
-    Private Sub dlgDBUpload_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgUploadDbToCloud_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Upload DB To Cloud"
         mdUtil.mdEventLogging(Me, True)
         lblMsg.Text = ""

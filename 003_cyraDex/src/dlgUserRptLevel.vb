@@ -24,7 +24,7 @@ Public Class dlgUserRptLevel
         Me.Close()
     End Sub
 
-    Private Sub dlgKitchen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgUserRptLevel_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "User Level"
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(dlgUserRptLevel))

@@ -50,7 +50,7 @@ order by VTrnHdr.trnhdrCreateDate,VTrnHdr.trnhdrRcpStr,VTrnDtl.trndtlIndex;
 
      ]]></a>.Value
 
-    Private Sub frmPostAcc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAccGAF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmAccGAF))
         ' First day of the current month. On the 17th, 16 days are subtracted.

@@ -8,14 +8,14 @@ Public Class frmC2B_IbBalanceList
     Private _gcClass As clsGcClass
     Private _szConString As String
 
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmC2B_IbBalanceList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmMemberTransactionHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmC2B_IbBalanceList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         InitList()
         btReportManage.Visible = (glUsrRptLevel And enumUsrRptLevel.RptLevelCanManageReport)

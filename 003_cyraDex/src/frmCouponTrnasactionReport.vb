@@ -9,13 +9,13 @@ Public Class frmCouponTrnasactionReport
     ''' <summary>
     ''' Disposed on closing and cleared so a second close event does not dispose it again.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmCouponTrnasactionReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
-    Private Sub frmSalesReport_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmCouponTrnasactionReport_Load(sender As Object, e As EventArgs) Handles Me.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmCouponTrnasactionReport))
         lbBch.Text = mdTools.mdGetLangString(Me.Name, "lbBch", "")

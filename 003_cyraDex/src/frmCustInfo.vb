@@ -237,7 +237,7 @@ L1:
         btSavePrint.Enabled = bShow
     End Sub
 
-    Private Sub frmPdtInfo_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmCustInfo_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
     End Sub
 

@@ -11,7 +11,7 @@ Public Class frmCustPoint_Balance
 
     Private Const LAYOUT_KEY As String = "Fenleria\sirPos\1.0\Layout\frmCustPoint_Balance"
 
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmCustPoint_Balance_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
@@ -21,7 +21,7 @@ Public Class frmCustPoint_Balance
         gvList.SaveLayoutToRegistry(LAYOUT_KEY)
     End Sub
 
-    Private Sub frmMemberTransactionHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmCustPoint_Balance_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmCustPoint_Balance))
 

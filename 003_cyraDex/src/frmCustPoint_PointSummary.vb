@@ -10,14 +10,14 @@ Public Class frmCustPoint_PointSummary
     ''' Setting the field to Nothing after Dispose keeps a second closing event from disposing it
     ''' again.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmCustPoint_PointSummary_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmMemberTransactionHistory_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmCustPoint_PointSummary_Load(sender As Object, e As EventArgs) Handles Me.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmCustPoint_PointSummary))
 

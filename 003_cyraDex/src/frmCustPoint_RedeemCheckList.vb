@@ -16,7 +16,7 @@ Public Class frmCustPoint_RedeemCheckList
     Private _nRedeemPymTypeid As Integer = 0
 
 
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmCustPoint_RedeemCheckList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
@@ -25,7 +25,7 @@ Public Class frmCustPoint_RedeemCheckList
     End Sub
 
 
-    Private Sub frmSalesReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmCustPoint_RedeemCheckList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdEventLogging(Me, True)
 
         mdChgCulture(Me, GetType(frmCustPoint_RedeemCheckList))

@@ -25,7 +25,7 @@ Public Class frmCustPoint_TransHistory
 #End Region
 
 #Region "Form Event"
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmCustPoint_TransHistory_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Setting the field to Nothing keeps a repeated close from disposing it twice.
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
@@ -33,7 +33,7 @@ Public Class frmCustPoint_TransHistory
         End If
     End Sub
 
-    Private Sub frmMemberTransactionHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmCustPoint_TransHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmCustPoint_TransHistory))
         InitList()

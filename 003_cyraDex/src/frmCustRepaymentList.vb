@@ -10,7 +10,7 @@ Public Class frmCustRepaymentList
     Private _nBchid As Integer
     Private _dtGrpEdit As DataTable
 
-    Private Sub frmSalesReport_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmCustRepaymentList_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The field is set to Nothing so a later closing event does not dispose it again.
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
@@ -18,7 +18,7 @@ Public Class frmCustRepaymentList
         End If
     End Sub
 
-    Private Sub frmSalesReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCustRepaymentList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdEventLogging(Me, True)
 
         InitList()

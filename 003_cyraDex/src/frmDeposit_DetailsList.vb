@@ -13,14 +13,14 @@ Public Class frmDeposit_DetailsList
     ''' <summary>
     ''' clsGcClass is disposed and cleared when the form closes, so it is released only once.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmDeposit_DetailsList_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmSalesReport_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDeposit_DetailsList_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         mdEventLogging(Me, True)
         mdChgCulture(Me, GetType(frmDeposit_DetailsList))
         ' The branch picker is shown only when gnBchid is 9999. Otherwise searches are always

@@ -10,14 +10,14 @@ Public Class frmDeposit_SummaryList
     ''' _gcClass holds grid state for this form and is released here. InitList creates a new one
     ''' each time it runs.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmDeposit_SummaryList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Not _gcClass Is Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmDeposit_SummaryList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmDeposit_SummaryList))
 

@@ -4,7 +4,7 @@ Public Class frmEOrder_SummaryListing
     Private _dtList As DataTable
     Private _gcClass As clsGcClass
 
-    Private Sub frmEOrder_OrderListing_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmEOrder_SummaryListing_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The field is cleared after disposing, so a second close does not dispose it again.
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
@@ -12,7 +12,7 @@ Public Class frmEOrder_SummaryListing
         End If
 
     End Sub
-    Private Sub frmEOrder_OrderListing_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmEOrder_SummaryListing_Load(sender As Object, e As EventArgs) Handles Me.Load
         mdUtil.mdEventLogging(Me, True)
 
         ' InitList creates _dtList, which the report and export handlers read, so it has to run on

@@ -4,7 +4,7 @@ Imports DevExpress.XtraReports.UI
 Public Class frmEOrder_TableQRList
     Dim _dtList As DataTable
 
-    Private Sub frmMemberTransactionHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmEOrder_TableQRList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmEOrder_TableQRList))
 

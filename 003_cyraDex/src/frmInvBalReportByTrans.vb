@@ -32,7 +32,7 @@ DROP TABLE #temptable;
 
     ]]></a>.Value
 
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmInvBalReportByTrans_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             ' Set to Nothing after Dispose so a repeated close does not dispose it twice.
             _gcClass.Dispose()
@@ -40,7 +40,7 @@ DROP TABLE #temptable;
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmInvBalReportByTrans_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmInvBalReportByTrans))
         If gnBchid = 9999 Then

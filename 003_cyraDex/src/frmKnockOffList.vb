@@ -18,7 +18,7 @@ Public Class frmKnockOffList
     Private _dateFrom As Date = Today
     Private _dateTo As Date = Today
     Private _szCondition As String = ""
-    Private Sub frmStockItemsReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmKnockOffList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Knock off List"
 
         Call mdTools.mdChgCulture(Me, GetType(frmKnockOffList))
@@ -264,7 +264,7 @@ Public Class frmKnockOffList
         DispDetail(0)
     End Sub
 
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmKnockOffList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If Not _gcClass Is Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing

@@ -32,7 +32,7 @@ Public Class frmMnItmComList
     ''' selects the combos. Their SelectedIndexChanged events return early while _bInit is False.
     ''' The list is loaded once, after _bInit becomes True.
     ''' </summary>
-    Private Sub frmMnItmList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMnItmComList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(frmMnItmComList))
         ' When gnBchid is 9999, the branch picker is shown. The list queries then filter by its

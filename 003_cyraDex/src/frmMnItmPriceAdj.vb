@@ -33,7 +33,7 @@ Public Class frmMnItmPriceAdj
     ''' Yes saves and keeps the form open if the save fails. No closes and discards the edits.
     ''' Cancel keeps the form open.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmMnItmPriceAdj_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _bDirty Then
             Select Case MsgBox("Some record has been modified, do you wish to save it?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
                 Case MsgBoxResult.Yes
@@ -50,7 +50,7 @@ Public Class frmMnItmPriceAdj
     ''' Order matters: the columns and kitchen list come first, then the group picker, then _bInit,
     ''' and only then the first search.
     ''' </summary>
-    Private Sub frmSalesReport_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmMnItmPriceAdj_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Call mdEventLogging(Me, True)
         Call mdtools.mdChgCulture(Me, GetType(frmMnItmPriceAdj))
 

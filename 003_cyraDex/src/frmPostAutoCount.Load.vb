@@ -5,7 +5,7 @@ Imports DevExpress.XtraSpreadsheet.Model
 Partial Public Class frmPostAutoCount
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmPostAcc_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmPostAutoCount_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmPostAutoCount))
         Dim szSQL As String

@@ -18,14 +18,14 @@ Public Class frmRptCashierStatus
 
     Private _gcClass As clsGcClass
 
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmRptCashierStatus_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmSalesReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRptCashierStatus_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(frmRptCashierStatus))
 

@@ -11,13 +11,13 @@ Public Class frmRptCommissionReport
     ''' <summary>
     ''' Setting _gcClass to Nothing keeps it from being disposed twice.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmRptCommissionReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
-    Private Sub frmStockItemsReport_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmRptCommissionReport_Load(sender As Object, e As EventArgs) Handles Me.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmRptCommissionReport))
 

@@ -10,7 +10,7 @@ Public Class frmRptMaintainance
     Private _dtList As DataTable
     Private _gcClass As clsGcClass
 
-    Private Sub frmList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmRptMaintainance_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Dispose saves the column layout once; clearing the field keeps a second close from doing it again.
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()

@@ -8,7 +8,7 @@ Public Class frmSSTAccList
     ''' <summary>
     ''' Releases the grid helper created in InitList.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSSTAccList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
@@ -16,7 +16,7 @@ Public Class frmSSTAccList
     End Sub
 
 
-    Private Sub frmSalesReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSSTAccList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmSSTAccList))
         ' Only branches 9999 and 0 may add or delete; each handler checks this again.

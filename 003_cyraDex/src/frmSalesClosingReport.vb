@@ -14,14 +14,14 @@ Public Class frmSalesClosingReport
     Private _dtList As DataTable
     Private _gcClass As clsGcClass
 
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmSalesClosingReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmSalesReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSalesClosingReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call mdUtil.mdEventLogging(Me, True)
 
         Call mdTools.mdChgCulture(Me, GetType(frmSalesClosingReport))

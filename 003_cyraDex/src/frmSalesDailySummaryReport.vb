@@ -91,7 +91,7 @@ exec sp_executesql @query
 #End Region
 
 #Region "Init / Exit"
-    Private Sub frmSalesReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSalesDailySummaryReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdEventLogging(Me, True)
         mdChgCulture(Me, GetType(frmSalesDailySummaryReport))
         lbBch.Text = mdGetLangString(Me.Name, "lbBch", "")

@@ -17,13 +17,13 @@ Public Class frmSalesInvoice
     ''' Releases the grid helper made in InitList and clears the field, so a second close event does
     ''' not dispose it twice.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSalesInvoice_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
-    Private Sub frmStockItemsReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmSalesInvoice_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmSalesInvoice))
 

@@ -28,7 +28,7 @@ DROP TABLE #temptable;
 
         ]]></a>.Value
 
-    Private Sub frmSalesReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSalesSummaryReportByCust_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmSalesSummaryReportByCust))

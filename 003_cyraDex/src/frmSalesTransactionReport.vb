@@ -56,7 +56,7 @@ Public Class frmSalesTransactionReport
     ''' <summary>
     ''' _gcClass is created by InitList and released here.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSalesTransactionReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not (_gcClass Is Nothing) Then
             _gcClass.Dispose()
             _gcClass = Nothing
@@ -64,7 +64,7 @@ Public Class frmSalesTransactionReport
 
     End Sub
 
-    Private Sub frmSalesReport_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmSalesTransactionReport_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmSalesTransactionReport))

@@ -50,7 +50,7 @@ Public Class frmSortOrder
         End If
     End Sub
 
-    Private Sub frmMnItmList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmSortOrder_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdEventLogging(Me, True)
         mdChgCulture(Me, GetType(frmSortOrder))
 

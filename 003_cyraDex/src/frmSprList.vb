@@ -15,14 +15,14 @@ Public Class frmSprList
     Private _nBchid As Integer
     Private _dtGrpEdit As DataTable
 
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSprList_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmSalesReport_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmSprList_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Call mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(frmSprList))
         ' Only branch 9999 or 0 may add or delete. The click handlers repeat this check, so hiding

@@ -15,7 +15,7 @@ Public Class frmStoAdjList
     ''' until the last step, so the SelectedIndexChanged fired by SelectedIndex = 0 returns early
     ''' and does not query before the columns exist.
     ''' </summary>
-    Private Sub frmTransList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStoAdjList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmStoAdjList))
         ' glUsrLevel is a bit set. The Void button stays visible only if the LevelCanVoidStockAdj

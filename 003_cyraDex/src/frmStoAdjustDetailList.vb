@@ -14,14 +14,14 @@ Public Class frmStoAdjustDetailList
     ''' <summary>
     ''' Setting _gcClass to Nothing keeps a repeated closing from disposing it twice.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmStoAdjustDetailList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStoAdjustDetailList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(frmStoAdjustDetailList))
         ' Only when gnBchid is 9999 can the user pick a branch. Otherwise the search is always

@@ -15,12 +15,12 @@ Public Class frmStoAdjustList
     Dim _dateFrom As Date = Today
     Dim _dateTo As Date = Today
 
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmStoAdjustList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         'Dispose GcClass
         If Not _gcClass Is Nothing Then _gcClass.Dispose() : _gcClass = Nothing
     End Sub
 
-    Private Sub frmStockItemsReport_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStoAdjustList_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
 
         mdTools.mdChgCulture(Me, GetType(frmStoAdjustList))

@@ -12,14 +12,14 @@ Public Class frmStoDoTransfer
     ''' The reference is cleared after Dispose so a repeated closing event does not dispose it
     ''' twice.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmStoDoTransfer_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmStoDoTransfer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdEventLogging(Me, True)
         ' Set language
         mdChgCulture(Me, GetType(frmStoDoTransfer))

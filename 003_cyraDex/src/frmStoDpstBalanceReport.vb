@@ -9,7 +9,7 @@ Public Class frmStoDpstBalanceReport
     ''' _gcClass is set to Nothing after disposal, so a repeated closing event does not dispose it
     ''' twice.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmStoDpstBalanceReport_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not IsNothing(_gcClass) Then
             Call _gcClass.Dispose()
             _gcClass = Nothing
@@ -17,7 +17,7 @@ Public Class frmStoDpstBalanceReport
     End Sub
     Dim _gcClass As clsGcClass
 
-    Private Sub frmMemberTransactionHistory_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStoDpstBalanceReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdEventLogging(Me, True)
         ' Culture is applied before InitList, which reads captions through mdGetLangString.
         Call mdChgCulture(Me, GetType(frmStoDpstBalanceReport))

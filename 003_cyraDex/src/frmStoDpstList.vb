@@ -11,14 +11,14 @@ Public Class frmStoDpstList
     ''' <summary>
     ''' Setting _gcClass to Nothing prevents a second dispose if closing runs again.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmStoDpstList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmStoDpstList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Stock Deposit List"
         Call mdTools.mdChgCulture(Me, GetType(frmStoDpstList))
         mdUtil.mdEventLogging(Me, True)

@@ -23,13 +23,13 @@ Public Class frmStoDpstTransactionHistory
     ''' </summary>
     Dim _nCstid As Integer = 0
 
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmStoDpstTransactionHistory_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Not _gcClass Is Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
-    Private Sub frmMemberTransactionHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmStoDpstTransactionHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(frmStoDpstTransactionHistory))
 

@@ -11,7 +11,7 @@ Public Class frmStoIssDtlList
     Private _gcClass As clsGcClass
     Public _dtSpr As New DataTable
 
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmStoIssDtlList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' The grid helper is disposed once and then cleared, so a second close does not dispose it
         ' again.
         If (_gcClass IsNot Nothing) Then
@@ -20,7 +20,7 @@ Public Class frmStoIssDtlList
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmStoIssDtlList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(frmStoIssDtlList))
 

@@ -12,7 +12,7 @@ Public Class frmStoIssList
     Private _gcClass As clsGcClass
     Public _dtSpr As New DataTable
 
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmStoIssList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Releases the grid helper once, and the Nothing check makes a second close do nothing.
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
@@ -20,7 +20,7 @@ Public Class frmStoIssList
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStoIssList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ds As DataSet
 
         mdUtil.mdEventLogging(Me, True)

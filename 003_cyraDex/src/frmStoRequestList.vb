@@ -8,7 +8,7 @@ Public Class frmStoRequestList
     Private _gcClass As clsGcClass
     Private _szSearching As String = ""
 
-    Private Sub frmList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmStoRequestList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Dispose saves the column layout once; clearing the field keeps a second close from doing it again.
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()

@@ -17,14 +17,14 @@ Public Class frmStockItemsQtyReport
     ''' <summary>
     ''' This releases the grid helper created in InitList.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmStockItemsQtyReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStockItemsQtyReport_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmStockItemsQtyReport))
 

@@ -24,7 +24,7 @@ Public Class frmStockItemsReport
     ''' <summary>
     ''' Disposes the grid helper once and clears the field so a repeated close skips it.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmStockItemsReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing

@@ -16,7 +16,7 @@ Partial Public Class frmStockPriceAdj
     ''' Clearing the field after Dispose means a repeated closing event skips the Dispose call
     ''' instead of running it twice.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmStockPriceAdj_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
@@ -28,7 +28,7 @@ Partial Public Class frmStockPriceAdj
     ''' captions. Any relabelling, such as culture change or pricing group names, must happen before
     ''' InitList. A later label change does not reach the captions.
     ''' </summary>
-    Private Sub frmSalesReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStockPriceAdj_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(frmStockPriceAdj))
 

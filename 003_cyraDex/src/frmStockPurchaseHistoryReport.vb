@@ -14,14 +14,14 @@ Public Class frmStockPurchaseHistoryReport
     ''' Disposes the grid helper created in InitList. Setting it to Nothing makes a second close do
     ''' nothing.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmStockPurchaseHistoryReport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStockPurchaseHistoryReport_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmStockPurchaseHistoryReport))

@@ -16,7 +16,7 @@ Public Class frmStockTransList
     ''' </summary>
     Private _bhdrLoading As Boolean = False
 
-    Private Sub frmTransList_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmStockTransList_Load(sender As Object, e As EventArgs) Handles Me.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmStockTransList))
 

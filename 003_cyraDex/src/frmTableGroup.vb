@@ -18,7 +18,7 @@ Public Class frmTableGroup
         Edit = 2
     End Enum
 
-    Private Sub dlgStockType_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTableGroup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
 
         Call mdTools.mdChgCulture(Me, GetType(frmTableGroup))

@@ -12,7 +12,7 @@ Public Class frmTimeAttListByInOut
     Dim _szLayoutKey As String = "Fenleria\sirPos\1.0\Layout\frmTimeAttListByInOut"
     Private _nRefHour As Integer = 0
 
-    Private Sub frmTimeAttList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmTimeAttListByInOut_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' -- If not empty, save layout to registry
         If _szLayoutKey <> "" Then
             ' Only the list grid's layout is kept; the full-log grid starts from its defaults each
@@ -21,7 +21,7 @@ Public Class frmTimeAttListByInOut
         End If
     End Sub
 
-    Private Sub frmTimeAttList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmTimeAttListByInOut_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmTimeAttListByInOut))
 
@@ -75,7 +75,7 @@ Public Class frmTimeAttListByInOut
         ckShowDetail_CheckedChanged(Nothing, Nothing)
     End Sub
 
-    Private Sub frmTimeAttList_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub frmTimeAttListByInOut_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
     End Sub
 
     Private Sub LoadVal()

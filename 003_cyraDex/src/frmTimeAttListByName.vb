@@ -11,7 +11,7 @@ Public Class frmTimeAttListByName
     Dim _dtList As DataTable
     Dim _gcClass As clsGcClass
 
-    Private Sub frmSalesReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmTimeAttListByName_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Set to Nothing after disposing so a repeated closing event does not dispose it twice.
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
@@ -20,7 +20,7 @@ Public Class frmTimeAttListByName
 
     End Sub
 
-    Private Sub frmSalesReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTimeAttListByName_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         mdUtil.mdEventLogging(Me, True)
         Call mdTools.mdChgCulture(Me, GetType(frmTimeAttListByName))

@@ -124,7 +124,7 @@ Public Class frmTimeAttLog
         tmClock.Start()
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmTimeAttLog_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Call clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -134,7 +134,7 @@ Public Class frmTimeAttLog
     End Sub
 
 
-    Private Sub dlgLogin_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmTimeAttLog_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _FingerPnt IsNot Nothing Then
             _FingerPnt.EndRun()
             _FingerPnt = Nothing

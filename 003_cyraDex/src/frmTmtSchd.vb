@@ -12,7 +12,7 @@ Public Class frmTmtSchd
     ''' </summary>
     Public _dtList As New DataTable
     Public _dtSchd As New DataTable
-    Private Sub frmPmtSchd_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmTmtSchd_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         mdUtil.mdEventLogging(Me, True)
         mdTools.mdChgCulture(Me, GetType(frmTmtSchd))

@@ -12,7 +12,7 @@ Public Class frmTopup_Balance
     Private _szConString As String
     Private Const LAYOUT_KEY As String = "Fenleria\sirPos\1.0\Layout\frmTopup_Balance"
 
-    Private Sub frmSalesReport_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmTopup_Balance_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
@@ -22,7 +22,7 @@ Public Class frmTopup_Balance
         ' LAYOUT_KEY drops every user's saved layout.
         Call gvList.SaveLayoutToRegistry(LAYOUT_KEY)
     End Sub
-    Private Sub frmMemberTransactionHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmTopup_Balance_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call mdEventLogging(Me, True)
         Call mdChgCulture(Me, GetType(frmTopup_Balance))
         ' With a top-up module or the POS_MSSG start-up type, the source depends on the branch id.

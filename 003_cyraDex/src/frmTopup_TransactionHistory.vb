@@ -14,14 +14,14 @@ Public Class frmTopup_TransactionHistory
     ''' <summary>
     ''' Set to Nothing after disposing, so a second close does not dispose it again.
     ''' </summary>
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmTopup_TransactionHistory_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmMemberTransactionHistory_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmTopup_TransactionHistory_Load(sender As Object, e As EventArgs) Handles Me.Load
         mdUtil.mdEventLogging(Me, True)
 
         ' Translation 

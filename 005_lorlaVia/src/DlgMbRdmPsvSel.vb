@@ -25,14 +25,14 @@ Public Class dlgMbRdmPsvSel
         Me.Close()
     End Sub
 
-    Private Sub dlgRdmPsvSel_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgMbRdmPsvSel_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' These settings replace the designer's KeyDot True.
         CtlPadNum1.TextBoxControl = txtRdmCode
         CtlPadNum1.KeyMinus = False
         CtlPadNum1.KeyDot = False
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgMbRdmPsvSel_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

@@ -21,7 +21,7 @@ Public Class ctrlTileAry
         End Set
     End Property
 
-    Private Sub ctrlBtnAry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ctrlTileAry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' These values replace the padding set by the designer.
         pnlItem.AllowDrag = False
         pnlItem.AllowDrop = False

@@ -37,7 +37,7 @@ Partial Public Class dlgAxisDeposit
 
 
     End Sub
-    Private Sub dlgBchDOInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgAxisDeposit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ds As DataSet
 
         Text = "Deposit Select Item Info"

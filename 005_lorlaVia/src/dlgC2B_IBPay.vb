@@ -188,7 +188,7 @@ Public Class dlgC2B_IBPay
 
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgC2B_IBPay_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Call clsForm.DoPaint(Me, sender, e)
     End Sub
     Private Function IsCancel() As Boolean

@@ -35,7 +35,7 @@ Public Class dlgChrOpen
         CtlPadKeyboard1.TextBoxControl = txtMemo
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgChrOpen_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

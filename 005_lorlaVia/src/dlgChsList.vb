@@ -12,7 +12,7 @@ Public Class dlgChsList
         Me.Close()
     End Sub
 
-    Private Sub dlgChsView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgChsList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Cashier List"
 
         mdTools.mdChgCulture(Me, GetType(dlgChsList))
@@ -31,7 +31,7 @@ Public Class dlgChsList
 
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgChsList_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

@@ -10,7 +10,7 @@ Public Class dlgChsStatus
         Me.Close()
     End Sub
 
-    Private Sub dlgChsView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgChsStatus_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Cashier Status"
         Call mdTools.mdChgCulture(Me, GetType(dlgChsStatus))
         Call mdUtil.mdEventLogging(Me, True)
@@ -22,7 +22,7 @@ Public Class dlgChsStatus
     End Sub
 
 #Region " Paint Form "
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgChsStatus_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

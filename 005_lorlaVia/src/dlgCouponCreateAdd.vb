@@ -11,7 +11,7 @@ Public Class dlgCouponCreateAdd
     Public _szSerialNo As String = ""
     Public _nValidDay As Integer
 
-    Private Sub dlgOrder_EditInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgCouponCreateAdd_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Coupon Create Add"
         mdTools.mdChgCulture(Me, GetType(dlgCouponCreateAdd))
         mdUtil.mdEventLogging(Me, True)

@@ -18,7 +18,7 @@ Public Class dlgCustPoint_ChkBal_C2B
         Me.Close()
     End Sub
 
-    Private Sub dlgCustPoint_ChkBal_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgCustPoint_ChkBal_C2B_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Customer Point Check Balance C2B"
         Call mdTools.mdChgCulture(Me, GetType(dlgCustPoint_ChkBal_C2B))
         Call mdUtil.mdEventLogging(Me, True)

@@ -11,7 +11,7 @@ Public Class dlgDiscountSelect
         Call Me.Close()
     End Sub
 
-    Private Sub dlgRetailReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgDiscountSelect_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Discount Select"
         mdTools.mdChgCulture(Me, GetType(dlgDiscountSelect))
         mdUtil.mdEventLogging(Me, True)

@@ -4,11 +4,11 @@ Public Class dlgEOrder_DeleteConfirm
     ''' </summary>
     Public _nType As Integer = 0 ' 1 mean cancelAll ,2 means Unclaim
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgEOrder_DeleteConfirm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
-    Private Sub dlgMsgBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgEOrder_DeleteConfirm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "eOrder Delete Confirm"
         mdTools.mdChgCulture(Me, GetType(dlgEOrder_DeleteConfirm))
 

@@ -90,7 +90,7 @@ Public Class dlgOdrStoItm
         _bInit = True
     End Sub
 
-    Private Sub dlgOdrMnItm_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub dlgOdrStoItm_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' Selecting the quantity lets typing replace it straight away.
         txtQty.Focus()
         txtQty.SelectAll()

@@ -120,7 +120,7 @@ Public Class dlgOrder_CashCount
 
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_CashCount_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

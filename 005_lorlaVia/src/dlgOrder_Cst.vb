@@ -172,7 +172,7 @@ Public Class dlgOrder_Cst
         lbError.Visible = False
     End Sub
 
-    Private Sub dlgOrderCst_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgOrder_Cst_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Cutomer Input"
         mdTools.mdChgCulture(Me, GetType(dlgOrder_Cst))
         mdEventLogging(Me, True)
@@ -188,7 +188,7 @@ Public Class dlgOrder_Cst
         End If
     End Sub
 
-    Private Sub dlgOrderCst_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub dlgOrder_Cst_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         txtSch.Focus()
     End Sub
 

@@ -16,7 +16,7 @@ Public Class dlgOrder_Discount
     ''' DoInit sets it before making its own selection calls.
     ''' </summary>
     Private _bSaveLastMode As Boolean = False
-    Private Sub dlgOrder_SpTable_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgOrder_Discount_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Discount Override"
         mdChgCulture(Me, GetType(dlgOrder_Discount))
         mdEventLogging(Me, True)
@@ -75,7 +75,7 @@ Public Class dlgOrder_Discount
     ''' These keys reach the form before the focused control because KeyPreview is set in the
     ''' designer.
     ''' </summary>
-    Private Sub dlgBarcode_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub dlgOrder_Discount_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             e.Handled = True
             btDiscount.PerformClick()
@@ -106,7 +106,7 @@ Public Class dlgOrder_Discount
 
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_Discount_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -139,7 +139,7 @@ Public Class dlgOrder_Discount
     ''' Keys typed while another control has focus are redirected into txtAmt. The caret is moved to
     ''' the end so that later keys append.
     ''' </summary>
-    Private Sub dlgBarcode_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub dlgOrder_Discount_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         If Me.ActiveControl.Equals(txtAmt) = False Then
             If e.KeyChar = Chr(Keys.Back) Then
                 If txtAmt.Text.Length <> 0 Then
@@ -153,7 +153,7 @@ Public Class dlgOrder_Discount
         End If
     End Sub
 
-    Private Sub frmOrder_Login_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub dlgOrder_Discount_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         txtAmt.Focus()
     End Sub
 

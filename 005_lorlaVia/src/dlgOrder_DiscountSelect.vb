@@ -12,7 +12,7 @@ Public Class dlgOrder_DiscountSelect
         ExtraCharges
     End Enum
 
-    Private Sub dlgOrder_SpTable_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgOrder_DiscountSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Discount Selection"
         mdChgCulture(Me, GetType(dlgOrder_DiscountSelect))
         mdEventLogging(Me, True)
@@ -47,7 +47,7 @@ Public Class dlgOrder_DiscountSelect
 
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_DiscountSelect_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

@@ -33,7 +33,7 @@ Public Class dlgOrder_Price
         CtlPadNum1.TextBoxControl = If(txtQty.ReadOnly, Nothing, txtQty)
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_Price_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

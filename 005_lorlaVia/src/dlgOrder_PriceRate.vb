@@ -1,5 +1,5 @@
 Public Class dlgOrder_PriceRate
-    Private Sub dlgOrder_SpTable_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgOrder_PriceRate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Price Rate"
         mdChgCulture(Me, GetType(dlgOrder_PriceRate))
         mdEventLogging(Me, True)
@@ -9,7 +9,7 @@ Public Class dlgOrder_PriceRate
         CtlPadNum1.KeyMinus = False
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_PriceRate_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         DoPaint(Me, sender, e)
     End Sub
 
@@ -41,7 +41,7 @@ Public Class dlgOrder_PriceRate
         Me.Close()
     End Sub
 
-    Private Sub dlgBarcode_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub dlgOrder_PriceRate_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim target = CtlPadNum1.TextBoxControl
 
         ' While the weight box has focus, typing is left to the box itself.

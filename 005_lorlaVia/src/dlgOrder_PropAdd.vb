@@ -122,7 +122,7 @@ Public Class dlgOrder_PropAdd
     ''' <summary>
     ''' _FormType is read here, so it must be set before the dialog is shown.
     ''' </summary>
-    Private Sub frmOrder_PropAdd_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub dlgOrder_PropAdd_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = "Property Add"
         mdChgCulture(Me, GetType(dlgOrder_PropAdd))
         mdEventLogging(Me, True)
@@ -293,7 +293,7 @@ Public Class dlgOrder_PropAdd
 #End Region
 
 #Region "Graphic"
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgOrder_PropAdd_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 #End Region

@@ -12,7 +12,7 @@ Public Class dlgOrder_PymEdit
     Public _nHdrId As Integer
     Public _nPymId As Integer
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub dlgOrder_PymEdit_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -27,7 +27,7 @@ Public Class dlgOrder_PymEdit
         Me.Close()
     End Sub
 
-    Private Sub dlgMsgBox_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgOrder_PymEdit_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Payment Edit"
         mdTools.mdChgCulture(Me, GetType(dlgOrder_PymEdit))
 

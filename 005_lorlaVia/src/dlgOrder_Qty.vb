@@ -10,7 +10,7 @@ Public Class dlgOrder_Qty
 
     Private Sub dlgOrder_Qty_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
-    Private Sub dlgOrder_SpTable_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub dlgOrder_Qty_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Text = "Qty"
         mdTools.mdChgCulture(Me, GetType(dlgOrder_Qty))
         mdUtil.mdEventLogging(Me, True)
@@ -19,7 +19,7 @@ Public Class dlgOrder_Qty
         CtlPadNum1.KeyMinus = False
 
     End Sub
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_Qty_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -46,7 +46,7 @@ Public Class dlgOrder_Qty
         Me.Close()
     End Sub
 
-    Private Sub dlgBarcode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
+    Private Sub dlgOrder_Qty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
     Handles Me.KeyPress
 
         ' KeyPreview routes keys here first; keys typed while another control has focus are
@@ -65,7 +65,7 @@ Public Class dlgOrder_Qty
         End If
     End Sub
 
-    Private Sub frmOrder_Login_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub dlgOrder_Qty_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles Me.Shown
         txtQty.Focus()
     End Sub

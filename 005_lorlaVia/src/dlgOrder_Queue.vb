@@ -7,7 +7,7 @@ Public Class dlgOrder_Queue
     Dim _nTakeAway As Integer = 0
     Public _szTableNo As String = ""
 
-    Private Sub dlgOrder_SpTable_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgOrder_Queue_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Text = "Queue"
         mdTools.mdChgCulture(Me, GetType(dlgOrder_Queue))
@@ -25,7 +25,7 @@ Public Class dlgOrder_Queue
     End Sub
 
 
-    Private Sub Form1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgOrder_Queue_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -93,7 +93,7 @@ Public Class dlgOrder_Queue
         Me.Close()
     End Sub
 
-    Private Sub dlgBarcode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub dlgOrder_Queue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         ' Keys typed while another control has focus are sent to the number box.
         If Not Me.ActiveControl.Equals(txtNumber) Then
@@ -114,7 +114,7 @@ Public Class dlgOrder_Queue
 
     End Sub
 
-    Private Sub frmOrder_Login_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub dlgOrder_Queue_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         txtNumber.Focus()
     End Sub
 

@@ -16,7 +16,7 @@ Public Class dlgOrder_Time
         ' Redraws the value set in the designer so it shows under the new mask.
         Me.timeEdit.RefreshEditValue()
     End Sub
-    Private Sub dlgOrder_Qty_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub dlgOrder_Time_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
     End Sub
 
@@ -26,7 +26,7 @@ Public Class dlgOrder_Time
         mdUtil.mdEventLogging(Me, True)
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgOrder_Time_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
     Private Sub btCancel_Click(ByVal sender As System.Object, _
@@ -36,7 +36,7 @@ Public Class dlgOrder_Time
         Me.Close()
 
     End Sub
-    Private Sub frmOrder_Login_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+    Private Sub dlgOrder_Time_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
         ' Focus is set in Shown because the editor must be visible to take focus.
         Me.timeEdit.Focus()
     End Sub

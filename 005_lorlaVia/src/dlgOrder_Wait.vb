@@ -7,7 +7,7 @@ Public Class dlgOrder_Wait
         mdTools.mdChgCulture(Me, GetType(dlgOrder_Wait))
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgOrder_Wait_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 End Class

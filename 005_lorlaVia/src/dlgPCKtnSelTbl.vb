@@ -22,7 +22,7 @@ Public Class dlgPCKtnSelTbl
         Me.Close()
     End Sub
 
-    Private Sub dlgKtnSelTbl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgPCKtnSelTbl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "KtnSelTbl"
         mdEventLogging(Me, True)                                    'Event Logging: Form is loaded
         '
@@ -45,7 +45,7 @@ Public Class dlgPCKtnSelTbl
         DispDetail()
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgPCKtnSelTbl_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
         DoPaint(Me, sender, e)
 

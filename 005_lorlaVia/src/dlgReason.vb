@@ -50,7 +50,7 @@ Public Class dlgReason
             Return ""
         End If
     End Function
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub dlgReason_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -58,7 +58,7 @@ Public Class dlgReason
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
-    Private Sub dlgVoidReason_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgReason_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Reason Select"
         mdTools.mdChgCulture(Me, GetType(dlgReason))
         mdUtil.mdEventLogging(Me, True)

@@ -27,7 +27,7 @@ Public Class dlgRetailOther
         Me.Close()
     End Sub
 
-    Private Sub dlgRetailReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgRetailOther_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Text = "Retail Other"
         mdTools.mdChgCulture(Me, GetType(dlgRetailOther))

@@ -65,7 +65,7 @@ Public Class dlgRetailReport
     ''' <summary>
     ''' This receives keys before the focused button does because KeyPreview is set on the form.
     ''' </summary>
-    Private Sub dlgBarcode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub dlgRetailReport_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = Keys.NumPad1 Or e.KeyCode = Keys.D1 Then
             e.Handled = True

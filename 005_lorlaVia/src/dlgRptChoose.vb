@@ -17,7 +17,7 @@ Public Class dlgRptChoose
         Me.Close()
     End Sub
 
-    Private Sub dlgRetailReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgRptChoose_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Report Choose"
         mdTools.mdChgCulture(Me, GetType(dlgRptChoose))
         mdUtil.mdEventLogging(Me, True)
@@ -28,7 +28,7 @@ Public Class dlgRptChoose
         btRptEOD.Text = "3 " + btRptEOD.Text
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgRptChoose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -50,7 +50,7 @@ Public Class dlgRptChoose
         Me.Close()
     End Sub
 
-    Private Sub dlgBarcode_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub dlgRptChoose_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is on, so these keys reach the form even while a button has focus; top-row
         ' and keypad digits both count.
         If e.KeyCode = Keys.NumPad1 Or e.KeyCode = Keys.D1 Then

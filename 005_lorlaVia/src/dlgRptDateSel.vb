@@ -24,7 +24,7 @@ Public Class dlgRptDateSel
         End If
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgRptDateSel_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

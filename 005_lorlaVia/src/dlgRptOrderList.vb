@@ -20,7 +20,7 @@ Partial Public Class dlgRptOrderList
     ''' merging raise SelectionChanged, and the _bInit guard keeps the detail queries from running
     ''' before that point.
     ''' </summary>
-    Private Sub dlgOrder_RptTransList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub dlgRptOrderList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = "Report Order List"
 
         mdChgCulture(Me, GetType(dlgRptOrderList))

@@ -50,7 +50,7 @@ Public Class dlgSelUserName
         Me.Close()
     End Sub
 
-    Private Sub dlgVoidReason_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub dlgSelUserName_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = "User Name Select"
         mdTools.mdChgCulture(Me, GetType(dlgSelUserName))
         Call mdEventLogging(Me, True)

@@ -11,7 +11,7 @@ Public Class dlgVoidInfo
 
     Private _dtList As New DataTable("List")
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgVoidInfo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
@@ -20,7 +20,7 @@ Public Class dlgVoidInfo
         Me.Close()
     End Sub
 
-    Private Sub dlgVoidReason_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgVoidInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Void Info"
         mdChgCulture(Me, GetType(dlgVoidInfo))
 

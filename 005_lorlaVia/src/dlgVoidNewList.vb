@@ -85,7 +85,7 @@ Public Class dlgVoidNewList
         Me.Close()
     End Sub
 
-    Private Sub dlgStoItmSch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgVoidNewList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Void New List"
         mdTools.mdChgCulture(Me, GetType(dlgVoidNewList))
 
@@ -114,7 +114,7 @@ Public Class dlgVoidNewList
         _bInit = True
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgVoidNewList_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

@@ -10,14 +10,14 @@ Public Class frmAxisDpstList
     Dim _gcClass As clsGcClass
     Public _dtSpr As DataTable = New DataTable
     Public _trnhdrid As Integer = 0
-    Private Sub frmSalesReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmAxisDpstList_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _gcClass IsNot Nothing Then
             _gcClass.Dispose()
             _gcClass = Nothing
         End If
     End Sub
 
-    Private Sub frmStockItemsReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmAxisDpstList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Text = "Deposit List"
         mdUtil.mdEventLogging(Me, True)
 

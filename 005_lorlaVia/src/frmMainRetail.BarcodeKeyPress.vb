@@ -11,7 +11,7 @@ Partial Public Class frmMainRetail
     Inherits System.Windows.Forms.Form
 
 #Region "BarCode"
-    Private Sub dlgBarcode_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmMainRetail_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ' Keys typed into a grid cell being edited stay with that cell.
         If dgOrder.EditingControl Is Nothing Then
             lbBarcodeError.Text = ""

@@ -462,7 +462,7 @@ Partial Public Class frmMainRetailTouch
     ''' F1 to F11 fire only when the matching button is visible, so a hidden feature cannot be
     ''' reached by keyboard. F12 always exits.
     ''' </summary>
-    Private Sub dlgBarcode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmMainRetailTouch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 AndAlso btCash.Visible = True Then
             e.Handled = True
             btCash.PerformClick()

@@ -245,7 +245,7 @@ Partial Public Class frmMainRetailTouch
         dgLV.CellBorderStyle = DataGridViewCellBorderStyle.Single
 
     End Sub
-    Private Sub frmMainRetail_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmMainRetailTouch_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Unless an exit was requested, closing only hides this form and brings back the login
         ' screen.
         If _bExit = False Then
@@ -262,7 +262,7 @@ Partial Public Class frmMainRetailTouch
         End If
     End Sub
 
-    Private Sub dlgBarcode_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmMainRetailTouch_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         'Capture from usb scanner
         If dgOrder.EditingControl Is Nothing Then
             lbBarcodeError.Text = ""    'Initial error message

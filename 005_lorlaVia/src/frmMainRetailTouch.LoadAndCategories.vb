@@ -15,7 +15,7 @@ Partial Public Class frmMainRetailTouch
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub frmMainRetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMainRetailTouch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Retail Touch Main"
 
         mdTools.mdChgCulture(Me, GetType(frmMainRetailTouch))

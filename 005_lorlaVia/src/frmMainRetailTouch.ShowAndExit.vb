@@ -75,13 +75,13 @@ Partial Public Class frmMainRetailTouch
         Activate()
     End Sub
 
-    Private Sub frmOrder_Main_1_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+    Private Sub frmMainRetailTouch_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
         If _PopupMenu.Visible Then
             _PopupMenu.Hide()
         End If
     End Sub
 
-    Private Sub frmMainRetail_VisibleChanged(sender As Object, e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub frmMainRetailTouch_VisibleChanged(sender As Object, e As System.EventArgs) Handles Me.VisibleChanged
         ' _bInit keeps the customer dialog from opening before setup is done. Otherwise it opens
         ' each time the form is shown.
         If _bInit AndAlso Me.Visible AndAlso _nUIShowCustDlg = 1 Then

@@ -10,12 +10,12 @@ Public Class frmMbRdmPsvLastTns
     ''' The order matters: the grid style is set up first, then the columns are built and bound, and
     ''' only then are rows merged into the table the grid already shows.
     ''' </summary>
-    Private Sub dlgRdmPsvSel_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmMbRdmPsvLastTns_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         InitListStyle()
         InitListItem()
         GetRdmPsvList()
     End Sub
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub frmMbRdmPsvLastTns_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

@@ -3,7 +3,7 @@ Partial Public Class frmOrder_Login
 
 
 #Region "Form Load"
-    Private Sub frmOrder_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmOrder_Login_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Text = "Order Login"
         mdTools.mdChgCulture(Me, GetType(frmOrder_Login))
 

@@ -53,7 +53,7 @@ Partial Public Class frmOrder_Login
         End If
     End Sub
 
-    Private Sub dlgLogin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmOrder_Login_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         DisconnectFingerPnt()
 
         If _gcPntMon IsNot Nothing Then
@@ -171,7 +171,7 @@ Partial Public Class frmOrder_Login
         End If
     End Sub
 
-    Private Sub dlgBarcode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmOrder_Login_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Typing while another control has focus is redirected into the password box.
         If ActiveControl.Equals(txtPw) = False Then
             If e.KeyChar = ChrW(Keys.Back) Then
@@ -381,7 +381,7 @@ Partial Public Class frmOrder_Login
         dlg.ShowDialog(Me)
     End Sub
 
-    Private Sub dlgBarcode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmOrder_Login_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' F12 and F3 both select the exit mode.
         If e.KeyCode = Keys.F12 Then
             e.Handled = True

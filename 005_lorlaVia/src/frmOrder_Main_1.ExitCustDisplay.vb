@@ -16,7 +16,7 @@ Partial Public Class frmOrder_Main_1
     ''' <summary>
     ''' A failed exit shows a message and cancels the close, so the form stays open.
     ''' </summary>
-    Private Sub frmOrder_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmOrder_Main_1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If RunExit() = False Then
             MsgBox(mdGetLangString("Global", "RunExit", ""))
             e.Cancel = True
