@@ -431,7 +431,7 @@ Public Class dlgAxisDeposit
         End If
     End Sub
 
-    Private Sub sluBch_QueryPopUp(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles sluCst.QueryPopUp
+    Private Sub sluCst_QueryPopUp(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles sluCst.QueryPopUp
         ' A saved deposit's customer cannot be changed. The popup is blocked as well as the editor
         ' being read-only.
         If _nTrnhdrid <> 0 Then

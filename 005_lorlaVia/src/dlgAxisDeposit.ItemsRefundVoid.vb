@@ -91,7 +91,7 @@ Partial Public Class dlgAxisDeposit
         End If
     End Sub
 
-    Private Sub sluBch_QueryPopUp(sender As Object, e As CancelEventArgs) Handles sluCst.QueryPopUp
+    Private Sub sluCst_QueryPopUp(sender As Object, e As CancelEventArgs) Handles sluCst.QueryPopUp
         If _nTrnhdrid <> 0 Then e.Cancel = True
     End Sub
 
