@@ -31,7 +31,7 @@ Namespace WebSvcHQ
             dsFillSet = CType(results(1), System.Data.DataSet)
             dtFillTable = CType(results(2), System.Data.DataTable)
             szError = CType(results(3), String)
-            Return CType(results(0), Object)
+            Return results(0)
         End Function
 
         ''' <summary>

@@ -111,7 +111,7 @@ Public Class clsPrintDoc
                                                       y += g.MeasureString(sz, fTitle).Height
                                                   Next
                                                   For Each dr As DataRow In dtLines.Rows
-                                                      Dim sz As String = CDbl(mdUtil.mdVal(dr("odrdtlQty"))).ToString("##0.####") & " x " & CStr(dr("odrdtlDesp1") & "")
+                                                      Dim sz As String = mdUtil.mdVal(dr("odrdtlQty")).ToString("##0.####") & " x " & CStr(dr("odrdtlDesp1") & "")
                                                       g.DrawString(sz, fItem, Brushes.Black, nLeft, y)
                                                       y += g.MeasureString(sz, fItem).Height
                                                       Dim szProp As String = clsCommon.PropCodeToView(CStr(dr("odrdtlDesp2") & ""), gbPropListType).Replace(vbCrLf, vbCrLf & "    ")

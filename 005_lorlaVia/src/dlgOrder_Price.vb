@@ -43,7 +43,7 @@ Public Class dlgOrder_Price
     End Sub
 
     Private Sub CtlPadNum1_NumClick(ByVal sender As Object, ByVal szNum As String) Handles CtlPadNum1.NumClick
-        Dim txt As TextBox = CType(CtlPadNum1.TextBoxControl, TextBox)
+        Dim txt As TextBox = CtlPadNum1.TextBoxControl
         If szNum = "enter" Then
             btOK.PerformClick()
         ElseIf txt Is Nothing OrElse txt.ReadOnly Then

@@ -454,7 +454,7 @@ Partial Public Class frmOrder_Main_1
         Dim szTableNo As String = CStr(_dtOdrHdr.Rows(0)("odrhdrOrderNo") & "")
         If Not Save("DelRow", lstId, lstQty, Nothing, True) Then Return False
         For Each dr As DataRow In dtVoid.Rows
-            clsDBExec.DoDBLog(enumDBLog.LogButtonClicked, "Void " & CDbl(mdUtil.mdVal(dr("odrdtlQty"))).ToString("##0.####") & " x " & CStr(dr("odrdtlDesp1") & "") &
+            clsDBExec.DoDBLog(enumDBLog.LogButtonClicked, "Void " & mdUtil.mdVal(dr("odrdtlQty")).ToString("##0.####") & " x " & CStr(dr("odrdtlDesp1") & "") &
                               " table " & szTableNo & " : " & szReason, CDec(mdUtil.mdVal(dr("odrdtlLineAmt"))), "", "", "")
         Next
         If dtVoid.Rows.Count > 0 AndAlso Not gbNoKitchen AndAlso
