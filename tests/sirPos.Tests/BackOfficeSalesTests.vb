@@ -121,8 +121,8 @@ Public MustInherit Class BackOfficeJobTests
     Protected Shared Function Ctl(Of T)(ByVal f As Object, ByVal szName As String) As T
         Const flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
         Dim fi As FieldInfo = f.GetType().GetField(szName, flags)
-        If fi IsNot Nothing Then Return CType(fi.GetValue(f), Object)
-        Return CType(f.GetType().GetProperty(szName, flags).GetValue(f), Object)
+        If fi IsNot Nothing Then Return fi.GetValue(f)
+        Return f.GetType().GetProperty(szName, flags).GetValue(f)
     End Function
 
     Protected Shared Sub Click(ByVal f As Object, ByVal szButton As String)
