@@ -91,7 +91,7 @@ Public Class clsChrCtrl
     Public Shared Function GetCashierStatus(ByVal szMachineName As String) As Integer
         Dim dr As DataRow = GetLastSessionRow(szMachineName)
         If dr Is Nothing Then Return enumChrStatus.ChrNotOpen
-        If CInt(dr("chrtrnType")) <> 1 Then Return enumChrStatus.ChrClosed
+        If CInt(dr("chrtrnType")) <> mdConst.enumChrType.TypeOpen Then Return enumChrStatus.ChrClosed
         If CDate(dr("chrtrnCreateTime")) < clsCommon.GetDayShiftedTime(clsCommon.DoDayShiftedTime(Now), True) Then Return enumChrStatus.ChrPendingClose
         Return enumChrStatus.ChrOpen
     End Function
@@ -159,11 +159,11 @@ Public Class clsChrCtrl
     Public Function SaveOpen(ByVal fParent As Form, ByVal decAmt As Decimal, ByVal szMemo As String, ByVal lstCashCount As List(Of Integer),
                              ByVal nType As mdConst.enumChrType, ByVal szUserName As String, ByVal szMachineName As String) As Boolean
         Dim nChrType As Integer = ChrTrnTypeOf(nType)
-        If nChrType = 0 Then Return False
+        If nChrType = mdConst.enumChrType.TypeNon Then Return False
         Dim szUser As String = If(szUserName = "", glUsrName, szUserName)
         Dim szMachine As String = MachineOf(szMachineName)
         Dim nOpenBatch As Integer = GetOpenBatchNoOf(szMachine)
-        If nChrType <> 1 AndAlso nOpenBatch = -1 Then
+        If nChrType <> mdConst.enumChrType.TypeOpen AndAlso nOpenBatch = -1 Then
             dlgMsgBox.ShowMsg(fParent, mdTools.mdGetLangString("Global", "CashNotYetOpen", ""), MsgBoxStyle.OkOnly)
             Return False
         End If
@@ -173,7 +173,7 @@ Public Class clsChrCtrl
         clsDBExec.SQLGetDocName(szSQL, "@machineid", "@machine", True)
         szSQL &= " SET @lastid=ISNULL((SELECT MAX(trnhdrid) FROM TTrnHdr),0) " & vbCrLf
         szSQL &= " BEGIN TRANSACTION " & vbCrLf
-        If nChrType = 1 Then
+        If nChrType = mdConst.enumChrType.TypeOpen Then
             If nType = mdConst.enumChrType.TypePendingClose AndAlso nOpenBatch <> -1 Then
                 szSQL &= " INSERT INTO TChrTrn(bchid,chrtrnBatch,chrtrnType,chrtrnAmount,chrtrnCreateTime,chrtrnLasttrnhdrid,chrtrnMachineNameid,chrtrnUserName,chrtrnMemo,chrtrnSyncFlag) " &
                          " VALUES(@bchid,@openbatch,7,0,GETDATE(),@lastid,@machineid,@user,N'',0) " & vbCrLf
@@ -204,7 +204,7 @@ Public Class clsChrCtrl
                     cmd.Parameters.AddWithValue("@openbatch", nOpenBatch)
                     cmd.Parameters.AddWithValue("@type", nChrType)
                     ' Cash that leaves the drawer (close, expenses, bank-in) is stored negative, as the reports add the amounts.
-                    cmd.Parameters.AddWithValue("@amt", If(nChrType >= 2 AndAlso nChrType <= 4, -decAmt, decAmt))
+                    cmd.Parameters.AddWithValue("@amt", If(nChrType >= mdConst.enumChrType.TypeClose AndAlso nChrType <= mdConst.enumChrType.TypeBankIn, -decAmt, decAmt))
                     cmd.Parameters.AddWithValue("@user", szUser)
                     cmd.Parameters.AddWithValue("@memo", If(szMemo, ""))
                     If lstCashCount IsNot Nothing AndAlso lstCashCount.Count = aDenom.Length Then
@@ -224,7 +224,7 @@ Public Class clsChrCtrl
 
     Private Shared Function GetOpenBatchNoOf(ByVal szMachine As String) As Integer
         Dim dr As DataRow = GetLastSessionRow(szMachine)
-        If dr Is Nothing OrElse CInt(dr("chrtrnType")) <> 1 Then Return -1
+        If dr Is Nothing OrElse CInt(dr("chrtrnType")) <> mdConst.enumChrType.TypeOpen Then Return -1
         Return CInt(dr("chrtrnBatch"))
     End Function
 
