@@ -97,9 +97,6 @@ Public Class clsChrCtrl
     End Function
 
     ''' <summary>
-    ''' The batch of this machine's open cash session; -1 when its cash is not open.
-    ''' </summary>
-    ''' <summary>
     ''' Shows the cash dialog of the front POS (its dlgChrOpen form, found by name among the
     ''' loaded assemblies, since it lives in the program that builds on this one) for a cash
     ''' movement of type nType, owned by _fParent; the dialog records it through SaveOpen. True
@@ -138,6 +135,9 @@ Public Class clsChrCtrl
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' The batch of this machine's open cash session; -1 when its cash is not open.
+    ''' </summary>
     Public Shared Function GetOpenBatchNo() As Integer
         Return GetOpenBatchNoOf("")
     End Function
