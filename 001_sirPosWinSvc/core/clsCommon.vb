@@ -54,14 +54,14 @@ Public Class clsCommon
         sb.Append(Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)).Append(" ").Append(szMsg)
         If szExtra <> "" Then sb.Append(" ").Append(szExtra)
         If ex IsNot Nothing Then sb.Append(" : ").Append(ex.ToString)
-        LogToFile(Path.Combine(GetTmpFolder(), "Log", Now.ToString("yyyyMMdd", CultureInfo.InvariantCulture) & ".log"), sb.ToString, False)
+        AppendLogLine(Path.Combine(GetTmpFolder(), "Log", Now.ToString("yyyyMMdd", CultureInfo.InvariantCulture) & ".log"), sb.ToString)
     End Sub
 
     Public Shared Sub LogToFile(ByVal szFile As String, ByVal szMsg As String)
-        LogToFile(szFile, Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & " " & szMsg, False)
+        AppendLogLine(szFile, Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & " " & szMsg)
     End Sub
 
-    Private Shared Sub LogToFile(ByVal szFile As String, ByVal szLine As String, ByVal bUnused As Boolean)
+    Private Shared Sub AppendLogLine(ByVal szFile As String, ByVal szLine As String)
         Try
             SyncLock _oLogLock
                 Dim szDir As String = Path.GetDirectoryName(szFile)
