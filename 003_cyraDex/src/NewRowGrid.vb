@@ -2,9 +2,9 @@
 ''' A DataGridView whose new row works under Mono: a row is added to the bound table (a DataView or
 ''' a DataTable) when the user starts typing in the new row. (Mono's grid adds a row as soon as its
 ''' new row is entered, twice over, and again for each cell ended in it: blank rows, which Save
-''' refused or stored.) Its new row raises no CellFormatting (a value that a handler sets there fails
+''' would refuse or store.) Its new row raises no CellFormatting (a value that a handler sets there fails
 ''' in Mono's grid), and Rows.RemoveAt deletes the row of the bound table as .NET's grid does (Mono's
-''' takes the row off the grid only, and Save never saw it go).
+''' takes the row off the grid only, and Save would not see it go).
 ''' </summary>
 Public Class NewRowGrid
     Inherits DataGridView

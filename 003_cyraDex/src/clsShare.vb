@@ -312,8 +312,9 @@ Public Class clsShare
         f.Left = fMain.Left
         f.Top = fMain.Top
         ' Mono puts a form of the default start position 22 px down and right of the last one, not at
-        ' Left/Top, and maximizes only through a window manager: without one the form kept the main
-        ' window's size that far down and right, its bottom right (Exit) off the screen.
+        ' Left/Top, and maximizes only through a window manager: without one the form would keep the
+        ' main window's size that far down and right, its bottom right (Exit) off the screen. So on
+        ' Unix the form is placed at Left/Top.
         If Environment.OSVersion.Platform = PlatformID.Unix Then f.StartPosition = FormStartPosition.Manual
         f.WindowState = FormWindowState.Maximized
     End Sub
