@@ -255,8 +255,8 @@ Public Class BackOfficeToolsTests
              "INSERT INTO toolhq..TTrnHdr(trnhdrid,bchid,trnhdrRcpStr) VALUES(99,0,N'GONE') INSERT INTO toolhq..TCst(cstid,bchid,cstName) VALUES(98,3,N'HQ MEMBER')")
         Dim lstMsg = Dialog(Of dlgDBDataSync)(szItem, Sub(d)
                                                           Dim bt = Ctl(Of Button)(d, "btSync")
-                                                          ' The check runs when the dialog opens; Sync then writes.
-                                                          For Each bClick In {False, True}
+                                                          ' The check runs when the dialog opens; Sync then writes, and the dialog closes when it is done.
+                                                          For Each bClick In {False, True, False}
                                                               Dim dtEnd = Now.AddSeconds(30)
                                                               Do Until bt.Enabled OrElse Now > dtEnd
                                                                   Application.DoEvents()
