@@ -201,6 +201,9 @@ Public Class SharedMemory
         Dim ret As Boolean = False
         Try
             Using sm As New SharedMemory("TaskRunning", 50)
+                ' Held across read, check and write so two callers cannot both claim the slot.
+                sm.smLock.WaitOne()
+                Try
                 Dim RunningTask As String = sm.Read()
                 Dim tmpRunningTask As String
                 ' Empty memory becomes three empty slots, so every slot index below is in range.
@@ -227,6 +230,9 @@ Public Class SharedMemory
                     End If
                 Next
                 sm.Write(tmpRunningTask)
+                Finally
+                    sm.smLock.ReleaseMutex()
+                End Try
             End Using
             ret = True
         Catch ex As Exception
