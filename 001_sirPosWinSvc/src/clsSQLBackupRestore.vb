@@ -35,6 +35,7 @@ Public Class clsSQLBackupRestore
 
         _bBackup = True
         _bVisible = bVisible
+        _szError = ""
         _szDBName = szDBName
 
         fBackupRestore.lcbBackup = _bBackup
@@ -73,6 +74,7 @@ Public Class clsSQLBackupRestore
         End If
 
         ' Start the asynchronous operation to backup.
+        doneEvent.Reset()
         bgwkCreateBackup.RunWorkerAsync(szFN)
         ' Visible mode blocks in a modal dialog that RunWorkerCompleted ends through RunComplete.
         ' Hidden mode blocks on doneEvent. On a thread with a Windows Forms message loop,
@@ -91,6 +93,7 @@ Public Class clsSQLBackupRestore
 
         _bBackup = False
         _bVisible = bVisible
+        _szError = ""
         _szDBName = szDBName
 
         fBackupRestore.lcbBackup = _bBackup
@@ -139,6 +142,7 @@ Public Class clsSQLBackupRestore
         clsCommon.SirPosSvcStatus(mdConst.ServiceStatus.Stopped)
 
         ' Start the asynchronous operation to restore.
+        doneEvent.Reset()
         bgwkCreateBackup.RunWorkerAsync(szFN)
 
         If bVisible = True Then
