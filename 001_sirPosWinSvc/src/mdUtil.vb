@@ -50,8 +50,8 @@ Module mdUtil
     End Sub
 
     ''' <summary>
-    ''' The name is hex fields concatenated without separators. For example, ms 255, minute 10 and
-    ''' hour 14 give FF, A and E. Calls within the same millisecond produce the same name.
+    ''' The name is zero-padded hex fields concatenated without separators. For example, ms 255,
+    ''' minute 10 and hour 14 give 0FF, 0A and 0E. Calls within the same millisecond produce the same name.
     ''' </summary>
     Public Function mdCreateTmpFolder() As String
         Dim szFile, szTmpPath As String
@@ -60,10 +60,10 @@ Module mdUtil
         lMilSec = Now.Millisecond
         lNow = Now.Minute
         szTmpPath = mdGetTmpPath()
-        szFile = szTmpPath & "~BA" & Hex(lMilSec) &
-                    Hex(lNow) &
-                    Hex(Now.Hour) &
-                    Hex(Now.Day) &
+        szFile = szTmpPath & "~BA" & Hex(lMilSec).PadLeft(3, "0"c) &
+                    Hex(lNow).PadLeft(2, "0"c) &
+                    Hex(Now.Hour).PadLeft(2, "0"c) &
+                    Hex(Now.Day).PadLeft(2, "0"c) &
                     Hex(Now.Month) &
                     Hex(Now.Year)
         MkDir(szFile)
@@ -253,7 +253,7 @@ Module mdUtil
 
                     subGetVal(szStr)
                     If szStr = "" Then szStr = "0"
-                    mdLong = CLng(szStr)
+                    mdLong = CLng(Decimal.Parse(szStr, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture))
                 End If
             Case VariantType.Integer,
                 VariantType.Single,
@@ -287,7 +287,7 @@ Module mdUtil
 
                     subGetVal(szStr)
                     If szStr = "" Then szStr = "0"
-                    mdVal = CDbl(szStr)
+                    mdVal = Double.Parse(szStr, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture)
                 End If
             Case VariantType.Integer,
                 VariantType.Single,
