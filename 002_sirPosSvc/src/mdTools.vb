@@ -101,6 +101,7 @@ Module mdTools
     Public Sub mdDataTableRefresh(ByRef dtRef As DataTable, ByRef dtTarget As DataTable, _
                             ByVal szRefCol As String, ByVal bAdd As Boolean, Optional ByVal bAllTbl As Boolean = False)
         Dim y As Integer, x As Integer, bFound As Boolean
+        Dim dtNew As DataTable = dtRef.Clone()
 
         bFound = False
         For y = 0 To dtRef.Rows.Count - 1
@@ -113,13 +114,17 @@ Module mdTools
                 End If
             Next
             If bAllTbl Then
+                ' keep scanning the remaining reference rows; a row not found is added alone
+                If Not bFound Then dtNew.ImportRow(dtRef.Rows(y))
                 bFound = False
             ElseIf bFound Then
                 Exit For
             End If
         Next
 
-        If Not bFound AndAlso bAdd Then
+        If bAllTbl Then
+            If bAdd Then mdDataTableAddRow(dtNew, dtTarget)
+        ElseIf Not bFound AndAlso bAdd Then
             mdDataTableAddRow(dtRef, dtTarget)
         End If
 
@@ -373,11 +378,11 @@ Module mdTools
     '-------------------------------------------------
     Public Function mdDBIsTimeStampEq(ByVal byteA As Byte(), ByVal byteB As Byte()) As Boolean
 
-        If byteA Is DBNull.Value And byteB Is DBNull.Value Then
+        If byteA Is Nothing And byteB Is Nothing Then
             mdDBIsTimeStampEq = True
             Exit Function
         End If
-        If byteA Is DBNull.Value Or byteB Is DBNull.Value Then
+        If byteA Is Nothing Or byteB Is Nothing Then
             mdDBIsTimeStampEq = False
             Exit Function
         End If
@@ -411,7 +416,7 @@ Module mdTools
         End Try
 
         If mdGetLangString Is Nothing Then
-            mdGetLangString = szDefault
+            mdGetLangString = If(szDefault = "", szName, szDefault)
         End If
 
     End Function
