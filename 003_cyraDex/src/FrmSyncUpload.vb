@@ -22,6 +22,7 @@ Public Class frmSyncUpload
     Private Function DoUploadData(ByVal nBranchId As String) As Boolean
 
 
+        szError = ""
         Dim dt As New DataTable
         Dim szSyncTblCmd As String = " Select * from TSyncCtrl where syncType=0 " & vbCrLf
         Using conn As New clsSQLConn(mdConst.mdGetSQLConnectString(False))
@@ -109,6 +110,8 @@ Public Class frmSyncUpload
                         Return False
                     End If
                 End Using
+            ElseIf szError <> "" Then
+                Return False
             End If
         Next
         Return True
@@ -162,6 +165,8 @@ Public Class frmSyncUpload
                     Return False
                 End Try
             Else
+                szError = "Compare Column Connection error "
+                clsCommon.LogException("Compare Column Connection error ", Nothing, "")
                 Return False
             End If
         End Using
