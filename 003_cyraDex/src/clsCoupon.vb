@@ -177,7 +177,12 @@ Public Class clsCoupon
             ' ROLLBACK. It makes every batch that locks 'mutexCoupon' run one at a time, so the
             ' existence check and the inserts below cannot interleave with another issue, void or
             ' redeem. A caller waits up to 10000 ms for it.
-            szSQL += " EXEC sp_getapplock @Resource='mutexCoupon', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
+            szSQL += " DECLARE @lockResult int " & vbCrLf
+            szSQL += " EXEC @lockResult = sp_getapplock @Resource='mutexCoupon', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
+            szSQL += " IF @lockResult < 0 BEGIN " & vbCrLf
+            szSQL += "  ROLLBACK TRANSACTION " & vbCrLf
+            szSQL += "  RAISERROR('Coupon lock not acquired', 16, 1) " & vbCrLf
+            szSQL += " RETURN END " & vbCrLf
             For n As Integer = 0 To lstCoupon.Count - 1
                 szSQL += " IF EXISTS (SELECT * FROM TVchTrn WHERE vchtrnSerialNo=N'" & mdDBUtil.mdSQLMkStr(lstCoupon(n).SerialNo) & "' AND vchtrnVoidDate is null)  BEGIN " & vbCrLf
                 szSQL += "  INSERT INTO @tblExists (SerialNo) VALUES (N'" & mdDBUtil.mdSQLMkStr(lstCoupon(n).SerialNo) & "')" & vbCrLf
@@ -258,6 +263,7 @@ Public Class clsCoupon
             mdSqlComm.mdSQLFillData(szSQL, tblTTrnDtl, False, Nothing)
             If tblTTrnDtl.Rows.Count = 0 Then
                 szErrMsg = "Coupon not found. Cannot void."
+                Exit Function
             End If
             For n As Integer = 0 To tblTTrnDtl.Rows.Count - 1
                 If szCoupondtlIds <> "" Then szCoupondtlIds += ","
@@ -312,6 +318,7 @@ Public Class clsCoupon
             mdSqlComm.mdSQLFillData(" SELECT trndtlid FROM TTrnDtl WHERE trnhdrid=" & nTrnHdrId & " AND trndtlLineType=" & mdConst.TrnDtlLineType.doVoucherLine, tblTTrnDtl, False, Nothing)
             If tblTTrnDtl.Rows.Count = 0 Then
                 szErrMsg = "Coupon not found. Cannot void."
+                Exit Function
             End If
             For n As Integer = 0 To tblTTrnDtl.Rows.Count - 1
                 If szCouponDtlIds <> "" Then szCouponDtlIds += ","
@@ -380,6 +387,10 @@ Public Class clsCoupon
             szSQL += " DECLARE @docidCreateUser int " & vbCrLf
             szSQL += " BEGIN TRANSACTION " & vbCrLf
             szSQL += " EXEC sp_getapplock @Resource='mutexCoupon', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
+            szSQL += " IF EXISTS (SELECT * FROM TVchTrn WITH (UPDLOCK) WHERE vchtrnid=" & Coupon.ID & " AND vchtrnRedeemDate is not null) BEGIN " & vbCrLf
+            szSQL += "  ROLLBACK TRANSACTION " & vbCrLf
+            szSQL += "  SELECT 'Coupon Redeemed' " & vbCrLf
+            szSQL += " RETURN END " & vbCrLf
             mdDBUtil.mdDBInstString(szCol, szVal, "vchtrnRedeemDate", "GETDATE()", szUpdate, True)
             mdDBUtil.mdDBInstString(szCol, szVal, "vchtrnRedeemUser", glUsrName, szUpdate, False)
             mdDBUtil.mdDBInstString(szCol, szVal, "vchtrnRedeemTrnHdrid", nTrnHdrId, szUpdate, False)
@@ -439,7 +450,7 @@ Public Class clsCoupon
             ' The match on serial, redeeming header and redeeming branch limits the reset to the
             ' redemption made by that sale. The batch still ends in SELECT 1 when no row matches,
             ' so True does not mean a row changed.
-            mdSqlTSql.mdSQLTransSet(szSQL, "TVchTrn", szUpdate, "vchtrnSerialNo='" & mdDBUtil.mdSQLMkStr(SerialNo) & "' AND vchtrnRedeemTrnHdrid=" & nTrnHdrId & " AND vchtrnRedeemBchid=" & nBchid)
+            mdSqlTSql.mdSQLTransSet(szSQL, "TVchTrn", szUpdate, "vchtrnSerialNo=N'" & mdDBUtil.mdSQLMkStr(SerialNo) & "' AND vchtrnRedeemTrnHdrid=" & nTrnHdrId & " AND vchtrnRedeemBchid=" & nBchid)
             szSQL += " COMMIT TRANSACTION " & vbCrLf
             szSQL += " SELECT 1 " & vbCrLf
 
