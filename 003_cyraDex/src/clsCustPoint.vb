@@ -316,7 +316,7 @@ Public Class clsCustPoint
                     szSQL = szSQL & " BEGIN " & vbCrLf
                     ' Restores points newest row first. Each row gets back at most what was taken
                     ' from it, which is debit minus balance.
-                    szSQL = szSQL & " 	SET @cstpointid=(SELECT TOP 1 cstpointid FROM TCstPoint WHERE cstid=" & nCstid & " AND cstpointType=" & enumCustPointTransType.Redeem & " AND (cstpointDebit-cstpointBalance)>0 AND CAST(cstpointCreateDate as DATE)>=CAST(DATEADD(MONTH,-" & gnCustPointExpMonth & ",GETDATE()) as DATE) ORDER BY cstpointCreateDate desc) " & vbCrLf
+                    szSQL = szSQL & " 	SET @cstpointid=(SELECT TOP 1 cstpointid FROM TCstPoint WHERE cstid=" & nCstid & " AND cstpointType IN (" & enumCustPointTransType.Sales & "," & enumCustPointTransType.SalesAdj & ") AND (cstpointDebit-cstpointBalance)>0 AND CAST(cstpointCreateDate as DATE)>=CAST(DATEADD(MONTH,-" & gnCustPointExpMonth & ",GETDATE()) as DATE) ORDER BY cstpointCreateDate desc) " & vbCrLf
                     szSQL = szSQL & " 	SET @RowPoint=(SELECT cstpointDebit-cstpointBalance FROM TCstPoint WHERE cstpointid=@cstpointid) " & vbCrLf
                     szSQL = szSQL & " 	IF @RedeemPoint>@RowPoint BEGIN " & vbCrLf
                     szSQL = szSQL & " 		UPDATE TCstPoint SET cstpointBalance=cstpointBalance+@RowPoint WHERE cstpointid=@cstpointid " & vbCrLf
@@ -430,7 +430,7 @@ Public Class clsCustPoint
         szSQL = szSQL & " SET @NewRemarks=N'" & mdSQLMkStr(gszCustPointBalanceWording) & " : " & nBalance.ToString & "' " & vbCrLf
         szSQL = szSQL & " SET @trnhdrRemarks=ISNULL((SELECT trnhdrRemarks FROM TTrnHdr WHERE trnhdrid=" & nTrnhdrid & "),'') " & vbCrLf
         ' The separator is added only when remarks already exist.
-        szSQL = szSQL & " IF @trnhdrRemarks<>'' BEGIN SET @NewRemarks=@NewRemarks + CHAR(10) + CHAR(13) END " & vbCrLf
+        szSQL = szSQL & " IF @trnhdrRemarks<>'' BEGIN SET @NewRemarks=@NewRemarks + CHAR(13) + CHAR(10) END " & vbCrLf
         szSQL = szSQL & " SET @trnhdrRemarks=@NewRemarks + @trnhdrRemarks " & vbCrLf
         szSQL = szSQL & " UPDATE TTrnHdr SET trnhdrRemarks=@trnhdrRemarks WHERE trnhdrid=" & nTrnhdrid & vbCrLf
         mdDBExecString(szSQL, False)
@@ -546,6 +546,7 @@ Public Class clsCustPoint
             If bResult Then
                 mutex.ReleaseMutex()
             End If
+            mutex.Dispose()
         End Try
     End Sub
 
