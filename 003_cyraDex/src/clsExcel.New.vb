@@ -47,5 +47,8 @@ Public Class clsExportExcel
                                                    ByVal e As _
                                                    System.ComponentModel.RunWorkerCompletedEventArgs) _
                                               Handles dgwrExportToExcel.RunWorkerCompleted
+    If e.Error IsNot Nothing Then
+      MessageBox.Show(m_Owner, e.Error.Message, m_szExcelTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+    End If
   End Sub
 End Class
