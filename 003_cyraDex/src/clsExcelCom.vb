@@ -516,10 +516,10 @@ Public Class clsExcelCom
                 xlsR.Borders.Item(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
             End If
             itv = GetRowStylePaddingLeft(dgLV.Rows(ique))
-            ' A padding of 6 leaves the first cell at whatever indent the column-wide setting gave
-            ' it. Any other value, including the -1 returned when no row style exists, is written
+            ' A padding of 6, or the -1 returned when no row style exists, leaves the first cell at
+            ' whatever indent the column-wide setting gave it. Any other value is written
             ' to the first cell's IndentLevel.
-            If itv <> 6 Then
+            If itv <> 6 AndAlso itv >= 0 Then
                 xlsWS.Cells(nRowIndex, nRetColIndex + 1).IndentLevel = itv
             End If
             For itv = 0 To dgLV.Columns.Count - 1
@@ -565,36 +565,45 @@ Public Class clsExcelCom
         Generate = True
     End Function
     Public Shared Sub OpenTest(ByVal owner As System.Windows.Forms.Form, ByVal szFileName As String)
-        Dim xls As Microsoft.Office.Interop.Excel.Application
-        Dim xlsWB As Microsoft.Office.Interop.Excel.Workbook
-        Dim xlsWS As Microsoft.Office.Interop.Excel.Worksheet
+        Dim xls As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim xlsWB As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim xlsWS As Microsoft.Office.Interop.Excel.Worksheet = Nothing
         Dim xlsR As Microsoft.Office.Interop.Excel.Range
         Dim sfdExcel As New SaveFileDialog
 
         mdWait(True)
 
-        xls = New Microsoft.Office.Interop.Excel.Application
+        Try
+            xls = New Microsoft.Office.Interop.Excel.Application
+            xls.DisplayAlerts = False
 
-        ' The third argument opens the file read-only.
-        xlsWB = xls.Workbooks.Open(szFileName, , True)
-        xlsWS = xls.Sheets.Item(1)
-        xlsR = xlsWS.Cells.Item(7, 4)
-        xlsR.NumberFormat = "#,##0.00;-#,##0.00"
-        xlsR.NumberFormat = "\R\M#,##0.00_);(\R\M#,##0.00)"
-        xls.Workbooks.Close()
-
-        ' Pending finalizers run before the explicit releases. The sheet and workbook are released
-        ' before Quit, and the application last.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
-        System.Runtime.InteropServices.Marshal.FinalReleaseComObject(xlsWS)
-        xlsWS = Nothing
-        System.Runtime.InteropServices.Marshal.FinalReleaseComObject(xlsWB)
-        xlsWB = Nothing
-        xls.Quit()
-        System.Runtime.InteropServices.Marshal.FinalReleaseComObject(xls)
-        xls = Nothing
-        mdWait(False)
+            ' The third argument opens the file read-only.
+            xlsWB = xls.Workbooks.Open(szFileName, , True)
+            xlsWS = xls.Sheets.Item(1)
+            xlsR = xlsWS.Cells.Item(7, 4)
+            xlsR.NumberFormat = "#,##0.00;-#,##0.00"
+            xlsR.NumberFormat = "\R\M#,##0.00_);(\R\M#,##0.00)"
+            xls.Workbooks.Close()
+        Finally
+            ' Pending finalizers run before the explicit releases. The sheet and workbook are released
+            ' before Quit, and the application last.
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
+            If xlsWS IsNot Nothing Then
+                System.Runtime.InteropServices.Marshal.FinalReleaseComObject(xlsWS)
+                xlsWS = Nothing
+            End If
+            If xlsWB IsNot Nothing Then
+                System.Runtime.InteropServices.Marshal.FinalReleaseComObject(xlsWB)
+                xlsWB = Nothing
+            End If
+            If xls IsNot Nothing Then
+                xls.Quit()
+                System.Runtime.InteropServices.Marshal.FinalReleaseComObject(xls)
+                xls = Nothing
+            End If
+            mdWait(False)
+        End Try
 
     End Sub
 
