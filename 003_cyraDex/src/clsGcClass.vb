@@ -47,6 +47,9 @@ Public Class clsGcClass
 
   Public Sub Dispose() Implements System.IDisposable.Dispose
     ' Save writes only when the layout is dirty. If it throws, _gc is not cleared.
+    If _gc IsNot Nothing AndAlso TypeOf _gc.MainView Is GridView Then
+      RemoveHandler CType(_gc.MainView, GridView).ColumnPositionChanged, AddressOf GV_ColumnPositionChanged
+    End If
     Me.Save()
     _gc = Nothing
   End Sub
@@ -153,7 +156,7 @@ Public Class clsGcClass
       Else
 
 
-        Dim szUser As String
+        Dim szUser As Object
         szUser = dsXX.Tables(1).Rows(0).Item("usrLoginName")
 
         For Each drXX As DataRow In dsXX.Tables(0).Rows
@@ -180,7 +183,7 @@ Public Class clsGcClass
         For Each drXX As DataRow In dsXX.Tables(1).Rows
           ' The first row of another user ends the loop, so the NULL rows apply only when no login
           ' rows exist.
-          If drXX("usrLoginName") <> szUser Then GoTo NextSection
+          If Not drXX("usrLoginName").Equals(szUser) Then GoTo NextSection
           If drXX("sqlcolVisible") Then
             For Each GCSearch As GridColumn In CType(_gc.MainView, GridView).Columns
               If GCSearch.FieldName = drXX("sqlcolTblColName") Then
@@ -260,6 +263,9 @@ NextSection:
           Finally
             mdWait(False)
           End Try
+        Else
+          mdWait(False)
+          Exit Sub
         End If
       End Using
       _bColumnDirty = False
