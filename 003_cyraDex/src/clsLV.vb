@@ -63,7 +63,7 @@ Public Class clsLV
             ' will leave parts of the rightmost column unseen.
             nAvailableSpace = nAvailableSpace - VScrollBarWidth(dgLV)
 
-            If nAvailableSpace > 0 Then
+            If nAvailableSpace > 0 AndAlso nVisibleColumnCount > 0 Then
                 ' Distribute the available space evenly on all the cells
                 nAvailableSpace = CInt(nAvailableSpace / nVisibleColumnCount)
 
