@@ -133,8 +133,10 @@ Public Class clsMbTrnDtl
     Public Shared Sub SaveTrn(decAmt As Decimal, szMsg As String, dateCreate As Date, nUniqueKey As Integer)
         Dim ss As String
 
+        Dim szSafeMsg As String = If(szMsg, "").Replace(vbCr, " ").Replace(vbLf, " ").Replace("|#!", " ")
+
         ss = "a=" & decAmt & "|#!" &
-            "b=" & szMsg & "|#!" &
+            "b=" & szSafeMsg & "|#!" &
             "c=" & dateCreate.ToString("yyyy-MM-dd HH:mm:ss") & "|#!" &
             "d=" & nUniqueKey.ToString() & vbCrLf
 
