@@ -290,9 +290,15 @@ Public Class clsPMA
                     Console.WriteLine("Sale Request sent.")
                     ' Get the response
                     Dim responseBytes(1023) As Byte
-                    ' A single Read returns only what has arrived so far, up to 1024 bytes. A
-                    ' reply cut short makes the parser throw, and zero bytes gives an empty array.
+                    ' Reads repeat until the 259 bytes the parser needs have arrived or the terminal
+                    ' closes the connection, up to 1024 bytes. A reply cut short makes the parser
+                    ' throw, and zero bytes gives an empty array.
                     Dim byteCount As Integer = stream.Read(responseBytes, 0, responseBytes.Length)
+                    Dim readCount As Integer = byteCount
+                    Do While readCount > 0 AndAlso byteCount < 259
+                        readCount = stream.Read(responseBytes, byteCount, responseBytes.Length - byteCount)
+                        byteCount += readCount
+                    Loop
                     Dim response = New Byte(byteCount - 1) {} ' Get the exact number of response bytes
                     Array.Copy(responseBytes, response, byteCount)
                     Console.WriteLine("SalesResponse: " & BitConverter.ToString(response, 0, byteCount))
