@@ -123,6 +123,7 @@ Public Class clsRptDesigner
             Using StreamWriter As New StreamWriter(New MemoryStream())
                 StreamWriter.Write(szdata)
                 StreamWriter.Flush()
+                StreamWriter.BaseStream.Position = 0
                 rpt = XtraReport.FromStream(StreamWriter.BaseStream, True)
 
             End Using
