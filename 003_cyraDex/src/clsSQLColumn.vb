@@ -1271,7 +1271,7 @@ Public Class clsSQLColumn
                 htCol.Add("bchid", mdTools.mdGetLangString(_szClsName, "Branch"))
             End If
             If Not htColFormat Is Nothing Then
-                htColFormat.Add("trnknkoffCreateDate", "dd/MM/yyyy")
+                htColFormat.Add("trnknkoffDocDate", "dd/MM/yyyy")
                 htColFormat.Add("trnknkoffLsUpdateDate", "dd/MM/yyyy")
             End If
             lstHideCol.Add("trnknkoffid")
