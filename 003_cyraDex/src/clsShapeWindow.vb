@@ -103,6 +103,7 @@ Public Class clsShapeWindow
         ' The region uses the button size at this moment; a later resize keeps the old rounded
         ' outline and clips or exposes corners.
         Dim rgApperance As Region = New Region(gpApperance)
+        gpApperance.Dispose()
         btButton.Region = rgApperance
         btButton.FlatAppearance.BorderSize = 0
         btButton.FlatAppearance.MouseOverBackColor = SystemColors.Window
