@@ -132,7 +132,7 @@ Public Class clsTopic
         szSQL += " SET @id=(ISNULL((SELECT MAX(cstpymid) FROM TCstPym),0))+1 " & vbCrLf
         ' The row is written without cstpymDocStr, so it does not count toward any balance until
         ' UpdateCstPymRecord stamps it with the receipt string.
-        szSQL += " INSERT INTO TCstPym(cstpymid,cstid,cstpymPay,cstpymDeposit,cstpymDepositActual,cstpymCreateDate,cstpymType,cstpymCreateuser,bchid) VALUES(@id," & cstid & "," & RoundAmt & ",0,0,GETDATE()," & clsMTProduct.enumProductType.PT_PREMIUM & ",N'" & mdSQLMkStr(glUsrName) & "'," & gnBchid & ");" & vbCrLf
+        szSQL += " INSERT INTO TCstPym(cstpymid,cstid,cstpymPay,cstpymDeposit,cstpymDepositActual,cstpymCreateDate,cstpymType,cstpymCreateuser,bchid) VALUES(@id," & cstid & "," & RoundAmt.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0,0,GETDATE()," & clsMTProduct.enumProductType.PT_PREMIUM & ",N'" & mdSQLMkStr(glUsrName) & "'," & gnBchid & ");" & vbCrLf
         szSQL += " IF @@error <> 0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END; " & vbCrLf
         szSQL += " COMMIT TRANSACTION " & vbCrLf
         szSQL += " SELECT @id " & vbCrLf
@@ -153,7 +153,7 @@ Public Class clsTopic
             End If
         End If
 
-        If TypeOf ds.Tables(0)(0)(0) Is Integer Then
+        If TypeOf ds.Tables(0)(0)(0) Is Integer AndAlso ds.Tables(0)(0)(0) > 0 Then
             cstpymid = ds.Tables(0)(0)(0)
             ' The new payment row has no cstpymDocStr yet, so the balance query leaves it out. The
             ' amount is subtracted here instead: a balance of 100 with RoundAmt 30 gives 70.
@@ -262,8 +262,8 @@ Public Class clsTopic
         '--------Transaction Starts Here--------
         szSql += " BEGIN TRANSACTION " & vbCrLf
         szSql += " SET @id=(ISNULL((SELECT MAX(cstpymid) FROM TCstPym),0))+1 " & vbCrLf
-        szSql += " SET @ActualAmt=(" & ActualAmount & ") " & vbCrLf
-        szSql += " SET @DepositAmt=(" & GivenAmount & ") " & vbCrLf
+        szSql += " SET @ActualAmt=(" & ActualAmount.ToString(System.Globalization.CultureInfo.InvariantCulture) & ") " & vbCrLf
+        szSql += " SET @DepositAmt=(" & GivenAmount.ToString(System.Globalization.CultureInfo.InvariantCulture) & ") " & vbCrLf
         ' A top-up gets its receipt string when it is inserted, so it counts in the balance
         ' immediately. GivenAmount is the amount credited to the balance, and ActualAmount is
         ' stored alongside it.
@@ -347,7 +347,7 @@ Public Class clsTopic
                 szEngMsg += " NEW BALANCE: " & CDec(mdVal(dtRet.Tables(2)(0)(0))).ToString(gszCurrencyFormat) & vbCrLf
                 UpdateBalanceOnTransRemarks(nVoidTrnhdrid, szEngMsg)
                 VoidDepositCstPym = True
-            ElseIf dtRet.Tables(0)(0)(0) = "NoRecord" Then
+            ElseIf TypeOf dtRet.Tables(0)(0)(0) Is String AndAlso dtRet.Tables(0)(0)(0) = "NoRecord" Then
                 VoidDepositCstPym = True
             End If
         End If
