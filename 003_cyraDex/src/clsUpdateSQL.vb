@@ -195,7 +195,7 @@ Public Class clsUpdateSQL
 
         Dim szQry As String = szQry1 + szQry2
 
-        mdSqlComm.mdSQLFillData(szQry, ds, False, Nothing)
+        If (mdSqlComm.mdSQLFillData(szQry, ds, False, Nothing) = False) Then Return
 
         If (ds.Tables(0).Rows.Count = 0) Then SaveInitItem("EXTRA CHARGES")
         If (ds.Tables(1).Rows.Count = 0) Then SaveInitItem("DISCOUNT")
@@ -212,7 +212,7 @@ Public Class clsUpdateSQL
 
         Dim szQry As String = szQry1
 
-        mdSqlComm.mdSQLFillData(szQry, ds, False, Nothing)
+        If (mdSqlComm.mdSQLFillData(szQry, ds, False, Nothing) = False) Then Return
 
         If (ds.Tables(0).Rows.Count = 0) Then SaveInitItem("VOIDCODE")
     End Sub
@@ -239,7 +239,7 @@ Public Class clsUpdateSQL
         ' TBchInfo. In all other cases ds stays empty.
         If (mdConst.gnBchid = 9999) Then
             szQry += " Select bchinfoid as bchid, bchinfoGroupEditName from TBchInfo where  bchid=" & mdConst.gnBchid & " and bchinfoActive=1 ; "
-            mdSqlComm.mdSQLFillData(szQry, ds, False, Nothing)
+            If (mdSqlComm.mdSQLFillData(szQry, ds, False, Nothing) = False) Then Return bRet
         End If
 
 
@@ -267,10 +267,10 @@ Public Class clsUpdateSQL
             szQry += " declare @unitid int " & vbCrLf
 
             ' Ids for these built-in items count down from Int32.MaxValue within the top 1024
-            ' values (above 0x7FFFFBFF), looking only at rows of the current bchid. With none
-            ' present this gives 2147483647; if 2147483647 and 2147483646 exist it gives
-            ' 2147483645.
-            szQry += " set @stoitmid=(SELECT ISNULL(MIN([stoitmid])-1,CAST(0x7FFFFFFF as int)) FROM TStoItmAcc WHERE bchid=" & mdConst.gnBchid & " AND stoitmid>CAST(0x7FFFFBFF as int)) " & vbCrLf
+            ' values (above 0x7FFFFBFF), looking only at rows of the active branches listed under
+            ' the current bchid. With none present this gives 2147483647; if 2147483647 and
+            ' 2147483646 exist it gives 2147483645.
+            szQry += " set @stoitmid=(SELECT ISNULL(MIN([stoitmid])-1,CAST(0x7FFFFFFF as int)) FROM TStoItmAcc WHERE bchid IN (Select bchinfoid from TBchInfo where bchid=" & mdConst.gnBchid & " and bchinfoActive=1) AND stoitmid>CAST(0x7FFFFBFF as int)) " & vbCrLf
 
             szQry += " set @cstsprid=0; " & vbCrLf
 
