@@ -87,7 +87,17 @@ Public Class clsVFD
                 If szPre <> szMsg Then
                     szPre = szMsg
                     szMsg = vbFormFeed & szMsg
-                    _serialPort.Write(szMsg)
+                    Try
+                        _serialPort.Write(szMsg)
+                    Catch ex As Exception
+                        szPre = String.Empty
+                        Try
+                            _serialPort.Close()
+                            _serialPort.Dispose()
+                        Catch
+                        End Try
+                        _serialPort = Nothing
+                    End Try
                 End If
             Else
                 If _bExit = True Then Exit While
