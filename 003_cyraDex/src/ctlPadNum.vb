@@ -5,6 +5,8 @@ Public Class ctlPadNum
     ''' </summary>
     Public Event NumClick(sender As Object, szNum As String)
     Private _bKeyDot As Boolean = True
+    Private _fntDot As Font = Nothing
+    Private _szDotText As String = Nothing
     Private _bMinus As Boolean = False
     Private _txtControl As TextBox = Nothing
 
@@ -27,9 +29,16 @@ Public Class ctlPadNum
             _bKeyDot = value
             If value = False Then
                 If value = False Then
+                    If _fntDot Is Nothing Then
+                        _fntDot = btDot.Font
+                        _szDotText = btDot.Text
+                    End If
                     btDot.Text = "8"
                     btDot.Font = New Font("Wingdings 3", 26)
                 End If
+            ElseIf _fntDot IsNot Nothing Then
+                btDot.Text = _szDotText
+                btDot.Font = _fntDot
             End If
         End Set
 
