@@ -490,7 +490,7 @@ select count(*) from TTrnKnkOff Where cstid={0}
             ' The column index used for the current cell depends on the key code.
             If dgLV.RowCount <= 1 Then
             Else
-                If clsKeyCode.GetKeyCode = "K5YqH" Then
+                If clsKeyCode.GetKeyCode = "K5YqH" AndAlso dgLV.Columns(0).Visible Then
                     dgLV.CurrentCell = dgLV.Rows(lcdtList.Rows.Count - 1).Cells(0)
                 Else
                     dgLV.CurrentCell = dgLV.Rows(lcdtList.Rows.Count - 1).Cells(4)
@@ -643,10 +643,11 @@ select count(*) from TTrnKnkOff Where cstid={0}
         ' The grid row is removed by the index saved before the database calls.
         dgLV.Rows.RemoveAt(nIndex)
 
+        DelSelItem = True
+
 errExit:
         Call mdUtil.mdWait(False)
 
-        DelSelItem = True
     End Function
 
     ''' <summary>
@@ -1087,6 +1088,7 @@ errExit:
         nRet = _myid.ReadMYIDCard(uType)
         If nRet <> 0 Then
             Call MsgBox(mdTools.mdGetLangString("Global", "MyCardReaderError", ""), MsgBoxStyle.Information)
+            _myid.DisconnectReader()
             GoTo errExit
         End If
 
@@ -1098,6 +1100,7 @@ errExit:
             Dim str As String = nRet.ToString("X")
 
             Call MsgBox(mdTools.mdGetLangString("Global", "MyCardReaderError", ""), MsgBoxStyle.Information)
+            _myid.DisconnectReader()
             GoTo errExit
         End If
         txtSch.Text = szCardInfo
