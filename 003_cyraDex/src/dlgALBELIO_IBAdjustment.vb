@@ -6,6 +6,7 @@ Public Class dlgALBELIO_IBAdjustment
     Dim _szErrMsg As String = ""
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        _szErrMsg = ""
         If Not Save() Then
             ' Validation failures in Save show their own warning, so only a message set through
             ' _szErrMsg is shown here.
@@ -80,6 +81,7 @@ Public Class dlgALBELIO_IBAdjustment
             _nCstid = frmSel._id
             txtCstName.Text = frmSel._szCstName
         End If
+        frmSel.Dispose()
     End Sub
 
 End Class
