@@ -386,9 +386,9 @@ Partial Public Class dlgAdvSetting
             Call mdSqlTSql.mdSQLTransSet(stMsg, "TCommon", stComField, stComCond)
         End If
 
-        ' Only the trimmed text decides whether to write. When the row is written, the untrimmed
+        ' The untrimmed text decides whether to write. When the row is written, the untrimmed
         ' text is stored, so surrounding spaces and line breaks are kept.
-        If GetPrevVal(48) <> txtEndOfReceipt.Text.Trim Then
+        If GetPrevVal(48) <> txtEndOfReceipt.Text Then
             bCommonDirty = True
             stComField = "comString=N'" & mdDBUtil.mdSQLMkStr(txtEndOfReceipt.Text) & "'"
             stComCond = "comid=" & 48 & " and bchid=" & _nBchid
@@ -826,7 +826,7 @@ Partial Public Class dlgAdvSetting
 
         If GetPrevVal(141) <> dpTransDateLock.Value Then
             bCommonDirty = True
-            stComField = "comDateTime='" & dpTransDateLock.Value & "'"
+            stComField = "comDateTime=" & mdDBUtil.mdSQLDateTime(dpTransDateLock.Value, True) & ""
             stComCond = "comid=" & 141 & " and bchid=" & _nBchid
             Call mdSqlTSql.mdSQLTransSet(stMsg, "TCommon", stComField, stComCond)
         End If
@@ -1294,7 +1294,7 @@ Partial Public Class dlgAdvSetting
                                                                         .TTX = If(Not String.IsNullOrEmpty(txtEinvTTX.Text.Trim), txtEinvTTX.Text.Trim, "NA")})
         If (GetPrevVal(215) Is DBNull.Value OrElse GetPrevVal(215) <> cEinvKeys) Then
             bCommonDirty = True
-            stComField = "comString='" & mdDBUtil.mdSQLMkStr(cEinvKeys) & "'"
+            stComField = "comString=N'" & mdDBUtil.mdSQLMkStr(cEinvKeys) & "'"
             stComCond = "comid=" & 215 & " and bchid=" & _nBchid
             Call mdSqlTSql.mdSQLTransSet(stMsg, "TCommon", stComField, stComCond)
         End If
@@ -1310,7 +1310,7 @@ Partial Public Class dlgAdvSetting
                                                                         .Country = cbEinvCountry.SelectedValue})
         If (GetPrevVal(216) Is DBNull.Value OrElse GetPrevVal(216) <> cEinvAddr) Then
             bCommonDirty = True
-            stComField = "comString='" & mdDBUtil.mdSQLMkStr(cEinvAddr) & "'"
+            stComField = "comString=N'" & mdDBUtil.mdSQLMkStr(cEinvAddr) & "'"
             stComCond = "comid=" & 216 & " and bchid=" & _nBchid
             Call mdSqlTSql.mdSQLTransSet(stMsg, "TCommon", stComField, stComCond)
         End If
@@ -1327,7 +1327,7 @@ Partial Public Class dlgAdvSetting
 
         If (GetPrevVal(218) Is DBNull.Value OrElse GetPrevVal(218) <> txtEInvReceiptWording.Text.Trim()) Then
             bCommonDirty = True
-            stComField = "comString='" & mdDBUtil.mdSQLMkStr(txtEInvReceiptWording.Text.Trim()) & "'"
+            stComField = "comString=N'" & mdDBUtil.mdSQLMkStr(txtEInvReceiptWording.Text.Trim()) & "'"
             stComCond = "comid=" & 218 & " and bchid=" & _nBchid
             Call mdSqlTSql.mdSQLTransSet(stMsg, "TCommon", stComField, stComCond)
         End If
@@ -1441,14 +1441,14 @@ Partial Public Class dlgAdvSetting
 
         If GetPrevVal(90, "comDateTime") <> dpTimeIn.Value Then
             bCommonDirty = True
-            stComField = "comDateTime='" & dpTimeIn.Value & "'"
+            stComField = "comDateTime=" & mdDBUtil.mdSQLDateTime(dpTimeIn.Value, True) & ""
             stComCond = "comid=" & 90 & " and bchid=" & _nBchid
             Call mdSqlTSql.mdSQLTransSet(stMsg, "TCommon", stComField, stComCond)
         End If
 
         If GetPrevVal(91, "comDateTime") <> dpTimeOut.Value Then
             bCommonDirty = True
-            stComField = "comDateTime='" & dpTimeOut.Value & "'"
+            stComField = "comDateTime=" & mdDBUtil.mdSQLDateTime(dpTimeOut.Value, True) & ""
             stComCond = "comid=" & 91 & " and bchid=" & _nBchid
             Call mdSqlTSql.mdSQLTransSet(stMsg, "TCommon", stComField, stComCond)
         End If
