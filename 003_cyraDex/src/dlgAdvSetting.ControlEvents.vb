@@ -570,7 +570,7 @@ Partial Public Class dlgAdvSetting
         ' gives item start 1, price start 6.
         txtScaleItemCodeStart.Value = txtScaleFlagDigit.Text.Length
         txtScalePriceStart.Value = If(CInt(txtScalePriceLen.Value) = 0, 0, CInt(txtScaleItemCodeStart.Value) + CInt(txtScaleItemCodeLen.Value))
-        txtScaleQtyStart.Value = If(CInt(txtScaleQtyLen.Value) = 0, 0, CInt(txtScalePriceStart.Value) + CInt(txtScalePriceLen.Value))
+        txtScaleQtyStart.Value = If(CInt(txtScaleQtyLen.Value) = 0, 0, CInt(txtScaleItemCodeStart.Value) + CInt(txtScaleItemCodeLen.Value) + CInt(txtScalePriceLen.Value))
     End Sub
 
     Private Sub ckMobileCannotSend_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckMobileCannotSend.CheckedChanged
