@@ -20,15 +20,15 @@ Partial Public Class dlgAxisCustEyeInfo
 
         lvCmdText += " declare @axiscsteyeid int " & vbCrLf
         lvCmdText += " declare @cstid int " & vbCrLf
+        lvCmdText += " begin transaction " & vbCrLf
 
         If _axiscsteyeid = 0 Then
-            lvCmdText += " Set @axiscsteyeid=(ISNULL((select MAX(axiscsteyeid) from TAxisCstEye),0)+1); " & vbCrLf
+            lvCmdText += " Set @axiscsteyeid=(ISNULL((select MAX(axiscsteyeid) from TAxisCstEye WITH (UPDLOCK, HOLDLOCK)),0)+1); " & vbCrLf
         Else
             lvCmdText += " select @axiscsteyeid= " & _axiscsteyeid & "; " & vbCrLf
         End If
         lvCmdText += " select @cstid=" & sluCst.EditValue & "; " & vbCrLf
 
-        lvCmdText += " begin transaction " & vbCrLf
         lvInsString = ""
         lvValueString = ""
         lvUpdate = ""
