@@ -137,12 +137,12 @@ Public Class dlgAxisStoLenGen
                             For x = nFrom To nTo Step 25
                                 For y = nFrom1 To nTo1 Step 25
                                     row = _dtList.NewRow
-                                    ' The name uses " -" and the code uses "-". With x=125 and
+                                    ' The name uses " " and the chosen sign, and the code uses the sign alone. With x=125 and
                                     ' y=50 the code is e.g. "ABC-0125-050". Save checks the name
                                     ' and code pair for duplicates, but DeleteLens matches on code
                                     ' only.
-                                    row("Name") = sluStoitm.Text & " -" & x.ToString("0000") & " -" & y.ToString("000")
-                                    row("stoitmCode") = strCode & "-" & x.ToString("0000") & "-" & y.ToString("000")
+                                    row("Name") = sluStoitm.Text & " " & cbSPHSign.Text & x.ToString("0000") & " " & cbCYLSign.Text & y.ToString("000")
+                                    row("stoitmCode") = strCode & cbSPHSign.Text & x.ToString("0000") & cbCYLSign.Text & y.ToString("000")
                                     _dtList.Rows.Add(row)
                                 Next
                             Next
@@ -212,7 +212,7 @@ Public Class dlgAxisStoLenGen
             strSql = strSql & " select @Count=(Select count(*) From TStoItmAcc Where stoitmName='" & Replace(CStr(_dtList.Rows(x)("Name")), "'", "''") & "' AND stoitmCode='" & Replace(CStr(_dtList.Rows(x)("stoitmCode")), "'", "''") & "' AND bchid=" & _nBchid & ") " & vbCrLf
             ' A duplicate name and code in this branch inserts nothing and selects -1 instead of
             ' an id.
-            strSql = strSql & " if @Count>0 BEGIN ROLLBACK TRANSACTION select -1 RETURN END " & vbCrLf
+            strSql = strSql & " if @Count>0 BEGIN SET @stoitmid=-1 END ELSE BEGIN " & vbCrLf
 
 
             ' The new id is the highest id in this branch below the cap, plus 1. If there is none,
@@ -327,6 +327,7 @@ Public Class dlgAxisStoLenGen
 
             End If
 
+            strSql = strSql & " END " & vbCrLf
             ' The change-table and TCommon updates ride only on the last row's batch. They run
             ' once per save, and only if every row got that far.
             If x = _dtList.Rows.Count - 1 Then
@@ -375,6 +376,7 @@ Public Class dlgAxisStoLenGen
         Dim x As Integer
 
         Dim deleted As Boolean = False
+        Dim failed As Boolean = False
 
         DeleteLens = False
         If sluStoitm.EditValue Is Nothing Then
@@ -410,10 +412,10 @@ Public Class dlgAxisStoLenGen
             ' The count covers TStoTrans in every branch.
             strSql = strSql & " select @Count=(Select count(*) From TStoTrans Where stoitmid=@stoitmid) " & vbCrLf
             strSql = strSql & " IF @count=0 AND @stoitmid>0 BEGIN " & vbCrLf
-            ' These deletes filter on stoitmid alone, so rows with this id in any branch are
-            ' removed.
-            strSql = strSql & " DELETE FROM TStoItmAcc WHERE stoitmid=@stoitmid " & vbCrLf
-            strSql = strSql & " DELETE FROM TStoItmMvg WHERE stoitmid=@stoitmid " & vbCrLf
+            ' Outside 9999 these deletes are limited to this branch; for 9999 rows with this id in
+            ' any branch are removed.
+            strSql = strSql & " DELETE FROM TStoItmAcc WHERE stoitmid=@stoitmid " & If(_nBchid = 9999, "", " AND bchid=" & _nBchid) & vbCrLf
+            strSql = strSql & " DELETE FROM TStoItmMvg WHERE stoitmid=@stoitmid " & If(_nBchid = 9999, "", " AND bchid=" & _nBchid) & vbCrLf
             strSql = strSql & " SET @delete=1 " & vbCrLf
             strSql = strSql & " END " & vbCrLf
 
@@ -424,6 +426,10 @@ Public Class dlgAxisStoLenGen
                 If ret = 1 Then 'deleted 
                     deleted = True
                 End If
+            Else
+                MsgBox(ret, MsgBoxStyle.Exclamation)
+                failed = True
+                Exit For
             End If
         Next
 
@@ -447,6 +453,10 @@ Public Class dlgAxisStoLenGen
 
         pbProgress.Visible = False
         Me.Update()
+        If failed Then
+            mdWait(False)
+            Exit Function
+        End If
         MsgBox("Successful Delete", MsgBoxStyle.Information)
         DeleteLens = True
         mdWait(False)
