@@ -54,6 +54,7 @@ ORDER BY StoTransCreateDate
     End Sub
 
     Private Sub bgwkSync_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwkSync.RunWorkerCompleted
+        If e.Error IsNot Nothing Then _szError = e.Error.Message
         If _szError <> "" Then
             lblMsg.Text = _szError
             lbStatus.Text = "Error"
@@ -172,7 +173,7 @@ ORDER BY StoTransCreateDate
                                 ' and dated before this receipt, oldest first. The rows must
                                 ' already be in date order for that flag to be set in the right
                                 ' sequence.
-                                Dim rowArr() As DataRow = dtTrans.Select("StoTransType IN (1,2,9,10,14,15) AND NewStoTransIsNegBal=1 AND StoTransCreateDate<'" & row("StoTransCreateDate") & "'", "StoTransCreateDate")
+                                Dim rowArr() As DataRow = dtTrans.Select("StoTransType IN (1,2,9,10,14,15) AND NewStoTransIsNegBal=1 AND StoTransCreateDate<#" & CDate(row("StoTransCreateDate")).ToString("yyyy-MM-dd HH:mm:ss.fffffff", System.Globalization.CultureInfo.InvariantCulture) & "#", "StoTransCreateDate")
                                 For Each r As DataRow In rowArr
                                     ' Sale quantities are negative, so this stops when the receipt
                                     ' can no longer cover the next sale. Example: a receipt of 10
@@ -221,7 +222,7 @@ ORDER BY StoTransCreateDate
                     ' qty -3 at 4.50 gives 13.50.
                     Dim decNewCostDtl As Decimal = -(decNewCost * mdVal(row("StoTransQty")))
                     Dim isTrnDtlUpdate As Boolean = False
-                    If row("NewCost") <> row("StoTransCost") Then
+                    If decNewCost <> row("StoTransCost") Then
                         isTrnDtlUpdate = True
                         mdSqlTSql.mdSQLTransSet(szSQLExec, "TTrnDtl", "trndtlCost=" & decNewCostDtl, "trndtlid=" & row("trndtlid") & "AND bchid=" & gnBchid)
                         mdSqlTSql.mdSQLTransSet(szSQLExec, "TTrnHdr", "trnhdrCost=ISNULL((SELECT SUM(trndtlCost) FROM TTrnDtl WHERE trnhdrid=" & row("trnhdrid") & " AND bchid=" & gnBchid & "),0)", "trnhdrid=" & row("trnhdrid") & "AND bchid=" & gnBchid)
