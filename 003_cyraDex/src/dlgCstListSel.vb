@@ -163,7 +163,7 @@ Public Class dlgCstListSel
         ElseIf _nViewType = enumTCstViewType.Invoice Then
             dgLV.Columns("cstOutstanding").Visible = True
             dgLV.Columns("cstOutstanding").HeaderText = mdGetLangString(Me.Name, "OutStanding", "")
-            dgLV.Columns("cstOutstanding").DefaultCellStyle.Format = "dd/MM/yyyy"
+            dgLV.Columns("cstOutstanding").DefaultCellStyle.Format = "N2"
             dgLV.Columns("cstOutstanding").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             dgLV.Columns("cstOutstanding").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
         End If
