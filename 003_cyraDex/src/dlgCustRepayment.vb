@@ -157,6 +157,7 @@ ExitSave:
             txtCustomer.Text = dlg._szCstName
             nCustId = dlg._id
         End If
+        dlg.Dispose()
 
     End Sub
 
