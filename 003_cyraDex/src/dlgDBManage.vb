@@ -162,11 +162,13 @@ Public Class dlgDBManage
                             End If
                         Next
                     Catch ex As Exception
-                        ' This handler only shows the message. The function then falls through to
-                        ' Return True, so a False result means only that something threw outside
-                        ' this block.
+                        ' This handler shows the message and returns False, so a failed statement
+                        ' is reported to the caller as a failed delete.
                         MsgBox("Delete fail: " + ex.Message, MsgBoxStyle.Information)
+                        Return False
                     End Try
+                Else
+                    Return False
                 End If
             End Using
         Catch ex As Exception
@@ -290,7 +292,10 @@ Public Class dlgDBManage
                         Next
                     Catch ex As Exception
                         MsgBox("Delete fail: " + ex.Message, MsgBoxStyle.Information)
+                        Return False
                     End Try
+                Else
+                    Return False
                 End If
             End Using
         Catch ex As Exception
@@ -379,13 +384,13 @@ Public Class dlgDBManage
 
         Try
             For I As Integer = 0 To clearsql.Length - 1
-                mdSQLFillData(clearsql(I), DTTemp, True, Nothing)
+                If Not mdSQLFillData(clearsql(I), DTTemp, True, Nothing) Then Throw New Exception(clearsql(I).Trim)
             Next
 
             ' Identity reseeds run only after all clears succeed, and never when gnBchid is 9999.
             If gnBchid <> 9999 Then
                 For I As Integer = 0 To clearIdentsql.Length - 1
-                    mdSQLFillData(clearIdentsql(I), DTTemp, True, Nothing)
+                    If Not mdSQLFillData(clearIdentsql(I), DTTemp, True, Nothing) Then Throw New Exception(clearIdentsql(I).Trim)
                 Next
             End If
         Catch ex As Exception
@@ -410,7 +415,7 @@ Public Class dlgDBManage
 
         Try
             For I As Integer = 0 To clearsql.Length - 1
-                mdSQLFillData(clearsql(I), DTTemp, True, Nothing)
+                If Not mdSQLFillData(clearsql(I), DTTemp, True, Nothing) Then Throw New Exception(clearsql(I).Trim)
             Next
         Catch ex As Exception
             MsgBox("Delete fail: " + ex.Message, MsgBoxStyle.Information)
@@ -524,7 +529,7 @@ update TTrnPym set trnpymSyncFlag=0
 
         Try
             For I As Integer = 0 To clearsql.Length - 1
-                mdSQLFillData(clearsql(I), DTTemp, True, Nothing)
+                If Not mdSQLFillData(clearsql(I), DTTemp, True, Nothing) Then Throw New Exception(clearsql(I).Trim)
             Next
         Catch ex As Exception
             MsgBox("Delete fail: " + ex.Message, MsgBoxStyle.Information)
