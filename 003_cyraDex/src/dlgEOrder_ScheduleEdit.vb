@@ -66,7 +66,7 @@ Public Class dlgEOrder_ScheduleEdit
 fin:
         ' Missing orders, unscheduled orders and load errors all close the dialog with
         ' DialogResult.Cancel; fin1 skips this on success.
-        Cancel_Button.PerformClick()
+        Cancel_Button_Click(Cancel_Button, EventArgs.Empty)
 fin1:
 
     End Sub
