@@ -238,7 +238,9 @@ Public Class dlgEOrder_Setting
 
             Using Client As WebResponse = WebRequest.Create(URL).GetResponse
                 Using ReadStream As IO.Stream = Client.GetResponseStream
-                    Image = Bitmap.FromStream(ReadStream)
+                    Using tmpImage As System.Drawing.Image = Bitmap.FromStream(ReadStream)
+                        Image = New Bitmap(tmpImage)
+                    End Using
                     DownloadImage = True
                     Exit Try
                 End Using
@@ -549,7 +551,7 @@ Public Class dlgEOrder_Setting
         opf.Filter = "Image files (*.jpg, *.jpeg, *.png, *.jfif) | *.jpg; *.jpeg; *.png; *.jfif"
         opf.Multiselect = False
         If opf.ShowDialog = DialogResult.OK Then
-            Dim bitmapImage As Image = Image.FromFile(opf.FileName)
+            Using bitmapImage As Image = Image.FromFile(opf.FileName)
             If sender.Equals(btLogoAdd) Then
                 _bIsLogoDirty = True
                 ' Only the file name is kept; it is sent as the upload's file name.
@@ -568,8 +570,10 @@ Public Class dlgEOrder_Setting
 
 
             End If
+            End Using
 
         End If
+        opf.Dispose()
 
     End Sub
 
@@ -598,6 +602,7 @@ Public Class dlgEOrder_Setting
             _dblLocY = dlg._LocY
 
         End If
+        dlg.Dispose()
 
     End Sub
 
@@ -616,6 +621,7 @@ Public Class dlgEOrder_Setting
             dsMcht.Tables("ListOfMcht").Rows(0).Item("tw") = dlg.txtEditor.HtmlText
         End If
 
+        dlg.Dispose()
         btRefundPolicy.Enabled = True
 
     End Sub
