@@ -44,7 +44,7 @@ Public Class dlgEOrder_Setting2
             ' The three SELECTs come back as Tables(0), (1) and (2) in this order, so reordering
             ' them changes which control each result fills. A missing row leaves that control at
             ' its designer default.
-            sSQLCmd += " SELECT comString FROM TCommon WHERE comid=" & CStr(mdCommonIDRef.eCommonID.eOrderListener) & " and bchid=" & CStr(gnBchid) & vbCrLf
+            sSQLCmd += " SELECT ISNULL(comString,'') FROM TCommon WHERE comid=" & CStr(mdCommonIDRef.eCommonID.eOrderListener) & " and bchid=" & CStr(gnBchid) & vbCrLf
             sSQLCmd += " SELECT ISNULL(comInt64,0) FROM TCommon WHERE comid=" & CStr(mdCommonIDRef.eCommonID.eOrderSetting) & " and bchid=" & CStr(gnBchid) & vbCrLf
 
             sSQLCmd += " SELECT ISNULL(comString,'') FROM TCommon WHERE comid=" & CStr(mdCommonIDRef.eCommonID.eOrderCashierUsername) & " and bchid=" & CStr(gnBchid) & vbCrLf
