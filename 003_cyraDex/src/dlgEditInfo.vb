@@ -36,5 +36,6 @@ Public Class dlgEditInfo
                 btColor.BackColor = dlg._btActive.BackColor
             End If
         End If
+        dlg.Dispose()
     End Sub
 End Class
