@@ -253,7 +253,7 @@ Partial Public Class dlgGdRcvInfo
 
 
     Private Sub dgLV_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgLV.CellMouseDoubleClick
-        If _bUseUOM Then
+        If _bUseUOM AndAlso e.RowIndex >= 0 Then
             If dgLV.Columns(e.ColumnIndex).Name = "unitName" Then
                 DoUomEdit(dgLV.Rows(e.RowIndex).Cells("stoitmid").Value, e.RowIndex)
             End If
@@ -342,6 +342,12 @@ Partial Public Class dlgGdRcvInfo
                 ' Quantity is converted to base units before it is compared with stock: 2 units at
                 ' rate 12 need 24.
                 nBalQty = mdVal(lcdtList.Rows(i)("gdRcvdtlQty")) * lcdtList.Rows(i)("gdRcvdtlUomRate")
+                ' Earlier lines of the same item count against the same balance.
+                For j As Integer = 0 To i - 1
+                    If mdVal(lcdtList.Rows(j)("stoitmid")) = mdVal(lcdtList.Rows(i)("stoitmid")) Then
+                        nBalQty = nBalQty + mdVal(lcdtList.Rows(j)("gdRcvdtlQty")) * mdVal(lcdtList.Rows(j)("gdRcvdtlUomRate"))
+                    End If
+                Next
                 szSQL = ""
                 szSQL = szSQL & " declare @stoBalQty int" & vbCrLf
                 szSQL = szSQL & " declare @IsNoStock int" & vbCrLf
