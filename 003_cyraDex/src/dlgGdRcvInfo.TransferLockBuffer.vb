@@ -261,7 +261,9 @@ Partial Public Class dlgGdRcvInfo
         ' The exclusive application lock, owned by the transaction and waiting up to 10000 ms,
         ' serializes saves so the max+1 ids read below cannot be handed out twice. It is released
         ' at COMMIT.
-        sSQLComm = sSQLComm & " EXEC sp_getapplock @Resource = 'mutexSQLGdRcv',@LockMode = 'Exclusive',@LockOwner = 'Transaction',@LockTimeout = 10000 " & vbNewLine
+        sSQLComm = sSQLComm & " declare @LockRet int " & vbNewLine
+        sSQLComm = sSQLComm & " EXEC @LockRet = sp_getapplock @Resource = 'mutexSQLGdRcv',@LockMode = 'Exclusive',@LockOwner = 'Transaction',@LockTimeout = 10000 " & vbNewLine
+        sSQLComm = sSQLComm & " IF @LockRet < 0 BEGIN ROLLBACK TRANSACTION; SELECT 'Another save is in progress. Please try again.'; RETURN; END " & vbNewLine
         sSQLComm = sSQLComm & " Set @grbuffhdrid=(ISNULL((select max(grbuffhdrid) from TGRBuffHdr),0)+1) " & vbNewLine
         sSQLComm = sSQLComm & " Set @grbuffdtlid=(ISNULL((select max(grbuffdtlid) from TGRBuffDtl),0)+1) " & vbNewLine
         ' The reference number counts separately for each line type, so receipts, returns and
