@@ -43,7 +43,9 @@ Partial Class dlgGdRcvInfo
         ' Every void taking this lock waits for the others. The lock is owned by the transaction,
         ' so it is released at COMMIT, and a caller waits up to 10 seconds for it. The max+1 ids
         ' below are only unique while this lock is held.
-        gstrStrD = gstrStrD & " EXEC sp_getapplock @Resource = 'mutexSQLGdRcv',@LockMode = 'Exclusive',@LockOwner = 'Transaction',@LockTimeout = 10000 " & vbCrLf
+        gstrStrD = gstrStrD & " declare @lockResult int " & vbCrLf
+        gstrStrD = gstrStrD & " EXEC @lockResult = sp_getapplock @Resource = 'mutexSQLGdRcv',@LockMode = 'Exclusive',@LockOwner = 'Transaction',@LockTimeout = 10000 " & vbCrLf
+        gstrStrD = gstrStrD & " IF @lockResult < 0 BEGIN ROLLBACK TRANSACTION SELECT 'Another void is in progress. Please try again.' RETURN END " & vbCrLf
         ' On an empty table ISNULL gives 0, so the first id is 1.
         gstrStrD = gstrStrD & " Set @grbuffhdrid=(ISNULL((select max(grbuffhdrid) from TGRBuffHdr),0)+1) " & vbCrLf
         gstrStrD = gstrStrD & " Set @grbuffdtlid=(ISNULL((select max(grbuffdtlid) from TGRBuffDtl),0)+1) " & vbCrLf
