@@ -28,6 +28,9 @@ Public Class dlgGrpEdit
                 End Try
             End If
         End Using
+        If Not ldtList.Columns.Contains("grpeditName") Then
+            ldtList.Columns.Add("grpeditName", GetType(String))
+        End If
 
         cbxGrpEdit.DataSource = ldtList.DefaultView
         cbxGrpEdit.DisplayMember = ldtList.Columns("grpeditName").ColumnName
