@@ -31,23 +31,33 @@ Public Class dlgImgViewer
         ofd.Multiselect = False
 
         If ofd.ShowDialog() = DialogResult.OK Then
-            ' FromFile keeps the file locked while img is alive, and img stays in the preview.
-            Dim img = Image.FromFile(ofd.FileName)
-            ' Both arrays are cut from the same source image, 600 for full size and 300 for the
-            ' thumbnail.
-            _byteImgFS = CroppedSquareImage(img, 600, 600, "")
-            _byteImgTN = CroppedSquareImage(img, 300, 300, "")
+            ' FromFile keeps the file locked while the loaded image is alive, so the preview gets a copy.
+            Dim img As Image
+            Using fileImg = Image.FromFile(ofd.FileName)
+                ' Both arrays are cut from the same source image, 600 for full size and 300 for the
+                ' thumbnail.
+                _byteImgFS = CroppedSquareImage(fileImg, 600, 600, "")
+                _byteImgTN = CroppedSquareImage(fileImg, 300, 300, "")
+                img = New Bitmap(fileImg)
+            End Using
             ' The preview shows the uncropped picture, not the thumbnail shown on load.
+            Dim oldImg = pbxImg.Image
             pbxImg.Image = img
+            If oldImg IsNot Nothing Then oldImg.Dispose()
         End If
     End Sub
 
     Private Sub btDelete_Click(sender As Object, e As EventArgs) Handles btDelete.Click
         _byteImgFS = Nothing
         _byteImgTN = Nothing
-        pbxImg.Image = Nothing
         ' Closing with OK hands both Nothing arrays back to the caller.
         Me.DialogResult = DialogResult.OK
         Me.Close()
+    End Sub
+
+    Private Sub dlgImgViewer_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Dim oldImg = pbxImg.Image
+        pbxImg.Image = Nothing
+        If oldImg IsNot Nothing Then oldImg.Dispose()
     End Sub
 End Class
