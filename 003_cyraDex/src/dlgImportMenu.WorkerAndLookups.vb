@@ -32,15 +32,14 @@ Partial Public Class dlgImportMenu
 
         If Not mdSqlComm.mdSQLFillData(szSQL, dtStaff, True, Nothing) Then
             bExit = True
-        End If
-
-        If dtStaff(0)(0) <> 0 Then
+        ElseIf dtStaff.Rows.Count = 0 OrElse dtStaff(0)(0) <> 0 Then
             MsgBox(mdTools.mdGetLangString("Global", "VersionNotMatchPleaseUpdatedVersionFirst", ""), MsgBoxStyle.Exclamation)
             bExit = True
         End If
 
         If bExit Then
             Application.Exit()
+            Exit Sub
         End If
 
         If _bIsExport Then 'export
@@ -159,6 +158,8 @@ Partial Public Class dlgImportMenu
                 'Clr price index var
                 _nPriceMaxIndex = 0
                 _nPropMaxIndex = 0
+                'Lock Form
+                btBrowser.Enabled = False
                 BackgroundWorker1.RunWorkerAsync()
             End If
         Else 'import
