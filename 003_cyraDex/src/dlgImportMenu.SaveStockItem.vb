@@ -421,8 +421,8 @@ Partial Public Class dlgImportMenu
                 objRet = mdSQLTransEndRet(strIns, False)
                 If Not TypeOf objRet Is Integer Then
                     AddMsg_CallBack(objRet)
-                    ' Messages starting "Item Already Exist" are logged without a pop-up.
-                    If Not CStr(objRet).StartsWith("Item Already Exist") Then
+                    ' Messages starting "Item Code Already In Use" are logged without a pop-up.
+                    If Not CStr(objRet).StartsWith("Item Code Already In Use") Then
                         MsgBox(objRet, vbExclamation)
                     End If
                 End If
@@ -442,12 +442,12 @@ Partial Public Class dlgImportMenu
             strSQL &= " Select stoitmid,stoitmMvAvg,stoitmCostPrice,bchid,stoitmReOrder,stoitmOrderQty from TStoItmAcc ; " & vbCrLf
 
         Else
-            ' Adds only the item rows of gnBchid that have no entry yet; existing entries keep
-            ' their values.
+            ' Adds only the item rows of gnBchid (of every branch when gnBchid is 9999) that have
+            ' no entry yet; existing entries keep their values.
             strSQL &= " Insert into TStoItmMvg(stoitmid,stoitmMvAvg,stoitmCostPrice,bchid,stoitmReOrder,stoitmOrderQty) " & vbCrLf
             strSQL &= " Select TStoItmAcc.stoitmid,TStoItmAcc.stoitmMvAvg,TStoItmAcc.stoitmCostPrice,TStoItmAcc.bchid,TStoItmAcc.stoitmReOrder,TStoItmAcc.stoitmOrderQty " & vbCrLf
             strSQL &= " from TStoItmAcc left join TStoItmMvg on TStoItmAcc.stoitmid=TStoItmMvg.stoitmid and TStoItmAcc.bchid=TStoItmMvg.bchid " & vbCrLf
-            strSQL &= " where (TStoItmAcc.bchid = " & gnBchid & " And TStoItmMvg.stoitmid Is null) " & vbCrLf
+            strSQL &= " where ((" & gnBchid & " = 9999 Or TStoItmAcc.bchid = " & gnBchid & ") And TStoItmMvg.stoitmid Is null) " & vbCrLf
         End If
 
         mdDBExecString(strSQL, False)
