@@ -17,16 +17,19 @@ Partial Public Class dlgImportMenu
         Dim workbook As IWorkbook = spreadsheetControl.Document
 
         ' Load a spreadsheet file.
-        workbook.LoadDocument(szFileName)
-        Dim arrTab(workbook.Worksheets.Count - 1) As String
-        For Ix As Integer = 0 To workbook.Worksheets.Count - 1
-            sOneSheet = workbook.Worksheets(Ix).Name
-            arrTab(Ix) = sOneSheet
-        Next
+        Try
+            workbook.LoadDocument(szFileName)
+            Dim arrTab(workbook.Worksheets.Count - 1) As String
+            For Ix As Integer = 0 To workbook.Worksheets.Count - 1
+                sOneSheet = workbook.Worksheets(Ix).Name
+                arrTab(Ix) = sOneSheet
+            Next
 
-        workbook.Dispose()
-        spreadsheetControl.Dispose()
-        Return arrTab
+            Return arrTab
+        Finally
+            workbook.Dispose()
+            spreadsheetControl.Dispose()
+        End Try
 
     End Function
 
@@ -46,6 +49,7 @@ Partial Public Class dlgImportMenu
         Dim workbook As IWorkbook = spreadsheetControl.Document
 
         ' Load a spreadsheet file.
+        Try
         workbook.LoadDocument(szFileName)
 
         Dim wsheet As DevExpress.Spreadsheet.Worksheet = workbook.Worksheets.Item(szSheet)
@@ -250,6 +254,7 @@ NextCell:
             ElseIf (nPOSType.Trim = "##STO##" And _ImportType <> enumImportType.Catering) Or (nPOSType.Trim = "##" And _ImportType = enumImportType.Stock) Then 'store
                 _bStore = True
                 bValidateOK = True
+                Dim bStoEnd As Boolean = False
                 For Ix As Integer = 1 To 2000
                     nPOSType = GetCellValue(wsheet.Cells(0, Ix).Value).Trim
 
@@ -260,6 +265,7 @@ NextCell:
                         ' A stock sheet has a single closing "##"; all header columns before it
                         ' are fields.
                         _nLastCol = Ix - 1
+                        bStoEnd = True
                         Exit For
                     End If
 
@@ -274,6 +280,11 @@ NextCell:
 NextStoCell:
 
                 Next
+                If Not bStoEnd Then
+                    AddMsg_CallBack("Invalid import format : make sure have ##")
+                    bOK = False
+                    GoTo exit_withsubfunc
+                End If
                 _lstRow.Add(Row)
                 Dim rowItm As CRowItem = Row
                 Row = New CRowItem()
@@ -337,6 +348,12 @@ NextStoCell:
                 bOK = False
             End If
         End If
+
+        Catch
+            workbook.Dispose()
+            spreadsheetControl.Dispose()
+            Throw
+        End Try
 
 ' Every GoTo exit lands here, so the workbook and control are disposed on those paths too.
 exit_withsubfunc:
@@ -413,22 +430,25 @@ exit_withsubfunc:
             If System.IO.File.Exists(clsCommon.GetTmpFolder & "\MnItm.xlsx") Then
                 If System.IO.File.Exists(clsCommon.GetTmpFolder & "\StoItm.xlsx") Then
                     Dim spreadsheetControlTarget As New SpreadsheetControl
-                    spreadsheetControlTarget.AllowDrop = False
-                    Dim workbookTarget As IWorkbook = spreadsheetControlTarget.Document
-                    If (workbookTarget.LoadDocument(clsCommon.GetTmpFolder & "\MnItm.xlsx") = False) Then Exit Sub
-
                     Dim spreadsheetControlFrom As New SpreadsheetControl
-                    spreadsheetControlFrom.AllowDrop = False
-                    Dim workbookFrom As IWorkbook = spreadsheetControlFrom.Document
-                    If (workbookFrom.LoadDocument(clsCommon.GetTmpFolder & "\StoItm.xlsx") = False) Then Exit Sub
-                    workbookTarget.Worksheets.Add("Stock Item")
+                    Try
+                        spreadsheetControlTarget.AllowDrop = False
+                        Dim workbookTarget As IWorkbook = spreadsheetControlTarget.Document
+                        If (workbookTarget.LoadDocument(clsCommon.GetTmpFolder & "\MnItm.xlsx") = False) Then Exit Sub
 
-                    workbookTarget.Worksheets("Stock Item").CopyFrom(workbookFrom.Worksheets(0))
-                    workbookTarget.SaveDocument(_szFileName)
-                    workbookTarget.Dispose()
-                    spreadsheetControlTarget.Dispose()
-                    workbookFrom.Dispose()
-                    spreadsheetControlFrom.Dispose()
+                        spreadsheetControlFrom.AllowDrop = False
+                        Dim workbookFrom As IWorkbook = spreadsheetControlFrom.Document
+                        If (workbookFrom.LoadDocument(clsCommon.GetTmpFolder & "\StoItm.xlsx") = False) Then Exit Sub
+                        workbookTarget.Worksheets.Add("Stock Item")
+
+                        workbookTarget.Worksheets("Stock Item").CopyFrom(workbookFrom.Worksheets(0))
+                        workbookTarget.SaveDocument(_szFileName)
+                        workbookTarget.Dispose()
+                        workbookFrom.Dispose()
+                    Finally
+                        spreadsheetControlTarget.Dispose()
+                        spreadsheetControlFrom.Dispose()
+                    End Try
 
                 Else
                     System.IO.File.Copy(clsCommon.GetTmpFolder & "\MnItm.xlsx", _szFileName)
