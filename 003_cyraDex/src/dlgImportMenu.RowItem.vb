@@ -112,7 +112,7 @@ Partial Public Class dlgImportMenu
         ''' </summary>
         Public Function GetPriceVal(szType As String, nIndex As Integer, ByRef szKey As String, ByRef szVal As String, ByRef bDefault As Boolean) As Boolean
             Dim nn As Integer = 0
-            Dim nStart As Integer = 0
+            Dim nStart As Integer = -1
             For n As Integer = 0 To Me.lstItem.Count - 1
                 If Me.lstItem(n).szType = szType Then
                     If Me.lstItem(n).szVal = "" Then
@@ -125,9 +125,9 @@ Partial Public Class dlgImportMenu
                     nn = nn + 1
                 End If
             Next
-            ' If fewer filled entries exist, nStart stays 0 and False returns with the ByRef
+            ' If fewer filled entries exist, nStart stays -1 and False returns with the ByRef
             ' arguments left unchanged.
-            If nStart = 0 Then
+            If nStart = -1 Then
                 Return False
             Else
                 szKey = Me.lstItem(nStart).szKey
@@ -149,7 +149,7 @@ Partial Public Class dlgImportMenu
         ''' </summary>
         Public Function GetPropVal(szType As String, nIndex As Integer, ByRef szKey As String, ByRef szVal As String) As Boolean
             Dim nn As Integer = 0
-            Dim nStart As Integer = 0
+            Dim nStart As Integer = -1
             For n As Integer = 0 To Me.lstItem.Count - 1
                 If Me.lstItem(n).szType = szType Then
                     If Me.lstItem(n).szVal = "" Then
@@ -162,7 +162,7 @@ Partial Public Class dlgImportMenu
                     nn = nn + 1
                 End If
             Next
-            If nStart = 0 Then
+            If nStart = -1 Then
                 Return False
             Else
                 szKey = Me.lstItem(nStart).szKey
