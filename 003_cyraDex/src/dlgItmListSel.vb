@@ -334,7 +334,7 @@ from VStoItmAcc sia where stoitmActive=1 and {1}
 
         If ckHideZeroQty.Checked Then
             If szSrchStr <> "" Then szSrchStr &= " AND "
-            szSrchStr &= "  ISNULL((Select SUM(StoTransQty) From TStoTrans Where stoitmid=sia.stoitmid),0)>0  "
+            szSrchStr &= "  ISNULL((Select SUM(StoTransQty) From TStoTrans Where bchid=" & gnBchid & " and stoitmid=sia.stoitmid),0)>0  "
         End If
 
         If txtSearch.Text.Trim <> "" Then
@@ -480,6 +480,7 @@ from VStoItmAcc sia where stoitmActive=1 and {1}
                     Call DispDetailbyMultiID(_lstItmInfo)
                 Else
                     Call DispDetailbyID(frm._nId)
+                    _id = frm._nId
                 End If
 
                 dgLV.SelectAll()
