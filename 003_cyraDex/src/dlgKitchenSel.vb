@@ -10,7 +10,9 @@ Public Class dlgKitchenSel
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         ' The ktnid column is hidden but must stay in the grid, because the id is read from it by
         ' name.
-        _nId = dgLV.SelectedRows(0).Cells("ktnid").Value
+        If dgLV.SelectedRows.Count > 0 Then
+            _nId = dgLV.SelectedRows(0).Cells("ktnid").Value
+        End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
