@@ -45,7 +45,7 @@ Public Class dlgKtnSel
         lstKtn.ValueMember = "ktnid"
         ' Only the current branch's kitchens are listed, in ktnIndex order, with the first one
         ' preselected.
-        lstKtn.SelectedIndex = 0
+        If ldt.Rows.Count > 0 Then lstKtn.SelectedIndex = 0
     End Sub
 
     Private Sub InitSSTCode()
@@ -55,7 +55,7 @@ Public Class dlgKtnSel
         lstKtn.DataSource = ldt
         lstKtn.DisplayMember = "sstaccCode"
         lstKtn.ValueMember = "sstaccid"
-        lstKtn.SelectedIndex = _nId
+        lstKtn.SelectedValue = _nId
     End Sub
 
 End Class
