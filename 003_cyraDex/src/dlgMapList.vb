@@ -49,7 +49,6 @@ Public Class dlgMapList
 
         Call mdEventLogging(Me, True)
         Call mdChgCulture(Me, GetType(dlgMapList))
-        If gnBchid <> 9999 And gnBchid <> 0 Then btAdd.Visible = False
 
 
 
@@ -65,6 +64,7 @@ Public Class dlgMapList
         ' The order matters. InitListItem adds the columns and binds the grid before LoadDetail
         ' fills rows. DispDetail can only tick rows after they are loaded.
         Call InitForm()
+        If gnBchid <> 9999 And gnBchid <> 0 Then btAdd.Visible = False
         Call InitListStyle()
         Call InitListItem()
         Call LoadDetail()
