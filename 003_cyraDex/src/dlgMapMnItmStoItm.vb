@@ -205,7 +205,7 @@ Public Class dlgMapMnItmStoItm
 
         Dim lnCost As Decimal = 0
 
-        Dim lsql As String = " select stoitmMvAvg,stoitmCostPrice,stoitmid from VStoItmAcc where bchid=" & _nRefBchid & " and " & ls
+        Dim lsql As String = " select stoitmMvAvg,stoitmCostPrice,stoitmid from VStoItmAcc where bchid=" & _nRefBchid & " and (" & ls & ")"
 
 
         mdWait(True)
