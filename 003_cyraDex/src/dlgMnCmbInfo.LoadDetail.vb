@@ -164,6 +164,7 @@ Partial Public Class dlgMnCmbInfo
         dlg.ctlMnItm._fParent = Me
         dlg.ctlMnItm._nRefBachid = _nRefBchid
         dlg.ShowDialog(Me)
+        dlg.Dispose()
 
     End Sub
     Private Sub btImg1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
@@ -182,6 +183,7 @@ Partial Public Class dlgMnCmbInfo
         If dlg.ShowDialog() = DialogResult.OK Then
             _cItemActive.AddImage(dlg._byteImgTN)
         End If
+        dlg.Dispose()
 
     End Sub
     Public Sub CallBack_Select(ByVal mnitmid As Integer, ByVal mnitmName As String)
