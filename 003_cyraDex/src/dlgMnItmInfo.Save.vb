@@ -61,7 +61,7 @@ Partial Public Class dlgMnItmInfo
             ' aborts the save.
             For i As Integer = 0 To _dtItmPrice.Rows.Count - 1
                 If _dtItmPrice.Rows(i)("mapItmPricePrice") = 0 Then
-                    If MsgBox(mdTools.mdGetLangString("Global", "PriceIsEmptyDoYouWantToSave", ""), MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = vbCancel Then
+                    If MsgBox(mdTools.mdGetLangString("Global", "PriceIsEmptyDoYouWantToSave", ""), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question) = vbCancel Then
                         Return bRet
                     End If
                 End If
@@ -98,6 +98,11 @@ Partial Public Class dlgMnItmInfo
             End If
 
             If _dtMnItem.Rows(0)("mnitmSvcChg") <> ckSvcChg.Checked Then bItemDirty = True
+            If _dtMnItem.Rows(0)("mnitmGovTax") <> ckGovTax.Checked Then bItemDirty = True
+            If mdUtil.mdVal(_dtMnItem.Rows(0)("mnitmDuration")) <> mdUtil.mdVal(txtDuration.Text) Then bItemDirty = True
+            If clsKeyCode.GetKeyCode = "K3yHt6" Then
+                If mdUtil.mdVal(_dtMnItem.Rows(0)("mnpricegrpid")) <> mdUtil.mdVal(cbPriceGrp.EditValue) Then bItemDirty = True
+            End If
             If _dtMnItem.Rows(0)("mnitmHide") <> ckHide.Checked Then bItemDirty = True
 
             ' Changing the price type forces the price rows to be rewritten even if the grid
