@@ -9,7 +9,6 @@ Public Class dlgMnKtnDtlCat
     Private Sub dlgMnKtnDtlCatInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = "MnKtnDtlCat"
         Call mdUtil.mdEventLogging(Me, True)
-        Call mdTools.mdChgCulture(Me, GetType(dlgMnKtnDtlCatInfo))
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
@@ -91,7 +90,7 @@ Public Class dlgMnKtnDtlCat
         dgLV.Columns("mnktndtlcatid").Visible = False
         dgLV.Columns("mncatHierachyName").ReadOnly = True
         dgLV.Columns("mnitmName").ReadOnly = True
-        dgLV.Columns("mnitmName").HeaderText = mdTools.mdGetLangString(Me.Name, "mncatHierachyName", "Name")
+        dgLV.Columns("mnitmName").HeaderText = mdTools.mdGetLangString(Me.Name, "mnitmName", "Name")
         dgLV.Columns("mncatHierachyName").HeaderText = mdTools.mdGetLangString(Me.Name, "mncatHierachyName", "Category")
         dgLV.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(249, 244, 232)
 
@@ -137,6 +136,7 @@ Public Class dlgMnKtnDtlCat
             Dim dgvComboBox As DataGridViewComboBoxEditingControl = CType(e.Control, DataGridViewComboBoxEditingControl)
             ' DropDown instead of DropDownList allows typing a name that is not in the list yet.
             dgvComboBox.DropDownStyle = ComboBoxStyle.DropDown
+            RemoveHandler dgvComboBox.Validating, AddressOf Combo_Validating
             AddHandler dgvComboBox.Validating, AddressOf Combo_Validating
         End If
     End Sub
@@ -173,14 +173,12 @@ Public Class dlgMnKtnDtlCat
         Else
             'Si Text trouvé
             'Si c'est le même que la valeur déjà affectée, ne rien faire
-            If Not dgvComboBox.Items.IndexOf(newVal) = -1 Then
+            If dgvComboBox.SelectedIndex <> -1 AndAlso dgvComboBox.FindStringExact(newVal) = dgvComboBox.SelectedIndex Then
                 Exit Sub
             Else
 
                 'Sinon affecter la textvalue à l'index courant
                 Dim column As DataGridViewComboBoxColumn = CType(dgv.Columns(dgv.CurrentCell.ColumnIndex), DataGridViewComboBoxColumn)
-                dgvComboBox.Items.Add(newVal)
-                column.Items.Add(newVal)
                 dgv.CurrentCell.Value = newVal
             End If
 
