@@ -15,17 +15,18 @@ Public Class dlgMsgBox
         f._nStyle = nStyle
         f.Msg = szMsg
         f.ShowDialog(fParent)
+        f.Dispose()
         Return f._nResult
     End Function
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         ' Tests the key code in WParam rather than keyData, so Enter with Shift or Ctrl also
-        ' counts. It returns Yes in every style, before AcceptButton or the focused button sees
-        ' the key.
+        ' counts. It clicks the focused button, or OK when no button has focus, before
+        ' AcceptButton sees the key.
         If (msg.WParam.ToInt32 = Keys.Enter) Then
-            Me._nResult = MsgBoxResult.Yes
-            Me.DialogResult = DialogResult.OK
-            Me.Close()
+            Dim bt As Button = TryCast(Me.ActiveControl, Button)
+            If (bt Is Nothing) Then bt = Me.btOK
+            bt.PerformClick()
             Return True
         End If
         Return MyBase.ProcessCmdKey(msg, CType(keyData, Keys))
@@ -52,7 +53,7 @@ Public Class dlgMsgBox
         Me.StartPosition = FormStartPosition.CenterParent
         Dim nMargin As Integer = 10
 
-        If (_nStyle And MsgBoxStyle.OkCancel) Then
+        If ((_nStyle And MsgBoxStyle.YesNoCancel) = MsgBoxStyle.OkCancel) Then
             ' With Width 556 and a 153-wide button, (556-153)/2 = 201.5, so OK lands at 115 and
             ' the other button at 288, 2*nMargin apart. This assumes all buttons are as wide as
             ' btOK.
@@ -80,7 +81,7 @@ Public Class dlgMsgBox
     End Sub
 
     Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btOK.Click
-        If (_nStyle And MsgBoxStyle.YesNo) Then
+        If ((_nStyle And MsgBoxStyle.YesNo) <> 0) OrElse ((_nStyle And MsgBoxStyle.YesNoCancel) = MsgBoxStyle.YesNoCancel) Then
             _nResult = MsgBoxResult.Yes
         Else
             _nResult = MsgBoxResult.Ok
