@@ -113,7 +113,7 @@ Public Class dlgOrder_CreateTableNumber
 
     Private Sub CtlPadNum1_NumClick(sender As Object, szNum As String) Handles CtlPadNum1.NumClick
         If szNum = "enter" Then
-            Me.Close()
+            OK_Button_Click(OK_Button, EventArgs.Empty)
         ElseIf szNum = "clear" Then
             _lbActive.Text = ""
         ElseIf szNum = "back" Then
