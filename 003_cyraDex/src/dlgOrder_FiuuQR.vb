@@ -64,15 +64,17 @@ Public Class dlgOrder_FiuuQR
     End Sub
 
     Private Sub SaveImage(ByVal imageUrl As String, ByVal filename As MemoryStream, ByVal format As System.Drawing.Imaging.ImageFormat)
-        Dim wc As New WebClient()
-        Dim reading As Stream = wc.OpenRead(imageUrl)
-        Dim bmp As New Bitmap(reading)
-        If Not (bmp Is Nothing) Then
-            bmp.Save(filename, format)
-        End If
-        reading.Flush()
-        reading.Close()
-        wc.Dispose()
+        Using wc As New WebClient()
+            Using reading As Stream = wc.OpenRead(imageUrl)
+                Using bmp As New Bitmap(reading)
+                    If Not (bmp Is Nothing) Then
+                        bmp.Save(filename, format)
+                    End If
+                End Using
+                reading.Flush()
+                reading.Close()
+            End Using
+        End Using
     End Sub
     Private Sub dlgOrder_FiuuQR_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
@@ -106,6 +108,8 @@ Public Class dlgOrder_FiuuQR
             ' The amount is sent with two decimals; for example, 12.5 becomes "12.50".
             _responsePreCreate = Await clsFiuuQR.PreCreate(_szUniqueId, _decRoundAmt.ToString("0.00"), "MYR", "24")
         Catch ex As Exception
+            _szErrorMsg = ex.Message
+            clsCommon.LogException("dlgOrder_RevPay.Shown.Error : ", ex, "")
             Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
             Me.Close()
             Exit Sub
@@ -113,6 +117,7 @@ Public Class dlgOrder_FiuuQR
 
         Dim ms As New System.IO.MemoryStream()
         SaveImage(_responsePreCreate.ImageUrl, ms, System.Drawing.Imaging.ImageFormat.Bmp)
+        ms.Position = 0
         Dim newOutImage As System.Drawing.Bitmap = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(ms))
         ' This is a 60-second countdown that decreases by one on each 1000 ms tick.
         _nTimeOut = 60
@@ -165,9 +170,9 @@ Public Class dlgOrder_FiuuQR
                 Me.Close()
                 Return
             End If
-            ' Status 99 does not restart the timer, so polling ends and the dialog stays open
-            ' until Cancel is pressed.
-            If (resultInquiry.statusCode = 99) Then
+            ' Status 99, or the countdown reaching zero, does not restart the timer, so polling ends
+            ' and the dialog stays open until Cancel is pressed.
+            If (resultInquiry.statusCode = 99 OrElse _nTimeOut <= 0) Then
                 lbMsg.Text = "ERROR : TIME OUT"
                 _nTimeOut = 0
                 lbMsg.Text = "--Timeout--"
