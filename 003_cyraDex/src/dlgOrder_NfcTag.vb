@@ -107,8 +107,11 @@ Public Class dlgOrder_NfcTag
                         Case enumFormType.CheckTable
                             ' Fills _szTableNo and _nOdrHdrId through ByRef only when an open
                             ' order is found, otherwise _nOdrHdrId keeps its value.
-                            CheckCardStatus(_szTagId, _szTableNo, _nOdrHdrId)
-                            If _nOdrHdrId = 0 Then
+                            Dim szMsg As String = CheckCardStatus(_szTagId, _szTableNo, _nOdrHdrId)
+                            If szMsg.StartsWith("Error : ") Then
+                                lbMsg.Text = szMsg
+                                _szSerial = ""
+                            ElseIf _nOdrHdrId = 0 Then
                                 lbMsg.Text = "Card is empty"
                             Else
                                 fret = True
