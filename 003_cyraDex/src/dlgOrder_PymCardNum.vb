@@ -75,7 +75,12 @@ Public Class dlgOrder_PymCardNum
             ' Runs the parse at once so OK never returns the raw swipe text while the timer is
             ' still pending.
             tmTrim.Stop()
+            Dim szBefore As String = txtNum.Text
             tmTrim_Tick(Nothing, Nothing)
+            If szBefore <> "" AndAlso txtNum.Text = "" Then
+                txtNum.Focus()
+                Exit Sub
+            End If
         ElseIf _Type = enumViewType.CouponRedemption Then
             If txtNum.Text.Trim = "" Then
                 dlgMsgBox.ShowMsg(Me, "Serial No cannot be empty.", MsgBoxStyle.OkOnly)
