@@ -133,11 +133,11 @@ Public Class dlgOrder_PymChg
 
         ' ISNULL makes the first id 1 when TRepym is empty; otherwise it is the current maximum
         ' plus 1.
-        szSQLInseart += " select @repymid=(ISNULL((Select max(repymid) From TRepym),0)) " & vbCrLf
+        szSQLInseart += " begin transaction " & vbCrLf
+        szSQLInseart += " select @repymid=(ISNULL((Select max(repymid) From TRepym WITH (UPDLOCK, HOLDLOCK)),0)) " & vbCrLf
         szSQLInseart += " select @repymid=@repymid + 1 " & vbCrLf
         szSQLInseart += " SELECT @cstid=cstid, @cstName=cstDispName, @RcpStr=trnhdrRcpStr, @TtlAmt=trnhdrRoundAmt from VTrnHdr where trnhdrid=" & nHdrid & vbCrLf
         szSQLInseart += " select @RepymAmt=(" & decRepayAmt & ") " & vbCrLf
-        szSQLInseart += " begin transaction " & vbCrLf
 
         mdDBUtil.mdDBInstString(insclmn, values, "repymCstid", "@cstid", szEndInseartStr, True)
         mdDBUtil.mdDBInstString(insclmn, values, "repymCstName", "@cstName", szEndInseartStr, True)
