@@ -164,6 +164,7 @@ Public Class dlgOrder_RevPay
         Catch ex As Exception
             _szErrorMsg = ex.Message
             clsCommon.LogException("dlgOrder_RevPay.Load.Error : ", ex, "")
+            If _cRevPay IsNot Nothing Then _cRevPay.Dispose()
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Me.Close()
         End Try
@@ -282,8 +283,8 @@ Public Class dlgOrder_RevPay
                     ' name can come in any order.
                     _szIssuerName = _cRevPay.GetIssuerName(_szIssuerId, _szIssuerName)
 
-                    ' ResetVal sets the type to Non, and the tick only keeps polling while it is
-                    ' Revenue. So every reply sets it back to Revenue.
+                    ' The tick only keeps polling while the type is Revenue. So every reply sets
+                    ' it back to Revenue.
                     _nCCType = mdConst.MachineType.Revenue
 
                     If _nCount = 2 Then
@@ -370,7 +371,7 @@ Public Class dlgOrder_RevPay
         _szRefNo = ""
         _szSTAN = ""
         _szPosTranId = ""
-        _nCCType = mdConst.MachineType.Non
+        _nCCType = mdConst.MachineType.Revenue
     End Sub
 
     Private Sub tmMifare_Tick(sender As Object, e As EventArgs) Handles tmMifare.Tick
