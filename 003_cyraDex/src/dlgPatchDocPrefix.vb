@@ -61,7 +61,7 @@ Public Class dlgPatchDocPrefix
     ' An empty new prefix leaves that document type unchanged.
     If tDocPrefix = "" Then
     Else
-            If tDocPrefix.Length > 8 Then
+            If tDocPrefix.Length > 7 Then
                 MsgBox(mdGetLangString("Global", "CannotOver7Characters", ""), MsgBoxStyle.Exclamation)
                 Exit Function
             End If
@@ -97,7 +97,7 @@ Public Class dlgPatchDocPrefix
         tOldRef = Me.txtOldReceive.Text.Trim
         If tDocPrefix = "" Then
         Else
-            If tDocPrefix.Length > 8 Then
+            If tDocPrefix.Length > 7 Then
                 MsgBox(mdGetLangString("Global", "CannotOver7Characters", ""), MsgBoxStyle.Exclamation)
                 Exit Function
             End If
