@@ -39,7 +39,7 @@ Public Class dlgPatchGSTCode
         Save = False
         ' Choosing the same code for both does nothing and returns False, so the dialog stays
         ' open.
-        If cbGstCode.SelectedItem <> cbOriGST.SelectedItem Then
+        If cbGstCode.SelectedItem IsNot Nothing AndAlso cbOriGST.SelectedItem IsNot Nothing AndAlso cbGstCode.SelectedItem <> cbOriGST.SelectedItem Then
             Call mdUtil.mdWait(True)
             ' The backup is taken before any row is updated.
             Call clsSQLBackupRestore.DoBackup(Me.Handle.ToString, clsCommon.GetWorkFolder, "")
