@@ -245,7 +245,9 @@ Public Class dlgPmtSchdDtl
             _dr = _dtPmtSchdDtl.NewTPmtSchdDtlRow
         Else
             _dr = _dr
+            _dr.BeginEdit()
         End If
+        Try
 
         ' Every optional id, price and quantity is cleared before refilling, so a row whose item
         ' type or pricing type changed keeps no stale value from its earlier choice.
@@ -350,6 +352,15 @@ Public Class dlgPmtSchdDtl
         End If
 
         Save = True
+        Finally
+            If Not _bNew Then
+                If Save Then
+                    _dr.EndEdit()
+                Else
+                    _dr.CancelEdit()
+                End If
+            End If
+        End Try
     End Function
 
     ''' <summary>
