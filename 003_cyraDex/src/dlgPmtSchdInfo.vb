@@ -377,7 +377,7 @@ Public Class dlgPmtSchdInfo
         If _pmtschdhdrid = 0 Then
             ' A new id is the current maximum plus one, or 1 when the table is empty (ISNULL turns
             ' the missing maximum into 0).
-            strSql = strSql & " select @pmtschdhdrid=(ISNULL((Select max(pmtschdhdrid) From TPmtSchdHdr),0)) " & vbCrLf
+            strSql = strSql & " select @pmtschdhdrid=(ISNULL((Select max(pmtschdhdrid) From TPmtSchdHdr WITH (UPDLOCK, HOLDLOCK)),0)) " & vbCrLf
             strSql = strSql & " select @pmtschdhdrid=@pmtschdhdrid + 1 " & vbCrLf
         Else
             strSql = strSql & " select @pmtschdhdrid= " & _pmtschdhdrid & vbCrLf
