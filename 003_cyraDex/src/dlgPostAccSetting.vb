@@ -168,8 +168,8 @@ Public Class dlgPostAccSetting
         ' change. Docid 4 feeds the sales order prefix and docid 5 the receipt prefix, matching
         ' Save.
         sSQL = " Select * from TBchInfo where bchid=" & gnBchid & " ; " & vbNewLine
-        ' Payment types are loaded for every branch, so one pymtypeid can appear once per bchid.
-        sSQL = sSQL & " Select * from TPymType order by pymtypeName, bchid ; " & vbNewLine
+        ' In all-branch mode payment types are loaded for every branch, so one pymtypeid can appear once per bchid.
+        sSQL = sSQL & " Select * from TPymType " & If(gnBchid = 9999, "", "where bchid=" & gnBchid) & " order by pymtypeName, bchid ; " & vbNewLine
         sSQL = sSQL & " Select * from TDocPrefix WHERE docid=" & 4 & " and bchid=" & gnBchid & " ; " & vbNewLine
         sSQL = sSQL & " Select * from TDocPrefix WHERE docid=" & 5 & " and bchid=" & gnBchid & " ; " & vbNewLine
         sSQL = sSQL & " Select * from TCommon WHERE comid=" & 175 & " and bchid=" & gnBchid & " ; " & vbNewLine
