@@ -38,18 +38,8 @@ Public Class dlgPostChatSend
             Exit Function
         End If
 
-        Dim i As Integer
-        ' Sends "Test 1" through "Test 199", re-reading the trimmed tokens from the text boxes on
-        ' every pass.
-        For i = 1 To 199
-            Call clsCommon.SendToPostchat(txtChatAccToken.Text.Trim(), txtSenderToken.Text.Trim(), "Test " & i, mdConst.enumPostchatMsgType.Text)
-            ' This runs on the UI thread, so 199 passes block the dialog for about 199 × 3 s = 597
-            ' s, roughly ten minutes.
-            Threading.Thread.Sleep(3000)
-        Next
-
-        ' "End" goes out only after all 199 test messages.
-        Call clsCommon.SendToPostchat(txtChatAccToken.Text.Trim(), txtSenderToken.Text.Trim(), "End", mdConst.enumPostchatMsgType.Text)
+        ' Sends the typed message with the trimmed tokens from the text boxes.
+        Call clsCommon.SendToPostchat(txtChatAccToken.Text.Trim(), txtSenderToken.Text.Trim(), txtMessage.Text, mdConst.enumPostchatMsgType.Text)
 
         Send = True
     End Function
@@ -74,31 +64,38 @@ Public Class dlgPostChatSend
 
         ' Get the request stream.  
         Dim dataStream As Stream = request5.GetRequestStream()
-
-        ' Write the data to the request stream.  
-        dataStream.Write(byteArray, 0, byteArray.Length)
-
-        ' Close the Stream object.  
-        dataStream.Close()
+        Try
+            ' Write the data to the request stream.  
+            dataStream.Write(byteArray, 0, byteArray.Length)
+        Finally
+            ' Close the Stream object.  
+            dataStream.Close()
+        End Try
 
         ' Get the response.  
         Dim response As WebResponse = request5.GetResponse()
+        Dim responseFromServer As String
+        Try
+            ' Display the status.  
+            Console.WriteLine(CType(response, HttpWebResponse).StatusDescription)
 
-        ' Display the status.  
-        Console.WriteLine(CType(response, HttpWebResponse).StatusDescription)
-
-        ' Get the stream containing content returned by the server.  
-        dataStream = response.GetResponseStream()
-        ' Open the stream using a StreamReader for easy access.  
-        Dim reader As New StreamReader(dataStream)
-        ' Read the content.  
-        Dim responseFromServer As String = reader.ReadToEnd()
-        ' Display the content.  
-        Console.WriteLine(responseFromServer)
-        ' Clean up the streams.  
-        reader.Close()
-        dataStream.Close()
-        response.Close()
+            ' Get the stream containing content returned by the server.  
+            dataStream = response.GetResponseStream()
+            ' Open the stream using a StreamReader for easy access.  
+            Dim reader As New StreamReader(dataStream)
+            Try
+                ' Read the content.  
+                responseFromServer = reader.ReadToEnd()
+                ' Display the content.  
+                Console.WriteLine(responseFromServer)
+            Finally
+                ' Clean up the streams.  
+                reader.Close()
+            End Try
+        Finally
+            dataStream.Close()
+            response.Close()
+        End Try
 
         Return responseFromServer
     End Function
