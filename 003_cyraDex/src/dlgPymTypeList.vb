@@ -251,8 +251,11 @@ Public Class dlgPymTypeList
 
     Private Sub btEdit_Click(sender As Object, e As EventArgs) Handles btEdit.Click
 
-        ' Type id 1 is treated as cash and never opens for editing. SelectedRows(0) assumes at
-        ' least one row is selected.
+        ' Type id 1 is treated as cash and never opens for editing. Nothing opens when no row is
+        ' selected.
+        If dgLV.SelectedRows.Count = 0 Then
+            Return
+        End If
         If dgLV.SelectedRows(0).Cells("pymtypeid").Value = 1 Then
             MsgBox("Cash payment type are not allow to edit.", vbExclamation)
         Else
