@@ -116,7 +116,7 @@ Public Class dlgPym_SmsPay
                 Exit Sub
             End Try
 
-            _szTelNo = dsTemp1.Tables(0).Rows(0)("cstSMS")
+            _szTelNo = dsTemp1.Tables(0).Rows(0)("cstSMS").ToString()
 
             If _szTelNo = "" Then
                 clsCommon.LogException("dlgPym_SmsPay.Error : " & _nCstid & " Customer SMS No Empty. Cannot redeem. ", Nothing, "")
