@@ -136,9 +136,10 @@ Public Class dlgRcvCashDebit
                             ShowErrorMsg("Record not found")
                         End If
                     ElseIf _formType = enumFormType.CardReplacement Then
-                        UpdateCardSerial()
-                        Call RunExit()
-                        Return
+                        If UpdateCardSerial() Then
+                            Call RunExit()
+                            Return
+                        End If
                     ElseIf _formType = enumFormType.DeleteData Then
                         Call RunExit()
                         Return
@@ -160,7 +161,13 @@ Public Class dlgRcvCashDebit
             tmMifare.Start()
         Catch ex As Exception
             Call clsCommon.LogException("dlgRcvCashDebit.tmMifare_Tick.Error : ", ex)
+            Try
+                _cMifare.Disconnect()
+            Catch exDisc As Exception
+                Call clsCommon.LogException("dlgRcvCashDebit.tmMifare_Tick.Disconnect.Error : ", exDisc)
+            End Try
             dlgMsgBox.ShowMsg(Me, ex.Message, MsgBoxStyle.OkOnly)
+            tmMifare.Start()
         End Try
     End Sub
 
@@ -292,10 +299,11 @@ Public Class dlgRcvCashDebit
 
             ' In centralized mode the statements run on the cloud database and then also locally.
             If CloudEnable = True Then
-                mdSQLFillDataByCloud(szSQL, dt)
+                If Not mdSQLFillDataByCloud(szSQL, dt) Then Exit Function
             End If
 
-            mdSQLTransEndRet(szSQL)
+            ' A failed batch returns Nothing; the final select tells it from a successful one.
+            If mdSQLTransEndRet(szSQL & " SELECT 1 ") Is Nothing Then Exit Function
             UpdateCardSerial = True
         Catch ex As Exception
             Call clsCommon.LogException("dlgRcvCashDebit.UpdateCardSerial.Error : ", ex)
