@@ -229,6 +229,7 @@ Public Class dlgReason
     Private Sub btOK_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btOK.ClickButtonArea
         Dim Dlg As dlgDepositSel
         ' Requires a selected row. MultiSelect is off, so index 0 is the only one.
+        If dgLV.SelectedRows.Count = 0 Then Return
         _idRet = CInt(dgLV.SelectedRows(0).Cells("id").Value)
         _strRet = CStr(dgLV.SelectedRows(0).Cells("Msg").Value)
         ' The deposit dialog's result is not read. This dialog returns OK either way.
@@ -236,6 +237,7 @@ Public Class dlgReason
             Dlg = New dlgDepositSel
             Dlg._nCstid = _nCstid
             Dlg.ShowDialog(Me)
+            Dlg.Dispose()
         End If
         DialogResult = DialogResult.OK
         Close()
