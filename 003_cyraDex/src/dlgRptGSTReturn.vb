@@ -53,7 +53,7 @@ Public Class dlgRptGSTReturn
         Call mdSqlComm.mdSQLFillData(strSQLQuery, ds, False, Nothing)
 
         ' Builds an OR filter from the branch's zero-percent sales codes; if there are none, str
-        ' stays empty and Compute then sums every sales line.
+        ' stays empty and the zero-rated figure is reported as 0.00.
         str = ""
         For iCnt As Integer = 0 To ds.Tables(3).Rows.Count - 1
             If (str <> "") Then
@@ -98,7 +98,7 @@ Public Class dlgRptGSTReturn
         dr("TotalGSTAmt") = newSalesGSTAmt.ToString("#,##0.00;-#,##0.00")
         ' This sums every zero-rate sales code from TGSTAcc, whereas the generated line uses only
         ' code 'ZRL', so the two figures can differ.
-        dr("SumCodeZRL") = (New Decimal(mdUtil.mdVal(ds.Tables(2).Compute("SUM(trndtlLineAmt)", str)))).ToString("#,##0.00;-#,##0.00")
+        dr("SumCodeZRL") = If(str = "", "0.00", (New Decimal(mdUtil.mdVal(ds.Tables(2).Compute("SUM(trndtlLineAmt)", str)))).ToString("#,##0.00;-#,##0.00"))
         dr("SumCodeZRE") = (New Decimal(mdUtil.mdVal(ds.Tables(2).Compute("SUM(trndtlLineAmt)", "trndtlGSTCode='ZRE'")))).ToString("#,##0.00;-#,##0.00")
         dr("SumCodeES") = (New Decimal(mdUtil.mdVal(ds.Tables(2).Compute("SUM(trndtlLineAmt)", "trndtlGSTCode='ES' OR trndtlGSTCode='ES43'")))).ToString("#,##0.00;-#,##0.00")
         dr("SumCodeRS") = (New Decimal(mdUtil.mdVal(ds.Tables(2).Compute("SUM(trndtlLineAmt)", "trndtlGSTCode='RS'")))).ToString("#,##0.00;-#,##0.00")
