@@ -30,6 +30,7 @@ Public Class dlgRptStockPhyWorksheet
         cbKtn.DisplayMember = "ktnName"
         cbKtn.ValueMember = "ktnid"
         _bInit = True
+        If cbKtn.SelectedIndex >= 0 Then cbKtn_SelectedIndexChanged(cbKtn, EventArgs.Empty)
     End Sub
     ''' <summary>
     ''' Prints the physical stock worksheet on the default printer: the stock items of the chosen
