@@ -54,16 +54,22 @@ Public Class dlgSalesPymEdit
                 MsgBox("Multiple payment type. Cannot Edit.", vbExclamation)
                 GoTo mExit
             End If
-            ' Only the first payment row's type is checked against the internal-use list.
-            If MyDs.Tables(2).Select("pymtypeid=" & MyDs.Tables(0).Rows(0)("pymtypeid")).Length > 0 Then
-                MsgBox("Payment Type : " & MyDs.Tables(0).Rows(0)("pymtypeName") & " not allow to edit.", vbExclamation)
-                GoTo mExit
-            End If
+            ' Every payment row's type is checked against the internal-use list.
+            For Each dr As DataRow In MyDs.Tables(0).Rows
+                If MyDs.Tables(2).Select("pymtypeid=" & dr("pymtypeid")).Length > 0 Then
+                    MsgBox("Payment Type : " & dr("pymtypeName") & " not allow to edit.", vbExclamation)
+                    GoTo mExit
+                End If
+            Next
             dp = MyDs.Tables(0).Rows(0)
             txtRcpNo.Text = dp("trnhdrRcpStr")
             ' For example, 1234.5 shows as "1,234.50" and -1234.5 as "-1,234.50".
-            txtTotalAmt.Text = Format(dp("trnpymAmt"), "#,##0.00;-#,##0.00")
-            txtCurPymType.Text = dp("pymtypeName")
+            txtTotalAmt.Text = Format(MyDs.Tables(0).Compute("SUM(trnpymAmt)", ""), "#,##0.00;-#,##0.00")
+            Dim lstTypeNames As New System.Collections.Generic.List(Of String)
+            For Each dr As DataRow In MyDs.Tables(0).Rows
+                If Not lstTypeNames.Contains(dr("pymtypeName").ToString) Then lstTypeNames.Add(dr("pymtypeName").ToString)
+            Next
+            txtCurPymType.Text = String.Join(", ", lstTypeNames.ToArray)
             txtPymRefNo.Text = mdUtil.mdStr(dp("trnpymNo"))
             cbNewPymType.Properties.DataSource = MyDs.Tables(1).DefaultView
             cbNewPymType.Properties.DisplayMember = "pymtypeName"
