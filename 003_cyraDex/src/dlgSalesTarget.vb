@@ -184,12 +184,13 @@ Public Class dlgSalesTarget
 
 
         For rowIndex = 0 To _dtList.Rows.Count - 1
+            If _dtList.Rows(rowIndex).RowState = DataRowState.Deleted Then Continue For
             sCol = ""
             sVal = ""
             slog = ""
-            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgAmount", _dtList(rowIndex)("salestrgAmount"), slog)
-            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgNormalRate", _dtList(rowIndex)("salestrgNormalRate"), slog)
-            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgPromotionRate", _dtList(rowIndex)("salestrgPromotionRate"), slog)
+            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgAmount", _dtList.Rows(rowIndex)("salestrgAmount"), slog)
+            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgNormalRate", _dtList.Rows(rowIndex)("salestrgNormalRate"), slog)
+            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgPromotionRate", _dtList.Rows(rowIndex)("salestrgPromotionRate"), slog)
 
             ' The saved bchid always comes from the selection, never from the row's own bchid
             ' column.
