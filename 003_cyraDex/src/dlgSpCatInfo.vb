@@ -34,6 +34,7 @@ Public Class dlgSpCatInfo
                 Me.btColor.BackColor = fr._btActive.BackColor
             End If
         End If
+        fr.Dispose()
     End Sub
     Private Sub dlgSpCatInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
