@@ -24,18 +24,19 @@ Public Class dlgStoGroupInfo
     End Sub
 
     Private Sub btBackColor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btColor.Click
-        Dim dlg = New dlgColor
-        If dlg.ShowDialog = DialogResult.OK Then
-            ' With no button chosen in the colour dialog, the button goes back to the form's own
-            ' colours.
-            If dlg._btActive Is Nothing Then
-                btColor.ForeColor = Me.ForeColor
-                btColor.BackColor = Me.BackColor
-            Else
-                btColor.ForeColor = dlg._btActive.ForeColor
-                btColor.BackColor = dlg._btActive.BackColor
+        Using dlg As New dlgColor
+            If dlg.ShowDialog = DialogResult.OK Then
+                ' With no button chosen in the colour dialog, the button goes back to the form's own
+                ' colours.
+                If dlg._btActive Is Nothing Then
+                    btColor.ForeColor = Me.ForeColor
+                    btColor.BackColor = Me.BackColor
+                Else
+                    btColor.ForeColor = dlg._btActive.ForeColor
+                    btColor.BackColor = dlg._btActive.BackColor
+                End If
             End If
-        End If
+        End Using
     End Sub
 
 End Class
