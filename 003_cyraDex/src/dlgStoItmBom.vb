@@ -182,6 +182,7 @@ Public Class dlgStoItmBom
             dgLV.Rows(rowIndex).Cells("stoitmbomUnit").Value = frmEdit._drRet("unitName")
             dgLV.Rows(rowIndex).Cells("stoitmbomMapUomid").Value = frmEdit._drRet("stoitmuomid")
         End If
+        frmEdit.Dispose()
 
 
     End Sub
@@ -251,6 +252,7 @@ Public Class dlgStoItmBom
             Call clsLV.LVAutoColumn(dgLV)
 
         End If
+        frmEdit.Dispose()
     End Sub
 
     Private Sub btDelete_Click(sender As Object, e As EventArgs) Handles btDelete.Click
