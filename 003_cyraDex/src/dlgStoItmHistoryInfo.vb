@@ -464,6 +464,7 @@ Public Class dlgStoItmHistoryInfo
             txtCustName.Text = dlg._szCstName
             _nCstid = dlg._id
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub btItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btItem.Click
@@ -479,6 +480,7 @@ Public Class dlgStoItmHistoryInfo
                 txtStoItmName.Text = dlg.dgLV.SelectedRows(0).Cells("stoitmName").Value
             End If
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub btCancel_Click(sender As Object, e As EventArgs) Handles btCancel.Click
