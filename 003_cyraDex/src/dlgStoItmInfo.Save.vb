@@ -55,7 +55,7 @@ Partial Public Class dlgStoItmInfo
                 ' Opening stock with no cost price would create a zero-cost stock transaction, so
                 ' a new item with a quantity must have a cost.
                 If mdUtil.mdVal(txtQtyInStore.Text) <> 0 AndAlso mdUtil.mdVal(txtCostPrice.Text) = 0 Then
-                    MsgBox(mdDBUtil.mdSQLMkStr(mdTools.mdGetLangString(Me.Name, "CostPriceCannotBeEmpty", "")), MsgBoxStyle.Exclamation)
+                    MsgBox(mdTools.mdGetLangString(Me.Name, "CostPriceCannotBeEmpty", ""), MsgBoxStyle.Exclamation)
                     Exit Function
                 End If
                 ' A new BOM or Assembly item needs at least one component. On edit, a _dtBOM of
