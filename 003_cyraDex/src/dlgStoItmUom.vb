@@ -268,6 +268,7 @@ Public Class dlgStoItmUom
     End Function
 
     Private Sub dgLV_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgLV.CellContentClick
+        If e.RowIndex < 0 Then Exit Sub
         If dgLV.Columns(e.ColumnIndex).Name = "stoitmuomSpyDefault" OrElse dgLV.Columns(e.ColumnIndex).Name = "stoitmuomPchDefault" Then
             ' Ticking an unticked box clears that column in every row, so at most one sell default
             ' and one purchase default exist. Clicking a ticked box does nothing.
