@@ -107,8 +107,6 @@ Public Class dlgStoLensBal
         Dim SPHPFrom, SPHPTo As Integer
         Dim iSQL As String
 
-        mdUtil.mdWait(True)
-
         If sluStoitm.EditValue Is Nothing Then
             MsgBox("Item Cannot Empty", MsgBoxStyle.Exclamation)
             Exit Function
@@ -131,13 +129,15 @@ Public Class dlgStoLensBal
             bchid = gnBchid
         End If
 
+        mdUtil.mdWait(True)
+
         SPHPFrom = mdVal(txtSPHPFrom.Text)
         SPHPTo = mdVal(txtSPHPTo.Text)
 
         Dim xx_sql = <a><![CDATA[
 
  Select a.stoitmCode, a.stoitmName, a.bchid, ISNULL((Select SUM(StoTransQty) From TStoTrans Where bchid=a.bchid and stoitmid=a.stoitmid),0) as BL
- From TStoItmAcc AS a Where a.bchid={0} AND a.stoitmCode LIKE '{1}%-____-___'
+ From TStoItmAcc AS a Where a.bchid={0} AND a.stoitmCode LIKE '{1}-____-___'
 
 
      ]]></a>
