@@ -44,6 +44,7 @@ Public Class dlgTransAdj
         ' Forces a repaint so "Wait..." shows before the lookup blocks the UI thread.
         Me.Refresh()
         Dim decRoundAmt = CDec(0)
+        btSave.Enabled = False
         Dim decCurrentAmt = clsAdjSales.GetCurrentAmt(dpFrom.Value, dpTo.Value, decRoundAmt)
         ' The format keeps two decimals and a leading minus, e.g. -1234.5 shows as -1,234.50.
         txtCurrentAmt.Text = decCurrentAmt.ToString("#,##0.00;-#,##0.00")
@@ -183,6 +184,7 @@ Public Class dlgTransAdj
             lbSaveComplete.Visible = False
             Me.Refresh()
             Dim decRoundAmt = CDec(0)
+            btSave.Enabled = False
             Dim decCurrentAmt = clsAdjSales.GetReceiptAmt(txtReceiptNo.Text.Trim, decRoundAmt)
             txtCurrentAmt.Text = decCurrentAmt.ToString("#,##0.00;-#,##0.00")
             txtRoundAmt.Text = decRoundAmt.ToString("#,##0.00;-#,##0.00")
