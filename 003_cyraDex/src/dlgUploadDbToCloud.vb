@@ -80,7 +80,7 @@ Public Class dlgUploadDbToCloud
             ElseIf szStatus = "complete" Then
                 File.Delete(szStatusFile)
                 Exit While
-            ElseIf szStatus.Substring(0, 5) = "error" Then
+            ElseIf szStatus.StartsWith("error") Then
                 _szError = "Backup Error : " & szStatus
                 clsCommon.LogToFile(_szLogLoc, "DoUploadDbToCloud.Error1 : " & szStatus)
                 File.Delete(szStatusFile)
@@ -140,6 +140,8 @@ Public Class dlgUploadDbToCloud
 
     Private Sub bgwkSync_RunWorkerCompleted(sender As Object, e As ComponentModel.RunWorkerCompletedEventArgs) Handles bgwkSync.RunWorkerCompleted
         Cancel_Button.Enabled = True
+
+        If e.Error IsNot Nothing AndAlso _szError = "" Then _szError = e.Error.Message
 
         ' Success closes the dialog by itself; on failure it stays open showing the error.
         If _szError = "" Then
