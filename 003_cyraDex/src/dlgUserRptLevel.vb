@@ -526,6 +526,7 @@ Public Class dlgUserRptLevel
         Dim dt As New DataTable
         Dim dlg As New dlgRptSaveAsName
         If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
+            dlg.Dispose()
             Return False
         End If
 
@@ -554,7 +555,7 @@ Public Class dlgUserRptLevel
         szValue = ""
         szSQL = ""
         mdDBUtil.mdDBInstString(szFields, szValue, "RefLocalType", 1, szSQL, False)
-        mdDBUtil.mdDBInstString(szFields, szValue, "RefLocalName", dlg.txtName.Text, szSQL, False)
+        mdDBUtil.mdDBInstString(szFields, szValue, "RefLocalName", dlg.txtName.Text.Trim, szSQL, False)
         mdDBUtil.mdDBInstString(szFields, szValue, "RefLocalValUInt641", CLng(_drSel("usrLevel")), szSQL, False)
         mdDBUtil.mdDBInstString(szFields, szValue, "RefLocalValUInt642", CLng(_drSel("usrRptLevel")), szSQL, False)
         mdDBUtil.mdDBInstString(szFields, szValue, "RefLocalValUInt643", CLng(_drSel("usrLevel2")), szSQL, False)
@@ -578,6 +579,7 @@ Public Class dlgUserRptLevel
         ' the new values and are written on the next OK.
         If Not fNew Then UpdateTempleteValue(dlg.txtName.Text, _drSel("usrid"), _drSel("usrLevel"), _drSel("usrRptLevel"), _drSel("usrLevel2"), _drSel("usrRptLevel2"))
         mdUtil.mdWait(False)
+        dlg.Dispose()
         Return True
 
     End Function
@@ -586,6 +588,7 @@ Public Class dlgUserRptLevel
     Private Sub btSetFromTemplate_Click(sender As System.Object, e As System.EventArgs) Handles btSetFromTemplate.Click
         Dim dlg As New dlgUsrAccessTemplateSel
         If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
+            dlg.Dispose()
             Exit Sub
         End If
 
@@ -602,6 +605,7 @@ Public Class dlgUserRptLevel
         ' values and SaveDtl would find no difference.
         _drSel("Modify") = True
         LoadVal(_drSel("usrLevel"), _drSel("usrRptLevel"), _drSel("usrLevel2"), _drSel("usrRptLevel2"))
+        dlg.Dispose()
     End Sub
 
     Private Sub txtlvlSch_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtlvlSch.TextChanged
