@@ -100,10 +100,10 @@ order by VTrnHdr.trnhdrCreateDate,VTrnHdr.trnhdrRcpStr,VTrnDtl.trndtlIndex;
         Dim ds As New DataSet
         Dim szSQL As String = ""
         mdUtil.mdWait(True)
-        ' Rows from the previous run are dropped before the schema is loaded again. InitSchema
+        ' Tables and rows from the previous run are dropped before the schema is loaded again. InitSchema
         ' reads dsGAF.xsd from the working directory, and every table looked up by name later must
         ' be defined there.
-        _dsGAF.Clear()
+        _dsGAF.Reset()
         InitSchema()
         Try
             ' Both dates pass through GetDayShiftedTime, the start with True and the end with
@@ -134,6 +134,8 @@ L0:
         Dim dr As DataRow
         Dim strTrnHdrNo As String
         Dim nSupplyId As Integer
+        Dim nPrevIdx As Integer = -1
+        Dim nCurIdx As Integer
 
         ' Only the first TCompany row is used. Companies_Id is always 1.
         If ds.Tables(0).Rows.Count > 0 Then
@@ -201,6 +203,7 @@ L0:
                     ' stay unique across fee lines.
                     nSupplyId = mdVal(_dsGAF.Tables("Supplies").Compute("MAX(Supplies_Id)", "")) + 1
                     If strTrnHdrNo = ds.Tables(2)(idx)("trnhdrRcpStr") Then
+                        nPrevIdx = idx
                         dr = _dsGAF.Tables("Supplies").NewRow
                         dr("Supplies_Id") = nSupplyId
                         _dsGAF.Tables("Supplies").Rows.Add(dr)
@@ -246,12 +249,13 @@ L0:
                             _dsGAF.Tables("Supply").Rows.Add(dr)
                         End If
                     Else
-                        ' Stepping idx back makes the service fee come from the previous receipt's
-                        ' last row, and Next then returns to the current row. Changing the For
+                        ' Setting idx to the previous receipt's last written row makes the service fee
+                        ' come from it, and idx is set back so that Next returns to the current row. Changing the For
                         ' variable really changes the iteration in VB, so this line and the
                         ' revisit must stay together.
-                        idx = idx - 1
-                        If ds.Tables(2)(idx)("trnhdrServiceFee") > 0 Then
+                        nCurIdx = idx
+                        idx = nPrevIdx
+                        If idx >= 0 AndAlso ds.Tables(2)(idx)("trnhdrServiceFee") > 0 Then
                             dr = _dsGAF.Tables("Supplies").NewRow
                             ' This reuses the id computed at the top of this pass, since this pass
                             ' adds no other Supplies row.
@@ -276,7 +280,8 @@ L0:
                         End If
                         ' The current row becomes the new receipt. No line is written for it on
                         ' this pass; the next pass adds it.
-                        strTrnHdrNo = ds.Tables(2)(idx + 1)("trnhdrRcpStr")
+                        strTrnHdrNo = ds.Tables(2)(nCurIdx)("trnhdrRcpStr")
+                        idx = nCurIdx - 1
                     End If
 
                 Next idx
