@@ -328,6 +328,7 @@ ORDER BY cstName, bchinfoName
                 End If
             End If
         End If
+        sfdExport.Dispose()
     End Sub
 
 End Class
