@@ -197,7 +197,7 @@ Public Class frmCustPoint_Balance
 
         clm = gvList.Columns.AddField("cstAddr2")
         clm.FieldName = "cstAddr2"
-        clm.Caption = mdGetLangString(Me.Name, "Addr1", "")
+        clm.Caption = mdGetLangString(Me.Name, "Addr2", "")
         clm.Visible = True
 
         clm = gvList.Columns.AddField("cstAddr3")
