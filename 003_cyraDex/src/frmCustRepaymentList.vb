@@ -190,10 +190,12 @@ Public Class frmCustRepaymentList
         Dim dlg As New dlgCustRepayment
         dlg._id = 0
         If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
+            dlg.Dispose()
             Exit Sub
         End If
 
         DispDetail(dlg._id)
+        dlg.Dispose()
         ' This focuses the last row, which assumes the newly loaded row is shown at the end.
         gvList.FocusedRowHandle = gvList.DataRowCount - 1
     End Sub
@@ -205,12 +207,14 @@ Public Class frmCustRepaymentList
         Dim dr As DataRow = gvList.GetDataRow(gvList.GetSelectedRows(0))
         dlg._id = dr.Item("repymid")
         If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
+            dlg.Dispose()
             Exit Sub
         End If
         ' The selected row is dropped before reloading by id, so the edited version takes its
         ' place.
         _dtList.Rows.Remove(dr)
         DispDetail(dlg._id)
+        dlg.Dispose()
         gvList.FocusedRowHandle = gvList.DataRowCount - 1
     End Sub
 
