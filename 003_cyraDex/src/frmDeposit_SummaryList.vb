@@ -98,6 +98,7 @@ Public Class frmDeposit_SummaryList
             dlg._dsXmlSto = ds
             dlg._Action = dlgRptSelect.enumAction.Manage
             dlg.ShowDialog(Me)
+            dlg.Dispose()
         End If
     End Sub
 
@@ -315,6 +316,7 @@ Public Class frmDeposit_SummaryList
         rcp._nTrnhdrid = id
         rcp._nBchid = bchid
         rcp.ShowDialog(Me)
+        rcp.Dispose()
     End Sub
 
     Private Sub btExport_Click(sender As Object, e As EventArgs) Handles btExport.Click
