@@ -7,9 +7,11 @@ Public Class frmDualScreen
             'bcoz the picture maybe bigger resolution like screen. so maybe picture is not clear.. but need setting
             picFly.SizeMode = PictureBoxSizeMode.Zoom
             _nIndex = 0
-            ' Setting is in seconds, so the default "3" gives 3000 ms; a zero setting makes
-            ' Interval 0, which the timer rejects.
-            tmPicture.Interval = mdVal(mdRegGetLocalMachineString("DualScnPictureTime", "3")) * 1000
+            ' Setting is in seconds, so the default "3" gives 3000 ms; a zero, blank or
+            ' non-numeric setting falls back to that default, since the timer rejects Interval 0.
+            Dim nInterval = mdVal(mdRegGetLocalMachineString("DualScnPictureTime", "3")) * 1000
+            If (nInterval < 1) Then nInterval = 3000
+            tmPicture.Interval = nInterval
             tmPicture.Start()
 
             ' Shows the first picture now rather than after one interval.
