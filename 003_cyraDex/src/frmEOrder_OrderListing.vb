@@ -71,7 +71,7 @@ Public Class frmEOrder_OrderListing
         rptClass.Run(ReportDataSet)
     End Sub
     Private Sub btReportPrint_Click(sender As Object, e As EventArgs) Handles btReportPrint.Click
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString("Global", "NoItemToPrint", "No Item to Print"), vbExclamation)
             Exit Sub
         End If
@@ -259,7 +259,7 @@ Public Class frmEOrder_OrderListing
 
         mdUtil.mdWait(True)
         ' The old rows are cleared before the fill, so a failed query leaves an empty list. The
-        ' error is only logged, not shown.
+        ' error is logged and a message is shown.
         _dtList.Clear()
         Try
             ' The Using block closes the cloud connection even when the fill throws.
@@ -269,6 +269,7 @@ Public Class frmEOrder_OrderListing
 
         Catch ex As Exception
             clsCommon.LogException("frmEOrder_OrderListing.DoSch_TransAll ", ex, "")
+            MsgBox(mdTools.mdGetLangString("Global", "SearchFailed", "Search failed") & vbNewLine & ex.Message, vbExclamation)
             ' The jump skips the refresh but still reaches the line that turns the wait indicator
             ' off.
             GoTo exit_sub
