@@ -303,6 +303,7 @@ Public Class frmEOrder_SummaryListing
             End Using
         Catch ex As Exception
             clsCommon.LogException("frmEOrder_SummaryListing.DoSch_TransAll ", ex, "")
+            MsgBox("Error : " & ex.Message, MsgBoxStyle.Exclamation)
             ' The jump skips the refresh and binding but still reaches the line that turns the
             ' wait cursor off.
             GoTo section_end
@@ -427,6 +428,7 @@ section_end:
         btMarkDelete.Enabled = False
 
         Dim dr As DataRow = gvList.GetDataRow(e.FocusedRowHandle)
+        If dr Is Nothing Then Exit Sub
 
         ' Reschedule and delete are offered only for open orders, meaning no end date and no
         ' delete date. When the grid is empty the handler exits early and the buttons keep their
