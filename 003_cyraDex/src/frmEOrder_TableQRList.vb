@@ -56,7 +56,7 @@ Public Class frmEOrder_TableQRList
     End Sub
 
     Private Sub btReportPrint_Click(sender As Object, e As EventArgs) Handles btReportPrint.Click
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString(Name, "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -255,6 +255,7 @@ Public Class frmEOrder_TableQRList
         Dim dlg As New dlgEOrder_TblQRCode
         dlg._nViewType = dlgEOrder_TblQRCode.enumViewType.Add
         dlg.ShowDialog(Me)
+        dlg.Dispose()
         ' The list is reloaded however the Add dialog was closed.
         DispDetail()
     End Sub
@@ -274,6 +275,7 @@ Public Class frmEOrder_TableQRList
         dlg.txtTblNo.Enabled = False
         dlg.txtToken.Text = CStr(row("odrtblURL"))
         dlg.ShowDialog(Me)
+        dlg.Dispose()
     End Sub
 
     Private Sub btDelete_Click(sender As Object, e As EventArgs) Handles btDelete.Click
