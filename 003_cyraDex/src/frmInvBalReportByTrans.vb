@@ -86,7 +86,7 @@ DROP TABLE #temptable;
         End If
     End Sub
     Private Sub btReportPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btReportPrint.Click
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Return
         End If
@@ -302,5 +302,6 @@ DROP TABLE #temptable;
             txtCustName.Text = frm._szCstName
             _nCstid = frm._id
         End If
+        frm.Dispose()
     End Sub
 End Class
