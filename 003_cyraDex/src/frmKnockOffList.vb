@@ -221,7 +221,7 @@ Public Class frmKnockOffList
 
             ' Documents dated later on the To day must still match, so the upper bound is moved
             ' one day past the To value.
-            szSearch = szSearch & "trnknkoffDocDate between " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & " AND " & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
+            szSearch = szSearch & "trnknkoffDocDate >= " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & " AND trnknkoffDocDate < " & mdDBUtil.mdSQLDateTime(dpTo.Value.Date.AddDays(1), False)
             _dateFrom = dpFrom.Value
             _dateTo = dpTo.Value
             ' Kept so ReportDataSet can filter the mapping view the same way. Only a full search
