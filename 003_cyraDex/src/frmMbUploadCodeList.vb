@@ -10,7 +10,7 @@ Public Class frmMbUploadCodeList
 
         ' Runs the search once on opening; with an empty filter every key is listed. Enter in
         ' txtCode also triggers it through AcceptButton.
-        btGO.PerformClick()
+        GetList()
     End Sub
     Private Sub InitListStyle()
         'Data Grid
