@@ -198,6 +198,11 @@ Public Class frmMnItmComList
         dgLV.Columns("DefaultPrice").DefaultCellStyle.Format = "#,##0.00;-#,##0.00"
         dgLV.Columns("DefaultPrice").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         dgLV.Columns("DefaultPrice").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
+        If _FormType <> enumFormType.TypeMnItem Then
+            For Each col As DataGridViewColumn In dgLV.Columns
+                col.SortMode = DataGridViewColumnSortMode.NotSortable
+            Next
+        End If
         dgLV.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(249, 244, 232)
 
     End Sub
@@ -356,8 +361,8 @@ Public Class frmMnItmComList
         ' The kitchen id is looked up again by name in SQL. The "=" subquery must return one row,
         ' which relies on kitchen names being unique in the branch.
         szCondition += " ktnid=(select ktnid from TKitchen where bchid=" & gnBchid & " and ktnName=N'" & mdDBUtil.mdSQLMkStr(cbKitchen.Text) & "') "
-        ' QtyStock here sums TStoTrans for each row's own bchid (sia.bchid), while
-        ' DispDetail_StoItem sums it for gnBchid. "stoitmReOrder is not null" and ISNULL(...,0)
+        ' QtyStock here sums TStoTrans for each row's own bchid (sia.bchid), as
+        ' DispDetail_StoItem does. "stoitmReOrder is not null" and ISNULL(...,0)
         ' keep DBNull out of the comparison below.
         Dim szSql As String = "select *,ktnid, " & _
                               "ISNULL((Select SUM(StoTransQty) From TStoTrans Where bchid=sia.bchid and stoitmid=sia.stoitmid),0) as QtyStock, " & _
@@ -415,7 +420,7 @@ Public Class frmMnItmComList
             szCondition += " AND stoitmid=" & stoitmid & " "
         End If
         Dim szSql As String = "select *,ktnid, " & _
-                              "ISNULL((Select SUM(StoTransQty) From TStoTrans Where bchid=" & gnBchid & " and stoitmid=sia.stoitmid),0) as QtyStock, " & _
+                              "ISNULL((Select SUM(StoTransQty) From TStoTrans Where bchid=sia.bchid and stoitmid=sia.stoitmid),0) as QtyStock, " & _
                               "CAST(stoitmRowVer  AS bigint) as stoitmRowVer64 " & _
                               "from VStoItmAcc sia where " & szCondition & _
                               " Order by stoitmIndex,stoitmName"
@@ -467,8 +472,8 @@ Public Class frmMnItmComList
         If szCondition <> "" Then
             szCondition += " AND "
         End If
-        ' Unlike the stock queries, this kitchen lookup is not limited to gnBchid.
-        szCondition += " tmi.ktnid=(select ktnid from TKitchen where ktnName=N'" & mdDBUtil.mdSQLMkStr(cbKitchen.Text) & "') "
+        ' As in the stock queries, this kitchen lookup is limited to gnBchid.
+        szCondition += " tmi.ktnid=(select ktnid from TKitchen where bchid=" & gnBchid & " and ktnName=N'" & mdDBUtil.mdSQLMkStr(cbKitchen.Text) & "') "
         If mnitmid <> 0 Then
             szCondition += " AND tmi.mnitmid=" & mnitmid & " "
         End If
@@ -639,7 +644,8 @@ Public Class frmMnItmComList
         If lcdtList.Rows.Count < 2 Then Exit Sub
         If dgLV.SelectedRows.Count <> 1 Then Exit Sub
         ' The grid row index is used directly as a lcdtList index, so grid order must match table
-        ' order. The stock columns are NotSortable, which keeps them in step in stock modes.
+        ' order. The stock columns, and the menu columns in the sort modes, are NotSortable, which
+        ' keeps them in step.
         nRw = dgLV.SelectedCells(0).RowIndex
         ' Both buttons share this handler, and sender decides the direction. The edge checks stop
         ' a move above the first row or below the last.
