@@ -421,6 +421,7 @@ Public Class frmMnItmPriceAdj
                     dr = _dtList.Rows(inx)
 
                     If dr.RowState = DataRowState.Unchanged Then Continue For
+                    If IsDBNull(dr("mapItmNewPrice")) Then Continue For
                     tmpSuccess = True
 
                     keys = ""
