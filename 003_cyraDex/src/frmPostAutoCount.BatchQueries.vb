@@ -38,7 +38,7 @@ Partial Public Class frmPostAutoCount
     Dim _szTransactionByBatch As String = <a><![CDATA[
 
 IF OBJECT_ID('tempdb..#tSalesTrn', 'U') IS NOT NULL DROP TABLE #tSalesTrn;
-IF OBJECT_ID('tempdb..#tmp', 'U') IS NOT NULL DROP TABLE #tmp;
+IF OBJECT_ID('tempdb..#tmp1', 'U') IS NOT NULL DROP TABLE #tmp1;
 
 Declare @startid int ;
 Declare @endid int ;
@@ -48,7 +48,7 @@ SET @bchid={0}
 SET @startid=(SELECT MIN(chrtrnLasttrnhdrid) From TChrTrn Where chrtrnType=1 AND bchid=@bchid AND ({1}) {3}) ;
 SET @endid=(SELECT MAX(chrtrnLasttrnhdrid) From TChrTrn Where chrtrnType=2 AND bchid=@bchid AND ({1}) {3}) ;
 
-If @endid=0 Begin Select 'Error to find trnhdrid' Return End ;
+If ISNULL(@endid,0)=0 Begin Select 'Error to find trnhdrid' Return End ;
 
 SELECT  a.trnhdrid, a.trnhdrGrossAmt, a.trnhdrRounding, a.trnhdrType, a.trnhdrCreateDate, a.trnhdrDpstRefid, a.trnhdrVoidReasonStr,
         a.trnhdrRoundAmt, a.trnhdrTaxFee, a.trnhdrRcpStr,  a.bchid, a.trnhdrTaxPercent,
@@ -146,7 +146,7 @@ SET @bchid={0}
 SET @startid=(SELECT MIN(chrtrnLasttrnhdrid) From TChrTrn Where chrtrnType=1 AND bchid=@bchid AND ({1})) ;
 SET @endid=(SELECT MAX(chrtrnLasttrnhdrid) From TChrTrn Where chrtrnType=2 AND bchid=@bchid AND ({1})) ;
 
-If @endid=0 Begin Select 'Error to find trnhdrid' Return End ;
+If ISNULL(@endid,0)=0 Begin Select 'Error to find trnhdrid' Return End ;
 
 SELECT  a.trnhdrid, a.trnhdrGrossAmt, a.trnhdrRounding, a.trnhdrType, a.trnhdrCreateDate, a.trnhdrDpstRefid, a.trnhdrVoidReasonStr,
         a.trnhdrRoundAmt, a.trnhdrTaxFee, a.trnhdrRcpStr,  a.bchid, a.trnhdrTaxPercent,
