@@ -94,7 +94,7 @@ Partial Public Class frmPostAutoCount
                 ' Groups every row of the same branch created within 24 hours of this row's own
                 ' time, not within its calendar day. A row at 10:00 takes rows up to 10:00 the
                 ' next day, and it always matches itself.
-                dr = dt.Select("chrtrnCreateTime >= " & mdSQLDateTime(dt(dt_i)("chrtrnCreateTime")) & " and chrtrnCreateTime < " & mdSQLDateTime(CDate(dt(dt_i)("chrtrnCreateTime")).AddDays(1)) & " and bchid=" & nBatchBchid)
+                dr = dt.Select("chrtrnCreateTime >= " & mdSQLDateTime(dt(dt_i)("chrtrnCreateTime")) & " and chrtrnCreateTime < " & mdSQLDateTime(CDate(dt(dt_i)("chrtrnCreateTime")).AddDays(1)) & " and bchid=" & nBatchBchid & " and chrtrnFlag=0")
 
                 If dr.Length > 0 Then
 
@@ -206,7 +206,7 @@ Partial Public Class frmPostAutoCount
 
             Catch ex As Exception
                 MsgBox(ex.Message)
-                Exit Sub
+                GoTo Finish
             End Try
 
             GenInvMsg()
