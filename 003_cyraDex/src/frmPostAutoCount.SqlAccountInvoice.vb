@@ -307,7 +307,7 @@ Partial Public Class frmPostAutoCount
             drSdsKnockOff("sdsKnockOff_Id") = nsdsDocDetailKey
             _dsAC.Tables("ROWsdsKnockOff").Rows.Add(drSdsKnockOff)
 
-            If ExportSQLAccXml(_dsAC, SQLAccBizObject.ARPayment, cDocNo, cDocCode) = False Then
+            If ExportSQLAccXml(_dsAC, SQLAccBizObject.ARPayment, cDocNo, ds.Tables(3).Rows(i)("cstDebtorCode").ToString()) = False Then
                 MsgBox(mdTools.mdGetLangString("Global", "ErrorReadSQLAccXmlARInvoice", ""), MsgBoxStyle.Exclamation)
                 Return
             End If
@@ -560,7 +560,7 @@ Partial Public Class frmPostAutoCount
                     End Try
 
                     drTrnHdr_ARRefund = sqlRefundXml.Tables("sdsKnockOff").NewRow
-                    drTrnHdr_ARRefund("ROW_Id") = nRowKey
+                    drTrnHdr_ARRefund("ROW_Id") = nRowKey_ARRefund
                     sqlRefundXml.Tables("sdsKnockOff").Rows.Add(drTrnHdr_ARRefund)
                     nsdsKnockOffKey = sqlRefundXml.Tables("sdsKnockOff").Compute("MAX(sdsKnockOff_Id)", "")
 
