@@ -99,20 +99,20 @@ Partial Public Class frmPostAutoCount
                 Dim szAddr3 As String
                 Dim szAddr4 As String
 
-                ' Assigning a null address column to a String throws, which ends the whole export.
+                ' A null address column is read as an empty string.
                 ' Example: Addr3 "A" and Addr4 "B" give "A, B". With Addr3 empty the result is
                 ' just Addr4.
-                szAddr3 = dsInv.Tables(0).Rows(iRow)("cstAddr3")
+                szAddr3 = dsInv.Tables(0).Rows(iRow)("cstAddr3").ToString()
                 If szAddr3 <> "" Then szAddr3 = szAddr3 & ", "
-                szAddr3 = szAddr3 + dsInv.Tables(0).Rows(iRow)("cstAddr4")
+                szAddr3 = szAddr3 + dsInv.Tables(0).Rows(iRow)("cstAddr4").ToString()
 
                 ' Addresses 5 to 7 are packed into ADDRESS4. For example, "C", "D" and "E" give
                 ' "C, D, E".
-                szAddr4 = dsInv.Tables(0).Rows(iRow)("cstAddr5")
+                szAddr4 = dsInv.Tables(0).Rows(iRow)("cstAddr5").ToString()
                 If szAddr4 <> "" Then szAddr4 = szAddr4 & ", "
-                szAddr4 = szAddr4 + dsInv.Tables(0).Rows(iRow)("cstAddr6")
+                szAddr4 = szAddr4 + dsInv.Tables(0).Rows(iRow)("cstAddr6").ToString()
                 If szAddr4 <> "" Then szAddr4 = szAddr4 & ", "
-                szAddr4 = szAddr4 + dsInv.Tables(0).Rows(iRow)("cstAddr7")
+                szAddr4 = szAddr4 + dsInv.Tables(0).Rows(iRow)("cstAddr7").ToString()
 
                 drACh = _dsAC.Tables("ROWsdsBranch").NewRow()
                 drACh("DTLKEY") = -1
@@ -268,10 +268,10 @@ Partial Public Class frmPostAutoCount
 
         szSQLCriteria = ""
         ' The upper bound is one day after To, so entries on the To day itself are included.
-        ' BETWEEN is inclusive, so an entry stamped exactly at that bound is included too.
-        szSQLCriteria = "SELECT * FROM TInvlog where invlogTime BETWEEN " &
+        ' The upper bound is exclusive, so an entry stamped exactly at that bound is left out.
+        szSQLCriteria = "SELECT * FROM TInvlog where invlogTime >= " &
             mdSQLDateTime(dateFrom.DateTime, False) &
-            " AND " & mdSQLDateTime(dateTo.DateTime.AddDays(1), False) & " order by invlogTime"
+            " AND invlogTime < " & mdSQLDateTime(dateTo.DateTime.AddDays(1), False) & " order by invlogTime"
         mdSQLFillData(szSQLCriteria, dsAC, False, Nothing)
 
         ' The memo is rebuilt from scratch, one line per log entry in time order.
