@@ -49,7 +49,7 @@ Partial Public Class frmPostAutoCount
 
                     Dim ds As New DataSet
                     Dim szMsg As String = ""
-                    ImportSQLAccXml(ds, file)
+                    If Not ImportSQLAccXml(ds, file) Then Continue For
 
                     ' Only customer and supplier files are saved; any other XML file is read and
                     ' then ignored.
@@ -271,6 +271,7 @@ Partial Public Class frmPostAutoCount
 
         ' ReadXml makes columns only for elements present in the file, so any absent branch field
         ' is saved as an empty string. Only the first branch row is used.
+        If Not ds.Tables.Contains("ROWsdsBranch") Then ds.Tables.Add("ROWsdsBranch")
         If ds.Tables("ROWsdsBranch").Columns.Contains("FAX1") Then
             mdDBInstString(szField, szValue, "cstSMS", Trim(ds.Tables("ROWsdsBranch")(0)("FAX1")), setValue, False)
         Else
