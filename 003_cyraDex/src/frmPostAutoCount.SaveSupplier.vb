@@ -25,9 +25,9 @@ Partial Public Class frmPostAutoCount
 
         szSQL += " declare @usrid int " & vbCrLf
         szSQL += " declare @Count int " & vbCrLf
-        ' The next id is the branch's highest cstsprid plus one, and 1 when the branch has no rows
-        ' yet. For example, if the max is 41, the new id is 42.
-        szSQL += " select @usrid=(ISNULL((Select max(cstsprid) From TCstSpr where bchid=" & gnBchid & "),0)) " & vbCrLf
+        ' The next id is the highest cstsprid plus one (for the branch, or for all branches with
+        ' 9999), and 1 when there are no rows yet. For example, if the max is 41, the new id is 42.
+        szSQL += " select @usrid=(ISNULL((Select max(cstsprid) From TCstSpr" & If(gnBchid = 9999, "", " where bchid=" & gnBchid) & "),0)) " & vbCrLf
         szSQL += " select @usrid=@Usrid + 1 " & vbCrLf
 
         ' The duplicate checks run before the transaction starts. On a match the batch returns
@@ -97,7 +97,7 @@ Partial Public Class frmPostAutoCount
         mdDBUtil.mdDBInstString(szFldList, szValList, "cstsprInvAddr5", "", szWhere, False)
         mdDBUtil.mdDBInstString(szFldList, szValList, "gstaccid", "null", szWhere, True)
         ' With branch 9999, one row is inserted for each branch in _dtGrpEdit. Every copy gets the
-        ' same @usrid, which was taken from the max for branch 9999.
+        ' same @usrid, which was taken from the max across all branches.
         If gnBchid = 9999 Then
             For i As Integer = 0 To _dtGrpEdit.Rows.Count - 1
                 ' The lists are copied on each pass so each insert carries a single bchid column.
