@@ -114,7 +114,7 @@ Public Class frmRptCashierStatus
     End Sub
 
     Private Sub btReportPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportPrint.Click
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -370,7 +370,7 @@ Public Class frmRptCashierStatus
             Exit Sub
         End If
 
-        Dim _FileDialog As New SaveFileDialog
+        Using _FileDialog As New SaveFileDialog
         ' Each branch exports the grid view rather than _dtList, so the file follows the grid's
         ' visible columns and formats.
         If Me.cbExport.Text = "CSV" Then
@@ -414,6 +414,7 @@ Public Class frmRptCashierStatus
                 Me.gcList.ExportToXlsx(_Name)
             End If
         End If
+        End Using
     End Sub
 
     ''' <summary>
