@@ -194,7 +194,7 @@ INSERT INTO TCommission (commName,commFullName,commLevel,commRate ,commTtlSales,
     (SELECT usrName,usrFullName,usrCommLevel,ISNULL(usrCommission,0),0,0,bchid,0,0,0,0,0,0,0 FROM TUser WHERE bchid=@bchid)
 
 SELECT * INTO #temptable FROM VCommission   
- 	WHERE trnhdrType IN(1,7) AND bchid=@bchid AND trnhdrCreateDate BETWEEN @datefrom AND @dateto;
+ 	WHERE trnhdrType IN(1,7) AND bchid=@bchid AND trnhdrCreateDate >= @datefrom AND trnhdrCreateDate < @dateto;
 
 UPDATE TCommission SET 
 commTtlSales = ISNULL((SELECT SUM(a.trndtlLineAmt) FROM #temptable as a where a.trnhdrBillUser = TCommission.commName),0), 
@@ -269,7 +269,7 @@ INSERT INTO TCommission (commName,commFullName,commLevel,commRate ,commTtlSales,
 	(SELECT usrName,usrFullName,usrCommLevel,ISNULL(usrCommission,0),0,0,bchid,0,0,0,0,0,0 FROM TUser)
 
 SELECT * INTO #temptable FROM VCommission   
- 	WHERE trnhdrType IN(1,7) AND trnhdrCreateDate BETWEEN @datefrom AND @dateto;
+ 	WHERE trnhdrType IN(1,7) AND trnhdrCreateDate >= @datefrom AND trnhdrCreateDate < @dateto;
 
 UPDATE TCommission SET 
 commTtlSales = ISNULL((SELECT SUM(a.trndtlLineAmt) FROM #temptable as a where a.trnhdrBillUser = TCommission.commName  AND a.bchid=TCommission.bchid),0), 
@@ -323,8 +323,8 @@ DROP TABLE #tempdetail
             isNormal = 0
         End If
         If bAllBch Then
-            ' The end date goes one day on because the batch compares with BETWEEN, which keeps
-            ' both ends; a To of the 30th sends the 31st, so sales timed at any hour of the 30th
+            ' The end date goes one day on because the batch keeps only sales before that end
+            ' date; a To of the 30th sends the 31st, so sales timed at any hour of the 30th
             ' count. Dates go as yyyy-MM-dd so SQL Server reads them the same whatever the
             ' culture.
             GenerateCommission = String.Format(strsql1, nBranchId, Format(dpFrom.Value, "yyyy-MM-dd"), Format(dpTo.Value.AddDays(1), "yyyy-MM-dd"), isNormal)
