@@ -123,7 +123,7 @@ Public Class frmSalesClosingReport
     End Sub
 
     Private Sub btReportPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportPrint.Click
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"), _
                    MsgBoxStyle.Exclamation)
             Exit Sub
@@ -146,13 +146,14 @@ Public Class frmSalesClosingReport
         ' The manage dialog opens only when at least one saved report of this type exists.
         Dim dsXmlList As dsXmlSto = dlgRptSelect.LoadData(clsXmlSto.enumXmlStoType.TypeRptSalesClosingReport)
         If dsXmlList.Tables("TXmlSto").Rows.Count > 0 Then
-            Dim dlgSelect As New dlgRptSelect()
+            Using dlgSelect As New dlgRptSelect()
             With dlgSelect
                 ._XmlStoType = clsXmlSto.enumXmlStoType.TypeRptSalesClosingReport
                 ._dsXmlSto = dsXmlList
                 ._Action = dlgRptSelect.enumAction.Manage
                 .ShowDialog(CType(Me, IWin32Window))
             End With
+            End Using
         End If
     End Sub
 
