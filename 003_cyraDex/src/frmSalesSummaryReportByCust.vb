@@ -117,7 +117,7 @@ DROP TABLE #temptable;
         End If
     End Sub
     Private Sub btReportPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReportPrint.Click
-        If (_dtList.Columns.Count = 0) Then
+        If (_dtList.Rows.Count = 0) Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -148,6 +148,7 @@ DROP TABLE #temptable;
             dlg._dsXmlSto = ds
             dlg._Action = dlgRptSelect.enumAction.Manage
             dlg.ShowDialog(Me)
+            dlg.Dispose()
         End If
     End Sub
     ''' <summary>
