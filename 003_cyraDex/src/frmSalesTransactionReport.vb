@@ -739,7 +739,7 @@ exec sp_executesql @query
                     End If
                 ElseIf cbType.SelectedItem = "Coupon" Then
                     If cbView.Text = "Void" Then
-                        szSchCmd &= " AND trnhdrType=" & PosTrnType.CouponReplace
+                        szSchCmd &= " AND trnhdrType=" & PosTrnType.Coupon
                     Else
                         szSchCmd &= " AND (trnhdrType=" & PosTrnType.CouponReplace
                         szSchCmd &= " OR trnhdrType=" & PosTrnType.Coupon & ") "
@@ -895,12 +895,17 @@ exec sp_executesql @query
         mdWait(True)
 
         ' Single-row refresh removes the old copy first so the merge below does not leave it
-        ' twice. Only the first match is removed.
+        ' twice. Only the first list match is removed; all of its payment rows are removed.
         If trnhdrid <> 0 Then
             For i = 0 To _dtList.Rows.Count - 1
                 If _dtList.Rows(i)("trnhdrid") = trnhdrid Then
                     _dtList.Rows.RemoveAt(i)
                     Exit For
+                End If
+            Next
+            For i = _dtListWtPym.Rows.Count - 1 To 0 Step -1
+                If _dtListWtPym.Rows(i)("trnhdrid") = trnhdrid AndAlso _dtListWtPym.Rows(i)("bchid") = gnBchid Then
+                    _dtListWtPym.Rows.RemoveAt(i)
                 End If
             Next
 
@@ -973,6 +978,8 @@ exec sp_executesql @query
 
         For i = 0 To _dtList.Rows.Count - 1
             Dim dr As DataRow = _dtList.Rows(i)
+            ' Rows fresh from the query still have the empty PymStatus set there.
+            Dim bNewRow As Boolean = (dr("PymStatus").ToString = "")
             ' Status is by paid total against trnhdrRoundAmt, compared exactly. Example: due 50.00
             ' and paid 50.00 gives Full; paid 0 gives Outstanding; paid 20.00 or 60.00 gives
             ' Partial.
@@ -983,14 +990,14 @@ exec sp_executesql @query
             Else
                 dr("PymStatus") = "Partial"
             End If
-            If bDoNotShowTax = True Then
+            If bDoNotShowTax = True AndAlso bNewRow Then
                 ' This overwrites the stored value, so grid, exports and reports all show the
                 ' reduced figure.
                 dr("trnhdrGrossAmt") = mdUtil.mdVal(dr("trnhdrGrossAmt")) - mdUtil.mdVal(dr("trnhdrTaxFee"))
             End If
 
             If (gModuleType And enumModuleType.MultiPricing) Then
-                If dr("cstPriceGroup") Is DBNull.Value Then
+                If dr("cstPriceGroup") Is DBNull.Value OrElse _szPriceGrpName Is Nothing Then
                     dr("cstPriceGroupStr") = ""
                 Else
                     ' cstPriceGroup is a zero-based index into the names split from TSyncCommon.
@@ -1283,7 +1290,7 @@ exec sp_executesql @query
             dt.DefaultView.RowFilter = "chrtrnOpenBatch>=" & cbEODFrom.EditValue
 
             If cbEODTo.EditValue IsNot Nothing Then
-                If dt.Select("chrtrnCloseBatch=" & cbEODTo.EditValue).Length = 0 Then
+                If dt.Select("chrtrnCloseBatch=" & cbEODTo.EditValue & " AND " & dt.DefaultView.RowFilter).Length = 0 Then
                     cbEODTo.EditValue = Nothing
                 End If
             End If
