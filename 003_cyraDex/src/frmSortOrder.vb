@@ -685,9 +685,9 @@ EndMove:
                     nVal1 = nValue(j)
                     nVal2 = nValue(j + 1)
                     If (bAsc) Then
-                        ' Whether a pair is compared as numbers depends on the first value only.
+                        ' A pair is compared as numbers only when both values are numeric.
                         ' Text comparison ignores case.
-                        If (IsNumeric(nVal1)) Then
+                        If (IsNumeric(nVal1) AndAlso IsNumeric(nVal2)) Then
                             If (nVal1 > nVal2) Then
                                 bChanged = True
                             End If
@@ -697,7 +697,7 @@ EndMove:
                             End If
                         End If
                     Else
-                        If (IsNumeric(nVal1)) Then
+                        If (IsNumeric(nVal1) AndAlso IsNumeric(nVal2)) Then
                             If (nVal1 < nVal2) Then
                                 bChanged = True
                             End If
@@ -745,7 +745,7 @@ EndMove:
 
     Private Sub btSort_Click(sender As Object, e As EventArgs) Handles btSort.Click
         If (lcdtList.Rows.Count < 2) Then Exit Sub
-        Dim dlg As New dlgSortOrder
+        Using dlg As New dlgSortOrder
         If (dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK) Then Exit Sub
         Dim cbLv(4) As ComboBox, cbAc(4) As ComboBox
         cbLv(0) = dlg.cbLv1
@@ -812,6 +812,7 @@ EndMove:
         _dtSort.Clear()
         dgLV.ResumeLayout()
         mdWait(False)
+        End Using
 
     End Sub
 
