@@ -251,7 +251,7 @@ Public Class frmSprList
             Exit Sub
         End If
 
-        If MsgBox(mdGetLangString("Global", "AreYouSureToDeleteThisSupplier", ""), vbYesNo Or vbQuestion Or vbCritical) = vbNo Then
+        If MsgBox(mdGetLangString("Global", "AreYouSureToDeleteThisSupplier", ""), vbYesNo Or vbQuestion) = vbNo Then
             Exit Sub
         End If
         dt = New DataTable
@@ -263,18 +263,25 @@ Public Class frmSprList
 
         id = CInt(dr.Item("cstsprid"))
 
+        Dim sBchList As String = CStr(_nBchid)
+        If _nBchid = 9999 Then
+            For n As Integer = 0 To _dtGrpEdit.Rows.Count - 1
+                sBchList = sBchList & "," & _dtGrpEdit.Rows(n)("bchid")
+            Next
+        End If
+
         sSql = ""
         Call mdWait(True)
         ' One batch does everything. If TStoTrans or TGdRcvHdr still reference the supplier, it
         ' returns the message text and RETURN stops it before any delete. Usage is counted in
-        ' branch _nBchid only.
+        ' branch _nBchid and, for branch 9999, in every branch of its group.
         sSql = sSql & " declare @usrid int " & vbCrLf
         sSql = sSql & " declare @Count int " & vbCrLf
         sSql = sSql & " select @usrid=" & id & vbCrLf
-        sSql = sSql & " select @Count=(Select count(*) From TStoTrans Where stotransSprid=@usrid and bchid=" & _nBchid & ") " & vbCrLf
+        sSql = sSql & " select @Count=(Select count(*) From TStoTrans Where stotransSprid=@usrid and bchid in (" & sBchList & ")) " & vbCrLf
         sSql = sSql & " if @Count>0 BEGIN select N'" & mdSQLMkStr(mdGetLangString(Me.Name, "NameAlreadyExist", "Supplier Already In Use. Cannot Delete.")) & "' RETURN END " & vbCrLf
 
-        sSql = sSql & " select @Count=(Select count(*) From TGdRcvHdr Where Sprid=@usrid and bchid=" & _nBchid & ") " & vbCrLf
+        sSql = sSql & " select @Count=(Select count(*) From TGdRcvHdr Where Sprid=@usrid and bchid in (" & sBchList & ")) " & vbCrLf
         sSql = sSql & " if @Count>0 BEGIN select N'" & mdSQLMkStr(mdGetLangString(Me.Name, "NameAlreadyExist", "Supplier Already In Use. Cannot Delete.")) & "' RETURN END " & vbCrLf
 
         If _nBchid = 9999 Then
