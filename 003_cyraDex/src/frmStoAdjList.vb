@@ -330,6 +330,8 @@ Public Class frmStoAdjList
             ' current view until the next search.
             dgLV.SelectedRows(0).Cells("stoAdjVoidDate").Value = Now
             LVRefresh()
+        Else
+            MsgBox(smsg, MsgBoxStyle.Exclamation)
         End If
 
     End Sub
