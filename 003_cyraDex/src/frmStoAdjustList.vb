@@ -235,7 +235,7 @@ Public Class frmStoAdjustList
             ' The old row is removed first because the fill below appends rows. Without this step,
             ' the refreshed document would appear twice.
             For i As Integer = 0 To _dtList.Rows.Count - 1
-                If _dtList.Rows(i)("stoadthdrid") = nId Then
+                If _dtList.Rows(i)("stoadthdrid") = nId AndAlso _dtList.Rows(i)("bchid") = gnBchid Then
                     _dtList.Rows.RemoveAt(i)
                     Exit For
                 End If
