@@ -78,7 +78,7 @@ Public Class frmStoDpstBalanceReport
     End Sub
 
     Private Sub btReportPrint_Click(sender As System.Object, e As System.EventArgs) Handles btReportPrint.Click
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString("Global", "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -108,6 +108,7 @@ Public Class frmStoDpstBalanceReport
                 ._dsXmlSto = ds
                 ._Action = dlgRptSelect.enumAction.Manage
                 Call .ShowDialog(Me)
+                Call .Dispose()
             End With
         End If
         Exit Sub
@@ -131,7 +132,7 @@ Public Class frmStoDpstBalanceReport
         _gc.FieldName = "LastActiveDate"
         _gc.Caption = mdTools.mdGetLangString(Me.Name, "LastActiveDate", "")
         _gc.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom
-        _gc.DisplayFormat.FormatString = "dd/MM/yyyy hh:mm"
+        _gc.DisplayFormat.FormatString = "dd/MM/yyyy HH:mm"
         _gc.Visible = True
 
         _gc = gvList.Columns.AddField("ItemName")
@@ -221,10 +222,10 @@ GROUP BY    TStoDpstTrn.cstid,TCstStoDpst.cstDispName,TStoItmAcc.stoitmName
         Dim _strHaving As String = ""
 
         'WHERE-----------------------------------------------------------------------------
-        If mdUtil.mdVal(txtMemberID.Text) <> 0 Then
+        If Trim(txtMemberID.Text) <> "" Then
             ' This filter tests TCstStoDpst columns, so transactions without a matching customer
-            ' row drop out whenever it applies. When the member box reads as 0, no WHERE is added.
-            _strWhere = " WHERE TCstStoDpst.bchid=" & gnBchid & " and (TCstStoDpst.cstCardNum like '%" & mdUtil.mdVal(txtMemberID.Text) & "%' or TCstStoDpst.cstDispName like '%" & mdUtil.mdVal(txtMemberID.Text) & "%')"
+            ' row drop out whenever it applies. When the member box is empty, no WHERE is added.
+            _strWhere = " WHERE TCstStoDpst.bchid=" & gnBchid & " and (TCstStoDpst.cstCardNum like '%" & Replace(Trim(txtMemberID.Text), "'", "''") & "%' or TCstStoDpst.cstDispName like '%" & Replace(Trim(txtMemberID.Text), "'", "''") & "%')"
         End If
 
         'Having---------------------------------------------------------------------------------------------------
