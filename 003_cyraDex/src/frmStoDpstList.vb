@@ -158,7 +158,7 @@ Public Class frmStoDpstList
 
 
     Private Sub btReportDesign_Click(sender As Object, e As EventArgs) Handles btReportDesign.Click
-        If _dtList.Columns.Count = 0 Then
+        If _dateSchFrom = Date.MinValue Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemTodesign", "No Item to design"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
