@@ -81,7 +81,7 @@ Public Class frmStoDpstTransactionHistory
     End Function
     Private Sub btReportDesign_Click(sender As Object, e As EventArgs) Handles btReportDesign.Click
 
-        If _dtList.Columns.Count = 0 Then
+        If _nCstid = 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemTodesign", "No Item to design"), vbExclamation)
             Exit Sub
         End If
@@ -94,7 +94,7 @@ Public Class frmStoDpstTransactionHistory
     End Sub
     Private Sub btReportPrint_Click(sender As Object, e As EventArgs) Handles btReportPrint.Click
 
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"), vbExclamation)
             Exit Sub
         End If
@@ -236,7 +236,7 @@ Public Class frmStoDpstTransactionHistory
 
     Private Sub btCustomer_Click(sender As Object, e As EventArgs) Handles btCustomer.Click
 
-        Dim _dlgCstListSel As New dlgCstListSel
+        Using _dlgCstListSel As New dlgCstListSel
         _dlgCstListSel._nViewType = enumTCstViewType.StoDpst
         ' Only OK changes the customer and reloads. Cancel keeps the previous list.
         If _dlgCstListSel.ShowDialog() = DialogResult.OK Then
@@ -244,6 +244,7 @@ Public Class frmStoDpstTransactionHistory
             _nCstid = _dlgCstListSel._id
             Call DoSch_TransAll()
         End If
+        End Using
 
     End Sub
 
