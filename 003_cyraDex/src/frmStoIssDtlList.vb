@@ -209,8 +209,8 @@ Public Class frmStoIssDtlList
             ' replaces that document's rows.
             _dtList.Clear()
             ' The upper bound is one day past dpTo, so rows later on the To day still fall inside
-            ' the range. From 01/03 To 05/03 queries up to 06/03.
-            QueryString &= "where stoisshdrDocDate between " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & " AND " & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
+            ' the range. From 01/03 To 05/03 queries up to, but not including, 06/03.
+            QueryString &= "where stoisshdrDocDate >= " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & " AND stoisshdrDocDate < " & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
 
             If cbView.Text = "Issued" Then
                 QueryString &= " AND stoisshdrType=1 "
@@ -218,12 +218,12 @@ Public Class frmStoIssDtlList
                 QueryString &= " AND stoisshdrType=0 "
             End If
 
-            If sluBchFrom.EditValue <> -1 Then
+            If sluBchFrom.EditValue IsNot Nothing AndAlso sluBchFrom.EditValue.ToString() <> "" AndAlso sluBchFrom.EditValue <> -1 Then
                 QueryString += " AND stoisshdrBchid=" & sluBchFrom.EditValue
             End If
 
             If gnBchid = 9999 Then
-                If sluBch.EditValue <> -1 Then
+                If sluBch.EditValue IsNot Nothing AndAlso sluBch.EditValue.ToString() <> "" AndAlso sluBch.EditValue <> -1 Then
                     QueryString += " AND bchid=" & sluBch.EditValue
                 End If
             Else
