@@ -133,6 +133,7 @@ Public Class frmStoIssList
 
         If txtSchVal.Text.Trim <> "" Then
             strWhere = strWhere & " AND (stoisshdrRefNo LIKE '" & mdSqlTSql.mdSQLMakeSearchString(txtSchVal.Text.Trim) & "' OR "
+            strWhere = strWhere & " stoisshdrRefDocNo LIKE '" & mdSqlTSql.mdSQLMakeSearchString(txtSchVal.Text.Trim) & "' OR "
             strWhere = strWhere & " stoisshdrRefInvNo LIKE '" & mdSqlTSql.mdSQLMakeSearchString(txtSchVal.Text.Trim) & "') "
         End If
 
@@ -204,7 +205,7 @@ Public Class frmStoIssList
         Dim RptSelectReport As clsRptDesigner
         Dim Ret As Boolean
 
-        If _dtList.Columns.Count = 0 Then
+        If Not _dtList.Columns.Contains("stoisshdrRetunType") Then
             MsgBox(mdTools.mdGetLangString("Global", "NoItemTodesign", "No Item to design"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -390,6 +391,7 @@ Public Class frmStoIssList
         If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Call DispDetail(dlg._stoisshdrRefDocNo)
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub btAddReturn_Click(sender As Object, e As EventArgs) Handles btAddReturn.Click
@@ -401,6 +403,7 @@ Public Class frmStoIssList
         If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Call DispDetail(dlg._stoisshdrRefDocNo)
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub btView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btView.Click
@@ -430,6 +433,7 @@ Public Class frmStoIssList
         If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Call DispDetail(dlg._stoisshdrRefDocNo)
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub btExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExport.Click
