@@ -349,9 +349,10 @@ FROM	VGdRcvFull
     ''' With id &gt; 0 only that header is reloaded: its old row is removed and a fresh one is
     ''' appended at the end, and the other rows and the stored search stay as they are. With id 0 a
     ''' full search runs, the list is cleared, and the condition and dates are stored for
-    ''' ReportDataSet. The single-row reload filters by gnBchid, not by the branch picker.
+    ''' ReportDataSet. The single-row reload filters by the header's branch nBchid (gnBchid when not
+    ''' given), not by the branch picker.
     ''' </summary>
-    Private Sub DispDetail(ByVal id As Integer)
+    Private Sub DispDetail(ByVal id As Integer, Optional ByVal nBchid As Integer = -1)
         Dim szSQL As String = <a><![CDATA[
 
 SELECT  gdRcvhdrid, gdRcvhdrDocDate, gdRcvhdrVoidDate, gdRcvhdrVoidUserDocid, gdRcvhdrCreatedUserDocid, gdRcvhdrRefNo, 
@@ -370,7 +371,8 @@ FROM    VGdRcvHdr
         Dim szWhere As String = ""
 
         If id > 0 Then
-            szWhere = szWhere & " bchid=" & gnBchid & " and gdRcvhdrid=" & id
+            If nBchid = -1 Then nBchid = gnBchid
+            szWhere = szWhere & " bchid=" & nBchid & " and gdRcvhdrid=" & id
         Else
             _dateFrom = dpFrom.Value
             _dateTo = dpTo.Value
@@ -450,11 +452,11 @@ FROM    VGdRcvHdr
 
             If cbSchType.EditValue = "Doc Date" Then
                 ' Adding one day to the To date lets records from later on the To day fall inside
-                ' the range. For example, a search from the 1st to the 15th queries between the
-                ' 1st and the 16th.
-                szWhere = szWhere & " gdRcvhdrDocDate between " & mdSQLDateTime(dpFrom.Value, False) & " AND " & mdSQLDateTime(dpTo.Value.AddDays(1), False)
+                ' the range. For example, a search from the 1st to the 15th queries from the 1st
+                ' up to, but not including, the 16th.
+                szWhere = szWhere & " gdRcvhdrDocDate >= " & mdSQLDateTime(dpFrom.Value, False) & " AND gdRcvhdrDocDate < " & mdSQLDateTime(dpTo.Value.AddDays(1), False)
             Else
-                szWhere = szWhere & " gdRcvhdrDateCreated between " & mdSQLDateTime(dpFrom.Value, False) & " AND " & mdSQLDateTime(dpTo.Value.AddDays(1), False)
+                szWhere = szWhere & " gdRcvhdrDateCreated >= " & mdSQLDateTime(dpFrom.Value, False) & " AND gdRcvhdrDateCreated < " & mdSQLDateTime(dpTo.Value.AddDays(1), False)
             End If
 
             If txtSchVal.Text.Trim <> "" Then
@@ -491,7 +493,7 @@ FROM    VGdRcvHdr
             ' The old copy is removed before the fill so the reloaded header is not listed twice.
             ' The loop exits at the first match because RemoveAt shifts the indexes.
             For i As Integer = 0 To _dtList.Rows.Count - 1
-                If _dtList.Rows(i)("gdRcvhdrid") = id Then
+                If _dtList.Rows(i)("gdRcvhdrid") = id AndAlso _dtList.Rows(i)("bchid") = nBchid Then
                     _dtList.Rows.RemoveAt(i)
                     Exit For
                 End If
@@ -583,7 +585,7 @@ FROM    VGdRcvHdr
         dlg._Type = dr("gdRcvhdrLineType")
         dlg._gdRcvHdrid = id
         If dlg.ShowDialog(Me) = DialogResult.OK Then
-            Call DispDetail(dlg._gdRcvHdrid)
+            Call DispDetail(dlg._gdRcvHdrid, dlg._bchid)
         End If
 
     End Sub
