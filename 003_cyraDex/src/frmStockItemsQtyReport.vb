@@ -103,7 +103,7 @@ Public Class frmStockItemsQtyReport
 
     Private Sub btReportPrint_Click(sender As System.Object, e As System.EventArgs) Handles btReportPrint.Click
 
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString("Global", "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -383,7 +383,7 @@ from VStoItmAcc sia where stoitmActive=1  {1}
         ' An empty result exports nothing and shows no message.
         If _dtList.Rows.Count = 0 Then Exit Sub
 
-        Dim dlg As New SaveFileDialog
+        Using dlg As New SaveFileDialog
 
         If cbExport.Text = "CSV" Then
             dlg.RestoreDirectory = False
@@ -439,6 +439,7 @@ from VStoItmAcc sia where stoitmActive=1  {1}
                 gcList.ExportToXlsx(_FN)
             End If
         End If
+        End Using
     End Sub
 
     Private Sub cbKtn_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbKtn.SelectedIndexChanged
