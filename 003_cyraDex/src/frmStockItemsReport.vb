@@ -34,8 +34,8 @@ Public Class frmStockItemsReport
 #Region "Form Function"
     ''' <summary>
     ''' Order matters: InitList fills cbKtn before index 0 is selected. The category handler is
-    ''' bound to Click, so setting SelectedIndex does not run it, and the explicit call loads
-    ''' categories for the first department.
+    ''' bound to SelectedIndexChanged, so setting SelectedIndex runs it, and the explicit call loads
+    ''' categories for the first department when the index does not change.
     ''' </summary>
     Private Sub frmStockItemsReport_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Call mdUtil.mdEventLogging(Me, True)
@@ -307,8 +307,8 @@ Public Class frmStockItemsReport
 
             lstrCond = lstrCond & "(stoitmCode like N'" & mdSqlTSql.mdSQLMakeSearchString(cbSch.Text.Trim()) & "' or "
 
-            lstrCond = lstrCond & " stoitmName like '" & mdSqlTSql.mdSQLMakeSearchString(cbSch.Text.Trim()) & "' or "
-            lstrCond = lstrCond & " stoitmBarCode like '" & mdSqlTSql.mdSQLMakeSearchString(cbSch.Text.Trim()) & "') "
+            lstrCond = lstrCond & " stoitmName like N'" & mdSqlTSql.mdSQLMakeSearchString(cbSch.Text.Trim()) & "' or "
+            lstrCond = lstrCond & " stoitmBarCode like N'" & mdSqlTSql.mdSQLMakeSearchString(cbSch.Text.Trim()) & "') "
 
             ' Remembers each distinct search text in the dropdown for the rest of the session.
             If cbSch.Properties.Items.Contains(cbSch.Text.Trim) = False Then
@@ -335,7 +335,7 @@ Public Class frmStockItemsReport
         Call DoSch_TransAll()
     End Sub
 
-    Private Sub cbKtn_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbKtn.Click
+    Private Sub cbKtn_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbKtn.SelectedIndexChanged
 
         If _bInit Then
             Dim lds As New DataTable
