@@ -126,7 +126,7 @@ Partial Public Class frmStockPriceAdj
         Dim ds As DataSet
         Dim report As XtraReport
 
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -161,6 +161,7 @@ Partial Public Class frmStockPriceAdj
             FrmDlgRptSelect._dsXmlSto = ds
             FrmDlgRptSelect._Action = dlgRptSelect.enumAction.Manage
             FrmDlgRptSelect.ShowDialog(Me)
+            FrmDlgRptSelect.Dispose()
         End If
     End Sub
 
@@ -178,7 +179,7 @@ Partial Public Class frmStockPriceAdj
             ' The number of rows flagged IsUpdate decides the save path: more than 1000 uses
             ' Save2, and exactly 1000 or fewer uses Save. Both paths show the same completion
             ' message, and only when the save returns True.
-            If CInt(mdUtil.mdVal(_dtList.Compute("COUNT(stoitmid)", "IsUpdate=1"))) > 1000 Then
+            If CInt(mdUtil.mdVal(_dtList.Compute("COUNT(stoitmid)", "IsUpdate=True"))) > 1000 Then
                 If Save2() = True Then
                     MsgBox(mdTools.mdGetLangString("Global", "UpdateComplete", ""), MsgBoxStyle.Information)
                 End If
