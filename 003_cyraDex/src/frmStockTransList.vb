@@ -226,7 +226,7 @@ Public Class frmStockTransList
         dgLV.Columns("TransVoidCost").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         dgLV.Columns("TransVoidCost").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
         dgLV.Columns("TransVoidCost").DefaultCellStyle.Format = "#,##0.00;-#,##0.00"
-        dgLV.Columns("TransRefundCost").HeaderText = mdTools.mdGetLangString(Me.Name, "TransVoidCost", "")
+        dgLV.Columns("TransRefundCost").HeaderText = mdTools.mdGetLangString(Me.Name, "TransRefundCost", "")
         dgLV.Columns("TransRefundCost").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         dgLV.Columns("TransRefundCost").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
         dgLV.Columns("TransRefundCost").DefaultCellStyle.Format = "#,##0.00;-#,##0.00"
@@ -250,7 +250,7 @@ Public Class frmStockTransList
         dgLV.Columns("TransVoidQty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         dgLV.Columns("TransVoidQty").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
         dgLV.Columns("TransVoidQty").DefaultCellStyle.Format = "##0.####"
-        dgLV.Columns("TransRefundQty").HeaderText = mdTools.mdGetLangString(Me.Name, "TransVoidQty", "")
+        dgLV.Columns("TransRefundQty").HeaderText = mdTools.mdGetLangString(Me.Name, "TransRefundQty", "")
         dgLV.Columns("TransRefundQty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         dgLV.Columns("TransRefundQty").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
         dgLV.Columns("TransRefundQty").DefaultCellStyle.Format = "##0.####"
@@ -330,7 +330,8 @@ Public Class frmStockTransList
             ' them.
             clsCommon.LogException("DispDetail - clsCommon.SQLStoreTransList(dtFrom, dtTo, cbView.SelectedIndex, cbKtn.SelectedValue)", ex, "")
         Finally
-            ' The wait state is cleared whether or not the query throws.
+            ' The wait state and the loading flag are cleared whether or not the query throws.
+            _bhdrLoading = False
             mdUtil.mdWait(False)
         End Try
     End Sub
@@ -407,7 +408,7 @@ Public Class frmStockTransList
     End Sub
 
     Private Sub ckShowCost_CheckedChanged(sender As Object, e As EventArgs) Handles ckShowCost.CheckedChanged
-        ' Only these seven columns follow the checkbox. Other columns keep their current
+        ' Only these eight columns follow the checkbox. Other columns keep their current
         ' visibility.
         dgLV.Columns("CFCost").Visible = ckShowCost.Checked
         dgLV.Columns("BLCost").Visible = ckShowCost.Checked
@@ -416,6 +417,7 @@ Public Class frmStockTransList
         dgLV.Columns("TransAdjCost").Visible = ckShowCost.Checked
         dgLV.Columns("TransferCost").Visible = ckShowCost.Checked
         dgLV.Columns("TransVoidCost").Visible = ckShowCost.Checked
+        dgLV.Columns("TransRefundCost").Visible = ckShowCost.Checked
     End Sub
 
     Private Sub dgLV_RowContextMenuStripNeeded(sender As Object, e As DataGridViewRowContextMenuStripNeededEventArgs) Handles dgLV.RowContextMenuStripNeeded
