@@ -89,7 +89,7 @@ Public Class frmTableGroup
 
         If dlgEdit.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             ' If the name is empty, nothing is sent and Save returns False.
-            If dlgEdit.txtName.Text <> "" Then
+            If Trim(dlgEdit.txtName.Text) <> "" Then
                 Dim strEditName As String = Trim(dlgEdit.txtName.Text)
                 Dim strEditDisp As String = ""
                 Dim strSql As String = ""
@@ -138,7 +138,7 @@ Public Class frmTableGroup
                         Call mdSQLTransInsert(strSql, "TTblGrp", strSql2, strSql3)
                     End If
                 ElseIf _enumEditType = enumEditType.Edit Then
-                    Call mdSQLTransSet(strSql, "TTblGrp", strEditDisp, "tblgrpid=@tblgrpid")
+                    Call mdSQLTransSet(strSql, "TTblGrp", strEditDisp, "tblgrpid=@tblgrpid" & If(gnBchid = 9999, "", " AND bchid=" & gnBchid))
                 End If
 
                 strSql += " COMMIT TRANSACTION " & vbCrLf
@@ -197,7 +197,7 @@ Public Class frmTableGroup
                 Call mdDBUpdateChangeTable(strSql, "TTblGrp", _dtGrpEdit.Rows(n).Item("bchid"))
             Next
         Else
-            Call mdSQLTransDelete(strSql, "TTblGrp", "tblgrpid=@tblgrpid")
+            Call mdSQLTransDelete(strSql, "TTblGrp", "tblgrpid=@tblgrpid AND bchid=" & gnBchid)
         End If
         strSql += " COMMIT TRANSACTION " & vbCrLf
         strSql += " Select @tblgrpid " & vbCrLf
