@@ -52,9 +52,9 @@ Public Class frmTimeAttList
         Dim szSQL As String = " SELECT ISNULL(comInt64,0) FROM TCommon WHERE comid=" & enumCommonKey.RefHour & " and bchid=" & gnBchid
         Dim dt = New DataTable
         mdSQLFillData(szSQL, dt, False, Nothing)
-        ' Assumes TCommon has a RefHour row for this branch. ISNULL turns a null value into 0, but
-        ' a missing row leaves Rows(0) absent.
-        _nRefHour = dt.Rows(0)(0)
+        ' ISNULL turns a null value into 0, and a missing RefHour row for this branch leaves
+        ' _nRefHour at 0.
+        If dt.Rows.Count > 0 Then _nRefHour = dt.Rows(0)(0)
 
         ' _nRefHour must be loaded before InitListItem_DtlList, which adds the RefHour and Diff
         ' columns only when it is above zero.
@@ -158,10 +158,11 @@ Public Class frmTimeAttList
         Dim ds As New DataSet
         Dim szSQL As String = ""
 
-        szSQL = szSQL & " Select *, GETDATE() as Now, '" & glUsrName & "' as UserLogon from TCompany ; " & vbNewLine
-        szSQL = szSQL & " SELECT comDateTime FROM TCommon where comid=" & enumCommonKey.TimeAttendanceTimeIn & " and bchid=" & gnBchid & vbNewLine
-        szSQL = szSQL & " SELECT comDateTime FROM TCommon where comid=" & enumCommonKey.TimeAttendanceTimeOut & " and bchid=" & gnBchid & vbNewLine
-        szSQL = szSQL & " SELECT comInt32 FROM TCommon where comid=" & enumCommonKey.TimeAttendanceProcessPasswordCustomize & " and bchid=" & gnBchid & vbNewLine
+        Dim nBchid = If(gnBchid = 9999, sluBch.EditValue, gnBchid)
+        szSQL = szSQL & " Select *, GETDATE() as Now, '" & mdSQLMkStr(glUsrName) & "' as UserLogon from TCompany ; " & vbNewLine
+        szSQL = szSQL & " SELECT comDateTime FROM TCommon where comid=" & enumCommonKey.TimeAttendanceTimeIn & " and bchid=" & nBchid & vbNewLine
+        szSQL = szSQL & " SELECT comDateTime FROM TCommon where comid=" & enumCommonKey.TimeAttendanceTimeOut & " and bchid=" & nBchid & vbNewLine
+        szSQL = szSQL & " SELECT comInt32 FROM TCommon where comid=" & enumCommonKey.TimeAttendanceProcessPasswordCustomize & " and bchid=" & nBchid & vbNewLine
 
         ' Report layouts depend on this table order and these names. Table 3 is read for the flag
         ' only and keeps its default name.
@@ -237,7 +238,7 @@ Public Class frmTimeAttList
     End Sub
 
     Private Sub btReportPrint_Click(sender As Object, e As EventArgs) Handles btReportPrint.Click
-        If _dtDtlFull.Columns.Count = 0 Then
+        If _dtDtlFull.Rows.Count = 0 Then
             MsgBox(mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -519,6 +520,9 @@ Public Class frmTimeAttList
         ' exists and is selected instead of "(All)".
         If dgLV.Rows.Count > 0 Then
             dgLV.CurrentCell = dgLV.Rows(1).Cells("UserName")
+        Else
+            _dtDtlList.Clear()
+            _dtDtlFull.Clear()
         End If
 
         _bInit = True
@@ -898,9 +902,10 @@ Public Class frmTimeAttList
         End If
 
 
-        ' An Out gets the hours since the most recent In seen before it in table order. Example:
-        ' In 09:00, Out 12:30 gives 3.5. An Out with no pending In keeps Hours empty.
+        ' An Out gets the hours since the most recent In of the same user seen before it in table
+        ' order. Example: In 09:00, Out 12:30 gives 3.5. An Out with no pending In keeps Hours empty.
         For c = 0 To _dtDtlFull.Rows.Count - 1
+            If c > 0 AndAlso _dtDtlFull.Rows(c)("UserName") <> _dtDtlFull.Rows(c - 1)("UserName") Then dtIn = Nothing
             If _dtDtlFull.Rows(c)("tmattLogType") = enumTmAttLogType.TypeClockIn Then
                 szState = "In"
                 dtIn = _dtDtlFull.Rows(c)("tmattlogTime")
