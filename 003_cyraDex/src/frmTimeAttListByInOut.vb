@@ -198,7 +198,7 @@ Public Class frmTimeAttListByInOut
     End Sub
 
     Private Sub btReportPrint_Click(sender As Object, e As EventArgs) Handles btReportPrint.Click
-        If _dtDtlFull.Columns.Count = 0 Then
+        If _dtDtlFull.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -414,22 +414,27 @@ Public Class frmTimeAttListByInOut
 
         Dim szFullName As String
         ' A missing TUser row or a null full name both give an empty FullName.
-        If ds.Tables(1).Rows.Count = 0 OrElse ds.Tables(1)(0)("usrFullName") Is DBNull.Value Then
+        If ds.Tables(1).Rows.Count = 0 OrElse ds.Tables(1).Rows(0)("usrFullName") Is DBNull.Value Then
             szFullName = ""
         Else
-            szFullName = ds.Tables(1)(0)("usrFullName")
+            szFullName = ds.Tables(1).Rows(0)("usrFullName")
         End If
 
         Dim bDelRest As Boolean = False
+        Dim szPrevUser As String = ""
         ' This walks every row in _dtDtlFull, not just the rows merged by this call. In "(All)"
         ' mode rows from users loaded earlier are visited again. The deleted rows are removed only
         ' by AcceptChanges after the loop.
         For iRow As Integer = 0 To _dtDtlFull.Rows.Count - 1
             dr = _dtDtlFull.Rows(iRow)
+            Dim bNewUser As Boolean = (iRow = 0 OrElse CStr(dr("UserName")) <> szPrevUser)
+            szPrevUser = CStr(dr("UserName"))
+            If bNewUser Then dTimeIn = DateTime.MinValue
 
-            ' A clock-out in the first row has no clock-in inside the window, because its clock-in
-            ' came before From, so it is dropped.
-            If (iRow = 0 AndAlso dr("tmattLogType") = enumTmAttLogType.TypeClockOut) OrElse bDelRest Then
+            ' A clock-out in the first row of the user loaded here has no clock-in inside the window,
+            ' because its clock-in came before From, so it is dropped. Earlier users' rows were trimmed
+            ' by their own call and are kept.
+            If (bNewUser AndAlso dr("UserName") = szUserName AndAlso dr("tmattLogType") = enumTmAttLogType.TypeClockOut) OrElse bDelRest Then
                 dr.Delete()
             ElseIf dr("tmattlogTime") >= dpTo.Value.Date.AddDays(1) AndAlso dr("tmattLogType") = enumTmAttLogType.TypeClockIn Then
                 bDelRest = True
@@ -530,7 +535,11 @@ Public Class frmTimeAttListByInOut
         Dim ds As DataSet = New DataSet
         Dim szUserName As String
 
-        If dgLV.SelectedCells.Count = 0 Then Exit Sub
+        If dgLV.SelectedCells.Count = 0 Then
+            _dtDtlList.Clear()
+            _dtDtlFull.Clear()
+            Exit Sub
+        End If
         szUserName = dgLV.Rows(dgLV.SelectedCells(0).RowIndex).Cells("UserName").Value
 
         ' Detach both grids before clearing and refilling, so they do not react to each row
