@@ -109,7 +109,7 @@ Public Class frmTimeAttListByName
 
     Private Sub btReportPrint_Click(sender As Object, e As System.EventArgs) Handles btReportPrint.Click
 
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString("Global", "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Return
         End If
