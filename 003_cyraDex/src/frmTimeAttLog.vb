@@ -89,7 +89,7 @@ Public Class frmTimeAttLog
                 End If
 
                 m_ImageWidth = _FingerPnt.m_ImageWidth
-                m_ImageHeight = _FingerPnt.m_ImageWidth
+                m_ImageHeight = _FingerPnt.m_ImageHeight
             Catch ex As Exception
                 Call clsCommon.LogException("dlgUserFingerPnt.Load.clsFingerPnt : " & ex.Message, ex, "")
                 MsgBox(ex.Message, vbExclamation)
@@ -400,7 +400,7 @@ ExitSub:
             InitAttendanceTime()
 
             If _enumType = clsTimeAtt.enumType.TimeAttnClockIn Then
-                If Not IsNothing(_dtAttendanceTimeIn) Then
+                If _dtAttendanceTimeIn <> Nothing Then
                     If _dtAttendanceTimeIn.TimeOfDay < mdGetTime.TimeOfDay Then
                         Dim dlg As New dlgVoidReasonInput
                         If dlg.ShowDialog(Me) = DialogResult.Cancel Then GoTo ExitSub
@@ -447,6 +447,7 @@ ExitSub:
             End If
         Catch ex As Exception
             Call clsCommon.LogException("DoTimeAtt Fill Data", ex, "")
+            DisplayMsg("Error: " & ex.Message, Color.Red)
         End Try
 ExitSub:
     End Sub
