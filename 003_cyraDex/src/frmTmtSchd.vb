@@ -45,7 +45,7 @@ Public Class frmTmtSchd
         dgLVDef.StandardTab = False
         dgLVDef.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
         dgLVDef.ShowCellToolTips = False
-        dgLVDef.AllowUserToDeleteRows = True
+        dgLVDef.AllowUserToDeleteRows = False
         dgLVDef.AllowUserToAddRows = False
         ' Cells cannot be edited in the grid. Changes go through the dialog opened by a
         ' double-click.
@@ -222,11 +222,13 @@ Public Class frmTmtSchd
     Private Sub dgLVDef_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgLVDef.CellDoubleClick
 
 
+        If dgLVDef.SelectedRows.Count = 0 Then Return
+
         Dim dlg As New dlgTmAttDefSchd
         dlg._bDef = True
         Dim dteExmpl As New DateTime(2012, 10, 1)
         dlg.txtDOW.Text = (dteExmpl.AddDays(dgLVDef.SelectedRows(0).Cells("tmattschdDefDOW").Value - 1)).ToString("dddd")
-        dlg.ckWorkDay.Checked = dgLVDef.SelectedRows(0).Cells("tmattschdWorkDay").Value
+        dlg.ckWorkDay.Checked = Not IsDBNull(dgLVDef.SelectedRows(0).Cells("tmattschdWorkDay").Value) AndAlso CBool(dgLVDef.SelectedRows(0).Cells("tmattschdWorkDay").Value)
         ' The times are copied only for a worked day. Otherwise the dialog keeps its own time
         ' values, because the stored times are null.
         If dlg.ckWorkDay.Checked = True Then
@@ -253,6 +255,7 @@ Public Class frmTmtSchd
             End If
 
             dgLVDef.SelectedRows(0).Cells("tmattschdWorkDay").Value = dlg.ckWorkDay.Checked
+            LVRefreshHeader()
 
         End If
     End Sub
@@ -265,7 +268,7 @@ Public Class frmTmtSchd
         dlg._bDef = False
         Dim dteExmpl As New DateTime(2012, 10, 1)
         dlg.dpDate.Value = dgLVSchd.SelectedRows(0).Cells("tmattschdDate").Value
-        dlg.ckWorkDay.Checked = dgLVSchd.SelectedRows(0).Cells("tmattschdWorkDay").Value
+        dlg.ckWorkDay.Checked = Not IsDBNull(dgLVSchd.SelectedRows(0).Cells("tmattschdWorkDay").Value) AndAlso CBool(dgLVSchd.SelectedRows(0).Cells("tmattschdWorkDay").Value)
         If dlg.ckWorkDay.Checked = True Then
             dlg.dpTimeIn.Value = dgLVSchd.SelectedRows(0).Cells("tmattschdTimeIn").Value
             dlg.dpTimeOut.Value = dgLVSchd.SelectedRows(0).Cells("tmattschdTimeOut").Value
@@ -274,9 +277,9 @@ Public Class frmTmtSchd
             Dim dtDum As New DataTable
             Dim SQLcmd As String
             If dlg.ckWorkDay.Checked = True Then
-                SQLcmd = " update TTmAttSchd set tmattschdWorkDay=" & If(dlg.ckWorkDay.Checked, 1, 0) & ",tmattschdTimeIn=" & mdDBUtil.mdSQLDateTime(dlg.dpTimeIn.Value, True) & ",tmattschdTimeOut=" & mdDBUtil.mdSQLDateTime(dlg.dpTimeOut.Value, True) & "  where tmattschdid=" & dgLVSchd.SelectedRows(0).Cells("tmattschdid").Value
+                SQLcmd = " update TTmAttSchd set tmattschdWorkDay=" & If(dlg.ckWorkDay.Checked, 1, 0) & ",tmattschdTimeIn=" & mdDBUtil.mdSQLDateTime(dlg.dpTimeIn.Value, True) & ",tmattschdTimeOut=" & mdDBUtil.mdSQLDateTime(dlg.dpTimeOut.Value, True) & ",tmattschdDate=" & mdDBUtil.mdSQLDateTime(dlg.dpDate.Value, False) & "  where tmattschdid=" & dgLVSchd.SelectedRows(0).Cells("tmattschdid").Value
             Else
-                SQLcmd = " update TTmAttSchd set tmattschdWorkDay=" & If(dlg.ckWorkDay.Checked, 1, 0) & ",tmattschdTimeIn=null,tmattschdTimeOut=null  where tmattschdid=" & dgLVSchd.SelectedRows(0).Cells("tmattschdid").Value
+                SQLcmd = " update TTmAttSchd set tmattschdWorkDay=" & If(dlg.ckWorkDay.Checked, 1, 0) & ",tmattschdTimeIn=null,tmattschdTimeOut=null,tmattschdDate=" & mdDBUtil.mdSQLDateTime(dlg.dpDate.Value, False) & "  where tmattschdid=" & dgLVSchd.SelectedRows(0).Cells("tmattschdid").Value
             End If
             mdSqlComm.mdSQLFillData(SQLcmd, dtDum, False, Nothing)
             If dlg.ckWorkDay.Checked = True Then
@@ -311,7 +314,7 @@ Public Class frmTmtSchd
             ' identity value created in this session. The new row is filled straight into _dtSchd
             ' instead of reloading both lists.
             SQLcmd = " declare @id int " & vbCrLf
-            SQLcmd = SQLcmd & " Insert INTO TTmAttSchd (tmattschdWorkDay,tmattschdTimeIn,tmattschdTimeOut,tmattschdDate)  VALUES(" & If(dlg.ckWorkDay.Checked, 1, 0) & "," & mdDBUtil.mdSQLDateTime(dlg.dpTimeIn.Value, True) & "," & mdDBUtil.mdSQLDateTime(dlg.dpTimeOut.Value, True) & "," & mdDBUtil.mdSQLDateTime(dlg.dpDate.Value, False) & ")"
+            SQLcmd = SQLcmd & " Insert INTO TTmAttSchd (tmattschdWorkDay,tmattschdTimeIn,tmattschdTimeOut,tmattschdDate)  VALUES(" & If(dlg.ckWorkDay.Checked, 1, 0) & "," & If(dlg.ckWorkDay.Checked, mdDBUtil.mdSQLDateTime(dlg.dpTimeIn.Value, True), "null") & "," & If(dlg.ckWorkDay.Checked, mdDBUtil.mdSQLDateTime(dlg.dpTimeOut.Value, True), "null") & "," & mdDBUtil.mdSQLDateTime(dlg.dpDate.Value, False) & ")"
             SQLcmd = SQLcmd & " select @id=CAST(@@IDENTITY  as int)  " & vbCrLf
             SQLcmd = SQLcmd & " select * from TTmAttSchd where tmattschdid=@id "
             mdSqlComm.mdSQLFillData(SQLcmd, _dtSchd, False, Nothing)
