@@ -101,7 +101,7 @@ Public Class frmTopup_Balance
     End Sub
 
     Private Sub btReportPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btReportPrint.Click
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -261,7 +261,7 @@ Public Class frmTopup_Balance
         gcCol.FieldName = "LastActiveDate"
         gcCol.Caption = mdGetLangString(Me.Name, "LastActiveDate", "")
         gcCol.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom
-        gcCol.DisplayFormat.FormatString = "dd/MM/yyyy hh:mm"
+        gcCol.DisplayFormat.FormatString = "dd/MM/yyyy HH:mm"
         gcCol.Visible = True
 
         gcCol = gvList.Columns.AddField("BonusAmt")
@@ -378,7 +378,7 @@ FROM    TCst LEFT JOIN
                 myConn1.FillData(szSQL, _dtList, Nothing)
                 bLoaded = True
             Catch ex As Exception
-                clsCommon.LogException("UpdateSQL - Save to local", ex, "")
+                clsCommon.LogException("frmTopup_Balance - DoSch_TransAll", ex, "")
             End Try
         End Using
         If bLoaded Then
@@ -391,6 +391,9 @@ FROM    TCst LEFT JOIN
         End If
 
         Call mdUtil.mdWait(False)
+        If Not bLoaded Then
+            MsgBox(mdGetLangString(Me.Name, "LoadFailed", "Failed to load member balance"), MsgBoxStyle.Exclamation)
+        End If
 
     End Sub
 
