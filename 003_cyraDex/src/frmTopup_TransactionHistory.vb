@@ -111,7 +111,7 @@ Public Class frmTopup_TransactionHistory
     End Sub
 
     Private Sub btReportPrint_Click(sender As Object, e As EventArgs) Handles btReportPrint.Click
-        If _dtList.Columns.Count = 0 Then
+        If _dtList.Rows.Count = 0 Then
             MsgBox(mdTools.mdGetLangString(Me.Name, "NoItemToPrint", "No Item to Print"),
                    MsgBoxStyle.Exclamation)
             Exit Sub
@@ -236,6 +236,8 @@ Public Class frmTopup_TransactionHistory
 
             Catch ex As Exception
                 clsCommon.LogException("UpdateSQL - Save to local", ex, "")
+                MsgBox(mdTools.mdGetLangString(Me.Name, "LoadFailed", "Failed to load transactions"),
+                       MsgBoxStyle.Exclamation)
                 ' A failed load skips the type labels and the binding but still reaches the
                 ' wait-cursor reset below.
                 GoTo UpdateError
