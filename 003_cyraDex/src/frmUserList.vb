@@ -94,9 +94,9 @@ Public Class frmUserList
         Dim szSQLstr As String
         Dim lcWhere As String = ""
 
-        If cbView.Text = mdTools.mdGetLangString(Me.Name, "Active", "") Then
+        If cbView.SelectedIndex = 0 Then
             lcWhere = " usrActive = 1 "
-        ElseIf cbView.Text = mdTools.mdGetLangString(Me.Name, "Inactive", "") Then
+        ElseIf cbView.SelectedIndex = 1 Then
             lcWhere = " usrActive = 0 "
         End If
 
@@ -171,11 +171,12 @@ Public Class frmUserList
     End Sub
     Private Sub btAdd_Click(sender As System.Object, e As System.EventArgs) Handles btAdd.Click
 
-        Dim lcDlg As New dlgUserInfo()
-        If lcDlg.ShowDialog(Me) = DialogResult.OK Then
+        Using lcDlg As New dlgUserInfo()
+            If lcDlg.ShowDialog(Me) = DialogResult.OK Then
 
-            Call LoadDetail(lcDlg._nId)
-        End If
+                Call LoadDetail(lcDlg._nId)
+            End If
+        End Using
     End Sub
     Private Sub LVRefreshHeader()
         Dim i As Integer
@@ -200,20 +201,21 @@ Public Class frmUserList
     End Sub
     Private Sub btEdit_Click(sender As System.Object, e As System.EventArgs) Handles btEdit.Click
         If dgLV.CurrentRow IsNot Nothing Then
-            Dim lcDlg As New dlgUserInfo
+            Using lcDlg As New dlgUserInfo
 
-            lcDlg._nId = dgLV.CurrentRow.Cells("usrid").Value
+                lcDlg._nId = dgLV.CurrentRow.Cells("usrid").Value
 
-            If lcDlg.ShowDialog(Me) = DialogResult.OK Then
+                If lcDlg.ShowDialog(Me) = DialogResult.OK Then
 
-                Call LoadDetail(lcDlg._nId)
-            End If
+                    Call LoadDetail(lcDlg._nId)
+                End If
+            End Using
         End If
     End Sub
 
     Private Sub btDel_Click(sender As System.Object, e As System.EventArgs) Handles btDel.Click
         If dgLV.CurrentRow IsNot Nothing Then
-            If MsgBox(mdTools.mdGetLangString("Global", "AreYouSureToDeleteThisUser", ""), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical) <> MsgBoxResult.No Then
+            If MsgBox(mdTools.mdGetLangString("Global", "AreYouSureToDeleteThisUser", ""), MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.No Then
                 Call DeleteRow(dgLV.CurrentRow.Cells("usrid").Value)
             End If
         End If
