@@ -34,7 +34,7 @@ Module mdDataObjUtil
         Dim lcView As DataView = dgList.DataSource
         Dim lcTable As System.Data.DataTable = lcView.Table
 
-        If lcTable.Rows.Count = 0 Then
+        If lcView.Count = 0 Then
             Exit Sub
         End If
         Call lcTable.Rows.Remove(lcView(dgList.CurrentRowIndex).Row)
