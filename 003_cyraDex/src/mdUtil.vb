@@ -26,10 +26,10 @@ Module mdUtil
         lMs = Now().Millisecond
         lM = Now().Minute
         szTmp = mdGetTmpPath()
-        ' The name is the hex of millisecond, minute, hour, day, month and year joined without
-        ' padding. Two calls in the same millisecond give the same name, and MkDir then throws
-        ' because the folder exists.
-        szDir = szTmp & "~BA" & Hex(lMs) & Hex(lM) & Hex(Now().Hour) & Hex(Now().Day) & Hex(Now().Month) & Hex(Now().Year)
+        ' The name is the hex of millisecond, minute, hour, day, month and year joined, each
+        ' field but the last two zero-padded. Two calls in the same millisecond give the same name,
+        ' and MkDir then throws because the folder exists.
+        szDir = szTmp & "~BA" & Hex(lMs).PadLeft(3, "0"c) & Hex(lM).PadLeft(2, "0"c) & Hex(Now().Hour).PadLeft(2, "0"c) & Hex(Now().Day).PadLeft(2, "0"c) & Hex(Now().Month) & Hex(Now().Year)
         MkDir(szDir)
         mdCreateTmpFolder = szDir & "\"
     End Function
@@ -272,7 +272,7 @@ Module mdUtil
                     If c = "" Then c = "0"
                     ' CLng rounds to even, so "2.5" gives 2 and "3.5" gives 4. Digits beyond the
                     ' Long range throw.
-                    s = CLng(c)
+                    s = CLng(Decimal.Parse(c, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture))
                     mdLong = s
                 End If
             Case VariantType.Integer
@@ -310,7 +310,7 @@ Module mdUtil
                     c = CStr(Value)
                     subGetVal(c)
                     If c = "" Then c = "0"
-                    s = CDbl(c)
+                    s = Double.Parse(c, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture)
                     mdVal = s
                 End If
             Case VariantType.Integer
