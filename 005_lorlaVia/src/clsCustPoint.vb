@@ -527,7 +527,7 @@ Public Class clsCustPoint
         szSql &= " SET @NewRemarks=N'" & mdSQLMkStr(gszCustPointBalanceWording) & " : " & nBalance.ToString & "' " & vbCrLf
         szSql &= " SET @trnhdrRemarks=ISNULL((SELECT trnhdrRemarks FROM TTrnHdr WHERE trnhdrid=" & nTrnhdrid & "),'') " & vbCrLf
         ' A line break separates the balance line from existing remarks only when there are any.
-        szSql &= " IF @trnhdrRemarks<>'' BEGIN SET @NewRemarks=@NewRemarks + CHAR(10) + CHAR(13) END " & vbCrLf
+        szSql &= " IF @trnhdrRemarks<>'' BEGIN SET @NewRemarks=@NewRemarks + CHAR(13) + CHAR(10) END " & vbCrLf
         szSql &= " SET @trnhdrRemarks=@NewRemarks + @trnhdrRemarks " & vbCrLf
         szSql &= " UPDATE TTrnHdr SET trnhdrRemarks=@trnhdrRemarks WHERE trnhdrid=" & nTrnhdrid & vbCrLf
 
@@ -661,6 +661,7 @@ Public Class clsCustPoint
             If bHasHandle Then
                 mtx.ReleaseMutex()
             End If
+            mtx.Dispose()
         End Try
 
     End Sub
