@@ -34,6 +34,9 @@ Public Class clsGcClass
     ''' stays set.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        If _gc IsNot Nothing AndAlso TypeOf _gc.MainView Is GridView Then
+            RemoveHandler CType(_gc.MainView, GridView).ColumnPositionChanged, AddressOf GV_ColumnPositionChanged
+        End If
         Save()
         _gc = Nothing
     End Sub
@@ -138,7 +141,7 @@ Public Class clsGcClass
             Next
 
         Else
-            Dim szLogin As String = CStr(ds.Tables(1).Rows(0).Item("usrLoginName"))
+            Dim szLogin As Object = ds.Tables(1).Rows(0).Item("usrLoginName")
             For Each dr As DataRow In ds.Tables(0).Rows
                 Dim gc As GridColumn
                 If lstFieldHide.Contains(CStr(dr.Item("COLUMN_NAME"))) Then
@@ -165,7 +168,7 @@ Public Class clsGcClass
             For Each dr As DataRow In ds.Tables(1).Rows
                 ' Reads only the first login's rows. This relies on the ORDER BY keeping each
                 ' login's rows together.
-                If dr.Item("usrLoginName") <> szLogin Then
+                If Not dr.Item("usrLoginName").Equals(szLogin) Then
                     Exit For
                 End If
 
@@ -243,6 +246,9 @@ Public Class clsGcClass
                 Finally
                     mdWait(False)
                 End Try
+            Else
+                mdWait(False)
+                Exit Sub
             End If
         End Using
 
