@@ -357,9 +357,7 @@ Public Class clsSQLColumn
             End If
 
             If Not htColFormat Is Nothing Then
-                ' trnknkoffCreateDate gets a format but no caption here, because formats and
-                ' captions are keyed independently.
-                htColFormat.Add("trnknkoffCreateDate", "dd/MM/yyyy")
+                htColFormat.Add("trnknkoffDocDate", "dd/MM/yyyy")
                 htColFormat.Add("trnknkoffLsUpdateDate", "dd/MM/yyyy")
             End If
 
