@@ -71,7 +71,7 @@ begin transaction
 
 IF (@ChkTime=1) BEGIN
 	SET @LastTransaction=ISNULL((SELECT TOP 1 tmattlogTime FROM TTmAttLog ORDER BY tmattlogTime desc), GETDATE())
-	IF (@LastTransaction>GETDATE()) BEGIN SELECT N'Server Time Error.' + CHAR(13)+CHAR(10) + 'Server Time : ' + CONVERT(VARCHAR, GETDATE() ,113) + CHAR(13)+CHAR(10) + 'Last Active : ' + CONVERT(VARCHAR, @LastTransaction ,113) RETURN END
+	IF (@LastTransaction>GETDATE()) BEGIN ROLLBACK TRANSACTION SELECT N'Server Time Error.' + CHAR(13)+CHAR(10) + 'Server Time : ' + CONVERT(VARCHAR, GETDATE() ,113) + CHAR(13)+CHAR(10) + 'Last Active : ' + CONVERT(VARCHAR, @LastTransaction ,113) RETURN END
 END
 
 set @docid =(ISNULL((SELECT top 1 docnameid from TDocName where docName=@UserName and bchid=@bchid),0)) 
@@ -92,6 +92,7 @@ end else begin
 	if(DATEADD(hh,12, @LastLogTime) < @tmattlogTime) begin
 		set @DoLog=1
 	end else begin
+		ROLLBACK TRANSACTION
 		if(@LogType=1) begin
 			select 'Already Clock In'
 		end else begin
@@ -328,6 +329,7 @@ IF @LastLogType=0 Begin
     if(@LogType=1) begin
 		set @DoLog=1
 	end else begin
+		ROLLBACK TRANSACTION
 		select 'Please Clock In First'
         return
 	end
@@ -335,6 +337,7 @@ end else begin
     if(@LastLogType <> @LogType) begin
 	    set @DoLog=1
 	end else begin
+		ROLLBACK TRANSACTION
 		if(@LogType=1) begin
 			select 'Already Clock In'
 		end else begin
