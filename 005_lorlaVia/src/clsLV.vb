@@ -47,7 +47,7 @@ Public Class clsLV
         adjustableWidth -= clsLV.VScrollBarWidth(dgLV)
 
         ' When the content already fills or overflows the width, columns keep their content size.
-        If adjustableWidth > 0 Then
+        If adjustableWidth > 0 AndAlso NoOfVisibleColx > 0 Then
             ' Each visible column gets an equal share, rounded to an integer: 154 over 3 columns
             ' gives 51 each.
             adjustableWidth = adjustableWidth / NoOfVisibleColx
