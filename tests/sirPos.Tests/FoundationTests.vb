@@ -85,6 +85,19 @@ Public Class FoundationTests
         Assert.Equal(New Object() {CByte(enumDBLog.LogReprintReceipt), 12.5D, "POS1", "Admin", "R000123"}, dt.Rows(0).ItemArray)
     End Sub
 
+    ' A number with a decimal point reads the same under a culture whose decimal separator is a comma.
+    <Fact>
+    Public Sub ValReadsTheDecimalPointUnderACommaCulture()
+        Dim oCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal(12.5, mdUtil.mdVal("RM 12.50"))
+            Assert.Equal(12L, mdUtil.mdLong("12.4"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = oCulture
+        End Try
+    End Sub
+
     ' Every literal (file, key) pair that the code passes to mdGetLangString has its text in the file's
     ' string table; the file is a literal, a form's Name as its designer sets it, or a class's constant.
     ' So has every column name of a search that a form asks for (a grid column made for each column the
