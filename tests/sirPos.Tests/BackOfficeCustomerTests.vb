@@ -356,6 +356,17 @@ Public Class BackOfficeCustomerTests
         Assert.Equal("1", CDec(Grid(f).Select("cstid=30")(0)("Balance")).ToString("0"))
     End Sub
 
+    ' Voiding a receipt that redeemed points gives them back to the earn rows they were taken from.
+    <Fact>
+    Public Sub VoidingARedemptionGivesThePointsBack()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstCardNum,cstActive,cstType) VALUES(47,0,0,N'VERA',N'VERA',N'M47',1,0) " &
+             "INSERT INTO TCstPoint(cstpointid,cstid,trnhdrid,cstpointCredit,cstpointDebit,cstpointCreateDate,cstpointType,bchid,cstpointBalance) VALUES(4700,47,0,0,10,GETDATE()," & CInt(enumCustPointTransType.Sales) & ",0,6) " &
+             "INSERT INTO TTrnHdr(trnhdrid,bchid,cstid,trnhdrRcpStr,trnhdrPointRedeem,trnhdrVoidDate) VALUES(4701,0,47,N'PV-47',-4,GETDATE())")
+        Dim nPoint As Integer = 0, nCstpymid As Integer = 0, decBalance As Decimal = 0, nBchid As Integer = 0
+        Assert.True(clsCustPoint.InsertCstPoint(47, nPoint, 4701, enumCustPointTransType.SalesVoid, nCstpymid, decBalance, nBchid))
+        Assert.Equal(10, CInt(V("SELECT cstpointBalance FROM TCstPoint WHERE cstpointid=4700")))
+    End Sub
+
     ' A member's top-up is adjusted (Member Adjustment); the top-up balance list shows it.
     <Fact>
     Public Sub TopUpAdjustmentShowsInTheBalance()
