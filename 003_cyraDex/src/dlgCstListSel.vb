@@ -300,6 +300,7 @@ Public Class dlgCstListSel
         'Start to read 
         If mkNet.ReadMYIDCard(lnErr) <> 0 Then
             MsgBox(mdGetLangString("Global", "ErrorOfMyCardIC", ""), MsgBoxStyle.Information)
+            mkNet.DisconnectReader()
             btReadIC.Enabled = True
             btSearch.Enabled = True
             Exit Sub
@@ -311,6 +312,7 @@ Public Class dlgCstListSel
         Dim lszJPNIDNo As String = ""
         If mkNet.GetInfo(mkNet.JPN_IC, lszJPNIDNo) <> 0 Then
             MsgBox(mdGetLangString("Global", "ErrorOfMyCardIC", ""), MsgBoxStyle.Information)
+            mkNet.DisconnectReader()
             btReadIC.Enabled = True
             btSearch.Enabled = True
             Exit Sub
