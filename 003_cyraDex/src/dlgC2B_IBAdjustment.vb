@@ -68,6 +68,7 @@ Public Class dlgC2B_IBAdjustment
             _nCstid = frmSel._id
             txtCstName.Text = frmSel._szCstName
         End If
+        frmSel.Dispose()
     End Sub
 
 End Class
