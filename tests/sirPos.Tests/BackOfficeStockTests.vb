@@ -1330,6 +1330,30 @@ Public Class BackOfficeStockTests
         Assert.Equal(0, V("SELECT COUNT(*) FROM TStoItmAcc WHERE stoitmCode LIKE 'CL-%'"))
     End Sub
 
+    ' The sign boxes give the powers' signs: plus powers make items of their own, beside the minus ones.
+    <Fact>
+    Public Sub GenerateLensTakesThePlusSign()
+        Dim id = NewStockItem("PLUS LENS", "LENS", 0, 20D)
+        V("UPDATE TStoItmAcc SET stoitmCode=N'PL' WHERE stoitmid=" & id & " SELECT 1")
+        gStartUpType = enumStartUpType.POS_Eyewear
+        Using u As New User
+            u.On(Of dlgAxisStoLenGen)(Function(d) Later(d, Sub()
+                                                              d.sluStoitm.EditValue = id
+                                                              d.cbSPHSign.SelectedIndex = 0
+                                                              d.txtSPHPFrom.Text = "25"
+                                                              d.txtSPHPTo.Text = "25"
+                                                              d.txtCYLPFrom.Text = "50"
+                                                              d.txtCYLPTo.Text = "50"
+                                                              d.btGenerate.PerformClick()
+                                                              d.OK_Button.PerformClick()
+                                                          End Sub))
+            Main.MnMainStockControlAxisGenerateLens.PerformClick()
+            Assert.Equal({"Successful Save"}, u.Msgs)
+        End Using
+        Dim dt = Q("SELECT stoitmCode, stoitmName FROM TStoItmAcc WHERE stoitmCode LIKE 'PL_%'")
+        Assert.Equal({"PL+0025-050|PLUS LENS +0025 -050"}, dt.AsEnumerable().Select(Function(r) CStr(r(0)) & "|" & CStr(r(1))))
+    End Sub
+
     ' Outside the eyewear start-up type the same menu item generates a matrix of the item (sizes x
     ' colours) at its cost.
     <Fact>
