@@ -31,7 +31,7 @@ Public Class dlgSSTAccInfo
         _nBchid = gnBchid
         ' If the requested record is not found in this branch, the dialog cancels itself.
         If Not DispDetail() Then
-            btCancel.PerformClick()
+            Cancel_Button_Click(btCancel, EventArgs.Empty)
         End If
     End Sub
 
