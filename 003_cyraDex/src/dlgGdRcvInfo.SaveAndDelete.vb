@@ -70,7 +70,9 @@ Partial Public Class dlgGdRcvInfo
         lsSql += " DECLARE @StoQty float " + vbCrLf
 
         lsSql += " begin transaction " + vbCrLf
-        lsSql += " EXEC sp_getapplock @Resource='mutexSQLGdRcv', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " + vbCrLf
+        lsSql += " declare @lockResult int " + vbCrLf
+        lsSql += " EXEC @lockResult = sp_getapplock @Resource='mutexSQLGdRcv', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " + vbCrLf
+        lsSql += " IF @lockResult < 0 BEGIN ROLLBACK TRANSACTION SELECT N'Another save is in progress. Please try again.' RETURN END " + vbCrLf
 
         ' Ids and the running number come from TDocPrefix as in Void.
         lsSql += " SELECT @gdRcvhdrid=docHdrLastId, @gdRcvdtlid=docDtlLastId FROM TDocPrefix WHERE docid=" & mdSQLAddParam(aParam, mdConst.enumDocID.DocIDGoodRecv) & " AND bchid=" & mdSQLAddParam(aParam, mdConst.gnBchid) & " " & vbCrLf
