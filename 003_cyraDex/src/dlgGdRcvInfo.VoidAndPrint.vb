@@ -78,7 +78,9 @@ Partial Public Class dlgGdRcvInfo
         lsSql += " begin transaction " + vbCrLf
 
         'Lock To Avoid Duplicate Recv Doc
-        lsSql += " EXEC sp_getapplock @Resource='mutexSQLGdRcv', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " + vbCrLf
+        lsSql += " declare @lockResult int " + vbCrLf
+        lsSql += " EXEC @lockResult = sp_getapplock @Resource='mutexSQLGdRcv', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " + vbCrLf
+        lsSql += " IF @lockResult < 0 BEGIN ROLLBACK TRANSACTION SELECT N'Another void is in progress. Please try again.' RETURN END " + vbCrLf
 
         'check already void
         lsSql += " IF (SELECT COUNT(*) FROM TGdRcvHdr WHERE gdRcvHdrid=" & _gdRcvHdrid & " and bchid=" & mdConst.gnBchid & " and gdRcvhdrVoidDate is not null)>0 BEGIN " + vbCrLf
