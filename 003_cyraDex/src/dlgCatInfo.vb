@@ -40,6 +40,7 @@ Public Class dlgCatInfo
                 btColor.BackColor = dlg._btActive.BackColor
             End If
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
