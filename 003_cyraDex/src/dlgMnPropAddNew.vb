@@ -147,5 +147,6 @@ Public Class dlgMnPropAddNew
                 btColor.BackColor = dlg._btActive.BackColor
             End If
         End If
+        dlg.Dispose()
     End Sub
 End Class
