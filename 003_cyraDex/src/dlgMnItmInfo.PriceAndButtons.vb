@@ -112,6 +112,7 @@ Partial Public Class dlgMnItmInfo
                 btColor.BackColor = lcDlg._btActive.BackColor
             End If
         End If
+        lcDlg.Dispose()
     End Sub
 
     Private Sub btCopyItmProp_Click(sender As Object, e As EventArgs) Handles btCopyItmProp.Click
