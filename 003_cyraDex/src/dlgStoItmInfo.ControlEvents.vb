@@ -394,7 +394,7 @@ Partial Public Class dlgStoItmInfo
                 btColor.BackColor = dlg._btActive.BackColor
             End If
         End If
-
+        dlg.Dispose()
     End Sub
 
     Private Sub btImage_Click(sender As Object, e As EventArgs) Handles btImage.Click
