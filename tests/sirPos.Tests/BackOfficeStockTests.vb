@@ -380,6 +380,31 @@ Public Class BackOfficeStockTests
         Assert.Equal(dt.Rows(1)(0), dt.Rows(0)(1))
     End Sub
 
+    ' A return of one item on two lines, each within its stock but together above it, is refused.
+    <Fact>
+    Public Sub ReturnOfOneItemOnTwoLinesAboveItsStockIsRefused()
+        Dim nSpr = NewSupplier("MILLER")
+        Dim id = NewStockItem("GHEE", "DRY", 4, 2D)
+        Dim fList = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        fList.btSch.PerformClick()
+        Using u As New User
+            u.On(Of dlgItmListSel)(ItemFound("GHEE"))
+            u.On(Of dlgGdRcvInfo)(Function(d) Later(d, Sub()
+                                                           d.sluSpr.EditValue = nSpr
+                                                           d.txtInvNo.Text = "INV-GHEE-RET"
+                                                           d.btItmAdd.PerformClick()
+                                                           d.btItmAdd.PerformClick()
+                                                           TypeCell(d.dgLV, 0, "gdRcvdtlQty", "3")
+                                                           TypeCell(d.dgLV, 1, "gdRcvdtlQty", "3")
+                                                           d.OK_Button.PerformClick()
+                                                           If d.Visible Then d.Cancel_Button.PerformClick()
+                                                       End Sub))
+            fList.btAddReturn.PerformClick()
+            Assert.True(u.Msgs.Any(Function(m) m.Contains("not enough quantity")), String.Join(" | ", u.Msgs))
+        End Using
+        Assert.Equal(4D, Qty(id))
+    End Sub
+
     ' A new adjustment of the Stock Adjustment screen: one item found by name, its quantity, the
     ' reference and memo; gives the screen's list.
     Private Shared Function Adjust(ByVal szItem As String, ByVal szQty As String, ByVal szRef As String, ByVal szMemo As String) As frmStoAdjustList
