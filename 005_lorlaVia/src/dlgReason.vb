@@ -214,6 +214,7 @@ Public Class dlgReason
 
     Private Sub btOK_ClickButtonArea(Sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles btOK.ClickButtonArea
         ' MultiSelect is off, so at most one row is selected.
+        If dgLV.SelectedRows.Count = 0 Then Return
         _idRet = CInt(dgLV.SelectedRows(0).Cells("id").Value)
         _strRet = CStr(dgLV.SelectedRows(0).Cells("Msg").Value)
 
@@ -225,6 +226,7 @@ Public Class dlgReason
             dlg = New dlgDepositSel
             dlg._nCstid = _nCstid
             dlg.ShowDialog(Me)
+            dlg.Dispose()
         End If
 
         ' This dialog closes with OK whatever the deposit dialog returns.
