@@ -87,16 +87,16 @@ Public Class dlgCustRepayment
 
         sSQL &= " declare @usrid int " & vbCrLf
         sSQL &= " declare @Count int " & vbCrLf
+        sSQL &= " begin transaction " & vbCrLf
 
         If _id = 0 Then
             ' A new id is one more than the highest existing repymid, or 1 when the table is
             ' empty.
-            sSQL &= " select @usrid=(ISNULL((Select max(repymid) From TRepym),0)) " & vbCrLf
+            sSQL &= " select @usrid=(ISNULL((Select max(repymid) From TRepym WITH (UPDLOCK, HOLDLOCK)),0)) " & vbCrLf
             sSQL &= " select @usrid=@usrid + 1 " & vbCrLf
         Else
             sSQL &= " select @usrid=" & _id & vbCrLf
         End If
-        sSQL &= " begin transaction " & vbCrLf
 
         mdDBUtil.mdDBInstString(sCol, sVal, "repymCstid", nCustId, sWhere, False)
         mdDBUtil.mdDBInstString(sCol, sVal, "repymCstName", txtCustomer.Text.Trim, sWhere, False)
