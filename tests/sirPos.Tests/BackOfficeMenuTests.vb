@@ -744,6 +744,19 @@ Public Class BackOfficeMenuTests
         Assert.Equal({"5000.00/1.50"}, Query("SELECT salestrgAmount, salestrgNormalRate FROM TSalesTrg WHERE bchid=0").AsEnumerable().Select(Function(r) $"{r(0):0.00}/{r(1):0.00}"))
     End Sub
 
+    ' A sales target removed from the list with the Delete key is left out of what OK saves.
+    <Fact>
+    Public Sub SalesTargetDeletedWithTheDeleteKeyIsNotSaved()
+        Query("DELETE FROM TSalesTrg WHERE bchid=0; INSERT INTO TSalesTrg(bchid,salestrgAmount,salestrgNormalRate,salestrgPromotionRate) VALUES(0,1000,1,0),(0,2000,2,0); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgSalesTarget)(f.SalesTargetToolStripMenuItem, Sub(d)
+                                                                   d.dgLV.CurrentCell = d.dgLV.Rows(0).Cells("salestrgAmount")
+                                                                   GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.dgLV, {New KeyEventArgs(Keys.Delete)})
+                                                                   d.OK_Button.PerformClick()
+                                                               End Sub)
+        Assert.Equal({"2000.00/2.00"}, Query("SELECT salestrgAmount, salestrgNormalRate FROM TSalesTrg WHERE bchid=0").AsEnumerable().Select(Function(r) $"{r(0):0.00}/{r(1):0.00}"))
+    End Sub
+
     <Fact>
     Public Sub ChangeBranchNameAndTableGroupAreSaved()
         Dim f As frmMain = Login("8888")
