@@ -1056,6 +1056,35 @@ Public Class BackOfficeSalesTests
         Assert.Contains("PROMO10", SearchList("frmPmtSchd", "").Rows.Cast(Of DataRow).Select(Function(r) r("pmtschdhdrName").ToString()))
     End Sub
 
+    ' A promotion line opened for editing, given a negative price and then cancelled, keeps what it had.
+    <Fact>
+    Public Sub PromotionLineEditThatIsRefusedAndCancelledKeepsTheLine()
+        Dim dt As New dsCom.TPmtSchdDtlDataTable
+        Dim dr As dsCom.TPmtSchdDtlRow = dt.NewTPmtSchdDtlRow
+        dr.pmtschdItmType = dlgPmtSchdDtl.enumPmtItemType.AllItem
+        dr.pmtschdAllItem = 1
+        dr.DispName = "All Item"
+        dr.DispType = "All Item"
+        dr.pmtschdItmPricingType = 1
+        dr.pmtschdItmSinglePrice = 10D
+        dr.pmtschdItmSinglePriceUseDiscount = True
+        dt.AddTPmtSchdDtlRow(dr)
+        dt.AcceptChanges()
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of Object)(w, "txtSinglePrice").Text = "-5"
+                           Click(w, "OK_Button")
+                           Return DialogResult.Cancel
+                       End Function
+            Using dlg As New dlgPmtSchdDtl With {._dtPmtSchdDtl = dt, ._dr = dr, ._bNew = False}
+                dlg.ShowDialog(fMain)
+            End Using
+        End Using
+        Assert.Equal(10D, dr.pmtschdItmSinglePrice)
+        Assert.Equal(1, dr.pmtschdAllItem)
+        Assert.Equal(DataRowState.Unchanged, dr.RowState)
+    End Sub
+
     ' A discount is set up (and, the list opened again, a value typed over it, the row current then, is
     ' kept), allowed to a cashier, and the cashier's limits are set.
     <Fact>
