@@ -782,6 +782,20 @@ Public Class BackOfficeStockTests
         Assert.Equal(2.2D, CDec(V("SELECT mapItmPricePrice FROM TMapItmPrice WHERE mnitmid=" & nMn)))
     End Sub
 
+    ' A new price typed and then cleared again leaves the item's price as it was.
+    <Fact>
+    Public Sub ClearedNewPriceKeepsTheItemsPrice()
+        Dim nMn = NewMenuItem("KOPI O", "3", 0, "", "")
+        Dim fPrice = Menu(Of frmMnItmPriceAdj)(Main.ItemPriceToolStripMenuItem)
+        Dim h = Enumerable.Range(0, fPrice.gvList.DataRowCount).First(Function(i) CInt(fPrice.gvList.GetRowCellValue(i, "mnitmid")) = nMn)
+        fPrice.gvList.SetRowCellValue(h, "mapItmNewPrice", 3.5D)
+        fPrice.gvList.SetRowCellValue(h, "mapItmNewPrice", DBNull.Value)
+        Using u As New User
+            fPrice.OK_Button.PerformClick()
+        End Using
+        Assert.Equal(3D, CDec(V("SELECT mapItmPricePrice FROM TMapItmPrice WHERE mnitmid=" & nMn)))
+    End Sub
+
     <Fact>
     Public Sub StockPriceAdjustmentRaisesTheFoundItemsByTheRule()
         Dim id = NewStockItem("JAM", "SPREAD", 1, 3D)
