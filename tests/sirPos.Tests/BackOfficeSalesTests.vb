@@ -682,6 +682,25 @@ Public Class BackOfficeSalesTests
         Assert.Equal("CARD", Grid(f).Select("trnhdrid=" & nId)(0)("pymtypeName"))
     End Sub
 
+    ' The receipt shown again after its payment type is changed keeps one payment row for the reports.
+    <Fact>
+    Public Sub ReceiptShownAgainAfterAPaymentEditHasOnePaymentRow()
+        Exec("IF NOT EXISTS (SELECT 1 FROM TPymType WHERE pymtypeid=2) INSERT INTO TPymType(pymtypeid,bchid,cmpid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeIsSystemCtrl,pymtypeInternalUse) VALUES(2,0,0,N'CARD',2,1,0,0)")
+        Dim nId = PosSale("PT-2", 1, 1, 1)
+        Dim f = Mdi(Of frmSalesTransactionReport)()
+        Click(f, "btSch")
+        FocusRow(f, "trnhdrid", nId)
+        Using m As New ModalAnswerer
+            m.Answer = Function(w)
+                           Ctl(Of Object)(w, "cbNewPymType").EditValue = 2
+                           Click(w, "OK_Button")
+                           Return w.DialogResult
+                       End Function
+            Click(f, "btEditPymType")
+        End Using
+        Assert.Single(Ctl(Of DataTable)(f, "_dtListWtPym").Select("trnhdrid=" & nId))
+    End Sub
+
     ' The statement of a customer: invoices and credit notes against payments, with the running balance.
     <Fact>
     Public Sub StatementShowsTheRunningBalance()
