@@ -283,7 +283,7 @@ Partial Public Class frmStockPriceAdj
     ''' items changed (TCommon comid 6) for the sync; stops at the first batch that fails.
     ''' </summary>
     Private Function SaveRows(ByVal nBatch As Integer) As Boolean
-        Dim aRows() As DataRow = _dtList.Select("IsUpdate=1")
+        Dim aRows() As DataRow = _dtList.Select("IsUpdate=True")
         If aRows.Length = 0 Then Return False
         If nBatch <= 0 Then nBatch = aRows.Length
         Dim lstBch As List(Of Integer) = GetBchList()
