@@ -75,7 +75,7 @@ Public Class frmStoAdjustList
         Dim sBchWhere As String = ""
         ' where value
 
-        sSQLWhere = sSQLWhere & "Where stoadthdrDocDate between " & mdDBUtil.mdSQLDateTime(_dateFrom, False) & " AND " & mdDBUtil.mdSQLDateTime(_dateTo.AddDays(1), False)
+        sSQLWhere = sSQLWhere & "Where stoadthdrDocDate >= " & mdDBUtil.mdSQLDateTime(_dateFrom, False) & " AND stoadthdrDocDate < " & mdDBUtil.mdSQLDateTime(_dateTo.AddDays(1), False)
 
         ' Branch and sync filters go into the temp table, and the date filter is applied when
         ' reading from it. The upper bound is one day past the To date, so documents later on the
@@ -225,7 +225,7 @@ Public Class frmStoAdjustList
             ' checks stay valid.
             _dtList.Clear()
             If sWhere <> "" Then sWhere += " AND "
-            sWhere += "stoadthdrDocDate between " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & " AND " & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
+            sWhere += "stoadthdrDocDate >= " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & " AND stoadthdrDocDate < " & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
         End If
         If sWhere <> "" Then sWhere = "WHERE " & sWhere
 
