@@ -180,8 +180,9 @@ Public Class frmStoAdjustDetailList
             _dtList.Clear()
             If strWh <> "" Then strWh += " AND "
             ' The upper bound is one day after dpTo, so documents from any time on the To day are
-            ' included. For example, From 01/03 and To 05/03 searches from 01/03 up to 06/03.
-            strWh += "stoadthdrDocDate between " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & " AND " _
+            ' included. For example, From 01/03 and To 05/03 searches from 01/03 up to, but not
+            ' including, 06/03.
+            strWh += "stoadthdrDocDate >= " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & " AND stoadthdrDocDate < " _
             & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
             If txtSchVal.Text.Trim <> "" Then
                 If strWh <> "" Then strWh += " AND "
