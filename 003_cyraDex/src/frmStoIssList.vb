@@ -101,11 +101,11 @@ Public Class frmStoIssList
         Dim ds As New DataSet
         Dim strSql As String = ""
         Dim strWhere As String = ""
-        ' The upper bound is the day after dpTo because BETWEEN compares full date-times. For
-        ' 01/03/2024 to 05/03/2024 the query runs up to 06/03/2024 00:00, so documents from any
-        ' time on 05/03 are included, and so is anything stamped exactly at midnight on 06/03.
-        strWhere = strWhere & "where stoisshdrDocDate between " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & _
-                                " AND " & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
+        ' The upper bound is the day after dpTo because the dates compare as full date-times. For
+        ' 01/03/2024 to 05/03/2024 the query runs up to, but not including, 06/03/2024 00:00, so
+        ' documents from any time on 05/03 are included.
+        strWhere = strWhere & "where stoisshdrDocDate >= " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & _
+                                " AND stoisshdrDocDate < " & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
         If cbView.Text = "Issued" Then
             strWhere = strWhere & " AND stoisshdrType=1 "
         ElseIf cbView.Text = "Received" Then
@@ -311,8 +311,8 @@ Public Class frmStoIssList
             _dtList.Clear()
 
 
-            strSql = strSql & "where stoisshdrDocDate between " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & _
-                               " AND " & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
+            strSql = strSql & "where stoisshdrDocDate >= " & mdDBUtil.mdSQLDateTime(dpFrom.Value, False) & _
+                               " AND stoisshdrDocDate < " & mdDBUtil.mdSQLDateTime(dpTo.Value.AddDays(1), False)
             If cbView.Text = "Issued" Then
                 strSql = strSql & " AND stoisshdrType=1 "
             ElseIf cbView.Text = "Received" Then
