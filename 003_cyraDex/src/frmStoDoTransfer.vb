@@ -134,9 +134,9 @@ Public Class frmStoDoTransfer
                 strCriteria = strCriteria & " AND "
             End If
             ' One day is added to the To date so documents dated later on that day still fall
-            ' inside the range. For example, a To date of 10/03/2024 gives an upper bound on
-            ' 11/03/2024.
-            strCriteria = strCriteria & " dotrnhdrDocDate between " & mdSQLDateTime(dpFrom.Value, False) & " AND " & mdSQLDateTime(dpTo.Value.AddDays(1), False)
+            ' inside the range. For example, a To date of 10/03/2024 gives an upper bound of
+            ' 11/03/2024, which is left out.
+            strCriteria = strCriteria & " dotrnhdrDocDate >= " & mdSQLDateTime(dpFrom.Value, False) & " AND dotrnhdrDocDate < " & mdSQLDateTime(dpTo.Value.AddDays(1), False)
         End If
 
         If strCriteria <> "" Then
