@@ -352,6 +352,24 @@ Public Class BackOfficeStockTests
         Assert.Equal(20D, CDec(dt.Select("gdRcvdtlItemName='A4 PAPER'").Single()("stoitmPrice")))
     End Sub
 
+    ' Purchase In/Out's search by document date lists the receipts of the days picked: one dated the
+    ' day after the To date is left out.
+    <Fact>
+    Public Sub PurchaseSearchLeavesOutTheDayAfterTheToDate()
+        Dim nSpr = NewSupplier("CREAMERY")
+        NewStockItem("BUTTER", "DAIRY", 0, 5D)
+        Dim fList = Menu(Of frmStoPurchaseInOutTransaction)(Main.MnMainStockControlPurchaseInOutTransaction)
+        Receive(fList, fList.btAddRecv, nSpr, "BUTTER", "2", "5")
+        Receive(fList, fList.btAddRecv, nSpr, "BUTTER", "3", "5")
+        V("UPDATE TGdRcvHdr SET gdRcvhdrDocDate='" & Today.AddDays(1).ToString("yyyy-MM-dd") & "' WHERE gdRcvhdrInvNo=N'INV-BUTTER-3' SELECT 1")
+        fList.dpFrom.Value = Today
+        fList.dpTo.Value = Today
+        fList.btSch.PerformClick()
+        Dim lstInv = Enumerable.Range(0, fList.gvList.DataRowCount).Select(Function(h) CStr(fList.gvList.GetDataRow(h)("gdRcvhdrInvNo"))).ToList()
+        Assert.Contains("INV-BUTTER-2", lstInv)
+        Assert.DoesNotContain("INV-BUTTER-3", lstInv)
+    End Sub
+
     <Fact>
     Public Sub ReturnTakesStockOutAndVoidingAReceiptPutsItBack()
         Dim nSpr = NewSupplier("MILL")
@@ -1072,6 +1090,21 @@ Public Class BackOfficeStockTests
             fHis.btCustomer.PerformClick()
         End Using
         Assert.Equal({"Deposit", "Release"}, Enumerable.Range(0, fHis.gvList.DataRowCount).Select(Function(h) CStr(fHis.gvList.GetDataRow(h)("TypeStr"))).OrderBy(Function(x) x))
+    End Sub
+
+    ' The deposit balance report's member box finds a customer by name: the other customers' balances
+    ' are left out.
+    <Fact>
+    Public Sub StockDepositBalanceFindsTheCustomerByName()
+        V("IF NOT EXISTS(SELECT * FROM TCstStoDpst WHERE cstid=21) INSERT TCstStoDpst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstTel) VALUES(21,0,1,N'BOON',N'BOON',0,N'014') " &
+          "IF NOT EXISTS(SELECT * FROM TCstStoDpst WHERE cstid=22) INSERT TCstStoDpst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstTel) VALUES(22,0,1,N'CHAN',N'CHAN',0,N'015') " &
+          "DECLARE @t int = (SELECT ISNULL(MAX(stodpsttrnid),0) FROM TStoDpstTrn) " &
+          "INSERT TStoDpstTrn(stodpsttrnid,bchid,cstid,stoitmid,stodpsttrnCreateDate,stodpsttrnIn,stodpsttrnOut,stodpsttrnType) VALUES(@t+1,0,21,0,GETDATE(),1,0,0),(@t+2,0,22,0,GETDATE(),2,0,0) SELECT 1")
+        Dim fBal = Menu(Of frmStoDpstBalanceReport)(Main.MnMainStockDepositBalanceReport)
+        fBal.txtMemberID.Text = "BOON"
+        fBal.btSch.PerformClick()
+        Dim lstCst = Enumerable.Range(0, fBal.gvList.DataRowCount).Select(Function(h) CStr(fBal.gvList.GetDataRow(h)("CstName"))).Distinct().ToList()
+        Assert.Equal({"BOON"}, lstCst)
     End Sub
 
     ' A delivery order that head office sends (synchronised into TDOTrnHdr/TDOTrnDtl) is accepted from
