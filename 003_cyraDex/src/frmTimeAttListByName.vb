@@ -68,7 +68,7 @@ Public Class frmTimeAttListByName
         Dim rptDs As New DataSet
 
         mdSqlComm.mdSQLFillData("" &
-                                " Select *, GETDATE() as Now, '" & glUsrName & "' as UserLogon from TCompany ; " & vbCrLf,
+                                " Select *, GETDATE() as Now, '" & mdDBUtil.mdSQLMkStr(glUsrName) & "' as UserLogon from TCompany ; " & vbCrLf,
                                 rptDs, True, Nothing)
 
         rptDs.Tables(0).TableName = "TCompany"
