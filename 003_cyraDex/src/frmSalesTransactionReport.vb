@@ -224,7 +224,7 @@ Public Class frmSalesTransactionReport
     Private Function ReportDataSet() As DataSet
         Dim ds As New DataSet
         mdSqlComm.mdSQLFillData("" _
-                      & " Select *, GETDATE() as Now, '" & glUsrName & "' as UserLogon from TCompany ; " & vbCrLf _
+                      & " Select *, GETDATE() as Now, '" & mdSQLMkStr(glUsrName) & "' as UserLogon from TCompany ; " & vbCrLf _
                       , ds, False, Nothing)
         ds.Tables(0).TableName = "TCompany"
 
