@@ -96,7 +96,7 @@ Public Class dlgUserFingerPnt
                 _FingerPnt = New clsFingerPnt
                 bResult = _FingerPnt.Run(Me)
                 m_ImageWidth = _FingerPnt.m_ImageWidth
-                m_ImageHeight = _FingerPnt.m_ImageWidth
+                m_ImageHeight = _FingerPnt.m_ImageHeight
 
             Catch ex As Exception
                 clsCommon.LogException("dlgUserFingerPnt.Load.clsFingerPnt : ", ex, "")
