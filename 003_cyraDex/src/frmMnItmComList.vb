@@ -714,7 +714,7 @@ Public Class frmMnItmComList
     Private Sub btDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDel.Click
         If dgLV.CurrentRow Is Nothing OrElse dgLV.SelectedRows.Count <> 1 Then Exit Sub
         ' Only an answer of No cancels the delete.
-        If MsgBox(mdGetLangString("Global", "AreYouSureToDeleteThisItem", ""), MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+        If MsgBox(mdGetLangString("Global", "AreYouSureToDeleteThisItem", ""), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
         If _FormType = enumFormType.TypeMnItem Then
             Call DeleteRow_MnItem(dgLV.CurrentRow.Cells("mnitmid").Value)
         ElseIf _FormType = enumFormType.TypeStoItem Then
