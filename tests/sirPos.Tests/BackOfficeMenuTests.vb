@@ -778,6 +778,26 @@ Public Class BackOfficeMenuTests
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TTblGrp WHERE tblgrpName=N'Terrace' AND bchid=0")))
     End Sub
 
+    ' Branch 0 renames its own table group; another branch's group of the same id keeps its name.
+    <Fact>
+    Public Sub TableGroupRenameLeavesOtherBranchesGroups()
+        Query("DELETE FROM TTblGrp WHERE tblgrpid=7; INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(7,0,1,N'PATIO'), (7,1,1,N'GARDEN'); SELECT 1")
+        Dim f As frmMain = Login("8888")
+        f.TableGroupToolStripMenuItem.PerformClick()
+        Dim fGrp As frmTableGroup = f.MdiChildren.OfType(Of frmTableGroup).Single()
+        fGrp.gvList.FocusedRowHandle = Enumerable.Range(0, fGrp.gvList.DataRowCount).First(Function(i) CStr(fGrp.gvList.GetRowCellValue(i, "tblgrpName")) = "PATIO")
+        Press(fGrp.btEdit, Function(dlg)
+                               Dim d As dlgEditInfo = TryCast(dlg, dlgEditInfo)
+                               If d Is Nothing Then Return False
+                               d.txtName.Text = "PATIO 2"
+                               d.OK_Button.PerformClick()
+                               Return True
+                           End Function)
+        Assert.Equal("PATIO 2", CStr(Scalar("SELECT tblgrpName FROM TTblGrp WHERE tblgrpid=7 AND bchid=0")))
+        Assert.Equal("GARDEN", CStr(Scalar("SELECT tblgrpName FROM TTblGrp WHERE tblgrpid=7 AND bchid=1")))
+        Query("DELETE FROM TTblGrp WHERE tblgrpid=7; SELECT 1")
+    End Sub
+
     ' The e-order cloud's database (gatethis, an outside server: here a database of the SQL stand-in
     ' with the merchant's orders put in) feeds both order listings; the schedule edit moves an order
     ' there and Mark Delete deletes it at the e-order service.
