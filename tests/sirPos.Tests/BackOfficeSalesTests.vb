@@ -1213,4 +1213,49 @@ Public Class BackOfficeSalesTests
         Exec("DELETE FROM TTmAttLog")
         Assert.Equal(TimeSpan.FromHours(1), dt.Rows(0)("WorkHourInTime"))
     End Sub
+
+    ' In the all-users view a clock-out that opens one user's punches takes no hours from the
+    ' previous user's clock-in, in the list and in the list by in/out.
+    <Fact>
+    Public Sub TimeAttendanceHoursStayWithTheirUser()
+        Exec("DELETE FROM TTmAttLog")
+        Dim s As String = " declare @a int, @b int, @r int " & vbCrLf
+        clsDBExec.SQLGetDocName(s, "@a", "Admin", False)
+        clsDBExec.SQLGetDocName(s, "@b", "Siti", False)
+        clsDBExec.SQLGetDocName(s, "@r", "late", False)
+        Dim fmt = Function(d As Date) "'" & d.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
+        Exec(s & " INSERT INTO TTmAttLog(bchid,tmattlogPunchType,tmattlogTime,tmattLogType,tmattlogReasonDocid,tmattlogUserDocid) VALUES(0,1," &
+             fmt(Today0.AddHours(9)) & ",1,@r,@a), (0,1," & fmt(Today0.AddHours(12)) & ",2,@r,@b)")
+        Try
+            Dim f = Mdi(Of frmTimeAttList)()
+            Click(f, "btSch")
+            Dim dg = Ctl(Of DataGridView)(f, "dgLV")
+            dg.CurrentCell = dg.Rows(0).Cells("UserName")
+            Application.DoEvents()
+            Assert.Equal(2, f._dtDtlFull.Rows.Count)
+            Assert.All(f._dtDtlFull.AsEnumerable(), Sub(r) Assert.True(IsDBNull(r("Hours"))))
+            Dim fInOut = Mdi(Of frmTimeAttListByInOut)()
+            Ctl(Of DateTimePicker)(fInOut, "dpFrom").Value = Today.AddDays(-7)
+            Click(fInOut, "btSch")
+            dg = Ctl(Of DataGridView)(fInOut, "dgLV")
+            dg.CurrentCell = dg.Rows(0).Cells("UserName")
+            Application.DoEvents()
+            Assert.NotEqual(0, fInOut._dtDtlFull.Rows.Count)
+            Assert.All(fInOut._dtDtlFull.AsEnumerable(), Sub(r) Assert.True(IsDBNull(r("Hours"))))
+        Finally
+            Exec("DELETE FROM TTmAttLog")
+        End Try
+    End Sub
+
+    ' A branch without a RefHour setting row still opens the time attendance list.
+    <Fact>
+    Public Sub TimeAttendanceListOpensWithoutARefHourSetting()
+        Exec("DELETE FROM TCommon WHERE comid=4 AND bchid=0")
+        Try
+            Dim f = Mdi(Of frmTimeAttList)()
+            Assert.NotEqual(0, f._dtDtlList.Columns.Count)
+        Finally
+            Exec("INSERT INTO TCommon(comid,bchid,comDateTime,comInt32,comInt64,comFloat,comMoney,comString) VALUES(4,0,'19000101',0,0,0,0,N'')")
+        End Try
+    End Sub
 End Class
