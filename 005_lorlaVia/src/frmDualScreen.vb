@@ -115,8 +115,10 @@ Public Class frmDualScreen
         '
         If _szPicFolder <> "" Then tmPicture.Start()
         picFly.SizeMode = PictureBoxSizeMode.Zoom
-        ' The default of "3" gives 3000 ms per picture.
-        tmPicture.Interval = 1000 * mdVal(mdRegistry.mdRegGetLocalMachineString("DualScnPictureTime", "3"))
+        ' The default of "3" gives 3000 ms per picture; a zero, blank or non-numeric setting takes
+        ' that default, since the timer rejects Interval 0.
+        Dim nInterval = 1000 * mdVal(mdRegistry.mdRegGetLocalMachineString("DualScnPictureTime", "3"))
+        tmPicture.Interval = If(nInterval < 1, 3000, nInterval)
         ' The first picture is shown at once rather than after the first tick.
         DoPicture()
 
