@@ -1472,6 +1472,31 @@ Public Class BackOfficeStockTests
         Assert.Equal({"BL-0025-050 0025 050 4", "BL-0050-000 0050 000 0"}, dt.AsEnumerable().Select(Function(r) $"{r("stoitmCode")} {r("stoitmCodeX")} {r("stoitmCodeY")} {r("BL")}"))
     End Sub
 
+    ' Stock Lens Balance lists the lenses of the family chosen alone, not those of a family whose code
+    ' begins with it.
+    <Fact>
+    Public Sub StockLensBalanceListsTheFamilyChosenAlone()
+        V("INSERT INTO TStoItmAcc(stoitmid,bchid,stoitmCode,stoitmName,stoitmActive) VALUES(9011,0,N'GL-0025-000',N'GREEN LENS -0025 -000',1), " &
+          "(9012,0,N'GLX-0025-000',N'GREEN LENS X -0025 -000',1), (9013,0,N'GL-A-0025-000',N'GREEN LENS A -0025 -000',1) SELECT 1")
+        Dim dt As DataTable = Nothing
+        Using u As New User
+            u.On(Of dlgStoLensBal)(Function(d) Later(d, Sub()
+                                                            d.sluStoitm.EditValue = "GL"
+                                                            d.txtSPHPFrom.Text = "0"
+                                                            d.txtSPHPTo.Text = "50"
+                                                            d.btReportPrint.PerformClick()
+                                                            Dim fPreview = Application.OpenForms.Cast(Of Form).First(Function(w) w.GetType().Name = "ReportPreviewForm")
+                                                            s_lstWindows.Add(fPreview)
+                                                            dt = AllControls(fPreview).OfType(Of DataGridView).Select(Function(g) CType(g.DataSource, DataTable)).First(Function(t) t.TableName = "ItemTransactionList")
+                                                            fPreview.Close()
+                                                            d.Cancel_Button.PerformClick()
+                                                        End Sub))
+            Main.StockLensBalanceReportToolStripMenuItem.PerformClick()
+            Assert.Empty(u.Msgs)
+        End Using
+        Assert.Equal({"GL-0025-000"}, dt.AsEnumerable().Select(Function(r) CStr(r("stoitmCode"))))
+    End Sub
+
     ' Double-clicks a grid cell, as a user does.
     Private Shared Sub DoubleClickCell(ByVal g As DataGridView, ByVal nRow As Integer, ByVal szCol As String)
         Dim c = g.Rows(nRow).Cells(szCol)
