@@ -61,7 +61,7 @@ Public Class frmStoAdjustDetailList
         Dim ds As New DataSet
 
         ' The current time and user name are added as columns for the report header.
-        Call mdSqlComm.mdSQLFillData(GetQuery.mdGetCompanyQuery() & " Select *, GETDATE() as Now, '" & Replace(glUsrName, "'", "''") & "' as UserLogon from TCompany ; " & vbCrLf, ds, False, Nothing)
+        Call mdSqlComm.mdSQLFillData(GetQuery.mdGetCompanyQuery() & " Select *, GETDATE() as Now, '" & mdDBUtil.mdSQLMkStr(glUsrName) & "' as UserLogon from TCompany ; " & vbCrLf, ds, False, Nothing)
         ds.Tables(0).TableName = "TCompany"
         ' A DataTable can belong to only one DataSet. Adding a copy keeps _dtList free and bound
         ' to the grid for later searches and reports.

@@ -225,7 +225,7 @@ GROUP BY    TStoDpstTrn.cstid,TCstStoDpst.cstDispName,TStoItmAcc.stoitmName
         If Trim(txtMemberID.Text) <> "" Then
             ' This filter tests TCstStoDpst columns, so transactions without a matching customer
             ' row drop out whenever it applies. When the member box is empty, no WHERE is added.
-            _strWhere = " WHERE TCstStoDpst.bchid=" & gnBchid & " and (TCstStoDpst.cstCardNum like '%" & Replace(Trim(txtMemberID.Text), "'", "''") & "%' or TCstStoDpst.cstDispName like '%" & Replace(Trim(txtMemberID.Text), "'", "''") & "%')"
+            _strWhere = " WHERE TCstStoDpst.bchid=" & gnBchid & " and (TCstStoDpst.cstCardNum like '%" & mdDBUtil.mdSQLMkStr(Trim(txtMemberID.Text)) & "%' or TCstStoDpst.cstDispName like '%" & mdDBUtil.mdSQLMkStr(Trim(txtMemberID.Text)) & "%')"
         End If
 
         'Having---------------------------------------------------------------------------------------------------
