@@ -188,9 +188,9 @@ Public Class dlgSalesTarget
             sCol = ""
             sVal = ""
             slog = ""
-            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgAmount", _dtList.Rows(rowIndex)("salestrgAmount"), slog)
-            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgNormalRate", _dtList.Rows(rowIndex)("salestrgNormalRate"), slog)
-            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgPromotionRate", _dtList.Rows(rowIndex)("salestrgPromotionRate"), slog)
+            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgAmount", _dtList(rowIndex)("salestrgAmount"), slog)
+            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgNormalRate", _dtList(rowIndex)("salestrgNormalRate"), slog)
+            mdDBUtil.mdDBInstString(sCol, sVal, "salestrgPromotionRate", _dtList(rowIndex)("salestrgPromotionRate"), slog)
 
             ' The saved bchid always comes from the selection, never from the row's own bchid
             ' column.

@@ -414,10 +414,10 @@ Public Class frmTimeAttListByInOut
 
         Dim szFullName As String
         ' A missing TUser row or a null full name both give an empty FullName.
-        If ds.Tables(1).Rows.Count = 0 OrElse ds.Tables(1).Rows(0)("usrFullName") Is DBNull.Value Then
+        If ds.Tables(1).Rows.Count = 0 OrElse ds.Tables(1)(0)("usrFullName") Is DBNull.Value Then
             szFullName = ""
         Else
-            szFullName = ds.Tables(1).Rows(0)("usrFullName")
+            szFullName = ds.Tables(1)(0)("usrFullName")
         End If
 
         Dim bDelRest As Boolean = False
