@@ -6,8 +6,10 @@ Module mdExceptionHandler
     End If
   End Sub
   Sub mdLogException(ByVal ex As Exception, Optional bMsgBox As Boolean = False, Optional bExit As Boolean = False, Optional ByVal szLogMsg As String = "")
-    ' Logs first, then shows the same text in a critical message box.
+    ' Logs first, then shows the same text in a critical message box when asked.
     Call clsCommon.LogException(ex.Message & ", " & szLogMsg, ex)
-    MsgBox(ex.Message & ", " & szLogMsg, MsgBoxStyle.Critical)
+    If bMsgBox Then
+      MsgBox(ex.Message & ", " & szLogMsg, MsgBoxStyle.Critical)
+    End If
   End Sub
 End Module
