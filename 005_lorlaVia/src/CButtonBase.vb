@@ -10,7 +10,7 @@ Public Enum enumBtnBit
     ''' <summary>
     ''' Values 1, 2, 4 are distinct bits; BitBack Or BitSkip gives 5.
     ''' </summary>
-    BitBack = 1 ^ 0
-    BitCatShortCut = 1 ^ 1
-    BitSkip = 1 ^ 2
+    BitBack = 1 << 0
+    BitCatShortCut = 1 << 1
+    BitSkip = 1 << 2
 End Enum
