@@ -48,6 +48,7 @@ Public Class dlgMbRdmPsvSel
             ' A nonzero length counts as True, so back does nothing on an empty box.
             If txt.Text.Length Then
                 txt.Text = txt.Text.Substring(0, txt.Text.Length - 1)
+                Clr()
             End If
         Else
             ' Any typed digit clears the shown details, so they never belong to a different code.
