@@ -40,11 +40,13 @@ Public Class clsApiSvc
         doneEvent.WaitOne()
     End Sub
     Public Sub DoImageList(szChatAccHdrToken As String)
+        _CancellationToken = CancellationToken.None
         bgwkSvc.RunWorkerAsync(New With {.FunctionType = "GetImageList", .ChatAccHdrToken = szChatAccHdrToken})
         _dlgLoading.ShowDialog()
         doneEvent.WaitOne()
     End Sub
     Public Sub DoItemList(nType As Integer)
+        _CancellationToken = CancellationToken.None
         bgwkSvc.RunWorkerAsync(New With {.FunctionType = "GetItemList", .Type = nType})
         _dlgLoading.ShowDialog()
         doneEvent.WaitOne()
@@ -57,6 +59,7 @@ Public Class clsApiSvc
     ''' </summary>
     Private Sub bgwkCreateBackup_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwkSvc.DoWork
         Dim frm As Object = e.Argument
+        _szError = ""
         Try
             Select Case frm.FunctionType
                 Case "GetOrderList"
@@ -101,10 +104,10 @@ Public Class clsApiSvc
     Public Shared Function GetJsonResponse_WebReq(ByVal szUrl As String, objData As Object) As Object
         Dim DtTimeTickS As Date = Now
         Dim DtTimeTickLast As Date = Now
+        Dim response As WebResponse = Nothing
         Try
 
             Dim request As WebRequest = WebRequest.Create(szUrl)
-            Dim response As WebResponse
             request.Method = "POST"
             request.ContentType = "application/json"
 
@@ -160,6 +163,7 @@ Public Class clsApiSvc
             Return objRet
         Catch ex As Exception
             clsCommon.LogException("clsApiSvc.GetJsonResponse.Error : ", ex, "")
+            If response IsNot Nothing Then response.Close()
             Return ex.Message
         End Try
 
@@ -188,8 +192,16 @@ Public Class clsApiSvc
             ' An empty reply body parses to Nothing, and the callers' objRet.ToString then throws.
             Return JsonConvert.DeserializeObject(Encoding.UTF8.GetString(resBody))
         Catch ex As Exception
-            ' The log entry holds the full request body, whatever fields it carries.
-            clsCommon.LogException("clsApiSvc.PostRequest.Error URL=" & Url & ", Body=" & JsonConvert.SerializeObject(objBody, Formatting.Indented) & " : ", ex, "")
+            ' The log entry holds the request body, without the password fields.
+            Dim objLog As Object = objBody
+            If TypeOf objBody Is JObject Then
+                Dim jLog As JObject = CType(CType(objBody, JObject).DeepClone(), JObject)
+                jLog.Remove("ox")
+                jLog.Remove("on")
+                jLog.Remove("tz")
+                objLog = jLog
+            End If
+            clsCommon.LogException("clsApiSvc.PostRequest.Error URL=" & Url & ", Body=" & JsonConvert.SerializeObject(objLog, Formatting.Indented) & " : ", ex, "")
             Throw ex
         Finally
             e.Dispose()
@@ -614,10 +626,11 @@ Public Class clsApiSvc
 
     Public Shared Function UpdateImage(ByRef usData() As clsHttpFileUpload.UploadSpec, ByRef dtRetVal As DataTable) As Boolean
         Dim bRet As Boolean = False
+        Dim wrResponse As HttpWebResponse = Nothing
         Try
             ' The upload reply is read as raw text, so the shape checks below apply to the exact
             ' text. Leading whitespace fails both and is thrown as an error.
-            Dim wrResponse As HttpWebResponse = clsHttpFileUpload.Upload(mdConst.mdGetEOrderURL() + "/api/Order/UpdateImage", Nothing, Nothing, usData)
+            wrResponse = clsHttpFileUpload.Upload(mdConst.mdGetEOrderURL() + "/api/Order/UpdateImage", Nothing, Nothing, usData)
             Dim stream As Stream = wrResponse.GetResponseStream()
             Dim reader As StreamReader = New StreamReader(stream)
             Dim resBody As String = reader.ReadToEnd()
@@ -634,6 +647,7 @@ Public Class clsApiSvc
             End If
 
         Catch ex As Exception
+            If wrResponse IsNot Nothing Then wrResponse.Close()
             Throw ex
         End Try
 
@@ -855,8 +869,9 @@ Public Class clsApiSvc
     End Function
     Public Shared Function UpdateMchtImage(ByRef usData() As clsHttpFileUpload.UploadSpec) As Boolean
         Dim ret As Boolean = False
+        Dim wrResponse As HttpWebResponse = Nothing
         Try
-            Dim wrResponse As HttpWebResponse = clsHttpFileUpload.Upload(mdConst.mdGetEOrderURL() + "/api/Back/MchtImage", Nothing, Nothing, usData)
+            wrResponse = clsHttpFileUpload.Upload(mdConst.mdGetEOrderURL() + "/api/Back/MchtImage", Nothing, Nothing, usData)
             Dim stream As Stream = wrResponse.GetResponseStream()
             Dim reader As StreamReader = New StreamReader(stream)
             Dim resBody As String = reader.ReadToEnd()
@@ -872,6 +887,7 @@ Public Class clsApiSvc
                 Throw New Exception("clsApiSvc.UpdateMchtImage : " & resBody.ToString)
             End If
         Catch ex As Exception
+            If wrResponse IsNot Nothing Then wrResponse.Close()
             Throw ex
         End Try
 
