@@ -26,7 +26,7 @@ Public Class clsCustPoint_C2B
                     Exit Function
                 End If
             Catch ex As Exception
-                clsCommon.LogException("clsCustPoint_C2B.TestConnection.Error: " & szErrMsg)
+                clsCommon.LogException("clsCustPoint_C2B.TestConnection.Error: " & szErrMsg, ex, "")
                 Exit Function
             End Try
             If bStatus Then
@@ -420,7 +420,7 @@ Public Class clsCustPoint_C2B
 
         If nType = enumIBPayType.Redeem Then
             SqlSet.AppendLine(" SET @TotalAmt=(" & decAmt & ") ")
-            SqlSet.AppendLine(" SET @balance=(SELECT SUM(ibtrnDebit)-SUM(ibtrnCredit) FROM TIbTrn WHERE cstid=" & nCstid & ") ")
+            SqlSet.AppendLine(" SET @balance=ISNULL((SELECT SUM(ibtrnDebit)-SUM(ibtrnCredit) FROM TIbTrn WHERE cstid=" & nCstid & "),0) ")
             ' A redeem is rejected when the amount exceeds the customer's debit minus credit
             ' across all branches.
             SqlSet.AppendLine(" IF (@TotalAmt>@balance) BEGIN ROLLBACK TRANSACTION SELECT 'Balance not enough.' RETURN END ")
@@ -567,6 +567,7 @@ Public Class clsCustPoint_C2B
         Catch ex As Exception
         Finally
             If bGetMx Then mx.ReleaseMutex()
+            mx.Dispose()
         End Try
     End Sub
 End Class
