@@ -103,7 +103,7 @@ Public Class clsEOrder
 
             ' This online order's ref is already in the header's list, so the lines are not added
             ' a second time.
-            If rwOdrHdr.Item("odrhdrEodrRefid").ToString.Contains(rwOdr.Item("lf")) Then GoTo DoSendOrder_Exit_Label 'Already write by another thread (special case for checking)
+            If ("," & rwOdrHdr.Item("odrhdrEodrRefid").ToString & ",").Contains("," & rwOdr.Item("lf").ToString & ",") Then GoTo DoSendOrder_Exit_Label 'Already write by another thread (special case for checking)
             ' odrhdrEodrRefid builds up a comma list when several online orders land on the same
             ' order. For example, "101" becomes "101,205".
             If rwOdrHdr.Item("odrhdrEodrRefid") <> "" Then rwOdrHdr.Item("odrhdrEodrRefid") += ","
@@ -372,7 +372,7 @@ Public Class clsEOrder
                         End If
                     End If
                 End If
-                GoTo DoSendOrder_Exit_Label 'success
+                Return True 'success
             Else
                 ErrorMessage = ErrMsg
                 clsCommon.LogException("DoSendOrder.SendSaveOrder.Error : " & ErrMsg, Nothing, "")
@@ -512,7 +512,7 @@ DoSendOrder_Exit_Label:
         End If
     End Function
     Private Function IsOrderExists(lOrderRefID As Long) As Boolean
-        Dim strSearch = " SELECT * FROM TOdrHdr WHERE odrhdrEodrRefid LIKE '%" & mdDBUtil.mdSQLMkStr(lOrderRefID.ToString) & "%' "
+        Dim strSearch = " SELECT * FROM TOdrHdr WHERE ',' + odrhdrEodrRefid + ',' LIKE '%," & mdDBUtil.mdSQLMkStr(lOrderRefID.ToString) & ",%' "
         Dim dt As New DataTable
         mdSqlComm.mdSQLFillData(strSearch, dt, False, Nothing)
         If dt.Rows.Count = 0 Then
