@@ -29,7 +29,7 @@ Public Class clsEmailSmtp
 
         Try
             Dim username As String = cEmailRpt._szUserName
-            Dim client As New SmtpClient(cEmailRpt._szSmtpServer, cEmailRpt._nSmtpPort)
+            Using client As New SmtpClient(cEmailRpt._szSmtpServer, cEmailRpt._nSmtpPort)
             client.EnableSsl = True
             client.Credentials = New System.Net.NetworkCredential(username, cEmailRpt._szPassword)
 
@@ -37,7 +37,7 @@ Public Class clsEmailSmtp
             ' Create the message object.
             Dim from As New MailAddress(username)
             Dim [to] As New MailAddress(username)
-            Dim message As New MailMessage(from, [to])
+            Using message As New MailMessage(from, [to])
             message.Subject = "Daily report " & dtFrom.ToString("yyyy-MM-dd") & " - " & dtTo.ToString("yyyy-MM-dd")
             ' The cash closings of the period, one a line, each with its closing report attached.
             Dim dtChr As DataTable = GetChrTrn(dtFrom, dtTo)
@@ -60,6 +60,8 @@ Public Class clsEmailSmtp
             Next
             client.Send(message)
             Dim szMsg As String = message.Subject
+            End Using
+            End Using
         Catch ex As Exception
             Call clsCommon.LogException("Send fail", ex, "")
             Dim szMsg As String = ex.Message
