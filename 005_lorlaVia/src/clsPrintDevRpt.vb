@@ -79,8 +79,10 @@ Public Class clsPrintDevRpt
                     rpt.ShowPreview()
                 End If
             Else
-                Dim reportPrintTool As New ReportPrintTool(rpt, False)
-                reportPrintTool.Print()
+                Using reportPrintTool As New ReportPrintTool(rpt, False)
+                    reportPrintTool.Print()
+                End Using
+                rpt.Dispose()
             End If
         End If
     End Sub
@@ -93,11 +95,12 @@ Public Class clsPrintDevRpt
 
         ' The manage dialog opens only when at least one layout of this type is stored.
         If dsXmlSto.Tables("TXmlSto").Rows.Count > 0 Then
-            Dim _dlgRptSelect As New dlgRptSelect With {._XmlStoType = RptType,
+            Using _dlgRptSelect As New dlgRptSelect With {._XmlStoType = RptType,
                                                         ._dsXmlSto = dsXmlSto,
                                                         ._Action = dlgRptSelect.enumAction.Manage}
 
-            _dlgRptSelect.ShowDialog(fParent)
+                _dlgRptSelect.ShowDialog(fParent)
+            End Using
         End If
     End Sub
 
