@@ -191,6 +191,7 @@ Public Class clsZGelato
 
             ' All inserts run inside this one transaction, which is sent as a single batch, so the
             ' stock rows of the order are written together.
+            szSqlCmd &= " SET XACT_ABORT ON " & vbNewLine
             szSqlCmd &= " begin transaction " & vbNewLine
 
             clsDBExec.SQLGetDocName(szSqlCmd, "@docUserNameid", szUserName, False)
@@ -305,7 +306,8 @@ Public Class clsZGelato
 
 
                     ' Flavours are merged the same way as cups, so each distinct flavour id is
-                    ' deducted once with its repeat count times odrdtlQty.
+                    ' deducted once with its repeat count times odrdtlQty (by gram, times the
+                    ' gram share, which already holds odrdtlQty).
                     For nFavour As Integer = 0 To nCount - 1
                         Dim nQtyStoItm As Integer = 1
                         Dim nMnItmIDFavour As Integer = nArrMap(nFavour)
@@ -318,7 +320,7 @@ Public Class clsZGelato
                             End If
                         Next
 
-                        nQtyStoItm = nQtyStoItm * dtOdrDtl.Rows(n)("odrdtlQty")
+                        If c._nGram = 0 Then nQtyStoItm = nQtyStoItm * dtOdrDtl.Rows(n)("odrdtlQty")
 
                         szSqlCmd &= " SET @mnitmid=(" & nMnItmIDFavour & ") " & vbNewLine
                         szSqlCmd &= " SET @ktnid=(select ktnid from TMnItem where mnitmid=@mnitmid) " & vbNewLine
@@ -461,10 +463,10 @@ Public Class clsZGelato
             Dim n As Integer
 
             ' The tail after "^^^###" holds weight, gram, flavour count and index in that order.
-            ' Empty pieces are dropped when splitting, so each of the four lists needs at least
-            ' one entry or the later sections shift forward.
+            ' Empty sections are kept when splitting on "^^^", so an empty list keeps its place
+            ' and the later sections do not shift.
             szPart = szFull.Split(New String() {"^^^###"}, StringSplitOptions.RemoveEmptyEntries)
-            szPart1 = szPart(0).Split(New String() {"^^^"}, StringSplitOptions.RemoveEmptyEntries)
+            szPart1 = szPart(0).Split(New String() {"^^^"}, StringSplitOptions.None)
             szPart2 = szPart(1).Split(New String() {"###"}, StringSplitOptions.RemoveEmptyEntries)
 
             szPart = szPart1(0).Split(New String() {"||"}, StringSplitOptions.RemoveEmptyEntries)
