@@ -44,6 +44,7 @@ Public Class ctrlBtnAry
         Dim szImgPath As String
         ' The file name comes from the button text, so bt.Text must still hold the item text here.
         ' The PNG is tried before the JPG.
+        Dim imgOld As Image = bt.BackgroundImage
         szImgPath = szTopPath & "\" & szPath & "\" & bt.Text & ".png"
         If System.IO.File.Exists(szImgPath) Then
             bt.BackgroundImage = Image.FromFile(szImgPath)
@@ -58,6 +59,9 @@ Public Class ctrlBtnAry
 
         ' The caption is cleared only when an image was found. Otherwise the text stays visible.
         If bHasImg Then
+            If imgOld IsNot Nothing AndAlso imgOld IsNot bt.BackgroundImage Then
+                imgOld.Dispose()
+            End If
             bt.BackgroundImageLayout = ImageLayout.Zoom
             bt.Text = ""
         End If
@@ -239,7 +243,9 @@ RESIZE:
                             _nScrollBarWidth = _nPreWidth - pnlItm.ClientSize.Width + 3
                             ' This removes the buttons placed so far before the grid is rebuilt.
                             ' Each _btBtn is overwritten on the second pass.
-                            pnlItm.Controls.Clear()
+                            For ii As Integer = pnlItm.Controls.Count - 1 To 0 Step -1
+                                pnlItm.Controls(ii).Dispose()
+                            Next
                             GoTo RESIZE
                         End If
                     End If
@@ -386,7 +392,11 @@ RESIZE:
                             pnlItm.Height = nY + nHeight
                         End If
                     End If
-                    If ._lstBtItm(i)._nType = enumBtnType.Cat Then
+                    If ._lstBtItm(i)._imgButton IsNot Nothing Then
+                        bt.BackgroundImage = ._lstBtItm(i)._imgButton
+                        bt.BackgroundImageLayout = ImageLayout.Zoom
+                        bt.Text = ""
+                    ElseIf ._lstBtItm(i)._nType = enumBtnType.Cat Then
                         LoadImage(bt, 1)
                     Else
                         LoadImage(bt, 2)
