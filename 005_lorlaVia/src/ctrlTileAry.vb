@@ -11,6 +11,7 @@ Public Class ctrlTileAry
     Dim _nScrollBarWidth As Integer = 3
     Dim _bHasRearrange As Boolean = False
     Dim _nPreWidth As Integer = 0
+    Dim _lstLoadedImg As New List(Of Image)
 
     Public Property ctlBackColor() As Color
         Get
@@ -40,6 +41,7 @@ Public Class ctrlTileAry
 
     Public Sub Clear()
         tileItem.Items.Clear()
+        DisposeLoadedImages()
         ' Clearing the list as well makes a later ArrangeBtn exit early until new entries are
         ' added.
         _cParentBtItm.Clear()
@@ -103,6 +105,7 @@ Public Class ctrlTileAry
             End If
             ' Every call builds new tiles with new handlers, so the old tiles are removed first.
             tileItem.Items.Clear()
+            DisposeLoadedImages()
             For nInx As Integer = 0 To cTgtParentBtItm._lstBtItm.Count - 1
                 ' Doubled ampersands in the stored text are shown as one. Tag holds the source
                 ' entry so click handlers can reach it.
@@ -178,6 +181,13 @@ Public Class ctrlTileAry
         ArrangeBtn(nBtnType, True)
     End Sub
 
+    Private Sub DisposeLoadedImages()
+        For Each img As Image In _lstLoadedImg
+            img.Dispose()
+        Next
+        _lstLoadedImg.Clear()
+    End Sub
+
     Private Sub LoadImage(ByVal bt As TileItem, ByVal nType As enumBtnType)
         Try
             Dim bExist As Boolean = False
@@ -203,8 +213,11 @@ Public Class ctrlTileAry
                 End If
             End If
             If bExist Then
-                ' Image.FromFile keeps the file open while the image is in use.
-                bt.BackgroundImage = Image.FromFile(szPicPath)
+                ' The picture is copied into memory so the file is not kept open.
+                Using imgFile As Image = Image.FromFile(szPicPath)
+                    bt.BackgroundImage = New Bitmap(imgFile)
+                End Using
+                _lstLoadedImg.Add(bt.BackgroundImage)
                 bt.BackgroundImageScaleMode = CType(5, TileItemImageScaleMode)
                 bt.BackgroundImageAlignment = TileItemContentAlignment.MiddleCenter
                 bt.TextAlignment = TileItemContentAlignment.BottomCenter    '20240609
