@@ -110,15 +110,15 @@ Partial Public Class dlgAxisDeposit
             btVoid.Text = ds.Tables(2)(0)(0)
         End If
 
-        ' glUsrLevel is a bit mask. A zero AND result means the user lacks that right. These
-        ' checks read btVoid.Visible, so they stay after InitForm and DispDetail.
+        ' glUsrLevel is a bit mask. A zero AND result means the user lacks that right. The void
+        ' check reads btVoid.Visible, so these stay after InitForm and DispDetail.
         If (glUsrLevel And enumUsrLevel.LevelCanVoidDepositTransferCashSales) = 0 AndAlso btVoid.Visible Then
             btVoid.Enabled = False
         End If
-        If (glUsrLevel And enumUsrLevel.LevelCanRefundDeposit) = 0 AndAlso btVoid.Visible Then
+        If (glUsrLevel And enumUsrLevel.LevelCanRefundDeposit) = 0 Then
             btRefund.Enabled = False
         End If
-        If (glUsrLevel And enumUsrLevel.LevelCanTopUpDeposit) = 0 AndAlso btVoid.Visible Then
+        If (glUsrLevel And enumUsrLevel.LevelCanTopUpDeposit) = 0 Then
             btTopUp.Enabled = False
         End If
 
