@@ -88,7 +88,7 @@ Partial Class dlgAxisDeposit
         Dim ds As New DataSet
         ' The payment dialog object is created even when nothing is paid. Its payment rows are
         ' read only when the deposit amount is above 0.
-        Dim frmCRD As New dlgOrder_CashRecv
+        Using frmCRD As New dlgOrder_CashRecv
 
         frmCRD._bAllowUseRevPay = False
         Try
@@ -211,8 +211,8 @@ Partial Class dlgAxisDeposit
             'Void Deposit
             If Not VoidDeposit(_nVoidtrnhdrId, "Top Up", enumDepositType.Topup) Then
                 ' VoidDeposit runs before, and outside, the transaction built below. That is why
-                ' the catch around the batch calls DeleteVoidedDeposit when the save fails after
-                ' the void has gone through.
+                ' the catch around the batch, and the check of its result, call DeleteVoidedDeposit
+                ' when the save fails after the void has gone through.
                 dlgMsgBox.ShowMsg(Me, "Top up error.", MsgBoxStyle.OkOnly)
                 Exit Function
             End If
@@ -296,7 +296,9 @@ Partial Class dlgAxisDeposit
             ' Takes an exclusive app lock owned by the transaction, waiting up to 10000 ms. It
             ' serialises saves across terminals, so the MAX(trnhdrRcpid)+1 below and the ids
             ' assigned in this batch are not handed out twice.
-            szOrderItem += " EXEC sp_getapplock @Resource='mutexSQL', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
+            szOrderItem += " DECLARE @lockResult int " & vbCrLf
+            szOrderItem += " EXEC @lockResult = sp_getapplock @Resource='mutexSQL', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
+            szOrderItem += " IF @lockResult < 0 BEGIN ROLLBACK TRANSACTION; SELECT N'System busy. Please try again.'; RETURN; END " & vbCrLf
 
             ' This sits after the lock so that whatever it appends runs under it. It is paired
             ' with the False call before the commit.
@@ -669,9 +671,11 @@ Partial Class dlgAxisDeposit
 
         End Try
 
-        ' Any result without two columns is a failure. A string, such as the version message, is
-        ' shown as-is, while an integer gets a generic error. Save is left False in both cases.
+        ' Any result without two columns is a failure, and a top-up's void is undone. A string,
+        ' such as the version message, is shown as-is, while an integer gets a generic error.
+        ' Save is left False in both cases.
         If ds.Tables(0).Columns.Count <> 2 Then
+            If _bIsTopUp Then DeleteVoidedDeposit(_nTrnhdrid)
             If TypeOf (ds.Tables(0)(0)(0)) Is Integer Then
                 dlgMsgBox.ShowMsg(Me, "Error.", MsgBoxStyle.OkOnly)
                 Save = False
@@ -744,6 +748,7 @@ Partial Class dlgAxisDeposit
             ' display failed.
             Return True
         End If
+        End Using
 
     End Function
 
