@@ -48,6 +48,7 @@ Partial Public Class dlgAxisDeposit
             CalTotal()
             clsLV.LVAutoColumn(dgLV)
         End If
+        f.Dispose()
     End Sub
 
     Private Sub CalTotal()
@@ -84,11 +85,11 @@ Partial Public Class dlgAxisDeposit
         If txtDepositAmt.Text <> "" Then
             If IsNumeric(txtDepositAmt.Text) Then
                 decDepositAmt = CDec(txtDepositAmt.Text)
-                decBalance = _decTotalAmt - decDepositAmt
-
-                txtBalanceAmt.Text = decBalance.ToString("#,##0.00;-#,##0.00")
             End If
         End If
+        decBalance = _decTotalAmt - decDepositAmt
+
+        txtBalanceAmt.Text = decBalance.ToString("#,##0.00;-#,##0.00")
     End Sub
 
     Private Sub sluCst_QueryPopUp(sender As Object, e As CancelEventArgs) Handles sluCst.QueryPopUp
@@ -106,10 +107,12 @@ Partial Public Class dlgAxisDeposit
         Dim f As New dlgVoidReasonInput
 
         If f.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
+            f.Dispose()
             Exit Sub
         End If
 
         _szVoidReason = f.txtReason.Text
+        f.Dispose()
 
         If VoidDeposit(_nTrnhdrid, _szVoidReason, enumDepositType.Refund) Then
             If clsKeyCode.GetKeyCode = "pKhG54" OrElse gStartUpType = enumStartUpType.POS_Eyewear Then
@@ -133,10 +136,12 @@ Partial Public Class dlgAxisDeposit
         Dim f As New dlgVoidReasonInput
 
         If f.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
+            f.Dispose()
             Exit Sub
         End If
 
         _szVoidReason = f.txtReason.Text
+        f.Dispose()
 
         If VoidDeposit(_nTrnhdrid, _szVoidReason, enumDepositType.Void) Then
             clsPrintShare.PrintRcp(Me, _nTrnhdrid, glUsrName, enumReceiptPaperType.UseDefault, 0, False, "", enumSendPostchatType.PostchatAndPrint, "")
