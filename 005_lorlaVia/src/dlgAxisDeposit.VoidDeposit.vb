@@ -111,7 +111,8 @@ Partial Public Class dlgAxisDeposit
             ' batch that locks 'mutexSQL' runs one at a time, so the MAX()+1 receipt number below
             ' cannot be handed out twice. Because the transaction owns the lock, a ROLLBACK also
             ' releases it.
-            szSQLData &= " EXEC sp_getapplock @Resource='mutexSQL', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
+            szSQLData &= " declare @lockResult int EXEC @lockResult = sp_getapplock @Resource='mutexSQL', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbCrLf
+            szSQLData &= " IF (@lockResult < 0) BEGIN ROLLBACK TRANSACTION SELECT N'System busy. Please try again.' RETURN END " & vbCrLf
 
             ' Runs inside the locked transaction. The matching call with False at 539 comes before
             ' the lock is released.
