@@ -154,13 +154,15 @@ Public Class dlgC2B_IBPay
             Exit Sub
         End If
 
-        ' These rows must exist, because Rows(0) on an empty table throws outside the Try. The
-        ' lowest Redeem pymtypeid is used.
-        _nCustRedeemPymtypeid = dsTrnx.Tables(3).Rows(0)("pymtypeid")
-        _decCustPointRedeemRate = dsTrnx.Tables(2).Rows(0)("comMoney")
+        ' For point redeem these rows must exist, because Rows(0) on an empty table throws outside
+        ' the Try. The lowest Redeem pymtypeid is used.
+        If _nType = 1 Then
+            _nCustRedeemPymtypeid = dsTrnx.Tables(3).Rows(0)("pymtypeid")
+            _decCustPointRedeemRate = dsTrnx.Tables(2).Rows(0)("comMoney")
+        End If
         _szBchName = dsTrnx.Tables(1).Rows(0)("bchinfoName")
-        _szCstName = dsTrnx.Tables(0).Rows(0)("cstName")
-        _szTelNo = dsTrnx.Tables(0).Rows(0)("cstTel")
+        _szCstName = dsTrnx.Tables(0).Rows(0)("cstName").ToString()
+        _szTelNo = dsTrnx.Tables(0).Rows(0)("cstTel").ToString()
 
 
         ' For example, "012-345 6789" becomes "0123456789" and then "60123456789".
