@@ -12,6 +12,7 @@ Public Class dlgChrOpen
             'Save success no need show, close process it
             DialogResult = DialogResult.Cancel
             Close()
+            Exit Sub
         End If
 
         If Save() Then
@@ -86,6 +87,7 @@ Public Class dlgChrOpen
             ' 125.5 shows as "125.50".
             txtAmt.Text = decAmt.ToString("0.00")
         End If
+        dlg.Dispose()
     End Sub
 
     Private Function Save() As Boolean
