@@ -62,21 +62,23 @@ Public Class dlgCustPoint_ChkBal
 
     Private Sub btSelCust_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btSelCust.ClickButtonArea
         ' Select Customer by Customer List
-        Dim child As New dlgCstListSel
-        If child.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            Me._nCstid = child._id
-            Call DoSch()
-        End If
+        Using child As New dlgCstListSel
+            If child.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                Me._nCstid = child._id
+                Call DoSch()
+            End If
+        End Using
     End Sub
 
     Private Sub btScanCard_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btScanCard.ClickButtonArea
         'Scan Customer by Scan Card
 
-        Dim childCardScan As New dlgOrder_Cst
-        If childCardScan.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            Me._nCstid = childCardScan._id
-            Call DoSch()
-        End If
+        Using childCardScan As New dlgOrder_Cst
+            If childCardScan.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                Me._nCstid = childCardScan._id
+                Call DoSch()
+            End If
+        End Using
     End Sub
 
 End Class
