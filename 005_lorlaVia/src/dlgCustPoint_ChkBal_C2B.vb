@@ -60,12 +60,14 @@ Public Class dlgCustPoint_ChkBal_C2B
 
     Private Sub btSelCust_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btSelCust.ClickButtonArea
 
-        Dim dlg As dlgOrder_Cst = New dlgOrder_Cst()
+        Using dlg As dlgOrder_Cst = New dlgOrder_Cst()
 
-        If dlg.ShowDialog(Me) = DialogResult.OK Then
-            _nCstid = dlg._id
-            Call DoSch()
-        End If
+            If dlg.ShowDialog(Me) = DialogResult.OK Then
+                _nCstid = dlg._id
+                Call DoSch()
+            End If
+
+        End Using
 
     End Sub
 
