@@ -43,7 +43,7 @@ Public Class dlgEOrder_DeleteConfirm
     Private Sub btCancel_ClickButtonArea(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btCancelAll.ClickButtonArea, btUnclaim.ClickButtonArea
         If Sender.Equals(btCancelAll) Then
             _nType = 1
-            btCancelAll.SideImage = My.Resources.checkbox_56
+            If btCancelAll.SideImage Is Nothing Then btCancelAll.SideImage = My.Resources.checkbox_56
 
             If btUnclaim.SideImage IsNot Nothing Then
                 btUnclaim.SideImage.Dispose()
@@ -52,7 +52,7 @@ Public Class dlgEOrder_DeleteConfirm
 
         ElseIf Sender.Equals(btUnclaim) Then
             _nType = 2
-            btUnclaim.SideImage = My.Resources.checkbox_56
+            If btUnclaim.SideImage Is Nothing Then btUnclaim.SideImage = My.Resources.checkbox_56
             If btCancelAll.SideImage IsNot Nothing Then
                 btCancelAll.SideImage.Dispose()
                 btCancelAll.SideImage = Nothing
