@@ -97,14 +97,16 @@ Public Class dlgOrder_Cst
             End If
 
         End If
-        ' The search type is decided from dt(0). If no branch matches, _nCstSchType keeps its
-        ' earlier value.
+        ' The search type is decided from the chosen customer's row. If no branch matches, or
+        ' the list returned a customer not among the matches, _nCstSchType keeps its earlier value.
         If clsKeyCode.GetKeyCode = "BkJ8" Then
-            If dt(0).Item("cstCardNum") = "" Then
+            Dim drSel() As DataRow = dt.Select("cstid=" & _id.ToString)
+            If drSel.Length = 0 Then
+            ElseIf drSel(0).Item("cstCardNum") = "" Then
                 _nCstSchType = enumTCstSchType.Non
-            ElseIf dt(0).Item("cstTel").ToString.Trim = szCstIC.Trim Then
+            ElseIf drSel(0).Item("cstTel").ToString.Trim = szCstIC.Trim Then
                 _nCstSchType = enumTCstSchType.PhoneNum
-            ElseIf dt(0).Item("cstCardNum").ToString.ToLower = szCstIC.ToLower Then
+            ElseIf drSel(0).Item("cstCardNum").ToString.ToLower = szCstIC.ToLower Then
                 _nCstSchType = enumTCstSchType.CardNum
             End If
         End If
