@@ -529,7 +529,7 @@ Public Class dlgOrder_Prop
 
                     ' Outside of the -1000 case described below, the "<Other>" tile is disabled
                     ' for users without the LevelCanEditItemPrice bit.
-                    If (_nPriceType <> enumMnItmPriceType.UseRate OrElse _decPrice <> -1000) Then
+                    If (_nPriceType <> enumMnItmPriceType.UseRate OrElse mdUtil.mdVal(txtItemPrice.Text) <> -1000) Then
                         ' Check hide price or allow use default price at price change
                         'note:
                         'If   current priceType = UseRate and price = -1000, means 
@@ -902,6 +902,7 @@ Public Class dlgOrder_Prop
                     CalPrice()
                     PriceOther = True
                 End If
+                dlgOrder_Qty2.Dispose()
             Else
                 dlgOrder_PriceRate1 = New dlgOrder_PriceRate
                 If mdUtil.mdVal(txtItemPrice.Text) = -1000 Then
@@ -925,6 +926,7 @@ Public Class dlgOrder_Prop
                     CalPrice()
                     PriceOther = True
                 End If
+                dlgOrder_PriceRate1.Dispose()
             End If
 
         Catch ex As Exception
