@@ -78,7 +78,7 @@ Public Class dlgOrder_PropAdd
                             gStartUpType = enumStartUpType.POS_Eyewear OrElse
                             gStartUpType = enumStartUpType.POS_RetailTouchScreen OrElse
                             gStartUpType = enumStartUpType.POS_RetailTouchScreenNoInventory Then
-                        If gbUseGST Then
+                        If gbUseGST AndAlso _FormType <> enumFormType.TypeProp Then
                             Dim GSTCodeSel As String() = cbGSTCode.SelectedItem.ToString().Split(New Char() {"@"c})
                             Dim drs As DataRow() = _dtGSTCode.Select("gstaccCode='" & GSTCodeSel(0).Trim() & "'")
                             If drs.Length > 0 Then
@@ -276,6 +276,10 @@ Public Class dlgOrder_PropAdd
         txtProp.SelectAll()
 
         ' Each click makes a new timer that runs at 2000 ms.
+        If tmChInput IsNot Nothing Then
+            tmChInput.Stop()
+            tmChInput.Dispose()
+        End If
         tmChInput = New System.Windows.Forms.Timer()
         tmChInput.Interval = 2000
         tmChInput.Start()
@@ -287,6 +291,13 @@ Public Class dlgOrder_PropAdd
         ' The timer restarts itself, so focus returns to txtProp every 2 s until the dialog
         ' closes.
         tmChInput.Start()
+    End Sub
+
+    Private Sub dlgOrder_PropAdd_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If tmChInput IsNot Nothing Then
+            tmChInput.Stop()
+            tmChInput.Dispose()
+        End If
     End Sub
 
 
