@@ -95,8 +95,9 @@ Public Class dlgOrder_Queue
 
     Private Sub dlgOrder_Queue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
-        ' Keys typed while another control has focus are sent to the number box.
-        If Not Me.ActiveControl.Equals(txtNumber) Then
+        ' Keys typed while another control has focus are sent to the number box, unless it is
+        ' read-only (Auto mode).
+        If Not Me.ActiveControl.Equals(txtNumber) AndAlso Not txtNumber.ReadOnly Then
             If e.KeyChar = Chr(Keys.Back) Then
                 If txtNumber.Text.Length Then
 
