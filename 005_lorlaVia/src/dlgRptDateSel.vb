@@ -85,7 +85,7 @@ Public Class dlgRptDateSel
             End If
         Else
             _dtFrom = mnFrom.SelectionStart
-            _dtTo = mnTo.SelectionStart
+            _dtTo = If(_bTo, mnTo.SelectionStart, mnFrom.SelectionStart)
         End If
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
