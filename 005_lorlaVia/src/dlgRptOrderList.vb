@@ -569,8 +569,8 @@ Partial Public Class dlgRptOrderList
 
     ''' <summary>
     ''' Pages up by one screen of fully visible rows. The header and detail up buttons share this
-    ''' handler and the sender picks the grid: the item grids are used when they are visible, else
-    ''' the table grids.
+    ''' handler and the sender picks the grid: the item, printer or table grids, whichever are
+    ''' visible.
     ''' </summary>
     Private Sub btHdrUp_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btDtlUp.ClickButtonArea, btHdrUp.ClickButtonArea
         Dim crtDG As DataGridView
@@ -578,12 +578,16 @@ Partial Public Class dlgRptOrderList
         If Sender.Equals(btHdrUp) Then
             If dgLVItmHdr.Visible Then
                 crtDG = dgLVItmHdr
+            ElseIf dgLVPntHdr.Visible Then
+                crtDG = dgLVPntHdr
             Else
                 crtDG = dgLVTblHdr
             End If
         ElseIf Sender.Equals(btDtlUp) Then
             If dgLVItmHdr.Visible Then
                 crtDG = dgLVItmDtl
+            ElseIf dgLVPntHdr.Visible Then
+                crtDG = dgLVPntDtl
             Else
                 crtDG = dgLVTblDtl
             End If
@@ -611,6 +615,8 @@ Partial Public Class dlgRptOrderList
         If Sender.Equals(btHdrDn) Then
             If dgLVItmHdr.Visible Then
                 crtDG = dgLVItmHdr
+            ElseIf dgLVPntHdr.Visible Then
+                crtDG = dgLVPntHdr
             Else
                 crtDG = dgLVTblHdr
             End If
@@ -618,6 +624,8 @@ Partial Public Class dlgRptOrderList
 
             If dgLVItmHdr.Visible Then
                 crtDG = dgLVItmDtl
+            ElseIf dgLVPntHdr.Visible Then
+                crtDG = dgLVPntDtl
             Else
                 crtDG = dgLVTblDtl
             End If
@@ -657,10 +665,12 @@ Partial Public Class dlgRptOrderList
         ' Users without the kitchen reprint bit in glUsrLevel get a permission dialog from
         ' frmTimeAttLog. Only an OK result lets the reprint go on.
         If (glUsrLevel And enumUsrLevel.LevelCanPrintKitchenReceipt) = 0 Then
-            If New frmTimeAttLog(clsTimeAtt.enumType.UserPermission, clsTimeAtt.enumLvlType.UsrLevel, enumUsrLevel.LevelCanPrintKitchenReceipt).ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
-                dlgMsgBox.ShowMsg(Me, mdGetLangString("Global", "NoPermissionToRePrintKitchenReceipt", ""), MsgBoxStyle.OkOnly)
-                Exit Sub
-            End If
+            Using frmPerm As New frmTimeAttLog(clsTimeAtt.enumType.UserPermission, clsTimeAtt.enumLvlType.UsrLevel, enumUsrLevel.LevelCanPrintKitchenReceipt)
+                If frmPerm.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
+                    dlgMsgBox.ShowMsg(Me, mdGetLangString("Global", "NoPermissionToRePrintKitchenReceipt", ""), MsgBoxStyle.OkOnly)
+                    Exit Sub
+                End If
+            End Using
         End If
 
         ' The visible detail grid decides which pair supplies the selection. Every detail table
