@@ -152,6 +152,9 @@ Public Class dlgSelUserName
 
     Private Sub btOK_ClickButtonArea(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btOK.ClickButtonArea
         ' MultiSelect is off, so index 0 is the only selected row.
+        If Me.dgLV.SelectedRows.Count = 0 Then
+            Exit Sub
+        End If
         _idRet = CType(Me.dgLV.SelectedRows(0).Cells("id").Value, Integer)
 
         ' vbOK and vbCancel have the same values as DialogResult.OK and DialogResult.Cancel.
