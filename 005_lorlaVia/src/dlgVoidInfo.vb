@@ -180,9 +180,9 @@ Public Class dlgVoidInfo
         ' Payment rows are counted, not distinct names, so two cash rows show "Multi-payment" and
         ' keep the choice.
         If lblnFollowOri = False Then 'Only option cash
-            ' _nType is preset to 1 so the check in btOK passes without a choice, since the refund
-            ' group is hidden.
-            _nType = 1
+            ' _nType is preset to 2 (cash) so the check in btOK passes without a choice, since the
+            ' refund group is hidden.
+            _nType = 2
             GroupBox1.Visible = False
             GroupBox2.Top = GroupBox1.Top
             ' The reason group stretches to the bottom of the form with a 25 px margin, e.g. 460 -
@@ -196,13 +196,17 @@ Public Class dlgVoidInfo
         If _nType = 1 Then
             ' Each read of My.Resources gives a new bitmap, so disposing the one removed from the
             ' other button does not affect later reads.
+            Dim lOldFollow As Image = btFollowOriginal.SideImage
             btFollowOriginal.SideImage = My.Resources.Resources.checkbox_56
+            If Not (lOldFollow Is Nothing) Then lOldFollow.Dispose()
             If Not (btRefundCash.SideImage Is Nothing) Then
                 btRefundCash.SideImage.Dispose()
                 btRefundCash.SideImage = Nothing
             End If
         ElseIf _nType = 2 Then
+            Dim lOldCash As Image = btRefundCash.SideImage
             btRefundCash.SideImage = My.Resources.Resources.checkbox_56
+            If Not (lOldCash Is Nothing) Then lOldCash.Dispose()
             If Not (btFollowOriginal.SideImage Is Nothing) Then
                 btFollowOriginal.SideImage.Dispose()
                 btFollowOriginal.SideImage = Nothing
