@@ -135,7 +135,7 @@ Public Class dlgVoidNewList
         dgLV.StandardTab = False
         dgLV.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
         dgLV.ShowCellToolTips = False
-        dgLV.AllowUserToDeleteRows = True
+        dgLV.AllowUserToDeleteRows = False
         dgLV.AllowUserToAddRows = False
         dgLV.ReadOnly = False
         dgLV.Font = New Font(mdConst.gszFontName, mdConst.gnOrderListFontSize, FontStyle.Regular, GraphicsUnit.Point)
