@@ -7,6 +7,7 @@ Public Class frmBackupRestore
     Public Sub RunComplete(ByVal szErrorMsg As String)
         If szErrorMsg = "" Then
             If Not Me.Visible Then
+                btClose.Enabled = True
                 Application.Exit()
             End If
             If lcbBackup Then
