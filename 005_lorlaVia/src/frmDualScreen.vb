@@ -18,10 +18,10 @@ Public Class frmDualScreen
     ''' first. With a base of B and dFontSize 2, the form becomes B+2 and lbTitle becomes B+2+12.
     ''' </summary>
     Private Sub SetFont(ctlControl As Control, nFontPoint As Single, Optional style As FontStyle = FontStyle.Regular)
-        ctlControl.Font = New Font("Microsoft Sans Serif", ctlControl.Font.Size + nFontPoint, FontStyle.Regular, GraphicsUnit.Point, CByte(1))
+        ctlControl.Font = New Font("Microsoft Sans Serif", ctlControl.Font.Size + nFontPoint, style, GraphicsUnit.Point, CByte(1))
     End Sub
     Private Sub SetFont(ctlControl As DataGridViewCellStyle, nFontPoint As Single, Optional style As FontStyle = FontStyle.Regular)
-        ctlControl.Font = New Font("Microsoft Sans Serif", ctlControl.Font.Size + nFontPoint, FontStyle.Regular, GraphicsUnit.Point, CByte(1))
+        ctlControl.Font = New Font("Microsoft Sans Serif", ctlControl.Font.Size + nFontPoint, style, GraphicsUnit.Point, CByte(1))
     End Sub
     Private Sub frmDualScreen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Fractional values are rounded to a whole point. A non-numeric value throws here.
@@ -542,11 +542,12 @@ Public Class frmDualScreen
     End Sub
 
     ''' <summary>
-    ''' The same row index is selected in the main form's grid. That row must exist there.
+    ''' The same row index is selected in the main form's grid, when that row exists there.
     ''' </summary>
     Private Sub dgOrder_SelectionChanged(sender As Object, e As EventArgs) Handles dgOrder.SelectionChanged
         If Not _bIsClone Then Exit Sub
         If dgOrder.SelectedRows.Count = 0 Then Exit Sub
+        If dgOrder.SelectedRows.Item(0).Index >= _gfDualScreen.dgOrder.RowCount Then Exit Sub
         _gfDualScreen.dgOrder.Rows(dgOrder.SelectedRows.Item(0).Index).Selected = True
     End Sub
 
