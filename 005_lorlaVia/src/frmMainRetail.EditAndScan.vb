@@ -251,9 +251,11 @@ Partial Public Class frmMainRetail
         If clsKeyCode.GetKeyCode() = "pKhG54" Then
             Dim COMMDISCS As New DataSet
             mdSqlComm.mdSQLFillData("select stoitmPrice,stoitmCostPrice, stocommlvlLevel3 from VStoItmAcc where stoitmid=" & CLng(mdUtil.mdVal(drCurr("stoitmid"))), COMMDISCS, False, Nothing)
-            ' When stoitmPrice is NULL the price is left unchanged. When it is zero or less, any
-            ' new price is taken.
-            If Not IsDBNull(COMMDISCS.Tables(0)(0)(0)) Then
+            ' When stoitmPrice is NULL the price is left unchanged. When it is zero or less, or the
+            ' item has no row, any new price is taken.
+            If COMMDISCS.Tables(0).Rows.Count = 0 Then
+                drCurr("odrdtlPrice") = decNewPrice
+            ElseIf Not IsDBNull(COMMDISCS.Tables(0)(0)(0)) Then
                 If mdUtil.mdVal(COMMDISCS.Tables(0)(0)(0)) > 0 Then
                     ' Example: price 200, level 15 gives a floor of 200 * 85 / 100 = 170.
                     Dim decMinPrice As Decimal = mdUtil.mdVal(COMMDISCS.Tables(0)(0)("stoitmPrice")) * (100 - mdUtil.mdVal(COMMDISCS.Tables(0)(0)("stocommlvlLevel3"))) / 100
@@ -263,8 +265,8 @@ Partial Public Class frmMainRetail
                         ' Below the floor the price needs permission. On refusal the previous
                         ' price is restored.
                         If DoPermission(sPhoneNo, nVerifyMethod) Then
-                            If decNewPrice < decMinPrice Then
-                                ' A permitted low price is still confirmed. On OK the verifier's
+                            If decNewPrice < mdUtil.mdVal(COMMDISCS.Tables(0)(0)("stoitmCostPrice")) Then
+                                ' A permitted price below cost is still confirmed. On OK the verifier's
                                 ' phone and method are stored with the price.
                                 If dlgMsgBox.ShowMsg(Me, mdTools.mdGetLangString("Global", "WarningPriceTooLowerDoYouWishToContinue", ""), vbOKCancel) = vbOK Then
                                     drCurr("odrdtlRdmPhoneNumber") = sPhoneNo
@@ -291,7 +293,9 @@ Partial Public Class frmMainRetail
         ElseIf mdConst.gStartUpType = mdConst.enumStartUpType.POS_Eyewear Then
             Dim dtMinPrice As New DataTable
             mdSqlComm.mdSQLFillData("select stoitmMinPrice,stoitmCostPrice from VStoItmAcc where stoitmid=" & CLng(mdUtil.mdVal(drCurr("stoitmid"))), dtMinPrice, False, Nothing)
-            If Not IsDBNull(dtMinPrice(0)(0)) Then
+            If dtMinPrice.Rows.Count = 0 Then
+                drCurr("odrdtlPrice") = decNewPrice
+            ElseIf Not IsDBNull(dtMinPrice(0)(0)) Then
                 If mdUtil.mdVal(dtMinPrice(0)(0)) > 0 Then
                     If decNewPrice < mdUtil.mdVal(dtMinPrice(0)(0)) Then
                         Dim sPhoneNo As String = ""
