@@ -1,11 +1,16 @@
 Partial Public Class frmMainRetail
     Inherits System.Windows.Forms.Form
 
+    Private _btCmdAryItems As New System.Collections.Generic.Dictionary(Of Integer, Button)
+
     Private Property btCmdAry(p1 As Integer) As Button
         Get
-            Return _btCmdAry
+            Dim bt As Button = Nothing
+            _btCmdAryItems.TryGetValue(p1, bt)
+            Return bt
         End Get
         Set(ByVal Value As Button)
+            _btCmdAryItems(p1) = Value
             _btCmdAry = Value
         End Set
     End Property
