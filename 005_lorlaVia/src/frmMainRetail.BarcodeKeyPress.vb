@@ -28,6 +28,7 @@ Partial Public Class frmMainRetail
                     txtBarcode.Text &= e.KeyChar
                     ' Caret at the end so later typed keys append.
                     txtBarcode.SelectionStart = txtBarcode.Text.Length
+                    e.Handled = True
                 End If
             End If
         End If
