@@ -271,8 +271,9 @@ Partial Public Class frmMainRetail
                 '//Adjust Multiplication for Different Promotio Type
                 '// BUY X GET Y/ PAY Y
                 Select Case nFreeType
-                    ' Only offers other than GetYPayY and ForEveryXGetY lower nBuyVal by one. For
-                    ' those offers, "buy 2" means one full-price row and the next row discounted.
+                    ' Only quantity offers other than GetYPayY and ForEveryXGetY lower nBuyVal by
+                    ' one. For those offers, "buy 2" means one full-price row and the next row
+                    ' discounted.
                     Case enumOfferType.GetYPayY
                         '// Do Nothing
 
@@ -281,7 +282,7 @@ Partial Public Class frmMainRetail
 
                     Case Else
                         '// Gor Free - then (Buy - nFree) 
-                        nBuyVal -= 1
+                        If nBuyType = enumPmtItemType.ItemQty Then nBuyVal -= 1
                 End Select
 
                 If nBuyType = enumPmtItemType.ItemQty Then
