@@ -52,7 +52,7 @@ Partial Public Class frmMainRetail
             End If
         End If
 
-        Dim dlg As New dlgOrder_CashRecv
+        Using dlg As New dlgOrder_CashRecv
         ' And is bitwise here, so any set DepositSelectItem bit counts as True. In deposit modes
         ' the dialog asks only for the balance: a 150.00 total with a 50.00 deposit asks for
         ' 100.00.
@@ -425,6 +425,7 @@ Partial Public Class frmMainRetail
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 End Try
+                dlgRep.Dispose()
 
                 Try
 
@@ -492,6 +493,7 @@ Partial Public Class frmMainRetail
                 Return False
             End If
         End If
+        End Using
 
         Return False
     End Function
