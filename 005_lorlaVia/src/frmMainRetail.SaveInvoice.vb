@@ -9,14 +9,15 @@ Partial Public Class frmMainRetail
     Public Function SaveInvoice(ByVal fParent As Form, ByRef dtOdrHdr As DataTable, ByRef dtOdrDtl As DataTable, ByRef dtOdrDtlRowVer As DataTable,
                                                                     ByRef dtTrnHdr As DataTable, ByRef decChange As Decimal) As Boolean
 
-        Dim dlgOrder_InvRemark As New dlgOrder_InvRemark
+        Using dlgOrder_InvRemark As New dlgOrder_InvRemark
 
-        If dlgOrder_InvRemark.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            dtTrnHdr.Rows(0)("trnhdrRemarks") = dlgOrder_InvRemark.txtMsg.Text.Trim
-        Else
-            ' Cancelling the remark dialog leaves dtTrnHdr untouched and saves nothing.
-            Return False
-        End If
+            If dlgOrder_InvRemark.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                dtTrnHdr.Rows(0)("trnhdrRemarks") = dlgOrder_InvRemark.txtMsg.Text.Trim
+            Else
+                ' Cancelling the remark dialog leaves dtTrnHdr untouched and saves nothing.
+                Return False
+            End If
+        End Using
 
         SetCustDisp(1, "Total:", ContentAlignment.TopLeft)
         SetCustDisp(2, _decRoundAmount.ToString(gszCurrencyFormat), ContentAlignment.TopRight)
