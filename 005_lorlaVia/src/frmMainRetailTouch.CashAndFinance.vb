@@ -226,7 +226,7 @@ Partial Public Class frmMainRetailTouch
         ElseIf bIsInvoice AndAlso gStartUpType = enumStartUpType.POS_Eyewear Then
             If _dtOdrHdr(0)("cstDispName") = "CASH" Then
                 DoCust()
-                If _dtOdrHdr(0)("cstid") = 0 Then
+                If _dtOdrHdr(0)("cstid") = 0 OrElse _dtOdrHdr(0)("cstid") = _nCashCstid Then
                     dlgMsgBox.ShowMsg(Me, mdTools.mdGetLangString("Global", "PleaseInputCustomer", ""), MsgBoxStyle.OkOnly)
                     Exit Sub
                 End If
