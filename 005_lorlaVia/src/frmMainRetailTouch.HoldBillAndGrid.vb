@@ -290,6 +290,7 @@ Partial Public Class frmMainRetailTouch
     End Sub
 
     Private Sub dgOrder_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgOrder.CellDoubleClick
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
         If dgOrder.SelectedRows.Count = 0 OrElse CheckReadOnlyRow() Then Return
 
         If dgOrder.Columns(e.ColumnIndex).Name = "odrdtlSSTCode" Then
