@@ -23,12 +23,17 @@ Partial Public Class frmMainRetailTouch
 
 #End Region
 
+    Private ReadOnly _btCmdAryByIndex As New System.Collections.Generic.Dictionary(Of Integer, System.Windows.Forms.Button)
+
     Private Property btCmdAry(p1 As Integer) As System.Windows.Forms.Button
         Get
-            Return _btCmdAry
+            Dim bt As System.Windows.Forms.Button = Nothing
+            _btCmdAryByIndex.TryGetValue(p1, bt)
+            Return bt
         End Get
         Set(value As System.Windows.Forms.Button)
             _btCmdAry = value
+            _btCmdAryByIndex(p1) = value
         End Set
     End Property
 
