@@ -7,7 +7,7 @@ Partial Public Class frmMainRetailTouch
         If (glUsrLevel2 And enumUsrLevel2.LevelCanDoOpenItem) = 0 Then
             dlgMsgBox.ShowMsg(Me, mdGetLangString("Global", "NoPermission", ""), MsgBoxStyle.OkOnly)
         Else
-            Dim frm As New dlgOrder_PropAdd
+            Using frm As New dlgOrder_PropAdd
             frm.lbProp.Text = "Name"
             frm._FormType = dlgOrder_PropAdd.enumFormType.TypeOpenItem
             ' Any result other than OK leaves the order untouched.
@@ -83,6 +83,7 @@ Partial Public Class frmMainRetailTouch
                 ' as "1x -1,234.50".
                 SetCustDisp(2, "1x " & Convert.ToDouble(frm._decPrice).ToString("#,##0.00;-#,##0.00"), ContentAlignment.TopRight)
             End If
+            End Using
         End If
 
     End Sub
