@@ -71,7 +71,7 @@ Partial Public Class frmMainRetailTouch
         If gnBchid <> 9999 AndAlso gnBchid <> 0 Then
             If (gModuleType And enumModuleType.CustomerPoint) <> 0 AndAlso _dtOdrHdr.Rows(0)("cstid") > 1 AndAlso clsCustPoint.TestConnection = False Then
                 Dim result As MsgBoxResult = dlgMsgBox.ShowMsg(Me, mdGetLangString("Global", "NoInternetConnectionDoYouWishMakePayment", ""), MsgBoxStyle.YesNo)
-                If result = MsgBoxResult.Cancel Then
+                If result <> MsgBoxResult.Yes Then
                     Return False
                 End If
             End If
