@@ -7,13 +7,14 @@ Partial Public Class frmMainRetailTouch
     ''' the reset afterwards throws.
     ''' </summary>
     Public Function SaveInvoice(ByVal fParent As Form, ByRef dtOdrHdr As DataTable, ByRef dtOdrDtl As DataTable, ByRef dtOdrDtlRowVer As DataTable, ByRef dtTrnHdr As DataTable, ByRef decChange As Decimal) As Boolean
-        Dim dlg As New dlgOrder_InvRemark
+        Using dlg As New dlgOrder_InvRemark
         If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             ' The remark is stored trimmed; cancelling the dialog leaves the header untouched.
             dtTrnHdr.Rows(0).Item("trnhdrRemarks") = dlg.txtMsg.Text.Trim
         Else
             Return False
         End If
+        End Using
         Dim list As New List(Of Integer)
         Dim listAmt As New List(Of Decimal)
 
@@ -166,7 +167,7 @@ Partial Public Class frmMainRetailTouch
                 nType = dsCheckStock.Tables(1).Rows(0).Item("stoitmType")
             End If
 
-            If mdVal(dsCheckStock.Tables(0).Rows(0).Item(0)) < decQty Then
+            If mdVal(dsCheckStock.Tables(0).Rows(0).Item(0)) < If(bAdd, CDec(dr.Item("odrdtlQty")) + decQty, decQty) Then
                 ' Only these item types warn on low stock; other types go on without a prompt.
                 If nType = enumStoItmType.enumTraceNoItem OrElse nType = enumStoItmType.enumNeitherSetNorTraceNoItem Then
                     Dim szMsg As String = ""
