@@ -185,7 +185,9 @@ Partial Public Class frmMainRetail
             ' callers taking the same resource run one at a time. Each caller waits up to 10000 ms
             ' for it. The MAX(trnhdrRcpid)+1 receipt number depends on this serialisation.
             szSql += " begin transaction " & vbNewLine
-            szSql += " EXEC sp_getapplock @Resource='mutexSQL', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbNewLine
+            szSql += " declare @LockResult int " & vbNewLine
+            szSql += " EXEC @LockResult = sp_getapplock @Resource='mutexSQL', @LockMode='Exclusive', @LockOwner='Transaction', @LockTimeout=10000 " & vbNewLine
+            szSql += " IF @LockResult < 0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END" & vbNewLine
             ' Called after the lock is taken and paired with the False call near the end. Both
             ' calls must stay between BEGIN TRANSACTION and COMMIT.
             clsDBExec.SQLLastIdTransaction(szSql, True)
@@ -292,7 +294,7 @@ Partial Public Class frmMainRetail
 
                 'line amount of the split quantity, not rounded
                 Dim LineChargeAmt As Decimal = CDec((dtOdrDtl.Rows(nodrdtlindex)("odrdtlLineAmt") / dtOdrDtl.Rows(nodrdtlindex)("odrdtlQty")) * nDtlSplitQty)
-                szSql += " SET @trndtlLineAmt=" & LineChargeAmt & "; " & vbNewLine
+                szSql += " SET @trndtlLineAmt=" & LineChargeAmt.ToString(System.Globalization.CultureInfo.InvariantCulture) & "; " & vbNewLine
 
                 ' Lines with a stock item take cost, name, commission and points from that item.
                 ' All other lines fall to the ELSE branch with zeros.
@@ -743,8 +745,8 @@ Partial Public Class frmMainRetail
 
             ' A single result table means the batch stopped early and nothing was kept. That
             ' happens on the version check, which runs before the transaction opens, and on the
-            ' refresh check or an insert error, which both roll back. Its first cell becomes
-            ' szErr: the message text, or "-1" after a failed stock insert.
+            ' refresh check, a lock wait that runs out or an insert error, which all roll back. Its
+            ' first cell becomes szErr: the message text, or "-1" after a failed lock or stock insert.
             If dsUpdate.Tables.Count = 1 Then
                 szErr = dsUpdate.Tables(0).Rows(0).Item(0)
                 bResult = False
@@ -761,7 +763,7 @@ Partial Public Class frmMainRetail
                     Dim bSplitBill As Boolean = If(IsDBNull(dtOdrHdr.Rows(0)("odrhdrSplitBill")), False, dtOdrHdr.Rows(0)("odrhdrSplitBill"))
                     Dim bodrhdrMultiTableBill As Boolean = If(IsDBNull(dtOdrHdr.Rows(0)("odrhdrMultiTableBill")), False, dtOdrHdr.Rows(0)("odrhdrMultiTableBill"))
                     Dim szCreateUserName As String = dtOdrHdr.Rows(0)("CreateUserName")
-                    Dim szBillUserName As String = If(IsDBNull(dtOdrHdr.Rows(0)("BillUserName")), False, dtOdrHdr.Rows(0)("BillUserName"))
+                    Dim szBillUserName As String = If(IsDBNull(dtOdrHdr.Rows(0)("BillUserName")), "", dtOdrHdr.Rows(0)("BillUserName"))
 
                     dtOdrHdr.Clear()
                     dtOdrHdr.Merge(dsUpdate.Tables(0), False, MissingSchemaAction.Ignore)
