@@ -122,7 +122,9 @@ Public Class frmMbRdmPsvLastTns
         If dlgMsgBox.ShowMsg(Me, "Are you sure to Reset this item?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
             ' FullRowSelect with MultiSelect off means only one row can be selected. Removing it
             ' deletes the row from the bound table in memory.
-            dgLV.Rows.RemoveAt(dgLV.SelectedRows.Item(0).Index)
+            If dgLV.SelectedRows.Count > 0 Then
+                dgLV.Rows.RemoveAt(dgLV.SelectedRows.Item(0).Index)
+            End If
         End If
     End Sub
 
