@@ -182,6 +182,9 @@ Public Class frmOrder_Combo
         Next
         ' The item controls are rebuilt on each group switch. Quantities live in the _cBtItm
         ' objects, so picks survive switching.
+        For Each ctl As Control In pnlCmbItem.Controls.Cast(Of Control)().ToList()
+            ctl.Dispose()
+        Next
         pnlCmbItem.Controls.Clear()
         _nCurrentIndex = nIndex
         lbMsg.Text = _lstCmbGrp(nIndex)._szCmbDesp
@@ -213,6 +216,23 @@ Public Class frmOrder_Combo
         ' Only the group that is currently open is rechecked. Other groups keep their last _bErr.
         Dim decTotalQty As Decimal = _lstCmbGrp(_nCurrentIndex)._cBtItm.Sum(Function(x) x._decQty)
         _lstCmbGrp(_nCurrentIndex)._bErr = False
+        ' The item at nIndex is cut back to the room the other items leave. Example: max 3, others
+        ' hold 2, so it is set to 1. The free units below are assigned after this cut.
+        If (_lstCmbGrp(_nCurrentIndex)._nMaxSel < decTotalQty) Then
+            szErr = szErr + String.Format("Cannot over {0} Qty. ", _lstCmbGrp(_nCurrentIndex)._nMaxSel)
+            Dim nCurrentQty As Decimal = 0
+            For nI As Integer = 0 To _lstCmbGrp(_nCurrentIndex)._cBtItm.Count - 1
+                If (_lstCmbGrp(_nCurrentIndex)._cBtItm(nI)._nIndex <> nIndex) Then
+                    nCurrentQty = nCurrentQty + _lstCmbGrp(_nCurrentIndex)._cBtItm(nI)._decQty
+                End If
+            Next
+            If (_lstCmbGrp(_nCurrentIndex)._nMaxSel - nCurrentQty > 0) Then
+                _lstCmbGrp(_nCurrentIndex)._cBtItm(nIndex)._decQty = _lstCmbGrp(_nCurrentIndex)._nMaxSel - nCurrentQty
+            Else
+                _lstCmbGrp(_nCurrentIndex)._cBtItm(nIndex)._decQty = 0
+            End If
+            decTotalQty = _lstCmbGrp(_nCurrentIndex)._cBtItm.Sum(Function(x) x._decQty)
+        End If
         ' Free units go to the cheapest picked units first. Example: 3 free, A qty 2 at 1.00 and B
         ' qty 2 at 2.00 gives A 2 free and B 1 free.
         If (decTotalQty > 0 AndAlso _lstCmbGrp(_nCurrentIndex)._nFreeQty > 0) Then
@@ -249,22 +269,6 @@ Public Class frmOrder_Combo
         If (_lstCmbGrp(_nCurrentIndex)._nMinSel > decTotalQty) Then
             szErr = szErr + String.Format("Atleast choose {0} Qty. ", _lstCmbGrp(_nCurrentIndex)._nMinSel)
             _lstCmbGrp(_nCurrentIndex)._bErr = True
-        End If
-        ' The item at nIndex is cut back to the room the other items leave. Example: max 3, others
-        ' hold 2, so it is set to 1. The free units above were assigned before this cut.
-        If (_lstCmbGrp(_nCurrentIndex)._nMaxSel < decTotalQty) Then
-            szErr = szErr + String.Format("Cannot over {0} Qty. ", _lstCmbGrp(_nCurrentIndex)._nMaxSel)
-            Dim nCurrentQty As Decimal = 0
-            For nI As Integer = 0 To _lstCmbGrp(_nCurrentIndex)._cBtItm.Count - 1
-                If (_lstCmbGrp(_nCurrentIndex)._cBtItm(nI)._nIndex <> nIndex) Then
-                    nCurrentQty = nCurrentQty + _lstCmbGrp(_nCurrentIndex)._cBtItm(nI)._decQty
-                End If
-            Next
-            If (_lstCmbGrp(_nCurrentIndex)._nMaxSel - nCurrentQty > 0) Then
-                _lstCmbGrp(_nCurrentIndex)._cBtItm(nIndex)._decQty = _lstCmbGrp(_nCurrentIndex)._nMaxSel - nCurrentQty
-            Else
-                _lstCmbGrp(_nCurrentIndex)._cBtItm(nIndex)._decQty = 0
-            End If
         End If
         For nI As Integer = 0 To _lstCmbGrp(_nCurrentIndex)._cBtItm.Count - 1
             _lstCmbGrp(_nCurrentIndex)._cBtItm(nI)._ctrlCmbItem.CardRefresh()
