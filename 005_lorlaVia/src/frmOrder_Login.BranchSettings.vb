@@ -25,15 +25,15 @@ Partial Public Class frmOrder_Login
             ' (category rows, Tables(3)). When 38 is still 80 it becomes 40, and 36 is set so that
             ' 36 × 38 stays the same: 3 × 80 = 240 becomes 6 × 40. @total is int, so /40 is
             ' integer division. Starting from 80 the result is always exact, twice the old 36.
-            szSQL = szSQL & " IF EXISTS(SELECT * FROM TCommon WHERE comid=38 AND comDateTime is null) BEGIN " & vbNewLine
-            szSQL = szSQL & " 	IF EXISTS(SELECT * FROM TCommon WHERE comid=38 AND comInt32=80) BEGIN " & vbNewLine
-            szSQL = szSQL & " 		SET @total=(SELECT comInt32 FROM TCommon WHERE comid=36) * (SELECT comInt32 FROM TCommon WHERE comid=38) " & vbNewLine
-            szSQL = szSQL & " 		UPDATE TCommon SET comInt32=40, comDateTime=GETDATE() WHERE comid=38 " & vbNewLine
-            szSQL = szSQL & " 		UPDATE TCommon SET comInt32=CAST(ROUND((@total/40),0) as int) WHERE comid=36 " & vbNewLine
+            szSQL = szSQL & " IF EXISTS(SELECT * FROM TCommon WHERE comid=38 AND comDateTime is null AND bchid=" & gnBchid & ") BEGIN " & vbNewLine
+            szSQL = szSQL & " 	IF EXISTS(SELECT * FROM TCommon WHERE comid=38 AND comInt32=80 AND bchid=" & gnBchid & ") BEGIN " & vbNewLine
+            szSQL = szSQL & " 		SET @total=(SELECT comInt32 FROM TCommon WHERE comid=36 AND bchid=" & gnBchid & ") * (SELECT comInt32 FROM TCommon WHERE comid=38 AND bchid=" & gnBchid & ") " & vbNewLine
+            szSQL = szSQL & " 		UPDATE TCommon SET comInt32=40, comDateTime=GETDATE() WHERE comid=38 AND bchid=" & gnBchid & " " & vbNewLine
+            szSQL = szSQL & " 		UPDATE TCommon SET comInt32=CAST(ROUND((@total/40),0) as int) WHERE comid=36 AND bchid=" & gnBchid & " " & vbNewLine
             szSQL = szSQL & " 	END ELSE BEGIN " & vbNewLine
             ' Stamping comDateTime in either branch is what stops this block from running again.
-            ' These statements have no bchid filter.
-            szSQL = szSQL & " 		UPDATE TCommon SET comDateTime=GETDATE() WHERE comid=38 " & vbNewLine
+            ' These statements are limited to the current branch.
+            szSQL = szSQL & " 		UPDATE TCommon SET comDateTime=GETDATE() WHERE comid=38 AND bchid=" & gnBchid & " " & vbNewLine
             szSQL = szSQL & " 	END " & vbNewLine
             szSQL = szSQL & " END " & vbNewLine
             ' This must run before the batch read so the migrated values are the ones that get
