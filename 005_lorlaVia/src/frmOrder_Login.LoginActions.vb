@@ -28,7 +28,7 @@ Partial Public Class frmOrder_Login
         ' The service check runs only on the server machine; the restart button is placed right
         ' after the label.
         If (clsCommon.IsServer()) Then
-            If LorlaViaSvcStatus(ServiceStatus.Unchange) = ServiceStatus.NotExist Then
+            If LorlaViaSvcStatus(ServiceStatus.Unchange) <> ServiceStatus.Running Then
                 lbSvcStatus.Text = "Service not running."
                 lbSvcStatus.Visible = True
                 btRestartSvc.Left = lbSvcStatus.Right + 5
