@@ -504,6 +504,7 @@ Partial Public Class frmOrder_Main_1
                                         dtOdrDtl.Rows(n).Item("odrdtlQty") += 1
                                         dtOdrDtl.Rows(n).Item("odrdtlPrice") = decRefPrice
                                     ElseIf decRefQty <> 0 Then
+                                        dtOdrDtl.Rows(n).Item("odrdtlQty") += decRefQty.ToString("##0.####")
                                         dtOdrDtl.Rows(n).Item("odrdtlPrice") = mdUtil.mdVal(dlg.txtPrice.Text)
                                     Else
                                         dtOdrDtl.Rows(n).Item("odrdtlQty") += 1
