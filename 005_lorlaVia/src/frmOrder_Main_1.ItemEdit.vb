@@ -198,7 +198,7 @@ Partial Public Class frmOrder_Main_1
                         drCurr("odrdtlTakeAway") = False
                         drCurr("odrdtlQty") = dlg._decQty
                         drCurr("odrdtlPrice") = mdVal(dlg.txtPrice.Text)
-                        Dim dUnitPrice As Decimal = drCurr("odrdtlPrice") + drCurr("odrdtlPropAddAmt") + drCurr("odrdtlPropAddAmt")
+                        Dim dUnitPrice As Decimal = drCurr("odrdtlPrice") + drCurr("odrdtlPropAddAmt")
                         ' A positive odrdtlPropMinusPercent raises the unit price, a negative one
                         ' lowers it; with no option amount, price 10 and 10 gives 11, and -10
                         ' gives 9.
