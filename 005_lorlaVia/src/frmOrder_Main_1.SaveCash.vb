@@ -90,6 +90,7 @@ Partial Public Class frmOrder_Main_1
             frmPaymnetDlg._decGovTaxAmt = _decGovTaxAmt
 
             frmPaymnetDlg._szTblNo = _dtOdrHdr.Rows(0)("TableNo")
+            decRoundAmount = frmPaymnetDlg._decRoundAmt
 
         ElseIf BillType = enumBillType.IBPay Or BillType = enumBillType.PointRedeem Then
             frmPaymnetDlg = New dlgC2B_IBPay
@@ -478,9 +479,9 @@ Partial Public Class frmOrder_Main_1
         ' left out. Fully paid lines are left out too. Example: qty 3 with 1 paid sends 2.
         If _szOpenTableName <> "" Then
             For ni = 0 To dtOdrDtl.Rows.Count - 1
-                If dtOdrDtl(ni)("odrdtlDesp1").ToString.ToLower <> _szOpenTableName.ToLower AndAlso mdUtil.mdVal(dtOdrDtl(ni)("odrdtlQty")) - mdUtil.mdVal(dtOdrDtl(ni)("odrdtlQtyPaid")) > 0 Then
-                    lsOdrdtlid.Add(dtOdrDtl(ni)("odrdtlid"))
-                    lsQty.Add(CDec(mdUtil.mdVal(dtOdrDtl(ni)("odrdtlQty")) - mdUtil.mdVal(dtOdrDtl(ni)("odrdtlQtyPaid"))))
+                If dtOdrDtl.Rows(ni)("odrdtlDesp1").ToString.ToLower <> _szOpenTableName.ToLower AndAlso mdUtil.mdVal(dtOdrDtl.Rows(ni)("odrdtlQty")) - mdUtil.mdVal(dtOdrDtl.Rows(ni)("odrdtlQtyPaid")) > 0 Then
+                    lsOdrdtlid.Add(dtOdrDtl.Rows(ni)("odrdtlid"))
+                    lsQty.Add(CDec(mdUtil.mdVal(dtOdrDtl.Rows(ni)("odrdtlQty")) - mdUtil.mdVal(dtOdrDtl.Rows(ni)("odrdtlQtyPaid"))))
                 End If
             Next
             ' If nothing is left to pay, payment stops here, after any earlier saves.
@@ -682,12 +683,12 @@ Sub3:
             If gnMustEnterCaptain = 5 Then
                 Dim dt As New DataTable
                 If mdSQLFillData("Select usrPrinterName from VUser where usrName=N'" & _dtOdrHdr.Rows(0)("BillUserName").ToString.Replace("'", "''") & "' and bchid=" & gnBchid & "", dt, False, Nothing) Then
-                    If dt.Rows(0)("usrPrinterName") IsNot Nothing Then
+                    If dt.Rows.Count > 0 AndAlso dt.Rows(0)("usrPrinterName") IsNot DBNull.Value Then
                         Dim szPrinterName As String = dt.Rows(0)("usrPrinterName")
                         If szPrinterName.Length > 8 Then
                             Dim ds As New DataSet
                             If mdSQLFillData("Select SUM(trndtlCommission) from TTrnDtl where trnhdrid=" & nTrnhdrids(0) & "; " & vbCrLf &
-                                             "Select trnhdrRcpStr, trnhdrRoundAmt from TTrnHdr where trnhdrid=" & nTrnhdrids(0) & "; " & vbCrLf, ds, False, Nothing) And ds.Tables(0).Rows(0)(0) <> 0.0 Then
+                                             "Select trnhdrRcpStr, trnhdrRoundAmt from TTrnHdr where trnhdrid=" & nTrnhdrids(0) & "; " & vbCrLf, ds, False, Nothing) AndAlso ds.Tables(0).Rows(0)(0) <> 0.0 Then
                                 Dim szMsg2 As String = "Outlet " & ds.Tables(1).Rows(0)("trnhdrRcpStr") & " RM" & CDec(ds.Tables(1).Rows(0)("trnhdrRoundAmt")).ToString("0.00") & " Of Point " & CDec(ds.Tables(0).Rows(0)(0)).ToString("0.00")
                                 Call DoSendSMS(Me, szPrinterName, _dtOdrHdr.Rows(0)("BillUserName"), szMsg2)
                             End If
