@@ -75,15 +75,15 @@ Partial Public Class frmOrder_Main_1
 
         If (gModuleType And enumModuleType.MemberPromotion) <> 0 Then
             If IsMemberCard(mdVal(_dtOdrHdr(0).Item("cstid"))) Then
+                If _dtOdrHdr(0).Item("odrhdrBirthdayClaim") Is DBNull.Value = False AndAlso _dtOdrHdr(0).Item("odrhdrBirthdayClaim") = 2 AndAlso clsPromotion.IsBirtdayMonthClaim(_dtOdrHdr(0).Item("cstid"), clsPromotion.GetMemberBirthday(_dtOdrHdr(0).Item("cstid"))) = False Then
+                    dlgMsgBox.ShowMsg(Me, "This member has received a birthday discount and the price will be restored", MsgBoxStyle.OkOnly)
+                    _dtOdrHdr.Rows(0).Item("odrhdrBirthdayClaim") = DBNull.Value
+                End If
+
                 If _dtOdrHdr(0).Item("odrhdrBirthdayClaim") Is DBNull.Value = False AndAlso _dtOdrHdr(0).Item("odrhdrBirthdayClaim") = 2 Then
                     'Only show the price when the bill payment
                     _dtOdrHdr.Rows(0).Item("odrhdrBirthdayClaim") = 1
                     DoMemberPromotion(False)
-                End If
-
-                If _dtOdrHdr(0).Item("odrhdrBirthdayClaim") Is DBNull.Value = False AndAlso _dtOdrHdr(0).Item("odrhdrBirthdayClaim") = 2 AndAlso clsPromotion.IsBirtdayMonthClaim(_dtOdrHdr(0).Item("cstid"), clsPromotion.GetMemberBirthday(_dtOdrHdr(0).Item("cstid"))) = False Then
-                    dlgMsgBox.ShowMsg(Me, "This member has received a birthday discount and the price will be restored", MsgBoxStyle.OkOnly)
-                    _dtOdrHdr.Rows(0).Item("odrhdrBirthdayClaim") = DBNull.Value
                 End If
                 ' This runs for every member card while the module is on, whether or not a
                 ' birthday claim was made.
