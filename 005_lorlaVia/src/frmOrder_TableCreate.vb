@@ -91,6 +91,7 @@ Public Class frmOrder_TableCreate
     Private _Picture As Image = Nothing
     Private _szTempleteFolder As String = clsCommon.GetWorkFolder() & "\Table Plan"
     Private _bPaintBackground As Boolean = False
+    Private _clrBkgn As Color = Color.Empty
 
     ''' <summary>
     ''' The size of the tile under the context menu; 0 means new tiles use the default size.
@@ -229,7 +230,9 @@ Public Class frmOrder_TableCreate
         ' The line height is the bold "Take Away" text height plus 2 px at the configured font
         ' size, so tile height follows _nFontSize.
         Dim grpRect As Graphics = Me.CreateGraphics
-        Dim sizef As SizeF = grpRect.MeasureString("Take Away", New Font(Me.Font.Name, _nFontSize, FontStyle.Bold))
+        Dim fntMeasure As New Font(Me.Font.Name, _nFontSize, FontStyle.Bold)
+        Dim sizef As SizeF = grpRect.MeasureString("Take Away", fntMeasure)
+        fntMeasure.Dispose()
         Dim iH As Integer = sizef.Height + 2
         Dim bFound As Boolean
         grpRect.Dispose()
@@ -266,9 +269,9 @@ Public Class frmOrder_TableCreate
         ' This first pass only counts table numbers with no tile on the plan, so the column count
         ' is known before any tile is placed.
         For nTbl As Integer = 0 To ds.Tables(0).Rows.Count - 1
-            bFound = False
             Dim ary As String() = CStr(ds.Tables(0).Rows(nTbl)("odrhdrOrderNo")).Split(New String() {","}, StringSplitOptions.RemoveEmptyEntries)
             For i As Integer = 0 To ary.Length - 1
+                bFound = False
                 For n1 As Integer = 0 To _TblData.Length - 1
                     If _TblData(n1) IsNot Nothing AndAlso _TblData(n1)._szTableNum = ary(i).Trim Then
                         bFound = True
@@ -302,7 +305,10 @@ Public Class frmOrder_TableCreate
                     If _TblData(n1) IsNot Nothing AndAlso _TblData(n1)._szTableNum = ary(i).Trim Then
                         ' A table that already took an order from an earlier row keeps it, and
                         ' later rows naming the same table are ignored for that table.
-                        If _TblData(n1)._nOdrHdrid <> 0 Then Exit For
+                        If _TblData(n1)._nOdrHdrid <> 0 Then
+                            bFound = True
+                            Exit For
+                        End If
                         _TblData(n1)._nSel = 1
                         _TblData(n1)._nMinutesDiff = dr("minutesDiff")
                         _TblData(n1)._nOdrHdrid = CInt(dr("odrhdrid"))
@@ -398,8 +404,10 @@ Public Class frmOrder_TableCreate
     Protected Overrides Sub OnPaintBackground(e As PaintEventArgs)
         If Not _Init Then Return
         If _bCreate OrElse Not _bPaintBackground Then
-            Dim sb As New SolidBrush(Color.FromArgb(Convert.ToInt32(mdRegGetLocalMachineString("TableBkgnColor", "FF000000"), 16)))
-            e.Graphics.FillRectangle(sb, e.ClipRectangle)
+            If _clrBkgn.IsEmpty Then _clrBkgn = Color.FromArgb(Convert.ToInt32(mdRegGetLocalMachineString("TableBkgnColor", "FF000000"), 16))
+            Using sb As New SolidBrush(_clrBkgn)
+                e.Graphics.FillRectangle(sb, e.ClipRectangle)
+            End Using
         End If
     End Sub
     ''' <summary>
@@ -466,6 +474,7 @@ Public Class frmOrder_TableCreate
                 If _TblData(nAry)._nType = enumTableShape.ShapeSquare Or _TblData(nAry)._nType = enumTableShape.ShapeRectangle Then
                     Dim bitmap As Bitmap = ImgRotate(iconEmpty, _TblData(nAry)._nAngle)
                     grp.DrawImage(bitmap, _TblData(nAry)._rectPos)
+                    bitmap.Dispose()
                 End If
                 Dim y As Integer = 0
 
@@ -502,6 +511,7 @@ Public Class frmOrder_TableCreate
                         Next
                     End If
                     Dim clrB As Brush = Brushes.Yellow
+                    Dim rcMid As Rectangle = Rectangle.Empty
 
                     If _TblData(nAry)._nID = 100000 OrElse _TblData(nAry)._nID = 100001 Then
                         grp.DrawString(szTab, fnt, Brushes.Black, New Point(_TblData(nAry)._rectPos.X + (_TblData(nAry)._rectPos.Width - sz.Width) / 2 + 1, _TblData(nAry)._rectPos.Y + (_TblData(nAry)._rectPos.Height - sz.Height) / 2 + 1))
@@ -593,15 +603,18 @@ Public Class frmOrder_TableCreate
                             grp.DrawString(szTab2, fnt, Brushes.Black, New Point(_TblData(nAry)._rectPos.X + (_TblData(nAry)._rectPos.Width - sz.Width) / 2 + 1, _TblData(nAry)._rectPos.Y + (_TblData(nAry)._rectPos.Height - sz.Height) / 2 + 1))
                             grp.DrawString(szTab2, fnt, clrT1, New Point(_TblData(nAry)._rectPos.X + (_TblData(nAry)._rectPos.Width - sz.Width) / 2, _TblData(nAry)._rectPos.Y + (_TblData(nAry)._rectPos.Height - sz.Height) / 2))
 
+                            rcMid = New Rectangle(New Point(_TblData(nAry)._rectPos.X + (_TblData(nAry)._rectPos.Width - sz.Width) / 2 + 1, _TblData(nAry)._rectPos.Y + (_TblData(nAry)._rectPos.Height - sz.Height) / 2 + 1), Size.Add(sz.ToSize, New Size(1, 1)))
                             sz = grp.MeasureString(szTab3, fnt)
                             grp.DrawString(szTab3, fnt, Brushes.Black, New Point(_TblData(nAry)._rectPos.X + (_TblData(nAry)._rectPos.Width - sz.Width) / 2 + 1, _TblData(nAry)._rectPos.Y + (_TblData(nAry)._rectPos.Height - sz.Height) / 2 + 1 + y))
                             grp.DrawString(szTab3, fnt, clrT2, New Point(_TblData(nAry)._rectPos.X + (_TblData(nAry)._rectPos.Width - sz.Width) / 2, _TblData(nAry)._rectPos.Y + (_TblData(nAry)._rectPos.Height - sz.Height) / 2 + y))
                         End If
                     End If
-                    ' Records the rectangle of the last text line drawn, grown by 1 px for the
-                    ' shadow. A time-only refresh repaints just these rectangles.
+                    ' Records the rectangle of the last text line drawn, joined with the middle
+                    ' line when three lines are shown, grown by 1 px for the shadow. A time-only
+                    ' refresh repaints just these rectangles.
                     If _bResetRect Then
                         _rcRefrech(m) = New Rectangle(New Point(_TblData(nAry)._rectPos.X + (_TblData(nAry)._rectPos.Width - sz.Width) / 2 + 1, _TblData(nAry)._rectPos.Y + (_TblData(nAry)._rectPos.Height - sz.Height) / 2 + 1 + y), Size.Add(sz.ToSize, New Size(1, 1)))
+                        If Not rcMid.IsEmpty Then _rcRefrech(m) = Rectangle.Union(_rcRefrech(m), rcMid)
                     End If
                 Else
                     grp.DrawString(szTab, fnt, Brushes.Black, New Point(_TblData(nAry)._rectPos.X + (_TblData(nAry)._rectPos.Width - sz.Width) / 2 + 1, _TblData(nAry)._rectPos.Y + (_TblData(nAry)._rectPos.Height - sz.Height) / 2 + 1))
@@ -678,6 +691,9 @@ Public Class frmOrder_TableCreate
         ' dropped here.
         ReDim Preserve p(2)
         g2.DrawImage(bm1, p)
+        g2.Dispose()
+        bm1.Dispose()
+        sImg.Dispose()
 
         Return bm2
     End Function
@@ -871,6 +887,7 @@ Public Class frmOrder_TableCreate
         Else
             _nFontSize = CInt(mdVal(ds.Tables(1).Rows(0)("comInt64")))
         End If
+        If _Picture IsNot Nothing Then _Picture.Dispose()
         If ds.Tables(1).Columns.Contains("comImg") AndAlso ds.Tables(1).Rows(0)("comImg") IsNot DBNull.Value Then
             _Picture = clsCommon.Base64ToImage(ds.Tables(1).Rows(0)("comImg"))
         Else
@@ -1144,6 +1161,7 @@ Public Class frmOrder_TableCreate
     Private Sub frmOrder_TableCreate_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
         If Not _bCreate OrElse Not bMouseDown OrElse nDragPos = -1 Then Exit Sub
         Dim ptCursor As Point = Cursor.Position
+        ptCursor.Offset(-Me.Left, 0)
         Dim rect As Rectangle = _TblData(nDragPos)._rectPos
         _TblData(nDragPos)._rectPos.Offset(ptCursor - _ptCursor)
         Dim rect1 As Rectangle = _TblData(nDragPos)._rectPos
@@ -1152,7 +1170,6 @@ Public Class frmOrder_TableCreate
         Me.Invalidate(rect1)
     End Sub
     Private Sub frmOrder_TableCreate_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
-        bMouseDown = False
         If _bCreate Then
             If bMouseDown Then
                 Dim rect As Rectangle = _TblData(nDragPos)._rectPos
