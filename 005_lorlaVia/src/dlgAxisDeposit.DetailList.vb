@@ -289,7 +289,7 @@ Partial Public Class dlgAxisDeposit
 
                 ' The check runs only when the item has a non-null list price above zero.
                 ' Otherwise the entered price stands unchecked.
-                If Not (IsDBNull(ds.Tables(0)(0)(0))) Then
+                If ds.Tables(0).Rows.Count > 0 AndAlso Not (IsDBNull(ds.Tables(0)(0)(0))) Then
                     If mdUtil.mdVal(ds.Tables(0)(0)(0)) > 0 Then
                         ' Minimum price is the list price less the level-3 percentage. For
                         ' example, 200 with a level of 15 gives 200 × 85 / 100 = 170.
@@ -300,7 +300,7 @@ Partial Public Class dlgAxisDeposit
                             ' DoPermission fills the approving user and verify method. If it
                             ' returns False, the price goes back to what it was before the edit.
                             If DoPermission(szUserDocid, nVerifyMethodId) Then
-                                If decEnterPrice < decMinPrice Then 'lower than minimum
+                                If decEnterPrice < mdUtil.mdVal(ds.Tables(0)(0)("stoitmCostPrice")) Then 'lower than cost
                                     If dlgMsgBox.ShowMsg(Me, "Warning : Price Too Lower. Do you wish to continue? ", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                                         ' Record who approved the low price and how, kept with the
                                         ' line in hidden columns.
@@ -335,7 +335,7 @@ Partial Public Class dlgAxisDeposit
                 ' Eyewear uses the item's own minimum price (column 0) instead of a percentage. A
                 ' user must log in through the time-attendance dialog before a lower price is
                 ' kept.
-                If Not IsDBNull(ds(0)(0)) AndAlso ds(0)(0) > 0 AndAlso CDec(dgLV.Rows(e.RowIndex).Cells("trndtlPrice").Value) < ds(0)(0) Then
+                If ds.Rows.Count > 0 AndAlso Not IsDBNull(ds(0)(0)) AndAlso ds(0)(0) > 0 AndAlso CDec(dgLV.Rows(e.RowIndex).Cells("trndtlPrice").Value) < ds(0)(0) Then
                     Dim newfrmTimeAttLog As New frmTimeAttLog(clsTimeAtt.enumType.UserLevel, clsTimeAtt.enumLvlType.Non, 0)
                     newfrmTimeAttLog.ShowDialog(Me)
 
