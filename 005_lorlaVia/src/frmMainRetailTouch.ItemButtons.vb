@@ -281,6 +281,7 @@ Partial Public Class frmMainRetailTouch
                         ' Moves the caret to the end so the next scanned character follows the
                         ' last one.
                         txtBarcode.SelectionStart = txtBarcode.Text.Length
+                        e.Handled = True
                     End If
                 End If
             End If
