@@ -646,9 +646,10 @@ Partial Public Class frmOrder_Main_1
     ''' on A4. False when the remark is cancelled or the save fails.
     ''' </summary>
     Public Function SaveInvoice(ByVal fParent As Form, ByRef dtOdrHdr As DataTable, ByRef dtOdrDtl As DataTable, ByRef dtOdrDtlRowVer As DataTable, ByRef dtTrnHdr As DataTable, ByRef decChange As Decimal) As Boolean
-        Dim dlg As New dlgOrder_InvRemark
-        If dlg.ShowDialog(Me) <> DialogResult.OK Then Return False
-        dtTrnHdr.Rows(0)("trnhdrRemarks") = dlg.txtMsg.Text.Trim
+        Using dlg As New dlgOrder_InvRemark
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return False
+            dtTrnHdr.Rows(0)("trnhdrRemarks") = dlg.txtMsg.Text.Trim
+        End Using
 
         SetCustDisp(1, "Total:", ContentAlignment.TopLeft)
         SetCustDisp(2, _decRoundAmount.ToString(gszCurrencyFormat), ContentAlignment.TopRight)
