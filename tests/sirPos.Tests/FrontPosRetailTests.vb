@@ -473,6 +473,36 @@ Public Class FrontPosRetailTests
         Assert.Contains("GIFT WRAP", Printed(dtFrom, "GIFT WRAP"))
     End Sub
 
+    ' The shop whose key code sets price floors from the commission level: an open item, which has
+    ' no stock item to take a floor from, takes the price keyed into its line.
+    <Fact>
+    Public Sub OpenItemPriceIsChangedWhereTheKeyCodeSetsCommissionFloors()
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+        Using Answering("", other:=Function(d)
+                                       Dim c = TryCast(d, dlgOrder_PropAdd)
+                                       If c Is Nothing Then Return Nothing
+                                       Return Press(c, Sub()
+                                                           c.txtProp.Text = "GIFT WRAP"
+                                                           c.OK_Button.PerformClick()
+                                                           c.txtPrice.Text = "1.20"
+                                                           c.OK_Button.PerformClick()
+                                                       End Sub)
+                                   End Function)
+            f.btOpenItem.PerformClick()
+        End Using
+        gszKeyCode = "pKhG54"
+        Try
+            f.dgOrder.CurrentCell = f.dgOrder.Rows(0).Cells("odrdtlPrice")
+            f.dgOrder.BeginEdit(True)
+            f.dgOrder.EditingControl.Text = "1.50"
+            f.dgOrder.EndEdit()
+        Finally
+            gszKeyCode = ""
+        End Try
+        Assert.Equal(1.5D, CDec(f._dtOdrDtl.Rows(0)("odrdtlPrice")))
+        Assert.Equal(1.5D, f._decRoundAmount)
+    End Sub
+
     <Fact>
     Public Sub ItemFoundInTheListIsSold()
         Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
