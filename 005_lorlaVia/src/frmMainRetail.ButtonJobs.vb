@@ -29,7 +29,7 @@ Partial Public Class frmMainRetail
         End If
         If bIsInvoice AndAlso (CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))) = 0 OrElse CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))) = _nCashCstid) Then
             DoCust()
-            If CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))) = 0 Then
+            If CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))) = 0 OrElse (gStartUpType = enumStartUpType.POS_Eyewear AndAlso CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))) = _nCashCstid) Then
                 dlgMsgBox.ShowMsg(Me, mdTools.mdGetLangString("Global", "PleaseInputCustomer", ""), MsgBoxStyle.OkOnly)
                 Exit Sub
             End If
