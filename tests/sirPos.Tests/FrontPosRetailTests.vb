@@ -421,6 +421,20 @@ Public Class FrontPosRetailTests
         Assert.Equal(-1.0, CDbl(V("SELECT SUM(StoTransQty) FROM TStoTrans")))
     End Sub
 
+    ' An eyewear invoice needs a customer of its own: closing the customer list leaves the order
+    ' unsaved rather than invoicing the CASH customer.
+    <Fact>
+    Public Sub EyewearInvoiceWithTheCustomerListClosedIsNotSaved()
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_Eyewear)
+        Scan(f, "A001")
+        Using m = Answering("", other:=Function(d) If(TypeOf d Is dlgOrder_InvRemark, DialogResult.OK, CType(Nothing, DialogResult?)))
+            f.btInvoice.PerformClick()
+            Assert.Contains(m.Seen, Function(x) x.StartsWith("dlgCstListSel"))
+        End Using
+        Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TTrnHdr")))
+        Assert.Equal(1, f._dtOdrDtl.Rows.Count)
+    End Sub
+
     <Fact>
     Public Sub SaleKeepsEachItemsEInvoiceClassificationCode()
         ' BREAD has code 003; APPLE has none, which the e-invoice takes as 022 (others).
