@@ -435,6 +435,37 @@ Public Class FrontPosRetailTests
         Assert.Equal(1, f._dtOdrDtl.Rows.Count)
     End Sub
 
+    ' With the points module on and the points server out of reach, the cashier who answers No to
+    ' paying anyway takes no payment.
+    <Fact>
+    Public Sub TouchPaymentDeclinedWithThePointsServerOutOfReachIsNotTaken()
+        Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen, enumModuleType.CustomerPoint)
+        f.txtBarcode.Text = "A001"
+        f.btFormReturn.PerformClick()
+        Using Answering("", other:=AddressOf John)
+            f.btMore.PerformClick()
+            Application.OpenForms.OfType(Of dlgPopupMain)().First().btCust.PerformClick()
+        End Using
+        Assert.Equal(2, CInt(f._dtOdrHdr.Rows(0)("cstid")))
+        ' A branch of its own: the head office's branch (0) never asks.
+        Dim nBchid As Integer = gnBchid
+        gnBchid = 1
+        Try
+            Using m = Answering("2.50", other:=Function(d)
+                                                  Dim c = TryCast(d, cyraDex.dlgMsgBox)
+                                                  If c Is Nothing OrElse Not c.Msg.StartsWith("No internet connection") Then Return Nothing
+                                                  Return Press(c, Sub() c.btNo.PerformClick())
+                                              End Function)
+                f.btCash.PerformClick()
+                Assert.Contains(m.Seen, Function(x) x.Contains("No internet connection"))
+                Assert.DoesNotContain(m.Seen, Function(x) x.StartsWith("dlgOrder_CashRecv"))
+            End Using
+        Finally
+            gnBchid = nBchid
+        End Try
+        Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TTrnHdr")))
+    End Sub
+
     <Fact>
     Public Sub SaleKeepsEachItemsEInvoiceClassificationCode()
         ' BREAD has code 003; APPLE has none, which the e-invoice takes as 022 (others).
