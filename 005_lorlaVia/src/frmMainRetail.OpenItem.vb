@@ -18,7 +18,7 @@ Partial Public Class frmMainRetail
             dlgMsgBox.ShowMsg(Me, mdGetLangString("Global", "NoPermission", ""), MsgBoxStyle.OkOnly)
             Exit Sub
         End If
-        Dim frmOpenItem As New dlgOrder_PropAdd
+        Using frmOpenItem As New dlgOrder_PropAdd
         frmOpenItem.lbProp.Text = "Name"
         frmOpenItem._FormType = dlgOrder_PropAdd.enumFormType.TypeOpenItem
         ' Cancelling the dialog leaves the order unchanged.
@@ -98,6 +98,7 @@ Partial Public Class frmMainRetail
             ' A price of 1234.5 shows as "1x 1,234.50", and a price of -5 as "1x -5.00".
             SetCustDisp(2, "1x " & Convert.ToDouble(frmOpenItem._decPrice).ToString("#,##0.00;-#,##0.00"), ContentAlignment.TopRight)
         End If
+        End Using
     End Sub
 
 
