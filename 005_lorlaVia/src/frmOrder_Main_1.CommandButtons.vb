@@ -502,7 +502,7 @@ Partial Public Class frmOrder_Main_1
             dlgMsgBox.ShowMsg(Me, mdTools.mdGetLangString("Global", "NoPermission", ""), MsgBoxStyle.OkOnly)
             Exit Sub
         End If
-        Dim frm As New dlgOrder_PropAdd
+        Using frm As New dlgOrder_PropAdd
         frm.lbProp.Text = "Name"
         frm._FormType = dlgOrder_PropAdd.enumFormType.TypeOpenItem
         If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
@@ -518,6 +518,7 @@ Partial Public Class frmOrder_Main_1
         LVRefresh()
         SetCustDisp(1, frm._szProp, ContentAlignment.TopLeft)
         SetCustDisp(2, "1x " & frm._decPrice.ToString("#,##0.00;-#,##0.00"), ContentAlignment.TopRight)
+        End Using
     End Sub
 
     ''' <summary>A new unsaved line of one szName at decPrice, every other field empty.</summary>
