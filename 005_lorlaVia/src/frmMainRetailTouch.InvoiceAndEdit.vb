@@ -303,13 +303,13 @@ Partial Public Class frmMainRetailTouch
             dr = dtTempCopy.Rows(0)
         End If
 
-        ' Column 0 is the minimum price and column 1 the cost price. A null or zero minimum means
-        ' no limit.
+        ' Column 0 is the minimum price and column 1 the cost price. No row (an open item), a null or
+        ' a zero minimum means no limit.
         If clsKeyCode.GetKeyCode() = "pKhG54" OrElse gStartUpType = enumStartUpType.POS_Eyewear Then
             Dim dtMinAvgPrice As New DataTable
             Call mdSQLFillData("select stoitmMinPrice,stoitmCostPrice from VStoItmAcc where stoitmid=" & CInt(dr.Item("stoitmid")), dtMinAvgPrice, False, Nothing)
 
-            If Not IsDBNull(dtMinAvgPrice.Rows(0).Item(0)) Then
+            If dtMinAvgPrice.Rows.Count > 0 AndAlso Not IsDBNull(dtMinAvgPrice.Rows(0).Item(0)) Then
                 If mdVal(dtMinAvgPrice.Rows(0).Item(0)) > 0 Then
                     If decNewPrice < mdVal(dtMinAvgPrice.Rows(0).Item(0)) Then
                         Dim szPermiNo As String = ""
