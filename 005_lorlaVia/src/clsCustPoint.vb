@@ -21,7 +21,7 @@ Public Class clsCustPoint
                     Exit Function
                 End If
             Catch ex As Exception
-                clsCommon.LogException("clsCustPoint.TestConnection.Error: " & szErr, Nothing, "")
+                clsCommon.LogException("clsCustPoint.TestConnection.Error: " & szErr, ex, "")
                 Exit Function
             End Try
 
