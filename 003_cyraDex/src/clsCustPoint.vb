@@ -35,7 +35,7 @@ Public Class clsCustPoint
             End If
 
         Catch ex As Exception
-            clsCommon.LogException("clsCustPoint.TestConnection.Error: " & szMsg, Nothing, "")
+            clsCommon.LogException("clsCustPoint.TestConnection.Error: " & szMsg, ex, "")
             Return bResult
         End Try
 
