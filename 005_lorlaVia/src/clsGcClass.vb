@@ -94,7 +94,7 @@ Public Class clsGcClass
         ' Result set 0 holds column metadata and result set 1 the saved layout. The descending
         ' login order puts rows with a login name ahead of NULL rows in SQL Server, so the first
         ' row's login picks one layout set.
-        szCmd += "SELECT * FROM TSqlCol WHERE (usrLoginName is null or usrLoginName=N'" + mdSQLMkStr("") + "') and sqlcolGridCtrlName=N'" + Replace(_szName, "'", "''") + "' order by usrLoginName desc, sqlcolSortIndex; " + vbCrLf
+        szCmd += "SELECT * FROM TSqlCol WHERE (usrLoginName is null or usrLoginName=N'" + mdSQLMkStr("") + "') and sqlcolGridCtrlName=N'" + Replace(_szName, "'", "''") + "' AND bchid=" & gnBchid & " order by usrLoginName desc, sqlcolSortIndex; " + vbCrLf
         Using sqlConn As New clsSQLConn(mdGetSQLConnectString(False))
             If sqlConn.IsConnOK(False) Then
                 Try
