@@ -111,7 +111,7 @@ Public Class clsGcClass
       szSQL += "SELECT * FROM @COLUMN_TYPE " & vbCrLf
       ' Only NULL and one login can match. DESC puts that login's rows before the NULL rows, each
       ' ordered by sqlcolSortIndex.
-      szSQL += "SELECT * FROM TSqlCol WHERE (usrLoginName is null or usrLoginName=N'" & mdDBUtil.mdSQLMkStr("") & "') and sqlcolGridCtrlName=N'" & Replace(Me._szName, "'", "''") & "' order by usrLoginName desc, sqlcolSortIndex; " & vbCrLf
+      szSQL += "SELECT * FROM TSqlCol WHERE (usrLoginName is null or usrLoginName=N'" & mdDBUtil.mdSQLMkStr("") & "') and sqlcolGridCtrlName=N'" & Replace(Me._szName, "'", "''") & "' AND bchid=" & gnBchid & " order by usrLoginName desc, sqlcolSortIndex; " & vbCrLf
 
       Using cn As clsSQLConn = New clsSQLConn(_szSQLConnectionStr)
         If cn.IsConnOK(True) = True Then
