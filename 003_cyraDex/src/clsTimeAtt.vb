@@ -72,8 +72,8 @@ END
 
 set @docid =(ISNULL((SELECT top 1 docnameid from TDocName where docName=@UserName and bchid=@bchid),0)) 
 if @docid=0 begin
-	SET @docid=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-    IF @docid=0 BEGIN SET @docid=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+	SET @docid=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+    IF @docid=0 BEGIN SET @docid=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
     IF @docid=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
     UPDATE TDocPrefix SET docHdrLastId=@docid WHERE docid=28 AND bchid=@bchid
 	Insert TDocName(docnameid, docName, bchid) Values(@docid, @UserName, @bchid)
@@ -103,8 +103,8 @@ if(@DoLog=1) begin
 
 	SET @docid1=(ISNULL((Select top 1 docnameid From TDocName where CAST(docName AS varbinary(250))=CAST(@szMAC AS varbinary(250)) AND docName=@szMAC AND bchid=@bchid),0)) 
 	if @docid1=0 begin
-		SET @docid1=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-		IF @docid1=0 BEGIN SET @docid1=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+		SET @docid1=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+		IF @docid1=0 BEGIN SET @docid1=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
 		IF @docid1=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
 		UPDATE TDocPrefix SET docHdrLastId=@docid1 WHERE docid=28 AND bchid=@bchid
 		Insert TDocName(docnameid, docName, bchid) Values(@docid1, @szMAC, @bchid)
@@ -112,8 +112,8 @@ if(@DoLog=1) begin
 
 	SET @docid2=(ISNULL((Select top 1 docnameid From TDocName where CAST(docName AS varbinary(250))=CAST(@szPCName AS varbinary(250)) AND docName=@szPCName AND bchid=@bchid),0)) 
 	if @docid2=0 begin
-		SET @docid2=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-		IF @docid2=0 BEGIN SET @docid2=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+		SET @docid2=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+		IF @docid2=0 BEGIN SET @docid2=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
 		IF @docid2=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
 		UPDATE TDocPrefix SET docHdrLastId=@docid2 WHERE docid=28 AND bchid=@bchid
 		Insert TDocName(docnameid, docName, bchid) Values(@docid2, @szPCName, @bchid)
@@ -121,8 +121,8 @@ if(@DoLog=1) begin
 
 	SET @docid3=(ISNULL((Select top 1 docnameid From TDocName where CAST(docName AS varbinary(250))=CAST(@szReason AS varbinary(250)) AND docName=@szReason AND bchid=@bchid),0)) 
 	if @docid3=0 begin
-		SET @docid3=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-		IF @docid3=0 BEGIN SET @docid3=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+		SET @docid3=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+		IF @docid3=0 BEGIN SET @docid3=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
 		IF @docid3=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
 		UPDATE TDocPrefix SET docHdrLastId=@docid3 WHERE docid=28 AND bchid=@bchid
 		Insert TDocName(docnameid, docName, bchid) Values(@docid3, @szReason, @bchid)
@@ -130,7 +130,7 @@ if(@DoLog=1) begin
 
     IF @bchid=9999 BEGIN
     
-        set @Logid =(ISNULL((SELECT max(tmattlogid) from TTmAttLog where bchid=@bchid),0))+1;
+        set @Logid =(ISNULL((SELECT max(tmattlogid) from TTmAttLog WITH (UPDLOCK, HOLDLOCK) where bchid=@bchid),0))+1;
 	    Insert  TTmAttLog(tmattlogid,tmattlogUserDocid,tmattlogTime,tmattLogType,tmattlogMACDocid,tmattlogPCNameDocid,tmattlogPunchType,tmattlogReasonDocid,bchid) 
 					VALUES(@Logid,@docid,@tmattlogTime,@LogType,@docid1,@docid2,@tmattlogPunchType,@docid3,@bchid)
 
@@ -200,8 +200,8 @@ IF (@tmattlogTime>GETDATE()) BEGIN ROLLBACK TRANSACTION SELECT N'Time error cann
 
 set @docid =(ISNULL((SELECT top 1 docnameid from TDocName where docName=@UserName and bchid=@bchid),0)) 
 if @docid=0 begin
-	SET @docid=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-    IF @docid=0 BEGIN SET @docid=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+	SET @docid=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+    IF @docid=0 BEGIN SET @docid=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
     IF @docid=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
     UPDATE TDocPrefix SET docHdrLastId=@docid WHERE docid=28 AND bchid=@bchid
 	Insert TDocName(docnameid, docName, bchid) Values(@docid, @UserName, @bchid)
@@ -212,8 +212,8 @@ END
 
 	SET @docid1=(ISNULL((Select top 1 docnameid From TDocName where CAST(docName AS varbinary(250))=CAST(@szMAC AS varbinary(250)) AND docName=@szMAC AND bchid=@bchid),0)) 
 	if @docid1=0 begin
-		SET @docid1=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-		IF @docid1=0 BEGIN SET @docid1=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+		SET @docid1=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+		IF @docid1=0 BEGIN SET @docid1=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
 		IF @docid1=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
 		UPDATE TDocPrefix SET docHdrLastId=@docid1 WHERE docid=28 AND bchid=@bchid
 		Insert TDocName(docnameid, docName, bchid) Values(@docid1, @szMAC, @bchid)
@@ -221,8 +221,8 @@ END
 
 	SET @docid2=(ISNULL((Select top 1 docnameid From TDocName where CAST(docName AS varbinary(250))=CAST(@szPCName AS varbinary(250)) AND docName=@szPCName AND bchid=@bchid),0)) 
 	if @docid2=0 begin
-		SET @docid2=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-		IF @docid2=0 BEGIN SET @docid2=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+		SET @docid2=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+		IF @docid2=0 BEGIN SET @docid2=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
 		IF @docid2=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
 		UPDATE TDocPrefix SET docHdrLastId=@docid2 WHERE docid=28 AND bchid=@bchid
 		Insert TDocName(docnameid, docName, bchid) Values(@docid2, @szPCName, @bchid)
@@ -230,8 +230,8 @@ END
 
 	SET @docid3=(ISNULL((Select top 1 docnameid From TDocName where CAST(docName AS varbinary(250))=CAST(@szReason AS varbinary(250)) AND docName=@szReason AND bchid=@bchid),0)) 
 	if @docid3=0 begin
-		SET @docid3=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-		IF @docid3=0 BEGIN SET @docid3=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+		SET @docid3=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+		IF @docid3=0 BEGIN SET @docid3=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
 		IF @docid3=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
 		UPDATE TDocPrefix SET docHdrLastId=@docid3 WHERE docid=28 AND bchid=@bchid
 		Insert TDocName(docnameid, docName, bchid) Values(@docid3, @szReason, @bchid)
@@ -239,7 +239,7 @@ END
 
     IF @bchid=9999 BEGIN
     
-        set @Logid =(ISNULL((SELECT max(tmattlogid) from TTmAttLog where bchid=@bchid),0))+1;
+        set @Logid =(ISNULL((SELECT max(tmattlogid) from TTmAttLog WITH (UPDLOCK, HOLDLOCK) where bchid=@bchid),0))+1;
 	    Insert  TTmAttLog(tmattlogid,tmattlogUserDocid,tmattlogTime,tmattLogType,tmattlogMACDocid,tmattlogPCNameDocid,tmattlogPunchType,tmattlogReasonDocid,bchid) 
 					VALUES(@Logid,@docid,@tmattlogTime,@LogType,@docid1,@docid2,@tmattlogPunchType,@docid3,@bchid)
 
@@ -310,8 +310,8 @@ begin transaction
 
 set @docid =(ISNULL((SELECT top 1 docnameid from TDocName where docName=@UserName and bchid=@bchid),0)) 
 if @docid=0 begin
-	SET @docid=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-    IF @docid=0 BEGIN SET @docid=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+	SET @docid=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+    IF @docid=0 BEGIN SET @docid=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
     IF @docid=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
     UPDATE TDocPrefix SET docHdrLastId=@docid WHERE docid=28 AND bchid=@bchid
 	Insert TDocName(docnameid, docName, bchid) Values(@docid, @UserName, @bchid)
@@ -345,8 +345,8 @@ if(@DoLog=1) begin
 
 	SET @docid1=(ISNULL((Select top 1 docnameid From TDocName where CAST(docName AS varbinary(250))=CAST(@szMAC AS varbinary(250)) AND docName=@szMAC AND bchid=@bchid),0)) 
 	if @docid1=0 begin
-		SET @docid1=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-		IF @docid1=0 BEGIN SET @docid1=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+		SET @docid1=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+		IF @docid1=0 BEGIN SET @docid1=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
 		IF @docid1=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
 		UPDATE TDocPrefix SET docHdrLastId=@docid1 WHERE docid=28 AND bchid=@bchid
 		Insert TDocName(docnameid, docName, bchid) Values(@docid1, @szMAC, @bchid)
@@ -354,8 +354,8 @@ if(@DoLog=1) begin
 
 	SET @docid2=(ISNULL((Select top 1 docnameid From TDocName where CAST(docName AS varbinary(250))=CAST(@szPCName AS varbinary(250)) AND docName=@szPCName AND bchid=@bchid),0)) 
 	if @docid2=0 begin
-		SET @docid2=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-		IF @docid2=0 BEGIN SET @docid2=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+		SET @docid2=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+		IF @docid2=0 BEGIN SET @docid2=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
 		IF @docid2=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
 		UPDATE TDocPrefix SET docHdrLastId=@docid2 WHERE docid=28 AND bchid=@bchid
 		Insert TDocName(docnameid, docName, bchid) Values(@docid2, @szPCName, @bchid)
@@ -363,8 +363,8 @@ if(@DoLog=1) begin
 
 	SET @docid3=(ISNULL((Select top 1 docnameid From TDocName where CAST(docName AS varbinary(250))=CAST(@szReason AS varbinary(250)) AND docName=@szReason AND bchid=@bchid),0)) 
 	if @docid3=0 begin
-		SET @docid3=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=@bchid)+1,0)
-		IF @docid3=0 BEGIN SET @docid3=ISNULL((SELECT MAX(docnameid) FROM TDocName WHERE bchid=@bchid),0)+1 END
+		SET @docid3=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=@bchid)+1,0)
+		IF @docid3=0 BEGIN SET @docid3=ISNULL((SELECT MAX(docnameid) FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=@bchid),0)+1 END
 		IF @docid3=0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END;
 		UPDATE TDocPrefix SET docHdrLastId=@docid3 WHERE docid=28 AND bchid=@bchid
 		Insert TDocName(docnameid, docName, bchid) Values(@docid3, @szReason, @bchid)
@@ -372,7 +372,7 @@ if(@DoLog=1) begin
 
     IF @bchid=9999 BEGIN
     
-        set @Logid =(ISNULL((SELECT max(tmattlogid) from TTmAttLog where bchid=@bchid),0))+1;
+        set @Logid =(ISNULL((SELECT max(tmattlogid) from TTmAttLog WITH (UPDLOCK, HOLDLOCK) where bchid=@bchid),0))+1;
 	    Insert  TTmAttLog(tmattlogid,tmattlogUserDocid,tmattlogTime,tmattLogType,tmattlogMACDocid,tmattlogPCNameDocid,tmattlogPunchType,tmattlogReasonDocid,bchid) 
 					VALUES(@Logid,@docid,@tmattlogTime,@LogType,@docid1,@docid2,@tmattlogPunchType,@docid3,@bchid)
 
