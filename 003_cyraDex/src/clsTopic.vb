@@ -364,7 +364,7 @@ Public Class clsTopic
             szSql += " SET @trnhdrRemarks=ISNULL((SELECT trnhdrRemarks FROM TTrnHdr WHERE trnhdrid=" & nTrnhdrid & "),'') " & vbCrLf
             ' The separator is added only when there are existing remarks. The new summary goes in
             ' front of them, so the most recent summary comes first.
-            szSql += " IF @trnhdrRemarks<>'' BEGIN SET @NewRemarks=@NewRemarks + CHAR(10) + CHAR(13) END " & vbCrLf
+            szSql += " IF @trnhdrRemarks<>'' BEGIN SET @NewRemarks=@NewRemarks + CHAR(13) + CHAR(10) END " & vbCrLf
             szSql += " SET @trnhdrRemarks=@NewRemarks + @trnhdrRemarks " & vbCrLf
             szSql += " UPDATE TTrnHdr SET trnhdrRemarks=@trnhdrRemarks WHERE trnhdrid=" & nTrnhdrid & vbCrLf
             mdSqlComm.mdDBExecString(szSql)
