@@ -49,8 +49,8 @@ namespace torvaBex
             var sb = new StringBuilder();
             sb.AppendLine(" SET " + szVar + "=(SELECT TOP 1 docnameid FROM TDocName WHERE bchid=" + nBchid + " AND docName=" + szText + " ORDER BY docnameid) ");
             sb.AppendLine(" IF " + szVar + " IS NULL BEGIN ");
-            sb.AppendLine("  SET " + szVar + "=ISNULL((SELECT docHdrLastId FROM TDocPrefix WHERE docid=28 AND bchid=" + nBchid + ")+1,0) ");
-            sb.AppendLine("  IF " + szVar + "=0 SET " + szVar + "=(SELECT ISNULL(MAX(docnameid),0)+1 FROM TDocName WHERE bchid=" + nBchid + ") ");
+            sb.AppendLine("  SET " + szVar + "=ISNULL((SELECT docHdrLastId FROM TDocPrefix WITH (UPDLOCK, HOLDLOCK) WHERE docid=28 AND bchid=" + nBchid + ")+1,0) ");
+            sb.AppendLine("  IF " + szVar + "=0 SET " + szVar + "=(SELECT ISNULL(MAX(docnameid),0)+1 FROM TDocName WITH (UPDLOCK, HOLDLOCK) WHERE bchid=" + nBchid + ") ");
             sb.AppendLine("  UPDATE TDocPrefix SET docHdrLastId=" + szVar + " WHERE docid=28 AND bchid=" + nBchid + " ");
             sb.AppendLine("  INSERT INTO TDocName (docnameid, bchid, docName, docSyncFlag) VALUES (" + szVar + ", " + nBchid + ", " + szText + ", 0) ");
             sb.AppendLine(" END ");
