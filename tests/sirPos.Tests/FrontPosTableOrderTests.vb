@@ -363,6 +363,33 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub SetMealGivesItsFreeChoicesToThePicksLeftAfterItsMaximum()
+        ' a duo set (10.00) of two choices at most, both free: the rice picked twice, then the tea,
+        ' which the maximum takes back to none
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES" &
+             "(70,0,1,1,N'DUO SET',1,0,0,0,70,0,0,0),(71,0,1,1,N'CHICKEN RICE',1,0,0,0,71,0,0,0),(72,0,1,1,N'LEMON TEA',1,0,0,0,72,0,0,0)")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,70)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES" &
+             "(0,1,70,1,1,10.00,0,0,0,1),(0,1,71,1,1,6.00,0,0,0,1),(0,1,72,1,1,2.00,0,0,0,1)")
+        Exec("INSERT INTO TMnCmb(mncmbid,bchid,mncmbParentid,mncmbChildid,mncmbChildGrp,mncmbChildIndex,mncmbName,mncmbDesp,mncmbMinSel,mncmbMaxSel,mncmbFreeQty,mncmbMaxPerItem,mncmbTN,mncmbFS,mncmbType,mncmbSyncFlag) VALUES" &
+             "(70,0,70,71,N'1',1,N'DUO',N'',0,2,2,0,N'',N'',0,0),(71,0,70,72,N'1',2,N'DUO',N'',0,2,2,0,N'',N'',0,0)")
+        Dim f = OpenScreen()
+        OpenTable(f, "28")
+        Tap(f, "FOOD")
+        Tap(f, "DUO SET", OnWindow(Of frmOrder_Combo)(Sub(d)
+                                                          Dim lst = Descendants(d).OfType(Of ctrlCmbItem).ToList()
+                                                          Dim cRice = lst.First(Function(c) c.lbDesp1.Text = "CHICKEN RICE")
+                                                          cRice.btQtyAdd.PerformClick()
+                                                          cRice.btQtyAdd.PerformClick()
+                                                          lst.First(Function(c) c.lbDesp1.Text = "LEMON TEA").btQtyAdd.PerformClick()
+                                                          d.btOK.PerformClick()
+                                                      End Sub))
+        ' the set alone: both rice free, no tea
+        Assert.Equal(10D, f._decRoundAmount)
+        Assert.Equal(0, f._dtOdrDtl.Select("odrdtlDesp1='LEMON TEA'").Length)
+    End Sub
+
+    <Fact>
     Public Sub TableBillPaidInCashIsSavedWithChangeStockAndReceipt()
         Dim f = OpenScreen()
         OpenTable(f, "7")
