@@ -850,6 +850,34 @@ Public Class FrontPosRetailTests
         Assert.Equal({"1 -1", "14 1"}, Q("SELECT StoTransType, StoTransQty FROM TStoTrans WHERE stoitmid=1 ORDER BY StoTransid").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1)))
     End Sub
 
+    ' The Delete key pressed on a line of the return list leaves the line there: the return goes on.
+    <Fact>
+    Public Sub ItemReturnedAfterTheDeleteKeyOnAnotherLineOfTheReturnList()
+        Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen)
+        For Each sz As String In {"A001", "B002"}
+            f.txtBarcode.Text = sz
+            f.btFormReturn.PerformClick()
+        Next
+        Using Answering("10")
+            f.btCash.PerformClick()
+        End Using
+        Dim drSale As DataRow = Q("SELECT * FROM TTrnHdr").Rows(0)
+        Using Answering("", szName:=CStr(drSale("trnhdrRcpStr")), other:=Function(d)
+                                                                         Dim c = TryCast(d, dlgVoidNewList)
+                                                                         If c Is Nothing Then Return Nothing
+                                                                         Return Press(c, Sub()
+                                                                                             c.dgLV.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("stoitmid").Value) = 2).Selected = True
+                                                                                             GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c.dgLV, {New KeyEventArgs(Keys.Delete)})
+                                                                                             c._dtStoItm.Select("stoitmid=1")(0)("VoidQty") = 1
+                                                                                             c.OK_Button.PerformClick()
+                                                                                         End Sub)
+                                                                     End Function)
+            f.btMore.PerformClick()
+            Application.OpenForms.OfType(Of dlgPopupMain)().First().btReturnItem.PerformClick()
+        End Using
+        Assert.Equal(-2.5D, f._decRoundAmount)
+    End Sub
+
     ' An invoice sold to JOHN, then paid off from the screen (touch: Knock Off; barcode: Other, Knock
     ' Off Invoice): the payment goes on the invoice, and its slip prints from the report's preview.
     <Theory>
