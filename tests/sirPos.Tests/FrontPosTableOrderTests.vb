@@ -1146,6 +1146,34 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub ItemSoldByWeightIsWeighedByACashierWhoMayNotChangePrices()
+        ' fish at 12.00 a kg and 2.00 on top, with a property so that its dialog opens
+        Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(64,0,1,1,N'STEAMED FISH',1,0,0,0,64,0,0,0)")
+        Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,64)")
+        Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceBase,mapItmPriceUnit,mapItmPriceType,mnPriceid) VALUES(0,1,64,1,1,0,0,12,2,N'kg'," & CInt(enumMnItmPriceType.UseRate) & ",1)")
+        Exec("INSERT INTO TMapItmProp(bchid,mnitmid,mnpropid) VALUES(0,64,2)")
+        _oSql.SetMachineSetting("propdlgdefaultopen", "1")
+        Try
+            Dim f = OpenScreen()
+            glUsrLevel = glUsrLevel And Not enumUsrLevel.LevelCanEditItemPrice
+            OpenTable(f, "56")
+            Tap(f, "FOOD")
+            Tap(f, "STEAMED FISH", OnWindow(Of dlgOrder_Prop)(Sub(d)
+                                                                  Run(Sub() Descendants(d).OfType(Of Button).First(Function(b) b.Name = "<Other>").PerformClick(),
+                                                                      OnWindow(Of dlgOrder_PriceRate)(Sub(r)
+                                                                                                          r.txtWeight.Text = "1.5"
+                                                                                                          r.btOK.PerformClick()
+                                                                                                      End Sub))
+                                                                  d.OK_Button.PerformClick()
+                                                              End Sub))
+            ' 1.5 x 12.00 + 2.00
+            Assert.Equal(20D, f._decRoundAmount)
+        Finally
+            _oSql.SetMachineSetting("propdlgdefaultopen", "2")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SentLineGivenQuantityTwoIsSavedWithItsNewAmount()
         Dim f = OpenScreen()
         OpenTable(f, "47")
