@@ -698,6 +698,27 @@ Public Class FrontPosRetailTests
         Assert.Equal(CDec(dblPaidAfter), CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid<>" & nDpst)))
     End Sub
 
+    ' A deposit amount typed above the total and cleared again: the deposit is saved without a payment.
+    <Fact>
+    Public Sub DepositWithItsAmountClearedIsSavedWithoutPayment()
+        Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen, enumModuleType.DepositSelectItem)
+        Using Answering("", other:=Function(d)
+                                       Dim c = TryCast(d, dlgAxisDeposit)
+                                       If c Is Nothing Then Return PickItem(d, "APPLE")
+                                       Return Press(c, Sub()
+                                                           c.sluCst.EditValue = 2
+                                                           c.txtDepositAmt.Text = "5.00"
+                                                           c.btItmAdd.PerformClick()
+                                                           c.txtDepositAmt.Text = ""
+                                                           c.OK_Button.PerformClick()
+                                                       End Sub)
+                                   End Function)
+            f.btDepositInvoice.PerformClick()
+        End Using
+        Assert.Equal(0D, CDec(V("SELECT trnhdrRoundAmt FROM TTrnHdr WHERE trnhdrType=2")))
+        Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TTrnPym")))
+    End Sub
+
     ' Eyewear: a new deposit, a sale, another new deposit (Other menu): each receipt has an id of its own.
     <Fact>
     Public Sub DepositsAndSalesTakeIdsOfTheirOwn()
