@@ -73,9 +73,10 @@ Public Class clsPrintDevRpt
                     XtraReport.ShowPreview()
                 End If
             Else
-                Dim printTool As ReportPrintTool = New ReportPrintTool(XtraReport)
-                printTool.Print()
-
+                Using printTool As ReportPrintTool = New ReportPrintTool(XtraReport)
+                    printTool.Print()
+                End Using
+                XtraReport.Dispose()
             End If
         End If
 
@@ -87,11 +88,12 @@ Public Class clsPrintDevRpt
         _dsAll = dlgRptSelect.LoadData(RptType)
         If _dsAll.Tables("TXmlSto").Rows.Count = 0 Then Exit Sub
 
-        Dim dlg As New dlgRptSelect
-        dlg._XmlStoType = RptType
-        dlg._dsXmlSto = _dsAll
-        dlg._Action = dlgRptSelect.enumAction.Manage
-        dlg.ShowDialog(DirectCast(fParent, IWin32Window))
+        Using dlg As New dlgRptSelect
+            dlg._XmlStoType = RptType
+            dlg._dsXmlSto = _dsAll
+            dlg._Action = dlgRptSelect.enumAction.Manage
+            dlg.ShowDialog(DirectCast(fParent, IWin32Window))
+        End Using
 
     End Sub
 
