@@ -1524,6 +1524,34 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub EOrderWhoseNumberIsPartOfAnEarlierOnesIsStillTakenIntoItsOrder()
+        Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T3')")
+        Using oSvc As New ServicesFixture
+            oSvc.Start(_oSql)
+            Try
+                ' a pick-up order comes in first (only scan-and-order ones go to a table), then a customer at
+                ' table T3 orders an iced tea on the e-order page
+                Dim place = Function(nMw As Integer) clsApiSvc.GetJsonResponse(mdGetEOrderURL() & "/api/Order/PlaceOrder", Newtonsoft.Json.Linq.JObject.Parse(
+                    "{'av':'5000','f':40000,'kp':'EO-T3','ListOfTrnHdr':[{'mw':" & nMw & ",'lz':'T3','oj':0,'lh':0,'ot':1,'m':0,'ez':'SITI','ly':'','y':'0456','en':'','dy':'','oa':'W8','rs':0,'rq':3,'lg':3}]," &
+                    "'ListOfTrnDtl':[{'lu':2,'lv':0,'ss':0,'sr':0,'lm':'','kz':'','ll':'ICED TEA','lo':1,'lq':0,'lr':0,'ls':0,'lp':3,'lt':3,'oe':0,'oh':0,'ow':'','od':0,'og':0}]}"))
+                Call place(0)
+                Dim szRef As String = CType(place(1), Newtonsoft.Json.Linq.JObject)("lf").ToString
+                ' an earlier e-order, long paid, whose number starts with this one's
+                Exec("INSERT INTO TOdrHdr(odrhdrid,bchid,cstid,odrhdrOrderNo,odrhdrFinish,odrhdrTime,odrhdrEodrRefid) VALUES(9301,0,1,N'#T9',1,GETDATE(),N'" & szRef & "9')")
+                Dim f = OpenScreen()
+                Run(Sub() f.btMore.PerformClick())
+                Popup("btEOderList", Table("#T3"))
+                Dim dr As DataRow = Lines("#T3").Rows.Cast(Of DataRow).Single()
+                Assert.Equal("ICED TEA 1", dr("odrdtlDesp1") & " " & CDbl(dr("odrdtlQty")))
+                Assert.Equal(szRef, V("SELECT odrhdrEodrRefid FROM TOdrHdr WHERE odrhdrOrderNo=N'#T3' AND ISNULL(odrhdrFinish,0)=0"))
+            Finally
+                Exec("DELETE FROM TOdrDtl WHERE odrhdrid IN (SELECT odrhdrid FROM TOdrHdr WHERE odrhdrOrderNo=N'#T3') DELETE FROM TOdrHdr WHERE odrhdrid=9301 OR odrhdrOrderNo=N'#T3' DELETE FROM TCommon WHERE comid=62 AND bchid=0")
+                gszEOderMchtCode = ""
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MemberPointsPayTheBillOnceTheMemberApprovesOnThePhone()
         ' the company's members redeem points through the member app's pay service (a point pays 0.01)
         Exec("UPDATE TCompany SET cmpMchtId=N'arena' UPDATE TSyncCommon SET comMoney=0.01 WHERE comid=6")
