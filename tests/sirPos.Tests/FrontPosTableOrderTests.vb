@@ -1668,6 +1668,20 @@ Public Class FrontPosTableOrderTests
     End Sub
 
     <Fact>
+    Public Sub InvestorBonusRedeemNeedsABalance()
+        ' a member with no investor-bonus movements yet has nothing to pay a bill with
+        glUsrName = "Admin"
+        Dim decAmt As Decimal = 5D, szErr As String = ""
+        Try
+            Assert.False(clsCustPoint_C2B.InsertIBPay(2, decAmt, 0, enumIBPayType.Redeem, szErr, False))
+            Assert.Equal("Balance not enough.", szErr)
+            Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TIbTrn WHERE cstid=2")))
+        Finally
+            Exec("DELETE FROM TIbTrn WHERE cstid=2")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub KitchenGetsOnlyTheNewLinesMeantForIt()
         glUsrName = "Admin"
         Dim f = NewOrder("30")
