@@ -30,7 +30,7 @@ Public Class dlgOrder_DiscountSelect
             Dim szPrefix As String
             ' Type 1 matches enumDiscountType.OneItem. Any other value is labelled as an all-item
             ' discount.
-            If _dtDscntRef.Rows(i)("dscntrefType") = 1 Then
+            If _dtDscntRef(i)("dscntrefType") = 1 Then
                 szPrefix = " (ONE)"
             Else
                 szPrefix = " (ALL)"
@@ -39,8 +39,8 @@ Public Class dlgOrder_DiscountSelect
             ' without a row stay hidden.
             Dim ctrls() As Control = Me.Controls.Find("btDiscount" & (i + 1), True)
             If ctrls.Length = 0 Then Exit For
-            ctrls(0).Text = _dtDscntRef.Rows(i)("dscntrefName") + szPrefix
-            ctrls(0).Tag = _dtDscntRef.Rows(i)("dscntrefid")
+            ctrls(0).Text = _dtDscntRef(i)("dscntrefName") + szPrefix
+            ctrls(0).Tag = _dtDscntRef(i)("dscntrefid")
             ctrls(0).Visible = True
         Next
 

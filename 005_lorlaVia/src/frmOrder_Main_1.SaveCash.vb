@@ -479,9 +479,9 @@ Partial Public Class frmOrder_Main_1
         ' left out. Fully paid lines are left out too. Example: qty 3 with 1 paid sends 2.
         If _szOpenTableName <> "" Then
             For ni = 0 To dtOdrDtl.Rows.Count - 1
-                If dtOdrDtl.Rows(ni)("odrdtlDesp1").ToString.ToLower <> _szOpenTableName.ToLower AndAlso mdUtil.mdVal(dtOdrDtl.Rows(ni)("odrdtlQty")) - mdUtil.mdVal(dtOdrDtl.Rows(ni)("odrdtlQtyPaid")) > 0 Then
-                    lsOdrdtlid.Add(dtOdrDtl.Rows(ni)("odrdtlid"))
-                    lsQty.Add(CDec(mdUtil.mdVal(dtOdrDtl.Rows(ni)("odrdtlQty")) - mdUtil.mdVal(dtOdrDtl.Rows(ni)("odrdtlQtyPaid"))))
+                If dtOdrDtl(ni)("odrdtlDesp1").ToString.ToLower <> _szOpenTableName.ToLower AndAlso mdUtil.mdVal(dtOdrDtl(ni)("odrdtlQty")) - mdUtil.mdVal(dtOdrDtl(ni)("odrdtlQtyPaid")) > 0 Then
+                    lsOdrdtlid.Add(dtOdrDtl(ni)("odrdtlid"))
+                    lsQty.Add(CDec(mdUtil.mdVal(dtOdrDtl(ni)("odrdtlQty")) - mdUtil.mdVal(dtOdrDtl(ni)("odrdtlQtyPaid"))))
                 End If
             Next
             ' If nothing is left to pay, payment stops here, after any earlier saves.
