@@ -496,18 +496,7 @@ Public Class FrontPosRetailTests
     <Fact>
     Public Sub OpenItemIsSoldByItsNameWithoutStock()
         Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
-        Using Answering("", other:=Function(d)
-                                       Dim c = TryCast(d, dlgOrder_PropAdd)
-                                       If c Is Nothing Then Return Nothing
-                                       Return Press(c, Sub()
-                                                           c.txtProp.Text = "GIFT WRAP"
-                                                           c.OK_Button.PerformClick()
-                                                           c.txtPrice.Text = "1.20"
-                                                           c.OK_Button.PerformClick()
-                                                       End Sub)
-                                   End Function)
-            f.btOpenItem.PerformClick()
-        End Using
+        AddGiftWrapOpenItem(f)
         Assert.Equal(1.2D, f._decRoundAmount)
         Dim dtFrom As Date = Now.AddSeconds(-1)
         Using Answering("1.20")
@@ -518,11 +507,8 @@ Public Class FrontPosRetailTests
         Assert.Contains("GIFT WRAP", Printed(dtFrom, "GIFT WRAP"))
     End Sub
 
-    ' The shop whose key code sets price floors from the commission level: an open item, which has
-    ' no stock item to take a floor from, takes the price keyed into its line.
-    <Fact>
-    Public Sub OpenItemPriceIsChangedWhereTheKeyCodeSetsCommissionFloors()
-        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+    ' Open Item, named GIFT WRAP at 1.20 in the open-item dialog.
+    Private Shared Sub AddGiftWrapOpenItem(ByVal f As frmMainRetail)
         Using Answering("", other:=Function(d)
                                        Dim c = TryCast(d, dlgOrder_PropAdd)
                                        If c Is Nothing Then Return Nothing
@@ -535,6 +521,14 @@ Public Class FrontPosRetailTests
                                    End Function)
             f.btOpenItem.PerformClick()
         End Using
+    End Sub
+
+    ' The shop whose key code sets price floors from the commission level: an open item, which has
+    ' no stock item to take a floor from, takes the price keyed into its line.
+    <Fact>
+    Public Sub OpenItemPriceIsChangedWhereTheKeyCodeSetsCommissionFloors()
+        Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
+        AddGiftWrapOpenItem(f)
         gszKeyCode = "pKhG54"
         Try
             f.dgOrder.CurrentCell = f.dgOrder.Rows(0).Cells("odrdtlPrice")
