@@ -129,11 +129,11 @@ Public Class clsAxis
 
     Private Shared Function ChrTypeName(ByVal nType As Integer) As String
         Select Case nType
-            Case 1 : Return "Open"
-            Case 2, 7 : Return "Close"
-            Case 3 : Return "Expenses"
-            Case 4 : Return "Bank In"
-            Case 5 : Return "Add Cash"
+            Case enumChrType.TypeOpen : Return "Open"
+            Case enumChrType.TypeClose, enumChrType.TypePendingClose : Return "Close"
+            Case enumChrType.TypeExpenses : Return "Expenses"
+            Case enumChrType.TypeBankIn : Return "Bank In"
+            Case enumChrType.TypeAdditionalCash : Return "Add Cash"
             Case 6 : Return "End Of Day"
         End Select
         Return ""
