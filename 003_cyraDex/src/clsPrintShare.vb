@@ -235,9 +235,9 @@ Public Class clsPrintShare
         If Txt(hdr("cstDispName")) <> "" Then lst.Add("Customer: " & Txt(hdr("cstDispName")))
         If Txt(hdr("trnhdrVoidUserName")) <> "" Then lst.Add(Center("*** VOID ***"))
         lst.Add(New String("-"c, WIDTH))
-        Dim drPropType As DataRow() = ds.Tables(6).Select("comid=132")
+        Dim drPropType As DataRow() = ds.Tables(6).Select("comid=" & CInt(enumTCommon.PropListType))
         Dim nPropListType As enumPropListType = CType(If(drPropType.Length = 0, 0, CInt(Amt(drPropType(0)("comInt32")))), enumPropListType)
-        Dim bHideZero As Boolean = ds.Tables(6).Select("comid=135 AND comInt32<>0").Length > 0
+        Dim bHideZero As Boolean = ds.Tables(6).Select("comid=" & CInt(enumTCommon.RcpItemHideIfLineAmountZero) & " AND comInt32<>0").Length > 0
         For Each dtl As DataRow In ds.Tables(3).Rows
             If bHideZero AndAlso Amt(dtl("trndtlLineAmt")) = 0 Then Continue For
             lst.Add(Txt(dtl("Desp1")))
@@ -251,7 +251,7 @@ Public Class clsPrintShare
         If Amt(hdr("trnhdrServiceFee")) <> 0 Then lst.Add(Cols(ComText(ds.Tables(6), 3, "Service Chg"), Num(hdr("trnhdrServiceFee"), "#,##0.00")))
         ' the government tax: the header's, and the SST of the order's lines that the total adds on top of it
         Dim decTax As Decimal = Amt(hdr("trnhdrTaxFee")) + Amt(ds.Tables(9).Rows(0)(0))
-        If decTax <> 0 Then lst.Add(Cols(ComText(ds.Tables(6), 2, "Gov Tax"), Num(decTax, "#,##0.00")))
+        If decTax <> 0 Then lst.Add(Cols(ComText(ds.Tables(6), enumTCommon.GovTaxFee, "Gov Tax"), Num(decTax, "#,##0.00")))
         If Amt(hdr("trnhdrRounding")) <> 0 Then lst.Add(Cols("Rounding", Num(hdr("trnhdrRounding"), "#,##0.00")))
         ' a deposit (as dlgAxisDeposit stores it) totals what was paid (trnhdrRoundAmt) and the balance left (trnhdrTotalAmt)
         Dim decBalance As Decimal = If(Amt(hdr("trnhdrType")) = enumTrnHdrLineType.HdrLineDpstRecv, Amt(hdr("trnhdrTotalAmt")), 0)
@@ -263,8 +263,8 @@ Public Class clsPrintShare
         If Amt(hdr("trnhdrPymChgAmt")) <> 0 Then lst.Add(Cols("Change", Num(hdr("trnhdrPymChgAmt"), "#,##0.00")))
         lst.Add(New String("-"c, WIDTH))
         Dim pnt As DataRow = ds.Tables(8).Rows(0)
-        If Amt(pnt(0)) <> 0 Then lst.Add(Cols(ComText(ds.Tables(7), 13, gszCustPointEarnWording), Num(pnt(0), "#,##0.##")))
-        If Amt(pnt(1)) <> 0 Then lst.Add(Cols(ComText(ds.Tables(7), 14, gszCustPointRedeemWording), Num(pnt(1), "#,##0.##")))
+        If Amt(pnt(0)) <> 0 Then lst.Add(Cols(ComText(ds.Tables(7), enumTSyncCommon.CustomerPointEarnWording, gszCustPointEarnWording), Num(pnt(0), "#,##0.##")))
+        If Amt(pnt(1)) <> 0 Then lst.Add(Cols(ComText(ds.Tables(7), enumTSyncCommon.CustomerPointRedeemWording, gszCustPointRedeemWording), Num(pnt(1), "#,##0.##")))
         lst.AddRange(Txt(hdr("trnhdrRemarks")).Split(New String() {vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries))
         If szRemark <> "" Then lst.Add(szRemark)
         If ds.Tables(5).Rows.Count > 0 Then
