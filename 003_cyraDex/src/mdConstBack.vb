@@ -1,5 +1,5 @@
 ''' <summary>
-''' Helpers of the mdGet… kind that only the back office calls.
+''' Functions of the mdGet… kind that only the back office calls.
 ''' </summary>
 Public Module mdConstBack
 
