@@ -86,10 +86,10 @@ Public Class clsShapeWindow
         ' Tag is set before the Paint handler is attached, because every paint reads it.
         btButton.Tag = New clsShapeWindowArg(nArc, bPushButton, nColorLine, nColorMouseMove)
         gpApperance.StartFigure()
-        gpApperance.AddArc(CInt((btButton.Width - nArc)), CInt((btButton.Height - nArc)), nArc, nArc, 0, 90)
-        gpApperance.AddArc(0, CInt((btButton.Height - nArc)), nArc, nArc, 90, 90)
+        gpApperance.AddArc(btButton.Width - nArc, btButton.Height - nArc, nArc, nArc, 0, 90)
+        gpApperance.AddArc(0, btButton.Height - nArc, nArc, nArc, 90, 90)
         gpApperance.AddArc(0, 0, nArc, nArc, 180, 90)
-        gpApperance.AddArc(CInt((btButton.Width - nArc)), 0, nArc, nArc, 270, 90)
+        gpApperance.AddArc(btButton.Width - nArc, 0, nArc, nArc, 270, 90)
         gpApperance.CloseFigure()
         ' Handlers are added on every call, so calling this twice on one button attaches each
         ' handler twice.

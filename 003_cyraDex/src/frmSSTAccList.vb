@@ -119,7 +119,7 @@ Public Class frmSSTAccList
 
             ' Ids 1 to 4 are the standard codes; they are refused here, before any SQL is sent.
             If id <= 4 Then
-                MsgBox(mdGetLangString("Global", "StandardSSTCodeCannotDelete", ""), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), Nothing)
+                MsgBox(mdGetLangString("Global", "StandardSSTCodeCannotDelete", ""), MsgBoxStyle.Exclamation, Nothing)
                 Exit Sub
             End If
             Dim strsql As String
@@ -158,10 +158,10 @@ Public Class frmSSTAccList
                 If result > 0 Then
                     _dtList.Rows.Remove(roww)
                 Else
-                    MsgBox(mdGetLangString("Global", "SQLInternelError", ""), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), Nothing)
+                    MsgBox(mdGetLangString("Global", "SQLInternelError", ""), MsgBoxStyle.Exclamation, Nothing)
                 End If
             Else
-                MsgBox(result, CType(MsgBoxStyle.Exclamation, MsgBoxStyle), Nothing)
+                MsgBox(result, MsgBoxStyle.Exclamation, Nothing)
             End If
             mdUtil.mdWait(False)
 

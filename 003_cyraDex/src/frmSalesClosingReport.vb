@@ -151,7 +151,7 @@ Public Class frmSalesClosingReport
                 ._XmlStoType = clsXmlSto.enumXmlStoType.TypeRptSalesClosingReport
                 ._dsXmlSto = dsXmlList
                 ._Action = dlgRptSelect.enumAction.Manage
-                .ShowDialog(CType(Me, IWin32Window))
+                .ShowDialog(Me)
             End With
             End Using
         End If
