@@ -528,9 +528,9 @@ namespace DevExpress.XtraGrid.Views.Grid
             if (!schemaChanged) _assignedFields = (list as ITypedList)?.GetItemProperties(null).Cast<PropertyDescriptor>().Select(p => p.Name).ToList() ?? new List<string>();
             // A list whose columns change (a table filled after it was bound) is bound again, with the
             // columns made from the list made afresh and those the program added kept.
-            if (_bound != null) _bound.ListChanged -= OnSchemaChanged;
+            if (_bound != null) _bound.ListChanged -= OnListChanged;
             _bound = list as IBindingList;
-            if (_bound != null) _bound.ListChanged += OnSchemaChanged;
+            if (_bound != null) _bound.ListChanged += OnListChanged;
             if (Columns.Count == 0 && list is ITypedList typed)
             {
                 _autoColumns.Clear();
@@ -550,7 +550,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             _grid.Footer.Invalidate();
         }
 
-        private void OnSchemaChanged(object sender, ListChangedEventArgs e)
+        private void OnListChanged(object sender, ListChangedEventArgs e)
         {
             RefreshFooter(); // the footer sums the rows the list has now
             if (e.ListChangedType is not (ListChangedType.PropertyDescriptorAdded or ListChangedType.PropertyDescriptorDeleted or ListChangedType.PropertyDescriptorChanged)) return;
