@@ -60,7 +60,7 @@ namespace DevExpress.Printing
         internal static void Write(GridView view, string path, Kind kind, XtraPrinting.XlsExportOptionsBase options)
         {
             var cols = view.Columns.Where(c => c.Visible)
-                .OrderBy(c => c.Dgv != null && c.Dgv.DataGridView != null ? c.Dgv.DisplayIndex : c.VisibleIndex).ToList();
+                .OrderBy(c => c.DgvColumn != null && c.DgvColumn.DataGridView != null ? c.DgvColumn.DisplayIndex : c.VisibleIndex).ToList();
             string[] heads = cols.Select(c => c.Caption).ToArray();
             var rows = Enumerable.Range(0, view.DataRowCount).ToList();
             switch (kind)

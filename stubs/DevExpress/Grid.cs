@@ -222,7 +222,7 @@ namespace DevExpress.XtraGrid.Columns
         private int _visibleIndex = -1, _width = 75;
         private ColumnSortOrder _sort;
         internal GridView View;
-        internal DataGridViewColumn Dgv;
+        internal DataGridViewColumn DgvColumn;
 
         public GridColumn()
         {
@@ -262,7 +262,7 @@ namespace DevExpress.XtraGrid.Columns
             View.Renumber(this, index);
         }
         internal void SetIndex(int i) => _visibleIndex = i;
-        public int Width { get => Dgv?.Width ?? _width; set { _width = value; if (Dgv != null) Dgv.Width = value; } }
+        public int Width { get => DgvColumn?.Width ?? _width; set { _width = value; if (DgvColumn != null) DgvColumn.Width = value; } }
         public int AbsoluteIndex => View?.Columns.IndexOf(this) ?? -1;
         public FormatInfo DisplayFormat { get; } = new FormatInfo();
         public OptionsColumn OptionsColumn { get; }
@@ -489,7 +489,7 @@ namespace DevExpress.XtraGrid.Views.Grid
                 {
                     if (e.RowIndex < 0 || _syncing) return;
                     _rowDirty = true;
-                    var col = Columns.FirstOrDefault(c => c.Dgv == d.Columns[e.ColumnIndex]);
+                    var col = Columns.FirstOrDefault(c => c.DgvColumn == d.Columns[e.ColumnIndex]);
                     CellValueChanged?.Invoke(this, new CellValueChangedEventArgs(e.RowIndex, col, GetRowCellValue(e.RowIndex, col)));
                 };
                 d.RowValidated += (s, e) => { if (_rowDirty) { _rowDirty = false; RowUpdated?.Invoke(this, new RowObjectEventArgs(e.RowIndex, GetRow(e.RowIndex))); } };
@@ -598,10 +598,10 @@ namespace DevExpress.XtraGrid.Views.Grid
                     dc.SortMode = DataGridViewColumnSortMode.Automatic;
                     if (!OptionsView.ColumnAutoWidth) dc.Width = c.Width;
                     if (c.AppearanceCell.BackColor != Color.Empty) dc.DefaultCellStyle.BackColor = c.AppearanceCell.BackColor;
-                    c.Dgv = dc;
+                    c.DgvColumn = dc;
                     d.Columns.Add(dc);
                 }
-                foreach (var c in Columns.Where(c => !c.Visible)) c.Dgv = null;
+                foreach (var c in Columns.Where(c => !c.Visible)) c.DgvColumn = null;
                 d.AutoSizeColumnsMode = OptionsView.ColumnAutoWidth ? DataGridViewAutoSizeColumnsMode.Fill : DataGridViewAutoSizeColumnsMode.None;
                 d.ReadOnly = !OptionsBehavior.Editable || OptionsBehavior.ReadOnly;
                 d.AllowUserToAddRows = !d.ReadOnly && OptionsBehavior.AllowAddRows == DefaultBoolean.True && d.DataSource != null;
@@ -624,7 +624,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         private void OnCellFormatting(object sender, DataGridViewCellFormattingEventArgs e)
         {
             if (e.RowIndex < 0 || e.ColumnIndex < 0) return;
-            var col = Columns.FirstOrDefault(c => c.Dgv == _grid.Dgv.Columns[e.ColumnIndex]);
+            var col = Columns.FirstOrDefault(c => c.DgvColumn == _grid.Dgv.Columns[e.ColumnIndex]);
             if (col == null) return;
             if (!string.IsNullOrEmpty(col.DisplayFormat.FormatString) && !(e.Value is bool))
             {
@@ -645,9 +645,9 @@ namespace DevExpress.XtraGrid.Views.Grid
         {
             var d = _grid.Dgv;
             e.Graphics.Clear(SystemColors.Control);
-            foreach (var c in Columns.Where(c => c.Dgv != null && c.Dgv.DataGridView == d && c.Summary.Count > 0))
+            foreach (var c in Columns.Where(c => c.DgvColumn != null && c.DgvColumn.DataGridView == d && c.Summary.Count > 0))
             {
-                var r = d.GetColumnDisplayRectangle(c.Dgv.Index, false);
+                var r = d.GetColumnDisplayRectangle(c.DgvColumn.Index, false);
                 if (r.Width <= 0) continue;
                 string text = string.Join("  ", c.Summary.Select(s => s.Text(this, c.FieldName)).Where(s => s.Length > 0));
                 var cell = new Rectangle(r.X, 2, r.Width - 1, _grid.Footer.Height - 4);
@@ -736,7 +736,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         }
 
         /// <summary>The column of the focused cell (the cell last clicked).</summary>
-        public GridColumn FocusedColumn => Columns.FirstOrDefault(c => c.Dgv != null && c.Dgv == _grid?.Dgv.CurrentCell?.OwningColumn);
+        public GridColumn FocusedColumn => Columns.FirstOrDefault(c => c.DgvColumn != null && c.DgvColumn == _grid?.Dgv.CurrentCell?.OwningColumn);
 
         public int[] GetSelectedRows()
         {
@@ -772,7 +772,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             var d = _grid.Dgv;
             var t = d.HitTest(p.X - d.Left, p.Y - d.Top);
             if (t.RowIndex >= 0 && t.RowIndex < DataRowCount) hit.RowHandle = t.RowIndex;
-            if (t.ColumnIndex >= 0) hit.Column = Columns.FirstOrDefault(c => c.Dgv == d.Columns[t.ColumnIndex]);
+            if (t.ColumnIndex >= 0) hit.Column = Columns.FirstOrDefault(c => c.DgvColumn == d.Columns[t.ColumnIndex]);
             hit.InColumn = t.Type == DataGridViewHitTestType.ColumnHeader;
             return hit;
         }
@@ -783,7 +783,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             using (var key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(path))
             {
                 var d = _grid?.Dgv;
-                var items = Columns.Select(c => string.Join("|", c.FieldName, c.Visible ? (c.Dgv != null && c.Dgv.DataGridView == d ? c.Dgv.DisplayIndex : c.VisibleIndex) : -1, c.Width));
+                var items = Columns.Select(c => string.Join("|", c.FieldName, c.Visible ? (c.DgvColumn != null && c.DgvColumn.DataGridView == d ? c.DgvColumn.DisplayIndex : c.VisibleIndex) : -1, c.Width));
                 key.SetValue("Columns", string.Join(";", items));
             }
         }
