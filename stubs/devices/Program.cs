@@ -61,8 +61,7 @@ static class Program
                         if (r == 0) return;
                         n += r;
                     }
-                    var reply = Sale(req);
-                    await s.WriteAsync(reply);
+                    await s.WriteAsync(Sale(req));
                 }
             });
         }

@@ -300,8 +300,7 @@ CREATE TEMP TABLE __tdbts(v INT); INSERT INTO __tdbts VALUES (1000);");
     // ---------- batches ----------
     TSqlScript Parse(string sql, out IList<ParseError> errors)
     {
-        var f = Parser.Parse(new StringReader(sql), out errors);
-        return f as TSqlScript;
+        return Parser.Parse(new StringReader(sql), out errors) as TSqlScript;
     }
 
     bool ReportParse(IList<ParseError> errors)
