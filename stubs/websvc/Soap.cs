@@ -273,7 +273,8 @@ static class Member
     }
 
     // The merchant's whole list of redeem items as the back office holds it (DataSet.GetXml): items left
-    // out are taken off, rows without a name skipped, items without an id of this merchant's get a new one.
+    // out are taken off, items without an id of this merchant's get a new one, and a row whose points are not
+    // a number refuses the whole list.
     public static string RdmInfoSet(string mcht, string xml) => Store.Use("member.json", doc =>
     {
         var list = Store.List(doc, "rdminfo");
