@@ -260,7 +260,7 @@ static class Conv
     static SqlErr Fail(object v, SqlType src, SqlType dst)
     {
         string sv = Convert.ToString(v, Inv);
-        if (dst.IsInt && dst.K != K.Bit || dst.K == K.Bit)
+        if (dst.IsInt)
             return new SqlErr(245, 16, $"Conversion failed when converting the {(src.IsStr ? src.Name : "varchar")} value '{sv}' to data type {dst.Name}.");
         if (dst.IsDate) return new SqlErr(241, 16, "Conversion failed when converting date and/or time from character string.");
         return new SqlErr(8114, 16, $"Error converting data type {(src.IsStr ? src.Name : "varchar")} to {(dst.K == K.Decimal ? "numeric" : dst.Name)}.");
