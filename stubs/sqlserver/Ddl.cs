@@ -580,7 +580,7 @@ sealed partial class Session
         var existing = Obj(db, name, "U", "V", "P", "FN", "IF", "TF", "TR");
         if (existing != null && (!replace || existing.Kind != "V")) throw new SqlErr(2714, 16, $"There is already an object named '{name}' in the database.");
         if (existing == null && v is AlterViewStatement) throw new SqlErr(208, 16, $"Invalid object name '{name}'.");
-        Q q;
+        SqlQuery q;
         var savedDb = CurrentDb;
         _viewDb = CurrentDb = db;
         try { q = Query(v.SelectStatement.QueryExpression, null); }
@@ -608,7 +608,7 @@ sealed partial class Session
             def.Cols = tr.TriggerActions.Select(a => new ColDef { Name = a.TriggerActionType.ToString().ToUpperInvariant(), Type = "int" }).ToList();
         if (body is FunctionStatementBody fb && fb.ReturnType is SelectFunctionReturnType)
         {
-            var q = InlineQuery(def, fb, new List<X>(fb.Parameters.Select(p => new X("NULL", SqlType.Of(p.DataType)))));
+            var q = InlineQuery(def, fb, new List<SqlExpr>(fb.Parameters.Select(p => new SqlExpr("NULL", SqlType.Of(p.DataType)))));
             def.Cols = q.Cols.Select(c => new ColDef { Name = c.Name, Type = (c.T.K == K.Unknown ? SqlType.Int : c.T).ToString() }).ToList();
         }
         SaveObj(def);
@@ -626,7 +626,7 @@ sealed partial class Session
     }
 
     // ---------- functions written in T-SQL (inline ones) ----------
-    X ScalarFunction(FunctionCall f, Scope sc)
+    SqlExpr ScalarFunction(FunctionCall f, Scope sc)
     {
         var t = f.CallTarget as MultiPartIdentifierCallTarget;
         var ids = t?.MultiPartIdentifier.Identifiers;
@@ -637,26 +637,26 @@ sealed partial class Session
         IList<TSqlStatement> stmts = body.StatementList.Statements;
         while (stmts.Count == 1 && stmts[0] is BeginEndBlockStatement b) stmts = b.StatementList.Statements;
         if (stmts.Count != 1 || stmts[0] is not ReturnStatement rs || rs.Expression == null) throw new SqlErr(50000, 16, $"Function '{def.Name}' has more than one statement; the stand-in runs only inline functions.", true);
-        var map = new Dictionary<string, X>(StringComparer.OrdinalIgnoreCase);
+        var map = new Dictionary<string, SqlExpr>(StringComparer.OrdinalIgnoreCase);
         for (int i = 0; i < body.Parameters.Count; i++)
         {
             var pt = SqlType.Of(body.Parameters[i].DataType);
-            map[body.Parameters[i].VariableName.Value] = i < f.Parameters.Count ? new X("(" + Coerce(Expr(f.Parameters[i], sc), pt) + ")", pt) : new X("NULL", pt);
+            map[body.Parameters[i].VariableName.Value] = i < f.Parameters.Count ? new SqlExpr("(" + Coerce(Expr(f.Parameters[i], sc), pt) + ")", pt) : new SqlExpr("NULL", pt);
         }
         _subst.Add(map);
         try
         {
             var rt = SqlType.Of(ret.DataType);
-            return new X("(" + Coerce(Expr(rs.Expression, null), rt) + ")", rt);
+            return new SqlExpr("(" + Coerce(Expr(rs.Expression, null), rt) + ")", rt);
         }
         finally { _subst.RemoveAt(_subst.Count - 1); }
     }
 
-    Q InlineQuery(TableDef def, FunctionStatementBody body, List<X> args)
+    SqlQuery InlineQuery(TableDef def, FunctionStatementBody body, List<SqlExpr> args)
     {
         var sel = ((SelectFunctionReturnType)body.ReturnType).SelectStatement;
-        var map = new Dictionary<string, X>(StringComparer.OrdinalIgnoreCase);
-        for (int i = 0; i < body.Parameters.Count; i++) map[body.Parameters[i].VariableName.Value] = i < args.Count ? args[i] : new X("NULL", SqlType.Unknown);
+        var map = new Dictionary<string, SqlExpr>(StringComparer.OrdinalIgnoreCase);
+        for (int i = 0; i < body.Parameters.Count; i++) map[body.Parameters[i].VariableName.Value] = i < args.Count ? args[i] : new SqlExpr("NULL", SqlType.Unknown);
         _subst.Add(map);
         try { return Query(sel.QueryExpression, null); }
         finally { _subst.RemoveAt(_subst.Count - 1); }
@@ -671,7 +671,7 @@ sealed partial class Session
         var args = f.Parameters.Select((p, i) =>
         {
             var pt = i < body.Parameters.Count ? SqlType.Of(body.Parameters[i].DataType) : SqlType.Unknown;
-            return new X("(" + Coerce(Expr(p, sc), pt) + ")", pt);
+            return new SqlExpr("(" + Coerce(Expr(p, sc), pt) + ")", pt);
         }).ToList();
         var q = InlineQuery(def, body, args);
         var alias = f.Alias?.Value ?? n.BaseIdentifier.Value;

@@ -11,7 +11,7 @@ sealed partial class Session
         string with = "";
         if (s.WithCtesAndXmlNamespaces != null)
         {
-            var ctes = new Dictionary<string, Q>(StringComparer.OrdinalIgnoreCase);
+            var ctes = new Dictionary<string, SqlQuery>(StringComparer.OrdinalIgnoreCase);
             _ctes.Add(ctes);
             var parts = new List<string>();
             foreach (var c in s.WithCtesAndXmlNamespaces.CommonTableExpressions)
@@ -42,7 +42,7 @@ sealed partial class Session
         finally { if (with != "") _ctes.RemoveAt(_ctes.Count - 1); }
     }
 
-    void SelectInto(SchemaObjectName into, Q q)
+    void SelectInto(SchemaObjectName into, SqlQuery q)
     {
         var name = into.BaseIdentifier.Value;
         var def = new TableDef { Name = name };
@@ -98,7 +98,7 @@ sealed partial class Session
     readonly HashSet<string> _identityInsert = new(StringComparer.OrdinalIgnoreCase);
 
     // A value for a column: converted to its type, and too long a string is an error as in SQL Server.
-    string ToColumn(X x, ColDef c, TableDef def)
+    string ToColumn(SqlExpr x, ColDef c, TableDef def)
     {
         var t = c.T();
         var s = Coerce(x, t);
@@ -152,7 +152,7 @@ sealed partial class Session
                     throw q.Cols.Count < cols.Count
                         ? new SqlErr(120, 15, "The select list for the INSERT statement contains fewer items than the insert list. The number of SELECT values must match the number of INSERT columns.", true)
                         : new SqlErr(121, 15, "The select list for the INSERT statement contains more items than the insert list. The number of SELECT values must match the number of INSERT columns.", true);
-                sql = $"INSERT INTO {def.Sql} ({colList}) SELECT {string.Join(", ", q.Cols.Select((c, i) => ToColumn(new X(Qn(c.Alias), c.T), cols[i], def)))} FROM ({q.Sql})";
+                sql = $"INSERT INTO {def.Sql} ({colList}) SELECT {string.Join(", ", q.Cols.Select((c, i) => ToColumn(new SqlExpr(Qn(c.Alias), c.T), cols[i], def)))} FROM ({q.Sql})";
                 break;
             }
             default: throw NotSupported(spec.InsertSource);
@@ -208,7 +208,7 @@ sealed partial class Session
             else
             {
                 var x = Expr(a.NewValue, sc);
-                if (a.AssignmentKind != AssignmentKind.Equals) x = Compound(a.AssignmentKind, new X(Qn(alias) + "." + Qn(col.Name), col.T()), x);
+                if (a.AssignmentKind != AssignmentKind.Equals) x = Compound(a.AssignmentKind, new SqlExpr(Qn(alias) + "." + Qn(col.Name), col.T()), x);
                 v = ToColumn(x, col, def);
             }
             sets.Add($"{Qn(col.Name)} = {v}");

@@ -9,16 +9,16 @@ namespace SqlServerStandIn;
 
 sealed class Src { public string Name; public List<(string Name, SqlType T)> Cols; }
 sealed class Scope { public readonly List<Src> Srcs = new(); public readonly Scope Up; public Scope(Scope up) { Up = up; } }
-readonly record struct X(string S, SqlType T);
+readonly record struct SqlExpr(string S, SqlType T);
 sealed class OutCol { public string Name, Alias, Var; public SqlType T; }
-sealed class Q { public string Sql; public List<OutCol> Cols; }
+sealed class SqlQuery { public string Sql; public List<OutCol> Cols; }
 
 sealed partial class Session
 {
     Dictionary<string, object> P = new();
     string _viewDb;                                         // translating a view: names stay unqualified
-    readonly List<Dictionary<string, X>> _subst = new();     // inline function arguments
-    readonly List<Dictionary<string, Q>> _ctes = new();
+    readonly List<Dictionary<string, SqlExpr>> _subst = new();     // inline function arguments
+    readonly List<Dictionary<string, SqlQuery>> _ctes = new();
 
     static string Qn(string s) => TableDef.Q(s);
     static string Lit(string s) => "'" + s.Replace("'", "''") + "'";
@@ -40,10 +40,10 @@ sealed partial class Session
         return n;
     }
 
-    static string ConvSql(X x, SqlType dst, int style = -1) => $"tconv({x.S}, '{x.T}', '{dst}', {style})";
+    static string ConvSql(SqlExpr x, SqlType dst, int style = -1) => $"tconv({x.S}, '{x.T}', '{dst}', {style})";
 
     // The value of x as a dst (for INSERT, UPDATE and the like); strings are not cut here.
-    static string Coerce(X x, SqlType dst)
+    static string Coerce(SqlExpr x, SqlType dst)
     {
         var s = x.T;
         if (dst.K == K.Unknown || x.S == "NULL") return x.S;
@@ -195,12 +195,12 @@ sealed partial class Session
     }
 
     // ---------- queries ----------
-    public Q Query(QueryExpression q, Scope up, OrderByClause extra = null)
+    public SqlQuery Query(QueryExpression q, Scope up, OrderByClause extra = null)
     {
         switch (q)
         {
             case QuerySpecification qs:
-                if (qs.ForClause is XmlForClause) { var x = ForXml(qs, up, false); return new Q { Sql = "SELECT " + x.S + " AS \"__c0\"", Cols = new() { new OutCol { Name = "XML_F52E2B61-18A1-11d1-B105-00805F49916B", Alias = "__c0", T = new SqlType(K.NText, -1) } } }; }
+                if (qs.ForClause is XmlForClause) { var x = ForXml(qs, up, false); return new SqlQuery { Sql = "SELECT " + x.S + " AS \"__c0\"", Cols = new() { new OutCol { Name = "XML_F52E2B61-18A1-11d1-B105-00805F49916B", Alias = "__c0", T = new SqlType(K.NText, -1) } } }; }
                 return Spec(qs, up, extra);
             case QueryParenthesisExpression p:
             {
@@ -209,7 +209,7 @@ sealed partial class Session
                     return Spec(iqs, up, ob);
                 var iq = Query(p.QueryExpression, up);
                 if (ob == null) return iq;
-                return new Q { Sql = $"SELECT * FROM ({iq.Sql}) ORDER BY {CompoundOrder(ob, iq.Cols)}", Cols = iq.Cols };
+                return new SqlQuery { Sql = $"SELECT * FROM ({iq.Sql}) ORDER BY {CompoundOrder(ob, iq.Cols)}", Cols = iq.Cols };
             }
             case BinaryQueryExpression b:
             {
@@ -222,18 +222,18 @@ sealed partial class Session
                 };
                 var cols = l.Cols.Select((c, i) => new OutCol { Name = c.Name, Alias = c.Alias, T = i < r.Cols.Count ? SqlType.Higher(c.T, r.Cols[i].T) : c.T }).ToList();
                 var ob = b.OrderByClause ?? extra;
-                return new Q { Sql = $"{l.Sql} {op} {r.Sql}" + (ob != null ? " ORDER BY " + CompoundOrder(ob, cols) : ""), Cols = cols };
+                return new SqlQuery { Sql = $"{l.Sql} {op} {r.Sql}" + (ob != null ? " ORDER BY " + CompoundOrder(ob, cols) : ""), Cols = cols };
             }
         }
         throw NotSupported(q);
     }
 
-    Q Operand(QueryExpression q, Scope up)
+    SqlQuery Operand(QueryExpression q, Scope up)
     {
         var x = Query(q, up);
         if (q is QuerySpecification qs && qs.OrderByClause == null && qs.TopRowFilter == null) return x;
         if (q is BinaryQueryExpression && q.OrderByClause == null) return x;
-        return new Q { Sql = $"SELECT * FROM ({x.Sql})", Cols = x.Cols };
+        return new SqlQuery { Sql = $"SELECT * FROM ({x.Sql})", Cols = x.Cols };
     }
 
     static string CompoundOrder(OrderByClause ob, List<OutCol> cols) => string.Join(", ", ob.OrderByElements.Select(e =>
@@ -248,7 +248,7 @@ sealed partial class Session
         return term + (e.SortOrder == SortOrder.Descending ? " DESC" : "");
     }));
 
-    Q Spec(QuerySpecification qs, Scope up, OrderByClause extra = null)
+    SqlQuery Spec(QuerySpecification qs, Scope up, OrderByClause extra = null)
     {
         var sc = new Scope(up);
         var sb = new StringBuilder("SELECT ");
@@ -316,7 +316,7 @@ sealed partial class Session
             var (v, _) = Eval(qs.TopRowFilter.Expression);
             sb.Append(" LIMIT ").Append(Convert.ToInt64(v ?? 0L, Inv));
         }
-        return new Q { Sql = sb.ToString(), Cols = cols };
+        return new SqlQuery { Sql = sb.ToString(), Cols = cols };
     }
 
     // A result column keeps its own name in SQLite unless it has none or repeats one.
@@ -335,7 +335,7 @@ sealed partial class Session
     }));
 
 
-    X ForXml(QuerySpecification qs, Scope up, bool value)
+    SqlExpr ForXml(QuerySpecification qs, Scope up, bool value)
     {
         var xml = (XmlForClause)qs.ForClause;
         var path = xml.Options.FirstOrDefault(o => o.OptionKind == XmlForClauseOptions.Path) ?? throw NotSupported(xml);
@@ -350,11 +350,11 @@ sealed partial class Session
         });
         var r = string.Join(" || ", parts);
         if (!value && row != "") r = $"'<{row}>' || {r} || '</{row}>'";
-        return new X($"(SELECT group_concat({r}, '') FROM ({q.Sql}) AS __x)", new SqlType(K.NVarChar, -1));
+        return new SqlExpr($"(SELECT group_concat({r}, '') FROM ({q.Sql}) AS __x)", new SqlType(K.NVarChar, -1));
     }
 
     // ---------- expressions ----------
-    X Compound(AssignmentKind k, X target, X v) => k switch
+    SqlExpr Compound(AssignmentKind k, SqlExpr target, SqlExpr v) => k switch
     {
         AssignmentKind.AddEquals => Arith(BinaryExpressionType.Add, target, v),
         AssignmentKind.SubtractEquals => Arith(BinaryExpressionType.Subtract, target, v),
@@ -379,7 +379,7 @@ sealed partial class Session
         K.SmallInt => new SqlType(K.Decimal, 0, 5, 0), _ => new SqlType(K.Decimal, 0, 3, 0)
     };
 
-    X Arith(BinaryExpressionType op, X a, X b)
+    SqlExpr Arith(BinaryExpressionType op, SqlExpr a, SqlExpr b)
     {
         var t = SqlType.Higher(a.T, b.T);
         if (t.K == K.Decimal && (a.T.IsInt || a.T.K == K.Decimal) && (b.T.IsInt || b.T.K == K.Decimal))
@@ -399,71 +399,71 @@ sealed partial class Session
                 if ((a.T.IsStr || a.T.K == K.Unknown) && (b.T.IsStr || b.T.K == K.Unknown) && (a.T.IsStr || b.T.IsStr))
                 {
                     int len = a.T.Len < 0 || b.T.Len < 0 ? -1 : a.T.Len + b.T.Len;
-                    return new X($"({a.S} || {b.S})", new SqlType(a.T.IsUnicode || b.T.IsUnicode ? K.NVarChar : K.VarChar, len > 8000 ? -1 : len));
+                    return new SqlExpr($"({a.S} || {b.S})", new SqlType(a.T.IsUnicode || b.T.IsUnicode ? K.NVarChar : K.VarChar, len > 8000 ? -1 : len));
                 }
-                if (a.T.IsDate && b.T.IsNum) return new X($"tdateadd('day', {b.S}, {a.S}, {(a.T.K == K.Date ? 1 : 0)})", a.T);
-                if (b.T.IsDate && a.T.IsNum) return new X($"tdateadd('day', {a.S}, {b.S}, {(b.T.K == K.Date ? 1 : 0)})", b.T);
-                return new X($"({Num(a, t)} + {Num(b, t)})", t);
+                if (a.T.IsDate && b.T.IsNum) return new SqlExpr($"tdateadd('day', {b.S}, {a.S}, {(a.T.K == K.Date ? 1 : 0)})", a.T);
+                if (b.T.IsDate && a.T.IsNum) return new SqlExpr($"tdateadd('day', {a.S}, {b.S}, {(b.T.K == K.Date ? 1 : 0)})", b.T);
+                return new SqlExpr($"({Num(a, t)} + {Num(b, t)})", t);
             case BinaryExpressionType.Subtract:
-                if (a.T.IsDate && b.T.IsNum) return new X($"tdateadd('day', -({b.S}), {a.S}, {(a.T.K == K.Date ? 1 : 0)})", a.T);
-                return new X($"({Num(a, t)} - {Num(b, t)})", t);
-            case BinaryExpressionType.Multiply: return new X($"({Num(a, t)} * {Num(b, t)})", t);
-            case BinaryExpressionType.Divide: return new X($"tdiv({Num(a, t)}, {Num(b, t)}, {(t.IsInt ? 1 : 0)})", t);
-            case BinaryExpressionType.Modulo: return new X($"tmod({a.S}, {b.S})", t);
-            case BinaryExpressionType.BitwiseAnd: return new X($"({a.S} & {b.S})", t);
-            case BinaryExpressionType.BitwiseOr: return new X($"({a.S} | {b.S})", t);
-            default: return new X($"tbxor({a.S}, {b.S})", t);
+                if (a.T.IsDate && b.T.IsNum) return new SqlExpr($"tdateadd('day', -({b.S}), {a.S}, {(a.T.K == K.Date ? 1 : 0)})", a.T);
+                return new SqlExpr($"({Num(a, t)} - {Num(b, t)})", t);
+            case BinaryExpressionType.Multiply: return new SqlExpr($"({Num(a, t)} * {Num(b, t)})", t);
+            case BinaryExpressionType.Divide: return new SqlExpr($"tdiv({Num(a, t)}, {Num(b, t)}, {(t.IsInt ? 1 : 0)})", t);
+            case BinaryExpressionType.Modulo: return new SqlExpr($"tmod({a.S}, {b.S})", t);
+            case BinaryExpressionType.BitwiseAnd: return new SqlExpr($"({a.S} & {b.S})", t);
+            case BinaryExpressionType.BitwiseOr: return new SqlExpr($"({a.S} | {b.S})", t);
+            default: return new SqlExpr($"tbxor({a.S}, {b.S})", t);
         }
     }
 
     // a string used in arithmetic is converted to the number type first
-    static string Num(X x, SqlType t) => (x.T.IsStr || x.T.IsBin && x.T.K != K.Timestamp) && t.IsNum ? ConvSql(x, t) : x.S;
+    static string Num(SqlExpr x, SqlType t) => (x.T.IsStr || x.T.IsBin && x.T.K != K.Timestamp) && t.IsNum ? ConvSql(x, t) : x.S;
 
-    public X Expr(ScalarExpression e, Scope sc)
+    public SqlExpr Expr(ScalarExpression e, Scope sc)
     {
         switch (e)
         {
             case ColumnReferenceExpression c: return Column(c, sc);
             case IntegerLiteral i:
-                return long.TryParse(i.Value, out var iv) && iv <= int.MaxValue ? new X(i.Value, SqlType.Int)
-                    : new X(i.Value, new SqlType(K.Decimal, 0, Math.Max(i.Value.Length, 1), 0));
+                return long.TryParse(i.Value, out var iv) && iv <= int.MaxValue ? new SqlExpr(i.Value, SqlType.Int)
+                    : new SqlExpr(i.Value, new SqlType(K.Decimal, 0, Math.Max(i.Value.Length, 1), 0));
             case NumericLiteral n:
             {
                 int dot = n.Value.IndexOf('.');
                 int scale = dot < 0 ? 0 : n.Value.Length - dot - 1;
                 var v = n.Value.StartsWith('.') ? "0" + n.Value : n.Value.EndsWith('.') ? n.Value + "0" : n.Value;
-                return new X(v, new SqlType(K.Decimal, 0, Math.Max(n.Value.Replace(".", "").Length, scale), scale));
+                return new SqlExpr(v, new SqlType(K.Decimal, 0, Math.Max(n.Value.Replace(".", "").Length, scale), scale));
             }
-            case RealLiteral r: return new X(double.Parse(r.Value, Inv).ToString("R", Inv), SqlType.Float);
-            case MoneyLiteral m: return new X(m.Value.TrimStart('$', '£', '€'), SqlType.Money);
-            case StringLiteral s: return new X(Lit(s.Value), new SqlType(s.IsNational ? K.NVarChar : K.VarChar, Math.Max(1, s.Value.Length)));
-            case NullLiteral: return new X("NULL", SqlType.Unknown);
+            case RealLiteral r: return new SqlExpr(double.Parse(r.Value, Inv).ToString("R", Inv), SqlType.Float);
+            case MoneyLiteral m: return new SqlExpr(m.Value.TrimStart('$', '£', '€'), SqlType.Money);
+            case StringLiteral s: return new SqlExpr(Lit(s.Value), new SqlType(s.IsNational ? K.NVarChar : K.VarChar, Math.Max(1, s.Value.Length)));
+            case NullLiteral: return new SqlExpr("NULL", SqlType.Unknown);
             case BinaryLiteral b:
             {
                 var hex = b.Value.Length > 2 ? b.Value[2..] : "";
                 if (hex.Length % 2 == 1) hex = "0" + hex;
-                return new X("X'" + hex + "'", new SqlType(K.VarBinary, Math.Max(1, hex.Length / 2)));
+                return new SqlExpr("X'" + hex + "'", new SqlType(K.VarBinary, Math.Max(1, hex.Length / 2)));
             }
             case VariableReference v:
             {
                 for (int i = _subst.Count - 1; i >= 0; i--) if (_subst[i].TryGetValue(v.Name, out var sx)) return sx;
                 var var = GetVar(v.Name);
-                return new X(Param(var.V), var.T);
+                return new SqlExpr(Param(var.V), var.T);
             }
             case GlobalVariableExpression g:
             {
                 var (val, t) = Global(g.Name);
-                return new X(Param(val), t);
+                return new SqlExpr(Param(val), t);
             }
-            case ParenthesisExpression p: { var x = Expr(p.Expression, sc); return new X("(" + x.S + ")", x.T); }
+            case ParenthesisExpression p: { var x = Expr(p.Expression, sc); return new SqlExpr("(" + x.S + ")", x.T); }
             case UnaryExpression u:
             {
                 var x = Expr(u.Expression, sc);
                 return u.UnaryExpressionType switch
                 {
-                    UnaryExpressionType.Negative => new X("(-" + Num(x, x.T.IsStr ? SqlType.Float : x.T) + ")", x.T.IsStr ? SqlType.Float : x.T),
+                    UnaryExpressionType.Negative => new SqlExpr("(-" + Num(x, x.T.IsStr ? SqlType.Float : x.T) + ")", x.T.IsStr ? SqlType.Float : x.T),
                     UnaryExpressionType.Positive => x,
-                    _ => new X("(~" + x.S + ")", x.T)
+                    _ => new SqlExpr("(~" + x.S + ")", x.T)
                 };
             }
             case BinaryExpression b: return Arith(b.BinaryExpressionType, Expr(b.FirstExpression, sc), Expr(b.SecondExpression, sc));
@@ -475,19 +475,19 @@ sealed partial class Session
             {
                 if (sq.QueryExpression is QuerySpecification fx && fx.ForClause is XmlForClause) return ForXml(fx, sc, false);
                 var q = Query(sq.QueryExpression, sc);
-                return new X("(" + q.Sql + ")", q.Cols[0].T);
+                return new SqlExpr("(" + q.Sql + ")", q.Cols[0].T);
             }
             case SearchedCaseExpression sc2:
             {
                 var sb = new StringBuilder("CASE");
                 SqlType t = SqlType.Unknown;
                 var thens = sc2.WhenClauses.Select(w => (Bool(w.WhenExpression, sc), Expr(w.ThenExpression, sc))).ToList();
-                var els = sc2.ElseExpression == null ? (X?)null : Expr(sc2.ElseExpression, sc);
+                var els = sc2.ElseExpression == null ? (SqlExpr?)null : Expr(sc2.ElseExpression, sc);
                 foreach (var (_, x) in thens) t = SqlType.Higher(t, x.T);
                 if (els != null) t = SqlType.Higher(t, els.Value.T);
                 foreach (var (w, x) in thens) sb.Append(" WHEN ").Append(w).Append(" THEN ").Append(Coerce(x, t));
                 if (els != null) sb.Append(" ELSE ").Append(Coerce(els.Value, t));
-                return new X(sb.Append(" END").ToString(), t);
+                return new SqlExpr(sb.Append(" END").ToString(), t);
             }
             case SimpleCaseExpression sc3:
             {
@@ -495,59 +495,59 @@ sealed partial class Session
                 var sb = new StringBuilder("CASE ").Append(input.S).Append(input.T.IsStr ? " COLLATE CI" : "");
                 SqlType t = SqlType.Unknown;
                 var thens = sc3.WhenClauses.Select(w => (Expr(w.WhenExpression, sc), Expr(w.ThenExpression, sc))).ToList();
-                var els = sc3.ElseExpression == null ? (X?)null : Expr(sc3.ElseExpression, sc);
+                var els = sc3.ElseExpression == null ? (SqlExpr?)null : Expr(sc3.ElseExpression, sc);
                 foreach (var (_, x) in thens) t = SqlType.Higher(t, x.T);
                 if (els != null) t = SqlType.Higher(t, els.Value.T);
                 foreach (var (w, x) in thens) sb.Append(" WHEN ").Append(w.S).Append(" THEN ").Append(Coerce(x, t));
                 if (els != null) sb.Append(" ELSE ").Append(Coerce(els.Value, t));
-                return new X(sb.Append(" END").ToString(), t);
+                return new SqlExpr(sb.Append(" END").ToString(), t);
             }
             case CoalesceExpression co:
             {
                 var xs = co.Expressions.Select(x => Expr(x, sc)).ToList();
                 var t = xs.Aggregate(SqlType.Unknown, (a, x) => SqlType.Higher(a, x.T));
-                return new X("coalesce(" + string.Join(", ", xs.Select(x => Coerce(x, t))) + ")", t);
+                return new SqlExpr("coalesce(" + string.Join(", ", xs.Select(x => Coerce(x, t))) + ")", t);
             }
-            case NullIfExpression ni: { var a = Expr(ni.FirstExpression, sc); var b = Expr(ni.SecondExpression, sc); return new X($"nullif({a.S}, {b.S})", a.T); }
+            case NullIfExpression ni: { var a = Expr(ni.FirstExpression, sc); var b = Expr(ni.SecondExpression, sc); return new SqlExpr($"nullif({a.S}, {b.S})", a.T); }
             case IIfCall ii:
             {
                 var a = Expr(ii.ThenExpression, sc); var b = Expr(ii.ElseExpression, sc);
                 var t = SqlType.Higher(a.T, b.T);
-                return new X($"CASE WHEN {Bool(ii.Predicate, sc)} THEN {Coerce(a, t)} ELSE {Coerce(b, t)} END", t);
+                return new SqlExpr($"CASE WHEN {Bool(ii.Predicate, sc)} THEN {Coerce(a, t)} ELSE {Coerce(b, t)} END", t);
             }
             case LeftFunctionCall lf:
             {
                 var s = Expr(lf.Parameters[0], sc); var n = Expr(lf.Parameters[1], sc);
-                return new X($"substr({Str(s)}, 1, {n.S})", StrType(s.T));
+                return new SqlExpr($"substr({Str(s)}, 1, {n.S})", StrType(s.T));
             }
             case RightFunctionCall rf:
             {
                 var s = Expr(rf.Parameters[0], sc); var n = Expr(rf.Parameters[1], sc);
-                return new X($"tright({Str(s)}, {n.S})", StrType(s.T));
+                return new SqlExpr($"tright({Str(s)}, {n.S})", StrType(s.T));
             }
             case ParameterlessCall pc:
-                return pc.ParameterlessCallType == ParameterlessCallType.CurrentTimestamp ? new X("tgetdate()", SqlType.DateTime) : new X(Lit(User ?? "dbo"), new SqlType(K.NVarChar, 128));
+                return pc.ParameterlessCallType == ParameterlessCallType.CurrentTimestamp ? new SqlExpr("tgetdate()", SqlType.DateTime) : new SqlExpr(Lit(User ?? "dbo"), new SqlType(K.NVarChar, 128));
             case FunctionCall f: return Function(f, sc);
         }
         throw NotSupported(e);
     }
 
     static SqlType StrType(SqlType t) => t.IsStr ? (t.K is K.Char or K.VarChar or K.Text ? new SqlType(K.VarChar, t.Len) : new SqlType(K.NVarChar, t.Len)) : new SqlType(K.VarChar, 30);
-    static string Str(X x) => x.T.IsStr || x.T.K == K.Unknown ? x.S : ConvSql(x, new SqlType(K.NVarChar, -1));
+    static string Str(SqlExpr x) => x.T.IsStr || x.T.K == K.Unknown ? x.S : ConvSql(x, new SqlType(K.NVarChar, -1));
 
-    X Cast(X x, SqlType dst, int style)
+    SqlExpr Cast(SqlExpr x, SqlType dst, int style)
     {
-        if (x.S == "NULL") return new X("NULL", dst);
+        if (x.S == "NULL") return new SqlExpr("NULL", dst);
         var s = x.T;
         bool same = s.K == dst.K && !dst.IsStr && dst.K != K.Decimal && !dst.IsBin;
         if (same || (dst.IsInt && dst.K != K.Bit && (s.IsInt && s.K != K.Bit || s.K == K.Timestamp) && (dst.K == K.BigInt || s.K != K.BigInt)))
-            return new X(x.S, dst);
-        return new X(ConvSql(x, dst, style), dst);
+            return new SqlExpr(x.S, dst);
+        return new SqlExpr(ConvSql(x, dst, style), dst);
     }
 
-    X Column(ColumnReferenceExpression c, Scope sc)
+    SqlExpr Column(ColumnReferenceExpression c, Scope sc)
     {
-        if (c.ColumnType == ColumnType.Wildcard) return new X("*", SqlType.Unknown);
+        if (c.ColumnType == ColumnType.Wildcard) return new SqlExpr("*", SqlType.Unknown);
         var ids = c.MultiPartIdentifier.Identifiers;
         string col = ids[^1].Value, qual = ids.Count > 1 ? ids[^2].Value : null;
         if (c.ColumnType != ColumnType.Regular) throw NotSupported(c);
@@ -556,7 +556,7 @@ sealed partial class Session
             {
                 if (qual != null && !src.Name.Equals(qual, StringComparison.OrdinalIgnoreCase)) continue;
                 var i = src.Cols.FindIndex(x => x.Name.Equals(col, StringComparison.OrdinalIgnoreCase));
-                if (i >= 0) return new X((qual != null ? Qn(src.Name) + "." : "") + Qn(src.Cols[i].Name), src.Cols[i].T);
+                if (i >= 0) return new SqlExpr((qual != null ? Qn(src.Name) + "." : "") + Qn(src.Cols[i].Name), src.Cols[i].T);
             }
         if (sc == null || (sc.Srcs.Count == 0 && sc.Up == null))
             throw new SqlErr(207, 16, $"Invalid column name '{col}'.", true);
@@ -571,11 +571,11 @@ sealed partial class Session
         return false;
     }
 
-    X Function(FunctionCall f, Scope sc)
+    SqlExpr Function(FunctionCall f, Scope sc)
     {
         var name = f.FunctionName.Value.ToUpperInvariant();
         var ps = f.Parameters;
-        X A(int i) => Expr(ps[i], sc);
+        SqlExpr A(int i) => Expr(ps[i], sc);
         string Unit(int i) => ps[i] switch
         {
             IdentifierLiteral il => il.Value, ColumnReferenceExpression cr => cr.MultiPartIdentifier.Identifiers[^1].Value,
@@ -585,7 +585,7 @@ sealed partial class Session
         {
             var x = ForXml(xq, sc, true);
             var t = ps.Count > 1 && ps[1] is StringLiteral tl ? SqlType.Parse(tl.Value) : x.T;
-            return new X(x.S, t);
+            return new SqlExpr(x.S, t);
         }
         if (f.CallTarget != null && f.CallTarget is not MultiPartIdentifierCallTarget) throw NotSupported(f);
         if (f.OverClause != null)
@@ -601,87 +601,87 @@ sealed partial class Session
                 "SUM" or "AVG" => SumType(args[0].T), _ => args.Count > 0 ? args[0].T : SqlType.Unknown
             };
             var fn = name switch { "ROW_NUMBER" => "row_number", "RANK" => "rank", "DENSE_RANK" => "dense_rank", "NTILE" => "ntile", _ => name.ToLowerInvariant() };
-            return new X($"{fn}({string.Join(", ", args.Select(a => a.S))}){over}", t);
+            return new SqlExpr($"{fn}({string.Join(", ", args.Select(a => a.S))}){over}", t);
         }
         if (f.CallTarget == null)
             switch (name)
             {
-                case "ISNULL": { var a = A(0); var b = A(1); var t = a.T.K == K.Unknown ? b.T : a.T; return new X($"ifnull({a.S}, {Coerce(b, t)})", t); }
+                case "ISNULL": { var a = A(0); var b = A(1); var t = a.T.K == K.Unknown ? b.T : a.T; return new SqlExpr($"ifnull({a.S}, {Coerce(b, t)})", t); }
                 case "COUNT": case "COUNT_BIG":
                 {
                     var t = name == "COUNT" ? SqlType.Int : SqlType.BigInt;
-                    if (ps.Count == 0 || ps[0] is ColumnReferenceExpression { ColumnType: ColumnType.Wildcard }) return new X("count(*)", t);
-                    return new X($"count({(f.UniqueRowFilter == UniqueRowFilter.Distinct ? "DISTINCT " : "")}{A(0).S})", t);
+                    if (ps.Count == 0 || ps[0] is ColumnReferenceExpression { ColumnType: ColumnType.Wildcard }) return new SqlExpr("count(*)", t);
+                    return new SqlExpr($"count({(f.UniqueRowFilter == UniqueRowFilter.Distinct ? "DISTINCT " : "")}{A(0).S})", t);
                 }
-                case "SUM": { var a = A(0); return new X($"sum({(f.UniqueRowFilter == UniqueRowFilter.Distinct ? "DISTINCT " : "")}{Num(a, SqlType.Float)})", SumType(a.T)); }
+                case "SUM": { var a = A(0); return new SqlExpr($"sum({(f.UniqueRowFilter == UniqueRowFilter.Distinct ? "DISTINCT " : "")}{Num(a, SqlType.Float)})", SumType(a.T)); }
                 case "AVG":
                 {
                     var a = A(0); var t = SumType(a.T);
                     var s = $"avg({(f.UniqueRowFilter == UniqueRowFilter.Distinct ? "DISTINCT " : "")}{a.S})";
-                    return new X(t.IsInt ? $"CAST({s} AS INTEGER)" : s, t);
+                    return new SqlExpr(t.IsInt ? $"CAST({s} AS INTEGER)" : s, t);
                 }
                 case "MAX": case "MIN":
                 {
                     var a = A(0);
-                    return new X($"{name.ToLowerInvariant()}({(f.UniqueRowFilter == UniqueRowFilter.Distinct ? "DISTINCT " : "")}{a.S}{(a.T.IsStr ? " COLLATE CI" : "")})", a.T);
+                    return new SqlExpr($"{name.ToLowerInvariant()}({(f.UniqueRowFilter == UniqueRowFilter.Distinct ? "DISTINCT " : "")}{a.S}{(a.T.IsStr ? " COLLATE CI" : "")})", a.T);
                 }
-                case "GETDATE": case "SYSDATETIME": case "CURRENT_TIMESTAMP": return new X("tgetdate()", SqlType.DateTime);
-                case "GETUTCDATE": case "SYSUTCDATETIME": return new X("tgetutcdate()", SqlType.DateTime);
-                case "DATEADD": { var d = A(2); var t = d.T.IsDate ? d.T : SqlType.DateTime; return new X($"tdateadd({Lit(Unit(0))}, {A(1).S}, {d.S}, {(t.K == K.Date ? 1 : 0)})", t); }
-                case "DATEDIFF": return new X($"tdatediff({Lit(Unit(0))}, {A(1).S}, {A(2).S})", SqlType.Int);
-                case "DATEPART": return new X($"tdatepart({Lit(Unit(0))}, {A(1).S})", SqlType.Int);
-                case "DATENAME": return new X($"tdatename({Lit(Unit(0))}, {A(1).S})", new SqlType(K.NVarChar, 30));
-                case "YEAR": case "MONTH": case "DAY": return new X($"tdatepart({Lit(name.ToLowerInvariant())}, {A(0).S})", SqlType.Int);
-                case "ROUND": { var a = A(0); return new X($"tround({a.S}, {A(1).S}, {(ps.Count > 2 ? A(2).S : "0")})", a.T.IsStr ? SqlType.Float : a.T); }
-                case "ABS": { var a = A(0); return new X($"abs({a.S})", a.T); }
-                case "CEILING": { var a = A(0); return new X($"tceil({a.S})", a.T); }
-                case "FLOOR": { var a = A(0); return new X($"tfloor({a.S})", a.T); }
-                case "SIGN": { var a = A(0); return new X($"tsign({a.S})", a.T); }
-                case "POWER": { var a = A(0); return new X($"tpow({a.S}, {A(1).S})", a.T.IsInt ? a.T : SqlType.Float); }
-                case "SQRT": return new X($"tsqrt({A(0).S})", SqlType.Float);
-                case "LEN": return new X($"tlen({A(0).S})", SqlType.Int);
-                case "DATALENGTH": return new X($"tdatalength({A(0).S})", SqlType.Int);
-                case "SUBSTRING": { var s = A(0); return new X($"substr({Str(s)}, {A(1).S}, {A(2).S})", StrType(s.T)); }
-                case "UPPER": case "LOWER": { var s = A(0); return new X($"t{name.ToLowerInvariant()}({Str(s)})", StrType(s.T)); }
-                case "LTRIM": case "RTRIM": case "TRIM": { var s = A(0); return new X($"{name.ToLowerInvariant()}({Str(s)}, ' ')", StrType(s.T)); }
-                case "REPLACE": { var s = A(0); return new X($"treplace({Str(s)}, {Str(A(1))}, {Str(A(2))})", new SqlType(StrType(s.T).K, -1)); }
-                case "CHARINDEX": return new X($"tcharindex({Str(A(0))}, {Str(A(1))}, {(ps.Count > 2 ? A(2).S : "NULL")})", SqlType.Int);
-                case "REPLICATE": { var s = A(0); return new X($"trepl({Str(s)}, {A(1).S})", new SqlType(StrType(s.T).K, -1)); }
-                case "SPACE": return new X($"trepl(' ', {A(0).S})", new SqlType(K.VarChar, -1));
-                case "REVERSE": { var s = A(0); return new X($"treverse({Str(s)})", StrType(s.T)); }
-                case "CHAR": case "NCHAR": return new X($"char({A(0).S})", new SqlType(name == "CHAR" ? K.Char : K.NChar, 1));
-                case "ASCII": case "UNICODE": return new X($"unicode({A(0).S})", SqlType.Int);
-                case "STUFF": { var s = A(0); return new X($"tstuff({Str(s)}, {A(1).S}, {A(2).S}, {Str(A(3))})", new SqlType(StrType(s.T).K, -1)); }
-                case "QUOTENAME": return new X($"tquotename({Str(A(0))}, {(ps.Count > 1 ? A(1).S : "NULL")})", new SqlType(K.NVarChar, 258));
-                case "CONCAT": return new X($"tconcat({string.Join(", ", ps.Select(p => Str(Expr(p, sc))))})", new SqlType(K.NVarChar, -1));
-                case "STR": return new X($"tstr({A(0).S}, {(ps.Count > 1 ? A(1).S : "NULL")}, {(ps.Count > 2 ? A(2).S : "NULL")})", new SqlType(K.VarChar, 30));
-                case "ISNUMERIC": return new X($"tisnumeric({A(0).S})", SqlType.Int);
-                case "ISDATE": return new X($"tisdate({A(0).S})", SqlType.Int);
-                case "NEWID": return new X("tnewid()", new SqlType(K.UniqueIdentifier, 36));
-                case "OBJECT_ID": { var n = Eval(ps[0]).Item1 as string; var k = ps.Count > 1 ? Eval(ps[1]).Item1 as string : null; return new X(Param(n == null ? null : ObjectId(n, k)), SqlType.Int); }
-                case "DB_NAME": return new X(Lit(CurrentDb), new SqlType(K.NVarChar, 128));
-                case "DB_ID": return new X(Param(ps.Count == 0 ? _server.Find(CurrentDb)?.Id : _server.Find(Eval(ps[0]).Item1 as string ?? "")?.Id), SqlType.SmallInt);
-                case "SUSER_SNAME": case "SUSER_NAME": case "USER_NAME": case "CURRENT_USER": return new X(Lit(User ?? "sa"), new SqlType(K.NVarChar, 128));
-                case "HOST_NAME": return new X(Lit(Host ?? ""), new SqlType(K.NVarChar, 128));
-                case "APP_NAME": return new X(Lit(App ?? ""), new SqlType(K.NVarChar, 128));
-                case "SCOPE_IDENTITY": return new X(Param(Identity), SqlType.Ident);
-                case "IDENT_CURRENT": return new X(Param(IdentCurrent(Eval(ps[0]).Item1 as string)), SqlType.Ident);
-                case "ERROR_NUMBER": return new X(Param(_caught?.Number), SqlType.Int);
-                case "ERROR_SEVERITY": return new X(Param(_caught?.Severity), SqlType.Int);
-                case "ERROR_STATE": return new X(Param(_caught?.State), SqlType.Int);
-                case "ERROR_MESSAGE": return new X(Param(_caught?.Message), new SqlType(K.NVarChar, 4000));
-                case "ERROR_LINE": return new X(Param(_caughtLine), SqlType.Int);
-                case "ERROR_PROCEDURE": return new X("NULL", new SqlType(K.NVarChar, 128));
-                case "@@IDENTITY": return new X(Param(Identity), SqlType.Ident);
+                case "GETDATE": case "SYSDATETIME": case "CURRENT_TIMESTAMP": return new SqlExpr("tgetdate()", SqlType.DateTime);
+                case "GETUTCDATE": case "SYSUTCDATETIME": return new SqlExpr("tgetutcdate()", SqlType.DateTime);
+                case "DATEADD": { var d = A(2); var t = d.T.IsDate ? d.T : SqlType.DateTime; return new SqlExpr($"tdateadd({Lit(Unit(0))}, {A(1).S}, {d.S}, {(t.K == K.Date ? 1 : 0)})", t); }
+                case "DATEDIFF": return new SqlExpr($"tdatediff({Lit(Unit(0))}, {A(1).S}, {A(2).S})", SqlType.Int);
+                case "DATEPART": return new SqlExpr($"tdatepart({Lit(Unit(0))}, {A(1).S})", SqlType.Int);
+                case "DATENAME": return new SqlExpr($"tdatename({Lit(Unit(0))}, {A(1).S})", new SqlType(K.NVarChar, 30));
+                case "YEAR": case "MONTH": case "DAY": return new SqlExpr($"tdatepart({Lit(name.ToLowerInvariant())}, {A(0).S})", SqlType.Int);
+                case "ROUND": { var a = A(0); return new SqlExpr($"tround({a.S}, {A(1).S}, {(ps.Count > 2 ? A(2).S : "0")})", a.T.IsStr ? SqlType.Float : a.T); }
+                case "ABS": { var a = A(0); return new SqlExpr($"abs({a.S})", a.T); }
+                case "CEILING": { var a = A(0); return new SqlExpr($"tceil({a.S})", a.T); }
+                case "FLOOR": { var a = A(0); return new SqlExpr($"tfloor({a.S})", a.T); }
+                case "SIGN": { var a = A(0); return new SqlExpr($"tsign({a.S})", a.T); }
+                case "POWER": { var a = A(0); return new SqlExpr($"tpow({a.S}, {A(1).S})", a.T.IsInt ? a.T : SqlType.Float); }
+                case "SQRT": return new SqlExpr($"tsqrt({A(0).S})", SqlType.Float);
+                case "LEN": return new SqlExpr($"tlen({A(0).S})", SqlType.Int);
+                case "DATALENGTH": return new SqlExpr($"tdatalength({A(0).S})", SqlType.Int);
+                case "SUBSTRING": { var s = A(0); return new SqlExpr($"substr({Str(s)}, {A(1).S}, {A(2).S})", StrType(s.T)); }
+                case "UPPER": case "LOWER": { var s = A(0); return new SqlExpr($"t{name.ToLowerInvariant()}({Str(s)})", StrType(s.T)); }
+                case "LTRIM": case "RTRIM": case "TRIM": { var s = A(0); return new SqlExpr($"{name.ToLowerInvariant()}({Str(s)}, ' ')", StrType(s.T)); }
+                case "REPLACE": { var s = A(0); return new SqlExpr($"treplace({Str(s)}, {Str(A(1))}, {Str(A(2))})", new SqlType(StrType(s.T).K, -1)); }
+                case "CHARINDEX": return new SqlExpr($"tcharindex({Str(A(0))}, {Str(A(1))}, {(ps.Count > 2 ? A(2).S : "NULL")})", SqlType.Int);
+                case "REPLICATE": { var s = A(0); return new SqlExpr($"trepl({Str(s)}, {A(1).S})", new SqlType(StrType(s.T).K, -1)); }
+                case "SPACE": return new SqlExpr($"trepl(' ', {A(0).S})", new SqlType(K.VarChar, -1));
+                case "REVERSE": { var s = A(0); return new SqlExpr($"treverse({Str(s)})", StrType(s.T)); }
+                case "CHAR": case "NCHAR": return new SqlExpr($"char({A(0).S})", new SqlType(name == "CHAR" ? K.Char : K.NChar, 1));
+                case "ASCII": case "UNICODE": return new SqlExpr($"unicode({A(0).S})", SqlType.Int);
+                case "STUFF": { var s = A(0); return new SqlExpr($"tstuff({Str(s)}, {A(1).S}, {A(2).S}, {Str(A(3))})", new SqlType(StrType(s.T).K, -1)); }
+                case "QUOTENAME": return new SqlExpr($"tquotename({Str(A(0))}, {(ps.Count > 1 ? A(1).S : "NULL")})", new SqlType(K.NVarChar, 258));
+                case "CONCAT": return new SqlExpr($"tconcat({string.Join(", ", ps.Select(p => Str(Expr(p, sc))))})", new SqlType(K.NVarChar, -1));
+                case "STR": return new SqlExpr($"tstr({A(0).S}, {(ps.Count > 1 ? A(1).S : "NULL")}, {(ps.Count > 2 ? A(2).S : "NULL")})", new SqlType(K.VarChar, 30));
+                case "ISNUMERIC": return new SqlExpr($"tisnumeric({A(0).S})", SqlType.Int);
+                case "ISDATE": return new SqlExpr($"tisdate({A(0).S})", SqlType.Int);
+                case "NEWID": return new SqlExpr("tnewid()", new SqlType(K.UniqueIdentifier, 36));
+                case "OBJECT_ID": { var n = Eval(ps[0]).Item1 as string; var k = ps.Count > 1 ? Eval(ps[1]).Item1 as string : null; return new SqlExpr(Param(n == null ? null : ObjectId(n, k)), SqlType.Int); }
+                case "DB_NAME": return new SqlExpr(Lit(CurrentDb), new SqlType(K.NVarChar, 128));
+                case "DB_ID": return new SqlExpr(Param(ps.Count == 0 ? _server.Find(CurrentDb)?.Id : _server.Find(Eval(ps[0]).Item1 as string ?? "")?.Id), SqlType.SmallInt);
+                case "SUSER_SNAME": case "SUSER_NAME": case "USER_NAME": case "CURRENT_USER": return new SqlExpr(Lit(User ?? "sa"), new SqlType(K.NVarChar, 128));
+                case "HOST_NAME": return new SqlExpr(Lit(Host ?? ""), new SqlType(K.NVarChar, 128));
+                case "APP_NAME": return new SqlExpr(Lit(App ?? ""), new SqlType(K.NVarChar, 128));
+                case "SCOPE_IDENTITY": return new SqlExpr(Param(Identity), SqlType.Ident);
+                case "IDENT_CURRENT": return new SqlExpr(Param(IdentCurrent(Eval(ps[0]).Item1 as string)), SqlType.Ident);
+                case "ERROR_NUMBER": return new SqlExpr(Param(_caught?.Number), SqlType.Int);
+                case "ERROR_SEVERITY": return new SqlExpr(Param(_caught?.Severity), SqlType.Int);
+                case "ERROR_STATE": return new SqlExpr(Param(_caught?.State), SqlType.Int);
+                case "ERROR_MESSAGE": return new SqlExpr(Param(_caught?.Message), new SqlType(K.NVarChar, 4000));
+                case "ERROR_LINE": return new SqlExpr(Param(_caughtLine), SqlType.Int);
+                case "ERROR_PROCEDURE": return new SqlExpr("NULL", new SqlType(K.NVarChar, 128));
+                case "@@IDENTITY": return new SqlExpr(Param(Identity), SqlType.Ident);
             }
         return ScalarFunction(f, sc);
     }
 
     // ---------- predicates ----------
-    (string, string) Pair(X a, X b)
+    (string, string) Pair(SqlExpr a, SqlExpr b)
     {
         string sa = a.S, sb = b.S;
-        bool known(X x) => x.T.K != K.Unknown;
+        bool known(SqlExpr x) => x.T.K != K.Unknown;
         if (a.T.IsDate && !b.T.IsDate && known(b)) sb = ConvSql(b, a.T.K == K.Date ? SqlType.Date : SqlType.DateTime);
         else if (b.T.IsDate && !a.T.IsDate && known(a)) sa = ConvSql(a, b.T.K == K.Date ? SqlType.Date : SqlType.DateTime);
         else if (a.T.IsDate && b.T.IsDate && (a.T.K == K.Date) != (b.T.K == K.Date))
@@ -733,14 +733,14 @@ sealed partial class Session
                 if (ip.Subquery != null)
                 {
                     var q = Query(ip.Subquery.QueryExpression, sc);
-                    if (a.T.IsStr || q.Cols[0].T.IsStr) a = new X(a.S + " COLLATE CI", a.T);
+                    if (a.T.IsStr || q.Cols[0].T.IsStr) a = new SqlExpr(a.S + " COLLATE CI", a.T);
                     list = q.Sql;
                 }
                 else
                 {
                     var vals = ip.Values.Select(v => Expr(v, sc)).ToList();
                     var conv = vals.Select(v => Pair(a, v)).ToList();
-                    if (conv.Count > 0) a = new X(conv[0].Item1, a.T);
+                    if (conv.Count > 0) a = new SqlExpr(conv[0].Item1, a.T);
                     list = string.Join(", ", conv.Select(p => p.Item2));
                 }
                 return $"({a.S} {(ip.NotDefined ? "NOT " : "")}IN ({list}))";
