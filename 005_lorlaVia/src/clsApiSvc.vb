@@ -57,7 +57,7 @@ Public Class clsApiSvc
     ''' Runs on the worker thread. Every failure is reduced to its message in _szError instead of
     ''' reaching the caller, and doneEvent is always set.
     ''' </summary>
-    Private Sub bgwkCreateBackup_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwkSvc.DoWork
+    Private Sub bgwkSvc_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwkSvc.DoWork
         Dim frm As Object = e.Argument
         _szError = ""
         Try
@@ -82,7 +82,7 @@ Public Class clsApiSvc
     ''' Runs after DoWork has already set doneEvent, so closing the dialog here lets the Do call
     ''' return at once.
     ''' </summary>
-    Private Sub bgwkCreateBackup_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwkSvc.RunWorkerCompleted
+    Private Sub bgwkSvc_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwkSvc.RunWorkerCompleted
         ' Only DoOrderList stores a token. When cancelled, the dialog is closed and _objRet is
         ' left as it was, neither the new result nor Nothing.
         If _CancellationToken.IsCancellationRequested = True Then

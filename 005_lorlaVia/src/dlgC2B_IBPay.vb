@@ -87,7 +87,7 @@ Public Class dlgC2B_IBPay
         Me.Close()
     End Sub
 
-    Private Sub dlgCashRecv_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub dlgC2B_IBPay_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "IB Pay"
         Call mdUtil.mdEventLogging(Me, True)
 

@@ -96,7 +96,7 @@ Public Class dlgOdrStoItm
         txtQty.SelectAll()
     End Sub
 
-    Private Sub dlgBarcode_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub dlgOdrStoItm_PageUpDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
 
         If e.KeyCode = Keys.PageUp Then
 

@@ -286,7 +286,7 @@ Public Class dlgOrder_Prop
         End Try
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub dlgOrder_Prop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         clsForm.DoPaint(Me, sender, e)
     End Sub
 

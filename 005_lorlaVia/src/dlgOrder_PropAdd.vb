@@ -285,7 +285,7 @@ Public Class dlgOrder_PropAdd
         tmChInput.Start()
     End Sub
 
-    Private Sub tmPntMon_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmChInput.Tick
+    Private Sub tmChInput_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmChInput.Tick
         tmChInput.Stop()
         txtProp.Focus()
         ' The timer restarts itself, so focus returns to txtProp every 2 s until the dialog

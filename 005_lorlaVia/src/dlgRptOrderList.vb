@@ -658,7 +658,7 @@ Partial Public Class dlgRptOrderList
     End Sub
 
 
-    Private Sub btPrintKtn_ClickButtonArea_1(Sender As Object, e As MouseEventArgs) Handles btPrintKtn.ClickButtonArea
+    Private Sub btPrintKtn_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btPrintKtn.ClickButtonArea
         Dim dgLVDtl As DataGridView
         Dim dgLVHdr As DataGridView
 

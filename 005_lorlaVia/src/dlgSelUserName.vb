@@ -41,7 +41,7 @@ Public Class dlgSelUserName
         End If
     End Function
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub dlgSelUserName_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         DoPaint(Me, sender, e)
     End Sub
 

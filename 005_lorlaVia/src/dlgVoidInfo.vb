@@ -15,7 +15,7 @@ Public Class dlgVoidInfo
         clsForm.DoPaint(Me, sender, e)
     End Sub
 
-    Private Sub btDelRow_ClickButtonArea(ByVal Sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btCancel.ClickButtonArea
+    Private Sub btCancel_ClickButtonArea(ByVal Sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btCancel.ClickButtonArea
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub

@@ -123,7 +123,7 @@ Public Class frmAxisDpstList
 
     End Sub
 
-    Private Sub GridView1_InitNewRow(sender As Object, e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles gvList.InitNewRow
+    Private Sub gvList_InitNewRow(sender As Object, e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles gvList.InitNewRow
 
     End Sub
 

@@ -319,7 +319,7 @@ Partial Public Class frmMainRetailTouch
         End If
     End Sub
 
-    Private Sub dgLV_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgOrder.CellEndEdit
+    Private Sub dgOrder_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgOrder.CellEndEdit
         ' Only cells that passed CellValidating on a qty, price or name column reach here. The
         ' flag is cleared afterwards, so each edit is applied once.
         If _bLVDirtyRow > 0 Then
@@ -345,7 +345,7 @@ Partial Public Class frmMainRetailTouch
         End If
     End Sub
 
-    Private Sub dgLV_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles dgOrder.CellValidating
+    Private Sub dgOrder_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles dgOrder.CellValidating
         ' Validation also fires when moving between cells without editing. Those cases are
         ' ignored.
         If dgOrder.EditingControl Is Nothing Then Return
@@ -402,7 +402,7 @@ Partial Public Class frmMainRetailTouch
         btCstDlg.PerformClick()
     End Sub
 
-    Private Sub btStoItmInfo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btStoItmInfo.ClickButtonArea
+    Private Sub btStoItmInfo_ClickButtonArea(ByVal sender As Object, ByVal e As EventArgs) Handles btStoItmInfo.ClickButtonArea
         Dim dlg As New dlgStoItmHistoryInfo
         dlg._nCstid = CInt(_dtOdrHdr.Rows(0)("cstid"))
         dlg._bIsHdrRoom = False

@@ -352,7 +352,7 @@ Partial Public Class frmOrder_Login
         End If
     End Sub
 
-    Private Sub btTmAtt_ClickButtonArea(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btClockIn.ClickButtonArea
+    Private Sub btClockIn_ClickButtonArea(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btClockIn.ClickButtonArea
         If clsPkgCtrl.ChkPkg(Me, enumSubPkg.EmpClockInClockOut, True) Then
             ' The reader is off while the attendance dialog is open, so no scan can log in on this
             ' form; it is reconnected once the dialog closes.
