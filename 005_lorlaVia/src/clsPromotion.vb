@@ -15,9 +15,8 @@ Public Class clsPromotion
         Dim dtNow As Date = mdConst.mdGetTime()
         If dateBirthday.Month <> dtNow.Month Then Return False
         Dim dtMonth As New Date(dtNow.Year, dtNow.Month, 1)
-        Dim o As Object = mdSQLScalarParam("SELECT COUNT(*) FROM TOdrHdr WHERE cstid=@cstid AND odrhdrBirthdayClaim=1 AND odrhdrFinish=1 AND odrhdrTime>=@from",
-                                           "@cstid", cstid, "@from", dtMonth)
-        Return mdUtil.mdVal(o) = 0
+        Return mdUtil.mdVal(mdSQLScalarParam("SELECT COUNT(*) FROM TOdrHdr WHERE cstid=@cstid AND odrhdrBirthdayClaim=1 AND odrhdrFinish=1 AND odrhdrTime>=@from",
+                                             "@cstid", cstid, "@from", dtMonth)) = 0
     End Function
 
 End Class

@@ -100,8 +100,7 @@ Public Class dlgOrder_CashRecv
         End If
 
         If _bAllowUseRevPay Then
-            Dim o As Object = mdSQLScalarParam("SELECT TOP 1 piCCType FROM TPntInfo WHERE piType=1 AND piPCName=@pc ORDER BY pidbid", "@pc", Environment.MachineName)
-            _nTerminalType = CInt(mdUtil.mdVal(o))
+            _nTerminalType = CInt(mdUtil.mdVal(mdSQLScalarParam("SELECT TOP 1 piCCType FROM TPntInfo WHERE piType=1 AND piPCName=@pc ORDER BY pidbid", "@pc", Environment.MachineName)))
         End If
         btRevPay.Visible = _bAllowUseRevPay AndAlso _nTerminalType > 0
         btCst.Visible = clsKeyCode.GetKeyCode = "qkg8E6c"

@@ -234,8 +234,7 @@ Partial Public Class frmOrder_Main_1
         If gStartUpType = enumStartUpType.POS_MSSG Then
             Dim dlgTime As New dlgOrder_Time
             If dlgTime.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-            Dim t As Date = CDate(dlgTime.timeEdit.EditValue)
-            _dtOdrHdr.Rows(0)("odrhdrTime") = Today.Add(t.TimeOfDay)
+            _dtOdrHdr.Rows(0)("odrhdrTime") = Today.Add(CDate(dlgTime.timeEdit.EditValue).TimeOfDay)
         Else
             Dim dlg As New dlgOrder_Number
             dlg._szItmName = "Pax"
@@ -759,8 +758,7 @@ Partial Public Class frmOrder_Main_1
     Public Sub DoTopUpSms()
         If Not IsOrderOpen() Then Exit Sub
         If CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))) <= 1 Then DoCust()
-        Dim nCstid As Integer = CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid")))
-        DoTopUp(Me, nCstid, True)
+        DoTopUp(Me, CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("cstid"))), True)
     End Sub
 
     ''' <summary>

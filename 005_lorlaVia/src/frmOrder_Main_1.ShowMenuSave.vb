@@ -350,8 +350,7 @@ Partial Public Class frmOrder_Main_1
 
     ''' <summary>The default price of a menu item (its default price row, else its first).</summary>
     Private Function GetMnItmPrice(ByVal mnitmid As Integer) As Decimal
-        Dim o As Object = mdSQLScalarParam("SELECT TOP 1 mapItmPricePrice FROM TMapItmPrice WHERE mnitmid=@id ORDER BY mapItmPriceDefault DESC, mapItmPriceIndex", "@id", mnitmid)
-        Return CDec(mdUtil.mdVal(o))
+        Return CDec(mdUtil.mdVal(mdSQLScalarParam("SELECT TOP 1 mapItmPricePrice FROM TMapItmPrice WHERE mnitmid=@id ORDER BY mapItmPriceDefault DESC, mapItmPriceIndex", "@id", mnitmid)))
     End Function
 
     ''' <summary>True when the menu item is priced by rate (weight or measure keyed in with dlgOrder_PriceRate).</summary>
@@ -624,8 +623,7 @@ Partial Public Class frmOrder_Main_1
 
         If (szCmd = "Send" OrElse szCmd = "CashSend") AndAlso lstKtnIds.Count > 0 AndAlso Not gbNoKitchen Then clsPrintDoc.KtnPrint(Me, lstKtnIds)
 
-        Dim nOdrhdrid As Integer = CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("odrhdrid")))
-        DisplayDetail(nOdrhdrid, CStr(_dtOdrHdr.Rows(0)("odrhdrOrderNo") & ""), False, "")
+        DisplayDetail(CInt(mdUtil.mdVal(_dtOdrHdr.Rows(0)("odrhdrid"))), CStr(_dtOdrHdr.Rows(0)("odrhdrOrderNo") & ""), False, "")
         Return True
     End Function
 
@@ -737,8 +735,7 @@ Partial Public Class frmOrder_Main_1
     Private Shared Sub DoSendSMS(ByVal fParent As Form, ByVal szPhone As String, ByVal szName As String, ByVal szMsg As String)
         Try
             If mdUtil.mdVal(mdSQLScalarParam("SELECT COUNT(*) FROM TSmsBlock WHERE smsblockNumber=@tel", "@tel", szPhone)) > 0 Then Exit Sub
-            Dim szConnstring As String = mdConst.mdGetSMSConnectString()
-            mdSQLScalarParamByConn(szConnstring, "INSERT INTO TSMSSend (bchid, cstid, SMSCreateDate, SMSCstName, SMSKey, SMSMsg, SMSPhoneNumber, SMSType) VALUES (@bchid, 0, GETDATE(), @name, @key, @msg, @tel, 0)",
+            mdSQLScalarParamByConn(mdConst.mdGetSMSConnectString(), "INSERT INTO TSMSSend (bchid, cstid, SMSCreateDate, SMSCstName, SMSKey, SMSMsg, SMSPhoneNumber, SMSType) VALUES (@bchid, 0, GETDATE(), @name, @key, @msg, @tel, 0)",
                                    "@bchid", gnBchid, "@name", szName, "@key", gszSMSKeyCode, "@msg", szMsg, "@tel", szPhone)
             clsCommon.TriggerSendSMS()
         Catch ex As Exception
