@@ -67,7 +67,7 @@ Partial Public Class frmOrder_Main_1
         CtlPadNum1.TextBoxControl = txtPLU
 
         Dim nCatMaxHeight As Integer = CInt(mdUtil.mdVal(mdRegistry.mdRegGetLocalMachineString("MnCatBtnMaxHeight", "120")))
-        Dim nCatHeight As Integer = Math.Min(Math.Max(CInt(mdUtil.mdVal(gnMenuMnRowHeight)), 40), nCatMaxHeight)
+        Dim nCatHeight As Integer = Math.Min(Math.Max(gnMenuMnRowHeight, 40), nCatMaxHeight)
         For Each ctl As Control In New Control() {ctlBtnAryCat, ctlBtnAryItm, ctlTileAryCat, ctlTileAryItm}
             ctl.Width = ctl.Parent.ClientSize.Width
             ctl.Left = 0
