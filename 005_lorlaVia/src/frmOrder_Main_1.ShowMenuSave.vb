@@ -377,8 +377,7 @@ Partial Public Class frmOrder_Main_1
 
 #Region "Order list"
     Private Sub LVRefresh()
-        Dim lbUnused As New Label
-        clsMain.LVRefresh(Me, dgOrder, lbHdrTaxFee, lbTotalPrice, lbUnused, lbUnused, lbCst, lbUnused, lbUnused, Nothing)
+        clsMain.LVRefresh(Me, dgOrder, lbHdrTaxFee, lbTotalPrice, Nothing, Nothing, lbCst, Nothing, Nothing, Nothing)
         If _decDepositAmt <> 0 Then
             lbDpstTitle.Visible = True
             lbDpstAmt.Visible = True
