@@ -133,11 +133,9 @@ Partial Class dlgAxisDeposit
                     _dtTrnHdr.Rows(0).Item("trnhdrPymRecvAmt") = frmCRD._decPaymentAmt
                     ' Change is the amount received minus the rounded amount kept above.
                     _dtTrnHdr.Rows(0).Item("trnhdrPymChgAmt") = frmCRD._decPaymentAmt - clsCommon.GetRoundAmt(_trnhdrRoundAmt)
-                    'restaurant hqdb #4507
                     _dtTrnHdr.Rows(0).Item("trnhdrServicePercent") = 0
                     _dtTrnHdr.Rows(0).Item("trnhdrServiceFee") = 0
 
-                    'restaurant hqdb #4507 change back
                     _dtTrnHdr.Rows(0).Item("trnhdrTaxPercent") = 0
                     _dtTrnHdr.Rows(0).Item("trnhdrTaxFee") = _decTaxAmt
                     _dtTrnHdr.Rows(0).Item("trnhdrGrossAmt") = _decGrossAmt
@@ -425,7 +423,6 @@ Partial Class dlgAxisDeposit
                     mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trndtlVerifyUserDocid", "@docApprovalNameid", szInsDocName, True)
                     mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trndtlOrderByUserDocid", "@docOrderByUserid", szInsDocName, True)
                     mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trndtlRcpLineAmt", "@trndtlLineAmt", szInsDocName, True)
-                    'restaurant hqdb #4507
                     mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trndtlSvcPercent", 0, szInsDocName, False)
                     mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trndtlSvcAmt", 0, szInsDocName, False)
                     mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trndtlSvcTaxPercent", 0, szInsDocName, False)
@@ -509,7 +506,6 @@ Partial Class dlgAxisDeposit
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrOrderNoDocid", "@docOrderNoid", szInsDocName, True)
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrCreateDate", "GetDate()", szInsDocName, True)
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrTotalAmt", _dtTrnHdr.Rows(0).Item("trnhdrTotalAmt"), szInsDocName, False)
-            'restaurant hqdb #4507
             If mdConst.gbUseSST OrElse mdConst.gbUseGST Then
                 ' Tax-enabled headers store the summed line tax. Otherwise the tax amount computed
                 ' before payment is stored.
@@ -523,7 +519,6 @@ Partial Class dlgAxisDeposit
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrPymNoDocid", "@docCardNumid", szInsDocName, True)
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrPymType", "" & _dtTrnHdr.Rows(0).Item("trnhdrPymType"), szInsDocName, False)
 
-            'hqdb #4878 change back
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrServicePercent", 0, szInsDocName, False)
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrTaxPercent", _dtTrnHdr.Rows(0).Item("trnhdrTaxPercent"), szInsDocName, False)
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrGrossAmt", _dtTrnHdr.Rows(0).Item("trnhdrGrossAmt"), szInsDocName, False)
@@ -538,7 +533,6 @@ Partial Class dlgAxisDeposit
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrBillUserDocid", "@docOrderByUserid", szInsDocName, True)
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrVoidUserDocid", 0, szInsDocName, False)
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrCost", 0, szInsDocName, False)
-            'hqdb #4878
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrDateTrans", " case when DATEPART(hh, GetDate()) <@TimeShiftHour then DATEADD(dd, -1, DATEDIFF(dd, 0, GetDate())) else DATEADD(dd, 0, DATEDIFF(dd, 0, GetDate())) end ", szInsDocName, True)
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrType", enumTrnHdrLineType.HdrLineDpstRecv, szInsDocName, False)
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrMachineNameid", "@docMachineNameid", szInsDocName, True)
@@ -563,7 +557,6 @@ Partial Class dlgAxisDeposit
             'Go Green, inset Device Name
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrDevNameDocid", "@docDevNameid", szInsDocName, True)
 
-            'commered by hqdb#2002
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrTaxType", 0, szInsDocName, False)
 
             mdDBUtil.mdDBInstString(szInsHdrKey, szInsHdrVal, "trnhdrEodrName", "", szInsDocName, False)
