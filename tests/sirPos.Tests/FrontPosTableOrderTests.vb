@@ -249,7 +249,6 @@ Public Class FrontPosTableOrderTests
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Descendants(x)))
     End Function
 
-    ''' <summary>The open order of table szTable: its lines.</summary>
     ''' <summary>A dish at 8.00 in FOOD with the SST code SST (sstaccid 3), set at 6 %, the tax line labelled SST (Gov Tax Display, TCommon 2).</summary>
     Private Shared Sub SstDish(ByVal nId As Integer, ByVal szName As String)
         Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(" & nId & ",0,1,1,3,N'" & szName & "',1,0,0,0," & nId & ",0,0,0)")
@@ -258,6 +257,7 @@ Public Class FrontPosTableOrderTests
         Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
     End Sub
 
+    ''' <summary>The open order of table szTable: its lines.</summary>
     Private Shared Function Lines(ByVal szTable As String) As DataTable
         Return Q("SELECT d.* FROM TOdrDtl d JOIN TOdrHdr h ON h.odrhdrid=d.odrhdrid WHERE h.odrhdrOrderNo=N'" & szTable & "' AND ISNULL(h.odrhdrFinish,0)=0 ORDER BY d.odrdtlid")
     End Function
