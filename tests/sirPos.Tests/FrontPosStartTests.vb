@@ -117,8 +117,8 @@ Public Class FrontPosStartTests
     Public Sub LoginRescalesTheMenuItemRowsOfItsOwnBranchAlone()
         ' Item rows still at their old height (TCommon 38 at 80, not yet rescaled) under 3 category
         ' rows (TCommon 36), in this branch and in a second branch (9999) of the same database.
-        Dim n36 As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=36 AND bchid=0"))
-        Dim n38 As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=38 AND bchid=0"))
+        Dim nCatRows As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=36 AND bchid=0"))
+        Dim nRowHeight As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=38 AND bchid=0"))
         Exec("UPDATE TCommon SET comInt32=80, comDateTime=NULL WHERE comid=38 AND bchid=0; UPDATE TCommon SET comInt32=3 WHERE comid=36 AND bchid=0; " &
              "INSERT INTO TCommon(comid,bchid,comInt32) VALUES(36,9999,2),(38,9999,80)")
         Try
@@ -129,7 +129,7 @@ Public Class FrontPosStartTests
             Assert.Equal("6 40", CStr(V("SELECT CAST(c36.comInt32 AS nvarchar(9)) + ' ' + CAST(c38.comInt32 AS nvarchar(9)) FROM TCommon c36, TCommon c38 WHERE c36.comid=36 AND c36.bchid=0 AND c38.comid=38 AND c38.bchid=0")))
             Assert.Equal("2 80 1", CStr(V("SELECT CAST(c36.comInt32 AS nvarchar(9)) + ' ' + CAST(c38.comInt32 AS nvarchar(9)) + ' ' + CAST(CASE WHEN c38.comDateTime IS NULL THEN 1 ELSE 0 END AS nvarchar(9)) FROM TCommon c36, TCommon c38 WHERE c36.comid=36 AND c36.bchid=9999 AND c38.comid=38 AND c38.bchid=9999")))
         Finally
-            Exec("DELETE FROM TCommon WHERE comid IN (36,38) AND bchid=9999; UPDATE TCommon SET comInt32=" & n36 & " WHERE comid=36 AND bchid=0; UPDATE TCommon SET comInt32=" & n38 & ", comDateTime=GETDATE() WHERE comid=38 AND bchid=0")
+            Exec("DELETE FROM TCommon WHERE comid IN (36,38) AND bchid=9999; UPDATE TCommon SET comInt32=" & nCatRows & " WHERE comid=36 AND bchid=0; UPDATE TCommon SET comInt32=" & nRowHeight & ", comDateTime=GETDATE() WHERE comid=38 AND bchid=0")
         End Try
     End Sub
 
