@@ -89,7 +89,7 @@ Public Class BackOfficeCustomerTests
         cms.Show(Ctl(Of DataGridView)(ctlList, "dgLV"), New Point(5, 5))
         Dim bEnabled As Boolean = Ctl(Of ToolStripMenuItem)(ctlList, "cmsdgLVToSMS").Enabled
         cms.Close()
-        Exec("UPDATE TCommon SET comString=N'' WHERE comid=62")
+        Exec("UPDATE TCommon SET comString=N'' WHERE comid=" & CInt(enumTCommon.MerchantCode))
         clsPkgCtrl.SetModuleStartupType()
         Assert.True(bEnabled)
     End Sub

@@ -19,8 +19,8 @@ Public Class BackOfficeMenuTests
         gszDBName = "bomenu"
         If Not s_bCreated Then
             oSql.CreateDatabase("bomenu")
-            ' A retail product (startup type 5), whose package gates let every screen open.
-            Query("UPDATE TCommon SET comInt32=5 WHERE comid=43 AND bchid=0; SELECT 1")
+            ' A retail product (retail with barcode), whose package gates let every screen open.
+            Query("UPDATE TCommon SET comInt32=" & CInt(enumStartUpType.POS_RetailBarcode) & " WHERE comid=43 AND bchid=0; SELECT 1")
         End If
         s_bCreated = True
         clsPkgCtrl.SetModuleStartupType()
@@ -634,7 +634,7 @@ Public Class BackOfficeMenuTests
                                                           d.txtCurrencySymbol.Text = "S$"
                                                           d.OK_Button.PerformClick()
                                                       End Sub)
-        Assert.Equal("S$", CStr(Scalar("SELECT comString FROM TCommon WHERE comid=118 AND bchid=0")))
+        Assert.Equal("S$", CStr(Scalar("SELECT comString FROM TCommon WHERE comid=" & CInt(enumTCommon.CurrencySymbol) & " AND bchid=0")))
     End Sub
 
     ' Printer and Drawer take a receipt printer and a drawer typed into their grids' new rows; opened
@@ -670,7 +670,7 @@ Public Class BackOfficeMenuTests
     ' stops the save of the other tabs (the General tab's currency symbol).
     <Fact>
     Public Sub AdvanceSettingKeepsTheOrderListPrinter()
-        Query("INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(71,0,1,N'Patio'); UPDATE TCommon SET comInt32=3 WHERE comid=43 AND bchid=0; SELECT 1")
+        Query("INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(71,0,1,N'Patio'); UPDATE TCommon SET comInt32=" & CInt(enumStartUpType.POS_Retail) & " WHERE comid=43 AND bchid=0; SELECT 1")
         Dim szShown As String = Nothing
         Try
             Dim f As frmMain = Login("8888")
@@ -689,7 +689,7 @@ Public Class BackOfficeMenuTests
                                                               End Sub)
             Next
         Finally
-            Query("DELETE FROM TTblGrp WHERE tblgrpid=71; UPDATE TCommon SET comInt32=5 WHERE comid=43 AND bchid=0; SELECT 1")
+            Query("DELETE FROM TTblGrp WHERE tblgrpid=71; UPDATE TCommon SET comInt32=" & CInt(enumStartUpType.POS_RetailBarcode) & " WHERE comid=43 AND bchid=0; SELECT 1")
         End Try
         Assert.Equal("BAR-PDF RM", szShown)
     End Sub

@@ -1250,12 +1250,12 @@ Public Class BackOfficeSalesTests
     ' A branch without a RefHour setting row still opens the time attendance list.
     <Fact>
     Public Sub TimeAttendanceListOpensWithoutARefHourSetting()
-        Exec("DELETE FROM TCommon WHERE comid=4 AND bchid=0")
+        Exec("DELETE FROM TCommon WHERE comid=" & CInt(enumCommonKey.RefHour) & " AND bchid=0")
         Try
             Dim f = Mdi(Of frmTimeAttList)()
             Assert.NotEqual(0, f._dtDtlList.Columns.Count)
         Finally
-            Exec("INSERT INTO TCommon(comid,bchid,comDateTime,comInt32,comInt64,comFloat,comMoney,comString) VALUES(4,0,'19000101',0,0,0,0,N'')")
+            Exec("INSERT INTO TCommon(comid,bchid,comDateTime,comInt32,comInt64,comFloat,comMoney,comString) VALUES(" & CInt(enumCommonKey.RefHour) & ",0,'19000101',0,0,0,0,N'')")
         End Try
     End Sub
 End Class

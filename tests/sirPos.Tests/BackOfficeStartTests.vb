@@ -152,7 +152,7 @@ Public Class BackOfficeStartTests
         _oSql.SetMachineSetting("AutoBackupFolder", szDir)
         Using cn As New SqlConnection(mdGetSQLConnectString())
             cn.Open()
-            Using cmd As New SqlCommand("UPDATE TCommon SET comInt32=2, comDateTime=DATEADD(hour,-3,GETDATE()) WHERE comid=194", cn)
+            Using cmd As New SqlCommand("UPDATE TCommon SET comInt32=2, comDateTime=DATEADD(hour,-3,GETDATE()) WHERE comid=" & CInt(enumTCommon.ScheduleBackup), cn)
                 cmd.ExecuteNonQuery()
             End Using
         End Using

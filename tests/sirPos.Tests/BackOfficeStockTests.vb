@@ -30,7 +30,7 @@ Public Class BackOfficeStockTests
             ' offline pro package with UOM, BOM and stock deposit, costs by moving average.
             V("UPDATE TCommon SET comInt32=" & enumStartUpType.POS_RetailBarcode & " WHERE comid=43 " &
               "UPDATE TCommon SET comInt32=" & (enumModuleType.PkgOfflinePro Or enumModuleType.UOM Or enumModuleType.BOM Or enumModuleType.StockDeposit) & " WHERE comid=53 " &
-              "UPDATE TCommon SET comInt32=" & enumCalCostType.MovingAvgCost & " WHERE comid=103 SELECT 1")
+              "UPDATE TCommon SET comInt32=" & enumCalCostType.MovingAvgCost & " WHERE comid=" & CInt(enumTCommon.CalculateCostType) & " SELECT 1")
         End If
         s_bCreated = True
         clsPkgCtrl.SetModuleStartupType()

@@ -294,7 +294,7 @@ Public Class FrontPosCashierTests
                 Assert.Contains("CLOSING REPORT", szRpt)
                 Assert.Matches("SOUP x1\s+12\.30", szRpt)
             Finally
-                Exec("DELETE FROM TCommon WHERE comid IN (58,59,60)")
+                Exec("DELETE FROM TCommon WHERE comid IN (" & CInt(enumTCommon.EmailRptSMTPServer) & "," & CInt(enumTCommon.EmailRptUserName) & "," & CInt(enumTCommon.EmailRptPassword) & ")")
             End Try
         End Using
     End Sub

@@ -363,7 +363,7 @@ Public Class FrontPosRetailTests
     <InlineData(True, 2.35, 2.65, 0.13)>
     Public Sub SalesTaxAndRoundingMakeTheTotalAndTheChange(ByVal bInclusive As Boolean, ByVal dblTotal As Double, ByVal dblChange As Double, ByVal dblTax As Double)
         ' SOAP at 2.33 with SST 6% (tax added, or in the price) and totals rounded to 0.05 (TCommon 55).
-        Exec("UPDATE TCommon SET comInt32=" & If(bInclusive, 1, 0) & " WHERE comid=100; UPDATE TCommon SET comInt32=1 WHERE comid=55")
+        Exec("UPDATE TCommon SET comInt32=" & If(bInclusive, 1, 0) & " WHERE comid=" & CInt(enumTCommon.TaxInclusive) & "; UPDATE TCommon SET comInt32=1 WHERE comid=" & CInt(enumTCommon.RoundAmtType))
         Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode, enumModuleType.SST)
         Scan(f, "9555000000050")
         Assert.Equal(CDec(dblTotal), f._decRoundAmount)
@@ -484,7 +484,7 @@ Public Class FrontPosRetailTests
     Public Sub ItemPictureIsShownAtTheImageDisplaySize()
         Using ms As New MemoryStream, bmp As New Drawing.Bitmap(20, 20)
             bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
-            Exec("UPDATE TStoItmAcc SET stoitmTN=0x" & BitConverter.ToString(ms.ToArray()).Replace("-", "") & " WHERE stoitmid=1; UPDATE TCommon SET comInt32=160, comDateTime=GETDATE() WHERE comid=193")
+            Exec("UPDATE TStoItmAcc SET stoitmTN=0x" & BitConverter.ToString(ms.ToArray()).Replace("-", "") & " WHERE stoitmid=1; UPDATE TCommon SET comInt32=160, comDateTime=GETDATE() WHERE comid=" & CInt(enumTCommon.RetailImageSize))
         End Using
         Dim f = OpenScreen(Of frmMainRetail)(enumStartUpType.POS_RetailBarcode)
         Scan(f, "A001")

@@ -117,19 +117,19 @@ Public Class FrontPosStartTests
     Public Sub LoginRescalesTheMenuItemRowsOfItsOwnBranchAlone()
         ' Item rows still at their old height (TCommon 38 at 80, not yet rescaled) under 3 category
         ' rows (TCommon 36), in this branch and in a second branch (9999) of the same database.
-        Dim nCatRows As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=36 AND bchid=0"))
-        Dim nRowHeight As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=38 AND bchid=0"))
-        Exec("UPDATE TCommon SET comInt32=80, comDateTime=NULL WHERE comid=38 AND bchid=0; UPDATE TCommon SET comInt32=3 WHERE comid=36 AND bchid=0; " &
-             "INSERT INTO TCommon(comid,bchid,comInt32) VALUES(36,9999,2),(38,9999,80)")
+        Dim nCatRows As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=" & CInt(enumTCommon.MenuCatRowNum) & " AND bchid=0"))
+        Dim nRowHeight As Integer = CInt(V("SELECT comInt32 FROM TCommon WHERE comid=" & CInt(enumTCommon.MenuRowHeight) & " AND bchid=0"))
+        Exec("UPDATE TCommon SET comInt32=80, comDateTime=NULL WHERE comid=" & CInt(enumTCommon.MenuRowHeight) & " AND bchid=0; UPDATE TCommon SET comInt32=3 WHERE comid=" & CInt(enumTCommon.MenuCatRowNum) & " AND bchid=0; " &
+             "INSERT INTO TCommon(comid,bchid,comInt32) VALUES(" & CInt(enumTCommon.MenuCatRowNum) & ",9999,2),(" & CInt(enumTCommon.MenuRowHeight) & ",9999,80)")
         Try
             Using m As New ModalAnswerer
                 ShowLogin(enumStartUpType.POS_Retail, m)
             End Using
             ' this branch's rows at half the height, twice as many; the other branch's left as they were
-            Assert.Equal("6 40", CStr(V("SELECT CAST(c36.comInt32 AS nvarchar(9)) + ' ' + CAST(c38.comInt32 AS nvarchar(9)) FROM TCommon c36, TCommon c38 WHERE c36.comid=36 AND c36.bchid=0 AND c38.comid=38 AND c38.bchid=0")))
-            Assert.Equal("2 80 1", CStr(V("SELECT CAST(c36.comInt32 AS nvarchar(9)) + ' ' + CAST(c38.comInt32 AS nvarchar(9)) + ' ' + CAST(CASE WHEN c38.comDateTime IS NULL THEN 1 ELSE 0 END AS nvarchar(9)) FROM TCommon c36, TCommon c38 WHERE c36.comid=36 AND c36.bchid=9999 AND c38.comid=38 AND c38.bchid=9999")))
+            Assert.Equal("6 40", CStr(V("SELECT CAST(cCatRows.comInt32 AS nvarchar(9)) + ' ' + CAST(cRowHeight.comInt32 AS nvarchar(9)) FROM TCommon cCatRows, TCommon cRowHeight WHERE cCatRows.comid=" & CInt(enumTCommon.MenuCatRowNum) & " AND cCatRows.bchid=0 AND cRowHeight.comid=" & CInt(enumTCommon.MenuRowHeight) & " AND cRowHeight.bchid=0")))
+            Assert.Equal("2 80 1", CStr(V("SELECT CAST(cCatRows.comInt32 AS nvarchar(9)) + ' ' + CAST(cRowHeight.comInt32 AS nvarchar(9)) + ' ' + CAST(CASE WHEN cRowHeight.comDateTime IS NULL THEN 1 ELSE 0 END AS nvarchar(9)) FROM TCommon cCatRows, TCommon cRowHeight WHERE cCatRows.comid=" & CInt(enumTCommon.MenuCatRowNum) & " AND cCatRows.bchid=9999 AND cRowHeight.comid=" & CInt(enumTCommon.MenuRowHeight) & " AND cRowHeight.bchid=9999")))
         Finally
-            Exec("DELETE FROM TCommon WHERE comid IN (36,38) AND bchid=9999; UPDATE TCommon SET comInt32=" & nCatRows & " WHERE comid=36 AND bchid=0; UPDATE TCommon SET comInt32=" & nRowHeight & ", comDateTime=GETDATE() WHERE comid=38 AND bchid=0")
+            Exec("DELETE FROM TCommon WHERE comid IN (" & CInt(enumTCommon.MenuCatRowNum) & "," & CInt(enumTCommon.MenuRowHeight) & ") AND bchid=9999; UPDATE TCommon SET comInt32=" & nCatRows & " WHERE comid=" & CInt(enumTCommon.MenuCatRowNum) & " AND bchid=0; UPDATE TCommon SET comInt32=" & nRowHeight & ", comDateTime=GETDATE() WHERE comid=" & CInt(enumTCommon.MenuRowHeight) & " AND bchid=0")
         End Try
     End Sub
 

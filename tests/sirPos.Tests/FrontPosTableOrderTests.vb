@@ -254,7 +254,7 @@ Public Class FrontPosTableOrderTests
         Exec("INSERT INTO TMnItem(mnitmid,bchid,ktnid,mncatid,sstaccid,mnitmName,mnitmActive,mnitmHide,mnitmSvcChg,mnitmGovTax,mnitmSortOrder,mnitmDuration,mnitmForeColor,mnitmBackColor) VALUES(" & nId & ",0,1,1,3,N'" & szName & "',1,0,0,0," & nId & ",0,0,0)")
         Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1," & nId & ")")
         Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,1," & nId & ",1,1,8.00,0,0,0,1)")
-        Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=2")
+        Exec("UPDATE TSSTAcc SET sstaccPercent=6 WHERE sstaccid=3; UPDATE TCommon SET comString=N'SST' WHERE comid=" & CInt(enumTCommon.GovTaxFee))
     End Sub
 
     ''' <summary>The open order of table szTable: its lines.</summary>
@@ -299,7 +299,7 @@ Public Class FrontPosTableOrderTests
     <Fact>
     Public Sub TableOrderWithQuantityAndPropertiesIsSentToTheKitchenAndItsTicketPrinted()
         ' the menu as tiles, the property dialog opening for an item with properties, properties listed one a line
-        Exec("UPDATE TCommon SET comInt32=1 WHERE comid IN (211,132)")
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid IN (" & CInt(enumTCommon.MenuUIMode) & "," & CInt(enumTCommon.PropListType) & ")")
         _oSql.SetMachineSetting("propdlgdefaultopen", "1")
         Try
             Dim f = OpenScreen()
@@ -328,7 +328,7 @@ Public Class FrontPosTableOrderTests
             Run(Sub() f.btCash.PerformClick(), Pay("30"))
             Assert.Matches("FRIED RICE *\n +LESS SPICY *\n +NO EGG", Printed(lstBefore, "Change"))
         Finally
-            Exec("UPDATE TCommon SET comInt32=0 WHERE comid IN (211,132)")
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid IN (" & CInt(enumTCommon.MenuUIMode) & "," & CInt(enumTCommon.PropListType) & ")")
             _oSql.SetMachineSetting("propdlgdefaultopen", "2")
         End Try
     End Sub
@@ -443,7 +443,7 @@ Public Class FrontPosTableOrderTests
         Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,1,1,60),(0,1,1,61)")
         Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES" &
              "(0,1,60,1,1,10.00,0,0,0,1),(0,1,61,1,1,0,0,0,0,1)")
-        Exec("UPDATE TCommon SET comString=N'GST' WHERE comid=2; UPDATE TCommon SET comInt32=1 WHERE comid=135")
+        Exec("UPDATE TCommon SET comString=N'GST' WHERE comid=" & CInt(enumTCommon.GovTaxFee) & "; UPDATE TCommon SET comInt32=1 WHERE comid=" & CInt(enumTCommon.RcpItemHideIfLineAmountZero))
         Dim decTax As Decimal = gdecTaxFee, lstBefore As List(Of String) = Nothing
         gdecTaxFee = 6D
         Try
@@ -460,7 +460,7 @@ Public Class FrontPosTableOrderTests
                                                      End Sub)
         Finally
             gdecTaxFee = decTax
-            Exec("UPDATE TCommon SET comString=N'' WHERE comid=2; UPDATE TCommon SET comInt32=0 WHERE comid=135")
+            Exec("UPDATE TCommon SET comString=N'' WHERE comid=" & CInt(enumTCommon.GovTaxFee) & "; UPDATE TCommon SET comInt32=0 WHERE comid=" & CInt(enumTCommon.RcpItemHideIfLineAmountZero))
         End Try
         Assert.Equal(2, CInt(V("SELECT COUNT(*) FROM TTrnDtl WHERE trnhdrid=" & CInt(Sales("40").Rows(0)("trnhdrid")))))
         Dim szRcp As String = Printed(lstBefore, "SATAY")
@@ -478,7 +478,7 @@ Public Class FrontPosTableOrderTests
         Dim aRcp(1) As String
         Try
             For Each bInclusive As Boolean In {False, True}
-                Exec("UPDATE TCommon SET comInt32=" & If(bInclusive, 1, 0) & " WHERE comid=100")
+                Exec("UPDATE TCommon SET comInt32=" & If(bInclusive, 1, 0) & " WHERE comid=" & CInt(enumTCommon.TaxInclusive))
                 WithModule(enumModuleType.SST, Sub()
                                                    Dim f = OpenScreen()
                                                    OpenTable(f, If(bInclusive, "54", "53"))
@@ -490,7 +490,7 @@ Public Class FrontPosTableOrderTests
                                                End Sub)
             Next
         Finally
-            Exec("UPDATE TSSTAcc SET sstaccPercent=0 WHERE sstaccid=3; UPDATE TCommon SET comString=N'' WHERE comid=2; UPDATE TCommon SET comInt32=0 WHERE comid=100")
+            Exec("UPDATE TSSTAcc SET sstaccPercent=0 WHERE sstaccid=3; UPDATE TCommon SET comString=N'' WHERE comid=" & CInt(enumTCommon.GovTaxFee) & "; UPDATE TCommon SET comInt32=0 WHERE comid=" & CInt(enumTCommon.TaxInclusive))
         End Try
         Assert.Matches("SST +0\.48\r?\n", aRcp(0))
         Assert.Matches("TOTAL +8\.48", aRcp(0))
@@ -532,7 +532,7 @@ Public Class FrontPosTableOrderTests
                                                lstRcp.Add(Printed(lstBefore, "TOTAL"))
                                            End Sub)
         Finally
-            Exec("UPDATE TSSTAcc SET sstaccPercent=0 WHERE sstaccid=3; UPDATE TCommon SET comString=N'' WHERE comid=2")
+            Exec("UPDATE TSSTAcc SET sstaccPercent=0 WHERE sstaccid=3; UPDATE TCommon SET comString=N'' WHERE comid=" & CInt(enumTCommon.GovTaxFee))
         End Try
         Assert.Equal(8.48D, decAsked)
         For Each szRcp As String In lstRcp
@@ -547,7 +547,7 @@ Public Class FrontPosTableOrderTests
         ' 8 points under the Point Earn Wording (Advance Setting > Customer Point, TSyncCommon 13)
         Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,stoitmActive,stoitmCanSell,stoitmCanPrint,stoitmHide,stoitmCode,stoitmPLU,stoitmName,stoitmRcpName,stoitmPrice,stoitmType,stoitmCatid,stoitmSvcChg,stoitmGovTax,stoitmPointPrice,stoitmTypePointPricePercent) VALUES" &
              "(70,0,1,1,1,1,0,N'B70',N'70',N'BEANS',N'BEANS',20.00,1,1,0,0,10,1),(71,0,1,1,1,1,0,N'M71',N'71',N'MUG',N'MUG',8.00,1,1,0,0,3,0)")
-        Exec("UPDATE TSyncCommon SET comString=N'PTS EARNED' WHERE comid=13")
+        Exec("UPDATE TSyncCommon SET comString=N'PTS EARNED' WHERE comid=" & CInt(enumTSyncCommon.CustomerPointEarnWording))
         Dim lstBefore As List(Of String) = Nothing
         Try
             WithModule(enumModuleType.CustomerPoint, Sub()
@@ -559,7 +559,7 @@ Public Class FrontPosTableOrderTests
                                                          Run(Sub() f.btCash.PerformClick(), Pay("40"))
                                                      End Sub)
         Finally
-            Exec("UPDATE TSyncCommon SET comString=N'' WHERE comid=13")
+            Exec("UPDATE TSyncCommon SET comString=N'' WHERE comid=" & CInt(enumTSyncCommon.CustomerPointEarnWording))
         End Try
         Dim nTrnhdrid As Integer = CInt(Sales("41").Rows(0)("trnhdrid"))
         Assert.Equal(8D, CDec(V("SELECT SUM(cstpointDebit) FROM TCstPoint WHERE cstid=2 AND trnhdrid=" & nTrnhdrid)))
@@ -570,7 +570,7 @@ Public Class FrontPosTableOrderTests
     Public Sub CaptainNamedByPasswordAtPaymentIsTheSaleBillUser()
         ' captain by password (TCommon comid 69), which the waiter commission package of the tier lets in
         Exec("DELETE FROM TUser WHERE usrid=36; INSERT INTO TUser(usrid,bchid,usrName,usrPassword,usrActive,usrLevel,usrLevel2,usrRptLevel,usrRptLevel2) VALUES(36,0,N'CAPTAIN',N'" &
-             cyraDex.clsKeyCode.GetPasswordEncrypt("3636").Replace("'", "''") & "',1,0,0,0,0); UPDATE TCommon SET comInt32=1 WHERE comid=69")
+             cyraDex.clsKeyCode.GetPasswordEncrypt("3636").Replace("'", "''") & "',1,0,0,0,0); UPDATE TCommon SET comInt32=1 WHERE comid=" & CInt(enumTCommon.MustEnterCaptain))
         Dim szCreator As String = Nothing
         Try
             WithModule(enumModuleType.PkgOfflinePro, Sub()
@@ -589,7 +589,7 @@ Public Class FrontPosTableOrderTests
                                                              End Function, Pay("20"))
                                                      End Sub)
         Finally
-            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=69")
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=" & CInt(enumTCommon.MustEnterCaptain))
         End Try
         ' the back office's Sales Transaction Report names the captain as the receipt's bill user
         Dim fTrn As New cyraDex.frmSalesTransactionReport
@@ -608,7 +608,7 @@ Public Class FrontPosTableOrderTests
         Exec("INSERT INTO TStoItmAcc(stoitmid,bchid,ktnid,stoitmActive,stoitmCanSell,stoitmCanPrint,stoitmHide,stoitmCode,stoitmPLU,stoitmName,stoitmRcpName,stoitmPrice,stoitmType,stoitmCatid,stoitmSvcChg,stoitmGovTax,stoitmCommission,stoitmTypeCommissionPercent) VALUES" &
              "(72,0,1,1,1,1,0,N'P72',N'72',N'PEN',N'PEN',40.00,1,1,0,0,5,1),(73,0,1,1,1,1,0,N'I73',N'73',N'INK',N'INK',6.00,1,1,0,0,1.50,0)")
         Exec("DELETE FROM TUser WHERE usrid=37; INSERT INTO TUser(usrid,bchid,usrName,usrPassword,usrActive,usrLevel,usrLevel2,usrRptLevel,usrRptLevel2) VALUES(37,0,N'SALLY',N'" &
-             cyraDex.clsKeyCode.GetPasswordEncrypt("3737").Replace("'", "''") & "',1,0,0,0,0); UPDATE TCommon SET comInt32=1 WHERE comid=69")
+             cyraDex.clsKeyCode.GetPasswordEncrypt("3737").Replace("'", "''") & "',1,0,0,0,0); UPDATE TCommon SET comInt32=1 WHERE comid=" & CInt(enumTCommon.MustEnterCaptain))
         Try
             WithModule(enumModuleType.PkgOfflinePro, Sub()
                                                          Dim f = OpenScreen()
@@ -620,7 +620,7 @@ Public Class FrontPosTableOrderTests
                                                                                                                               End Sub), Pay("52"))
                                                      End Sub)
         Finally
-            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=69")
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=" & CInt(enumTCommon.MustEnterCaptain))
         End Try
         ' the back office's Commission Report: SALLY sold 52.00 and earned 2.00 + 3.00
         Dim fComm As New cyraDex.frmRptCommissionReport
@@ -830,7 +830,7 @@ Public Class FrontPosTableOrderTests
 
     <Fact>
     Public Sub SentLineVoidedWithItsReasonOnTheLogAndAKitchenSlip()
-        Exec("UPDATE TCommon SET comInt32=1 WHERE comid=144")
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid=" & CInt(enumTCommon.DeptPrintDeleteItem))
         Try
             Dim f = OpenScreen()
             OpenTable(f, "16")
@@ -853,7 +853,7 @@ Public Class FrontPosTableOrderTests
             Assert.Contains("ICED TEA", szSlip)
             Assert.Contains("Wrong Order", szSlip)
         Finally
-            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=144")
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=" & CInt(enumTCommon.DeptPrintDeleteItem))
         End Try
     End Sub
 
@@ -937,8 +937,8 @@ Public Class FrontPosTableOrderTests
         Exec("INSERT INTO TMapItmCat(bchid,ktnid,mncatid,mnitmid) VALUES(0,2,1,5)")
         Exec("INSERT INTO TMapItmPrice(bchid,ktnid,mnitmid,mapItmPriceDefault,mapItmPriceIndex,mapItmPricePrice,mapItmPricePointRedeem,mapItmPriceRate,mapItmPriceType,mnPriceid) VALUES(0,2,5,1,1,4.00,0,0,0,1)")
         ' Kitchen List Setting: its own printer, the kitchen alone, kitchen names, no properties (the menu as tiles, the property dialog opening)
-        Exec("UPDATE TMnItem SET mnitmKtnName=N'NASI GORENG' WHERE mnitmid=1 UPDATE TCommon SET comString=N'KITCHEN-PDF' WHERE comid=180 UPDATE TCommon SET comString=N'KITCHEN' WHERE comid=181 " &
-             "UPDATE TCommon SET comInt32=2 WHERE comid=182 UPDATE TCommon SET comInt32=0 WHERE comid=183 UPDATE TCommon SET comInt32=1 WHERE comid=211")
+        Exec("UPDATE TMnItem SET mnitmKtnName=N'NASI GORENG' WHERE mnitmid=1 UPDATE TCommon SET comString=N'KITCHEN-PDF' WHERE comid=" & CInt(enumTCommon.KitchenListPrinterName) & " UPDATE TCommon SET comString=N'KITCHEN' WHERE comid=" & CInt(enumTCommon.KitchenListDeptName) & " " &
+             "UPDATE TCommon SET comInt32=2 WHERE comid=" & CInt(enumTCommon.KitchenListNameType) & " UPDATE TCommon SET comInt32=0 WHERE comid=" & CInt(enumTCommon.KitchenListShowProp) & " UPDATE TCommon SET comInt32=1 WHERE comid=" & CInt(enumTCommon.MenuUIMode))
         _oSql.SetMachineSetting("propdlgdefaultopen", "1")
         Try
             Dim f = OpenScreen()
@@ -959,7 +959,7 @@ Public Class FrontPosTableOrderTests
             Assert.DoesNotContain("LESS SPICY", szList)
             Assert.DoesNotContain("LIME JUICE", szList)
         Finally
-            Exec("UPDATE TMnItem SET mnitmKtnName=N'' WHERE mnitmid=1 UPDATE TCommon SET comString=N'' WHERE comid IN (180,181) UPDATE TCommon SET comInt32=0 WHERE comid IN (182,211)")
+            Exec("UPDATE TMnItem SET mnitmKtnName=N'' WHERE mnitmid=1 UPDATE TCommon SET comString=N'' WHERE comid IN (" & CInt(enumTCommon.KitchenListPrinterName) & "," & CInt(enumTCommon.KitchenListDeptName) & ") UPDATE TCommon SET comInt32=0 WHERE comid IN (" & CInt(enumTCommon.KitchenListNameType) & "," & CInt(enumTCommon.MenuUIMode) & ")")
             _oSql.SetMachineSetting("propdlgdefaultopen", "2")
         End Try
     End Sub
@@ -1006,7 +1006,7 @@ Public Class FrontPosTableOrderTests
     <InlineData(False)>
     Public Sub BarcodeScannedWithNoTableOpensAnOrderWhereAllowScanBarcodeIsTicked(ByVal bAllow As Boolean)
         ' Advance Setting > General > Allow Scan Barcode (TCommon 160)
-        Exec("UPDATE TCommon SET comInt32=" & If(bAllow, 1, 0) & " WHERE comid=160")
+        Exec("UPDATE TCommon SET comInt32=" & If(bAllow, 1, 0) & " WHERE comid=" & CInt(enumTCommon.AllowScanBarcodeOnNoTableWithProp))
         Try
             Dim f = OpenScreen()
             Assert.Equal(bAllow, f.pnlBarcode.Enabled)
@@ -1020,7 +1020,7 @@ Public Class FrontPosTableOrderTests
                 Assert.Equal("", f.lbTableNo.Text)
             End If
         Finally
-            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=160")
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid=" & CInt(enumTCommon.AllowScanBarcodeOnNoTableWithProp))
         End Try
     End Sub
 
@@ -1047,13 +1047,13 @@ Public Class FrontPosTableOrderTests
     Public Sub PaxKeptWithTheOrderAndTheOrderListPrinted()
         ' the branch prints table order lists, by the items' receipt names; table 22 is laid out in
         ' group HALL, whose order lists print on KITCHEN-PDF (a CUPS queue as .ci/run adds it)
-        Exec("UPDATE TCommon SET comInt32=1 WHERE comid IN (51,142) UPDATE TMnItem SET mnitmRcpName=N'NASI GORENG' WHERE mnitmid=1 UPDATE TMnItem SET mnitmRcpName=N'ICED LEMON TEA' WHERE mnitmid=2 " &
+        Exec("UPDATE TCommon SET comInt32=1 WHERE comid IN (" & CInt(enumTCommon.PrintTableReceipt) & "," & CInt(enumTCommon.OrderListNameType) & ") UPDATE TMnItem SET mnitmRcpName=N'NASI GORENG' WHERE mnitmid=1 UPDATE TMnItem SET mnitmRcpName=N'ICED LEMON TEA' WHERE mnitmid=2 " &
              "INSERT INTO TTblGrp(tblgrpid,bchid,tblgrpActive,tblgrpName) VALUES(1,0,1,N'HALL') INSERT INTO TTblPos(tblposid,bchid,tblgrpid,tblposNum,tblposidX,tblposidY,tblposidW,tblposidH,tblposidType,tblposAngle) VALUES(1,0,1,N'22',10,10,80,80,1,0) " &
              "INSERT INTO TTblGrpPnt(bchid,tblgrpid,tblgrpOdrListPrinter) VALUES(0,1,N'KITCHEN-PDF')")
         Try
             PaxAndOrderList()
         Finally
-            Exec("UPDATE TCommon SET comInt32=0 WHERE comid IN (51,142) UPDATE TMnItem SET mnitmRcpName=NULL DELETE FROM TTblGrp DELETE FROM TTblPos DELETE FROM TTblGrpPnt")
+            Exec("UPDATE TCommon SET comInt32=0 WHERE comid IN (" & CInt(enumTCommon.PrintTableReceipt) & "," & CInt(enumTCommon.OrderListNameType) & ") UPDATE TMnItem SET mnitmRcpName=NULL DELETE FROM TTblGrp DELETE FROM TTblPos DELETE FROM TTblGrpPnt")
         End Try
     End Sub
 
@@ -1245,13 +1245,13 @@ Public Class FrontPosTableOrderTests
     <Fact>
     Public Sub CouponSoldIsIssuedAndOrdered()
         ' coupons are created at the POS when sold
-        Exec("DELETE FROM TSyncCommon WHERE comid=18")
+        Exec("DELETE FROM TSyncCommon WHERE comid=" & CInt(enumTSyncCommon.CouponCreateMethod))
         Exec("INSERT INTO TSyncCommon(bchid,comid,comInt32) VALUES(0,18,1)")
         Exec("INSERT INTO TVchInfo(vchinfoid,bchid,vchinfoActive,vchinfoName,vchinfoPrice,vchinfoValidDay,vchinfoValue) VALUES(1,0,1,N'GIFT 10',9.00,30,10.00)")
         Try
             WithModule(enumModuleType.Coupon, AddressOf SellCoupon)
         Finally
-            Exec("DELETE FROM TSyncCommon WHERE comid=18")
+            Exec("DELETE FROM TSyncCommon WHERE comid=" & CInt(enumTSyncCommon.CouponCreateMethod))
         End Try
     End Sub
 
@@ -1473,7 +1473,7 @@ Public Class FrontPosTableOrderTests
     <Fact>
     Public Sub EOrderTakenFromTheEOrderListAndPaid()
         ' the branch takes e-orders; two came in for one pick-up and wait under its number
-        Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T')")
+        Exec("DELETE FROM TCommon WHERE comid=" & CInt(enumTCommon.MerchantCode) & " AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(" & CInt(enumTCommon.MerchantCode) & ",0,N'EO-T')")
         Try
             glUsrName = "Admin"
             Dim fE = NewOrder("#101")
@@ -1492,14 +1492,14 @@ Public Class FrontPosTableOrderTests
             Assert.Equal(1, Sales("#101").Rows.Count)
             Assert.False(clsApiSvc.PendingOrderStatus())
         Finally
-            Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0")
+            Exec("DELETE FROM TCommon WHERE comid=" & CInt(enumTCommon.MerchantCode) & " AND bchid=0")
             gszEOderMchtCode = ""
         End Try
     End Sub
 
     <Fact>
     Public Sub EOrderPlacedAtTableT2IsTakenIntoItsOrder()
-        Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T2')")
+        Exec("DELETE FROM TCommon WHERE comid=" & CInt(enumTCommon.MerchantCode) & " AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(" & CInt(enumTCommon.MerchantCode) & ",0,N'EO-T2')")
         Using oSvc As New ServicesFixture
             oSvc.Start(_oSql)
             Try
@@ -1517,7 +1517,7 @@ Public Class FrontPosTableOrderTests
                 Run(Sub() f.btCash.PerformClick(), Pay("6"))
                 Assert.Equal(1, Sales("#T2").Rows.Count)
             Finally
-                Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0")
+                Exec("DELETE FROM TCommon WHERE comid=" & CInt(enumTCommon.MerchantCode) & " AND bchid=0")
                 gszEOderMchtCode = ""
             End Try
         End Using
@@ -1525,7 +1525,7 @@ Public Class FrontPosTableOrderTests
 
     <Fact>
     Public Sub EOrderWhoseNumberIsPartOfAnEarlierOnesIsStillTakenIntoItsOrder()
-        Exec("DELETE FROM TCommon WHERE comid=62 AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(62,0,N'EO-T3')")
+        Exec("DELETE FROM TCommon WHERE comid=" & CInt(enumTCommon.MerchantCode) & " AND bchid=0 INSERT INTO TCommon(comid,bchid,comString) VALUES(" & CInt(enumTCommon.MerchantCode) & ",0,N'EO-T3')")
         Using oSvc As New ServicesFixture
             oSvc.Start(_oSql)
             Try
@@ -1545,7 +1545,7 @@ Public Class FrontPosTableOrderTests
                 Assert.Equal("ICED TEA 1", dr("odrdtlDesp1") & " " & CDbl(dr("odrdtlQty")))
                 Assert.Equal(szRef, V("SELECT odrhdrEodrRefid FROM TOdrHdr WHERE odrhdrOrderNo=N'#T3' AND ISNULL(odrhdrFinish,0)=0"))
             Finally
-                Exec("DELETE FROM TOdrDtl WHERE odrhdrid IN (SELECT odrhdrid FROM TOdrHdr WHERE odrhdrOrderNo=N'#T3') DELETE FROM TOdrHdr WHERE odrhdrid=9301 OR odrhdrOrderNo=N'#T3' DELETE FROM TCommon WHERE comid=62 AND bchid=0")
+                Exec("DELETE FROM TOdrDtl WHERE odrhdrid IN (SELECT odrhdrid FROM TOdrHdr WHERE odrhdrOrderNo=N'#T3') DELETE FROM TOdrHdr WHERE odrhdrid=9301 OR odrhdrOrderNo=N'#T3' DELETE FROM TCommon WHERE comid=" & CInt(enumTCommon.MerchantCode) & " AND bchid=0")
                 gszEOderMchtCode = ""
             End Try
         End Using
@@ -1554,7 +1554,7 @@ Public Class FrontPosTableOrderTests
     <Fact>
     Public Sub MemberPointsPayTheBillOnceTheMemberApprovesOnThePhone()
         ' the company's members redeem points through the member app's pay service (a point pays 0.01)
-        Exec("UPDATE TCompany SET cmpMchtId=N'arena' UPDATE TSyncCommon SET comMoney=0.01 WHERE comid=6")
+        Exec("UPDATE TCompany SET cmpMchtId=N'arena' UPDATE TSyncCommon SET comMoney=0.01 WHERE comid=" & CInt(enumTSyncCommon.CustomerPointRedeemMethodAndRate))
         Exec("INSERT INTO TPymType(pymtypeid,bchid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeOpenDrw,pymtypeIsSystemCtrl,pymtypeAllowMultipym,pymtypeShowCardName) VALUES(9,0,N'Redeem',9,1,0,0,0,0)")
         Exec("INSERT INTO TCst(cstid,bchid,cstActive,cstName,cstDispName,cstType,cstCardNum,cstTel) VALUES(6,0,1,N'VIC',N'VIC',0,N'V006',N'012-345 6789')")
         Using oSvc As New ServicesFixture

@@ -71,11 +71,11 @@ Public Class ServiceTests
     Public Sub SyncIntervalIsTheBranchsComid204InMinutes()
         Exec("UPDATE TCompany SET bchid=0")
         CallPrivate("DoStart")
-        Exec("UPDATE TCommon SET comInt32=10 WHERE comid=204 AND bchid=0")
+        Exec("UPDATE TCommon SET comInt32=10 WHERE comid=" & CInt(enumTCommon.AutoSyncInterval) & " AND bchid=0")
         Assert.Equal(600000, CInt(CallPrivate("GetSyncInterval")))
-        Exec("UPDATE TCommon SET comInt32=0 WHERE comid=204 AND bchid=0")
+        Exec("UPDATE TCommon SET comInt32=0 WHERE comid=" & CInt(enumTCommon.AutoSyncInterval) & " AND bchid=0")
         Assert.Equal(0, CInt(CallPrivate("GetSyncInterval")))
-        Exec("DELETE FROM TCommon WHERE comid=204")
+        Exec("DELETE FROM TCommon WHERE comid=" & CInt(enumTCommon.AutoSyncInterval))
         Assert.Equal(300000, CInt(CallPrivate("GetSyncInterval")))
     End Sub
 

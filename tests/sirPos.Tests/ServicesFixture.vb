@@ -60,10 +60,10 @@ Public Class ServicesFixture
     ''' <summary>The e-mail rows (TCommon comid 58/59/60) of branch nBchid in the database in use: the stand-in's SMTP port.</summary>
     Public Sub SetMailAccount(ByVal nBchid As Integer, ByVal szUser As String)
         Using db As New clsSQLConn(mdGetSQLConnectString(False))
-            db.ExecString($"DELETE FROM TCommon WHERE comid IN (58,59,60) AND bchid={nBchid} " &
-                          $"INSERT INTO TCommon(comid,bchid,comString,comInt32) VALUES(58,{nBchid},'127.0.0.1',{SmtpPort}) " &
-                          $"INSERT INTO TCommon(comid,bchid,comString) VALUES(59,{nBchid},'{szUser}') " &
-                          $"INSERT INTO TCommon(comid,bchid,comString) VALUES(60,{nBchid},'pw')")
+            db.ExecString($"DELETE FROM TCommon WHERE comid IN ({CInt(enumTCommon.EmailRptSMTPServer)},{CInt(enumTCommon.EmailRptUserName)},{CInt(enumTCommon.EmailRptPassword)}) AND bchid={nBchid} " &
+                          $"INSERT INTO TCommon(comid,bchid,comString,comInt32) VALUES({CInt(enumTCommon.EmailRptSMTPServer)},{nBchid},'127.0.0.1',{SmtpPort}) " &
+                          $"INSERT INTO TCommon(comid,bchid,comString) VALUES({CInt(enumTCommon.EmailRptUserName)},{nBchid},'{szUser}') " &
+                          $"INSERT INTO TCommon(comid,bchid,comString) VALUES({CInt(enumTCommon.EmailRptPassword)},{nBchid},'pw')")
         End Using
     End Sub
 
