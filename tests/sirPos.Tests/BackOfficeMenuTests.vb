@@ -406,8 +406,8 @@ Public Class BackOfficeMenuTests
                                                                 Assert.Equal("70.00", d.txtAmt.Text)
                                                                 Press(d.btDelete, Function(m) False)
                                                             End Sub)
-        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TChrTrn WHERE chrtrnType=2")))
-        Assert.Equal(-50D, CDec(Scalar("SELECT chrtrnAmount FROM TChrTrn WHERE chrtrnType=2")))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TChrTrn WHERE chrtrnType=" & CInt(enumChrType.TypeClose))))
+        Assert.Equal(-50D, CDec(Scalar("SELECT chrtrnAmount FROM TChrTrn WHERE chrtrnType=" & CInt(enumChrType.TypeClose))))
     End Sub
 
     <Fact>

@@ -767,7 +767,7 @@ Public Class BackOfficeSalesTests
         Dim dg = Ctl(Of DataGridView)(f, "dgLV")
         Dim rowDave = dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("cstName").Value) = "DAVE")
         Assert.Equal(7D, CDec(rowDave.Cells("BalanceAmt").Value))
-        Assert.Equal(CDec(V("SELECT SUM(trnhdrRoundAmt) FROM TTrnHdr WHERE trnhdrType=4 AND trnhdrVoidDate IS NULL")).ToString("#,##0.00"), Ctl(Of TextBox)(f, "txtHdrTotal").Text)
+        Assert.Equal(CDec(V("SELECT SUM(trnhdrRoundAmt) FROM TTrnHdr WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineInvoice) & " AND trnhdrVoidDate IS NULL")).ToString("#,##0.00"), Ctl(Of TextBox)(f, "txtHdrTotal").Text)
         dg.ClearSelection()
         dg.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("cstName").Value) = "EVE").Selected = True
         Using m As New ModalAnswerer

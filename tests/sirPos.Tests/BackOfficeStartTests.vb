@@ -225,7 +225,7 @@ Public Class BackOfficeStartTests
         Assert.Equal("Successful: Admin", szMsg)
         Using cn As New SqlConnection(mdGetSQLConnectString())
             cn.Open()
-            Using cmd As New SqlCommand("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=1", cn)
+            Using cmd As New SqlCommand("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=" & CInt(enumTmAttLogType.TypeClockIn), cn)
                 Assert.Equal(1, CInt(cmd.ExecuteScalar()))
             End Using
         End Using

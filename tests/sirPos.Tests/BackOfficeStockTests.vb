@@ -716,8 +716,8 @@ Public Class BackOfficeStockTests
 
         ' sold and voided (two movements of its chicken), then reopened: its stock items show the chicken
         ' once with its category and unit, and OK keeps the one mapping
-        V("INSERT INTO TStoTrans(StoTransid,bchid,mnitmid,stoitmid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate,trnhdrid,trndtlid) SELECT MAX(StoTransid)+1,0," & nMn & "," & nSto & ",-0.25,6,9,GETDATE(),0,0 FROM TStoTrans " &
-          "INSERT INTO TStoTrans(StoTransid,bchid,mnitmid,stoitmid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate,trnhdrid,trndtlid) SELECT MAX(StoTransid)+1,0," & nMn & "," & nSto & ",0.25,6,10,GETDATE(),0,0 FROM TStoTrans SELECT 1")
+        V("INSERT INTO TStoTrans(StoTransid,bchid,mnitmid,stoitmid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate,trnhdrid,trndtlid) SELECT MAX(StoTransid)+1,0," & nMn & "," & nSto & ",-0.25,6," & CInt(enumStoTransType.TransInvMn) & ",GETDATE(),0,0 FROM TStoTrans " &
+          "INSERT INTO TStoTrans(StoTransid,bchid,mnitmid,stoitmid,StoTransQty,StoTransCost,StoTransType,StoTransCreateDate,trnhdrid,trndtlid) SELECT MAX(StoTransid)+1,0," & nMn & "," & nSto & ",0.25,6," & CInt(enumStoTransType.TransVoidInvMn) & ",GETDATE(),0,0 FROM TStoTrans SELECT 1")
         Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
         Dim lstSeen As New List(Of String)
         Using u As New User

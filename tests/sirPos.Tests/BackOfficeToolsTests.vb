@@ -212,7 +212,7 @@ Public Class BackOfficeToolsTests
     ' Patch Document Prefix gives the branch stock issues and the issue prefix the new prefix typed.
     <Fact>
     Public Sub PatchDocumentPrefixRenamesTheIssues()
-        Exec("UPDATE TDocPrefix SET docPrefix=N'BI' WHERE docid=12 AND bchid=0 " &
+        Exec("UPDATE TDocPrefix SET docPrefix=N'BI' WHERE docid=" & CInt(enumDocPrefix.StockBchIssue) & " AND bchid=0 " &
              "INSERT INTO TStoIssHdr(stoisshdrid,bchid,stoisshdrRefDocNo) VALUES(71,0,'BI000071')")
         Dim lstMsg = Dialog(Of dlgPatchDocPrefix)("PatchDocumentPrefixToolStripMenuItem", Sub(d)
                                                                                               Assert.Equal("BI", Ctl(Of DevExpress.XtraEditors.TextEdit)(d, "txtOldIssue").Text)
@@ -220,7 +220,7 @@ Public Class BackOfficeToolsTests
                                                                                               Click(d, "OK_Button")
                                                                                           End Sub)
         Assert.Equal("TRF000071", V("SELECT stoisshdrRefDocNo FROM TStoIssHdr WHERE stoisshdrid=71"))
-        Assert.Equal("TRF", V("SELECT docPrefix FROM TDocPrefix WHERE docid=12 AND bchid=0"))
+        Assert.Equal("TRF", V("SELECT docPrefix FROM TDocPrefix WHERE docid=" & CInt(enumDocPrefix.StockBchIssue) & " AND bchid=0"))
     End Sub
 
     ' Edit Items > Price List keeps the price typed in a row of a menu item's price at once.

@@ -639,13 +639,13 @@ Public Class FrontPosRetailTests
         Using Answering("1.50")
             f.btCash.PerformClick()
         End Using
-        Dim drSale As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrType=1").Rows(0)
+        Dim drSale As DataRow = Q("SELECT * FROM TTrnHdr WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineSales)).Rows(0)
         Assert.Equal(2.5D, CDec(drSale("trnhdrRoundAmt")))
         Assert.Equal(CInt(drDpst("trnhdrid")), CInt(drSale("trnhdrDpstRefid")))
         Assert.Equal(1D, CDec(V("SELECT trnpymAmt FROM TTrnPym WHERE trnhdrid=" & CInt(drSale("trnhdrid")) & " AND pymtypeid=" & CInt(enumPymType.Deposit))))
-        Assert.Equal(1.5D, CDec(V("SELECT trnpymAmt FROM TTrnPym WHERE trnhdrid=" & CInt(drSale("trnhdrid")) & " AND pymtypeid=1")))
+        Assert.Equal(1.5D, CDec(V("SELECT trnpymAmt FROM TTrnPym WHERE trnhdrid=" & CInt(drSale("trnhdrid")) & " AND pymtypeid=" & CInt(enumPymType.Cash))))
         ' The paid deposit leaves the list of open deposits.
-        Assert.Equal(0, Q("SELECT * FROM VTrnHdrMapDpst WHERE trnhdrType=2 AND ISNULL(trnhdrDpstRefid,0)=0").Rows.Count)
+        Assert.Equal(0, Q("SELECT * FROM VTrnHdrMapDpst WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineDpstRecv) & " AND ISNULL(trnhdrDpstRefid,0)=0").Rows.Count)
     End Sub
 
     <Theory>
@@ -709,7 +709,7 @@ Public Class FrontPosRetailTests
                                    End Function)
             f.btDepositInvoice.PerformClick()
         End Using
-        Assert.Equal(0D, CDec(V("SELECT trnhdrRoundAmt FROM TTrnHdr WHERE trnhdrType=2")))
+        Assert.Equal(0D, CDec(V("SELECT trnhdrRoundAmt FROM TTrnHdr WHERE trnhdrType=" & CInt(enumTrnHdrLineType.HdrLineDpstRecv))))
         Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM TTrnPym")))
     End Sub
 

@@ -381,7 +381,7 @@ Public Class FrontPosStartTests
         f.txtPsw.Text = "8888"
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtPsw, {New KeyEventArgs(Keys.Enter)})
         Application.DoEvents()
-        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=1")))
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=" & CInt(enumTmAttLogType.TypeClockIn))))
         Assert.True(New clsChrCtrl().SaveOpen(Nothing, 10D, "", Nothing, enumChrType.TypeExpenses, "", ""))
         ' Each name has its own id: the cash rows read one machine each.
         Assert.Equal(0, CInt(V("SELECT COUNT(*) FROM (SELECT docnameid FROM TDocName GROUP BY bchid, docnameid HAVING COUNT(*)>1) AS d")))
@@ -467,8 +467,8 @@ Public Class FrontPosStartTests
         Assert.Equal("Error: Already Clock Out", ClockMode(False))
         Assert.Equal("Successful: Admin", ClockMode(True))
         Assert.Equal("Successful: Admin", ClockMode(False))
-        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=1")))
-        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=2")))
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=" & CInt(enumTmAttLogType.TypeClockIn))))
+        Assert.Equal(1, CInt(V("SELECT COUNT(*) FROM TTmAttLog WHERE tmattLogType=" & CInt(enumTmAttLogType.TypeClockOut))))
     End Sub
 
     <Fact>

@@ -1436,7 +1436,7 @@ Public Class FrontPosTableOrderTests
                          Tap(f, "ICED TEA")
                          Run(Sub() f.btCstList.PerformClick(), Customer("BEN"))
                          Run(Sub() Descendants(f).OfType(Of Button).First(Function(b) b.Name = "btPaidDebitCard").PerformClick(), AddressOf CardRead)
-                         Assert.Equal(20, CInt(Sales("50").Rows(0)("trnhdrPymType")))
+                         Assert.Equal(CInt(enumPymType.MemberCard), CInt(Sales("50").Rows(0)("trnhdrPymType")))
                          Assert.True(cyraDex.clsTopic.CheckBalanceAmount(3, decAfter))
                          Assert.Equal(decBefore - 3D, decAfter)
                      End Sub)
