@@ -348,12 +348,12 @@ Public Class clsCommon
                 Select Case CInt(dr("comid"))
                     Case 43 : gStartUpType = CType(n, enumStartUpType)
                     Case 53 : gModuleType = CType(n, enumModuleType)
-                    Case 62
+                    Case enumTCommon.MerchantCode
                         gszEOderMchtCode = If(IsDBNull(dr("comString")), "", CStr(dr("comString")).Trim)
                         ' The SMS hub charges the merchant: its code is the shop's SMS key.
                         gszSMSKeyCode = gszEOderMchtCode
                     Case 85 : gbUseGST = (n <> 0)
-                    Case 100 : gbTaxInclusive = (n <> 0)
+                    Case enumTCommon.TaxInclusive : gbTaxInclusive = (n <> 0)
                 End Select
             Next
             gbHasMultiGroupEdit = CInt(QueryValue("SELECT COUNT(*) FROM TGrpEdit")) > 0

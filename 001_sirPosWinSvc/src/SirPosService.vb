@@ -205,7 +205,7 @@ Public Class SirPosService
 
             ' The stored value is in minutes for this branch. For example, 10 gives 10 * 60 * 1000
             ' = 600000 ms.
-            Dim sSQL As String = " SELECT comInt32 FROM TCommon WHERE comid=" & 204 & " and bchid=" & gnBchid
+            Dim sSQL As String = " SELECT comInt32 FROM TCommon WHERE comid=" & enumTCommon.AutoSyncInterval & " and bchid=" & gnBchid
             Using dbx As New clsSQLConn(mdGetSQLConnectString(False))
                 dbx.FillData(sSQL, tblComm, Nothing)
             End Using

@@ -273,8 +273,8 @@ Public Class clsSQLBackupRestore
             Using Db As New clsSQLConn(mdConst.mdGetSQLConnectString(True))
 
                 Dim SzSQL As String = ""
-                SzSQL = SzSQL & " IF EXISTS(SELECT * FROM TCommon WHERE comid=" & 194 & " and bchid=" & gnBchid & ") BEGIN " & vbCrLf
-                SzSQL = SzSQL & "  UPDATE TCommon Set comDateTime=GETDATE() WHERE comid=" & 194 & " and bchid=" & gnBchid & " "
+                SzSQL = SzSQL & " IF EXISTS(SELECT * FROM TCommon WHERE comid=" & enumTCommon.ScheduleBackup & " and bchid=" & gnBchid & ") BEGIN " & vbCrLf
+                SzSQL = SzSQL & "  UPDATE TCommon Set comDateTime=GETDATE() WHERE comid=" & enumTCommon.ScheduleBackup & " and bchid=" & gnBchid & " "
                 SzSQL = SzSQL & " END "
 
                 Db.ExecString(SzSQL)
