@@ -544,8 +544,7 @@ Public Class clsCommon
 
     ''' <summary>The business day a moment belongs to.</summary>
     Public Shared Function DoDayShiftedTime(ByVal dtTime As Object) As Date
-        Dim dt As Date = CDate(dtTime)
-        Return dt.Subtract(gdtTimeDayShift.TimeOfDay).Date
+        Return CDate(dtTime).Subtract(gdtTimeDayShift.TimeOfDay).Date
     End Function
 
     ''' <summary>

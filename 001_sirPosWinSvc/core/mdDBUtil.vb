@@ -19,8 +19,7 @@ Public Module mdDBUtil
     ''' </summary>
     Public Function mdSQLDateTime(ByVal dtValue As Object, Optional ByVal bTime As Boolean = False) As String
         If dtValue Is Nothing OrElse IsDBNull(dtValue) Then Return "NULL"
-        Dim dt As Date = CDate(dtValue)
-        Return "'" & dt.ToString(If(bTime, "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd"), CultureInfo.InvariantCulture) & "'"
+        Return "'" & CDate(dtValue).ToString(If(bTime, "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd"), CultureInfo.InvariantCulture) & "'"
     End Function
 
     ''' <summary>
