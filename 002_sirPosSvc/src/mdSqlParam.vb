@@ -40,8 +40,9 @@ Public Module mdSqlParam
 
     ''' <summary>
     ''' The name (@p0, @p1 ...) under which oValue goes into a batch built piece by piece: lstParam
-    ''' gathers the name and value pairs for the helpers here, and an equal value keeps its name. A
-    ''' date goes to the second, as mdSQLDateTime writes it; an enum as its number.
+    ''' gathers the name and value pairs that this module's functions take as aParam, and an equal
+    ''' value keeps its name. A date goes to the second, as mdSQLDateTime writes it; an enum as its
+    ''' number.
     ''' </summary>
     Public Function mdSQLAddParam(ByVal lstParam As List(Of Object), ByVal oValue As Object) As String
         If oValue Is Nothing Then oValue = DBNull.Value
