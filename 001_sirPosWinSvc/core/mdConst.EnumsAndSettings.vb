@@ -1,7 +1,7 @@
 Imports System.Text.RegularExpressions
 
 ''' <summary>
-''' The rest of mdConst: the enums, the global settings that the parts share, and the settings
+''' mdConst's enums, the global settings that the parts share, and the settings
 ''' (server, database, service addresses) that the installer writes to the registry.
 ''' </summary>
 Partial Public Module mdConst
