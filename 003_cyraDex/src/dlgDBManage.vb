@@ -306,9 +306,9 @@ Public Class dlgDBManage
     End Function
 
     ''' <summary>
-    ''' Wired to btDelMenu. ClearData picks the branch or HQ list itself.
+    ''' ClearData picks the branch or HQ list itself.
     ''' </summary>
-    Private Sub btDelAllData_Click(sender As Object, e As EventArgs) Handles btDelMenu.Click
+    Private Sub btDelMenu_Click(sender As Object, e As EventArgs) Handles btDelMenu.Click
         If MsgBox("Are you sure to delete Menu & Transaction?", vbYesNo + vbInformation) = vbNo Then
             Exit Sub
         End If

@@ -41,7 +41,7 @@ Public Class dlgDailyClosingReport
 
     End Sub
 
-    Private Sub btSch_Click(sender As Object, e As EventArgs) Handles btPrint.Click
+    Private Sub btPrint_Click(sender As Object, e As EventArgs) Handles btPrint.Click
         Dim iBchid As Integer
         If gnBchid = 9999 Then
             ' With no branch chosen nothing is printed and no message is shown.

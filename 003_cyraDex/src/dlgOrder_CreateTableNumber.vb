@@ -40,7 +40,7 @@ Public Class dlgOrder_CreateTableNumber
     ''' <summary>
     ''' Each focus handler highlights its box and makes it the target for number pad keys.
     ''' </summary>
-    Private Sub txtTableNum_Click(sender As Object, e As EventArgs) Handles txtTableNum.GotFocus
+    Private Sub txtTableNum_GotFocus(sender As Object, e As EventArgs) Handles txtTableNum.GotFocus
         txtTableNum.BackColor = Color.Lavender
         txtLenX.BackColor = Color.White
         txtLenY.BackColor = Color.White
@@ -49,7 +49,7 @@ Public Class dlgOrder_CreateTableNumber
         _lbActive.Focus()
     End Sub
 
-    Private Sub txtLenX_Click(sender As Object, e As EventArgs) Handles txtLenX.GotFocus
+    Private Sub txtLenX_GotFocus(sender As Object, e As EventArgs) Handles txtLenX.GotFocus
         txtTableNum.BackColor = Color.White
         txtLenX.BackColor = Color.Lavender
         txtLenY.BackColor = Color.White
@@ -58,7 +58,7 @@ Public Class dlgOrder_CreateTableNumber
         _lbActive.Focus()
     End Sub
 
-    Private Sub txtLenY_Click(sender As Object, e As EventArgs) Handles txtLenY.GotFocus
+    Private Sub txtLenY_GotFocus(sender As Object, e As EventArgs) Handles txtLenY.GotFocus
         txtTableNum.BackColor = Color.White
         txtLenX.BackColor = Color.White
         txtLenY.BackColor = Color.Lavender
@@ -67,7 +67,7 @@ Public Class dlgOrder_CreateTableNumber
         _lbActive.Focus()
     End Sub
 
-    Private Sub txtAngle_Click(sender As Object, e As EventArgs) Handles txtAngle.GotFocus
+    Private Sub txtAngle_GotFocus(sender As Object, e As EventArgs) Handles txtAngle.GotFocus
         txtTableNum.BackColor = Color.White
         txtLenX.BackColor = Color.White
         txtLenY.BackColor = Color.White
@@ -98,7 +98,7 @@ Public Class dlgOrder_CreateTableNumber
         txtAngle.Text = _nAngle
         ' Called directly so the table number box starts highlighted and is the number pad's
         ' target.
-        txtTableNum_Click(Nothing, Nothing)
+        txtTableNum_GotFocus(Nothing, Nothing)
 
     End Sub
  

@@ -10,14 +10,14 @@ Public Class dlgOrder_RedeemRecv
     Public _nCustBalPoint As Integer = 0
     Public _nCustRedeemPoint As Integer = 0
     Public _nCustRedeemAmt As Decimal = 0.00
-    Private Sub CButton1_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btOK.ClickButtonArea
+    Private Sub btOK_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btOK.ClickButtonArea
         ' The form stays open on a rejected entry so the cashier can correct it.
         If Save() = True Then
             Me.DialogResult = DialogResult.OK
             Me.Close()
         End If
     End Sub
-    Private Sub btExit_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btCancel.ClickButtonArea
+    Private Sub btCancel_ClickButtonArea(Sender As Object, e As MouseEventArgs) Handles btCancel.ClickButtonArea
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
@@ -104,7 +104,7 @@ Public Class dlgOrder_RedeemRecv
         End If
     End Sub
 
-    Private Sub txtPaymentAmt_KeyDown(sender As Object, e As KeyEventArgs) Handles txtPointRedeem.KeyDown
+    Private Sub txtPointRedeem_KeyDown(sender As Object, e As KeyEventArgs) Handles txtPointRedeem.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.SuppressKeyPress = True
         End If

@@ -34,7 +34,7 @@ Public Class dlgRptGSTReturn
         txtGenData.Visible = False
     End Sub
 
-    Private Sub btSch_Click(sender As Object, e As EventArgs) Handles btPrint.Click
+    Private Sub btPrint_Click(sender As Object, e As EventArgs) Handles btPrint.Click
         Dim ds As New DataSet
         Dim dr As DataRow
         Dim strSQLQuery As String

@@ -56,7 +56,7 @@ Public Class dlgRptSSTReturn
 
     End Sub
 
-    Private Sub btSch_Click(sender As System.Object, e As System.EventArgs) Handles btPrint.Click
+    Private Sub btPrint_Click(sender As System.Object, e As System.EventArgs) Handles btPrint.Click
         Dim _dsResult As DataSet = New DataSet
         Dim szCondn As String = ""
 
