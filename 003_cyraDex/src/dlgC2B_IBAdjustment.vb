@@ -58,8 +58,7 @@ Public Class dlgC2B_IBAdjustment
             Return False
         End If
 
-        Dim decAmt As Decimal = CDec(mdUtil.mdVal(txtAdjAmt.Text.Trim))
-        Return clsCustPoint_C2B.InsertIBPay(_nCstid, decAmt, 0, mdConst.enumIBPayType.Adjustment, _szErrMsg, False, txtRemarks.Text.Trim, CInt(sluBch.EditValue))
+        Return clsCustPoint_C2B.InsertIBPay(_nCstid, CDec(mdUtil.mdVal(txtAdjAmt.Text.Trim)), 0, mdConst.enumIBPayType.Adjustment, _szErrMsg, False, txtRemarks.Text.Trim, CInt(sluBch.EditValue))
     End Function
 
     Private Sub btSelCust_Click(sender As Object, e As EventArgs) Handles btSelCust.Click

@@ -48,8 +48,7 @@ Public Class dlgCustPoint_Adjustment
         If nPoint > 0 Then
             bOK = clsCustPoint.InsertCstPoint(_nCstid, nPoint, 0, enumCustPointTransType.SalesAdj, nCstpymid, decBalance, nBchid, txtRemarks.Text.Trim)
         Else
-            Dim nRedeem As Integer = -nPoint
-            bOK = clsCustPoint.InsertCstPoint(_nCstid, nRedeem, 0, enumCustPointTransType.RedeemAdj, nCstpymid, decBalance, nBchid, txtRemarks.Text.Trim)
+            bOK = clsCustPoint.InsertCstPoint(_nCstid, -nPoint, 0, enumCustPointTransType.RedeemAdj, nCstpymid, decBalance, nBchid, txtRemarks.Text.Trim)
         End If
         mdUtil.mdWait(False)
 

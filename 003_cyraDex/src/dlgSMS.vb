@@ -54,8 +54,7 @@ Public Class dlgSMS
 
         mdUtil.mdWait(True)
         Try
-            Dim szConnstring As String = mdConst.mdGetSMSConnectString()
-            Using cn As New SqlConnection(szConnstring)
+            Using cn As New SqlConnection(mdConst.mdGetSMSConnectString())
                 cn.Open()
                 Using tr As SqlTransaction = cn.BeginTransaction()
                     For Each cst As clsSMSCst In _lstCst
