@@ -90,8 +90,6 @@ Public Class dlgMnPriceGroup
             lstName.Add(szName.ToLower)
         Next
 
-        Dim lstBch As New List(Of Integer)
-
         Dim szSQL As String = ""
         Dim aParam As New List(Of Object)
         szSQL &= " declare @id int " & vbCrLf
