@@ -43,9 +43,8 @@ Public Class dlgTmAttInfo
         _szUser = CStr(cbUser.SelectedItem)
         _dateDateTime = dpDate.Value.Date.Add(dpTime.Value.TimeOfDay)
 
-        ' Log type 1 is clock in and 2 clock out, as the punch screen writes them.
         Dim szSQL As String = String.Format(clsTimeAtt.szSQL_TimeAttLogUserSet, mdDBUtil.mdSQLMkStr(_szUser), mdDBUtil.mdSQLMkStr(clsHardware.GetMACAddress()), mdDBUtil.mdSQLMkStr(Environment.MachineName),
-                                            If(cbType.SelectedIndex = 0, 1, 2), CInt(enumTmAttLogPunchType.TypeCustomize), mdDBUtil.mdSQLMkStr(txtReason.Text.Trim), gnBchid, Format(_dateDateTime, "yyyyMMdd HH:mm:ss"))
+                                            CInt(If(cbType.SelectedIndex = 0, enumTmAttLogType.TypeClockIn, enumTmAttLogType.TypeClockOut)), CInt(enumTmAttLogPunchType.TypeCustomize), mdDBUtil.mdSQLMkStr(txtReason.Text.Trim), gnBchid, Format(_dateDateTime, "yyyyMMdd HH:mm:ss"))
         Dim oRet As Object = mdSqlComm.mdSQLTransEndRet(szSQL, False)
         If TypeOf oRet Is Integer AndAlso CInt(oRet) = 0 Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
