@@ -29,7 +29,7 @@ Public Class dlgSetupList
     ''' </summary>
     Private _aCol As String()()
     ''' <summary>The columns a new row gets besides the grid's, with their values.</summary>
-    Private _htDefault As New Dictionary(Of String, Object)
+    Private _dicDefault As New Dictionary(Of String, Object)
     ''' <summary>Counts the uses of @id in this branch; empty: nothing refers to the row.</summary>
     Private _szInUse As String = ""
     ''' <summary>The condition of this branch's rows; none for the kitchen item categories, which their dialog writes for every branch.</summary>
@@ -43,31 +43,31 @@ Public Class dlgSetupList
             Case enumDialogType.TypeUnit
                 _szTable = "TUnit" : _szId = "unitID" : _szOrder = "unitIndex, unitName"
                 _aCol = {({"unitName", "Unit", "S"}), ({"unitIndex", "Index", "I"})}
-                _htDefault.Add("unitSyncFlag", 0)
+                _dicDefault.Add("unitSyncFlag", 0)
                 _szInUse = " SELECT COUNT(*) FROM TStoItmAcc WHERE stoitmUnitID=@id AND bchid=@bchid "
             Case enumDialogType.TypeKitchen
                 _szTable = "TKitchen" : _szId = "ktnid" : _szOrder = "ktnIndex, ktnName"
                 _aCol = {({"ktnName", "Department", "S"}), ({"ktnIndex", "Index", "I"}), ({"ktnActive", "Active", "B"})}
-                _htDefault.Add("ktnOpen", 1)
-                _htDefault.Add("ktnMobile", 0)
-                _htDefault.Add("ktnPntStyle", 0)
-                _htDefault.Add("ktnSyncFlag", 0)
+                _dicDefault.Add("ktnOpen", 1)
+                _dicDefault.Add("ktnMobile", 0)
+                _dicDefault.Add("ktnPntStyle", 0)
+                _dicDefault.Add("ktnSyncFlag", 0)
                 _szInUse = " SELECT (SELECT COUNT(*) FROM TMnItem WHERE ktnid=@id AND bchid=@bchid) + (SELECT COUNT(*) FROM TStoItmAcc WHERE ktnid=@id AND bchid=@bchid) " &
                            " + (SELECT COUNT(*) FROM TMnCat WHERE ktnid=@id AND bchid=@bchid) + (SELECT COUNT(*) FROM TStoItmCat WHERE ktnid=@id AND bchid=@bchid) "
             Case enumDialogType.TypeMnCat
                 _szTable = "TMnCat" : _szId = "mncatid" : _szOrder = "mncatIndex, mncatName"
                 _aCol = {({"mncatName", "Category", "S"}), ({"ktnid", "Department", "K"}), ({"mncatIndex", "Index", "I"}), ({"mncatActive", "Active", "B"})}
-                _htDefault.Add("mncatBackColor", gaBackColor(0))
-                _htDefault.Add("mncatForeColor", gaForeColor(0))
-                _htDefault.Add("mncatParentid", 0)
-                _htDefault.Add("mncatSyncFlag", 0)
+                _dicDefault.Add("mncatBackColor", gaBackColor(0))
+                _dicDefault.Add("mncatForeColor", gaForeColor(0))
+                _dicDefault.Add("mncatParentid", 0)
+                _dicDefault.Add("mncatSyncFlag", 0)
                 _szInUse = " SELECT COUNT(*) FROM TMnItem WHERE mncatid=@id AND bchid=@bchid "
             Case enumDialogType.TypeStoItmCat
                 _szTable = "TStoItmCat" : _szId = "stoitmCatid" : _szOrder = "stoitmCatIndex, stoitmCatName"
                 _aCol = {({"stoitmCatName", "Category", "S"}), ({"ktnid", "Department", "K"}), ({"stoitmCatIndex", "Index", "I"}), ({"stoitmCatActive", "Active", "B"})}
-                _htDefault.Add("stoitmCatBackColor", gaBackColor(0))
-                _htDefault.Add("stoitmCatForeColor", gaForeColor(0))
-                _htDefault.Add("stoitmCatSyncFlag", 0)
+                _dicDefault.Add("stoitmCatBackColor", gaBackColor(0))
+                _dicDefault.Add("stoitmCatForeColor", gaForeColor(0))
+                _dicDefault.Add("stoitmCatSyncFlag", 0)
                 _szInUse = " SELECT COUNT(*) FROM TStoItmAcc WHERE stoitmCatid=@id AND bchid=@bchid "
             Case enumDialogType.TypeKtnDtlCatSort
                 ' Only the order is set here; the categories are added in Kitchen Item Category.
@@ -211,11 +211,11 @@ Public Class dlgSetupList
     ''' the deleted, edited and added rows are written together.
     ''' </summary>
     Private Function Save() As Boolean
-        Dim szName As String = _aCol(0)(0)
+        Dim szNameCol As String = _aCol(0)(0)
         Dim lstName As New List(Of String)
         For Each dr As DataRow In _dtList.Rows
             If dr.RowState = DataRowState.Deleted Then Continue For
-            Dim sz As String = mdUtil.mdStr(dr(szName)).Trim
+            Dim sz As String = mdUtil.mdStr(dr(szNameCol)).Trim
             If sz = "" Then
                 MsgBox(mdTools.mdGetLangString("Global", "NameCannotEmpty", "Name cannot empty."), MsgBoxStyle.Exclamation)
                 Return False
@@ -239,7 +239,7 @@ Public Class dlgSetupList
                                 If _szInUse <> "" AndAlso CInt(NewCommand(_szInUse, cn, tr, nId).ExecuteScalar()) > 0 Then
                                     tr.Rollback()
                                     mdUtil.mdWait(False)
-                                    MsgBox(mdTools.mdGetLangString("Global", "AlreadyInUse", "Already in use. Cannot delete.") & " " & mdUtil.mdStr(dr(szName, DataRowVersion.Original)), MsgBoxStyle.Exclamation)
+                                    MsgBox(mdTools.mdGetLangString("Global", "AlreadyInUse", "Already in use. Cannot delete.") & " " & mdUtil.mdStr(dr(szNameCol, DataRowVersion.Original)), MsgBoxStyle.Exclamation)
                                     Return False
                                 End If
                                 NewCommand(" DELETE FROM " & _szTable & " WHERE " & _szId & "=@id AND bchid=@bchid ", cn, tr, nId).ExecuteNonQuery()
@@ -257,12 +257,12 @@ Public Class dlgSetupList
                                     szCols &= ", " & _aCol(i)(0)
                                     szVals &= ", @c" & i
                                 Next
-                                For Each szKey As String In _htDefault.Keys
+                                For Each szKey As String In _dicDefault.Keys
                                     szCols &= ", " & szKey
                                     szVals &= ", @" & szKey
                                 Next
                                 Dim cmd As SqlCommand = AddValues(NewCommand(" INSERT INTO " & _szTable & " (" & szCols & ") VALUES (" & szVals & ") ", cn, tr, nId), dr)
-                                For Each kv As KeyValuePair(Of String, Object) In _htDefault
+                                For Each kv As KeyValuePair(Of String, Object) In _dicDefault
                                     cmd.Parameters.AddWithValue("@" & kv.Key, kv.Value)
                                 Next
                                 cmd.ExecuteNonQuery()
