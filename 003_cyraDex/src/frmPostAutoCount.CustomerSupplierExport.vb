@@ -467,16 +467,16 @@ Partial Public Class frmPostAutoCount
     End Function
 
     ''' <summary>
-    ''' A zero percent with "SR" maps to "SR-S", and any other percent maps to "SR-0". Every other
+    ''' A zero percent with "SR" maps to "SR-0", and any other percent maps to "SR-S". Every other
     ''' code is returned unchanged.
     ''' </summary>
     Private Function GetAutoCountGSTCode(szCode As String, decGSTPercent As Decimal) As String
         Select Case szCode
             Case "SR"
                 If decGSTPercent = 0 Then
-                    Return "SR-S"
-                Else
                     Return "SR-0"
+                Else
+                    Return "SR-S"
                 End If
             Case Else
                 Return szCode

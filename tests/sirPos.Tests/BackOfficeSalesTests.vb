@@ -908,6 +908,16 @@ Public Class BackOfficeSalesTests
         End Try
     End Sub
 
+    ' A standard-rated line (SR) goes to AutoCount as SR-S at a non-zero percent and as SR-0 at zero percent.
+    <Fact>
+    Public Sub AutoCountTaxCodeFollowsTheTaxPercent()
+        Dim m = GetType(frmPostAutoCount).GetMethod("GetAutoCountGSTCode", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Using f As New frmPostAutoCount
+            Assert.Equal("SR-S", m.Invoke(f, {"SR", 6D}))
+            Assert.Equal("SR-0", m.Invoke(f, {"SR", 0D}))
+        End Using
+    End Sub
+
     ' SQL Account's Debtor/Creditor Import: the zip chosen is unpacked by PKZIPC beside the program and its debtors added.
     <Fact>
     Public Sub SqlAccountImportAddsTheDebtorsOfTheZip()
