@@ -81,10 +81,10 @@ Module mdUtil
         lMilSec = Now.Millisecond
         lNow = Now.Minute
         szTmpPath = mdGetTmpPath()
-        szFile = szTmpPath & "~t" & Hex(lMilSec) &
-                    Hex(lNow) &
-                    Hex(Now.Hour) &
-                    Hex(Now.Day) &
+        szFile = szTmpPath & "~t" & Hex(lMilSec).PadLeft(3, "0"c) &
+                    Hex(lNow).PadLeft(2, "0"c) &
+                    Hex(Now.Hour).PadLeft(2, "0"c) &
+                    Hex(Now.Day).PadLeft(2, "0"c) &
                     Hex(Now.Month) &
                     Hex(Now.Year)
         mdGetTmpFileName = szFile

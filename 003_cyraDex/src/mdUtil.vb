@@ -45,7 +45,7 @@ Module mdUtil
         lMs = Now().Millisecond
         lM = Now().Minute
         szTmp = mdGetTmpPath()
-        szFileName = szTmp & "~t" & Hex(lMs) & Hex(lM) & Hex(Now().Hour) & Hex(Now().Day) & Hex(Now().Month) & Hex(Now().Year)
+        szFileName = szTmp & "~t" & Hex(lMs).PadLeft(3, "0"c) & Hex(lM).PadLeft(2, "0"c) & Hex(Now().Hour).PadLeft(2, "0"c) & Hex(Now().Day).PadLeft(2, "0"c) & Hex(Now().Month) & Hex(Now().Year)
         mdGetTmpFileName = szFileName
     End Function
 
