@@ -159,8 +159,8 @@ Public Class dlgDpstInfo
             clsDBExec.SQLGetDocName(strTSql, "@docUserNameid", mdConst.glUsrName, False)
 
             clsDBExec.SQLGetDocName(strTSql, "@docid1", txtDesp.Text, False)
-            clsDBExec.SQLGetDocName(strTSql, "@docid2", txtRefNo.Text, False)
-            clsDBExec.SQLGetDocName(strTSql, "@docid3", txtMemo.Text, False)
+            clsDBExec.SQLGetDocName(strTSql, "@docid2", txtMemo.Text, False)
+            clsDBExec.SQLGetDocName(strTSql, "@docid3", txtRefNo.Text, False)
             clsDBExec.SQLGetDocName(strTSql, "@docidRdmPhoneNumber", "", False)
             clsDBExec.SQLGetDocName(strTSql, "@docMachineNameid", clsCommon.GetCashierMachineName(""), False)
             strTSql = strTSql & " SET @mnitmid=" & 0 & " " & vbCrLf

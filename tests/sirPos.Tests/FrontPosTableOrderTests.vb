@@ -1337,6 +1337,8 @@ Public Class FrontPosTableOrderTests
         Assert.Equal(-50D, CDec(drRefund("trnhdrRoundAmt")))
         Assert.Equal(-50D, CDec(V("SELECT SUM(trnpymAmt) FROM TTrnPym WHERE trnhdrid=" & CInt(drRefund("trnhdrid")))))
         Assert.Equal(CInt(drRefund("trnhdrid")), CInt(V("SELECT trnhdrDpstRefid FROM TTrnHdr WHERE trnhdrid=901")))
+        ' The refund line keeps the memo and the reference number where the deposit has them.
+        Assert.Equal("SAT NIGHT|P9", CStr(V("SELECT trndtlDesp2+'|'+trndtlDesp3 FROM VTrnFull WHERE trnhdrid=" & CInt(drRefund("trnhdrid")))))
     End Sub
 
     <Fact>
