@@ -2,7 +2,7 @@
 // the HQ web service (WebSvcHQ.Service1: SQLFillData runs SQL on the merchant's HQ database on the SQL
 // Server stand-in, RestoreDB restores a database uploaded through upload.aspx) and the member web service
 // (MemberWebSvc.Service1: receipts sent by merchants, scanned by members, listed back to the merchant with
-// its members; its redeem items, push messages and activation requests).
+// its members; its redeem items and the members' reservations of them, push messages and activation requests).
 // DataSets and DataTables go out as ASMX sends them: the schema followed by a diffgram.
 using System.Data;
 using System.Data.SqlClient;
@@ -48,6 +48,14 @@ static class Soap
                     var rdm = Member.RdmInfoGetList(Arg("szMchtCode"));
                     return (200, Respond("MMRdmInfoGetList", w => WriteData(w, "MMRdmInfoGetListResult", rdm)));
                 case "MMMchtRdmInfoSet": return (200, Respond("MMMchtRdmInfoSet", w => w.WriteElementString("MMMchtRdmInfoSetResult", Member.RdmInfoSet(Arg("szMchtCode"), Arg("szDataset")))));
+                case "MMApplyMbPtPsv": return (200, Respond("MMApplyMbPtPsv", w => w.WriteElementString("MMApplyMbPtPsvResult", Member.ApplyMbPtPsv(Arg("szPhoneNum"), Arg("szMchtrdminfid"), Arg("szQty"), Arg("szMsg")))));
+                case "MMMchtGetRdmPsvListByCode":
+                    var psv = Member.GetRdmPsvByCode(Arg("szMchtCode"), Arg("szPsvCode"));
+                    return (200, Respond("MMMchtGetRdmPsvListByCode", w => WriteData(w, "MMMchtGetRdmPsvListByCodeResult", psv)));
+                case "MMMbPtPsvSetTrn": return (200, Respond("MMMbPtPsvSetTrn", w => w.WriteElementString("MMMbPtPsvSetTrnResult", Member.PsvSetTrn(Arg("szMchtCode"), Arg("szMchtrdmpsvid"), Arg("szUser")))));
+                case "MMGetMchtMbPtRdmPsvLastTns":
+                    var last = Member.GetRdmPsvLastTns(Arg("szMchtCode"), Arg("szPhoneNum"));
+                    return (200, Respond("MMGetMchtMbPtRdmPsvLastTns", w => WriteData(w, "MMGetMchtMbPtRdmPsvLastTnsResult", last)));
                 case "MMMchtSendPushMsg": return (200, Respond("MMMchtSendPushMsg", w => w.WriteElementString("MMMchtSendPushMsgResult", Member.SendPushMsg(Arg("szMchtCode"), Arg("szMultiplePhoneNum"), Arg("szMsg")))));
                 case "MMActivation": return (200, Respond("MMActivation", w => w.WriteElementString("MMActivationResult", Member.Activation(Arg("szCompanyName"), Arg("szMchtCode"), Arg("szHWKey")))));
                 default: return (500, Fault("soap:Client", $"Server did not recognize the value of HTTP Header SOAPAction: {action}."));
@@ -168,8 +176,8 @@ static class Soap
 }
 
 // The member service's data (member.json): receipts sent by merchants, members (phone, nickname),
-// the point transactions made when a member scans a receipt's code, the merchants' redeem items, push
-// messages and activation requests.
+// the point transactions made when a member scans a receipt's code, the merchants' redeem items and the
+// members' reservations of them (passive redeems), push messages and activation requests.
 static class Member
 {
     public static string TrnRcp(string mcht, string hw, string key, string data) => Store.Use("member.json", doc =>
@@ -296,6 +304,79 @@ static class Member
         foreach (var x in kept) list.Add(x);
         return "ok|" + list.Count(x => (string)x["mcht"] == mcht);
     });
+
+    // A member's passive redeem: qty of one of a merchant's active redeem items reserved from the member
+    // app (the member's side), with a note; the answer gives the number code the merchant keys in.
+    public static string ApplyMbPtPsv(string phone, string rdminfid, string qty, string msg) => Store.Use("member.json", doc =>
+    {
+        var item = Store.List(doc, "rdminfo").FirstOrDefault(x => x["id"].ToString() == rdminfid && (bool)x["active"]);
+        if (item == null) return "error|Redeem item not found";
+        if (!int.TryParse(qty, out var n) || n <= 0) return "error|The quantity is not a number";
+        var ids = (doc["mbinfids"] ??= new JsonObject()).AsObject();
+        ids[phone] ??= Store.NextId(doc, "mbinf");
+        long id = Store.NextId(doc, "rdmpsv");
+        Store.List(doc, "rdmpsv").Add(new JsonObject
+        {
+            ["id"] = id, ["mcht"] = (string)item["mcht"], ["code"] = (100000 + id).ToString(), ["phone"] = phone, ["mbinfid"] = (long)ids[phone],
+            ["name"] = (string)item["name"], ["desp"] = (string)item["desp"], ["point"] = (int)item["point"] * n, ["qty"] = n, ["msg"] = msg, ["created"] = DateTime.Now
+        });
+        return "ok|" + (100000 + id);
+    });
+
+    // The merchant's look-up of a reserved redeem by its code: one row of the reservation (the redeem items
+    // name no menu or stock item here, so mnitmid and stoitmid are 0), or a one-column message.
+    public static DataSet GetRdmPsvByCode(string mcht, string code)
+    {
+        var ds = new DataSet("NewDataSet");
+        var dt = ds.Tables.Add("Table");
+        Store.Use("member.json", doc =>
+        {
+            var r = Store.List(doc, "rdmpsv").FirstOrDefault(x => (string)x["mcht"] == mcht && (string)x["code"] == code.Trim());
+            if (r == null || r["trnDate"] != null)
+            {
+                dt.Columns.Add("Msg", typeof(string));
+                dt.Rows.Add(r == null ? "Redeem code not found" : "Redeem code already used");
+                return 0;
+            }
+            foreach (var c in new[] { "mchtrdmpsvid", "mchtrdmpsvPoint", "mchtrdmpsvQtyRedim", "mnitmid", "stoitmid", "mbinfid" }) dt.Columns.Add(c, typeof(int));
+            foreach (var c in new[] { "mchtrdmpsvDesp", "mchtrdmpsvItemName", "mchtrdmpsvMsg", "mbinfNickName", "mbinfPhoneNumber" }) dt.Columns.Add(c, typeof(string));
+            dt.Rows.Add((int)r["id"], (int)r["point"], (int)r["qty"], 0, 0, (int)r["mbinfid"],
+                        (string)r["desp"], (string)r["name"], (string)r["msg"], (string)doc["members"]?[(string)r["phone"]] ?? "", (string)r["phone"]);
+            return 0;
+        });
+        return ds;
+    }
+
+    // The merchant marks a reserved redeem as given, by the user named.
+    public static string PsvSetTrn(string mcht, string id, string user) => Store.Use("member.json", doc =>
+    {
+        var r = Store.List(doc, "rdmpsv").FirstOrDefault(x => (string)x["mcht"] == mcht && x["id"].ToString() == id);
+        if (r == null) return "error|Redeem not found";
+        r["trnUser"] = user;
+        r["trnDate"] = DateTime.Now;
+        return "ok";
+    });
+
+    // The merchant's redeems given, latest first (of one member where a phone number is given).
+    public static DataSet GetRdmPsvLastTns(string mcht, string phone)
+    {
+        var ds = new DataSet("NewDataSet");
+        var dt = ds.Tables.Add("Table");
+        dt.Columns.Add("mchtrdmpsvid", typeof(int));
+        dt.Columns.Add("mbinfNickName", typeof(string));
+        dt.Columns.Add("mbinfPhoneNumber", typeof(string));
+        dt.Columns.Add("mchtrdmpsvItemName", typeof(string));
+        dt.Columns.Add("mchtrdmpsvTrnUserName", typeof(string));
+        dt.Columns.Add("mchtrdmpsvTrnDate", typeof(DateTime));
+        Store.Use("member.json", doc =>
+        {
+            foreach (var r in Store.List(doc, "rdmpsv").Where(x => (string)x["mcht"] == mcht && x["trnDate"] != null && (phone == "" || (string)x["phone"] == phone))
+                                                          .OrderByDescending(x => x["trnDate"].GetValue<DateTime>()))
+                dt.Rows.Add((int)r["id"], (string)doc["members"]?[(string)r["phone"]] ?? "", (string)r["phone"], (string)r["name"], (string)r["trnUser"], r["trnDate"].GetValue<DateTime>());
+            return 0;
+        });
+        return ds;
+    }
 
     // A message to the merchant's members of the given phone numbers (comma, semicolon or space
     // separated; none: all its members), kept for each member to read.
