@@ -74,7 +74,10 @@ Public Class dlgMbRdmPsvSel
         Dim ds As DataSet
         Dim dt As DataTable
 
-
+        ' The member's reserved redeem of the code keyed in, from the member service.
+        Dim wsvc As New MemberWebSvc.Service1
+        wsvc.Url = mdGetMemberWebSvcURL(wsvc.Url)
+        ds = wsvc.MMMchtGetRdmPsvListByCode("0.0.0.0", clsCommon.GetMchtCode(), txtRdmCode.Text)
         dt = ds.Tables(0)
         ' A one-column result is shown as a message in the item box, and the ids are left
         ' unchanged.

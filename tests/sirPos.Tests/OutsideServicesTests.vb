@@ -143,6 +143,31 @@ Public Class OutsideServicesTests
     End Sub
 
     <Fact>
+    Public Sub RedeemReservedByTheMemberIsFoundByItsCodeAndListedOnceGiven()
+        ' The merchant's redeem item; the member reserves two of it with the app and shows its code.
+        Dim svc As New MemberWebSvc.Service1 With {.Url = mdGetMemberWebSvcURL("")}
+        Assert.StartsWith("ok", svc.MMMchtRdmInfoSet("1", "M001", "<dsMMember><TMchtRdmInfo><mchtrdminfName>LATTE</mchtrdminfName><mchtrdminfDesp>FREE LATTE</mchtrdminfDesp><mchtrdminfPoint>10</mchtrdminfPoint><mchtrdminfActive>true</mchtrdminfActive></TMchtRdmInfo></dsMMember>"))
+        Assert.Equal("ok", svc.MMUpdateProfile("1", "60111222333", "MEI"))
+        Dim szId As String = CStr(svc.MMRdmInfoGetList("1", "M001").Tables(0).Rows(0)("mchtrdminfid"))
+        Dim szCode As String = svc.MMApplyMbPtPsv("1", "phone", "60111222333", szId, "2", "NO ICE", "", "", "").Split("|"c)(1)
+
+        ' The POS's passive redeem: the code keyed in and the pad's enter key fill in the reservation.
+        Dim d As New lorlaVia.dlgMbRdmPsvSel
+        d.Show()
+        d.txtRdmCode.Text = szCode
+        d.CtlPadNum1.btDot.PerformClick()
+        Assert.Equal("LATTE|MEI|60111222333|2|20|NO ICE", String.Join("|", d.txtItem.Text, d.txtMbName.Text, d.txtMbPhoneNumber.Text, d.txtQty.Text, d.txtPoint.Text, d.txtNote.Text))
+        d.Close()
+
+        ' Once given, it is among the last redeems.
+        Assert.Equal("ok", svc.MMMbPtPsvSetTrn("1", "M001", CStr(d._mchtrdmpsvid), "Admin"))
+        Dim f As New lorlaVia.frmMbRdmPsvLastTns
+        f.Show()
+        Assert.Equal("MEI LATTE", String.Join(" ", f.dgLV.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("mbinfNickName").Value & " " & r.Cells("mchtrdmpsvItemName").Value)))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub PoleDisplayShowsTheItemAndTheTotal()
         Dim szShown As String = _oSvc.StartPoleDisplay()
         ' The lines as the sale screen sets them (SetCustDisp): the item, its quantity and price, then
