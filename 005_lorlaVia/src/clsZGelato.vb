@@ -216,11 +216,12 @@ Public Class clsZGelato
                     szSqlCmd &= " SET @trndtlid=(select top 1 trndtlid from VTrnDtl where odrdtlid=" & dtOdrDtl.Rows(n)("odrdtlid") & " order by trndtlid desc) " & vbNewLine
 
                     ' Each insert takes its id from a separate call made while the script is being
-                    ' built, before any of the script runs.
+                    ' built, before any of the script runs. The rows of one insert number on from
+                    ' that id.
                     szSqlCmd &= " SET @StoTransid=" & clsCommon.GetStoTransLastID(False, 1, "") & " " & vbNewLine
 
                     szSqlCmd &= " INSERT INTO TStoTrans(StoTransid,StoTransQty,StoTransCost,stoitmid,mnitmid,stoadjid,trnhdrid,trndtlid,StoTransType,StoTransRemarkDocid,StoTransCreateDate,ktnid,StoTransUserDocid,bchid)  "
-                    szSqlCmd &= " (SELECT  @StoTransid, -(mapMnItmStoItmQty * " & dtOdrDtl.Rows(n)("odrdtlQty") & "), stoitmMvAvg ,stoitmid,mnitmid,0, @trnhdrid, @trndtlid," & mdConst.enumStoTransType.TransInvMn & ",0,GetDate(),ktnid,@docUserNameid," & mdConst.gnBchid & " FROM VMapMnItmStoItm WHERE mnitmid=@mnitmid) " & vbNewLine
+                    szSqlCmd &= " (SELECT  @StoTransid - 1 + ROW_NUMBER() OVER (ORDER BY stoitmid), -(mapMnItmStoItmQty * " & dtOdrDtl.Rows(n)("odrdtlQty") & "), stoitmMvAvg ,stoitmid,mnitmid,0, @trnhdrid, @trndtlid," & mdConst.enumStoTransType.TransInvMn & ",0,GetDate(),ktnid,@docUserNameid," & mdConst.gnBchid & " FROM VMapMnItmStoItm WHERE mnitmid=@mnitmid) " & vbNewLine
                 Else
 
                     Dim nCount As Integer

@@ -732,6 +732,24 @@ Public Class FrontPosRetailTests
         Assert.Equal(3, CInt(V("SELECT COUNT(DISTINCT trnhdrid) FROM TTrnHdr")))
     End Sub
 
+    ' The gelato shop's stock of a sale: a plain menu item mapped to two stock items takes a stock row
+    ' with an id of its own for each.
+    <Fact>
+    Public Sub GelatoStockOfAMenuItemMappedToTwoItemsTakesAnIdForEach()
+        Exec("DELETE FROM TMapMnItmStoItm WHERE mnitmid=70; INSERT INTO TMapMnItmStoItm(bchid,mnitmid,stoitmid,mapMnItmStoItmQty) VALUES(0,70,1,1),(0,70,2,2)")
+        Dim dtHdr As New DataTable, dtDtl As New DataTable, dtTrn As New DataTable
+        dtHdr.Columns.Add("odrhdrid", GetType(Integer)).Table.Rows.Add(1)
+        For Each szCol In {"stoitmid", "odrdtlInt1", "mnitmid", "odrdtlid", "odrdtlQty"}
+            dtDtl.Columns.Add(szCol, GetType(Integer))
+        Next
+        dtDtl.Rows.Add(0, 0, 70, 1, 3)
+        dtTrn.Columns.Add("trnhdrTotalAmt", GetType(Decimal))
+        dtTrn.Columns.Add("trnhdrPymRecvAmt", GetType(Decimal)).Table.Rows.Add(9D, 9D)
+        Assert.True(New clsZGelato().SaveInventory(dtHdr, dtDtl, Nothing, New List(Of Integer) From {1}, Nothing, "SplitCash", "Admin", "", New List(Of Integer) From {1}, dtTrn, Nothing))
+        Assert.Equal({-3.0, -6.0}, Q("SELECT StoTransQty FROM TStoTrans WHERE mnitmid=70 ORDER BY stoitmid").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))))
+        Assert.Equal(2, CInt(V("SELECT COUNT(DISTINCT StoTransid) FROM TStoTrans WHERE mnitmid=70")))
+    End Sub
+
     ''' <summary>Answers the deposit dialog of a new deposit: customer JOHN, APPLE from the item list, 1.00 deposited.</summary>
     Private Shared Function NewDeposit(ByVal d As Form) As DialogResult?
         Dim c = TryCast(d, dlgAxisDeposit)
