@@ -523,7 +523,7 @@ Partial Public Class frmMainRetail
                     If dtOdrDtl.Rows(nodrdtlindex)("odrdtlLineType") = enumTrnDtlLineType.LineItemRefund Then
                         szSql += " if (@mnitmid >0) BEGIN " & vbNewLine
                         szSql += "  INSERT INTO TStoTrans(StoTransid,StoTransQty,StoTransCost,stoitmid,mnitmid,stoadjid,trnhdrid,trndtlid,StoTransType,StoTransRemarkDocid,StoTransCreateDate,ktnid,StoTransUserDocid,bchid,StoTransIsNegBal)  "
-                        szSql += "  (SELECT " & clsCommon.GetStoTransLastID(True, 1, "") & ", -(mapMnItmStoItmQty * " & -(nDtlSplitQty) & "), stoitmMvAvg ,stoitmid,mnitmid,0, @trnhdrid, @trndtlid," & 15 & ",@docid2,GetDate(),ktnid,@docUserNameid,@bchid,0 FROM VMapMnItmStoItm WHERE mnitmid=@mnitmid) " & vbNewLine
+                        szSql += "  (SELECT " & clsCommon.GetStoTransLastID(True, 0, "") & " + ROW_NUMBER() OVER (ORDER BY stoitmid), -(mapMnItmStoItmQty * " & -(nDtlSplitQty) & "), stoitmMvAvg ,stoitmid,mnitmid,0, @trnhdrid, @trndtlid," & 15 & ",@docid2,GetDate(),ktnid,@docUserNameid,@bchid,0 FROM VMapMnItmStoItm WHERE mnitmid=@mnitmid) " & vbNewLine
                         ' After a failed insert, ROLLBACK also frees the applock. The caller then
                         ' gets "-1".
                         szSql += "  IF @@error <> 0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END" & vbNewLine
@@ -539,7 +539,7 @@ Partial Public Class frmMainRetail
                     Else
                         szSql += " if (@mnitmid >0) BEGIN " & vbNewLine
                         szSql += "  INSERT INTO TStoTrans(StoTransid,StoTransQty,StoTransCost,stoitmid,mnitmid,stoadjid,trnhdrid,trndtlid,StoTransType,StoTransRemarkDocid,StoTransCreateDate,ktnid,StoTransUserDocid,bchid,StoTransIsNegBal)  "
-                        szSql += "  (SELECT " & clsCommon.GetStoTransLastID(True, 1, "") & ", -(mapMnItmStoItmQty * " & nDtlSplitQty & "), stoitmMvAvg ,stoitmid,mnitmid,0, @trnhdrid, @trndtlid," & 9 & ",0,GetDate(),ktnid,@docUserNameid,@bchid,0 FROM VMapMnItmStoItm WHERE mnitmid=@mnitmid) " & vbNewLine
+                        szSql += "  (SELECT " & clsCommon.GetStoTransLastID(True, 0, "") & " + ROW_NUMBER() OVER (ORDER BY stoitmid), -(mapMnItmStoItmQty * " & nDtlSplitQty & "), stoitmMvAvg ,stoitmid,mnitmid,0, @trnhdrid, @trndtlid," & 9 & ",0,GetDate(),ktnid,@docUserNameid,@bchid,0 FROM VMapMnItmStoItm WHERE mnitmid=@mnitmid) " & vbNewLine
                         szSql += "  IF @@error <> 0 BEGIN ROLLBACK TRANSACTION SELECT (-1) RETURN END" & vbNewLine
                         szSql += " END ELSE if (@stoitmid >0) BEGIN " & vbNewLine
                         szSql += "  SET @stoitmType=(select stoitmType from TStoItmAcc where stoitmid=@stoitmid) " & vbNewLine
