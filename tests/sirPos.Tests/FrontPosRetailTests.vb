@@ -269,6 +269,25 @@ Public Class FrontPosRetailTests
         Assert.Equal(4D, CDec(V("SELECT trnhdrRoundAmt FROM TTrnHdr")))
     End Sub
 
+    ' Where the item name is renamed by a double click, a double click on the name's column header
+    ' (a line selected) renames nothing and opens nothing.
+    <Fact>
+    Public Sub TouchNameHeaderDoubleClickedRenamesNoLine()
+        _oSql.SetMachineSetting("AllowChangeItemName", "2")
+        Try
+            Dim f = OpenScreen(Of frmMainRetailTouch)(enumStartUpType.POS_RetailTouchScreen)
+            f.txtBarcode.Text = "A001"
+            f.btFormReturn.PerformClick()
+            Using m = Answering("")
+                ' As Windows raises it (Mono raises no cell event for a header).
+                GetType(frmMainRetailTouch).GetMethod("dgOrder_CellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.dgOrder, New DataGridViewCellEventArgs(f.dgOrder.Columns("odrdtlDisp").Index, -1)})
+                Assert.Empty(m.Seen)
+            End Using
+        Finally
+            _oSql.SetMachineSetting("AllowChangeItemName", "0")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub HeldBillComesBackWithItsLines()
         ' Held and released from the Other menu of the barcode screen.
