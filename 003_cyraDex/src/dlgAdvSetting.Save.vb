@@ -925,7 +925,7 @@ Partial Public Class dlgAdvSetting
         If GetPrevVal(157) <> ckAllowStockOutWhenNegativeBal.Checked Then
             bCommonDirty = True
             stComField = "comInt32=" & If(ckAllowStockOutWhenNegativeBal.Checked, 1, 0) & ""
-            stComCond = "comid=" & 157
+            stComCond = "comid=" & 157 & " and bchid=" & _nBchid
             Call mdSqlTSql.mdSQLTransSet(stMsg, "TCommon", stComField, stComCond)
         End If
 

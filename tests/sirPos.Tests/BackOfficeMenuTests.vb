@@ -637,6 +637,20 @@ Public Class BackOfficeMenuTests
         Assert.Equal("S$", CStr(Scalar("SELECT comString FROM TCommon WHERE comid=" & CInt(enumTCommon.CurrencySymbol) & " AND bchid=0")))
     End Sub
 
+    ' Stock out on a negative balance, ticked for this branch, is this branch's setting alone.
+    <Fact>
+    Public Sub AdvanceSettingKeepsStockOutOnNegativeBalanceToTheBranch()
+        Dim nId As Integer = CInt(enumTCommon.AllowStockOutWhenNegativeBalance)
+        Query($"DELETE FROM TCommon WHERE comid={nId} AND bchid=1; INSERT INTO TCommon(comid,bchid,comInt32) VALUES({nId},1,0); UPDATE TCommon SET comInt32=0 WHERE comid={nId} AND bchid=0; SELECT 1")
+        Dim f As frmMain = Login("8888")
+        Fill(Of dlgAdvSetting)(f.MnMainAdvanceSetting, Sub(d)
+                                                          d.ckAllowStockOutWhenNegativeBal.Checked = True
+                                                          d.OK_Button.PerformClick()
+                                                      End Sub)
+        Assert.Equal("1 0", String.Join(" ", Query($"SELECT comInt32 FROM TCommon WHERE comid={nId} ORDER BY bchid").AsEnumerable().Select(Function(r) CStr(r(0)))))
+        Query($"DELETE FROM TCommon WHERE comid={nId} AND bchid=1; SELECT 1")
+    End Sub
+
     ' Printer and Drawer take a receipt printer and a drawer typed into their grids' new rows; opened
     ' again, the grids show them for an edit and a Delete; TPntInfo keeps what is left.
     <Fact>
