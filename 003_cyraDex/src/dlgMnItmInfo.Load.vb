@@ -208,7 +208,7 @@ Partial Public Class dlgMnItmInfo
             ' "##0.####" trims trailing zeros: 12.5 shows as "12.5", 0 as "0", 1.23456 as
             ' "1.2346".
             txtCommission.Text = Format(_decDefaultCommAmt, "##0.####")
-            If _szDefaultPointType = "%" Then
+            If _szDefaultCommType = "%" Then
                 cbTypeCommissionPercent.SelectedIndex = 0
             Else
                 cbTypeCommissionPercent.SelectedIndex = 1

@@ -762,6 +762,28 @@ Public Class BackOfficeStockTests
         Assert.Equal("45 Others", szSeen)
     End Sub
 
+    ' A new menu item takes the default commission type (percent) apart from the default point type (amount).
+    <Fact>
+    Public Sub NewMenuItemTakesTheDefaultCommissionType()
+        V("UPDATE TSyncCommon SET comString=N'%' WHERE comid=20 UPDATE TSyncCommon SET comString=N'' WHERE comid=19 SELECT 1")
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainMenuItems)
+        Dim szSeen As String = ""
+        Try
+            Using u As New User
+                u.On(Of dlgMnItmSetType)(Function(d) Press(d.btNormal))
+                u.On(Of dlgMnItmInfo)(Function(d) Later(d, Sub()
+                                                               szSeen = d.cbTypeCommissionPercent.SelectedIndex & " " & d.cbTypePointPricePercent.SelectedIndex
+                                                               d.Cancel_Button.PerformClick()
+                                                           End Sub))
+                fList.btAdd.PerformClick()
+            End Using
+        Finally
+            V("UPDATE TSyncCommon SET comString=N'' WHERE comid=20 SELECT 1")
+        End Try
+        fList.Close()
+        Assert.Equal("0 1", szSeen)
+    End Sub
+
     ' A saved menu item opens for editing with its name and price.
     <Fact>
     Public Sub MenuItemOpensForEditingWithItsPrice()
