@@ -317,13 +317,16 @@ select 0
             Return
         End If
         Dim curRow As Integer = dgLV.SelectedCells(0).RowIndex
+        ' The grid shows the view, which a header click sorts, so each grid row is found in lcdtList
+        ' by the table row it shows.
+        Dim tblRow = Function(nGridRow As Integer) lcdtList.Rows.IndexOf(CType(dgLV.Rows(nGridRow).DataBoundItem, DataRowView).Row)
         If sender.Equals(btUp) Then
             If curRow < 1 Then
                 Exit Sub
             End If
             ' Rows swap inside lcdtList itself, so Save numbers them in their new order. Selection
             ' and the current cell then move to follow the moved row.
-            clsCommon.RowExchange(lcdtList, curRow, curRow - 1, False)
+            clsCommon.RowExchange(lcdtList, tblRow(curRow), tblRow(curRow - 1), False)
             dgLV.Rows(curRow - 1).Selected = True
             dgLV.CurrentCell = dgLV.Rows(curRow - 1).Cells(dgLV.CurrentCell.ColumnIndex)
         Else
@@ -331,7 +334,7 @@ select 0
             If curRow >= lcdtList.Rows.Count - 1 Then
                 Exit Sub
             End If
-            clsCommon.RowExchange(lcdtList, curRow, curRow + 1, False)
+            clsCommon.RowExchange(lcdtList, tblRow(curRow), tblRow(curRow + 1), False)
             dgLV.Rows(curRow + 1).Selected = True
             dgLV.CurrentCell = dgLV.Rows(curRow + 1).Cells(dgLV.CurrentCell.ColumnIndex)
         End If

@@ -627,6 +627,25 @@ Public Class BackOfficeMenuTests
         Assert.DoesNotContain("VISA", lstShown)
     End Sub
 
+    ' With the list sorted by name (Z to A), Up moves the row picked above the one shown over it, and
+    ' closing saves that order.
+    <Fact>
+    Public Sub PaymentTypeListMovesUpTheRowPickedInASortedList()
+        Query("INSERT INTO TPymType(pymtypeid,bchid,cmpid,pymtypeName,pymtypeIndex,pymtypeActive,pymtypeIsSystemCtrl,pymtypeInternalUse) VALUES(41,0,0,N'ZULU PAY',91,1,0,0),(42,0,0,N'YANKEE PAY',92,1,0,0); SELECT 1")
+        Try
+            Dim f As frmMain = Login("8888")
+            Fill(Of dlgPymTypeList)(f.PaymentTypeListToolStripMenuItem, Sub(d)
+                                                                           d.dgLV.Sort(d.dgLV.Columns("pymtypeName"), System.ComponentModel.ListSortDirection.Descending)
+                                                                           d.dgLV.CurrentCell = d.dgLV.Rows(1).Cells("pymtypeName")
+                                                                           d.btUp.PerformClick()
+                                                                           d.Cancel_Button.PerformClick()
+                                                                       End Sub)
+            Assert.Equal({"CASH", "YANKEE PAY", "ZULU PAY"}, Query("SELECT pymtypeName FROM TPymType WHERE pymtypeid IN (1,41,42) ORDER BY pymtypeIndex").AsEnumerable().Select(Function(r) CStr(r(0))))
+        Finally
+            Query("DELETE FROM TPymType WHERE pymtypeid IN (41,42); SELECT 1")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AdvanceSettingSavesTheCurrencySymbol()
         Dim f As frmMain = Login("8888")
