@@ -131,8 +131,14 @@ Public Class dlgMnItmMapPnt
 
     Private Sub DispDetail(ByVal nBchid As Integer)
 
-        ' Answering No keeps the current rows and _nBchid unchanged.
-        If _bDirty AndAlso MsgBox("Not yet save. Do you wish to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+        ' Answering No keeps the current rows and _nBchid unchanged, and puts the picker back on
+        ' that branch without reloading it.
+        If _bDirty AndAlso MsgBox("Not yet save. Do you wish to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+            RemoveHandler sluBch.EditValueChanged, AddressOf sluBch_EditValueChanged
+            sluBch.EditValue = _nBchid
+            AddHandler sluBch.EditValueChanged, AddressOf sluBch_EditValueChanged
+            Exit Sub
+        End If
         _nBchid = nBchid
 
         Dim ldt As New DataTable
@@ -140,6 +146,7 @@ Public Class dlgMnItmMapPnt
         lcdtList.Clear()
         ' Columns of the view that lcdtList does not define are dropped.
         lcdtList.Merge(ldt, False, MissingSchemaAction.Ignore)
+        _bDirty = False
         LVAutoColumn(dgLV)
 
     End Sub

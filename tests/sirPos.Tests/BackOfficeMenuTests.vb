@@ -627,6 +627,49 @@ Public Class BackOfficeMenuTests
         Assert.DoesNotContain("VISA", lstShown)
     End Sub
 
+    ' A menu item's printer mapping at head office: No to the unsaved-changes prompt leaves the branch
+    ' picker on the branch whose rows are shown; a branch loaded after Yes has nothing unsaved.
+    <Fact>
+    Public Sub MenuItemPrinterMappingKeepsThePickerOnTheBranchShown()
+        Query("DELETE FROM TBchInfo WHERE bchid=9999; INSERT INTO TBchInfo(bchinfoid,bchid,bchinfoActive,bchinfoCode,bchinfoName) VALUES(1,9999,1,N'B1',N'B1'),(2,9999,1,N'B2',N'B2'),(3,9999,1,N'B3',N'B3'); " &
+              "DELETE FROM TCommon WHERE bchid=9999; INSERT INTO TCommon(comid,bchid,comInt32) VALUES(143,9999,0),(144,9999,0),(145,9999,0); " &
+              "DELETE FROM TMapItmPnt WHERE mnitmid=931; INSERT INTO TMapItmPnt(bchid,ktnid,mnitmid,tblgrpid) VALUES(1,1,931,0); SELECT 1")
+        Login("8888")
+        Dim nBchid As Integer = gnBchid
+        Dim nAsked As Integer = 0
+        Dim oPicked As Object = Nothing
+        gnBchid = 9999
+        Try
+            Using d As New dlgMnItmMapPnt With {._nMnItmId = 931, ._nBchid = 1}
+                ' The prompts: the Delete's (Yes), then the unsaved changes' on picking B2 (No) and B3 (Yes).
+                Using New Answers(Function(w)
+                                      If ModalAnswerer.IsMessageBox(w) Then
+                                          nAsked += 1
+                                          If nAsked <> 2 Then Return False
+                                          w.DialogResult = DialogResult.No
+                                          w.Close()
+                                          Return True
+                                      End If
+                                      d.dgLV.CurrentCell = d.dgLV.Rows(0).Cells("tblgrpName")
+                                      d.btDel.PerformClick()
+                                      d.sluBch.EditValue = 2
+                                      oPicked = d.sluBch.EditValue
+                                      d.sluBch.EditValue = 3
+                                      d.sluBch.EditValue = 2
+                                      d.Cancel_Button.PerformClick()
+                                      Return True
+                                  End Function, New HashSet(Of Form))
+                    d.ShowDialog()
+                End Using
+            End Using
+        Finally
+            gnBchid = nBchid
+            Query("DELETE FROM TBchInfo WHERE bchid=9999; DELETE FROM TCommon WHERE bchid=9999; DELETE FROM TMapItmPnt WHERE mnitmid=931; SELECT 1")
+        End Try
+        Assert.Equal(1, CInt(oPicked))
+        Assert.Equal(3, nAsked)
+    End Sub
+
     ' With the list sorted by name (Z to A), Up moves the row picked above the one shown over it, and
     ' closing saves that order.
     <Fact>
