@@ -244,6 +244,15 @@ Public Class dlgCstListSel
          " from TCstStoDpst where cstActive=1 and cstName<>'~Supplier~' and cstType=" & _nCstType & " and (cstDispName like N'" & szSch & "' or cstName like N'" & szSch & "' or cstIC like '" & szSch & "' or  cstTel like '" & szSch & "' or cstCardNum like '" & szSch & "')"
             lcdtList.Clear()
             mdSQLFillData(sql, lcdtList)
+        ElseIf _nViewType = enumTCstViewType.Invoice Then
+            ' What the customer's invoices (trnhdrType=4, not voided) in this branch still owe: their
+            ' round amounts less their payments, as Knock Off reckons each invoice's balance.
+            sql = " Select top 500 cstid,cstName,cstDispName,cstIC,cstTel,cstSmlImg,cstCardNum,cstExpiredDate, 0 as cstPointBal, cstBirthday, " &
+                  " ISNULL((Select SUM(h.trnhdrRoundAmt) From TTrnHdr h where h.trnhdrType=4 and h.trnhdrVoidDate is null and h.cstid=VCst.cstid and h.bchid=@bchid),0) - " &
+                  " ISNULL((Select SUM(p.trnpymAmt) From TTrnPym p inner join TTrnHdr h on h.bchid=p.bchid and h.trnhdrid=p.trnhdrid where h.trnhdrType=4 and h.trnhdrVoidDate is null and h.cstid=VCst.cstid and h.bchid=@bchid),0) as cstOutstanding " &
+                  " from VCst where cstActive=1 and cstName<>'~Supplier~' and cstType=@cstType and (cstDispName like @sch or cstName like @sch or cstIC like @sch or cstTel like @sch or cstCardNum like @sch)"
+            lcdtList.Clear()
+            mdSQLFillParam(sql, lcdtList, "@bchid", gnBchid, "@cstType", CInt(_nCstType), "@sch", szSch.Replace("''", "'"))
         End If
 
         clsLV.LVAutoColumn(dgLV)

@@ -177,6 +177,20 @@ Public Class BackOfficeCustomerTests
         Assert.Equal("ALICE", dg.Rows(0).Cells("cstName").FormattedValue)
     End Sub
 
+    ' The customer picker's invoice view finds the customer with what its invoices still owe.
+    <Fact>
+    Public Sub CustomerPickerForInvoicesShowsTheOutstanding()
+        Exec("INSERT INTO TCst(cstid,bchid,cmpid,cstName,cstDispName,cstActive,cstType) VALUES(48,0,0,N'WILMA',N'WILMA',1,0)")
+        Dim nInv As Integer = PosInvoice("INV-W1", 48, 4)
+        Exec("INSERT INTO TTrnPym(bchid,pymtypeid,trnhdrid,trnpymAmt,trnpymCreateDate,trnpymType) VALUES(0,1," & nInv & ",2,GETDATE(),1)")
+        Using d As New dlgCstListSel With {._nViewType = enumTCstViewType.Invoice}
+            d.Show()
+            d.txtSch.Text = "WILMA"
+            Click(d, "btSearch")
+            Assert.Equal({"WILMA 20.00"}, Grid(d, "dgLV").AsEnumerable().Select(Function(r) $"{r("cstName")} {r("cstOutstanding"):0.00}"))
+        End Using
+    End Sub
+
     ' Customer Info's list goes out to Excel (the workbook shown, as the Excel stand-in shows it).
     <Fact>
     Public Sub CustomerListIsExportedToExcel()
