@@ -1000,6 +1000,15 @@ Public Class BackOfficeStockTests
         Dim idNew As Integer = V("SELECT stoitmid FROM VStoItmAcc WHERE stoitmName=N'SOAP LIQUID' AND stoitmCatName=N'CLEAN'")
         Assert.Equal(12D, Qty(idNew))
         Assert.Equal(2D, MvAvg(idNew))
+        ' the imported item opens for edit and saves
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainStockControlStockItems)
+        Using u As New User
+            u.On(Of dlgStoItmInfo)(Function(d) Press(d.OK_Button))
+            Pick(fList.dgLV, "stoitmid", idNew)
+            fList.btEdit.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        fList.Close()
     End Sub
 
     ' A group and a type are added in their lists; opened again, each keeps the name typed over the
