@@ -229,9 +229,11 @@ Partial Public Class dlgStoItmInfo
         End If
 
         ' Clearing _nId after DispDetail loads the copied item's details from the source, while
-        ' the next Save treats it as a new item.
+        ' the next Save treats it as a new item. The source's stock is not copied, so the copy
+        ' gets no opening stock.
         If _bNewCopy Then
             _nId = 0
+            txtQtyInStore.Text = 0
         End If
 
         ' A new item's department and category are set after DispDetail, so the loaded details do

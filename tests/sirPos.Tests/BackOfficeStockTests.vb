@@ -1011,6 +1011,25 @@ Public Class BackOfficeStockTests
         fList.Close()
     End Sub
 
+    ' New Copy of a stock item with stock makes a new item with none of that stock.
+    <Fact>
+    Public Sub StockItemNewCopyTakesNoneOfTheStock()
+        Dim id = NewStockItem("TEA BAG", "DRINK", 7, 1.5D)
+        Dim fList = Menu(Of frmMnItmComList)(Main.MnMainStockControlStockItems)
+        Using u As New User
+            u.On(Of dlgStoItmInfo)(Function(d)
+                                       d.txtName.Text = "TEA BAG 2"
+                                       Return Press(d.OK_Button)
+                                   End Function)
+            Pick(fList.dgLV, "stoitmid", id)
+            fList.cmLVHdrNewCopy.PerformClick()
+            Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+        End Using
+        fList.Close()
+        Assert.Equal(0D, Qty(CInt(V("SELECT stoitmid FROM TStoItmAcc WHERE stoitmName=N'TEA BAG 2'"))))
+        Assert.Equal(7D, Qty(id))
+    End Sub
+
     ' A group and a type are added in their lists; opened again, each keeps the name typed over the
     ' row current then (OK clicked straight after).
     <Fact>
