@@ -1030,6 +1030,39 @@ Public Class BackOfficeStockTests
         Assert.Equal(7D, Qty(id))
     End Sub
 
+    ' At a branch, the reorder quantity saved on a stock item is shown when it is opened again.
+    <Fact>
+    Public Sub StockItemReorderQtySavedAtABranchIsShownAgain()
+        Dim id = NewStockItem("BASMATI", "GRAIN", 0, 1)
+        Dim szCols As String = String.Join(",", Q("SELECT * FROM TStoItmAcc WHERE 1=0").Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).Where(Function(c) c <> "bchid" AndAlso c <> "stoitmRowVer"))
+        V("INSERT INTO TStoItmAcc(bchid," & szCols & ") SELECT 1," & szCols & " FROM TStoItmAcc WHERE bchid=0 AND stoitmid=" & id & "; " &
+          "INSERT INTO TStoItmMvg(bchid,stoitmid,stoitmMvAvg,stoitmCostPrice) VALUES(1," & id & ",1,1); SELECT 1")
+        Dim nBchid As Integer = gnBchid
+        Dim szShown As String = Nothing
+        Dim nOpened As Integer = 0
+        gnBchid = 1
+        Try
+            Using u As New User
+                u.On(Of dlgStoItmInfo)(Function(d)
+                                           nOpened += 1
+                                           If nOpened = 2 Then Return Press(d.Cancel_Button)
+                                           d.txtReOrder.Text = "10"
+                                           Return Press(d.OK_Button)
+                                       End Function)
+                For i As Integer = 1 To 2
+                    Using d As New dlgStoItmInfo With {._nId = id, ._nKtnId = 1}
+                        d.ShowDialog(Main)
+                        szShown = d.txtReOrder.Text
+                    End Using
+                Next
+                Assert.True(u.Msgs.Count = 0, String.Join(" | ", u.Msgs))
+            End Using
+        Finally
+            gnBchid = nBchid
+        End Try
+        Assert.Equal("10", szShown)
+    End Sub
+
     ' A group and a type are added in their lists; opened again, each keeps the name typed over the
     ' row current then (OK clicked straight after).
     <Fact>
